@@ -1,0 +1,4 @@
+Partial Class A010_Principale
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class A030_ArticoliAnagrafica
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,61 @@
+Partial Class A041_Clienti
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _bnAnnullaFidelity As System.Windows.Forms.Button
+    Friend WithEvents _grbCodici As System.Windows.Forms.GroupBox
+    Friend WithEvents _txtImprontaBiometricaFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _lblImprontaBiometrica As System.Windows.Forms.Label
+    Friend WithEvents _txtBarcode2DFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _lblarcode2DFidelity As System.Windows.Forms.Label
+    Friend WithEvents _txtBarcodeFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _lblBarcodeFidelity As System.Windows.Forms.Label
+    Friend WithEvents _grbFidelity As System.Windows.Forms.GroupBox
+    Friend WithEvents _pcbLogoCard As System.Windows.Forms.PictureBox
+    Friend WithEvents _chkStampaTagliandoFidelity As System.Windows.Forms.CheckBox
+    Friend WithEvents _txtResiduoRossaFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _txtFidoFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _bnImmagineFidelity As System.Windows.Forms.Button
+    Friend WithEvents _txtImmagineFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _lblImmagineFidelity As System.Windows.Forms.Label
+    Friend WithEvents _cmbUnitaMisuraFidelity As System.Windows.Forms.ComboBox
+    Friend WithEvents _txtPuntiFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _lblUguale As System.Windows.Forms.Label
+    Friend WithEvents _lblPuntiFidelity As System.Windows.Forms.Label
+    Friend WithEvents _txtImportoCorrenteFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _lblImportoCorrenteFidelity As System.Windows.Forms.Label
+    Friend WithEvents _cmbTipologiaFidelity As System.Windows.Forms.ComboBox
+    Friend WithEvents _lblTipologiaFidelity As System.Windows.Forms.Label
+    Friend WithEvents _txtEuroFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _lblEuroFidelity As System.Windows.Forms.Label
+    Friend WithEvents _lblUnitaMisuraFidelity As System.Windows.Forms.Label
+    Friend WithEvents _lblFidoMassimoFidelity As System.Windows.Forms.Label
+    Friend WithEvents _lblResiduoRossaFidelity As System.Windows.Forms.Label
+    Friend WithEvents _grbMovimenti As System.Windows.Forms.GroupBox
+    Friend WithEvents _txtRicaricaFidelity As System.Windows.Forms.TextBox
+    Friend WithEvents _bnScarica As System.Windows.Forms.Button
+    Friend WithEvents _bnCarica As System.Windows.Forms.Button
+    Friend WithEvents _bnRicerca As System.Windows.Forms.Button
+    Friend WithEvents _bnInserisce As System.Windows.Forms.Button
+    Friend WithEvents _bnElimina As System.Windows.Forms.Button
+    Friend WithEvents _bnAnnulla As System.Windows.Forms.Button
+    Friend WithEvents _OpenFile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents _ctrlTastierinoFidelity As V005_CTRL_Keypad
+    Friend WithEvents _btnAzzeraFidelity As System.Windows.Forms.Button
+    Friend WithEvents _btnKeyboard As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents _dgv_categorieEscluse As System.Windows.Forms.DataGridView
+    Friend WithEvents _cmb_categorie As System.Windows.Forms.ComboBox
+    Friend WithEvents _txtIBan As System.Windows.Forms.TextBox
+    Friend WithEvents _lblIBan As System.Windows.Forms.Label
+    Friend WithEvents _txtBanca As System.Windows.Forms.TextBox
+    Friend WithEvents _lblBanca As System.Windows.Forms.Label
+    Friend WithEvents _txt_cap As System.Windows.Forms.TextBox
+    Friend WithEvents _lbl_cap As System.Windows.Forms.Label
+    Friend WithEvents _dgv_ListaComuni As System.Windows.Forms.DataGridView
+    Friend WithEvents _txt_comune As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_prov As System.Windows.Forms.TextBox
+    Friend WithEvents _lbl_prov As System.Windows.Forms.Label
+    Friend WithEvents _gbPromozione As System.Windows.Forms.GroupBox
+    Friend WithEvents _lblPromozione As System.Windows.Forms.Label
+
+End Class

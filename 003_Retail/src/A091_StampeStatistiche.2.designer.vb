@@ -1,0 +1,55 @@
+Partial Class A091_StampeStatistiche
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _lblBoxMinIn As System.Windows.Forms.Label
+    Friend WithEvents _lblBoxOraIn As System.Windows.Forms.Label
+    Friend WithEvents _txtBoxMinFi As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents _txtBoxOraFi As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents _txtBoxMinIn As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents _txtBoxOraIn As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents _dtpAlladata As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _dtpDalladata As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _lblAlla As System.Windows.Forms.Label
+    Friend WithEvents _lblAnalizzaDalla As System.Windows.Forms.Label
+    Friend WithEvents _gbAziende As System.Windows.Forms.GroupBox
+    Friend WithEvents _chkAllAziende As System.Windows.Forms.CheckBox
+    Friend WithEvents _cmbAziende As System.Windows.Forms.ComboBox
+    Friend WithEvents _gbStatistiche As System.Windows.Forms.GroupBox
+    Friend WithEvents _rb_margini As System.Windows.Forms.RadioButton
+    Friend WithEvents _gb_tipo_visualizazione_giac As System.Windows.Forms.GroupBox
+    Friend WithEvents _rb_mag_nulle As System.Windows.Forms.RadioButton
+    Friend WithEvents _rb_mag_tutte As System.Windows.Forms.RadioButton
+    Friend WithEvents _rb_mag_NegNulle As System.Windows.Forms.RadioButton
+    Friend WithEvents _rb_mag_pos As System.Windows.Forms.RadioButton
+    Friend WithEvents _gb_tipo_visualizazione As System.Windows.Forms.GroupBox
+    Friend WithEvents _rb_periodico As System.Windows.Forms.RadioButton
+    Friend WithEvents _rb_giornaliero As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbFattureEmesse As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbResi As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbFidelity As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbMovimenti As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOperatoriLettBiometrico As System.Windows.Forms.RadioButton
+    Friend WithEvents _panTipoStatistica As System.Windows.Forms.Panel
+    Friend WithEvents _rbOpzione07 As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOpzione06 As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOpzione05 As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOpzione04 As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOpzione03 As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOpzione02 As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOpzione01 As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbOrdiniEsterni As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbGiacenze As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbVendite As System.Windows.Forms.RadioButton
+    Friend WithEvents _chk_residui As System.Windows.Forms.CheckBox
+    Friend WithEvents _chk_ricariche As System.Windows.Forms.CheckBox
+    Friend WithEvents _chk_passaggi As System.Windows.Forms.CheckBox
+    Friend WithEvents _rb_docEmessi As System.Windows.Forms.RadioButton
+    Friend WithEvents _gb_stat_rapide As System.Windows.Forms.GroupBox
+    Friend WithEvents _bn_stampaMaga As System.Windows.Forms.Button
+    Friend WithEvents _bn_docemessi As System.Windows.Forms.Button
+    Friend WithEvents _rb_composti As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbMarca As System.Windows.Forms.RadioButton
+    Friend WithEvents _bnMarca As System.Windows.Forms.Button
+    Friend WithEvents _txtMarca As System.Windows.Forms.TextBox
+    Friend WithEvents _PBpLUS_VENDITE_CATEGORIE As Retail.PictureBoxPlusCheckedTextTimer
+End Class

@@ -1,0 +1,4 @@
+Partial Class A130_Documentistica
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,69 @@
+Partial Class A131_FatturazioneDifferita
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _rbAttestati As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbFatture As System.Windows.Forms.RadioButton
+    Friend WithEvents _bnAnnulla As System.Windows.Forms.Button
+    Friend WithEvents _bnRegistra As System.Windows.Forms.Button
+    Friend WithEvents _txtTotaleFattura As System.Windows.Forms.TextBox
+    Friend WithEvents _gbTipoStampa As System.Windows.Forms.GroupBox
+    Friend WithEvents _rbSemplificata As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbDettagliata As System.Windows.Forms.RadioButton
+    Friend WithEvents _gbAnaCliente As System.Windows.Forms.GroupBox
+    Friend WithEvents _txtComune As System.Windows.Forms.TextBox
+    Friend WithEvents _txtCap As System.Windows.Forms.TextBox
+    Friend WithEvents _lblCap As System.Windows.Forms.Label
+    Friend WithEvents _txtFrazione As System.Windows.Forms.TextBox
+    Friend WithEvents _lblFrazione As System.Windows.Forms.Label
+    Friend WithEvents _txtCodFiscale As System.Windows.Forms.TextBox
+    Friend WithEvents _lblCodFiscale As System.Windows.Forms.Label
+    Friend WithEvents _txtIva As System.Windows.Forms.TextBox
+    Friend WithEvents _lblIva As System.Windows.Forms.Label
+    Friend WithEvents _lblComune As System.Windows.Forms.Label
+    Friend WithEvents _txtVia As System.Windows.Forms.TextBox
+    Friend WithEvents _lblVia As System.Windows.Forms.Label
+    Friend WithEvents _txtDenominazione As System.Windows.Forms.TextBox
+    Friend WithEvents _lblDenominazione As System.Windows.Forms.Label
+    Friend WithEvents _dtp_DataFatturaDifferita As System.Windows.Forms.DateTimePicker
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents _gbPeriodo As System.Windows.Forms.GroupBox
+    Friend WithEvents _dtpAlladata As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _dtpDalladata As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _lblAlla As System.Windows.Forms.Label
+    Friend WithEvents _lblAnalizzzaDalla As System.Windows.Forms.Label
+    Friend WithEvents _dgv_Clienti As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents _dgv_DDT As System.Windows.Forms.DataGridView
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents _cmb_FormatoCarta As System.Windows.Forms.ComboBox
+    Friend WithEvents _txtNote As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents _chkVisualizzaPeriodo As System.Windows.Forms.CheckBox
+    Friend WithEvents _bn_ManualDrop As System.Windows.Forms.Button
+    Friend WithEvents _txtNumeroDoc As Retail.textBoxCustomPlus
+    Friend WithEvents _dgv_ListaNumDoc As System.Windows.Forms.DataGridView
+    Friend WithEvents _cmbListaEsercenti As System.Windows.Forms.ComboBox
+    Friend WithEvents _cmbListaEsigibilitaIVA As System.Windows.Forms.ComboBox
+    Friend WithEvents _txtCUP As System.Windows.Forms.TextBox
+    Friend WithEvents _txtCIG As System.Windows.Forms.TextBox
+    Friend WithEvents _txtIdOrdAcquisto As System.Windows.Forms.TextBox
+    Friend WithEvents _lblIdAcq As System.Windows.Forms.Label
+    Friend WithEvents _lblCIG As System.Windows.Forms.Label
+    Friend WithEvents _lblCUP As System.Windows.Forms.Label
+    Friend WithEvents _txtSezionale As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+
+    Friend WithEvents _chk_AllRows As System.Windows.Forms.CheckBox
+    Friend WithEvents _bnRegistraALL As System.Windows.Forms.Button
+    Friend WithEvents _dtp_DataScadenzaPagamento As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _chkAbilitaDataScadenza As System.Windows.Forms.CheckBox
+    Friend WithEvents _Lbl_DataScadenzaPagamento As System.Windows.Forms.Label
+    Friend WithEvents _lblAliquota As System.Windows.Forms.Label
+    Friend WithEvents _cmbAliquota As System.Windows.Forms.ComboBox
+
+End Class

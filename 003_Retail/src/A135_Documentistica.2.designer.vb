@@ -1,0 +1,54 @@
+Partial Class A135_Documentistica
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _bnEsci As System.Windows.Forms.Button
+    Friend WithEvents _gbNumeriDocumento As System.Windows.Forms.GroupBox
+    Friend WithEvents _rbRicevuta As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbFattura As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbDDT As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbAttestatoVendita As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbCarteValori As System.Windows.Forms.RadioButton
+    Friend WithEvents _rbPatentino As System.Windows.Forms.RadioButton
+    Friend WithEvents _txt_fattura As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_valori As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_AttVendita As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_u88 As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_ricevuta As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_ddt As System.Windows.Forms.TextBox
+    Friend WithEvents _bn_aggiornaNumero As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents _dgv_corpo As System.Windows.Forms.DataGridView
+    Friend WithEvents _dgv_intestazioni As System.Windows.Forms.DataGridView
+    Friend WithEvents _bn_eliminaRigheCorpo As System.Windows.Forms.Button
+    Friend WithEvents _bnStampaDoc As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents _txt_note As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents _txt_destinazione As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents _dtp_al As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _dtp_dal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents _lblPeso As System.Windows.Forms.Label
+    Friend WithEvents _cmb_clienti As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents _bn_ddt As Retail.ButtonPlus
+    Friend WithEvents _bn_attestati As Retail.ButtonPlus
+    Friend WithEvents _bn_u88Pat As Retail.ButtonPlus
+    Friend WithEvents _bn_carteValori As Retail.ButtonPlus
+    Friend WithEvents _bn_ricevuta As Retail.ButtonPlus
+    Friend WithEvents _bn_fattura As Retail.ButtonPlus
+    Friend WithEvents _bn_eliminaDocumento As System.Windows.Forms.Button
+    Friend WithEvents _bn_ScontoSuTot As System.Windows.Forms.Button
+    Friend WithEvents _txt_Sconto As System.Windows.Forms.TextBox
+    Friend WithEvents _gb_buttons As System.Windows.Forms.GroupBox
+    Friend WithEvents _chk_tipoSconto As System.Windows.Forms.CheckBox
+    Friend WithEvents _gb_Totali As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents _txt_totLordo As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents _txt_netto As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents _txt_scontoTotale As System.Windows.Forms.TextBox
+    Friend WithEvents _dgv_ListaXDescrizione As System.Windows.Forms.DataGridView
+End Class

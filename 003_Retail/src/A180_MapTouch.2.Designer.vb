@@ -1,0 +1,49 @@
+Partial Class A180_MapTouch
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents _GRUPPO01 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _GRUPPO02 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _GRUPPO04 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _GRUPPO03 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _GRUPPO08 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _GRUPPO07 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _GRUPPO06 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _GRUPPO05 As PictureBoxPlusCheckedTextTimer
+    Friend WithEvents _CTRLTouch As MapTouch
+    Friend WithEvents PictureBox10 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox0 As System.Windows.Forms.PictureBox
+    Friend WithEvents _panComandi As System.Windows.Forms.Panel
+    Friend WithEvents _pbp_T07_Check As PictureBoxPlusChecked
+    Friend WithEvents _pbp_S04 As PictureBoxPlus
+    Friend WithEvents _pbp_S06 As PictureBoxPlus
+    Friend WithEvents _pbp_S05 As PictureBoxPlus
+    Friend WithEvents _pbp_S03 As PictureBoxPlus
+    Friend WithEvents _pbp_S02 As PictureBoxPlus
+    Friend WithEvents _pbp_S01 As PictureBoxPlus
+    Friend WithEvents _pbp_T06 As PictureBoxPlus
+    Friend WithEvents _pbp_T05 As PictureBoxPlus
+    Friend WithEvents _pbp_T04 As PictureBoxPlus
+    Friend WithEvents _pbp_T03 As PictureBoxPlus
+    Friend WithEvents _pbp_T02 As PictureBoxPlus
+    Friend WithEvents _pbp_T01 As PictureBoxPlus
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents _timerAggiorna As System.Windows.Forms.Timer
+    Friend WithEvents _pbp_T09 As PictureBoxPlus
+    Friend WithEvents _pbp_T08 As PictureBoxPlus
+    Friend WithEvents _lblData As System.Windows.Forms.Label
+    Friend WithEvents _lblLED_OGGI As System.Windows.Forms.Label
+    Friend WithEvents _timerOGGI As System.Windows.Forms.Timer
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+End Class

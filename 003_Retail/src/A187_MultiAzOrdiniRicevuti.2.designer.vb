@@ -1,0 +1,54 @@
+Partial Public Class A187_MultiAzOrdiniRicevuti
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _bnEsci As System.Windows.Forms.Button
+    Friend WithEvents _gb_Dettaglio_Ordine As System.Windows.Forms.GroupBox
+    Friend WithEvents _gb_buttons As System.Windows.Forms.GroupBox
+    Friend WithEvents _gb_ordini As System.Windows.Forms.GroupBox
+    Friend WithEvents _bn_stampa_Evasi As System.Windows.Forms.Button
+    Friend WithEvents _rb_completateRighe As System.Windows.Forms.RadioButton
+    Friend WithEvents _rb_tutterighe As System.Windows.Forms.RadioButton
+    Friend WithEvents _rb_parzialirighe As System.Windows.Forms.RadioButton
+    Friend WithEvents _dgv_lista As System.Windows.Forms.DataGridView
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents _txt_barcode As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_descrizione As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_codice As System.Windows.Forms.TextBox
+    Friend WithEvents _lst_codici As System.Windows.Forms.ListBox
+    Friend WithEvents _lst_descrizione As System.Windows.Forms.ListBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents _txt_note As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents _txt_destinazione As System.Windows.Forms.TextBox
+    Friend WithEvents _bn_accorpaOrdini As System.Windows.Forms.Button
+    Friend WithEvents _bn_ripulisci As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents _dtp_dallaData As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents _txt_aliqSconto As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents _txt_nDdt As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents _txt_colli As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents _txt_peso As System.Windows.Forms.TextBox
+    Friend WithEvents _bn_AncoradaEvadere As System.Windows.Forms.Button
+    Friend WithEvents _bn_stampa_Elenco As System.Windows.Forms.Button
+    Friend WithEvents _bn_evadiOrdinePeriferico As System.Windows.Forms.Button
+    Friend WithEvents _pcbColli As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbTotPeso As System.Windows.Forms.PictureBox
+    Friend WithEvents _bn_lottiScadenze As System.Windows.Forms.Button
+    Friend WithEvents _bn_CaricaOrdineExt As System.Windows.Forms.Button
+    Friend WithEvents _cmbCausali As System.Windows.Forms.ComboBox
+    Friend WithEvents _lblCausali As System.Windows.Forms.Label
+    Friend WithEvents _chk_EvadiAllRows As System.Windows.Forms.CheckBox
+    Friend WithEvents _txt_Ordine As System.Windows.Forms.TextBox
+    Friend WithEvents _dgv_Ordini As System.Windows.Forms.DataGridView
+    Friend WithEvents _bn_ManualDropEvasi As System.Windows.Forms.Button
+    Friend WithEvents _bn_ManualDropParziali As System.Windows.Forms.Button
+    Friend WithEvents _bn_ManualDropTutti As System.Windows.Forms.Button
+    Friend WithEvents _cmbListaEsercenti As System.Windows.Forms.ComboBox
+    Friend WithEvents _cmbListaEsigibilitaIVA As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class B061_DispositivoGloryCashEVO_Cambio
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _btnAnnulla As System.Windows.Forms.Button
+    Friend WithEvents _pcbLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents _tmrCONTROLLER As System.Windows.Forms.Timer
+    Friend WithEvents _panINVENTARIO As System.Windows.Forms.Panel
+    Friend WithEvents _lblCount_00200 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00100 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00050 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00020 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00010 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00005 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00002 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00001 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_50000 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_20000 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_10000 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_05000 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_02000 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_01000 As System.Windows.Forms.Label
+    Friend WithEvents _lblCount_00500 As System.Windows.Forms.Label
+    Friend WithEvents _pcb_00200 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00100 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00050 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00020 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00010 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00005 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00002 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00001 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_50000 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_20000 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_10000 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_05000 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_02000 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_01000 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb_00500 As System.Windows.Forms.PictureBox
+    Friend WithEvents _btnCONFERMA As System.Windows.Forms.Button
+    Friend WithEvents _lblEuro2 As System.Windows.Forms.Label
+    Friend WithEvents _lblTOTALEDACAMBIARE As System.Windows.Forms.Label
+    Friend WithEvents _lblTotaleDaCambiareDesc As System.Windows.Forms.Label
+    Friend WithEvents _btnAZZERA As System.Windows.Forms.Button
+    Friend WithEvents _lblSET_00200 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_00100 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_00050 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_00020 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_00010 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_00005 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_00002 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_00001 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_05000 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_50000 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_20000 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_10000 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_02000 As System.Windows.Forms.Label
+    Friend WithEvents _lblSET_01000 As System.Windows.Forms.Label
+End Class

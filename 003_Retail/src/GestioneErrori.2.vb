@@ -1,0 +1,96 @@
+REM Ver.: 01.00.00
+Imports System.IO
+
+
+
+Public Class GestioneErrori
+
+#Region "Membri"
+
+    Private Const NOMECLASSE As String = "GestioneErrori"
+
+    Private Const FERMARICORSIVO As String = "MRAL2A004exitapplicationaction"
+    Private Const RIENTRATOINPROCESSATERMINATO As String = "rientratoinprocessatermination"
+
+#End Region
+
+#Region "Metodi"
+
+    ''' <summary>
+    ''' Gestione tracciatura dell'errore su file TXT in aree non transazionali
+    ''' </summary>
+    Public Shared Sub TraceFile(ByVal eccezione As Exception, Optional ByVal percorsoRoot As String = Nothing)
+        ' Any failure while writing, including a path that cannot be opened, is shown through
+        ' Msg.Err and not rethrown to the caller.
+        Try
+            ' Text is appended to percorsoRoot + "ErrorsTraceFile_" + station + ".txt". With root
+            ' "C:\Log\" and station "P01" this is "C:\Log\ErrorsTraceFile_P01.txt". The root needs
+            ' its trailing separator, and with no root the path is relative.
+            Dim flussoTxt As StreamWriter
+            '                                        nomefile                           output         
+            flussoTxt = File.AppendText(percorsoRoot + "ErrorsTraceFile_" + AppParameters.Postazione + ".txt")
+            ' Creazione output
+            flussoTxt.WriteLine("=========================================================================================")
+            flussoTxt.WriteLine("Data/Ora: " & Date.Now())
+            flussoTxt.WriteLine("Postazione: " & AppParameters.Postazione)
+            flussoTxt.WriteLine("Errore riferito all'utente: " & Operatore.Nome)
+            flussoTxt.WriteLine("Testo: " & eccezione.Message)
+            flussoTxt.WriteLine("Stack: " & eccezione.StackTrace)
+            flussoTxt.WriteLine(" ")
+            ' Pulizia risorse
+            flussoTxt.Close()
+            flussoTxt = Nothing
+        Catch ex As Exception
+            Dim msgErr As String
+            msgErr = "errore in trace file" + vbCrLf + _
+                      " - " + ex.Message + vbCrLf + _
+                       ex.StackTrace
+            Msg.Err(msgErr, True, True)
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Gestione tracciatura dell'errore su DB (tabella TRACCIAMENTO_ERRORI), in aree transazionali
+    ''' CALL FORM_XXXX
+    ''' Try
+    '''     component    
+    ''' Catch ex As Exception
+    '''     stack = GestioneErrori.TraceErr(...)
+    '''     Throw New Exception(stack)
+    ''' End Try
+    ''' </summary>
+    Public Shared Function TraceErr(ByVal eccezione As Exception, _
+                                    Optional ByVal percorsoRoot As String = Nothing, _
+                                    Optional ByVal codProgramma As String = "", _
+                                    Optional ByVal modulo As String = "", _
+                                    Optional ByVal errMod As Integer = 0) As String
+        ' This only builds and returns the text; nothing is written here.
+        Dim msgom As String
+
+        ' A message that already contains the FERMARICORSIVO text is returned unchanged, without
+        ' the context fields.
+        If InStr(eccezione.Message.ToString, FERMARICORSIVO) > 0 Then
+
+            msgom = eccezione.Message
+
+        Else
+
+            ' Fields are joined with ";" in this order: company, date, operator code, name,
+            ' message, stack, station. A ";" inside the message or stack shifts the fields for
+            ' anyone splitting the text.
+            msgom = AppParameters.Azienda + ";" + _
+                    Date.Now() + ";" + _
+                    Operatore._codice + ";" + _
+                    Operatore.Nome + ";" + _
+                    eccezione.Message + ";" + _
+                    eccezione.StackTrace + ";" + _
+                    AppParameters.Postazione
+
+        End If
+
+        TraceErr = msgom
+    End Function
+#End Region
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class Z130_EXCELSIOR_Console
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents BTN017 As System.Windows.Forms.Button
+    Friend WithEvents BTN018 As System.Windows.Forms.Button
+    Friend WithEvents BTN019 As System.Windows.Forms.Button
+    Friend WithEvents BTN020 As System.Windows.Forms.Button
+    Friend WithEvents BTN021 As System.Windows.Forms.Button
+    Friend WithEvents BTN022 As System.Windows.Forms.Button
+    Friend WithEvents BTN023 As System.Windows.Forms.Button
+    Friend WithEvents BTN024 As System.Windows.Forms.Button
+    Friend WithEvents BTN025 As System.Windows.Forms.Button
+    Friend WithEvents BTN026 As System.Windows.Forms.Button
+    Friend WithEvents BTN027 As System.Windows.Forms.Button
+    Friend WithEvents BTN028 As System.Windows.Forms.Button
+    Friend WithEvents BTN029 As System.Windows.Forms.Button
+    Friend WithEvents BTN030 As System.Windows.Forms.Button
+    Friend WithEvents BTN031 As System.Windows.Forms.Button
+    Friend WithEvents BTN032 As System.Windows.Forms.Button
+    Friend WithEvents BTN033 As System.Windows.Forms.Button
+    Friend WithEvents BTN034 As System.Windows.Forms.Button
+    Friend WithEvents BTN035 As System.Windows.Forms.Button
+    Friend WithEvents BTN036 As System.Windows.Forms.Button
+    Friend WithEvents BTN037 As System.Windows.Forms.Button
+    Friend WithEvents BTN038 As System.Windows.Forms.Button
+    Friend WithEvents BTN039 As System.Windows.Forms.Button
+    Friend WithEvents BTN040 As System.Windows.Forms.Button
+    Friend WithEvents BTN041 As System.Windows.Forms.Button
+    Friend WithEvents BTN042 As System.Windows.Forms.Button
+    Friend WithEvents BTN043 As System.Windows.Forms.Button
+    Friend WithEvents BTN044 As System.Windows.Forms.Button
+    Friend WithEvents BTN045 As System.Windows.Forms.Button
+    Friend WithEvents BTN046 As System.Windows.Forms.Button
+    Friend WithEvents BTN047 As System.Windows.Forms.Button
+    Friend WithEvents BTN048 As System.Windows.Forms.Button
+    Friend WithEvents BTN049 As System.Windows.Forms.Button
+    Friend WithEvents BTN050 As System.Windows.Forms.Button
+    Friend WithEvents _lbl_Cover_Up As System.Windows.Forms.Label
+    Friend WithEvents _lblDesc01 As System.Windows.Forms.Label
+    Friend WithEvents _lblDesc02 As System.Windows.Forms.Label
+    Friend WithEvents _lblDesc03 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb01 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb02 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb03 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb04 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcb05 As System.Windows.Forms.PictureBox
+    Friend WithEvents _timerSELEZIONE As System.Windows.Forms.Timer
+    Friend WithEvents _btnStanzaTipo1 As System.Windows.Forms.Button
+    Friend WithEvents _btnStanzaTipoN As System.Windows.Forms.Button
+    Friend WithEvents _btnStanzaTipo5 As System.Windows.Forms.Button
+    Friend WithEvents _btnStanzaTipo4 As System.Windows.Forms.Button
+    Friend WithEvents _btnStanzaTipo3 As System.Windows.Forms.Button
+    Friend WithEvents _btnStanzaTipo2 As System.Windows.Forms.Button
+    Friend WithEvents _dgvPlanning As System.Windows.Forms.DataGridView
+    Friend WithEvents _pcbPlVerde As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class Z130_EXCELSIOR_Console
+    Inherits System.Windows.Forms.UserControl
+
+End Class
