@@ -344,8 +344,8 @@ namespace NormeNo
         }
         else if (descriptor.Name == PelralinMarkerFieldName)
         {
-          // The marker field's value is its own name, which is 7 characters long and so fills the
-          // whole 7-byte field exactly.
+          // The marker field's value is its own name, "PelraLin"; the 7-byte field keeps its first
+          // 7 characters, "PelraLi", which is what IsPelraLinCard looks for.
           result.Add(PelralinMarkerFieldName, PelralinMarkerFieldName);
         }
         else if (descriptor.Name == VersionFieldName)

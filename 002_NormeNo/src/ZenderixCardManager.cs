@@ -147,7 +147,9 @@ namespace NormeNo
         public enum SmartCardType
         {
             Chip = 0,
-            RFID = 1
+            RFID = 1,
+            // The chip cards are SLE4442 memory cards; the advanced manager names them so.
+            SLE4442 = Chip
         }
         #endregion
 
@@ -1498,8 +1500,9 @@ namespace NormeNo
         #region helpers
 
         /// <summary>
-        /// Compares the ASCII text of the first 7 content bytes with the marker string. Arrays
-        /// shorter than 7 bytes are never accepted.
+        /// Compares the ASCII text of the first 7 content bytes with the marker as a card holds
+        /// it: the 7-byte marker field keeps "PelraLi" of "PelraLin". Arrays shorter than 7 bytes
+        /// are never accepted.
         /// </summary>
         private static bool IsPelraLinCard(byte[] cardDataBlock)
         {
@@ -1508,7 +1511,7 @@ namespace NormeNo
                 return false;
             }
             string stringReceived = System.Text.Encoding.ASCII.GetString(cardDataBlock, 0, 7);
-            return stringReceived == "PelraLin";
+            return stringReceived == "PelraLin".Substring(0, 7);
         }
 
         /// <summary>

@@ -180,7 +180,7 @@ Public Class A005_LogForm
         _lstNomeUtente.Items.Clear()
         Try
 
-            cnLocale.ConnectionString = DBG.CNS()
+            cnLocale.ConnectionString = GestioneDB.CNS()
             cnLocale.Open()
 
             ' No transaction and no parameters are passed to the procedure.
@@ -200,7 +200,7 @@ Public Class A005_LogForm
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(cnLocale)
+            GestioneDB.KillConn(cnLocale)
         End Try
     End Sub
     Private Sub _lstNomeUtente_Click(ByVal sender As System.Object, _

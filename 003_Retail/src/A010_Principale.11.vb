@@ -124,7 +124,7 @@ Partial Public Class A010_Principale
                 cn = New SqlConnection
             End If
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             cmd = cn.CreateCommand
             With cmd

@@ -354,9 +354,9 @@ Partial Public Class A010_Principale
             If Operatore._permessi.TASTO_ARTICOLI = False Then Exit Sub
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             Me.SuspendLayout()
-            CAMBIA_STATO_PANNELLO_DINAMICO(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_01) = False
+            STATI_PULSANTI_PANDIN(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_01) = False
 
-            _formArticoliAnagrafica = New A030_ArticoliAnagrafica(Me)
+            _formArticoliAnagrafica = New A030_ArticoliAnagrafica(Me, Nothing, 0, 0)
             _formArticoliAnagrafica.Articolo = GetArticoloFromCode(codiceProdotto)
 
             _formArticoliAnagrafica._bnQta.Enabled = True
@@ -378,12 +378,12 @@ Partial Public Class A010_Principale
         Try
             If Operatore._permessi.TASTO_DOCUMENTIFISCALI = True Then
 
-                ImpostaPannelloDinamico() 'SPENGO TUTTO
+                ImpostaPannelloDinamico(StatiPanDin.DISATTIVO) 'SPENGO TUTTO
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 Me.SuspendLayout()
-                CAMBIA_STATO_PANNELLO_DINAMICO(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_01) = False
+                STATI_PULSANTI_PANDIN(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_01) = False
 
-                _formDocumentistica = New A135_Documentistica(Me, Me)
+                _formDocumentistica = New A135_Documentistica(Me, Me, 0, 0)
                 _formDocumentistica._tipoDocumento_ = tipoDocumento
                 _formDocumentistica._codiceDocumento_ = codiceDocumento
                 ' Unlike the product screen, this one is shown non-modally, so layout is resumed

@@ -92,10 +92,10 @@ Partial Public Class A010_Principale
             Dim dt As New DataTable("T")
             Dim result As Object = Nothing
 
-            Using cn = New SqlConnection(DBG.CNS)
+            Using cn = New SqlConnection(GestioneDB.CNS)
                 cn.Open()
-                DBG.FillDTBySP(cn, Nothing, "SP_AGGTAB2016_MANAGE_CFG_SELECT", Nothing, dt)
-                DBG.ExecCMDScalar(cn, Nothing, "SELECT COUNT(ID) FROM AGGTAB2016_CFG", result)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_AGGTAB2016_MANAGE_CFG_SELECT", Nothing, dt)
+                GestioneDB.ExecCMDScalar(cn, Nothing, "SELECT COUNT(ID) FROM AGGTAB2016_CFG", result)
                 If dt.Rows.Count > 0 AndAlso CInt(result) > 0 Then
                     Return True
                 End If

@@ -144,22 +144,22 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
 
             Dim myCmd As SqlClient.SqlParameter() = New SqlClient.SqlParameter() _
             {
-                DBG.GP__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100), _
-                DBG.GP__IN("@CODICE", codice, SqlDbType.Int), _
-                DBG.GP__IN("@DESCRITTIVO", descrittivo, SqlDbType.NVarChar, 4000) _
+                GestioneDB.GetPar__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100), _
+                GestioneDB.GetPar__IN("@CODICE", codice, SqlDbType.Int), _
+                GestioneDB.GetPar__IN("@DESCRITTIVO", descrittivo, SqlDbType.NVarChar, 4000) _
             }
 
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(myCn, myT, "SP_AGGTAB2016_PULSE_INSERT", myCmd)
+            GestioneDB.EseguiSPInTransazione(myCn, myT, "SP_AGGTAB2016_PULSE_INSERT", myCmd)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
 
     End Sub
@@ -170,21 +170,21 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
 
             Dim myCmd As SqlClient.SqlParameter() = New SqlClient.SqlParameter() _
             {
-                DBG.GP__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100), _
-                DBG.GP__IN("@DESCRITTIVO", descrittivo, SqlDbType.NVarChar, 4000) _
+                GestioneDB.GetPar__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100), _
+                GestioneDB.GetPar__IN("@DESCRITTIVO", descrittivo, SqlDbType.NVarChar, 4000) _
             }
 
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSPScalar(myCn, myT, "SP_AGGTAB2016_CONFIGS_GET", myCmd, Risultato)
+            GestioneDB.ExecSPScalar(myCn, myT, "SP_AGGTAB2016_CONFIGS_GET", myCmd, Risultato)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
         Return Risultato
     End Function
@@ -213,38 +213,38 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
 
             Dim myCmd As SqlClient.SqlParameter() = New SqlClient.SqlParameter() _
             {
-                DBG.GP__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100), _
-                DBG.GP__IN("@DATARECORD_IAS", datarecord_ias, SqlDbType.SmallDateTime), _
-                DBG.GP__IN("@TIPORECORD_IAS", tiporecord_ias, SqlDbType.NVarChar, 10), _
-                DBG.GP__IN("@NOMERECORD_IAS", nomerecord_ias, SqlDbType.NVarChar, 100), _
-                DBG.GP__IN("@IDRECORD_IAS", idrecord_ias, SqlDbType.BigInt), _
-                DBG.GP__IN("@EFFETTUATO", effettuato, SqlDbType.Bit), _
-                DBG.GP__IN("@DATAESECUZIONE", dataesecuzione, SqlDbType.SmallDateTime), _
-                DBG.GP__IN("@ESITO", esito, SqlDbType.TinyInt), _
-                DBG.GP__IN("@AAMS", aams, SqlDbType.NVarChar, 50), _
-                DBG.GP__IN("@DENOMINAZIONE", denominazione, SqlDbType.NVarChar, 200), _
-                DBG.GP__IN("@PREZZO", prezzo, SqlDbType.Float), _
-                DBG.GP__IN("@PESO", peso, SqlDbType.Float), _
-                DBG.GP__IN("@BARCODE_ARTICOLO", barcode_articolo, SqlDbType.NVarChar, 50), _
-                DBG.GP__IN("@BARCODE_CONFEZIONE", barcode_confezione, SqlDbType.NVarChar, 50), _
-                DBG.GP__IN("@ARTICOLI_IN_CONFEZIONE", articoli_in_confezione, SqlDbType.Float), _
-                DBG.GP__IN("@SCRIPT", script, SqlDbType.NVarChar, 4000), _
-                DBG.GP__IN("@ID_GRUPPO", idgruppo, SqlDbType.Int), _
-                DBG.GPDecimal__IN("@PREZZOACQ", prezzoAcq, 18, 9), _
-                DBG.GP__IN("@USA_PREZZOACQ", usaPrezzoAcq, SqlDbType.Bit) _
+                GestioneDB.GetPar__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100), _
+                GestioneDB.GetPar__IN("@DATARECORD_IAS", datarecord_ias, SqlDbType.SmallDateTime), _
+                GestioneDB.GetPar__IN("@TIPORECORD_IAS", tiporecord_ias, SqlDbType.NVarChar, 10), _
+                GestioneDB.GetPar__IN("@NOMERECORD_IAS", nomerecord_ias, SqlDbType.NVarChar, 100), _
+                GestioneDB.GetPar__IN("@IDRECORD_IAS", idrecord_ias, SqlDbType.BigInt), _
+                GestioneDB.GetPar__IN("@EFFETTUATO", effettuato, SqlDbType.Bit), _
+                GestioneDB.GetPar__IN("@DATAESECUZIONE", dataesecuzione, SqlDbType.SmallDateTime), _
+                GestioneDB.GetPar__IN("@ESITO", esito, SqlDbType.TinyInt), _
+                GestioneDB.GetPar__IN("@AAMS", aams, SqlDbType.NVarChar, 50), _
+                GestioneDB.GetPar__IN("@DENOMINAZIONE", denominazione, SqlDbType.NVarChar, 200), _
+                GestioneDB.GetPar__IN("@PREZZO", prezzo, SqlDbType.Float), _
+                GestioneDB.GetPar__IN("@PESO", peso, SqlDbType.Float), _
+                GestioneDB.GetPar__IN("@BARCODE_ARTICOLO", barcode_articolo, SqlDbType.NVarChar, 50), _
+                GestioneDB.GetPar__IN("@BARCODE_CONFEZIONE", barcode_confezione, SqlDbType.NVarChar, 50), _
+                GestioneDB.GetPar__IN("@ARTICOLI_IN_CONFEZIONE", articoli_in_confezione, SqlDbType.Float), _
+                GestioneDB.GetPar__IN("@SCRIPT", script, SqlDbType.NVarChar, 4000), _
+                GestioneDB.GetPar__IN("@ID_GRUPPO", idgruppo, SqlDbType.Int), _
+                GestioneDB.GetParDecimal__IN("@PREZZOACQ", prezzoAcq, 18, 9), _
+                GestioneDB.GetPar__IN("@USA_PREZZOACQ", usaPrezzoAcq, SqlDbType.Bit) _
             }
 
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(myCn, myT, "SP_AGGTAB2016_INS_AGG_SCR_INSERT", myCmd)
+            GestioneDB.EseguiSPInTransazione(myCn, myT, "SP_AGGTAB2016_INS_AGG_SCR_INSERT", myCmd)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
 
     End Sub
@@ -255,20 +255,20 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
 
             Dim myCmd As SqlClient.SqlParameter() = New SqlClient.SqlParameter() _
             {
-                DBG.GP__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100) _
+                GestioneDB.GetPar__IN("@CHIAMANTE", chiamante, SqlDbType.NVarChar, 100) _
             }
 
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.FillDTBySP(myCn, myT, "SP_AGGTAB2016_RECORDS_TO_EXECUTE_SELECT", myCmd, DB_AGGTAB2016_RECORDS_TO_EXECUTE_SELECT)
+            GestioneDB.FillDataTableBySPInTransazione(myCn, myT, "SP_AGGTAB2016_RECORDS_TO_EXECUTE_SELECT", myCmd, DB_AGGTAB2016_RECORDS_TO_EXECUTE_SELECT)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
 
     End Function
@@ -294,36 +294,36 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
 
             Dim myCmd As SqlClient.SqlParameter() = New SqlClient.SqlParameter() _
             {
-                DBG.GP__IN("@ID", ID_tab_INS_AGG_SCR, SqlDbType.BigInt), _
-                DBG.GP__IN("@key", key, SqlDbType.NChar, 3), _
-                DBG.GP__IN("@keyaz", keyaz, SqlDbType.NChar, 3), _
-                DBG.GP__IN("@utente", utente, SqlDbType.NChar, 16), _
-                DBG.GP__IN("@denominazione", denominazione, SqlDbType.VarChar, 100), _
-                DBG.GP__IN("@codartfornitore", codartfornitore, SqlDbType.NChar, 16), _
-                DBG.GP__IN("@peso", peso, SqlDbType.Float), _
-                DBG.GP__IN("@prezzovendita", prezzovendita, SqlDbType.Float), _
-                DBG.GP__IN("@barcode", barcode, SqlDbType.NChar, 20), _
-                DBG.GP__IN("@barcodeconfezione", barcodeconfezione, SqlDbType.NChar, 20), _
-                DBG.GP__IN("@articoliinconfezione", articoliinconfezione, SqlDbType.Int), _
-                DBG.GP__IN("@INSERIMENTO", INSERIMENTO, SqlDbType.Bit), _
-                DBG.GP__IN("@ONLYSETEXECUTE", ONLYSETEXECUTE, SqlDbType.Bit), _
-                DBG.GP__IN("@ID_GRUPPO", IDGRUPPO, SqlDbType.Int), _
-                DBG.GP__IN("@CHIAMANTE", CHIAMANTE, SqlDbType.NVarChar, 100), _
-                DBG.GPDecimal__IN("@PREZZOACQ", prezzoAcq, 18, 9), _
-                DBG.GP__IN("@USA_PREZZOACQ", usaPrezzoAcq, SqlDbType.Bit) _
+                GestioneDB.GetPar__IN("@ID", ID_tab_INS_AGG_SCR, SqlDbType.BigInt), _
+                GestioneDB.GetPar__IN("@key", key, SqlDbType.NChar, 3), _
+                GestioneDB.GetPar__IN("@keyaz", keyaz, SqlDbType.NChar, 3), _
+                GestioneDB.GetPar__IN("@utente", utente, SqlDbType.NChar, 16), _
+                GestioneDB.GetPar__IN("@denominazione", denominazione, SqlDbType.VarChar, 100), _
+                GestioneDB.GetPar__IN("@codartfornitore", codartfornitore, SqlDbType.NChar, 16), _
+                GestioneDB.GetPar__IN("@peso", peso, SqlDbType.Float), _
+                GestioneDB.GetPar__IN("@prezzovendita", prezzovendita, SqlDbType.Float), _
+                GestioneDB.GetPar__IN("@barcode", barcode, SqlDbType.NChar, 20), _
+                GestioneDB.GetPar__IN("@barcodeconfezione", barcodeconfezione, SqlDbType.NChar, 20), _
+                GestioneDB.GetPar__IN("@articoliinconfezione", articoliinconfezione, SqlDbType.Int), _
+                GestioneDB.GetPar__IN("@INSERIMENTO", INSERIMENTO, SqlDbType.Bit), _
+                GestioneDB.GetPar__IN("@ONLYSETEXECUTE", ONLYSETEXECUTE, SqlDbType.Bit), _
+                GestioneDB.GetPar__IN("@ID_GRUPPO", IDGRUPPO, SqlDbType.Int), _
+                GestioneDB.GetPar__IN("@CHIAMANTE", CHIAMANTE, SqlDbType.NVarChar, 100), _
+                GestioneDB.GetParDecimal__IN("@PREZZOACQ", prezzoAcq, 18, 9), _
+                GestioneDB.GetPar__IN("@USA_PREZZOACQ", usaPrezzoAcq, SqlDbType.Bit) _
             }
 
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(myCn, myT, "SP_AGGTAB2016_EXECUTE_INSERT_UPDATE", myCmd)
+            GestioneDB.EseguiSPInTransazione(myCn, myT, "SP_AGGTAB2016_EXECUTE_INSERT_UPDATE", myCmd)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
 
     End Sub
@@ -332,14 +332,14 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.ExecCMD(myCn, myT, script)
+            GestioneDB.ExecCMD(myCn, myT, script)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
     End Sub
 
@@ -349,24 +349,24 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
 
             Dim myCmd As SqlClient.SqlParameter() = New SqlClient.SqlParameter() _
             {
-                DBG.GP__IN("@NOMEFILE", nomeFile, SqlDbType.NVarChar, 200), _
-                DBG.GP__IN("@CODPOSTAZIONE", codPostazione, SqlDbType.NChar, 10), _
-                DBG.GP_OUT("@INSERITO", 0, SqlDbType.Bit) _
+                GestioneDB.GetPar__IN("@NOMEFILE", nomeFile, SqlDbType.NVarChar, 200), _
+                GestioneDB.GetPar__IN("@CODPOSTAZIONE", codPostazione, SqlDbType.NChar, 10), _
+                GestioneDB.GetPar_OUT("@INSERITO", 0, SqlDbType.Bit) _
             }
 
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(myCn, myT, "SP_AGGTAB2016_FILES_INSERT_DISTINCT", myCmd)
+            GestioneDB.EseguiSPInTransazione(myCn, myT, "SP_AGGTAB2016_FILES_INSERT_DISTINCT", myCmd)
             Return myCmd(2).Value
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
 
     End Function
@@ -377,22 +377,22 @@ Partial Public Class A010_Principale
         Dim myCn As New SqlConnection
 
         Try
-            myCn.ConnectionString = DBG.CNS
+            myCn.ConnectionString = GestioneDB.CNS
             myCn.Open()
 
             Dim myCmd As SqlClient.SqlParameter() = New SqlClient.SqlParameter() _
             {
-                DBG.GP__IN("@NOMEFILE", nomeFile, SqlDbType.NVarChar, 200), _
-                DBG.GP__IN("@CODPOSTAZIONE", codPostazione, SqlDbType.NChar, 10) _
+                GestioneDB.GetPar__IN("@NOMEFILE", nomeFile, SqlDbType.NVarChar, 200), _
+                GestioneDB.GetPar__IN("@CODPOSTAZIONE", codPostazione, SqlDbType.NChar, 10) _
             }
 
             Dim myT As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(myCn, myT, "SP_AGGTAB2016_FILES_DELETE", myCmd)
+            GestioneDB.EseguiSPInTransazione(myCn, myT, "SP_AGGTAB2016_FILES_DELETE", myCmd)
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myCn)
+            GestioneDB.KillConn(myCn)
         End Try
 
     End Sub

@@ -74,7 +74,7 @@ Partial Public Class A010_Principale
     ''' Default indexer over the button state table. The table stores the inverse of the exposed
     ''' value, so a False cell means the button is enabled.
     ''' </summary>
-    Default Public Property statoPulsante(ByVal pannello As StatiPanDin, ByVal pulsante As PulsantiPanDin) As Boolean
+    Default Public Property STATI_PULSANTI_PANDIN(ByVal pannello As StatiPanDin, ByVal pulsante As PulsantiPanDin) As Boolean
 
 
         Get
@@ -130,20 +130,20 @@ Partial Public Class A010_Principale
                 Else
                     ' Each button's Enabled comes from the table row of the current panel state.
                     ' Changing _statoPannelloDinamico has no effect until this method runs again.
-                    ._pbp_S01.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_01)
-                    ._pbp_S02.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_02)
-                    ._pbp_S03.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_03)
-                    ._pbp_S04.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_04)
-                    ._pbp_S05.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_05)
-                    ._pbp_S06.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_06)
-                    ._pbp_S07.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_07)
-                    ._pbp_S08.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_08)
-                    ._pbp_S09.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_09)
-                    ._pbp_S10.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_10)
-                    ._pbp_S11.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_11)
-                    ._pbp_S12.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_12)
-                    ._pbp_S13.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_13)
-                    ._pbp_S14.Enabled = .statoPulsante(._statoPannelloDinamico, PulsantiPanDin.Pulsante_14)
+                    ._pbp_S01.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_01)
+                    ._pbp_S02.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_02)
+                    ._pbp_S03.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_03)
+                    ._pbp_S04.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_04)
+                    ._pbp_S05.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_05)
+                    ._pbp_S06.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_06)
+                    ._pbp_S07.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_07)
+                    ._pbp_S08.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_08)
+                    ._pbp_S09.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_09)
+                    ._pbp_S10.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_10)
+                    ._pbp_S11.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_11)
+                    ._pbp_S12.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_12)
+                    ._pbp_S13.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_13)
+                    ._pbp_S14.Enabled = .STATI_PULSANTI_PANDIN(._statoPannelloDinamico, PulsantiPanDin.Pulsante_14)
                 End If
             End With
 

@@ -182,13 +182,13 @@ Partial Public Class A010_Principale
         Dim al_DT As New DataTable("ELENCO_DL")
         Dim _cn As New SqlClient.SqlConnection
         Try
-            _cn.ConnectionString = DBG.get_CNS(0)
+            _cn.ConnectionString = GestioneDB.CNS(0)
             _cn.Open()
             GestioneDB.FillDataTableBySPInTransazione(_cn, Nothing, "SP_IGERIV_GET_DL", Nothing, al_DT)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_cn)
+            GestioneDB.KillConn(_cn)
         End Try
         Return al_DT
     End Function
@@ -205,7 +205,7 @@ Partial Public Class A010_Principale
 
         Dim _cn As New SqlClient.SqlConnection
         Try
-            _cn.ConnectionString = DBG.get_CNS(0)
+            _cn.ConnectionString = GestioneDB.CNS(0)
             _cn.Open()
             ' In VB the bound is the last index, so this array holds seven parameters, 0 to 6.
             Dim pars(6) As SqlClient.SqlParameter
@@ -224,7 +224,7 @@ Partial Public Class A010_Principale
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_cn)
+            GestioneDB.KillConn(_cn)
         End Try
     End Sub
 

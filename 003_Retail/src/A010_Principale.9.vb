@@ -37,7 +37,7 @@ Partial Public Class A010_Principale
 
             ' The report form is shown non-modally, so the documents button that opens it is
             ' disabled while it is in use.
-            Me.STAMPE_Enabled(A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.PulsantiPanDin.Pulsante_11) = False
+            Me.STATI_PULSANTI_PANDIN(A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.PulsantiPanDin.Pulsante_11) = False
             _formAdECorrispettivi = New A214_AdE_Corrispettivi(Me, Me, 0, 0)
             _formAdECorrispettivi.Visible = True
 

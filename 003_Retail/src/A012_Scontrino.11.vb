@@ -1,4 +1,4 @@
-Imports Retail.DBG
+Imports Retail.GestioneDB
 Partial Public Class A012_Scontrino
     Inherits System.Windows.Forms.UserControl
 

@@ -291,7 +291,7 @@ Partial Public Class A012_Scontrino
         Try
 #Region "Delete On Db"
             'apro la connessione
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             'preparo i parametri
@@ -318,7 +318,7 @@ Partial Public Class A012_Scontrino
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' Runs on both success and failure, so the connection is released either way.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 #End Region
         Return ret
@@ -473,7 +473,7 @@ Partial Public Class A012_Scontrino
 
 #Region "Connessione"
             If IsNothing(cn) Then cn = New SqlClient.SqlConnection
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             cmd = cn.CreateCommand
 #End Region
@@ -498,7 +498,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -590,7 +590,7 @@ Partial Public Class A012_Scontrino
 #Region "Connessione"
 
             If IsNothing(cn) Then cn = New SqlClient.SqlConnection
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             cmd = cn.CreateCommand
 #End Region
@@ -615,7 +615,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
 #End Region 'controllo

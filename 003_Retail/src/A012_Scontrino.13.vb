@@ -172,7 +172,7 @@ Partial Public Class A012_Scontrino
       Dim conn As New SqlConnection
 
       Try
-         conn.ConnectionString = DBG.CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
 
          ' VB sizes arrays by upper bound, so pars(9) holds ten parameters, index 0 to 9.
@@ -198,7 +198,7 @@ Partial Public Class A012_Scontrino
 
       Finally
 
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
 
       End Try
    End Sub
@@ -206,7 +206,7 @@ Partial Public Class A012_Scontrino
       Dim conn As New SqlConnection
 
       Try
-         conn.ConnectionString = DBG.CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
 
 
@@ -231,7 +231,7 @@ Partial Public Class A012_Scontrino
          Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
       Finally
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
       End Try
    End Sub
 
@@ -301,7 +301,7 @@ Partial Public Class A012_Scontrino
 
       Try
          If IsNothing(conn) Then conn = New SqlConnection
-         conn.ConnectionString = DBG.CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
 
          cmd = conn.CreateCommand
@@ -320,7 +320,7 @@ Partial Public Class A012_Scontrino
          Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
       Finally
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
       End Try
    End Sub
 
@@ -330,7 +330,7 @@ Partial Public Class A012_Scontrino
 
       Try
          If IsNothing(conn) Then conn = New SqlConnection
-         conn.ConnectionString = DBG.CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
 
          cmd = conn.CreateCommand
@@ -349,7 +349,7 @@ Partial Public Class A012_Scontrino
 
       Finally
 
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
 
       End Try
    End Sub
@@ -361,7 +361,7 @@ Partial Public Class A012_Scontrino
 
       Try
          If IsNothing(conn) Then conn = New SqlConnection
-         conn.ConnectionString = DBG.CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
 
          cmd = conn.CreateCommand
@@ -380,7 +380,7 @@ Partial Public Class A012_Scontrino
 
       Finally
 
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
 
       End Try
    End Sub
@@ -500,7 +500,7 @@ Partial Public Class A012_Scontrino
       Try
 
          If IsNothing(conn) Then conn = New SqlConnection
-         conn.ConnectionString = DBG.CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
 
          ' The table is emptied before each search, so results never pile up across queries. _da
@@ -530,7 +530,7 @@ Partial Public Class A012_Scontrino
 
       Finally
 
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
 
       End Try
 

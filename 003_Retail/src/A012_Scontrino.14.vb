@@ -191,7 +191,7 @@ Partial Public Class A012_Scontrino
 
         Try
 
-            _connS.ConnectionString = DBG.get_CNS(0)
+            _connS.ConnectionString = GestioneDB.CNS(0)
             _connS.Open()
 
             'GESTIONE PARAMETRI E ESECUZIONE STORE PROCEDURE 
@@ -207,7 +207,7 @@ Partial Public Class A012_Scontrino
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(_connS)
+            GestioneDB.KillConn(_connS)
         End Try
 
     End Sub
@@ -444,7 +444,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection()
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             _cmdSQL = _conn.CreateCommand
             With _cmdSQL
@@ -461,7 +461,7 @@ Partial Public Class A012_Scontrino
             ' Finally still runs after this Exit Sub, so the connection is released.
             Exit Sub
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
 
@@ -576,7 +576,7 @@ Partial Public Class A012_Scontrino
             'In questa modalità la chiusura dello scontrino dal pulsante va ad aprire il registratore e deve essere disabilitata
             '-------------------------------------------------------------------------------------------------------
 
-            If Libreria_Impostazioni._VG_SCONTRINO_JALDENIXmode Then
+            If Libreria_Impostazioni._VG_SCONTRINO_AUTOGRILLmode Then
                 ' Only the button itself is blocked. Calls with a Nothing sender or a different
                 ' control still close the bill.
                 If Not IsNothing(sender) Then
@@ -665,7 +665,7 @@ Partial Public Class A012_Scontrino
             ' This uses the class field _conn, unlike CambiaOperatoreScontrino, and releases it in
             ' Finally.
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection()
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cmdSQL = _conn.CreateCommand
             With cmdSQL
@@ -685,7 +685,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return numeroScontrini

@@ -705,7 +705,7 @@ Partial Public Class A012_Scontrino
         Try
             With sqlCn
 
-                .ConnectionString = DBG.get_CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim cmdPar(1) As SqlClient.SqlParameter
@@ -749,7 +749,7 @@ Partial Public Class A012_Scontrino
         Try
             With sqlCn
 
-                .ConnectionString = DBG.get_CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim cmdPar(0) As SqlClient.SqlParameter

@@ -77,7 +77,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -130,7 +130,7 @@ Partial Public Class A012_Scontrino
             End If
 
         Catch ex As Exception
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
             Exit Sub
         End Try
 
@@ -202,7 +202,7 @@ Partial Public Class A012_Scontrino
 
             Catch ex As Exception
 
-                GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+                GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
                 Exit Sub
 
@@ -268,7 +268,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -367,7 +367,7 @@ Partial Public Class A012_Scontrino
 
                         Catch ex As Exception
 
-                            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+                            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
                             Msg.Info("Emissione con CASHLOGY non riuscita.", True, MsgStato.Extra)
                             Exit Sub
 
@@ -545,7 +545,7 @@ Partial Public Class A012_Scontrino
 
                                 Catch ex As Exception
 
-                                    GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+                                    GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
                                     Msg.Info("Transazione con CASHLOGY non riuscita.", True, MsgStato.Extra)
                                     Exit Sub
 
@@ -624,7 +624,7 @@ Partial Public Class A012_Scontrino
 
                                 Catch ex As Exception
 
-                                    GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+                                    GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
                                     Msg.Info("Emissione con CASHLOGY non riuscita.", True, MsgStato.Extra)
                                     Exit Sub
 
@@ -641,7 +641,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -677,7 +677,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -711,7 +711,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -757,7 +757,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -894,7 +894,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -956,7 +956,7 @@ CONTINUA:
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -1004,7 +1004,7 @@ CONTINUA:
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
 
             Exit Sub
 
@@ -1122,7 +1122,7 @@ CONTINUA:
 
             If _conn Is Nothing Then _conn = New SqlClient.SqlConnection
 
-            _conn.ConnectionString = DBG.get_CNS()
+            _conn.ConnectionString = GestioneDB.CNS()
             _conn.Open()
             ' Receipt header, lines and voucher rows are all written under this one transaction
             ' and commit together.
@@ -1206,7 +1206,7 @@ CONTINUA:
             ' Everything after Commit runs outside the transaction. A failure in LYBRO export,
             ' link updates, printing or loyalty handling does not undo the saved receipt.
             _tran.Commit()
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
             'INVIO DATI SCONTRINO A I_LYBRO
             If Libreria_Impostazioni._VG_LYBRO_Attiva Then
@@ -1338,11 +1338,11 @@ CONTINUA:
 
         Catch ex As Exception
 
-            GestioneErrori.TraceErr(ex, _VG_errRoot, errCode:=_VG_errMode)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, debugMode:=_VG_errMode)
             ' The transaction is rolled back and the connection closed before rethrowing to the
             ' caller.
             If _tran IsNot Nothing Then _tran.Rollback()
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
             Throw ex
 

@@ -838,7 +838,7 @@ gocontinue:
 
                 If IsNothing(CNSS) Then CNSS = New SqlConnection
 
-                CNSS.ConnectionString = DBG.CNS
+                CNSS.ConnectionString = GestioneDB.CNS
                 CNSS.Open()
                 ' A command on a connection with an open local transaction must carry that
                 ' transaction; otherwise SqlClient refuses to execute it.
@@ -913,7 +913,7 @@ gocontinue:
                 ' Past this point the receipt is committed. The steps below are not undone if they
                 ' fail.
                 trans.Commit()
-                DBG.KillConn(CNSS)
+                GestioneDB.KillConn(CNSS)
 
                 ' Bounds are exclusive, so 10000 and 15000 belong to neither range.
                 If _idCA > 10000 And _idCA < 15000 Then
@@ -1005,7 +1005,7 @@ gocontinue:
                 GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
 
                 If Not trans Is Nothing Then trans.Rollback()
-                DBG.KillConn(CNSS)
+                GestioneDB.KillConn(CNSS)
 
                 ' The error is logged, rolled back and rethrown, so the caller sees the failure.
                 ' Throw ex restarts the stack trace at this line.

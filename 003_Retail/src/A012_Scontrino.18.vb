@@ -151,7 +151,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             '
             cCmd = conn.CreateCommand
@@ -269,13 +269,13 @@ Partial Public Class A012_Scontrino
         Dim CNS_VENDITE As New SqlClient.SqlConnection
         Try
             With CNS_VENDITE
-                .ConnectionString = DBG.CNS(0)
+                .ConnectionString = GestioneDB.CNS(0)
                 .Open()
             End With
             '
             Dim parametri As SqlParameter() = New SqlClient.SqlParameter() {GetPar__IN("@codScontrino", codScontrino, SqlDbType.NChar, 16)}
             '
-            FillDTBySP(CNS_VENDITE, Nothing, "INTERFACCIA_LYBRO_SELECT_VENDITE_BY_CODSCONTRINO", parametri, DTVendite)
+            FillDataTableBySPInTransazione(CNS_VENDITE, Nothing, "INTERFACCIA_LYBRO_SELECT_VENDITE_BY_CODSCONTRINO", parametri, DTVendite)
             '
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -301,7 +301,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             '
             cCmd = conn.CreateCommand
@@ -345,7 +345,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             '
             cCmd = conn.CreateCommand
@@ -402,7 +402,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             '
             cCmd = conn.CreateCommand
@@ -441,7 +441,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             '
             cCmd = conn.CreateCommand
@@ -493,7 +493,7 @@ Partial Public Class A012_Scontrino
                 ' Uses the shared _conn field, which is closed in Finally on every path.
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             '
             cmd = _conn.CreateCommand
@@ -536,7 +536,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             '
             cCmd = conn.CreateCommand

@@ -289,7 +289,7 @@ Partial Public Class A012_Scontrino
             ' Opens a new connection on every call, and the Finally block closes it even when the
             ' procedure fails. Errors are shown and not rethrown, so callers carry on after a
             ' failed change.
-            myConn.ConnectionString = DBG.get_CNS
+            myConn.ConnectionString = GestioneDB.CNS
             myConn.Open()
             myCMD = myConn.CreateCommand
             With myCMD
@@ -305,7 +305,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(myConn)
+            GestioneDB.KillConn(myConn)
         End Try
     End Sub
     ''' <summary>
@@ -332,7 +332,7 @@ Partial Public Class A012_Scontrino
         Dim result As String = ""
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             ' An upper bound of 1 gives two elements: the input badge and the output barcode.
@@ -348,7 +348,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return result
     End Function
@@ -369,7 +369,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(_conn) Then
                 _conn = New SqlConnection
             End If
-            _conn.ConnectionString = DBG.get_CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             comando = _conn.CreateCommand
             With comando
@@ -394,7 +394,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
         Return result
     End Function
@@ -438,7 +438,7 @@ Partial Public Class A012_Scontrino
                                        ByVal variazioneInEuro As Boolean, _
                                        ByVal tipoOperazione As Integer, _
                                        ByVal codiceScontrino As String, _
-                                       ByVal mode As Boolean _
+                                       Optional ByVal mode As Boolean = False _
                                        ) As Integer
         ' Returns @esito, or -1 when it is DBNull or the call fails;
         ' codificaErroreMovimentoFidelity turns it into a message.
@@ -453,7 +453,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(_conn) Then
                 _conn = New SqlConnection
             End If
-            _conn.ConnectionString = DBG.get_CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             comando = _conn.CreateCommand
             With comando
@@ -516,7 +516,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
         Return result
     End Function

@@ -10,7 +10,7 @@ Partial Public Class A012_Scontrino
         Dim _cmd As New SqlClient.SqlConnection
 
         Try
-            _cmd.ConnectionString = DBG.CNS
+            _cmd.ConnectionString = GestioneDB.CNS
             _cmd.Open()
 
             ' VB array bounds are upper indexes, so commands(2) holds three parameters at indexes
@@ -23,7 +23,7 @@ Partial Public Class A012_Scontrino
             ' No transaction is passed, and the call runs on a connection opened just for it. The
             ' write therefore commits or fails on its own, apart from any other receipt work.
             Dim tx As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(_cmd, tx, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", commands)
+            GestioneDB.EseguiSPInTransazione(_cmd, tx, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", commands)
 
         Catch ex As Exception
             ' The error is shown and then swallowed. The caller carries on with no sign that the
@@ -32,7 +32,7 @@ Partial Public Class A012_Scontrino
         Finally
             ' KillConn is in Finally, so the connection is released on success, on a failed Open
             ' and on a failed procedure alike.
-            DBG.KillConn(_cmd)
+            GestioneDB.KillConn(_cmd)
         End Try
     End Sub
     Private Sub SELRILIA_LINK_SET_PAGATO(ByVal idimpegno As String, ByVal codscontrino As String)
@@ -42,7 +42,7 @@ Partial Public Class A012_Scontrino
         Dim _cmd As New SqlClient.SqlConnection
 
         Try
-            _cmd.ConnectionString = DBG.CNS
+            _cmd.ConnectionString = GestioneDB.CNS
             _cmd.Open()
 
             Dim commands(1) As SqlClient.SqlParameter
@@ -50,12 +50,12 @@ Partial Public Class A012_Scontrino
             commands(1) = GestioneDB.GetPar__IN("@CODSCONTRINO", codscontrino, SqlDbType.NVarChar, 16)
 
             Dim tx As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(_cmd, tx, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_SET_PAGATO", commands)
+            GestioneDB.EseguiSPInTransazione(_cmd, tx, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_SET_PAGATO", commands)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(_cmd)
+            GestioneDB.KillConn(_cmd)
         End Try
     End Sub
     ''' <summary>
@@ -133,7 +133,7 @@ Partial Public Class A012_Scontrino
         Dim _cmd As New SqlClient.SqlConnection
 
         Try
-            _cmd.ConnectionString = DBG.CNS
+            _cmd.ConnectionString = GestioneDB.CNS
             _cmd.Open()
 
             Dim commands(1) As SqlClient.SqlParameter
@@ -141,12 +141,12 @@ Partial Public Class A012_Scontrino
             commands(1) = GestioneDB.GetPar__IN("@CODCLIENTE", codCliente, SqlDbType.NVarChar, 16)
 
             Dim tx As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(_cmd, tx, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_SET_CODCLIENTE", commands)
+            GestioneDB.EseguiSPInTransazione(_cmd, tx, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_SET_CODCLIENTE", commands)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(_cmd)
+            GestioneDB.KillConn(_cmd)
         End Try
     End Sub
     ''' <summary>
@@ -197,16 +197,16 @@ Partial Public Class A012_Scontrino
 
 #End Region
 
-#Region "BELMEVEL"
+#Region "EXCELSIOR"
     ''' <summary>
     ''' The hotel counterpart of SELRILIA_LINK_INSERT_IDRIGA, calling the Z5 procedure with the same
     ''' parameters and error handling.
     ''' </summary>
-    Private Sub BELMEVEL_LINK_INSERT_IDRIGA(ByVal idimpegno As String, ByVal idimpegnooggetto As String, ByVal idriga As Integer)
+    Private Sub EXCELSIOR_LINK_INSERT_IDRIGA(ByVal idimpegno As String, ByVal idimpegnooggetto As String, ByVal idriga As Integer)
         Dim _cmd As New SqlClient.SqlConnection
 
         Try
-            _cmd.ConnectionString = DBG.CNS
+            _cmd.ConnectionString = GestioneDB.CNS
             _cmd.Open()
 
             Dim commands(2) As SqlClient.SqlParameter
@@ -215,21 +215,21 @@ Partial Public Class A012_Scontrino
             commands(2) = GestioneDB.GetPar__IN("@IDRIGA", idriga, SqlDbType.Int, 0)
 
             Dim tx As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(_cmd, tx, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", commands)
+            GestioneDB.EseguiSPInTransazione(_cmd, tx, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", commands)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(_cmd)
+            GestioneDB.KillConn(_cmd)
         End Try
     End Sub
-    Private Sub BELMEVEL_LINK_SET_PAGATO(ByVal idimpegno As String, ByVal codscontrino As String)
+    Private Sub EXCELSIOR_LINK_SET_PAGATO(ByVal idimpegno As String, ByVal codscontrino As String)
         If idimpegno.Trim = "" Then Exit Sub
 
         Dim _cmd As New SqlClient.SqlConnection
 
         Try
-            _cmd.ConnectionString = DBG.CNS
+            _cmd.ConnectionString = GestioneDB.CNS
             _cmd.Open()
 
             Dim commands(1) As SqlClient.SqlParameter
@@ -237,52 +237,51 @@ Partial Public Class A012_Scontrino
             commands(1) = GestioneDB.GetPar__IN("@CODSCONTRINO", codscontrino, SqlDbType.NVarChar, 16)
 
             Dim tx As SqlClient.SqlTransaction = Nothing
-            DBG.ExecSP(_cmd, tx, "Z5_BELMEVEL_LINK_IMPEGNI_CONTI_SET_PAGATO", commands)
+            GestioneDB.EseguiSPInTransazione(_cmd, tx, "Z5_BELMEVEL_LINK_IMPEGNI_CONTI_SET_PAGATO", commands)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(_cmd)
+            GestioneDB.KillConn(_cmd)
         End Try
     End Sub
-    Public Event BELMEVEL_OpenWorld As BELMEVEL_OpenWorldEventHandler
     ''' <summary>
     ''' The hotel counterpart of SELRILIA_IS_PRODOTTO_SPIAGGIA. It compares against the five hotel
     ''' codes with the same trimming, first-match exit and False on error.
     ''' </summary>
-    Private Function BELMEVEL_IS_PRODOTTO_HOTEL(ByVal codProdotto As String) As Boolean
-        BELMEVEL_IS_PRODOTTO_HOTEL = False
+    Private Function EXCELSIOR_IS_PRODOTTO_HOTEL(ByVal codProdotto As String) As Boolean
+        EXCELSIOR_IS_PRODOTTO_HOTEL = False
         Try
             Dim codice As String = codProdotto.Trim
-            If codice = _VG_BELMEVEL_CA1_CodiceAssociato Then
-                BELMEVEL_IS_PRODOTTO_HOTEL = True
+            If codice = _VG_EXCELSIOR_CA1_CodiceAssociato Then
+                EXCELSIOR_IS_PRODOTTO_HOTEL = True
                 Exit Function
             End If
 
-            If codice = _VG_BELMEVEL_CA2_CodiceAssociato Then
-                BELMEVEL_IS_PRODOTTO_HOTEL = True
+            If codice = _VG_EXCELSIOR_CA2_CodiceAssociato Then
+                EXCELSIOR_IS_PRODOTTO_HOTEL = True
                 Exit Function
             End If
 
-            If codice = _VG_BELMEVEL_CA3_CodiceAssociato Then
-                BELMEVEL_IS_PRODOTTO_HOTEL = True
+            If codice = _VG_EXCELSIOR_CA3_CodiceAssociato Then
+                EXCELSIOR_IS_PRODOTTO_HOTEL = True
                 Exit Function
             End If
 
-            If codice = _VG_BELMEVEL_CA4_CodiceAssociato Then
-                BELMEVEL_IS_PRODOTTO_HOTEL = True
+            If codice = _VG_EXCELSIOR_CA4_CodiceAssociato Then
+                EXCELSIOR_IS_PRODOTTO_HOTEL = True
                 Exit Function
             End If
 
-            If codice = _VG_BELMEVEL_CA5_CodiceAssociato Then
-                BELMEVEL_IS_PRODOTTO_HOTEL = True
+            If codice = _VG_EXCELSIOR_CA5_CodiceAssociato Then
+                EXCELSIOR_IS_PRODOTTO_HOTEL = True
                 Exit Function
             End If
 
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
-            BELMEVEL_IS_PRODOTTO_HOTEL = False
+            EXCELSIOR_IS_PRODOTTO_HOTEL = False
         End Try
     End Function
 #End Region

@@ -93,7 +93,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(connessione) Then
                 connessione = New SqlClient.SqlConnection
             End If
-            connessione.ConnectionString = DBG.CNS
+            connessione.ConnectionString = GestioneDB.CNS
             connessione.Open()
             comando = connessione.CreateCommand
             adapter = New SqlClient.SqlDataAdapter(comando)
@@ -175,7 +175,7 @@ Partial Public Class A012_Scontrino
                     ' Only accounts strictly between 8500 and 9500, that is 8501 to 9499, get the
                     ' imposed printer port.
                     If IDConto > 8500 And IDConto < 9500 Then
-                        Call AddParameter(comando, "@imponiPortaDesc", ParameterDirection.Input, _VG_BraroNex_imponiPortaStampanteDesc, SqlDbType.VarChar, 15)
+                        Call AddParameter(comando, "@imponiPortaDesc", ParameterDirection.Input, _VG_ShopRelax_imponiPortaStampanteDesc, SqlDbType.VarChar, 15)
                     End If
                 End With
                 Call adapter.Fill(_Comande)
@@ -448,7 +448,7 @@ Partial Public Class A012_Scontrino
         Try
 
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim sql As String
@@ -460,7 +460,7 @@ Partial Public Class A012_Scontrino
 
             Dim res As Object = Nothing
 
-            DBG.ExecCMDScalar(conn, Nothing, sql, res)
+            GestioneDB.ExecCMDScalar(conn, Nothing, sql, res)
 
             ' If the scalar leaves res as Nothing, the empty default set above is returned.
             If Not IsNothing(res) Then
@@ -472,7 +472,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Function

@@ -83,7 +83,7 @@ Partial Public Class A012_Scontrino
 
             If IsNothing(CN) Then CN = New SqlClient.SqlConnection
 
-            CN.ConnectionString = DBG._CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             CMM = CN.CreateCommand
@@ -140,7 +140,7 @@ Partial Public Class A012_Scontrino
                 ' Only accounts 8501 to 9499 (both bounds excluded) get the extra @imponiPortaDesc
                 ' parameter.
                 If IDConto > 8500 AndAlso IDConto < 9500 Then
-                    AddParameter(CMM, "@imponiPortaDesc", ParameterDirection.Input, Libreria_Impostazioni._VG_BraroNex_imponiPortaStampanteDesc, SqlDbType.VarChar, 15)
+                    AddParameter(CMM, "@imponiPortaDesc", ParameterDirection.Input, Libreria_Impostazioni._VG_ShopRelax_imponiPortaStampanteDesc, SqlDbType.VarChar, 15)
                 End If
                 ''------------------------------------------------------
 
@@ -269,7 +269,7 @@ Partial Public Class A012_Scontrino
                 CN = New SqlClient.SqlConnection
             End If
 
-            CN.ConnectionString = DBG._CNS
+            CN.ConnectionString = GestioneDB.CNS
 
             CN.Open()
 
@@ -415,7 +415,7 @@ Partial Public Class A012_Scontrino
                 CN = New SqlClient.SqlConnection
             End If
 
-            CN.ConnectionString = DBG._CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             CMM = CN.CreateCommand
@@ -522,7 +522,7 @@ Partial Public Class A012_Scontrino
 
         Try
 
-            CN.ConnectionString = DBG._CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim PR(1) As SqlClient.SqlParameter
@@ -535,7 +535,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
 
     End Sub
@@ -583,7 +583,7 @@ Partial Public Class A012_Scontrino
 
         Try
 
-            CN.ConnectionString = DBG._CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim PR(2) As SqlClient.SqlParameter
@@ -597,7 +597,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
 
         Return dt
@@ -614,7 +614,7 @@ Partial Public Class A012_Scontrino
 
         Try
 
-            CN.ConnectionString = DBG._CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim PR(4) As SqlClient.SqlParameter
@@ -633,7 +633,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
 
     End Sub
@@ -644,7 +644,7 @@ Partial Public Class A012_Scontrino
 
         Try
 
-            CN.ConnectionString = DBG._CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim PR(3) As SqlClient.SqlParameter
@@ -665,7 +665,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
 
     End Sub

@@ -18,7 +18,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(ConnSa) Then ConnSa = New SqlClient.SqlConnection
-            ConnSa.ConnectionString = DBG.CNS
+            ConnSa.ConnectionString = GestioneDB.CNS
             ConnSa.Open()
 
             cmdSql = ConnSa.CreateCommand
@@ -111,11 +111,11 @@ Partial Public Class A012_Scontrino
                             ' This uses its own connection and its own error handling, so a failed
                             ' update is reported but the kitchen ticket is still printed.
                             Try
-                                ConnSa_Update.ConnectionString = DBG.CNS
+                                ConnSa_Update.ConnectionString = GestioneDB.CNS
                                 ConnSa_Update.Open()
 
                                 Dim SQL_Command = "UPDATE SHOPRELAX_REQUESTS SET VARCHAR_4 = " & PROGRESSIVO & " WHERE REQUEST_ID = " & IDtoUpdate & ";"
-                                DBG.ExecCMD(ConnSa_Update, Nothing, SQL_Command, 0)
+                                GestioneDB.ExecCMD(ConnSa_Update, Nothing, SQL_Command, 0)
                             Catch ex As Exception
                                 Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
                             Finally
@@ -161,7 +161,7 @@ Partial Public Class A012_Scontrino
             If stringaMessaggio = "" Then Exit Sub
 
             If IsNothing(ConnSa) Then ConnSa = New SqlClient.SqlConnection
-            ConnSa.ConnectionString = DBG.CNS
+            ConnSa.ConnectionString = GestioneDB.CNS
             ConnSa.Open()
 
             'LEGGO LA CONFIGURAZIONE DEI REGISTRATORI SU QUESTA POSTAZIONE X IL PAR DI RITORNO
@@ -230,7 +230,7 @@ Partial Public Class A012_Scontrino
         Dim ConnSa As New SqlClient.SqlConnection
 
         Try
-            ConnSa.ConnectionString = DBG.CNS
+            ConnSa.ConnectionString = GestioneDB.CNS
             ConnSa.Open()
 
             Dim cmdPar(4) As SqlClient.SqlParameter
@@ -265,7 +265,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(ConnSa) Then ConnSa = New SqlClient.SqlConnection
-            ConnSa.ConnectionString = DBG.CNS
+            ConnSa.ConnectionString = GestioneDB.CNS
             ConnSa.Open()
             cmdSql = ConnSa.CreateCommand
 
@@ -287,7 +287,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(ConnSa)
+            GestioneDB.KillConn(ConnSa)
         End Try
     End Sub
 
@@ -387,7 +387,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(ConnSa) Then ConnSa = New SqlClient.SqlConnection
-            ConnSa.ConnectionString = DBG.CNS
+            ConnSa.ConnectionString = GestioneDB.CNS
             ConnSa.Open()
 
             'LEGGO LA CONFIGURAZIONE DEI REGISTRATORI SU QUESTA POSTAZIONE X IL PAR DI RITORNO
@@ -440,7 +440,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(ConnSa) Then ConnSa = New SqlClient.SqlConnection
-            ConnSa.ConnectionString = DBG.CNS
+            ConnSa.ConnectionString = GestioneDB.CNS
             ConnSa.Open()
 
             'LEGGO LA CONFIGURAZIONE DEI REGISTRATORI SU QUESTA POSTAZIONE X IL PAR DI RITORNO
@@ -503,7 +503,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(ConnSa) Then ConnSa = New SqlClient.SqlConnection
-            ConnSa.ConnectionString = DBG.CNS
+            ConnSa.ConnectionString = GestioneDB.CNS
             ConnSa.Open()
 
             'LEGGO LA CONFIGURAZIONE DEI REGISTRATORI SU QUESTA POSTAZIONE X IL PAR DI RITORNO

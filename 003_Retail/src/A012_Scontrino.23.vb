@@ -239,7 +239,7 @@ Partial Public Class A012_Scontrino
                     Exit Sub
                 End If
 
-                If (BELMEVEL_IS_PRODOTTO_HOTEL(codiceProdotto)) Then
+                If (EXCELSIOR_IS_PRODOTTO_HOTEL(codiceProdotto)) Then
                     Exit Sub
                 End If
 
@@ -468,7 +468,7 @@ Partial Public Class A012_Scontrino
         Try
 
             If IsNothing(dbConnLocal) Then dbConnLocal = New SqlConnection
-            dbConnLocal.ConnectionString = DBG.CNS(0)
+            dbConnLocal.ConnectionString = GestioneDB.CNS(0)
 
             dbConnLocal.Open()
             dbCommLocal = dbConnLocal.CreateCommand
@@ -494,7 +494,7 @@ Partial Public Class A012_Scontrino
             Throw ex
         Finally
             ' The connection is released here on success and on failure.
-            DBG.KillConn(dbConnLocal)
+            GestioneDB.KillConn(dbConnLocal)
         End Try
 
     End Function
@@ -518,7 +518,7 @@ Partial Public Class A012_Scontrino
             End With
 
             If IsNothing(dbConnLocal) Then dbConnLocal = New SqlConnection
-            dbConnLocal.ConnectionString = DBG.CNS(0)
+            dbConnLocal.ConnectionString = GestioneDB.CNS(0)
 
             dbConnLocal.Open()
             dbCommLocal = dbConnLocal.CreateCommand
@@ -569,7 +569,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(dbConnLocal)
+            GestioneDB.KillConn(dbConnLocal)
         End Try
 
         Return returnValue
@@ -617,7 +617,7 @@ Partial Public Class A012_Scontrino
         Try
 
             If IsNothing(dbConnLocal) Then dbConnLocal = New SqlConnection
-            dbConnLocal.ConnectionString = DBG.CNS(0)
+            dbConnLocal.ConnectionString = GestioneDB.CNS(0)
 
             dbConnLocal.Open()
             dbCommLocal = dbConnLocal.CreateCommand
@@ -639,7 +639,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(dbConnLocal)
+            GestioneDB.KillConn(dbConnLocal)
         End Try
 
     End Function

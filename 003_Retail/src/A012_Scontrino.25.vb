@@ -9,7 +9,7 @@ Imports System.Data.SQLite
 Imports MultiDriver.ExternalDisplaies.BlueBox
 Imports MultiDriver.ExternalDisplaies.Winpos
 
-Imports Retail.Libreria_DBG
+Imports Retail.GestioneDB
 Imports Retail.Libreria_SQLite
 Imports Retail.Libreria_Stampe
 Imports Retail.Libreria_RetailCommon
@@ -18,8 +18,6 @@ Imports Retail.Libreria_Impostazioni
 Partial Public Class A012_Scontrino
     Inherits System.Windows.Forms.UserControl
 
-    Private Property _idCA As Long
-    Private Property ULTIMA_USCITA_IMPOSTATA_SU_CONTO As Integer
 
 #Region "GRID"
 
@@ -334,7 +332,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
         Try
 
-            cn.ConnectionString = Libreria_DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             'Modifiche 
@@ -352,7 +350,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
             prmSP(8) = GestioneDB.GetPar__IN("@isralretor", 0, SqlDbType.Bit)
             prmSP(9) = GestioneDB.GetPar__IN("@rettifica", 0, SqlDbType.Bit)
             prmSP(10) = GestioneDB.GetPar__IN("@idRigaContiscontrino", idRigaContiscontrino, SqlDbType.BigInt)
-            GestioneDB.ExecSP(cn, Nothing, "SP_REV_GIACENZE_PRODOTTI_STORICO_INSERT", prmSP, 0)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_REV_GIACENZE_PRODOTTI_STORICO_INSERT", prmSP, 0)
             '@tipooperazione IntepreteModificaGiacenzaProdotto
 
         Catch ex As Exception
@@ -465,7 +463,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
         Try
 
-            cn.ConnectionString = Libreria_DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim prmSP(4) As SqlParameter
@@ -499,7 +497,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
         Try
 
-            cn.ConnectionString = Libreria_DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim prmSP(2) As SqlParameter
@@ -700,7 +698,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
         Try
 
-            cn.ConnectionString = Libreria_DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim prmSP(3) As SqlParameter
@@ -730,7 +728,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
         Try
 
-            cn.ConnectionString = Libreria_DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim prmSP(2) As SqlParameter

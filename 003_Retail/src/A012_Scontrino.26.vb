@@ -13,7 +13,7 @@ Partial Public Class A012_Scontrino
         Dim sqlConn As New SqlClient.SqlConnection
         Try
 
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim par(0) As SqlParameter
@@ -41,7 +41,7 @@ Partial Public Class A012_Scontrino
         Dim sqlConn As New SqlClient.SqlConnection
         Try
 
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim par(4) As SqlParameter
@@ -71,7 +71,7 @@ Partial Public Class A012_Scontrino
         Dim sqlConn As New SqlClient.SqlConnection
         Try
 
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim par(2) As SqlParameter
@@ -102,7 +102,7 @@ Partial Public Class A012_Scontrino
         Dim sqlConn As New SqlClient.SqlConnection
         Try
 
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim par(1) As SqlParameter
@@ -139,7 +139,7 @@ Partial Public Class A012_Scontrino
         Dim sqlConn As New SqlClient.SqlConnection
         Try
 
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim par(3) As SqlParameter
@@ -181,7 +181,7 @@ Partial Public Class A012_Scontrino
         Dim sqlConn As New SqlClient.SqlConnection
         Try
 
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim par(3) As SqlParameter
@@ -212,7 +212,7 @@ Partial Public Class A012_Scontrino
         Dim sqlConn As New SqlClient.SqlConnection
 
         Try
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim par(2) As SqlParameter
@@ -246,7 +246,7 @@ Partial Public Class A012_Scontrino
         Try
             If IsNothing(sqlConn) Then
                 sqlConn = New SqlConnection : End If
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             sqlComm = sqlConn.CreateCommand
@@ -286,7 +286,7 @@ Partial Public Class A012_Scontrino
         Try
             If IsNothing(sqlConn) Then
                 sqlConn = New SqlConnection : End If
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             sqlComm = sqlConn.CreateCommand
@@ -322,7 +322,7 @@ Partial Public Class A012_Scontrino
         Try
             If IsNothing(sqlConn) Then
                 sqlConn = New SqlConnection : End If
-            sqlConn.ConnectionString = DBG.CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             sqlComm = sqlConn.CreateCommand

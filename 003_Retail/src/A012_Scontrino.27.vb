@@ -3,7 +3,6 @@ Imports System.Threading
 
 Imports Microsoft.VisualBasic.CompilerServices
 
-Imports Retail.DBG
 Imports Retail.GestioneErrori
 Imports Retail.Msg
 Imports Retail.DISPOSITIVO_RCH_MF

@@ -290,7 +290,7 @@ FINE:
 
         Dim codiceFornitore As String = ""
         Try
-            cns.ConnectionString = DBG.get_CNS(0)
+            cns.ConnectionString = GestioneDB.CNS(0)
             cns.Open()
 
             ' Create the command. 
@@ -299,7 +299,7 @@ FINE:
             params(1) = GetPar_OUT("@codartfor", codiceFornitore, SqlDbType.NChar, 16)
 
 
-            DBG.ExecSP(cns, Nothing, "SP_GET_CODE_ARTICOLOFORNITORE", params, 0)
+            GestioneDB.EseguiSPInTransazione(cns, Nothing, "SP_GET_CODE_ARTICOLOFORNITORE", params, 0)
             ' An NChar(16) output comes back blank-padded to 16 characters. A NULL from the
             ' procedure fails the String conversion and is caught, so "" is returned.
             codiceFornitore = params(1).Value
@@ -308,7 +308,7 @@ FINE:
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' Runs on every path, including a failed Open.
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
         End Try
 
         Return codiceFornitore

@@ -237,7 +237,7 @@ Partial Public Class A012_Scontrino
     ''' the account. A Nothing code fails on Trim and is reported by the outer handler. In that case
     ''' the account keeps its previous customer while _entClienteCorrente stays Nothing.
     ''' </summary>
-    Public Sub SetClienteCorrente(ByVal codiceCliente As String, ByVal ricaricaComunque As Boolean, Optional ByVal callFromFillConto As Boolean = False)
+    Public Sub SetClienteCorrente(ByVal codiceCliente As String, Optional ByVal ricaricaComunque As Boolean = False, Optional ByVal callFromFillConto As Boolean = False)
         Try
             'Controllo se il cliente caricato è già lo stesso
             If Not ricaricaComunque _
@@ -332,7 +332,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(cn) Then cn = New SqlClient.SqlConnection
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             cm = cn.CreateCommand
             With cm
@@ -353,7 +353,7 @@ Partial Public Class A012_Scontrino
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
             ' Runs on success and on failure, so the connection is released either way.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -427,7 +427,7 @@ Partial Public Class A012_Scontrino
     Private Function GetTipologiaPagamentoByCode(ByVal code As String) As String
         Dim cn As SqlClient.SqlConnection = Nothing
         If IsNothing(cn) Then cn = New SqlClient.SqlConnection
-        cn.ConnectionString = DBG.CNS
+        cn.ConnectionString = GestioneDB.CNS
         cn.Open()
         Dim cm As SqlClient.SqlCommand = cn.CreateCommand
         Dim param As New SqlClient.SqlParameter
@@ -445,7 +445,7 @@ Partial Public Class A012_Scontrino
             .Parameters.Add(param)
         End With
         cm.ExecuteNonQuery()
-        DBG.KillConn(cn)
+        GestioneDB.KillConn(cn)
 
         ' ExecuteNonQuery fills the output parameter, so reading it after the connection is
         ' released still works.

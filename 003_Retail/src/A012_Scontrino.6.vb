@@ -53,7 +53,7 @@ Partial Public Class A012_Scontrino
             _idSC_CA = 0
             Dim checkInserimento As Boolean = True
             Dim checkErogazione As Boolean = False
-            connFce.ConnectionString = DBG.CNS
+            connFce.ConnectionString = GestioneDB.CNS
             connFce.Open()
 
             Dim par(5) As SqlParameter
@@ -302,7 +302,7 @@ Partial Public Class A012_Scontrino
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), )
         Finally
             ' Runs on success and on error, so the connection is released either way.
-            DBG.KillConn(connFce)
+            GestioneDB.KillConn(connFce)
         End Try
     End Sub
 
@@ -420,20 +420,20 @@ Partial Public Class A012_Scontrino
         Dim oReturn As Boolean = False
         Dim connFce As New SqlConnection
         Try
-            connFce.ConnectionString = DBG.CNS
+            connFce.ConnectionString = GestioneDB.CNS
             connFce.Open()
             Dim par(5) As SqlParameter
-            par(0) = DBG.GP__IN("@idConto", contoAttivo, SqlDbType.BigInt)
-            par(1) = DBG.GP__IN("@codOperatore", Operatore._codice, SqlDbType.NChar, 16)
-            par(2) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+            par(0) = GestioneDB.GetPar__IN("@idConto", contoAttivo, SqlDbType.BigInt)
+            par(1) = GestioneDB.GetPar__IN("@codOperatore", Operatore._codice, SqlDbType.NChar, 16)
+            par(2) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
 
-            par(3) = DBG.GPDecimal__IN("@totale", totaleNonScontato)
-            par(4) = DBG.GPDecimal__IN("@sconto", sconto)
+            par(3) = GestioneDB.GetParDecimal__IN("@totale", totaleNonScontato)
+            par(4) = GestioneDB.GetParDecimal__IN("@sconto", sconto)
 
             ' The procedure reports its verdict only through this output bit.
-            par(5) = DBG.GP_OUT("@isScontoOk", False, SqlDbType.Bit)
+            par(5) = GestioneDB.GetPar_OUT("@isScontoOk", False, SqlDbType.Bit)
             Dim trans As SqlTransaction = Nothing
-            DBG.ExecSP(connFce, trans, "SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO", par)
+            GestioneDB.EseguiSPInTransazione(connFce, trans, "SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO", par)
             If CType(par(5).Value, Boolean) Then
                 oReturn = True
             End If
@@ -441,7 +441,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(connFce)
+            GestioneDB.KillConn(connFce)
         End Try
         Return oReturn
     End Function
@@ -450,16 +450,16 @@ Partial Public Class A012_Scontrino
         Dim oReturn As Decimal = 0
         Dim connFce As New SqlConnection
         Try
-            connFce.ConnectionString = DBG.CNS
+            connFce.ConnectionString = GestioneDB.CNS
             connFce.Open()
             Dim par(3) As SqlParameter
-            par(0) = DBG.GP__IN("@idConto", contoAttivo, SqlDbType.BigInt)
-            par(1) = DBG.GP__IN("@codOperatore", Operatore._codice, SqlDbType.NChar, 16)
-            par(2) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+            par(0) = GestioneDB.GetPar__IN("@idConto", contoAttivo, SqlDbType.BigInt)
+            par(1) = GestioneDB.GetPar__IN("@codOperatore", Operatore._codice, SqlDbType.NChar, 16)
+            par(2) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
 
-            par(3) = DBG.GPDecimal_OUT("@totaleScontabile", 0)
+            par(3) = GestioneDB.GetParDecimal_OUT("@totaleScontabile", 0)
             Dim trans As SqlTransaction = Nothing
-            DBG.ExecSP(connFce, trans, "SP_GET_TOTALE_SCONTABILE", par)
+            GestioneDB.EseguiSPInTransazione(connFce, trans, "SP_GET_TOTALE_SCONTABILE", par)
             ' With no value returned, the scontabile total is 0.
             If Not IsNothing(par(3).Value) Then
                 oReturn = CType(par(3).Value, Decimal)
@@ -467,7 +467,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(connFce)
+            GestioneDB.KillConn(connFce)
         End Try
         Return oReturn
     End Function

@@ -518,7 +518,7 @@ Partial Public Class A012_Scontrino
                         ' literal. Status 2 marks the request in BELNEZA_ORDER_IPC as answered.
                         IPCserial = "UPDATE" & vbTab & "BELNEZA_ORDER_IPC SET [status] = 2, dataTo = '" & stringaJson.Replace("'", "''") & "', updatedAt = GETDATE() WHERE id = " & IDevento & ";"
                         Dim res As Object = Nothing
-                        DBG.ExecCMD_FAST(IPCserial, 0)
+                        GestioneDB.ExecCMD_FAST(IPCserial, 0)
 
                         '###########################################################################
                         '####################################################################################################################################
@@ -576,8 +576,8 @@ Partial Public Class A012_Scontrino
     ''' such as 0 or above 20000, return "---".
     ''' </summary>
     Public Function REG_getDescrizioneConto(ByVal IDconto As Long, _
-                                  ByVal toReg As Boolean, _
-                                  ByVal prenAsporto As Boolean) As String
+                                  Optional ByVal toReg As Boolean = False, _
+                                  Optional ByVal prenAsporto As Boolean = False) As String
 
         Dim result As String = "---"
         '********************************************************************************************
@@ -687,13 +687,13 @@ Partial Public Class A012_Scontrino
         ShopRelax_WriteResponse = ""
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '############################################################################################
             Dim cmd As String = "INSERT INTO SHOPRELAX_CLIENT_RESPONSE VALUES (" & codResponse.ToString & ",GETDATE());"
             Dim res As Object = Nothing
-            DBG.ExecCMDScalar(cn, Nothing, cmd, res)
+            GestioneDB.ExecCMDScalar(cn, Nothing, cmd, res)
 
             If Not IsNothing(res) Then ShopRelax_WriteResponse = res.ToString.Trim
             '############################################################################################
@@ -704,7 +704,7 @@ Partial Public Class A012_Scontrino
             ShopRelax_WriteResponse = False
         Finally
             ' Closed in Finally, so the connection is released on both success and failure.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Function
 
@@ -718,14 +718,14 @@ Partial Public Class A012_Scontrino
         '#########################################################################################################
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '############################################################################################
             Dim cmd As String = "UPDATE" & vbTab & "SHOPRELAX_REQUESTS SET EXECUTED = 1,RESPONSE = " & _
                                 result.ToString & " WHERE" & vbTab & "REQUEST_ID = " & REQUEST_IDtoUpdate.ToString & ";"
 
-            DBG.ExecCMD(cn, Nothing, cmd, 0)
+            GestioneDB.ExecCMD(cn, Nothing, cmd, 0)
 
             '############################################################################################
 
@@ -733,7 +733,7 @@ Partial Public Class A012_Scontrino
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             result = 0
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         '#########################################################################################################
@@ -756,7 +756,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(cn) Then cn = New SqlConnection
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand
@@ -782,7 +782,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         ' Reached only when the Try body throws.
@@ -798,7 +798,7 @@ Partial Public Class A012_Scontrino
 
         Try
             If IsNothing(cn) Then cn = New SqlConnection
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand
@@ -825,7 +825,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

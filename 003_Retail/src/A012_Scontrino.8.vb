@@ -17,7 +17,7 @@ Partial Public Class A012_Scontrino
         Dim parNum As Integer
 
         Try
-            sconn.ConnectionString = DBG.CNS
+            sconn.ConnectionString = GestioneDB.CNS
 
             sconn.Open()
 
@@ -34,7 +34,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(sconn)
+            GestioneDB.KillConn(sconn)
 
         End Try
 
@@ -60,7 +60,7 @@ Partial Public Class A012_Scontrino
         Dim parNum As Integer
 
         Try
-            sconn.ConnectionString = DBG.CNS
+            sconn.ConnectionString = GestioneDB.CNS
 
             sconn.Open()
 
@@ -82,7 +82,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(sconn)
+            GestioneDB.KillConn(sconn)
 
         End Try
     End Sub
@@ -430,7 +430,7 @@ Partial Public Class A012_Scontrino
         Dim sconn As New SqlConnection
 
         Try
-            sconn.ConnectionString = DBG.CNS
+            sconn.ConnectionString = GestioneDB.CNS
             sconn.Open()
 
             Dim sqlPars(4) As SqlClient.SqlParameter
@@ -449,7 +449,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(sconn)
+            GestioneDB.KillConn(sconn)
         End Try
 
         Return result
@@ -460,7 +460,7 @@ Partial Public Class A012_Scontrino
         Dim sconn As New SqlConnection
 
         Try
-            sconn.ConnectionString = DBG.CNS
+            sconn.ConnectionString = GestioneDB.CNS
             sconn.Open()
 
             Dim sqlPars(4) As SqlClient.SqlParameter
@@ -477,7 +477,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(sconn)
+            GestioneDB.KillConn(sconn)
         End Try
 
         Return result
@@ -669,7 +669,7 @@ Partial Public Class A012_Scontrino
         Dim parNum As Integer
 
         Try
-            sconn.ConnectionString = DBG.CNS
+            sconn.ConnectionString = GestioneDB.CNS
 
             sconn.Open()
 
@@ -717,7 +717,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(sconn)
+            GestioneDB.KillConn(sconn)
 
         End Try
 

@@ -27,7 +27,7 @@ Partial Public Class A012_Scontrino
 
         Dim _connLocale As New SqlConnection
         Try
-            _connLocale.ConnectionString = DBG.CNS
+            _connLocale.ConnectionString = GestioneDB.CNS
             _connLocale.Open()
 
             ' The array bound 1 gives two slots, one for each parameter added below. A third
@@ -322,7 +322,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(_conn) Then
                 _conn = New SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             command = _conn.CreateCommand
             With command
@@ -410,7 +410,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(_conn) Then
                 _conn = New SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             command = _conn.CreateCommand
             With command
@@ -564,7 +564,7 @@ Partial Public Class A012_Scontrino
             If IsNothing(_conn) Then
                 _conn = New SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             command = _conn.CreateCommand
             With command

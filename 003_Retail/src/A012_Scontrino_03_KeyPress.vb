@@ -186,7 +186,7 @@ Partial Public Class A012_Scontrino
             End If
 
             ' #A14
-            If _VG_SCONTRINO_JALDENIXmode Then
+            If _VG_SCONTRINO_AUTOGRILLmode Then
                 ' se abilitato il Barcode Operatori controllo se devo chiudere il conto usando il codice operatore
                 If VerificaBarcodeOperatorePresente(_txtCodArticolo.Text) Then
                     ProceduraChiusuraContoConUnAltroUtente(_txtCodArticolo.Text.ToUpper, False)

@@ -16,7 +16,7 @@ Partial Public Class A012_Scontrino
         Try
             ' --------------------------------------------------------------------
             'Apertura connessione
-            mySQLConn.ConnectionString = DBG.CNS
+            mySQLConn.ConnectionString = GestioneDB.CNS
             ' KillConn in the Finally runs even when Open fails.
             mySQLConn.Open()
 
@@ -29,7 +29,7 @@ Partial Public Class A012_Scontrino
             ParsSP(3) = GestioneDB.GetPar__IN("@RIMUOVI", RIMUOVI, SqlDbType.Bit)
 
             ' INSERT OR UPDATE
-            DBG.ExecSP(mySQLConn, Nothing, "PROMOZIONI_APPLICA_RIMUOVI", ParsSP)
+            GestioneDB.EseguiSPInTransazione(mySQLConn, Nothing, "PROMOZIONI_APPLICA_RIMUOVI", ParsSP)
 
         Catch ex As Exception
             Dim errMSG As String = GestioneErrori.TraceErr(ex, _VG_errRoot)
@@ -38,7 +38,7 @@ Partial Public Class A012_Scontrino
 
             ' --------------------------------------------------------------------
             'Chiusura connessione
-            DBG.KillConn(mySQLConn)
+            GestioneDB.KillConn(mySQLConn)
 
         End Try
     End Sub
@@ -53,7 +53,7 @@ Partial Public Class A012_Scontrino
         Try
             ' --------------------------------------------------------------------
             'Apertura connessione
-            mySQLConn.ConnectionString = DBG.CNS
+            mySQLConn.ConnectionString = GestioneDB.CNS
             mySQLConn.Open()
 
             ' PREPARAZIONE DEL COMANDO
@@ -66,7 +66,7 @@ Partial Public Class A012_Scontrino
             ParsSP(4) = GestioneDB.GetPar__IN("@RIMUOVI", RIMUOVI, SqlDbType.Bit)
 
             ' INSERT OR UPDATE
-            DBG.ExecSP(mySQLConn, Nothing, "PROMOZIONI_RISERVATE_APPLICA_RIMUOVI", ParsSP)
+            GestioneDB.EseguiSPInTransazione(mySQLConn, Nothing, "PROMOZIONI_RISERVATE_APPLICA_RIMUOVI", ParsSP)
 
         Catch ex As Exception
             Dim errMSG As String = GestioneErrori.TraceErr(ex, _VG_errRoot)
@@ -74,7 +74,7 @@ Partial Public Class A012_Scontrino
         Finally
             ' --------------------------------------------------------------------
             'Chiusura connessione
-            DBG.KillConn(mySQLConn)
+            GestioneDB.KillConn(mySQLConn)
         End Try
     End Sub
 
@@ -91,7 +91,7 @@ Partial Public Class A012_Scontrino
         Try
             ' --------------------------------------------------------------------
             'Apertura connessione
-            mySQLConn.ConnectionString = DBG.CNS
+            mySQLConn.ConnectionString = GestioneDB.CNS
             mySQLConn.Open()
 
             ' PREPARAZIONE DEL COMANDO
@@ -110,7 +110,7 @@ Partial Public Class A012_Scontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(mySQLConn)
+            GestioneDB.KillConn(mySQLConn)
         End Try
 
         ' Zero comes back both for no lines and for any failure, which has already been shown to
@@ -187,7 +187,7 @@ Partial Public Class A012_Scontrino
         Try
             ' --------------------------------------------------------------------
             'Apertura connessione
-            mySQLConn.ConnectionString = DBG.CNS
+            mySQLConn.ConnectionString = GestioneDB.CNS
             mySQLConn.Open()
 
             ' PREPARAZIONE DEL COMANDO
@@ -224,7 +224,7 @@ Partial Public Class A012_Scontrino
             'TRACEA QUI IL MESSAGGIO
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(mySQLConn)
+            GestioneDB.KillConn(mySQLConn)
         End Try
     End Sub
 
@@ -473,7 +473,7 @@ Partial Public Class A012_Scontrino
         Try
             ' --------------------------------------------------------------------
             'Apertura connessione
-            mySQLConn.ConnectionString = DBG.CNS
+            mySQLConn.ConnectionString = GestioneDB.CNS
             mySQLConn.Open()
 
             ' PREPARAZIONE DEL COMANDO
@@ -488,7 +488,7 @@ Partial Public Class A012_Scontrino
             ParsSP(6) = GestioneDB.GetPar_OUT("@code", String.Empty, SqlDbType.NChar, 16)
 
             ' INSERT OR UPDATE
-            DBG.ExecSP(mySQLConn, Nothing, "SP_MONDADORI_GESTIONE_PRODOTTO", ParsSP)
+            GestioneDB.EseguiSPInTransazione(mySQLConn, Nothing, "SP_MONDADORI_GESTIONE_PRODOTTO", ParsSP)
 
             ' VERIFICA PARAMETRI DI USCITA
             If ParsSP(4).Value <> String.Empty Then
@@ -503,7 +503,7 @@ Partial Public Class A012_Scontrino
         Finally
             ' --------------------------------------------------------------------
             'Chiusura connessione
-            DBG.KillConn(mySQLConn)
+            GestioneDB.KillConn(mySQLConn)
         End Try
 
     End Sub
@@ -518,7 +518,7 @@ Partial Public Class A012_Scontrino
         Try
             ' --------------------------------------------------------------------
             'Apertura connessione
-            mySQLConn.ConnectionString = DBG.CNS
+            mySQLConn.ConnectionString = GestioneDB.CNS
             mySQLConn.Open()
 
             ' PREPARAZIONE DEL COMANDO
@@ -540,7 +540,7 @@ Partial Public Class A012_Scontrino
             ' The error is traced and then rethrown, so the caller's handler also reports it.
             Throw ex
         Finally
-            DBG.KillConn(mySQLConn)
+            GestioneDB.KillConn(mySQLConn)
         End Try
 
 
@@ -558,7 +558,7 @@ Partial Public Class A012_Scontrino
         Try
             ' --------------------------------------------------------------------
             'Apertura connessione
-            mySQLConn.ConnectionString = DBG.CNS
+            mySQLConn.ConnectionString = GestioneDB.CNS
             mySQLConn.Open()
 
             ' PREPARAZIONE DEL COMANDO
@@ -589,7 +589,7 @@ Partial Public Class A012_Scontrino
             GestioneErrori.TraceErr(ex, _VG_errRoot)
             Throw ex
         Finally
-            DBG.KillConn(mySQLConn)
+            GestioneDB.KillConn(mySQLConn)
         End Try
 
     End Sub

@@ -818,7 +818,7 @@ Public Class A013_Touch
         Dim dt As DataTable = New DataTable("GRUPPI_TOUCH")
         Dim Conn As New SqlConnection
         Try
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim objPar(2) As SqlParameter
@@ -833,7 +833,7 @@ Public Class A013_Touch
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
 
         End Try
 
@@ -848,7 +848,7 @@ Public Class A013_Touch
     Private Sub Set_GruppoTouch_predefinito(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal codicePostazione As String, ByVal numeroGruppo As Byte)
         Dim Conn As New SqlConnection
         Try
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim objPar(3) As SqlParameter
@@ -863,7 +863,7 @@ Public Class A013_Touch
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
 
         End Try
 
@@ -877,7 +877,7 @@ Public Class A013_Touch
         Dim dt As DataTable = New DataTable("PULSANTI_TOUCH")
         Dim Conn As New SqlConnection
         Try
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim objPar(3) As SqlParameter
@@ -893,7 +893,7 @@ Public Class A013_Touch
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
 
         End Try
 
@@ -911,7 +911,7 @@ Public Class A013_Touch
 
         Dim Conn As New SqlConnection
         Try
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim objPar(14) As SqlParameter
@@ -937,7 +937,7 @@ Public Class A013_Touch
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
 
         End Try
 
@@ -948,7 +948,7 @@ Public Class A013_Touch
                                      ByVal quantita As Decimal, ByVal futureUse As String)
         Dim Conn As New SqlConnection
         Try
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim objPar(12) As SqlParameter
@@ -972,7 +972,7 @@ Public Class A013_Touch
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
 
         End Try
 
@@ -984,7 +984,7 @@ Public Class A013_Touch
     Private Sub Delete_PulsanteTouch(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal codicePostazione As String, ByVal numeroGruppo As Byte, ByVal X As Byte, ByVal Y As Byte)
         Dim Conn As New SqlConnection
         Try
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim objPar(5) As SqlParameter
@@ -1002,7 +1002,7 @@ Public Class A013_Touch
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
 
         End Try
 

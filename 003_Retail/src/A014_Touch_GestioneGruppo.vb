@@ -285,13 +285,13 @@ Public Class A014_Touch_GestioneGruppo
 
     Private Sub Update_GruppoTouch(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal codicePostazione As String, ByVal numeroGruppo As Byte, ByVal descrizione As String, ByVal isPredefinito As Boolean, ByVal colore As String, ByVal viewOnTablet As Boolean, ByVal impostazioni As Integer)
 
-        ' Each call opens its own connection. Finally releases it through DBG.KillConn whether or
+        ' Each call opens its own connection. Finally releases it through GestioneDB.KillConn whether or
         ' not the procedure fails.
         Dim CNT As SqlConnection = New SqlConnection : Try
             Dim SQL_COLONNE As String = "" : Dim SQL_VALORI As String = "" : Dim SQL_UPDATE As String = ""
             Dim parametersSQL() As SqlParameter
 
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
 
@@ -326,7 +326,7 @@ Public Class A014_Touch_GestioneGruppo
             m = GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             Msg.Err(m, True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
 
     End Sub
@@ -337,7 +337,7 @@ Public Class A014_Touch_GestioneGruppo
             Dim SQL_COLONNE As String = "" : Dim SQL_VALORI As String = "" : Dim SQL_UPDATE As String = ""
             Dim parametersSQL() As SqlParameter
 
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
 
@@ -366,7 +366,7 @@ Public Class A014_Touch_GestioneGruppo
             m = GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             Msg.Err(m, True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
 
     End Sub
@@ -376,7 +376,7 @@ Public Class A014_Touch_GestioneGruppo
             Dim SQL_COLONNE As String = "" : Dim SQL_VALORI As String = "" : Dim SQL_UPDATE As String = ""
             Dim parametersSQL() As SqlParameter
 
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
 
@@ -399,7 +399,7 @@ Public Class A014_Touch_GestioneGruppo
             m = GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             Msg.Err(m, True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
 
@@ -409,7 +409,7 @@ Public Class A014_Touch_GestioneGruppo
             Dim SQL_COLONNE As String = "" : Dim SQL_VALORI As String = "" : Dim SQL_UPDATE As String = ""
             Dim parametersSQL() As SqlParameter
 
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
 
@@ -435,7 +435,7 @@ Public Class A014_Touch_GestioneGruppo
             m = GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             Msg.Err(m, True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
 

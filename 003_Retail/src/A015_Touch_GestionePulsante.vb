@@ -508,7 +508,7 @@ Public Class A015_Touch_GestionePulsante
         Dim CONN As New SqlClient.SqlConnection
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             ' VB array bounds are inclusive, so PARS(14) holds the 15 parameters of the update
             ' procedure.
@@ -547,7 +547,7 @@ Public Class A015_Touch_GestionePulsante
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
             ' The connection is released in Finally, so it is freed even when the procedure fails.
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
 
         End Try
     End Sub
@@ -556,7 +556,7 @@ Public Class A015_Touch_GestionePulsante
         Dim CONN As New SqlClient.SqlConnection
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             ' Insert has no old/new pair. The button is created at X/Y with the same 13 parameters
             ' as the update, minus the new position.
@@ -587,7 +587,7 @@ Public Class A015_Touch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
 
         End Try
     End Sub
@@ -596,7 +596,7 @@ Public Class A015_Touch_GestionePulsante
         Dim CONN As New SqlClient.SqlConnection
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             ' A button is identified by client, company, station, group and X/Y only, so those
             ' values must match what was saved.
@@ -620,7 +620,7 @@ Public Class A015_Touch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
 
         End Try
 
@@ -654,19 +654,19 @@ Public Class A015_Touch_GestionePulsante
         Dim DT As New DataTable("RESULTS")
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             Dim PARS(0) As SqlClient.SqlParameter
 
             PARS(0) = GestioneDB.GetPar__IN("@codArticolo", codArticolo, SqlDbType.NVarChar, 16)
 
 
-            DBG.FillDTBySP(CONN, Nothing, "SP_GMVENDING_ARTICOLI_GET_MOTORS", PARS, DT)
+            GestioneDB.FillDataTableBySPInTransazione(CONN, Nothing, "SP_GMVENDING_ARTICOLI_GET_MOTORS", PARS, DT)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
 
         End Try
 
@@ -678,7 +678,7 @@ Public Class A015_Touch_GestionePulsante
         Dim CONN As New SqlClient.SqlConnection
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             Dim PARS(1) As SqlClient.SqlParameter
 
@@ -692,7 +692,7 @@ Public Class A015_Touch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
 
         End Try
     End Sub
@@ -702,7 +702,7 @@ Public Class A015_Touch_GestionePulsante
         Dim CONN As New SqlClient.SqlConnection
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             Dim PARS(0) As SqlClient.SqlParameter
 
@@ -715,7 +715,7 @@ Public Class A015_Touch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
 
         End Try
     End Sub
@@ -727,18 +727,18 @@ Public Class A015_Touch_GestionePulsante
         Dim DT As New DataTable("RESULTS")
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             Dim PARS(0) As SqlClient.SqlParameter
 
             PARS(0) = GestioneDB.GetPar__IN("@idMotor", idMotor, SqlDbType.Int, 0)
 
-            DBG.FillDTBySP(CONN, Nothing, "SP_GMVENDING_ARTICOLI_GET_ARTICOLI", PARS, DT)
+            GestioneDB.FillDataTableBySPInTransazione(CONN, Nothing, "SP_GMVENDING_ARTICOLI_GET_ARTICOLI", PARS, DT)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
 
         End Try
 
@@ -899,12 +899,12 @@ Public Class A015_Touch_GestionePulsante
         _RICERCA_numeroRisultati = 0
 
         Try
-            CONN.ConnectionString = DBG.get_CNS(InsNumModule._VG_NUMPRJ)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             Dim PARS(3) As SqlClient.SqlParameter
-            PARS(0) = GestioneDB.GetPar__IN("@KCLI", _VG_kRad.ToUpper, SqlDbType.NChar, 3)
-            PARS(1) = GestioneDB.GetPar__IN("@KAZI", _VG_kAz.ToUpper, SqlDbType.NChar, 3)
-            PARS(2) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", _VG_numPOS, SqlDbType.NChar, 10)
+            PARS(0) = GestioneDB.GetPar__IN("@KCLI", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
+            PARS(1) = GestioneDB.GetPar__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
+            PARS(2) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
             PARS(3) = GestioneDB.GetPar__IN("@FILTRO", filtro, SqlDbType.NVarChar, 250)
 
             GestioneDB.FillDataTableBySPInTransazione(CONN, Nothing, "SP_TOUCH_P_SELECT_PRODOTTI", PARS, dt)
@@ -917,7 +917,7 @@ Public Class A015_Touch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
         End Try
     End Sub
 

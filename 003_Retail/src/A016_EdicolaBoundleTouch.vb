@@ -132,7 +132,7 @@ Public Class A016_EdicolaBoundleTouch
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             cmd = conn.CreateCommand
@@ -153,7 +153,7 @@ Public Class A016_EdicolaBoundleTouch
             errCode = -1
         Finally
             ' The connection is released on every path, including failures.
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Sub
     Private Function CheckForDeleteBounde() As Boolean
@@ -178,7 +178,7 @@ Public Class A016_EdicolaBoundleTouch
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             cmd = conn.CreateCommand
@@ -207,7 +207,7 @@ Public Class A016_EdicolaBoundleTouch
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -221,7 +221,7 @@ Public Class A016_EdicolaBoundleTouch
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
 
@@ -284,7 +284,7 @@ Public Class A016_EdicolaBoundleTouch
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -370,7 +370,7 @@ Public Class A016_EdicolaBoundleTouch
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             cmd = conn.CreateCommand
@@ -397,7 +397,7 @@ Public Class A016_EdicolaBoundleTouch
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -409,7 +409,7 @@ Public Class A016_EdicolaBoundleTouch
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             cmd = conn.CreateCommand
@@ -435,7 +435,7 @@ Public Class A016_EdicolaBoundleTouch
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -450,7 +450,7 @@ Public Class A016_EdicolaBoundleTouch
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             cmd = conn.CreateCommand
@@ -476,7 +476,7 @@ Public Class A016_EdicolaBoundleTouch
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
             errCode = -1
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Function
     Private Function GetArticolo_EdicolaFromCode(ByVal code As String, ByRef errCode As Short) As _Strutture.Articolo_Edicola
@@ -491,7 +491,7 @@ Public Class A016_EdicolaBoundleTouch
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             cmd = conn.CreateCommand
             With cmd
@@ -527,7 +527,7 @@ Public Class A016_EdicolaBoundleTouch
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Function
 

@@ -348,7 +348,7 @@ Public Class A018_SplitScontrino
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cnConto)
+            GestioneDB.KillConn(cnConto)
         End Try
 
     End Sub
@@ -531,7 +531,7 @@ Public Class A018_SplitScontrino
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cnFunc)
+            GestioneDB.KillConn(cnFunc)
         End Try
         Return stRet
     End Function
@@ -633,7 +633,7 @@ Public Class A018_SplitScontrino
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -663,7 +663,7 @@ Public Class A018_SplitScontrino
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub

@@ -357,7 +357,7 @@ Partial Public Class A019_TouchTabacchi
             cmd(0) = GetPar__IN("@codarticolo", codiceProdotto, SqlDbType.NChar, 16)
             cmd(1) = GetPar_OUT("@codartfor", codiceFornitore, SqlDbType.NChar, 16)
 
-            ExecSP(cn, Nothing, "SP_GET_CODE_ARTICOLOFORNITORE", cmd, 0)
+            EseguiSPInTransazione(cn, Nothing, "SP_GET_CODE_ARTICOLOFORNITORE", cmd, 0)
 
             ' CStr cannot convert a DBNull output. The error is then reported and "" is returned.
             codiceFornitore = CStr(cmd(1).Value)

@@ -7,7 +7,7 @@ Imports Retail.PanelTouch2.PULSANTE
 Imports Retail.STT
 
 
-Imports Retail.DBG
+Imports Retail.GestioneDB
 
 
 Imports System.Data
@@ -457,7 +457,7 @@ Partial Public Class A019_TouchTabacchi
                 ' The product code is passed as NVarChar(16).
                 PARS(0) = GetPar__IN("@codArticolo", codArticolo, SqlDbType.NVarChar, 16)
 
-                FillDTBySP(CONN, Nothing, "SP_GMVENDING_ARTICOLI_GET_MOTORS", PARS, DT)
+                FillDataTableBySPInTransazione(CONN, Nothing, "SP_GMVENDING_ARTICOLI_GET_MOTORS", PARS, DT)
 
             End With
         Catch ex As Exception

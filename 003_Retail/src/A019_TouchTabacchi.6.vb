@@ -217,9 +217,7 @@ Partial Public Class A019_TouchTabacchi
 #End Region
 
 #Region "EVENTI"
-    Delegate Sub TOUCHTABACCHI_PULSANTE_CLICKEventHandler(ByVal codice As String)
 
-    Delegate Sub richiestaAperturaRemotaAnagraficaProdottoEventHandler(ByVal codiceProdotto As String, ByVal disattivaPannello As Boolean)
 
 
 #End Region

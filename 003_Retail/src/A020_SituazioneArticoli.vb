@@ -563,7 +563,7 @@ Public Class A020_SituazioneArticoli
         Dim prmReturn As SqlParameter = Nothing
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             ' The grid is keyed by article code, so a code starting with "1O" is first mapped to
@@ -675,7 +675,7 @@ Public Class A020_SituazioneArticoli
         Dim cmd As SqlCommand = Nothing
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             ' Rows are cleared rather than the table dropped, so the grid is bound to the same
             ' DataTable after each reload.
@@ -751,7 +751,7 @@ Public Class A020_SituazioneArticoli
                 Else
                     Try
                         If IsNothing(_conn) Then _conn = New SqlConnection
-                        _conn.ConnectionString = DBG.CNS
+                        _conn.ConnectionString = GestioneDB.CNS
                         _conn.Open()
                         cmd = _conn.CreateCommand
                         With cmd
@@ -826,7 +826,7 @@ Public Class A020_SituazioneArticoli
         Dim prmReturn As New SqlParameter
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -867,7 +867,7 @@ Public Class A020_SituazioneArticoli
         Dim rd As SqlDataReader = Nothing
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -963,7 +963,7 @@ Public Class A020_SituazioneArticoli
 
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             ' Only Enter with some text triggers the lookup; any other key returns "". The box is
@@ -1235,7 +1235,7 @@ Public Class A020_SituazioneArticoli
         Dim cmd As SqlCommand = Nothing
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -1300,7 +1300,7 @@ Public Class A020_SituazioneArticoli
                 Try
                     Cursor.Current = Cursors.WaitCursor
                     If IsNothing(_conn) Then _conn = New SqlConnection
-                    _conn.ConnectionString = DBG.CNS
+                    _conn.ConnectionString = GestioneDB.CNS
                     _conn.Open()
                     cmd = _conn.CreateCommand
                     With cmd
@@ -1392,13 +1392,13 @@ Public Class A020_SituazioneArticoli
         Dim conn As New SqlClient.SqlConnection
 
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim prms(0) As SqlClient.SqlParameter
-            prms(0) = DBG.GP_OUT("@inventario", -1, SqlDbType.BigInt, 0)
+            prms(0) = GestioneDB.GetPar_OUT("@inventario", -1, SqlDbType.BigInt, 0)
 
-            DBG.ExecSP(conn, Nothing, "SP_STORICO_INVENTARI_GENERA_INVENTARIO", prms, 0)
+            GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_STORICO_INVENTARI_GENERA_INVENTARIO", prms, 0)
 
             ' The form keeps the value one above the procedure's output. _inventario stays -1 when
             ' generation is skipped or fails.
@@ -1431,24 +1431,24 @@ Public Class A020_SituazioneArticoli
         Dim conn As New SqlClient.SqlConnection
 
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim prms(11) As SqlClient.SqlParameter
-            prms(0) = DBG.GP__IN("@automatica", automatico, SqlDbType.Bit, 0)
-            prms(1) = DBG.GP__IN("@qtaI", CDbl(_giacIniziale), SqlDbType.Float, 0)
-            prms(2) = DBG.GP__IN("@qta", CDbl(qta), SqlDbType.Float, 0)
-            prms(3) = DBG.GP__IN("@inventario", _inventario, SqlDbType.BigInt, 0)
-            prms(4) = DBG.GP__IN("@eliminato", False, SqlDbType.Bit, 0)
-            prms(5) = DBG.GP__IN("@codicetgs", codProdotto, SqlDbType.NChar, 16)
-            prms(6) = DBG.GP__IN("@codoperatore", Operatore._codice, SqlDbType.NChar, 16)
-            prms(7) = DBG.GP__IN("@codpostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
-            prms(8) = DBG.GP__IN("@qtaSfusoI", CDbl(_giacSfusoIniziale), SqlDbType.Float, 0)
-            prms(9) = DBG.GP__IN("@qtaSfuso", CDbl(qtaSfuso), SqlDbType.Float, 0)
-            prms(10) = DBG.GP__IN("@umaSfuso", umaSfuso, SqlDbType.NVarChar, 5)
-            prms(11) = DBG.GP_OUT("@msg", String.Empty, SqlDbType.NVarChar, 400)
+            prms(0) = GestioneDB.GetPar__IN("@automatica", automatico, SqlDbType.Bit, 0)
+            prms(1) = GestioneDB.GetPar__IN("@qtaI", CDbl(_giacIniziale), SqlDbType.Float, 0)
+            prms(2) = GestioneDB.GetPar__IN("@qta", CDbl(qta), SqlDbType.Float, 0)
+            prms(3) = GestioneDB.GetPar__IN("@inventario", _inventario, SqlDbType.BigInt, 0)
+            prms(4) = GestioneDB.GetPar__IN("@eliminato", False, SqlDbType.Bit, 0)
+            prms(5) = GestioneDB.GetPar__IN("@codicetgs", codProdotto, SqlDbType.NChar, 16)
+            prms(6) = GestioneDB.GetPar__IN("@codoperatore", Operatore._codice, SqlDbType.NChar, 16)
+            prms(7) = GestioneDB.GetPar__IN("@codpostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+            prms(8) = GestioneDB.GetPar__IN("@qtaSfusoI", CDbl(_giacSfusoIniziale), SqlDbType.Float, 0)
+            prms(9) = GestioneDB.GetPar__IN("@qtaSfuso", CDbl(qtaSfuso), SqlDbType.Float, 0)
+            prms(10) = GestioneDB.GetPar__IN("@umaSfuso", umaSfuso, SqlDbType.NVarChar, 5)
+            prms(11) = GestioneDB.GetPar_OUT("@msg", String.Empty, SqlDbType.NVarChar, 400)
 
-            DBG.ExecSP(conn, Nothing, "SP_STORICO_INVENTARI_INSERT", prms, 0)
+            GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_STORICO_INVENTARI_INSERT", prms, 0)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode))
@@ -1466,7 +1466,7 @@ Public Class A020_SituazioneArticoli
             ' On failure this empty table is returned, not Nothing.
             dt = New DataTable("RPT_STORICO_INVENTARI")
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim prms(1) As SqlClient.SqlParameter
@@ -1681,7 +1681,7 @@ Public Class A020_SituazioneArticoli
             Dim dt As New DataTable("RPT_IMPORT_GIACENZE")
 
             If IsNothing(conn) Then conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             ' The updates that receive conn and tran run in this transaction together with the

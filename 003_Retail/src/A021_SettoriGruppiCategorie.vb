@@ -240,7 +240,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 ' No transaction is passed. The reader is consumed before Finally closes the
@@ -263,7 +263,7 @@ Public Class A021_SettoriGruppiCategorie
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
             ' The connection is closed on every path, including after a failed open or read.
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -426,7 +426,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(2) As SqlClient.SqlParameter
@@ -445,7 +445,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
 
         Return ritornoControllo
@@ -457,7 +457,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(2) As SqlClient.SqlParameter
@@ -475,7 +475,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -484,7 +484,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(1) As SqlClient.SqlParameter
@@ -501,7 +501,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -521,7 +521,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(0) As SqlClient.SqlParameter
@@ -535,7 +535,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
 
@@ -557,7 +557,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(0) As SqlClient.SqlParameter
@@ -579,7 +579,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -743,7 +743,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(2) As SqlClient.SqlParameter
@@ -760,7 +760,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
 
         Return ritornoControllo
@@ -772,7 +772,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(3) As SqlClient.SqlParameter
@@ -790,7 +790,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -799,7 +799,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(1) As SqlClient.SqlParameter
@@ -814,7 +814,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -833,7 +833,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(0) As SqlClient.SqlParameter
@@ -847,7 +847,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -871,7 +871,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(1) As SqlClient.SqlParameter
@@ -885,7 +885,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
 
@@ -912,7 +912,7 @@ Public Class A021_SettoriGruppiCategorie
         _chkScalaSempre.Checked = False
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(0) As SqlClient.SqlParameter
@@ -945,7 +945,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -1103,7 +1103,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(2) As SqlClient.SqlParameter
@@ -1120,7 +1120,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
 
         Return ritornoControllo
@@ -1132,7 +1132,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(8) As SqlClient.SqlParameter
@@ -1159,7 +1159,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -1168,7 +1168,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(6) As SqlClient.SqlParameter
@@ -1189,7 +1189,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -1218,7 +1218,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(0) As SqlClient.SqlParameter
@@ -1232,7 +1232,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -1244,7 +1244,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(1) As SqlClient.SqlParameter
@@ -1261,7 +1261,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
 
         Return ritornoControllo
@@ -1287,7 +1287,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Dim PARS(1) As SqlClient.SqlParameter
@@ -1301,7 +1301,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************
@@ -1316,7 +1316,7 @@ Public Class A021_SettoriGruppiCategorie
 
         Try
             With CNSC
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 Call GestioneDB.FillReaderBySPInTransazione(CNSC, Nothing, "SP_ALIQUOTE_SELECT", Nothing, DR)
@@ -1333,7 +1333,7 @@ Public Class A021_SettoriGruppiCategorie
         Catch EX As Exception
             Msg.Err(GestioneErrori.TraceErr(EX, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(CNSC)
+            GestioneDB.KillConn(CNSC)
         End Try
     End Sub
     '********************************************************************************************************

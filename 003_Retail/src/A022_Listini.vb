@@ -82,8 +82,8 @@ Public Class A022_Listini
 
             CaricaImmagini()
             CaricaTesti()
-            ' The code label is shown only in the OgniErrore error mode.
-            If _VG_errMode = _Enumerazioni.ModalitaErrore.OgniErrore Then
+            ' The code label is shown only in the debug error mode.
+            If _VG_errMode = enErrorMode.eM_Debug Then
                 _lblCodiceProdotto.Visible = True
             End If
 
@@ -344,7 +344,7 @@ Public Class A022_Listini
         Dim cn As New Data.SqlClient.SqlConnection()
         Dim retVal As String = String.Empty
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim PARS(0) As SqlClient.SqlParameter
@@ -358,7 +358,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return retVal
     End Function
@@ -372,7 +372,7 @@ Public Class A022_Listini
         Dim dr As SqlClient.SqlDataReader = Nothing
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim PARSD(0) As SqlClient.SqlParameter
@@ -385,7 +385,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return retVal
@@ -421,7 +421,7 @@ Public Class A022_Listini
     Private Sub AggiornaDenominazioneListino(ByVal codicelistino As String, ByVal nuovaDenominazione As String)
         Dim cn As New Data.SqlClient.SqlConnection()
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim PARS(1) As SqlClient.SqlParameter
@@ -432,7 +432,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub _btnCorrente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnCorrente.Click
@@ -460,7 +460,7 @@ Public Class A022_Listini
         Dim cn As New Data.SqlClient.SqlConnection()
         Dim retVal As String = String.Empty
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim PARS(0) As SqlClient.SqlParameter
@@ -470,7 +470,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -720,7 +720,7 @@ Public Class A022_Listini
         Dim cn As New Data.SqlClient.SqlConnection()
         Dim retVal As String = String.Empty
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim PARS(5) As SqlClient.SqlParameter
@@ -763,7 +763,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -782,7 +782,7 @@ Public Class A022_Listini
         _cmbSettore.Text = String.Empty
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_SETTORI_SELECT", Nothing, dr)
@@ -798,7 +798,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub _cmbSettore_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbSettore.SelectedIndexChanged
@@ -830,7 +830,7 @@ Public Class A022_Listini
         _cmbGruppo.Text = String.Empty
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_GRUPPI_SELECT", Nothing, dr)
@@ -846,7 +846,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub _cmbGruppo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbGruppo.SelectedIndexChanged
@@ -876,7 +876,7 @@ Public Class A022_Listini
         _cmbCategoria.Text = String.Empty
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_CATEGORIE_SELECT", Nothing, dr)
@@ -892,7 +892,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub _cmbCategoria_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbCategoria.SelectedIndexChanged
@@ -1122,7 +1122,7 @@ Public Class A022_Listini
         Dim cn As New Data.SqlClient.SqlConnection()
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim PARS(13) As SqlClient.SqlParameter
@@ -1146,7 +1146,7 @@ Public Class A022_Listini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub

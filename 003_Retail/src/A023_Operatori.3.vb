@@ -9,7 +9,7 @@ Partial Public Class A023_Operatori
         If CheckIsEmpty() Or Not CheckPassword() Then Exit Sub
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection()
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             cmd = _conn.CreateCommand()
@@ -242,7 +242,7 @@ Partial Public Class A023_Operatori
             End If
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub
@@ -295,7 +295,7 @@ Partial Public Class A023_Operatori
         If Not Msg.Question("Eliminare l'operatore?", True, 0) Then Exit Sub
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection()
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             cmd = _conn.CreateCommand()
@@ -316,7 +316,7 @@ Partial Public Class A023_Operatori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 

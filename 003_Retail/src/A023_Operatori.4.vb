@@ -137,7 +137,7 @@ Partial Public Class A023_Operatori
             ' ConnectionString can only be set while the connection is closed. Each call therefore
             ' depends on the Finally of the previous call, here or in PopolaComboBox, which share
             ' _conn.
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -336,7 +336,7 @@ Partial Public Class A023_Operatori
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd

@@ -84,7 +84,7 @@ Partial Public Class A023_Operatori
                 Conn = New SqlClient.SqlConnection
             End If
 
-            Conn.ConnectionString = DBG.CNS
+            Conn.ConnectionString = GestioneDB.CNS
             Conn.Open()
             Comando = Conn.CreateCommand
 
@@ -107,7 +107,7 @@ Partial Public Class A023_Operatori
             GestioneErrori.TraceErr(Err, _VG_errRoot, "", "", _VG_errMode)
             Throw Err
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
 
         Return retVal
@@ -126,7 +126,7 @@ Partial Public Class A023_Operatori
                 _conn = New SqlClient.SqlConnection
             End If
 
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             Comando = _conn.CreateCommand
 
@@ -152,7 +152,7 @@ Partial Public Class A023_Operatori
 
             Msg.Err(GestioneErrori.TraceErr(Err, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -196,8 +196,8 @@ Partial Public Class A023_Operatori
             ' Integer.Parse throws on an empty or non-numeric hour or minute box, and the Date
             ' constructor throws for hours outside 0-23 or minutes outside 0-59. Both are caught
             ' below and shown to the user.
-            di = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            df = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            di = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            df = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             par(0).NomeCampo = "dataInizioVendita"
             par(0).Valore = di.ToString
             par(1).NomeCampo = "dataFineVendita"
@@ -254,7 +254,7 @@ Partial Public Class A023_Operatori
                 Conn = New SqlClient.SqlConnection
             End If
 
-            Conn.ConnectionString = DBG.CNS
+            Conn.ConnectionString = GestioneDB.CNS
             Conn.Open()
             cmd = Conn.CreateCommand
 
@@ -301,7 +301,7 @@ Partial Public Class A023_Operatori
             GestioneErrori.TraceErr(Err, _VG_errRoot, "", "", _VG_errMode)
             Throw Err
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return DT
 
@@ -425,7 +425,7 @@ Partial Public Class A023_Operatori
             Me._chkAbilitaConsumi.Checked = False
             righeTabella = New DataTable("T")
             Dim Pars(2) As System.Data.SqlClient.SqlParameter
-            Using sqlcnn As New SqlConnection(DBG.CNS)
+            Using sqlcnn As New SqlConnection(GestioneDB.CNS)
                 sqlcnn.Open()
                 Pars(0) = GestioneDB.GetPar_OUT("@result", False, SqlDbType.Bit)
 
@@ -469,7 +469,7 @@ Partial Public Class A023_Operatori
         Dim Risposta As Boolean = False
         Dim Pars() As System.Data.SqlClient.SqlParameter
         Try
-            Using sqlcnn As New SqlConnection(DBG.CNS)
+            Using sqlcnn As New SqlConnection(GestioneDB.CNS)
                 sqlcnn.Open()
 
                 ReDim Pars(2)

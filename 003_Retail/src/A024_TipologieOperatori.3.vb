@@ -26,7 +26,7 @@ Partial Public Class A024_TipologieOperatori
                 ' line would throw InvalidOperationException and the Catch would report it. The
                 ' field is reused across clicks; a new SqlConnection is created only when it is
                 ' Nothing.
-                _conn.ConnectionString = DBG.CNS(0)
+                _conn.ConnectionString = GestioneDB.CNS(0)
                 ' The connection must be open before GetProgIdForCode receives it while the
                 ' parameters are built, and before either ExecuteNonQuery.
                 _conn.Open()
@@ -472,9 +472,9 @@ Partial Public Class A024_TipologieOperatori
                 Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             Finally
                 ' This runs after success, after a row-count message and after an exception, so
-                ' the shared _conn is passed to DBG.KillConn on every path that got past
+                ' the shared _conn is passed to GestioneDB.KillConn on every path that got past
                 ' CheckIsEmpty.
-                DBG.KillConn(_conn)
+                GestioneDB.KillConn(_conn)
             End Try
         End If
     End Sub

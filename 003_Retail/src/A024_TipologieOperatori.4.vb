@@ -86,7 +86,7 @@ Partial Public Class A024_TipologieOperatori
             ' The connection string is assigned on every call, before Open. SqlConnection only
             ' accepts a new connection string while it is closed, so it has to be closed again
             ' after each use.
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             ' The command comes from the shared connection, so it runs on the connection opened
@@ -125,7 +125,7 @@ Partial Public Class A024_TipologieOperatori
             ' This runs on success and on any failure, including a failed Open, so the shared
             ' connection is handed back each time before the next delete reassigns its connection
             ' string.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 

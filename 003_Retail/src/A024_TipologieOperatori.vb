@@ -266,7 +266,7 @@ Partial Public Class A024_TipologieOperatori
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = ErrModes.Debug Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
             End If
 

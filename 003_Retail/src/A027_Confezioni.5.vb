@@ -22,9 +22,9 @@ Partial Public Class A027_Confezioni
 
             'apertura della connessione verso il database
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             ' The connection is opened before validation. Every Exit Sub below still passes
-            ' through the Finally that hands _conn to DBG.KillConn.
+            ' through the Finally that hands _conn to GestioneDB.KillConn.
             _conn.Open()
 
             ' Controlla l'esistenza di dati obbligatori
@@ -166,7 +166,7 @@ Partial Public Class A027_Confezioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class A027_Confezioni
         Dim cTrans As SqlTransaction = Nothing
         Dim bOut As Boolean = False
         Try
-            cConn.ConnectionString = DBG.CNS
+            cConn.ConnectionString = GestioneDB.CNS
             cConn.Open()
             ' Seven slots, indexes 0 to 6, because VB array bounds are inclusive. Index 6 is the
             ' output read below.
@@ -318,7 +318,7 @@ Partial Public Class A027_Confezioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.KillConn(cConn)
+            GestioneDB.KillConn(cConn)
         End Try
         Return bOut
     End Function
@@ -494,7 +494,7 @@ Partial Public Class A027_Confezioni
                 '...creazione della connessione
 
                 If IsNothing(_conn) Then _conn = New SqlConnection
-                _conn.ConnectionString = DBG.CNS
+                _conn.ConnectionString = GestioneDB.CNS
                 _conn.Open()
 
 
@@ -557,7 +557,7 @@ Partial Public Class A027_Confezioni
             Catch ex As Exception
                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
             Finally
-                DBG.KillConn(_conn)
+                GestioneDB.KillConn(_conn)
             End Try
         End If 'else risposta "NO"
     End Sub

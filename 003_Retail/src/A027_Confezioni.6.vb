@@ -21,7 +21,7 @@ Partial Public Class A027_Confezioni
 
             ' Setting ConnectionString requires a closed connection. This shared _conn therefore
             ' relies on the Finally block having closed it after the previous call.
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             cmd = _conn.CreateCommand()
@@ -73,7 +73,7 @@ Partial Public Class A027_Confezioni
             ' partly filled Confezione.
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return conf
@@ -92,7 +92,7 @@ Partial Public Class A027_Confezioni
                 _conn = New SqlConnection
             End If
 
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             cmd = _conn.CreateCommand()
@@ -145,7 +145,7 @@ Partial Public Class A027_Confezioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return conf
@@ -164,7 +164,7 @@ Partial Public Class A027_Confezioni
             End If
 
             With conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
 
@@ -186,7 +186,7 @@ Partial Public Class A027_Confezioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return sqlpar_Out.Value.ToString

@@ -263,7 +263,7 @@ Partial Public Class A027_Confezioni
         Try
             Try
                 ' Apro la connessione
-                cns.ConnectionString = DBG.CNS(0)
+                cns.ConnectionString = GestioneDB.CNS(0)
                 cns.Open()
 
                 ' Modo parameters array
@@ -285,7 +285,7 @@ Partial Public Class A027_Confezioni
 
         Finally
             ' The connection is released even when filling the table fails.
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
         End Try
 
         Return table

@@ -191,7 +191,7 @@ Partial Public Class A030_ArticoliAnagrafica
             ' The three unit lists share _conn. Open fails on a connection that is already open,
             ' so each handler relies on the Finally block to release it before the next drop-down.
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -212,7 +212,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub
@@ -226,7 +226,7 @@ Partial Public Class A030_ArticoliAnagrafica
             ' below.
             _udmAlDropDown = _cmbUdmRiordino.Text
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -245,7 +245,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub
@@ -255,7 +255,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Dim dr As SqlClient.SqlDataReader
         Try
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -274,7 +274,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -559,7 +559,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Dim cmd As SqlClient.SqlCommand = Nothing
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             cmd = conn.CreateCommand
             With cmd
@@ -590,7 +590,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -606,7 +606,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             cmd = conn.CreateCommand
 
@@ -621,7 +621,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         ' Read after the Finally block; if the call failed before executing, the parameter holds

@@ -8,15 +8,15 @@ Partial Public Class A030_ArticoliAnagrafica
     Inherits System.Windows.Forms.Form
 
     'INSERIMENTO SCARTA CONFEZIONI SE PREVISTO
-    Private Function GetParametriScartaConfezioni(codiceArticolo As String, ByRef errCode As Short) As ScartaConfezioni
+    Private Function GetParametriScartaConfezioni(codiceArticolo As String, ByRef errCode As Short) As _Strutture.ScartaConfezioni
         Dim cmd As SqlCommand = Nothing
         Dim pConn As SqlConnection = Nothing
-        Dim oScartaConfezioni As New ScartaConfezioni()
+        Dim oScartaConfezioni As New _Strutture.ScartaConfezioni()
         Dim prmvalue As SqlParameter = Nothing
         Dim prmvalue2 As SqlParameter = Nothing
         Try
             If IsNothing(pConn) Then pConn = New SqlClient.SqlConnection
-            pConn.ConnectionString = GetDBSetting(eLEGGI_IMPOSTAZIONI.CNS)
+            pConn.ConnectionString = GestioneDB.CNS
             pConn.Open()
             cmd = pConn.CreateCommand
 

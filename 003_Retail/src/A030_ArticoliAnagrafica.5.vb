@@ -48,7 +48,7 @@ Partial Public Class A030_ArticoliAnagrafica
                 AddParameter(pCmd, "@codfornitore", ParameterDirection.Input, _codFornitore, SqlDbType.NChar, 16)
 
                 ' Controllo se è già presente un articolo con il medesimo codice fornitore
-                If GetIsAlreadyPresent(_conn, trans, "", Me._txtCodFornitore.Text, _codFornitore, _Enumerazioni.ModalityIsPresent.CodiceFornitore, errCode) = True Then
+                If GetIsAlreadyPresent(_conn, trans, "", Me._txtCodFornitore.Text, _codFornitore, _Enumerazioni.ModalityIsPresent.CodArtFornitore, errCode) = True Then
 
                     ' Insert passes an empty article code, so any existing article with this
                     ' supplier code counts as a duplicate. errCode is forced to -1 here. In the
@@ -335,7 +335,7 @@ Partial Public Class A030_ArticoliAnagrafica
                 AddParameter(pCmd, "@codfornitore", ParameterDirection.Input, _codFornitore, SqlDbType.NChar, 16)
 
                 ' Controllo se è già presente un articolo con il medesimo codice fornitore
-                If GetIsAlreadyPresent(_conn, trans, _artArticolo.Codice, Me._txtCodFornitore.Text, _codFornitore, _Enumerazioni.ModalityIsPresent.CodiceFornitore, errCode) = True Then
+                If GetIsAlreadyPresent(_conn, trans, _artArticolo.Codice, Me._txtCodFornitore.Text, _codFornitore, _Enumerazioni.ModalityIsPresent.CodArtFornitore, errCode) = True Then
 
                     ' Update passes _artArticolo.Codice, so the article being edited is not
                     ' reported as a duplicate of itself.

@@ -20,7 +20,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
         Try
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' Upper bound 6, so seven parameters. Index 6 is the output flag read after the call.
@@ -137,7 +137,7 @@ Partial Public Class A030_ArticoliAnagrafica
                 ' _conn is shared by every handler and only its connection string is reset. It
                 ' must be closed again (KillConn in each Finally), because setting the connection
                 ' string on an open connection throws.
-                _conn.ConnectionString = DBG.CNS(0)
+                _conn.ConnectionString = GestioneDB.CNS(0)
                 _conn.Open()
 
                 ' When either check returns True, nothing is saved. The Finally below still closes
@@ -324,7 +324,7 @@ Partial Public Class A030_ArticoliAnagrafica
                                 _conn = New SqlClient.SqlConnection
                             End If
 
-                            _conn.ConnectionString = DBG.CNS(0)
+                            _conn.ConnectionString = GestioneDB.CNS(0)
                             _conn.Open()
 
                             ' An empty code shows an error and deletes nothing.
@@ -412,7 +412,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
         Try
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim pars(1) As SqlParameter
@@ -511,7 +511,7 @@ Partial Public Class A030_ArticoliAnagrafica
                     _conn = New SqlClient.SqlConnection
                 End If
 
-                _conn.ConnectionString = DBG.CNS(0)
+                _conn.ConnectionString = GestioneDB.CNS(0)
                 _conn.Open()
 
                 ' A one-shot flag: while it is set, the quantity lookup is skipped once and the

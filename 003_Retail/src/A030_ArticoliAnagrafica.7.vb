@@ -80,7 +80,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
 
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             If _codeIdTemporaneoConfezioni > 0 Then
@@ -104,7 +104,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -163,7 +163,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
 
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             cmd = _conn.CreateCommand
@@ -206,7 +206,7 @@ Partial Public Class A030_ArticoliAnagrafica
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return retObj
@@ -335,7 +335,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
 
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             Dim codeArticle As SqlClient.SqlParameter = Nothing
@@ -379,7 +379,7 @@ Partial Public Class A030_ArticoliAnagrafica
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         ' Reached only after an exception. It returns the enum's default value, and errCode is -1.
@@ -445,7 +445,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
 
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             Dim codeArticle As SqlClient.SqlParameter = Nothing
@@ -490,7 +490,7 @@ Partial Public Class A030_ArticoliAnagrafica
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return retObj

@@ -530,18 +530,18 @@ Partial Public Class A030_ArticoliAnagrafica
 
             Dim COMPAR(0) As SqlClient.SqlParameter
 
-            connFTD.ConnectionString = DBG.get_CNS
+            connFTD.ConnectionString = GestioneDB.CNS
             connFTD.Open()
 
-            COMPAR(0) = DBG.GP__IN("@CODARTICOLO", codiceArticolo, SqlDbType.NChar, 16)
+            COMPAR(0) = GestioneDB.GetPar__IN("@CODARTICOLO", codiceArticolo, SqlDbType.NChar, 16)
 
-            Call DBG.FillDTBySP(connFTD, Nothing, "SP_EXPORT_ARTICOLI_BILANCIA_SELECT", COMPAR, dt)
+            Call GestioneDB.FillDataTableBySPInTransazione(connFTD, Nothing, "SP_EXPORT_ARTICOLI_BILANCIA_SELECT", COMPAR, dt)
 
 
         Catch ex As Exception
             Msg.Err(gestioneerrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         Finally
-            Call DBG.KillConn(connFTD)
+            Call GestioneDB.KillConn(connFTD)
         End Try
 
         Return dt
@@ -569,13 +569,13 @@ Partial Public Class A030_ArticoliAnagrafica
 
             Dim COMPAR(1) As SqlClient.SqlParameter
 
-            connFTD.ConnectionString = DBG.get_CNS
+            connFTD.ConnectionString = GestioneDB.CNS
             connFTD.Open()
 
             COMPAR(0) = GestioneDB.GetPar__IN("@denominazioneCategoria", denominazioneCategoria, SqlDbType.NVarChar, 200)
             COMPAR(1) = GestioneDB.GetPar_OUT("@nextBarcode", "", SqlDbType.NVarChar, 20)
 
-            Call DBG.ExecSP(connFTD, Nothing, "SP_EXPORT_ARTICOLI_BILANCIA_GET_NEXT_BARCODE", COMPAR)
+            Call GestioneDB.EseguiSPInTransazione(connFTD, Nothing, "SP_EXPORT_ARTICOLI_BILANCIA_GET_NEXT_BARCODE", COMPAR)
 
             ' If the procedure leaves the output as DBNull, the conversion to String throws; the
             ' Catch then returns "", which empties the barcode box.
@@ -585,7 +585,7 @@ Partial Public Class A030_ArticoliAnagrafica
             Msg.Err(gestioneerrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
             strBarcode = ""
         Finally
-            Call DBG.KillConn(connFTD)
+            Call GestioneDB.KillConn(connFTD)
         End Try
 
         Return strBarcode

@@ -13,13 +13,13 @@ Partial Public Class A030_ArticoliAnagrafica
         Dim conn As New SqlClient.SqlConnection
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim par(0) As SqlClient.SqlParameter
             par(0) = GestioneDB.GetPar__IN("@CODARTICOLO", codArticolo, SqlDbType.NChar, 16)
 
-            Call DBG.FillDTBySP(conn, Nothing, "CALLANIA_ARTICOLI_SELECT", par, dt)
+            Call GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "CALLANIA_ARTICOLI_SELECT", par, dt)
 
             _parCALLANIA.CODARTICOLO = codArticolo
             ' Values load only when exactly one row comes back. Otherwise the earlier field values
@@ -43,7 +43,7 @@ Partial Public Class A030_ArticoliAnagrafica
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
             ' Runs on both paths, so the connection opened here is never left open.
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -79,7 +79,7 @@ Partial Public Class A030_ArticoliAnagrafica
             par(14) = GestioneDB.GetPar__IN("@PREZZO2", _parCALLANIA.PREZZO2, System.Data.SqlDbType.Float, 0)
             par(15) = GestioneDB.GetPar__IN("@PREZZO3", _parCALLANIA.PREZZO3, System.Data.SqlDbType.Float, 0)
 
-            DBG.ExecSP(conn, tran, "CALLANIA_ARTICOLI_INSERT_UPDATE", par, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "CALLANIA_ARTICOLI_INSERT_UPDATE", par, 0)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -212,7 +212,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Dim conn As New SqlClient.SqlConnection
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim par(3) As SqlClient.SqlParameter
@@ -222,7 +222,7 @@ Partial Public Class A030_ArticoliAnagrafica
             par(2) = GestioneDB.GetPar_OUT("@SCADENZA", String.Empty, SqlDbType.SmallDateTime)
             par(3) = GestioneDB.GetPar_OUT("@esito", Nothing, SqlDbType.Bit)
 
-            DBG.ExecSP(conn, Nothing, "SP_SELECT_LOTTOSCADENZA", par, 0)
+            GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_SELECT_LOTTOSCADENZA", par, 0)
 
             ' On failure the lot and expiry fields keep whatever they held before.
             If CType(par(3).Value, Boolean) = False Then
@@ -241,7 +241,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -302,7 +302,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
         Try
 
-            myConn.ConnectionString = DBG.CNS
+            myConn.ConnectionString = GestioneDB.CNS
             myConn.Open()
 
             '*** Parametri del Movimento che voglio emettere
@@ -320,7 +320,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            Call DBG.KillConn(myConn)
+            Call GestioneDB.KillConn(myConn)
         End Try
 
         ' On error the table comes back empty or partly filled, and the report is still shown.

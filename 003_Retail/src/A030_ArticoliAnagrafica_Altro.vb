@@ -77,7 +77,7 @@ Public Class A030_ArticoliAnagrafica_Altro
             Call Me.CaricaImmagini()
             Call Me.CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = ErroreModo.Debug Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ''***************************************
@@ -308,13 +308,13 @@ Public Class A030_ArticoliAnagrafica_Altro
             '   Eseguo il caricamento dei dati degli articoli per l'export
             '-------------------------------------------------------------------------------------------
             Dim [ParamArray](0) As SqlClient.SqlParameter
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
                 ' Restricts the stored procedure to the current company code, sent as a
                 ' 3-character NChar.
-                [ParamArray](0) = DBG.GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
-                DBG.FillDTBySP(cn, Nothing, "SP_ARTICOLI_MEDIA_EXP", [ParamArray], ret)
+                [ParamArray](0) = GestioneDB.GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_ARTICOLI_MEDIA_EXP", [ParamArray], ret)
             End Using
         Catch ex As Exception
             Throw ex

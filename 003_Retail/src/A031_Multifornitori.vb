@@ -486,7 +486,7 @@ Public Class A031_Multifornitori
     Private Function returnElencoProdotti(ByVal griglia As String) As DataTable
         Dim ret_val As New DataTable("T")
         Try
-            Using cnn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cnn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 cnn.Open()
                 Dim parametri(1) As SqlClient.SqlParameter
                 parametri(0) = GestioneDB.GetPar__IN("@codArticolo", _codArticolo, SqlDbType.NChar, 16)
@@ -792,7 +792,7 @@ Public Class A031_Multifornitori
         aggiornaRiga = False
         Try
             With cnn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
                 ' An upper bound of 4 gives five parameters for a code change. A bound of 5 gives
                 ' six, the last being @CAMBIAPREZZOCONFCOLLEGATE for a price change. @ESITO sits
@@ -834,7 +834,7 @@ Public Class A031_Multifornitori
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
     End Function
 
@@ -843,7 +843,7 @@ Public Class A031_Multifornitori
         aggiornaDefault = False
         Try
             With cnn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
                 Dim parametri(4) As SqlClient.SqlParameter
                 parametri(0) = GestioneDB.GetPar__IN("@CODICEPRODOTTO", codiceProdotto, SqlDbType.NChar, 16)
@@ -865,7 +865,7 @@ Public Class A031_Multifornitori
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
     End Function
 
@@ -1102,7 +1102,7 @@ Public Class A031_Multifornitori
     Private Function deleteFornitoreAlternativo(ByVal codFornitore As String) As Boolean
         deleteFornitoreAlternativo = False
         Try
-            Using cnn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cnn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 cnn.Open()
                 Dim parametri(2) As SqlClient.SqlParameter
                 parametri(0) = GestioneDB.GetPar__IN("@codarticolo", _codArticolo, SqlDbType.NChar, 16)
@@ -1145,7 +1145,7 @@ Public Class A031_Multifornitori
         _listaFornitori(0) = String.Empty
         Try
             With cnn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
                 Dim parametri(0) As SqlClient.SqlParameter
                 parametri(0) = GestioneDB.GetPar__IN("@codArticolo", _codArticolo, SqlDbType.NChar, 16)
@@ -1161,7 +1161,7 @@ Public Class A031_Multifornitori
         Finally
             dataReader.Close()
             dataReader = Nothing
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
 
     End Sub
@@ -1239,7 +1239,7 @@ Public Class A031_Multifornitori
         addFornitoreAlternativo = False
         Dim tran As SqlClient.SqlTransaction = Nothing
         Try
-            Using cnn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cnn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 cnn.Open()
                 tran = cnn.BeginTransaction(IsolationLevel.ReadUncommitted)
                 Dim parametri(6) As SqlClient.SqlParameter
@@ -1286,7 +1286,7 @@ Public Class A031_Multifornitori
         tabella = confezioniSenzaFornitoreAlternativo()
         If tabella.Rows.Count > 0 Then
             If Msg.Question("Esistono Confezioni che non hanno tutti i fornitori presenti nell'articolo Singolo, Associarli Automaticamente?", True) Then
-                Using cnn As New SqlClient.SqlConnection(DBG.CNS)
+                Using cnn As New SqlClient.SqlConnection(GestioneDB.CNS)
                     Try
                         cnn.Open()
                         Dim tran As SqlClient.SqlTransaction = Nothing
@@ -1306,7 +1306,7 @@ Public Class A031_Multifornitori
     Private Function confezioniSenzaFornitoreAlternativo() As DataTable
         Dim ret_val As New DataTable("T")
         Try
-            Using cnn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cnn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 cnn.Open()
                 Dim parametri(0) As SqlClient.SqlParameter
                 parametri(0) = GestioneDB.GetPar__IN("@codArticolo", _codArticolo, SqlDbType.NChar, 16)
@@ -1602,7 +1602,7 @@ Public Class A031_Multifornitori
             End If
 
             TABELLARICERCACOD.Rows.Clear()
-            cnn.ConnectionString = DBG.CNS
+            cnn.ConnectionString = GestioneDB.CNS
             cnn.Open()
             If _txt_codice.Text.Length > 0 And Not _txt_codice.Text.Equals("") Then
                 Dim parametri(2) As SqlClient.SqlParameter
@@ -1621,7 +1621,7 @@ Public Class A031_Multifornitori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
     End Sub
 
@@ -1636,7 +1636,7 @@ Public Class A031_Multifornitori
             End If
 
             TABELLARICERCADESC.Rows.Clear()
-            cnn.ConnectionString = DBG.CNS
+            cnn.ConnectionString = GestioneDB.CNS
             cnn.Open()
             If _txt_descrizione.Text.Length > 0 And Not _txt_descrizione.Text.Equals("") Then
                 Dim parametri(2) As SqlClient.SqlParameter
@@ -1655,7 +1655,7 @@ Public Class A031_Multifornitori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
     End Sub
 
@@ -1695,7 +1695,7 @@ Public Class A031_Multifornitori
         Dim ret_Val As String = String.Empty
         Dim cnn As New SqlClient.SqlConnection
         Try
-            cnn.ConnectionString = DBG.CNS
+            cnn.ConnectionString = GestioneDB.CNS
             cnn.Open()
             Dim parametri(3) As SqlClient.SqlParameter
             parametri(0) = GestioneDB.GetPar__IN("@PREFIX", _txt_barcode.Text.Trim, SqlDbType.VarChar, 100)
@@ -1707,7 +1707,7 @@ Public Class A031_Multifornitori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
         Return ret_Val
     End Function

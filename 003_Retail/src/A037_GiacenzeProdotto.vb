@@ -352,7 +352,7 @@ Public Class A037_GiacenzeProdotto
             ' ConnectionString on an open SqlConnection throws, so these methods must run one
             ' after another, never while another still has _conn open.
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cm = _conn.CreateCommand
             With cm
@@ -411,7 +411,7 @@ Public Class A037_GiacenzeProdotto
 
         Try
             If IsNothing(c) Then c = New SqlConnection
-            c.ConnectionString = DBG.CNS(0)
+            c.ConnectionString = GestioneDB.CNS(0)
             c.Open()
             Dim cm As SqlCommand = c.CreateCommand
             With cm
@@ -472,7 +472,7 @@ Public Class A037_GiacenzeProdotto
         Dim p As SqlParameter
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cm = _conn.CreateCommand
             With cm
@@ -502,7 +502,7 @@ Public Class A037_GiacenzeProdotto
         ' The list is cleared before the query, so a failed query leaves it empty.
         _lsvElementiCollegati.Items.Clear() ' svuoto la lista dei risultati
         Try
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' carico il datatable
@@ -544,7 +544,7 @@ Public Class A037_GiacenzeProdotto
         Try
             ' definizione connessione ad alto livello
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'definizione comando
             cm = _conn.CreateCommand
@@ -574,7 +574,7 @@ Public Class A037_GiacenzeProdotto
         Try
             ' definizione connessione ad alto livello
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'definizione comando
             cm = _conn.CreateCommand
@@ -610,7 +610,7 @@ Public Class A037_GiacenzeProdotto
         Dim giacenzaFinale As Decimal = 0
         Try
             If IsNothing(conn) Then conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             cm = conn.CreateCommand
             cm.CommandText = "SP_CONVERT_QTAINUDMA_IN_PEZZI"
@@ -643,7 +643,7 @@ Public Class A037_GiacenzeProdotto
         Try
             ' definizione connessione ad alto livello
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'definizione comando
             cm = _conn.CreateCommand
@@ -680,7 +680,7 @@ Public Class A037_GiacenzeProdotto
         Try
             ' definizione connessione ad alto livello
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'definizione comando
             cm = _conn.CreateCommand
@@ -709,7 +709,7 @@ Public Class A037_GiacenzeProdotto
         Try
             ' definizione connessione ad alto livello
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'definizione comando
             cm = _conn.CreateCommand
@@ -739,7 +739,7 @@ Public Class A037_GiacenzeProdotto
         Try
             ' definizione connessione ad alto livello
             If IsNothing(conn) Then conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             'definizione comando
             cm = conn.CreateCommand
@@ -767,7 +767,7 @@ Public Class A037_GiacenzeProdotto
         Dim t As SqlTransaction = Nothing
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             ' Both the update and its rollback use this transaction. The function returns 0 on
             ' success and -1 on failure. The error is traced but no message is shown, so the
@@ -868,7 +868,7 @@ Public Class A037_GiacenzeProdotto
 
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             t = _conn.BeginTransaction(IsolationLevel.ReadUncommitted)
             Dim cm As SqlCommand = Nothing 'oggetto comando 
@@ -928,7 +928,7 @@ Public Class A037_GiacenzeProdotto
         Dim giacenzaFinale As Decimal = 0
         Try
             If IsNothing(conn) Then conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             cm = conn.CreateCommand
             cm.CommandText = "SP_GETQUANTITAINGIACENZA_BYCODPRD_IN_PEZZI_OR_CONFEZIONI"
@@ -1424,7 +1424,7 @@ Public Class A037_GiacenzeProdotto
         ' and 12 without. Index 12 is filled only in the first case.
         Dim p(CInt(IIf(_VG_CAUSALI_ON_DEMAND.ToUpper = "SI", 12, 11))) As SqlParameter
         Try
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             p(0) = GestioneDB.GetPar__IN("@codComposto", code, SqlDbType.NChar, 16)
             p(1) = GestioneDB.GetPar__IN("@prezzoAcquisto", prezzoAcquisto, SqlDbType.Float, 0)
@@ -1500,7 +1500,7 @@ Public Class A037_GiacenzeProdotto
         _listaCausali(0) = String.Empty
 
         Try
-            con.ConnectionString = DBG.CNS(0)
+            con.ConnectionString = GestioneDB.CNS(0)
             con.Open()
             GestioneDB.FillReaderBySPInTransazione(con, Nothing, "SP_CAUSALI_ON_DEMAND_SELECT", Nothing, rd)
             While rd.Read
@@ -1565,7 +1565,7 @@ Public Class A037_GiacenzeProdotto
         Try
 
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             Dim cm As SqlCommand = Nothing

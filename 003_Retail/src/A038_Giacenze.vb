@@ -111,7 +111,7 @@ Public Class A038_Giacenze
             Me.CaricaImmagini()
             Me.CaricaTesti()
 
-            If _VG_errMode = GestioneErrori.ErrorLog.LogToDB Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             '-----------------------------------------------------------------------------------------------------
@@ -357,9 +357,9 @@ Public Class A038_Giacenze
             _ds.Tables.Add(New DataTable("GIACENZECONFEZIONI"))
             If IsNothing(Me._conn) Then Me._conn = New SqlConnection
             ' SqlConnection.Open throws on an open connection. Every method that opens _conn
-            ' therefore passes it to DBG.KillConn in Finally before another method can open it
+            ' therefore passes it to GestioneDB.KillConn in Finally before another method can open it
             ' again.
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
 
             Me._conn.Open()
 
@@ -383,7 +383,7 @@ Public Class A038_Giacenze
             Dim msgErrore As String = GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
             Msg.Err(msgErrore)
         Finally
-            DBG.KillConn(Me._conn)
+            GestioneDB.KillConn(Me._conn)
         End Try
     End Sub
 
@@ -454,7 +454,7 @@ Public Class A038_Giacenze
         Dim mycmd As SqlCommand = Nothing
         Try
             If IsNothing(Me._conn) Then Me._conn = New SqlConnection
-            Me._conn.ConnectionString = DBG.get_CNS(0)
+            Me._conn.ConnectionString = GestioneDB.CNS(0)
             Me._conn.Open()
 
             mycmd = Me._conn.CreateCommand
@@ -481,7 +481,7 @@ Public Class A038_Giacenze
             Dim msgErrore As String = GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
             Msg.Err(msgErrore)
         Finally
-            DBG.KillConn(Me._conn)
+            GestioneDB.KillConn(Me._conn)
         End Try
     End Sub
 
@@ -489,7 +489,7 @@ Public Class A038_Giacenze
         Dim mycmd As SqlCommand = Nothing
         Try
             If IsNothing(Me._conn) Then Me._conn = New SqlConnection
-            Me._conn.ConnectionString = DBG.get_CNS(0)
+            Me._conn.ConnectionString = GestioneDB.CNS(0)
             Me._conn.Open()
             mycmd = Me._conn.CreateCommand
             With mycmd
@@ -520,7 +520,7 @@ Public Class A038_Giacenze
             Dim msgErrore As String = GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
             Msg.Err(msgErrore)
         Finally
-            DBG.KillConn(Me._conn)
+            GestioneDB.KillConn(Me._conn)
         End Try
     End Sub
 
@@ -627,7 +627,7 @@ Public Class A038_Giacenze
             If FlagSi Then
                 Try
                     If IsNothing(Me._conn) Then Me._conn = New SqlConnection
-                    Me._conn.ConnectionString = DBG.get_CNS(0)
+                    Me._conn.ConnectionString = GestioneDB.CNS(0)
                     Me._conn.Open()
                     If Me._modOpen = _Enumerazioni.ModalityGiacenze.ArticoloForm _
                     Or Me._modOpen = _Enumerazioni.ModalityGiacenze.General Then
@@ -648,7 +648,7 @@ Public Class A038_Giacenze
                     Dim msgErrore As String = GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
                     Msg.Err(msgErrore)
                 Finally
-                    DBG.KillConn(Me._conn)
+                    GestioneDB.KillConn(Me._conn)
                 End Try
             Else
                 ' Undoes the edit so the text box matches the stored quantity again.

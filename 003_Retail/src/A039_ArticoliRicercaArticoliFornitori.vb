@@ -117,7 +117,7 @@ Public Class A039_ArticoliRicercaArticoliFornitori
             Me.CaricaImmagini()
             Me.CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = enumerators.eErrorMode.eJournaling Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' Caricamento Parametri
@@ -282,7 +282,7 @@ Public Class A039_ArticoliRicercaArticoliFornitori
             ' The connection object is reused across calls. Its connection string is reset each
             ' time because KillConn runs after every query.
             If IsNothing(Me._conn) Then Me._conn = New SqlClient.SqlConnection
-            Me._conn.ConnectionString = DBG.CNS
+            Me._conn.ConnectionString = GestioneDB.CNS
             Me._conn.Open()
 
             cmd = Me._conn.CreateCommand

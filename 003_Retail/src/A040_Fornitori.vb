@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Retail.DBG
+Imports Retail.GestioneDB
 Imports Retail.DBG_COMMON
 Imports System.ComponentModel
 
@@ -85,7 +85,7 @@ Public Class A040_Fornitori
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = _errModeEnum.LOG_event Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' The lookup grid is bound to TABELLACOMUNI only after formattagrigliaRicercaComuni

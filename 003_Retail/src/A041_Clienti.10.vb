@@ -23,7 +23,7 @@ Partial Public Class A041_Clienti
         _lswCronologiaTrattamenti.Items.Clear()
 
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim SQLparams(0) As SqlClient.SqlParameter
@@ -49,7 +49,7 @@ Partial Public Class A041_Clienti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -371,7 +371,7 @@ Partial Public Class A041_Clienti
 
                     sql = "SELECT CODICE, STATO AS DESCRIZIONE FROM Z0_ARCHIVIO_NAZIONI;"
 
-                    DBG.FillDTByCMD_FAST(sql, dt)
+                    GestioneDB.FillDTByCMD_FAST(sql, dt)
 
                     .A_DT_Items = dt
                     .A_CODICE = initialCode

@@ -307,12 +307,12 @@ Partial Public Class A041_Clienti
     Private Function returnCostoFatturazione() As String
         Dim rtn As String = String.Empty
         Try
-            Using CN As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
                 Dim Pars(1) As SqlClient.SqlParameter
-                Pars(0) = DBG.GP__IN("@CODCLIENTE", _codCliente, SqlDbType.NChar, 16)
-                Pars(1) = DBG.GP_OUT("@CODPRODOTTO", "", SqlDbType.NChar, 16)
-                DBG.ExecSP(CN, Nothing, "SP_CLIENTI_RETURN_COSTI_FATTURAZIONE", Pars, 0)
+                Pars(0) = GestioneDB.GetPar__IN("@CODCLIENTE", _codCliente, SqlDbType.NChar, 16)
+                Pars(1) = GestioneDB.GetPar_OUT("@CODPRODOTTO", "", SqlDbType.NChar, 16)
+                GestioneDB.EseguiSPInTransazione(CN, Nothing, "SP_CLIENTI_RETURN_COSTI_FATTURAZIONE", Pars, 0)
                 rtn = CType(Pars(1).Value, String)
                 ' A blank result becomes "NOCODE" so the combo selects the placeholder. On any
                 ' error, including a DBNull output that CType cannot convert, the empty initial
@@ -353,7 +353,7 @@ Partial Public Class A041_Clienti
     Private Function ListaCostiFatturazione() As DataTable
         Dim tTable As New DataTable("T")
         Try
-            Using CN As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
                 Dim pars(0) As SqlClient.SqlParameter
                 pars(0) = GestioneDB.GetPar__IN("@KEYAZ", String.Empty, SqlDbType.NChar, 3)
@@ -369,7 +369,7 @@ Partial Public Class A041_Clienti
 
     Private Sub _btnRimuoviCostoFatturazione_Click(sender As Object, e As EventArgs) Handles _btnRimuoviCostoFatturazione.Click
         Try
-            Using CN As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
                 ' No transaction is used here: the removal runs on its own connection. On success
                 ' the combo is rebuilt with the default "NOCODE", so the placeholder row is added

@@ -396,7 +396,7 @@ Partial Public Class A041_Clienti
 
         Try
             If IsNothing(Conn) Then Conn = New SqlConnection
-            Conn.ConnectionString = DBG.CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Cmd = Conn.CreateCommand
@@ -445,7 +445,7 @@ Partial Public Class A041_Clienti
         Finally
             ' Placed in Finally so the connection is released after both a completed read and a
             ' failure.
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
 
     End Sub
@@ -470,7 +470,7 @@ Partial Public Class A041_Clienti
             ' still runs.
             If codiceCliente.Trim = "" Then Return
 
-            Conn.ConnectionString = DBG.CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             SQLid = "SELECT PROMOZIONI.ID FROM PROMOZIONI,PROMOZIONI_CLIENTI WHERE PROMOZIONI_CLIENTI.IDCLIENTE = @code AND PROMOZIONI.ID = PROMOZIONI_CLIENTI.IDPROMOZIONE AND PROMOZIONI.ELIMINATO = 0;"
@@ -498,7 +498,7 @@ Partial Public Class A041_Clienti
             codicePromozione = ""
             denominazionePromozione = ""
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
 
     End Sub

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Retail.DBG
+Imports Retail.GestioneDB
 
 Partial Public Class A041_Clienti
     Inherits System.Windows.Forms.Form
@@ -18,7 +18,7 @@ Partial Public Class A041_Clienti
         Dim ESITO As SqlParameter
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             sqlC = _conn.CreateCommand()
             ESITO = New SqlParameter()
@@ -78,19 +78,19 @@ Partial Public Class A041_Clienti
             ' is reported through the Catch.
             If codiceCliente.Trim = "" Then Exit Sub
 
-            connection.ConnectionString = DBG.CNS
+            connection.ConnectionString = GestioneDB.CNS
 
             connection.Open()
 
             ' Single quotes are doubled so the code stays inside the SQL string literal.
             query = "DELETE FROM PROMOZIONI_CLIENTI WHERE PROMOZIONI_CLIENTI.IDCLIENTE = '" & codiceCliente.Replace("'", "''") & "';"
 
-            DBG.ExecCMD(connection, Nothing, query, 0)
+            GestioneDB.ExecCMD(connection, Nothing, query, 0)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
 
     End Sub
@@ -182,7 +182,7 @@ Partial Public Class A041_Clienti
 
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             ' Every step up to the commit shares this transaction. Each one that reports failure
             ' makes the caller roll back and exit before the next step runs.

@@ -217,7 +217,7 @@ Partial Public Class A041_Clienti
             Dim errCode As Integer = 0
 
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             trans = _conn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -271,7 +271,7 @@ Partial Public Class A041_Clienti
             End If
 
             trans.Commit()
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
             ' Exclusions run after the commit, outside the transaction. The existing exclusions
             ' are deleted first, and then one is added per grid row.
@@ -297,7 +297,7 @@ Partial Public Class A041_Clienti
         Finally
             ' Runs on every exit path, including each Exit Sub after a rollback, and again after
             ' the explicit close on success.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub

@@ -216,7 +216,7 @@ Partial Public Class A041_Clienti
             If codicePromozione.Trim = "" Or codiceCliente.Trim = "" Then
                 Exit Sub
             End If
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim cmdPromo As SqlCommand = cn.CreateCommand()
             ' The INSERT has no column list, so PROMOZIONI_CLIENTI must have exactly two
@@ -228,7 +228,7 @@ Partial Public Class A041_Clienti
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
 
@@ -281,7 +281,7 @@ Partial Public Class A041_Clienti
             ' ConnectionString can only be set while the connection is closed, so this relies on
             ' _conn being closed on entry. The same _conn is also used by the payment-method
             ' dropdown.
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
 
             _conn.Open()
 
@@ -311,7 +311,7 @@ Partial Public Class A041_Clienti
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -354,7 +354,7 @@ Partial Public Class A041_Clienti
                 _conn = New SqlClient.SqlConnection
             End If
 
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cmd = _conn.CreateCommand
 
@@ -375,7 +375,7 @@ Partial Public Class A041_Clienti
                     .Close()
                 End With
             End With
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try

@@ -43,7 +43,7 @@ Partial Public Class A041_Clienti
                     ' bound table.
                     TABELLACOMUNI_ANA.Rows.Clear()
 
-                    _conn.ConnectionString = DBG.CNS
+                    _conn.ConnectionString = GestioneDB.CNS
                     _conn.Open()
 
                     ' An empty town field hides the grid instead of querying. The connection
@@ -80,7 +80,7 @@ Partial Public Class A041_Clienti
 
                     TABELLACOMUNI_STABILE.Rows.Clear()
 
-                    _conn.ConnectionString = DBG.CNS
+                    _conn.ConnectionString = GestioneDB.CNS
                     _conn.Open()
 
                     If _STAORG_txt_comune.Text.Length > 0 And _STAORG_txt_comune.Text <> "" Then
@@ -309,7 +309,7 @@ Partial Public Class A041_Clienti
         Try
 
             '''''''''''''FONDAMENTALE PER EVITARE ERRORE DI LOCK DATABASE''''''''''''
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             ''''''''''''''''''''''''
 
@@ -368,7 +368,7 @@ Partial Public Class A041_Clienti
             ' ConnectionString can only be set while the connection is closed. Each load therefore
             ' depends on KillConn, in the Finally of the previous load, having closed the shared
             ' _conn.
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             _comm = _conn.CreateCommand
@@ -433,7 +433,7 @@ Partial Public Class A041_Clienti
                 _conn = New SqlClient.SqlConnection
             End If
 
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             _comm = _conn.CreateCommand

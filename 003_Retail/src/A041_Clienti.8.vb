@@ -470,7 +470,7 @@ ControlloScritturaCarta:
             ' The connection field is reused across calls. Its connection string is set again
             ' before every open, and the connection is closed in Finally on every path.
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             cmd = _conn.CreateCommand
@@ -497,7 +497,7 @@ ControlloScritturaCarta:
         Catch er As Exception
             Msg.Err(GestioneErrori.TraceErr(er, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
         Return Not isPresent
     End Function

@@ -229,7 +229,7 @@ Partial Public Class A041_Clienti
                 '-------------------------------------
                 ' verifico se la connessione è aperta
                 '-------------------------------------
-                _conn.ConnectionString = DBG.CNS(0)
+                _conn.ConnectionString = GestioneDB.CNS(0)
                 _conn.Open()
 
                 '-------------------------
@@ -300,7 +300,7 @@ Partial Public Class A041_Clienti
 
             ' This runs on success and on failure alike, so the shared connection is left closed
             ' for the next caller.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
             ' libero le risorse della connessione
 
         End Try
@@ -432,7 +432,7 @@ Partial Public Class A041_Clienti
             Try
 
                 ' apro la connessione
-                _conn.ConnectionString = DBG.CNS(0)
+                _conn.ConnectionString = GestioneDB.CNS(0)
                 _conn.Open()
 
                 '-------------------------------------
@@ -462,7 +462,7 @@ Partial Public Class A041_Clienti
                 '-------------------------------------
                 ' 11. liberare le risorse utilizzate
                 '-------------------------------------
-                DBG.KillConn(_conn)
+                GestioneDB.KillConn(_conn)
             End Try
         End If
     End Sub
@@ -478,7 +478,7 @@ Partial Public Class A041_Clienti
             '-------------------------------------
             ' apro la connessione
             '-------------------------------------
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             '-------------------------------------
@@ -498,7 +498,7 @@ Partial Public Class A041_Clienti
             '-------------------------------------
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -511,7 +511,7 @@ Partial Public Class A041_Clienti
         Try
 
             ' apro la connessione
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             '-------------------------------------
@@ -556,7 +556,7 @@ Partial Public Class A041_Clienti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)   ' devo sempre liberare la risorsa per evitare problemi!!!! 11/03/2008
+            GestioneDB.KillConn(_conn)   ' devo sempre liberare la risorsa per evitare problemi!!!! 11/03/2008
         End Try
     End Sub
 
@@ -571,7 +571,7 @@ Partial Public Class A041_Clienti
             End If
 
             ' apro la conessione
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             ' creare il comando
@@ -614,7 +614,7 @@ Partial Public Class A041_Clienti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -691,7 +691,7 @@ Partial Public Class A041_Clienti
 
         Try
             ' apro la connessione
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             '-------------------------------------
@@ -718,7 +718,7 @@ Partial Public Class A041_Clienti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)   ' devo sempre liberare la risorsa per evitare problemi!!!! 11/03/2008
+            GestioneDB.KillConn(_conn)   ' devo sempre liberare la risorsa per evitare problemi!!!! 11/03/2008
         End Try
 
     End Sub

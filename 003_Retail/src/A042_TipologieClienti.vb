@@ -203,7 +203,7 @@ Public Class A042_TipologieClienti
             End If
 
             ' apertura connessione
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             ' settaggio parametri e dataset di ritorno
             Dim parS(5) As SqlParameter
@@ -251,7 +251,7 @@ Public Class A042_TipologieClienti
                 Exit Try
             End If
             ' apertura connessione
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             ' settaggio parametri e dataset di ritorno
             Dim parS(4) As SqlParameter
@@ -267,7 +267,7 @@ Public Class A042_TipologieClienti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -281,7 +281,7 @@ Public Class A042_TipologieClienti
                 Exit Try
             End If
             ' apertura connessione
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             ' settaggio parametri e dataset di ritorno
             Dim parS(1) As SqlParameter
@@ -316,7 +316,7 @@ Public Class A042_TipologieClienti
             Dim dt As New DataTable
 
             ' apertura connessione
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             ' settaggio parametri e dataset di ritorno
             Dim parS(1) As SqlParameter
@@ -486,7 +486,7 @@ Public Class A042_TipologieClienti
         Dim rVal As Boolean = False
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             ' The flag is read by full path, matching DENOMINAZIONE, and deleted rows are skipped.
             ' Quotes are doubled so the path stays one SQL string literal.
@@ -495,7 +495,7 @@ Public Class A042_TipologieClienti
                                 "WHERE TIPOLOGIECLIENTI.DENOMINAZIONE = '" & tipologiaCliente.Replace("'", "''") & "'" & _
                                 " AND ELIMINATO = 0;"
             Dim valore As Object = Nothing
-            DBG.ExecCMDScalar(cn, Nothing, cmd, valore)
+            GestioneDB.ExecCMDScalar(cn, Nothing, cmd, valore)
             ' If no row matches or the query fails, the flag is False.
             If Not IsNothing(valore) Then
                 rVal = CType(valore, Boolean)
@@ -504,7 +504,7 @@ Public Class A042_TipologieClienti
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             rVal = False
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return rVal
     End Function

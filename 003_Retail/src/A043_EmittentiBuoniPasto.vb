@@ -319,7 +319,7 @@ Public Class A043_EmittentiBuoniPasto
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
 
@@ -368,7 +368,7 @@ Public Class A043_EmittentiBuoniPasto
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
 
@@ -524,7 +524,7 @@ Public Class A043_EmittentiBuoniPasto
             End If
             ' ConnectionString can only be set on a closed SqlConnection, so this shared
             ' connection must have been released by KillConn after each earlier use.
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
 
@@ -619,7 +619,7 @@ Public Class A043_EmittentiBuoniPasto
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             'Controllo se sono vuoti
@@ -974,7 +974,7 @@ Public Class A043_EmittentiBuoniPasto
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             ' The check reads the code box, but the procedure receives _codEmittente. Both come
@@ -1087,7 +1087,7 @@ Public Class A043_EmittentiBuoniPasto
             If IsNothing(cConn) Then
                 cConn = New SqlClient.SqlConnection
             End If
-            cConn.ConnectionString = DBG.CNS
+            cConn.ConnectionString = GestioneDB.CNS
             cConn.Open()
             trans = cConn.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -1640,7 +1640,7 @@ Public Class A043_EmittentiBuoniPasto
             ' The table is emptied before each query. An empty town box hides the grid.
             TABELLACOMUNI.Rows.Clear()
 
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             If _txt_comune.Text.Length > 0 And _txt_comune.Text.Equals("") = False Then
                 ' imposto i parametri 
@@ -1745,7 +1745,7 @@ Public Class A043_EmittentiBuoniPasto
         Dim Codice As String = String.Empty
 
         Try
-            pConn.ConnectionString = DBG.CNS
+            pConn.ConnectionString = GestioneDB.CNS
             pConn.Open()
             ' imposto i parametri
             Dim sqlParams(3) As SqlClient.SqlParameter

@@ -64,7 +64,7 @@ Public Class A044_Vettori
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = ENM_errMode.TestWrite Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
             End If
 
@@ -290,10 +290,10 @@ Public Class A044_Vettori
 
         Try
             ' _conn is shared by insert, delete and the town lookup. SqlConnection rejects a new
-            ' ConnectionString while open, so every user hands it to DBG.KillConn in Finally
+            ' ConnectionString while open, so every user hands it to GestioneDB.KillConn in Finally
             ' before the next one reassigns it.
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -387,7 +387,7 @@ Public Class A044_Vettori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -426,7 +426,7 @@ Public Class A044_Vettori
 
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             cmd = _conn.CreateCommand
@@ -447,7 +447,7 @@ Public Class A044_Vettori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -533,7 +533,7 @@ Public Class A044_Vettori
 
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -559,7 +559,7 @@ Public Class A044_Vettori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub

@@ -661,12 +661,12 @@ Public Class A045_AnagraficheVarianti
             ' Each routine opens its own connection and closes it in Finally. It passes no
             ' transaction, so the variant save and the article links that follow are separate
             ' operations.
-            DBC.ConnectionString = DBG.get_CNS
+            DBC.ConnectionString = GestioneDB.CNS
             DBC.Open()
             Dim mySqTrans As SqlTransaction = Nothing
             Dim CommandSP As String = "SP_VARIANTI_SELECT_DGW"
             Dim myCmdParameter As SqlParameter() = Nothing
-            DBG.FillDTBySP(DBC, mySqTrans, CommandSP, myCmdParameter, myDTBRis)
+            GestioneDB.FillDataTableBySPInTransazione(DBC, mySqTrans, CommandSP, myCmdParameter, myDTBRis)
 
         Catch ex As Exception
             ' On error the message is shown and an empty table is returned. The grid then shows
@@ -674,7 +674,7 @@ Public Class A045_AnagraficheVarianti
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
 
         Finally
-            DBG.KillConn(DBC)
+            GestioneDB.KillConn(DBC)
         End Try
         Return myDTBRis
     End Function
@@ -684,10 +684,10 @@ Public Class A045_AnagraficheVarianti
         DB_VARIANTI_INSERT_UPDATE = 0
         Dim DBC As New SqlConnection
         Try
-            DBC.ConnectionString = DBG.get_CNS
+            DBC.ConnectionString = GestioneDB.CNS
             DBC.Open()
             ' There are 17 parameters, indexed 0 to 16. @ESITO and @CODICEVARIANTE are outputs and
-            ' are read only after ExecSP returns.
+            ' are read only after EseguiSPInTransazione returns.
             Dim myParams(16) As SqlParameter
             myParams(0) = GestioneDB.GetPar__IN("@CODVARIANTE", codiceVariante, SqlDbType.NChar, 16)
             myParams(1) = GestioneDB.GetPar__IN("@key", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
@@ -713,7 +713,7 @@ Public Class A045_AnagraficheVarianti
 
             Dim mySqTrans As SqlTransaction = Nothing
             Dim CommandSP As String = "SP_VARIANTI_INSERT_UPDATE"
-            DBG.ExecSP(DBC, mySqTrans, CommandSP, myParams)
+            GestioneDB.EseguiSPInTransazione(DBC, mySqTrans, CommandSP, myParams)
 
             ' Returns the procedure's @ESITO value: 0 for saved, 1 for a name already present.
             DB_VARIANTI_INSERT_UPDATE = CInt(myParams(15).Value)
@@ -721,7 +721,7 @@ Public Class A045_AnagraficheVarianti
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(DBC)
+            GestioneDB.KillConn(DBC)
         End Try
 
 
@@ -732,7 +732,7 @@ Public Class A045_AnagraficheVarianti
     Private Sub DB_VARIANTI_DELETE(ByVal codiceVariante As String)
         Dim DBC As New SqlConnection
         Try
-            DBC.ConnectionString = DBG.get_CNS
+            DBC.ConnectionString = GestioneDB.CNS
             DBC.Open()
 
             ' COSTRUISCO IL VETTORE DEI PARAMETRI
@@ -741,11 +741,11 @@ Public Class A045_AnagraficheVarianti
             ' Eseguo SP_VARIANTI_DELETE
             Dim mySqTrans As SqlTransaction = Nothing
             Dim CommandSP As String = "SP_VARIANTI_DELETE"
-            DBG.ExecSP(DBC, mySqTrans, CommandSP, MyMultiParameters)
+            GestioneDB.EseguiSPInTransazione(DBC, mySqTrans, CommandSP, MyMultiParameters)
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(DBC)
+            GestioneDB.KillConn(DBC)
         End Try
     End Sub
 
@@ -754,7 +754,7 @@ Public Class A045_AnagraficheVarianti
         Dim myDTBRis As New DataTable("RESULTS")
         Dim DBC As New SqlConnection
         Try
-            DBC.ConnectionString = DBG.get_CNS
+            DBC.ConnectionString = GestioneDB.CNS
             DBC.Open()
             ' COSTRUISCO IL VETTORE DEI PARAMETRI
             Dim MyMultiParameters(0) As SqlParameter
@@ -762,11 +762,11 @@ Public Class A045_AnagraficheVarianti
             ' Eseguo SP_VARIANTI_ARTICOLI_ASSOCIATI
             Dim mySqTrans As SqlTransaction = Nothing
             Dim CommandSP As String = "SP_VARIANTI_ARTICOLI_ASSOCIATI"
-            DBG.FillDTBySP(DBC, mySqTrans, CommandSP, MyMultiParameters, myDTBRis)
+            GestioneDB.FillDataTableBySPInTransazione(DBC, mySqTrans, CommandSP, MyMultiParameters, myDTBRis)
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(DBC)
+            GestioneDB.KillConn(DBC)
         End Try
         Return myDTBRis
     End Function
@@ -774,7 +774,7 @@ Public Class A045_AnagraficheVarianti
     Private Sub DB_VARIANTI_ASSOCIA(ByVal codiceVariante As String, ByVal codiceArticolo As String, ByVal MODE As Integer, ByVal AUX As String)
         Dim DBC As New SqlConnection
         Try
-            DBC.ConnectionString = DBG.get_CNS
+            DBC.ConnectionString = GestioneDB.CNS
             DBC.Open()
 
             ' COSTRUISCO IL VETTORE DEI PARAMETRI
@@ -790,18 +790,18 @@ Public Class A045_AnagraficheVarianti
             ' Eseguo SP_VARIANTI_ASSOCIAZIONE
             Dim mySqTrans As SqlTransaction = Nothing
             Dim CommandSP As String = "SP_VARIANTI_ASSOCIAZIONE"
-            DBG.ExecSP(DBC, mySqTrans, CommandSP, MyMultiParameters)
+            GestioneDB.EseguiSPInTransazione(DBC, mySqTrans, CommandSP, MyMultiParameters)
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(DBC)
+            GestioneDB.KillConn(DBC)
         End Try
     End Sub
 
     Private Sub DB_VARIANTI_DISASSOCIA(ByVal codiceVariante As String, ByVal codiceArticolo As String, ByVal MODE As Integer, ByVal AUX As String)
         Dim DBC As New SqlConnection
         Try
-            DBC.ConnectionString = DBG.get_CNS
+            DBC.ConnectionString = GestioneDB.CNS
             DBC.Open()
 
             ' COSTRUISCO IL VETTORE DEI PARAMETRI
@@ -815,11 +815,11 @@ Public Class A045_AnagraficheVarianti
             ' Eseguo SP_VARIANTI_DISASSOCIAZIONE
             Dim mySqTrans As SqlTransaction = Nothing
             Dim CommandSP As String = "SP_VARIANTI_DISASSOCIAZIONE"
-            DBG.ExecSP(DBC, mySqTrans, CommandSP, MyMultiParameters)
+            GestioneDB.EseguiSPInTransazione(DBC, mySqTrans, CommandSP, MyMultiParameters)
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
         Finally
-            DBG.KillConn(DBC)
+            GestioneDB.KillConn(DBC)
         End Try
     End Sub
 

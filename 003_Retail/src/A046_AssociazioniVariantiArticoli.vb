@@ -360,26 +360,26 @@ Public Class A046_AssociazioniVariantiArticoli
         Dim DT As System.Data.DataTable = New System.Data.DataTable("RESULTS")
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             ' The station argument is not sent. Only the filter reaches the stored procedure, as
             ' NVarChar(200).
             Dim pars(0) As SqlClient.SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
-            DBG.FillDTBySP(cn, Nothing, "SP_VARIANTI_ARTICOLI_ASSOCIATI_ALL", pars, DT)
+            GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_VARIANTI_ARTICOLI_ASSOCIATI_ALL", pars, DT)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' The connection is released whether or not the call failed. The table created at the
             ' start is returned even after an error has been reported.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return DT
     End Function
     Private Sub DB_VARIANTI_ASSOCIA(ByVal codiceVariante As String, ByVal codiceArticolo As String, ByVal MODE As Integer, ByVal AUX As String)
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim pars(6) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@key", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
@@ -389,13 +389,13 @@ Public Class A046_AssociazioniVariantiArticoli
             pars(4) = GestioneDB.GetPar__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
             pars(5) = GestioneDB.GetPar__IN("@MODE", MODE, SqlDbType.TinyInt, 0)
             pars(6) = GestioneDB.GetPar__IN("@AUX", AUX, SqlDbType.NVarChar, 1000)
-            DBG.ExecSP(cn, Nothing, "SP_VARIANTI_ASSOCIAZIONE", pars, 0)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_VARIANTI_ASSOCIAZIONE", pars, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' Each call opens and closes its own connection, so a bulk paste opens one connection
             ' per clipboard variant.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     ''' <summary>
@@ -407,7 +407,7 @@ Public Class A046_AssociazioniVariantiArticoli
     Private Sub DB_VARIANTI_DISASSOCIA(ByVal codiceVariante As String, ByVal codiceArticolo As String, ByVal MODE As Integer, ByVal AUX As String)
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim pars(4) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@codeVariante", codiceVariante, SqlDbType.NChar, 16)
@@ -415,11 +415,11 @@ Public Class A046_AssociazioniVariantiArticoli
             pars(2) = GestioneDB.GetPar__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
             pars(3) = GestioneDB.GetPar__IN("@MODE", MODE, SqlDbType.TinyInt, 0)
             pars(4) = GestioneDB.GetPar__IN("@AUX", AUX, SqlDbType.NVarChar, 1000)
-            DBG.ExecSP(cn, Nothing, "SP_VARIANTI_DISASSOCIAZIONE", pars, 0)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_VARIANTI_DISASSOCIAZIONE", pars, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -446,7 +446,7 @@ Public Class A046_AssociazioniVariantiArticoli
     Private Sub RicercaVarianteDaAssociareAdArticolo(ByVal codArticolo As String)
         Try
             Dim l(0) As System.Data.SqlClient.SqlParameter
-            l(0) = DBG.GP__IN("@codArticolo", codArticolo, SqlDbType.NChar, 16)
+            l(0) = GestioneDB.GetPar__IN("@codArticolo", codArticolo, SqlDbType.NChar, 16)
             If IsNothing(_frmRicerca) Then
                 ' An empty article code means the request came from the clipboard header. Mode 104
                 ' then puts the chosen variant into the clipboard instead of linking it.
@@ -821,7 +821,7 @@ Public Class A046_AssociazioniVariantiArticoli
         Try
             Dim l(0) As System.Data.SqlClient.SqlParameter
             ' The touch-group search is filtered by the current station, sent as NChar(10).
-            l(0) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+            l(0) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
             If IsNothing(_frmRicerca) Then
                 _ricercaMODE = 125
                 _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 125, 1, l, Nothing, True, False)

@@ -79,7 +79,7 @@ Public Class A047_ParametriArticoloCallania
             CaricaTesti()
 
             ' The type code label is visible only in DEBUG error mode.
-            If _VG_errMode = Err_ModeEnum.DEBUG Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
                 _lblTipologia.Visible = True
             End If
 

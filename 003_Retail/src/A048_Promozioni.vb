@@ -443,7 +443,7 @@ Public Class A048_Promozioni
             Dim CNT As New SqlClient.SqlConnection
             Dim TRN As SqlClient.SqlTransaction = Nothing
             Try
-                CNT.ConnectionString = DBG.get_CNS(0)
+                CNT.ConnectionString = GestioneDB.CNS(0)
                 CNT.Open()
                 TRN = CNT.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -465,7 +465,7 @@ Public Class A048_Promozioni
                 TRN.Rollback()
                 Throw ex
             Finally
-                Call DBG.KillConn(CNT)
+                Call GestioneDB.KillConn(CNT)
             End Try
 
             ' After a successful commit the form starts over on a blank record. The saved
@@ -493,7 +493,7 @@ Public Class A048_Promozioni
             Dim CNT As New SqlClient.SqlConnection
             Dim TRN As SqlClient.SqlTransaction = Nothing
             Try
-                CNT.ConnectionString = DBG.get_CNS(0)
+                CNT.ConnectionString = GestioneDB.CNS(0)
                 CNT.Open()
                 TRN = CNT.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -535,7 +535,7 @@ Public Class A048_Promozioni
                 TRN.Rollback()
                 Throw ex
             Finally
-                Call DBG.KillConn(CNT)
+                Call GestioneDB.KillConn(CNT)
             End Try
 
             Me._JOLLY = Nothing
@@ -938,7 +938,7 @@ Public Class A048_Promozioni
             ' A blank code returns "" without opening a connection. The Finally still runs on the
             ' GoTo.
             If codice.Trim = "" Then GoTo EH
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
             Dim sSQL As String = "SELECT TOP(1) ISNULL(ANAARTICOLI.DENOMINAZIONE,'') FROM ANAARTICOLI WHERE ANAARTICOLI.CODARTICOLO = @CODICE UNION ALL SELECT TOP(1) ISNULL(CONFEZIONI.DESCRIZIONE,'') FROM CONFEZIONI WHERE CONFEZIONI.CODCONFEZIONE = @CODICE;"
             Dim scValue As Object = Nothing
@@ -952,7 +952,7 @@ Public Class A048_Promozioni
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
             PRODOTTO_GET_DENOMINAZIONE = ""
         Finally
-            Call DBG.KillConn(CNT)
+            Call GestioneDB.KillConn(CNT)
         End Try
 EH:
     End Function
@@ -965,7 +965,7 @@ EH:
         Dim CNT As New SqlClient.SqlConnection
         Try
             If codice.Trim = "" Then GoTo EH
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
             Dim sSQL As String = "SELECT TOP(1) ISNULL(MARCHE.DENOMINAZIONE,'') FROM MARCHE WHERE MARCHE.CODMARCA = @CODICE;"
             Dim scValue As Object = Nothing
@@ -979,7 +979,7 @@ EH:
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
             MARCA_GET_DENOMINAZIONE = ""
         Finally
-            Call DBG.KillConn(CNT)
+            Call GestioneDB.KillConn(CNT)
         End Try
 EH:
     End Function
@@ -992,7 +992,7 @@ EH:
         Dim CNT As New SqlClient.SqlConnection
         Try
             If codice.Trim = "" Then GoTo EH
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
             Dim sSQL As String = "SELECT TOP(1) ISNULL(CATEGORIE.DENOMINAZIONE,'') FROM CATEGORIE WHERE CATEGORIE.CODCATEGORIA = @CODICE;"
             Dim scValue As Object = Nothing
@@ -1006,7 +1006,7 @@ EH:
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
             CATEGORIA_GET_DENOMINAZIONE = ""
         Finally
-            Call DBG.KillConn(CNT)
+            Call GestioneDB.KillConn(CNT)
         End Try
 EH:
     End Function
@@ -1020,7 +1020,7 @@ EH:
         Dim CNT As New SqlClient.SqlConnection
         Try
             If barcode.Trim = "" Then GoTo EH
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
             ' If the function returns NULL, the value is DBNull, whose ToString is "", so an
             ' unknown barcode yields "".
@@ -1036,7 +1036,7 @@ EH:
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
             GET_CODPRODOTTO_BYBARCODE = ""
         Finally
-            Call DBG.KillConn(CNT)
+            Call GestioneDB.KillConn(CNT)
         End Try
 EH:
     End Function
@@ -1049,7 +1049,7 @@ EH:
         PROMOZIONI_GET_PREZZO_PRODOTTO = Nothing
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
             Dim sPar(2) As SqlClient.SqlParameter
             ' The parameter sizes limit the product code to 16 characters and the price list code
@@ -1057,14 +1057,14 @@ EH:
             sPar(0) = GetPar__IN("@CODPRODOTTO", CODPRODOTTO, SqlDbType.NChar, 16)
             sPar(1) = GetPar__IN("@CODLISTINO", CODLISTINO, SqlDbType.NChar, 2)
             sPar(2) = GetPar_OUT("@PREZZOVENDITA", 0, SqlDbType.Float)
-            Call DBG.ExecSP(CNT, Nothing, "PROMOZIONI_GET_PREZZO_PRODOTTO", sPar)
+            Call GestioneDB.EseguiSPInTransazione(CNT, Nothing, "PROMOZIONI_GET_PREZZO_PRODOTTO", sPar)
             PROMOZIONI_GET_PREZZO_PRODOTTO = sPar(2).Value
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
             PROMOZIONI_GET_PREZZO_PRODOTTO = Nothing
         Finally
-            Call DBG.KillConn(CNT)
+            Call GestioneDB.KillConn(CNT)
         End Try
     End Function
 
@@ -1073,7 +1073,7 @@ EH:
     Private Sub PROMOZIONI_CLIENTI_RESET_BYIDPROMOZIONE(idPromozione As String)
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.get_CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Exit Sub
@@ -1081,7 +1081,7 @@ EH:
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
-            Call DBG.KillConn(CNT)
+            Call GestioneDB.KillConn(CNT)
         End Try
     End Sub
 

@@ -506,7 +506,7 @@ Public Class A049_PromozioniRiservate
             Dim mySqlParameters As SqlParameter() = Nothing
 
             '--get SP....
-            FillDTBySP(cn, Nothing, SP, mySqlParameters, RITORNO)
+            FillDataTableBySPInTransazione(cn, Nothing, SP, mySqlParameters, RITORNO)
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, MSGPREFX, , _VG_errMode))

@@ -54,7 +54,7 @@ Public Class A050_AnagraficaEdicola
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = _Enumerazioni.ErrorMode.DEBUG_MODE Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
             _ds = New DataSet
             ' The sale price label and field are shown only to users with the
@@ -515,7 +515,7 @@ Public Class A050_AnagraficaEdicola
             If Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)) Then
             End If
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -721,10 +721,10 @@ Public Class A050_AnagraficaEdicola
             End If
             errCode = -1
         Finally
-            ' The shared connection is handed to DBG.KillConn after every call. ConnectionString
+            ' The shared connection is handed to GestioneDB.KillConn after every call. ConnectionString
             ' can only be set while a connection is closed, and the next lookup or save sets it
             ' again on the same object.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
         Return Dt
     End Function

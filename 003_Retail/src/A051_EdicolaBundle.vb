@@ -81,7 +81,7 @@ Public Class A051_EdicolaBundle
             'INIZIALIZZA LE VOCI DI MENU'
             CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = ErrMode.Debug Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' The DataSet must exist before aggiornaForm, because caricaBoundle adds or clears its
@@ -326,7 +326,7 @@ Public Class A051_EdicolaBundle
         Try
 
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             trans = conn.BeginTransaction(IsolationLevel.ReadUncommitted)
             cmd = conn.CreateCommand
@@ -349,7 +349,7 @@ Public Class A051_EdicolaBundle
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
             ' Runs whether the load succeeded or not, so the connection is released either way.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -398,7 +398,7 @@ Public Class A051_EdicolaBundle
         Try
 
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             trans = conn.BeginTransaction(IsolationLevel.ReadUncommitted)
             cmd = conn.CreateCommand
@@ -414,7 +414,7 @@ Public Class A051_EdicolaBundle
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
             ' This is in Finally, so the list reloads even after a failed delete. The reload also
             ' clears _codBoundle, so a deleted code is not reused by a later click.
             Me.aggiornaForm()

@@ -66,6 +66,25 @@ Partial Public Class A052_EdicolaDistribuzione
         Dim CodiceArticolo As String
         Dim Denominazione As String
         Dim Giacenza As Decimal
+        Dim CodInforete As String
+        Dim Barcode As String
+        Dim BarcodeUscita As String
+        Dim Titolo As String
+        Dim Sottotitolo As String
+
+        Dim CodEvasione As String
+        Dim CodCliente As String
+        Dim DataEvasione As DateTime
+        Dim QtaEvasa As Decimal
+        Dim QtaResa As Decimal
+        Dim QtaVenduta As Decimal
+        Dim ResaEffettuata As Boolean
+        Dim DataResa As DateTime
+        Dim NumeroResa As Long
+
+        Dim PrezzoAcquisto As Decimal
+        Dim PrezzoVendita As Decimal
+        Dim resoInCorso As Boolean
 
         'Costruttore
         Sub New(ByVal codice As String, _
@@ -388,7 +407,7 @@ Partial Public Class A052_EdicolaDistribuzione
         _lsvDistribuzioniCliente.Items.Clear()
 
         Try
-            Conn.ConnectionString = DBG.CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim PARS(0) As SqlClient.SqlParameter
@@ -439,7 +458,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(Conn)
+            Call GestioneDB.KillConn(Conn)
         End Try
 
     End Sub
@@ -456,7 +475,7 @@ Partial Public Class A052_EdicolaDistribuzione
         SincronizzaMatriceProdottiDistribuzione()
 
         Try
-            Conn.ConnectionString = DBG.CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim PARS(0) As SqlClient.SqlParameter
@@ -550,7 +569,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(Conn)
+            Call GestioneDB.KillConn(Conn)
         End Try
 
     End Sub

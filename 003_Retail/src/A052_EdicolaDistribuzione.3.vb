@@ -162,7 +162,7 @@ Partial Public Class A052_EdicolaDistribuzione
         ' matches an index into _matriceClienti.
         _matriceClienti = Nothing : _lstRicercaCliente.Items.Clear()
         Try
-            conn.ConnectionString = DBG.CNS : conn.Open()
+            conn.ConnectionString = GestioneDB.CNS : conn.Open()
             Dim par(1) As SqlParameter
             par(0) = GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
             par(1) = GetPar__IN("@ricercaPerNomeBreve", False, SqlDbType.Bit)
@@ -177,7 +177,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -314,7 +314,7 @@ Partial Public Class A052_EdicolaDistribuzione
         ' "exactly one match" check relies on this count.
         _matriceProdotti = Nothing : _lsvProdotti.Items.Clear() : _numeroRisultatiProdotti = 0
         Try
-            conn.ConnectionString = DBG.CNS : conn.Open()
+            conn.ConnectionString = GestioneDB.CNS : conn.Open()
             Dim par(5) As SqlParameter
             par(0) = GetPar__IN("@filtroBarcode", filtroBarcode, SqlDbType.NVarChar, 200)
             par(1) = GetPar__IN("@filtroTitolo", filtroTitolo, SqlDbType.NVarChar, 200)
@@ -366,7 +366,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 

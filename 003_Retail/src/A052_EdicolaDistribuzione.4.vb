@@ -175,7 +175,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Dim giacenzaSfuso As Decimal = 0
         Dim giacenzaConfezioni As Decimal = 0
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             ' A VB upper bound of 3 gives four parameters: the product code plus three outputs.
             Dim par(3) As SqlParameter
@@ -202,7 +202,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         ' Only the total stock is returned. A failed read also returns 0, so callers cannot tell
         ' it from zero stock.
@@ -212,7 +212,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Dim conn As New SqlClient.SqlConnection
         Dim prezzoVendita As Decimal = 0
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             Dim par(1) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@codiceInforete", codInforete, SqlDbType.NVarChar, 150)
@@ -230,7 +230,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return prezzoVendita
     End Function
@@ -239,7 +239,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Dim conn As New SqlClient.SqlConnection
         Dim prezzoAcquisto As Decimal = 0
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             Dim par(1) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@codiceInforete", codInforete, SqlDbType.NVarChar, 150)
@@ -257,7 +257,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return prezzoAcquisto
     End Function
@@ -357,7 +357,7 @@ Partial Public Class A052_EdicolaDistribuzione
                 Exit Sub
             End If
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             ' All rows go in one transaction. The first failing row stops the loop, and nothing
             ' from this distribution is committed.
@@ -382,7 +382,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
     ''' <summary>
@@ -406,7 +406,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
 
             'Modifica (Solamente tramite l'elimina/reinserisci)
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             tran = conn.BeginTransaction(IsolationLevel.ReadUncommitted)
             i = 0
@@ -431,7 +431,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 

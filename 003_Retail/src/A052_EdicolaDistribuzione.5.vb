@@ -25,7 +25,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Try
             'Apro la connessione con il database 
             If IsNothing(MySQLConnection) Then MySQLConnection = New SqlConnection()
-            MySQLConnection.ConnectionString = DBG.CNS
+            MySQLConnection.ConnectionString = GestioneDB.CNS
             MySQLConnection.Open()
 
             MySQLCommand = MySQLConnection.CreateCommand
@@ -151,7 +151,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Dim _AnnotazioniCliente As String = ""
 
         Try
-            MyConn.ConnectionString = DBG.CNS
+            MyConn.ConnectionString = GestioneDB.CNS
             MyConn.Open()
             'INTRODUCO I PARAMETRI DI INPUT ED OUTPUT DELLA STORED
             Dim Parameters(1) As SqlClient.SqlParameter
@@ -174,7 +174,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
         Finally
             'Chiudo la connessione
-            DBG.KillConn(MyConn)
+            GestioneDB.KillConn(MyConn)
         End Try
 
         Return _AnnotazioniCliente
@@ -233,7 +233,7 @@ Partial Public Class A052_EdicolaDistribuzione
             End If
 
             'apro transazione
-            MySQLCnn.ConnectionString = DBG.CNS()
+            MySQLCnn.ConnectionString = GestioneDB.CNS()
             MySQLCnn.Open()
             ' ReadUncommitted lets reads inside this transaction see uncommitted changes from
             ' other sessions.
@@ -275,7 +275,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Msg.Err(GestioneErrori.TraceErr(Err, _VG_errRoot), True)
 
         Finally
-            DBG.KillConn(MySQLCnn)
+            GestioneDB.KillConn(MySQLCnn)
 
         End Try
 
@@ -321,7 +321,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Dim nextNumero As Integer = 1
 
         Try
-            MyConn.ConnectionString = DBG.CNS
+            MyConn.ConnectionString = GestioneDB.CNS
             MyConn.Open()
             'INTRODUCO I PARAMETRI DI INPUT ED OUTPUT DELLA STORED
             Dim Parameters(1) As SqlClient.SqlParameter
@@ -340,7 +340,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
         Finally
             'Chiudo la connessione
-            DBG.KillConn(MyConn)
+            GestioneDB.KillConn(MyConn)
         End Try
 
         Return nextNumero
@@ -569,7 +569,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Try
             'Apro la connessione con il database 
             If IsNothing(MySQLConnection) Then MySQLConnection = New SqlConnection()
-            MySQLConnection.ConnectionString = DBG.CNS
+            MySQLConnection.ConnectionString = GestioneDB.CNS
             MySQLConnection.Open()
 
             MySQLCommand = MySQLConnection.CreateCommand

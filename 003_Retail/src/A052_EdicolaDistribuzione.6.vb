@@ -1,40 +1,11 @@
 Partial Public Class A052_EdicolaDistribuzione
     Inherits System.Windows.Forms.Form
 
-    Private Structure ClienteInt
-        Dim Codice As String
-        Dim Denominazione As String
-    End Structure
-
-    Private Structure ProdottoInt
-        Dim CodInforete As String
-        Dim Barcode As String
-        Dim BarcodeUscita As String
-        Dim Titolo As String
-        Dim Sottotitolo As String
-        Dim CodiceArticolo As String
-
-        Dim CodEvasione As String
-        Dim CodCliente As String
-        Dim DataEvasione As DateTime
-        Dim QtaEvasa As Decimal
-        Dim QtaResa As Decimal
-        Dim QtaVenduta As Decimal
-        Dim ResaEffettuata As Boolean
-        Dim DataResa As DateTime
-        Dim NumeroResa As Long
-
-        Dim Giacenza As Decimal
-        Dim PrezzoAcquisto As Decimal
-        Dim PrezzoVendita As Decimal
-        Dim resoInCorso As Boolean
-    End Structure
-
     Private Function GetDTRESIOGGI(codiceCliente As String) As DataTable
         Dim cn As New SqlClient.SqlConnection
         Dim dt As New DataTable("RPT_DISTRIBUZIONE")
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim par(0) As SqlClient.SqlParameter
@@ -45,7 +16,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' The connection is released whether the fill succeeded or failed.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         ' On error the message is shown and an empty or partial table is returned, not Nothing.
@@ -101,7 +72,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Dim cn As New SqlClient.SqlConnection
         Dim dt As New DataTable("RPT_RESI_FORNITI")
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim par(2) As SqlClient.SqlParameter
@@ -118,7 +89,7 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         ' On error the message is shown and the table is returned as it stands, possibly empty.

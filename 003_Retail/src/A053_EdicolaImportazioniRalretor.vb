@@ -99,7 +99,7 @@ Public Class A053_EdicolaImportazioniRalretor
             CaricaTesti()
 
             ' Caricamento parametri
-            If _VG_errMode = E_ErrorType.Restart Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' Refresh dei controlli del form
@@ -395,7 +395,7 @@ Public Class A053_EdicolaImportazioniRalretor
 
             ' Procedo con il caricamento della griglia e dei totali
             If IsNothing(cn) Then cn = New SqlClient.SqlConnection()
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             ' *** Creo il comand e gli passo la connessione
@@ -454,7 +454,7 @@ Public Class A053_EdicolaImportazioniRalretor
             Msg.Err(TraceErr(excp, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' Runs on success and on error, so the connection opened above is always released.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -500,7 +500,7 @@ Public Class A053_EdicolaImportazioniRalretor
         Try
             ' Procedo con il caricamento della griglia e dei totali
             If IsNothing(cn) Then cn = New SqlClient.SqlConnection()
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             ' *** Creo il comand e gli passo la connessione
@@ -534,7 +534,7 @@ Public Class A053_EdicolaImportazioniRalretor
         Catch excp As Exception
             Msg.Err(TraceErr(excp, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return talloncini
     End Function

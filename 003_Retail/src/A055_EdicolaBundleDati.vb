@@ -92,7 +92,7 @@ Public Class A055_EdicolaBundleDati
             ' *** DEBUG System BARRA DEBUG
             ' ***************************************************************
             ' *** Abilito e sistemo la barra di DEBUG
-            If (_VG_errMode = Libreria_Impostazioni.DebugMode.Enabled) Then
+            If (_VG_errMode = enErrorMode.eM_Debug) Then
             End If
 
             _ds = New DataSet
@@ -446,7 +446,7 @@ Public Class A055_EdicolaBundleDati
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = get_CNS(0)
+            conn.ConnectionString = CNS(0)
             conn.Open()
             sqlCommand = conn.CreateCommand()
 
@@ -575,7 +575,7 @@ Public Class A055_EdicolaBundleDati
             If IsNothing(conn) Then
                 conn = New SqlClient.SqlConnection
             End If
-            conn.ConnectionString = get_CNS(0)
+            conn.ConnectionString = CNS(0)
             conn.Open()
             sqlCommand = conn.CreateCommand()
 

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Retail.Utilities.DBG
+Imports Retail.GestioneDB
 Imports Retail.Utilities.Generiche
 
 Public Class A058_EdicolaSmartEDI
@@ -303,14 +303,14 @@ Public Class A058_EdicolaSmartEDI
             dt = New DataTable("TABELLASETTINGS")
 
 
-            Using cnSql = New SqlConnection(get_CNS(0))
+            Using cnSql = New SqlConnection(CNS(0))
                 '
                 'gestione connessione al database
                 cnSql.Open()
 
                 Dim sqlArr(0) As SqlClient.SqlParameter
-                sqlArr(0) = GP_OUT("@msg", String.Empty, SqlDbType.VarChar, 4000)
-                FillDTBySP(cnSql, Nothing, "SP_SMARTEDI_READSETTINGS", sqlArr, dt)
+                sqlArr(0) = GetPar_OUT("@msg", String.Empty, SqlDbType.VarChar, 4000)
+                FillDataTableBySPInTransazione(cnSql, Nothing, "SP_SMARTEDI_READSETTINGS", sqlArr, dt)
                 ' The procedure reports failure through @msg, and any non-empty text is raised as
                 ' an exception.
                 If CStr(sqlArr(0).Value) <> String.Empty Then
@@ -460,17 +460,17 @@ Public Class A058_EdicolaSmartEDI
             Dim sqlParams(3) As SqlClient.SqlParameter
             Dim ex As Exception
             Try
-                cn.ConnectionString = get_CNS(0)
+                cn.ConnectionString = CNS(0)
                 cn.Open()
 
                 'con i settaggi
-                sqlParams(0) = GP__IN("@ultimaRigaScontriniEsportata", _ULTIMARIGASCONTRINIESPORTATA, SqlDbType.Int, 0)
-                sqlParams(1) = GP_OUT("@msg", String.Empty, SqlDbType.VarChar, 4000)
-                sqlParams(2) = GP__IN("@dl", _DL, SqlDbType.VarChar, 3)
-                sqlParams(3) = GP__IN("@pv", _PV, SqlDbType.VarChar, 4)
+                sqlParams(0) = GetPar__IN("@ultimaRigaScontriniEsportata", _ULTIMARIGASCONTRINIESPORTATA, SqlDbType.Int, 0)
+                sqlParams(1) = GetPar_OUT("@msg", String.Empty, SqlDbType.VarChar, 4000)
+                sqlParams(2) = GetPar__IN("@dl", _DL, SqlDbType.VarChar, 3)
+                sqlParams(3) = GetPar__IN("@pv", _PV, SqlDbType.VarChar, 4)
 
                 ' This stores the last exported row for this DL and PV.
-                ExecSP(cn, Nothing, "SP_SMARTEDI_WRITESETTINGS_MOVIMENTI", sqlParams, 0)
+                EseguiSPInTransazione(cn, Nothing, "SP_SMARTEDI_WRITESETTINGS_MOVIMENTI", sqlParams, 0)
 
                 If CStr(sqlParams(1).Value) <> String.Empty Then
                     Throw New Exception(CStr(sqlParams(1).Value))

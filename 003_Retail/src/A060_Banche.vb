@@ -57,7 +57,7 @@ Public Class A060_Banche
 
       '''''''''''''''''''''''''''''''''''''''''
       'Gestione Errore Modalita DEBUG
-      If (Libreria_Impostazioni._VG_errMode = PAR_IMPOSTAZIONI.CFG_EmergencyQuit.Si) Then
+      If (Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug) Then
 
       End If
       ''''''''''''''''''''''''''''''''''''''''' 

@@ -101,7 +101,7 @@ Public Class A061_Pagamenti
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = enum_errMode.SetOn Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
             _ds = New DataSet
         Catch ex As Exception

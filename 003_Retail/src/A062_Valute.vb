@@ -74,7 +74,7 @@ Public Class A062_Valute
 
             Me.CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = _Enumerazioni.AppModes.DEBUG Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             Me._ds = New DataSet
@@ -347,7 +347,7 @@ Public Class A062_Valute
             ' SqlConnection accepts a new ConnectionString only while it is closed. The connection
             ' object is kept between clicks, so this relies on every earlier handler having closed
             ' it in its Finally.
-            [_conn].ConnectionString = DBG.CNS(0)
+            [_conn].ConnectionString = GestioneDB.CNS(0)
             [_conn].Open()
 
             ' impostazioni del comando
@@ -442,7 +442,7 @@ Public Class A062_Valute
         Finally
             ' Runs on every path, including failed validation inside the Try and errors, so the
             ' shared connection is released before the next click.
-            DBG.KillConn([_conn])
+            GestioneDB.KillConn([_conn])
         End Try
     End Sub
 
@@ -456,7 +456,7 @@ Public Class A062_Valute
 
             ' apre la connessione
             If IsNothing([_conn]) Then [_conn] = New SqlConnection
-            [_conn].ConnectionString = DBG.CNS(0)
+            [_conn].ConnectionString = GestioneDB.CNS(0)
             [_conn].Open()
 
             ' impostazioni del comando
@@ -481,7 +481,7 @@ Public Class A062_Valute
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn([_conn])
+            GestioneDB.KillConn([_conn])
         End Try
     End Sub
 
@@ -559,7 +559,7 @@ Public Class A062_Valute
 
             ' apre la connessione
             If IsNothing([_conn]) Then [_conn] = New SqlConnection
-            [_conn].ConnectionString = DBG.CNS(0)
+            [_conn].ConnectionString = GestioneDB.CNS(0)
             [_conn].Open()
 
             ' impostazioni del comando
@@ -589,7 +589,7 @@ Public Class A062_Valute
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn([_conn])
+            GestioneDB.KillConn([_conn])
         End Try
     End Sub
 

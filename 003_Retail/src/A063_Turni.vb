@@ -184,7 +184,7 @@ Public Class A063_Turni
 
         Try
 
-            Connection.ConnectionString = DBG.get_CNS(ENUM_CONN_TO_DB.Concept_light)
+            Connection.ConnectionString = GestioneDB.CNS(ENUM_CONN_TO_DB.Concept_light)
             Connection.Open()
 
             ReDim Parameters(1)
@@ -205,7 +205,7 @@ Public Class A063_Turni
             ' connection.
             Throw ex
         Finally
-            DBG.KillConn(Connection)
+            GestioneDB.KillConn(Connection)
         End Try
 
         Return Esito
@@ -356,7 +356,7 @@ Public Class A063_Turni
             ' Rows are cleared first so a reload does not append duplicates.
             Me.TABELLARIGHE.Rows.Clear()
 
-            connection.ConnectionString = DBG.get_CNS(ENUM_CONN_TO_DB.Concept_light)
+            connection.ConnectionString = GestioneDB.CNS(ENUM_CONN_TO_DB.Concept_light)
             connection.Open()
 
             Dim parameters(0) As System.Data.SqlClient.SqlParameter
@@ -376,7 +376,7 @@ Public Class A063_Turni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
 
     End Sub
@@ -486,7 +486,7 @@ Public Class A063_Turni
 
         Dim connection As New System.Data.SqlClient.SqlConnection
         Try
-            connection.ConnectionString = DBG.get_CNS(ENUM_CONN_TO_DB.Concept_light)
+            connection.ConnectionString = GestioneDB.CNS(ENUM_CONN_TO_DB.Concept_light)
             connection.Open()
             Dim parameters(9) As System.Data.SqlClient.SqlParameter
             parameters(0) = GestioneDB.GetPar__IN("@key", AppParameters.Radice.ToUpper(), SqlDbType.NChar, 3)
@@ -534,7 +534,7 @@ Public Class A063_Turni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
 
     End Sub
@@ -544,7 +544,7 @@ Public Class A063_Turni
 
         Dim connection As New System.Data.SqlClient.SqlConnection
         Try
-            connection.ConnectionString = DBG.get_CNS(ENUM_CONN_TO_DB.Concept_light)
+            connection.ConnectionString = GestioneDB.CNS(ENUM_CONN_TO_DB.Concept_light)
             connection.Open()
             Dim parameters(9) As System.Data.SqlClient.SqlParameter
 
@@ -583,7 +583,7 @@ Public Class A063_Turni
             ' The exception is rethrown. The CellEndEdit handler reports it and restores the row.
             Throw ex
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
 
         Return Esito
@@ -593,7 +593,7 @@ Public Class A063_Turni
 
         Dim connection As New System.Data.SqlClient.SqlConnection
         Try
-            connection.ConnectionString = DBG.get_CNS(ENUM_CONN_TO_DB.Concept_light)
+            connection.ConnectionString = GestioneDB.CNS(ENUM_CONN_TO_DB.Concept_light)
             connection.Open()
             Dim Par(2) As System.Data.SqlClient.SqlParameter
 
@@ -619,7 +619,7 @@ Public Class A063_Turni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
     End Sub
 
@@ -714,7 +714,7 @@ Public Class A063_Turni
         Try
             Me.TABELLALISTINI.Rows.Clear()
 
-            connection.ConnectionString = DBG.get_CNS(ENUM_CONN_TO_DB.Concept_light)
+            connection.ConnectionString = GestioneDB.CNS(ENUM_CONN_TO_DB.Concept_light)
             connection.Open()
 
             Dim Transaction As SqlClient.SqlTransaction = Nothing
@@ -724,7 +724,7 @@ Public Class A063_Turni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
 
     End Sub
@@ -821,7 +821,7 @@ Public Class A063_Turni
         Dim connection As New System.Data.SqlClient.SqlConnection
         Dim esito As Boolean = False
         Try
-            connection.ConnectionString = DBG.get_CNS(ENUM_CONN_TO_DB.Concept_light)
+            connection.ConnectionString = GestioneDB.CNS(ENUM_CONN_TO_DB.Concept_light)
             connection.Open()
 
             Dim Parameters(3) As System.Data.SqlClient.SqlParameter
@@ -840,7 +840,7 @@ Public Class A063_Turni
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
 
         Return esito

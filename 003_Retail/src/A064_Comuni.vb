@@ -63,7 +63,7 @@ Public Class A064_Comuni
             CaricaImmagini()
             CaricaTesti()
 
-            If Retail.Libreria_Impostazioni._VG_errMode = ERR_MODE.NO_VERBOSE Then
+            If Retail.Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Release Then
             End If
             ' Bound after formattagriglia has built the columns, which map to TABELLA by
             ' DataPropertyName.
@@ -156,7 +156,7 @@ Public Class A064_Comuni
 
 
             If IsNothing(objConnection) Then objConnection = New SqlConnection
-            objConnection.ConnectionString = DBG.CNS
+            objConnection.ConnectionString = GestioneDB.CNS
 
             objConnection.Open()
 
@@ -214,7 +214,7 @@ Public Class A064_Comuni
             ' Finally also runs after the Exit Sub above and after any error. So whatever the
             ' outcome, the fields are emptied and the form returns to insert mode.
             bn_ripulisci_Click(Nothing, Nothing)
-            DBG.KillConn(objConnection)
+            GestioneDB.KillConn(objConnection)
         End Try
 
 
@@ -231,7 +231,7 @@ Public Class A064_Comuni
 
         Try
             If IsNothing(objConnection) Then objConnection = New SqlConnection
-            objConnection.ConnectionString = DBG.CNS
+            objConnection.ConnectionString = GestioneDB.CNS
             objConnection.Open()
 
             clDatiDB_MM = objConnection.CreateCommand()
@@ -247,7 +247,7 @@ Public Class A064_Comuni
             Msg.Err(GestioneErrori.TraceErr(ex, Retail.Libreria_Impostazioni._VG_errRoot, "", "", Retail.Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             bn_ripulisci_Click(Nothing, Nothing)
-            DBG.KillConn(objConnection)
+            GestioneDB.KillConn(objConnection)
         End Try
 
     End Sub
@@ -517,7 +517,7 @@ Public Class A064_Comuni
 
             Me.TABELLA.Rows.Clear()
 
-            objConnection.ConnectionString = DBG.CNS
+            objConnection.ConnectionString = GestioneDB.CNS
             objConnection.Open()
 
             ' The whole typed text is sent as @prefx. An empty name skips the search and hides the
@@ -550,7 +550,7 @@ Public Class A064_Comuni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Retail.Libreria_Impostazioni._VG_errRoot, "", "", Retail.Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(objConnection)
+            GestioneDB.KillConn(objConnection)
         End Try
     End Sub
 End Class

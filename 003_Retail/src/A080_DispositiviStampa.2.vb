@@ -58,7 +58,7 @@ Partial Public Class A080_DispositiviStampa
             CaricaImmagini()
             CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = eTraceMode.Debug Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' Must be assigned before Inizializzazione, which reads _codicePostazione for the
@@ -383,7 +383,7 @@ Partial Public Class A080_DispositiviStampa
                 If IsNothing(CN) Then
                     CN = New SqlClient.SqlConnection
                 End If
-                CN.ConnectionString = DBG.CNS(0)
+                CN.ConnectionString = GestioneDB.CNS(0)
                 CN.Open()
 
                 CM = CN.CreateCommand
@@ -447,8 +447,8 @@ Partial Public Class A080_DispositiviStampa
                 Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
             Finally
                 ' This runs on success and on any failure from Open onward, so the connection is
-                ' always handed to DBG.KillConn.
-                DBG.KillConn(CN)
+                ' always handed to GestioneDB.KillConn.
+                GestioneDB.KillConn(CN)
             End Try
         End If
     End Sub

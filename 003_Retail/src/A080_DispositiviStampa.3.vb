@@ -165,7 +165,7 @@ Partial Public Class A080_DispositiviStampa
 		Dim _Dtr As SqlDataReader
 		Try
 			If IsNothing(_Conn) Then _Conn = New SqlConnection
-			_Conn.ConnectionString = DBG.CNS
+			_Conn.ConnectionString = GestioneDB.CNS
 			_Conn.Open()
 
 			_Cmd = _Conn.CreateCommand
@@ -193,7 +193,7 @@ Partial Public Class A080_DispositiviStampa
 		Catch ex As Exception
 			Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", , Libreria_Impostazioni._VG_errMode), True)
 		Finally
-			DBG.KillConn(_Conn)
+			GestioneDB.KillConn(_Conn)
 		End Try
 	End Sub
 
@@ -237,7 +237,7 @@ Partial Public Class A080_DispositiviStampa
 		Dim _Dtr As SqlDataReader
 		Try
 			If IsNothing(_Conn) Then _Conn = New SqlConnection
-			_Conn.ConnectionString = DBG.CNS
+			_Conn.ConnectionString = GestioneDB.CNS
 			_Conn.Open()
 
 			_Cmd = _Conn.CreateCommand
@@ -282,7 +282,7 @@ Partial Public Class A080_DispositiviStampa
 		Catch ex As Exception
 			Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", , Libreria_Impostazioni._VG_errMode), True)
 		Finally
-			DBG.KillConn(_Conn)
+			GestioneDB.KillConn(_Conn)
 		End Try
 
 		' The category lists are loaded with the _codicePostazione field, not the codpostazione
@@ -313,7 +313,7 @@ Partial Public Class A080_DispositiviStampa
 				Dim nomeporta As String = _lsvRegCassa.SelectedItems(0).Text
 
 				If IsNothing(_Conn) Then _Conn = New SqlConnection
-				_Conn.ConnectionString = DBG.CNS
+				_Conn.ConnectionString = GestioneDB.CNS
 				_Conn.Open()
 
 				_Cmd = _Conn.CreateCommand
@@ -384,7 +384,7 @@ Partial Public Class A080_DispositiviStampa
 					End While
 					.Close()
 				End With
-				DBG.KillConn(_Conn)
+				GestioneDB.KillConn(_Conn)
 
 				setModalita(True)
 				_chkUsaPerRapporti.Visible = True
@@ -466,7 +466,7 @@ Partial Public Class A080_DispositiviStampa
 		Dim _Cmd As SqlCommand = Nothing
 		Try
 			If IsNothing(_Conn) Then _Conn = New SqlConnection
-			_Conn.ConnectionString = DBG.CNS
+			_Conn.ConnectionString = GestioneDB.CNS
 			_Conn.Open()
 			' The default is set only while an existing row is in edit mode. Otherwise the click
 			' opens and closes the connection without doing anything.
@@ -490,7 +490,7 @@ Partial Public Class A080_DispositiviStampa
 		Catch ex As Exception
 			Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", , Libreria_Impostazioni._VG_errMode), True)
 		Finally
-			DBG.KillConn(_Conn)
+			GestioneDB.KillConn(_Conn)
 		End Try
 
 	End Sub
@@ -523,7 +523,7 @@ Partial Public Class A080_DispositiviStampa
 		Dim _Cmd As SqlCommand = Nothing
 		Try
 			If IsNothing(_Conn) Then _Conn = New SqlConnection
-			_Conn.ConnectionString = DBG.CNS
+			_Conn.ConnectionString = GestioneDB.CNS
 			_Conn.Open()
 
 			' checkValiditaDati returns True when the data is invalid, and it has already shown
@@ -555,7 +555,7 @@ Partial Public Class A080_DispositiviStampa
 			Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", , Libreria_Impostazioni._VG_errMode), True)
 
 		Finally
-			DBG.KillConn(_Conn)
+			GestioneDB.KillConn(_Conn)
 		End Try
 
 	End Sub

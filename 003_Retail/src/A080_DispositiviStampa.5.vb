@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Imports Retail.Libreria_Impostazioni
 
-Imports Retail.DBG
+Imports Retail.GestioneDB
 
 Partial Public Class A080_DispositiviStampa
     Inherits System.Windows.Forms.Form
@@ -17,7 +17,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -68,7 +68,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -119,7 +119,7 @@ Partial Public Class A080_DispositiviStampa
                 nomePorta = _lsvCategoriePreconti.SelectedItems(0).SubItems(3).Text
 
                 If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-                ConnRoot.ConnectionString = DBG.CNS()
+                ConnRoot.ConnectionString = GestioneDB.CNS()
 
                 ConnRoot.Open()
 
@@ -198,7 +198,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -266,7 +266,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -306,7 +306,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -350,7 +350,7 @@ Partial Public Class A080_DispositiviStampa
                 nomePorta = _lsvCategorieProspetti.SelectedItems(0).SubItems(3).Text
 
                 If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-                ConnRoot.ConnectionString = DBG.CNS()
+                ConnRoot.ConnectionString = GestioneDB.CNS()
 
                 ConnRoot.Open()
 
@@ -418,7 +418,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -474,7 +474,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -515,7 +515,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-            ConnRoot.ConnectionString = DBG.CNS()
+            ConnRoot.ConnectionString = GestioneDB.CNS()
 
             ConnRoot.Open()
 
@@ -559,7 +559,7 @@ Partial Public Class A080_DispositiviStampa
                 nomePorta = _lsvCategorieInfoSec.SelectedItems(0).SubItems(3).Text
 
                 If IsNothing(ConnRoot) Then ConnRoot = New SqlConnection
-                ConnRoot.ConnectionString = DBG.CNS()
+                ConnRoot.ConnectionString = GestioneDB.CNS()
 
                 ConnRoot.Open()
 

@@ -58,7 +58,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(CNS) Then CNS = New SqlConnection
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             ' The connection is opened before this check, so it is opened and closed even when
@@ -100,7 +100,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(CNS) Then CNS = New SqlConnection
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             CMD = CNS.CreateCommand
@@ -173,14 +173,14 @@ Partial Public Class A080_DispositiviStampa
         Dim _DTB As DataTable = New DataTable("RESULTS")
         Dim CNS As New SqlClient.SqlConnection
         Try
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             Dim PARS(0) As SqlParameter
             PARS(0) = GetPar__IN("@CODPOSTAZIONE", codpostazione, SqlDbType.NChar, 10)
 
             ' On failure the message is shown here and the empty table is returned.
-            FillDTBySP(CNS, Nothing, "SP_REGISTRATORI_SELECT_CATEGORIE_COMANDE", PARS, _DTB)
+            FillDataTableBySPInTransazione(CNS, Nothing, "SP_REGISTRATORI_SELECT_CATEGORIE_COMANDE", PARS, _DTB)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -194,7 +194,7 @@ Partial Public Class A080_DispositiviStampa
         Dim CNS As New SqlClient.SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             Dim pars(2) As SqlParameter
@@ -203,7 +203,7 @@ Partial Public Class A080_DispositiviStampa
             pars(1) = GetPar__IN("@nomeporta", _lsvRegCassa.SelectedItems(0).Text, SqlDbType.NVarChar, 50)
             pars(2) = GetPar__IN("@codcategoria", categoriaSelezionata, SqlDbType.NChar, 16)
 
-            ExecSP(CNS, Nothing, "SP_REGISTRATORI_INSERT_CATEGORIE_COMANDE", pars, 0)
+            EseguiSPInTransazione(CNS, Nothing, "SP_REGISTRATORI_INSERT_CATEGORIE_COMANDE", pars, 0)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -216,7 +216,7 @@ Partial Public Class A080_DispositiviStampa
         Dim CNS As New SqlClient.SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             Dim PARS(2) As SqlParameter
@@ -225,7 +225,7 @@ Partial Public Class A080_DispositiviStampa
             PARS(1) = GetPar__IN("@nomeporta", portaSelezionata, SqlDbType.NVarChar, 50)
             PARS(2) = GetPar__IN("@codcategoria", categoriaSelezionata, SqlDbType.NChar, 16)
 
-            ExecSP(CNS, Nothing, "SP_REGISTRATORI_DELETE_CATEGORIE_COMANDE", PARS, 0)
+            EseguiSPInTransazione(CNS, Nothing, "SP_REGISTRATORI_DELETE_CATEGORIE_COMANDE", PARS, 0)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -238,7 +238,7 @@ Partial Public Class A080_DispositiviStampa
         Dim CNS As New SqlClient.SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             Dim PARS(2) As SqlParameter
@@ -247,7 +247,7 @@ Partial Public Class A080_DispositiviStampa
             PARS(1) = GetPar__IN("@nomeporta", portaSelezionata, SqlDbType.NVarChar, 50)
             PARS(2) = GetPar__IN("@codcategoria", categoriaSelezionata, SqlDbType.NChar, 16)
 
-            ExecSP(CNS, Nothing, "SP_REGISTRATORI_SHIFT_DEDICATA_CATEGORIE_COMANDE", PARS, 0)
+            EseguiSPInTransazione(CNS, Nothing, "SP_REGISTRATORI_SHIFT_DEDICATA_CATEGORIE_COMANDE", PARS, 0)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -278,7 +278,7 @@ Partial Public Class A080_DispositiviStampa
         _numeroCategoriePresenti = 0
 
         Try
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             Dim PARS(0) As SqlParameter
@@ -401,7 +401,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(CNS) Then CNS = New SqlConnection
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             CMD = CNS.CreateCommand
@@ -429,7 +429,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(CNS) Then CNS = New SqlConnection
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             CMD = CNS.CreateCommand
@@ -464,7 +464,7 @@ Partial Public Class A080_DispositiviStampa
 
         Try
             If IsNothing(CNS) Then CNS = New SqlConnection
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             ' Outside update mode the new check state is not saved.
@@ -501,7 +501,7 @@ Partial Public Class A080_DispositiviStampa
         Dim cmd As SqlCommand = Nothing
         Try
             If IsNothing(CNS) Then CNS = New SqlConnection
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
             cmd = CNS.CreateCommand()
             With cmd

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Retail.DBG
+Imports Retail.GestioneDB
 
 Partial Public Class A080_DispositiviStampa
     Inherits System.Windows.Forms.Form
@@ -21,7 +21,7 @@ Partial Public Class A080_DispositiviStampa
                 cConn = New SqlConnection
             End If
 
-            cConn.ConnectionString = DBG._CNS(0)
+            cConn.ConnectionString = GestioneDB.CNS(0)
             cConn.Open()
             cmd = cConn.CreateCommand
             With cmd
@@ -39,7 +39,7 @@ Partial Public Class A080_DispositiviStampa
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cConn)
+            GestioneDB.KillConn(cConn)
         End Try
 
         Return _denominazione
@@ -60,7 +60,7 @@ Partial Public Class A080_DispositiviStampa
                 cConn = New SqlConnection
             End If
 
-            cConn.ConnectionString = DBG._CNS(0)
+            cConn.ConnectionString = GestioneDB.CNS(0)
             cConn.Open()
             cmd = cConn.CreateCommand
             With cmd
@@ -119,7 +119,7 @@ Partial Public Class A080_DispositiviStampa
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cConn)
+            GestioneDB.KillConn(cConn)
 
         End Try
     End Sub
@@ -150,7 +150,7 @@ Partial Public Class A080_DispositiviStampa
                                     cConnRim = New SqlConnection
                                 End If
 
-                                cConnRim.ConnectionString = DBG._CNS(0)
+                                cConnRim.ConnectionString = GestioneDB.CNS(0)
                                 cConnRim.Open()
 
                                 Dim trans As SqlTransaction = cConnRim.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -172,7 +172,7 @@ Partial Public Class A080_DispositiviStampa
                             Catch ex As Exception
                                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
                             Finally
-                                DBG.KillConn(cConnRim)
+                                GestioneDB.KillConn(cConnRim)
                             End Try
 
                             Exit Sub
@@ -189,7 +189,7 @@ Partial Public Class A080_DispositiviStampa
                                 cConn = New SqlConnection
                             End If
 
-                            cConn.ConnectionString = DBG._CNS(0)
+                            cConn.ConnectionString = GestioneDB.CNS(0)
                             cConn.Open()
 
                             ' The delete and the insert share this transaction, so the workstation
@@ -217,7 +217,7 @@ Partial Public Class A080_DispositiviStampa
                         Catch ex As Exception
                             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
                         Finally
-                            DBG.KillConn(cConn)
+                            GestioneDB.KillConn(cConn)
                         End Try
                     End If
 
@@ -246,7 +246,7 @@ Partial Public Class A080_DispositiviStampa
                                     cConn = New SqlConnection
                                 End If
 
-                                cConn.ConnectionString = DBG._CNS(0)
+                                cConn.ConnectionString = GestioneDB.CNS(0)
                                 cConn.Open()
 
                                 Dim trans As SqlTransaction = cConn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -266,7 +266,7 @@ Partial Public Class A080_DispositiviStampa
                             Catch ex As Exception
                                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
                             Finally
-                                DBG.KillConn(cConn)
+                                GestioneDB.KillConn(cConn)
                             End Try
                             Exit Sub
                         End If
@@ -290,7 +290,7 @@ Partial Public Class A080_DispositiviStampa
                                     cConn = New SqlConnection
                                 End If
 
-                                cConn.ConnectionString = DBG._CNS(0)
+                                cConn.ConnectionString = GestioneDB.CNS(0)
                                 cConn.Open()
 
                                 Dim trans As SqlTransaction = cConn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -318,7 +318,7 @@ Partial Public Class A080_DispositiviStampa
                             Catch ex As Exception
                                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
                             Finally
-                                DBG.KillConn(cConn)
+                                GestioneDB.KillConn(cConn)
                             End Try
                         Catch ex2 As Exception
                             If Not IsNothing(CType(_chiamante, A010_Principale)._AZZURRA_Device) Then

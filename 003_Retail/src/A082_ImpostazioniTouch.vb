@@ -197,7 +197,7 @@ Public Class A082_ImpostazioniTouch
 
             ' The connection object is reused across actions, so the connection string is set
             ' again before every Open.
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             cmdCaricaListaPostazioni = _conn.CreateCommand
@@ -222,7 +222,7 @@ Public Class A082_ImpostazioniTouch
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' The connection is released here even when the read fails.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -265,7 +265,7 @@ Public Class A082_ImpostazioniTouch
                 _conn = New SqlConnection
             End If
 
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             cmdDuplica = _conn.CreateCommand
@@ -292,7 +292,7 @@ Public Class A082_ImpostazioniTouch
 
                 ' Clear reloads through CaricaListaPostazioni, which opens this same _conn, so it
                 ' is released with KillConn before the reload.
-                DBG.KillConn(_conn)
+                GestioneDB.KillConn(_conn)
 
                 Clear(_cmbSorgente)
             End With
@@ -321,7 +321,7 @@ Public Class A082_ImpostazioniTouch
                 _conn = New SqlConnection
             End If
 
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             cmdElimina = _conn.CreateCommand
@@ -338,7 +338,7 @@ Public Class A082_ImpostazioniTouch
 
                 ' Released before Clear for the same reason as in _bnDuplica_Click, since the
                 ' reload opens _conn again.
-                DBG.KillConn(_conn)
+                GestioneDB.KillConn(_conn)
 
                 Clear(_cmbSorgente)
             End With

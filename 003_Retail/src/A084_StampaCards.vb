@@ -76,7 +76,7 @@ Partial Public Class A084_StampaCards
 
             CaricaImmagini()
             CaricaTesti()
-            If _VG_errMode = Modalita_errori.TESTING Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             _ds = New DataSet

@@ -208,7 +208,7 @@ Public Class A085_AggiornamentoTabacchi
         _lsvAggiornamenti.Items.Clear()
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim _arrSqlParameter() As System.Data.SqlClient.SqlParameter
@@ -251,7 +251,7 @@ Public Class A085_AggiornamentoTabacchi
             ' connection.
             Throw Exc
         Finally
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
         End Try
     End Function
     Private dataFileAgg As DateTime
@@ -305,7 +305,7 @@ Public Class A085_AggiornamentoTabacchi
 
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim _arrSqlParameter() As System.Data.SqlClient.SqlParameter
@@ -374,7 +374,7 @@ Public Class A085_AggiornamentoTabacchi
             ' either way.
             Throw Exc
         Finally
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
 
             ' Ripristino cursore
             Cursor.Current = Cursors.Default
@@ -423,7 +423,7 @@ Public Class A085_AggiornamentoTabacchi
         Dim cn As New SqlConnection
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim _arrSqlParameter() As System.Data.SqlClient.SqlParameter
@@ -438,7 +438,7 @@ Public Class A085_AggiornamentoTabacchi
 
         Finally
 
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
 
         End Try
     End Sub
@@ -500,7 +500,7 @@ Public Class A085_AggiornamentoTabacchi
         Dim cn As New SqlConnection
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim _arrSqlParameter() As System.Data.SqlClient.SqlParameter
@@ -516,7 +516,7 @@ Public Class A085_AggiornamentoTabacchi
 
         Finally
 
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
 
         End Try
     End Sub
@@ -556,7 +556,7 @@ Public Class A085_AggiornamentoTabacchi
         Dim _recordAggiornamentiPresenti As Boolean = False
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim _arrSqlParameter() As System.Data.SqlClient.SqlParameter
@@ -575,7 +575,7 @@ Public Class A085_AggiornamentoTabacchi
             ' skips the price update and shows no message.
             Return False
         Finally
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
         End Try
     End Function
 
@@ -583,7 +583,7 @@ Public Class A085_AggiornamentoTabacchi
         Dim _aggiornato As Boolean = False
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             ' The procedure gets no parameters, so nothing from the current selection limits which
@@ -597,7 +597,7 @@ Public Class A085_AggiornamentoTabacchi
             ' just resets the cursor.
             Return False
         Finally
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
         End Try
     End Function
 
@@ -689,7 +689,7 @@ Public Class A085_AggiornamentoTabacchi
         Dim da As SqlDataAdapter = Nothing
         Try
             If IsNothing(cn) Then cn = New SqlConnection
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand
@@ -713,7 +713,7 @@ Public Class A085_AggiornamentoTabacchi
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
 

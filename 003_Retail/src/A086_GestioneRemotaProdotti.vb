@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Back-office form for linking products to update groups, browsing downloaded insert and update
 ''' operations with their details, deleting an operation, and reading the full operations log. Every
-''' grid is filled from a stored procedure on the connection string DBG.CNS(0).
+''' grid is filled from a stored procedure on the connection string GestioneDB.CNS(0).
 ''' </summary>
 Public Class A086_GestioneRemotaProdotti
 
@@ -198,10 +198,10 @@ Public Class A086_GestioneRemotaProdotti
         ' and description "Bevande" is shown as "{5} Bevande".
         Dim dic As New Generic.Dictionary(Of Gruppo, String)
         Try
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
                 Dim RD As SqlClient.SqlDataReader = Nothing
-                Call DBG.FillRDByCMD(CN, Nothing, "SELECT * FROM AGGTAB2016_IDGRUPPI_LINK ORDER BY ID_GRUPPO", RD)
+                Call GestioneDB.FillRDByCMD(CN, Nothing, "SELECT * FROM AGGTAB2016_IDGRUPPI_LINK ORDER BY ID_GRUPPO", RD)
                 While RD.Read
                     Dim el As New Gruppo
                     el.id = CInt(RD.Item("ID_GRUPPO"))
@@ -250,9 +250,9 @@ Public Class A086_GestioneRemotaProdotti
     Private Sub loadGridCollegamenti()
         Try
             Dim dt As New DataTable("T")
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
-                Call DBG.FillDTBySP(CN, Nothing, "SP_AGGTAB2016_MANAGE_CFG_SELECT", Nothing, dt)
+                Call GestioneDB.FillDataTableBySPInTransazione(CN, Nothing, "SP_AGGTAB2016_MANAGE_CFG_SELECT", Nothing, dt)
             End Using
             _dgvCollegamenti.DataSource = dt
             _dgvCollegamenti.ClearSelection()
@@ -264,9 +264,9 @@ Public Class A086_GestioneRemotaProdotti
     Private Sub loadGridFiles()
         Try
             Dim dt As New DataTable("T")
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
-                Call DBG.FillDTBySP(CN, Nothing, "SP_AGGTAB2016_MANAGE_FILES_SELECT", Nothing, dt)
+                Call GestioneDB.FillDataTableBySPInTransazione(CN, Nothing, "SP_AGGTAB2016_MANAGE_FILES_SELECT", Nothing, dt)
             End Using
             _dgvListaFiles.DataSource = dt
             _dgvListaFiles.ClearSelection()
@@ -282,11 +282,11 @@ Public Class A086_GestioneRemotaProdotti
     Private Sub loadGridDettagliFile(ByVal file As String)
         Try
             Dim dt As New DataTable("T")
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
                 Dim par(0) As SqlClient.SqlParameter
-                par(0) = DBG.GP__IN("@FILE", file, SqlDbType.NVarChar, 200)
-                Call DBG.FillDTBySP(CN, Nothing, "SP_AGGTAB2016_MANAGE_INS_AGG_SCR_SELECT", par, dt)
+                par(0) = GestioneDB.GetPar__IN("@FILE", file, SqlDbType.NVarChar, 200)
+                Call GestioneDB.FillDataTableBySPInTransazione(CN, Nothing, "SP_AGGTAB2016_MANAGE_INS_AGG_SCR_SELECT", par, dt)
             End Using
             _dgvDettaglioFile.DataSource = dt
             _dgvDettaglioFile.ClearSelection()
@@ -298,9 +298,9 @@ Public Class A086_GestioneRemotaProdotti
     Private Sub loadGridLogCompleto()
         Try
             Dim dt As New DataTable("T")
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
-                Call DBG.FillDTBySP(CN, Nothing, "SP_AGGTAB2016_MANAGE_ECG_SELECT", Nothing, dt)
+                Call GestioneDB.FillDataTableBySPInTransazione(CN, Nothing, "SP_AGGTAB2016_MANAGE_ECG_SELECT", Nothing, dt)
             End Using
             _dgvLogGenerale.DataSource = dt
             _dgvLogGenerale.ClearSelection()
@@ -316,14 +316,14 @@ Public Class A086_GestioneRemotaProdotti
     ''' </summary>
     Private Sub SaveChanges()
         Try
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
                 Dim par(1) As SqlClient.SqlParameter
-                par(0) = DBG.GP__IN("@ID_GRUPPO", CInt(_cmbListaGruppi.SelectedValue.id), SqlDbType.Int, 0)
-                par(1) = DBG.GP__IN("@CODE_PRODOTTO", _codProdotto, SqlDbType.NChar, 16)
-                Call DBG.ExecSP(CN, Nothing, "SP_AGGTAB2016_MANAGE_CFG_INSERT_LINK", par, 0)
+                par(0) = GestioneDB.GetPar__IN("@ID_GRUPPO", CInt(_cmbListaGruppi.SelectedValue.id), SqlDbType.Int, 0)
+                par(1) = GestioneDB.GetPar__IN("@CODE_PRODOTTO", _codProdotto, SqlDbType.NChar, 16)
+                Call GestioneDB.EseguiSPInTransazione(CN, Nothing, "SP_AGGTAB2016_MANAGE_CFG_INSERT_LINK", par, 0)
             End Using
-            ' These resets run only after ExecSP returns. If the procedure throws, the Catch skips
+            ' These resets run only after EseguiSPInTransazione returns. If the procedure throws, the Catch skips
             ' them, and the text and code stay as they were.
             _txtProdotto.Text = String.Empty
             _codProdotto = String.Empty
@@ -339,14 +339,14 @@ Public Class A086_GestioneRemotaProdotti
     ''' </summary>
     Private Sub DeleteChanges(ByVal idGruppo As Integer)
         Try
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
                 Dim par(1) As SqlClient.SqlParameter
-                par(0) = DBG.GP__IN("@ID_GRUPPO", idGruppo, SqlDbType.Int, 0)
+                par(0) = GestioneDB.GetPar__IN("@ID_GRUPPO", idGruppo, SqlDbType.Int, 0)
                 ' An empty string sent as NChar(16) in place of a product code is what separates
                 ' this call from a save.
-                par(1) = DBG.GP__IN("@CODE_PRODOTTO", String.Empty, SqlDbType.NChar, 16)
-                Call DBG.ExecSP(CN, Nothing, "SP_AGGTAB2016_MANAGE_CFG_INSERT_LINK", par, 0)
+                par(1) = GestioneDB.GetPar__IN("@CODE_PRODOTTO", String.Empty, SqlDbType.NChar, 16)
+                Call GestioneDB.EseguiSPInTransazione(CN, Nothing, "SP_AGGTAB2016_MANAGE_CFG_INSERT_LINK", par, 0)
             End Using
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -355,21 +355,21 @@ Public Class A086_GestioneRemotaProdotti
 
     ''' <summary>
     ''' Deletes an operation by file name inside a ReadCommitted transaction. The procedure's work
-    ''' is committed only if ExecSP returns without an error.
+    ''' is committed only if EseguiSPInTransazione returns without an error.
     ''' </summary>
     Private Sub DeleteFiles(ByVal file As String)
         ' Declared outside the Using block so that the Catch can still reach it and attempt a
         ' rollback.
         Dim T As System.Data.SqlClient.SqlTransaction = Nothing
         Try
-            Using CN As New System.Data.SqlClient.SqlConnection(DBG.CNS(0))
+            Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
 
                 T = CN.BeginTransaction(IsolationLevel.ReadCommitted)
 
                 Dim par(0) As SqlClient.SqlParameter
-                par(0) = DBG.GP__IN("@FILE", file, SqlDbType.NVarChar, 200)
-                Call DBG.ExecSP(CN, T, "SP_AGGTAB2016_MANAGE_FILES_DELETE", par, 0)
+                par(0) = GestioneDB.GetPar__IN("@FILE", file, SqlDbType.NVarChar, 200)
+                Call GestioneDB.EseguiSPInTransazione(CN, T, "SP_AGGTAB2016_MANAGE_FILES_DELETE", par, 0)
 
                 T.Commit()
             End Using
@@ -1108,7 +1108,7 @@ Public Class A086_GestioneRemotaProdotti
                 ' The shared table is emptied before each search, so rows from the previous search
                 ' never mix with new ones.
                 TABELLARICERCADESC.Rows.Clear()
-                CN.ConnectionString = DBG.CNS(0)
+                CN.ConnectionString = GestioneDB.CNS(0)
                 CN.Open()
                 ' The connection is opened even when the text is empty. The Finally closes it in
                 ' every case.
@@ -1136,7 +1136,7 @@ Public Class A086_GestioneRemotaProdotti
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' Runs on every path, including the branches that never used the connection.
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
     End Sub
 

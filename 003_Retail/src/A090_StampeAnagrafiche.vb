@@ -1484,7 +1484,7 @@ Public Class A090_StampeAnagrafiche
 
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = _ConnectionStringaDaLeggere
+            conn.ConnectionString = GestioneDB.CNS
             ' apro la connessione
             conn.Open()
 
@@ -1604,7 +1604,7 @@ Public Class A090_StampeAnagrafiche
 
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = _ConnectionStringaDaLeggere
+            conn.ConnectionString = GestioneDB.CNS
             ' apro la connessione
             conn.Open()
 

@@ -64,8 +64,8 @@ Partial Public Class A091_StampeStatistiche
             ' Integer.Parse throws FormatException on blank or non-numeric text. The DateTime
             ' constructor throws ArgumentOutOfRangeException for an hour above 23 or a minute
             ' above 59. Either exception lands in the Catch below, and no report opens.
-            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
             Parametri(0).NomeCampo = "dataInizioVendita"
             ' Dates reach the report as text in the current culture's date format. They reach the
@@ -123,7 +123,7 @@ Partial Public Class A091_StampeStatistiche
                 connDEL = New SqlConnection
             End If
 
-            connDEL.ConnectionString = DBG.CNS(0)
+            connDEL.ConnectionString = GestioneDB.CNS(0)
             connDEL.Open()
 
             cmdDEL = connDEL.CreateCommand
@@ -155,7 +155,7 @@ Partial Public Class A091_StampeStatistiche
 
             ' Runs on success and on failure alike, so the connection is released even when the
             ' drop throws.
-            DBG.KillConn(connDEL)
+            GestioneDB.KillConn(connDEL)
         End Try
     End Sub
 
@@ -170,7 +170,7 @@ Partial Public Class A091_StampeStatistiche
 
             ' Setting ConnectionString on an open connection throws InvalidOperationException, so
             ' _conn must be closed between calls. That is why it is released in Finally.
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             CMD = _conn.CreateCommand()
@@ -221,7 +221,7 @@ Partial Public Class A091_StampeStatistiche
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -238,7 +238,7 @@ Partial Public Class A091_StampeStatistiche
                 connLoadDati = New SqlConnection
             End If
 
-            connLoadDati.ConnectionString = DBG.CNS(0)
+            connLoadDati.ConnectionString = GestioneDB.CNS(0)
             connLoadDati.Open()
 
             cmdLoadDatiCartellino = connLoadDati.CreateCommand
@@ -258,7 +258,7 @@ Partial Public Class A091_StampeStatistiche
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(connLoadDati)
+            GestioneDB.KillConn(connLoadDati)
         End Try
         Return datiForStampaCartellino
     End Function
@@ -275,8 +275,8 @@ Partial Public Class A091_StampeStatistiche
             Dim mNomeReport As String
 
             Dim Parametri(3) As _Strutture.ParametroReport
-            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
             Parametri(0).NomeCampo = "dataInizioVendita"
             Parametri(0).Valore = DataInizioScelta.ToString
@@ -317,7 +317,7 @@ Partial Public Class A091_StampeStatistiche
                 connLoadDati = New SqlConnection
             End If
 
-            connLoadDati.ConnectionString = DBG.CNS(0)
+            connLoadDati.ConnectionString = GestioneDB.CNS(0)
             connLoadDati.Open()
 
             cmdLoadDatiCartellino = connLoadDati.CreateCommand
@@ -346,7 +346,7 @@ Partial Public Class A091_StampeStatistiche
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(connLoadDati)
+            GestioneDB.KillConn(connLoadDati)
         End Try
         Return datiForStampaCartellino
     End Function
@@ -363,8 +363,8 @@ Partial Public Class A091_StampeStatistiche
             Dim mNomeReport As String
 
             Dim Parametri(3) As _Strutture.ParametroReport
-            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
             Parametri(0).NomeCampo = "dataInizioVendita"
             Parametri(0).Valore = DataInizioScelta.ToString
@@ -408,7 +408,7 @@ Partial Public Class A091_StampeStatistiche
                 connLoadDati = New SqlConnection
             End If
 
-            connLoadDati.ConnectionString = DBG.CNS(0)
+            connLoadDati.ConnectionString = GestioneDB.CNS(0)
             connLoadDati.Open()
 
             cmdLoadDatiCartellino = connLoadDati.CreateCommand
@@ -456,7 +456,7 @@ Partial Public Class A091_StampeStatistiche
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(connLoadDati)
+            GestioneDB.KillConn(connLoadDati)
         End Try
         Return datiForStampaCartellino
     End Function
@@ -474,8 +474,8 @@ Partial Public Class A091_StampeStatistiche
 
             ' Only three entries here; this report gets no depositoAzienda parameter.
             Dim Parametri(2) As _Strutture.ParametroReport
-            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            DataInizioScelta = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            DataFineScelta = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
             Parametri(0).NomeCampo = "dataInizioVendita"
             Parametri(0).Valore = DataInizioScelta.ToString
@@ -513,7 +513,7 @@ Partial Public Class A091_StampeStatistiche
                 connLoadDati = New SqlConnection
             End If
 
-            connLoadDati.ConnectionString = DBG.CNS(0)
+            connLoadDati.ConnectionString = GestioneDB.CNS(0)
             connLoadDati.Open()
 
             cmdLoadDatiCartellino = connLoadDati.CreateCommand
@@ -537,7 +537,7 @@ Partial Public Class A091_StampeStatistiche
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(connLoadDati)
+            GestioneDB.KillConn(connLoadDati)
         End Try
         Return datiForStampaCartellino
     End Function

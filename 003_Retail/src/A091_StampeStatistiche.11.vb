@@ -20,8 +20,8 @@ Partial Public Class A091_StampeStatistiche
             ' minute above 59 makes the DateTime constructor throw. Either way the Catch below
             ' shows the error and no report opens. Seconds are always 0, so "08" and "30" give
             ' 08:30:00.
-            dataI = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            dataF = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            dataI = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            dataF = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
             ' DateTime.ToString uses the current culture's date and time pattern, so the text the
             ' report receives depends on the machine's regional settings. The query itself gets
@@ -77,7 +77,7 @@ Partial Public Class A091_StampeStatistiche
             '20130206 - Nuova gestione  connessione al database
             If IsNothing(ConnSQL) Then ConnSQL = New SqlClient.SqlConnection
 
-            ConnSQL.ConnectionString = DBG.CNS(0)
+            ConnSQL.ConnectionString = GestioneDB.CNS(0)
 
             ConnSQL.Open()
 
@@ -128,7 +128,7 @@ Partial Public Class A091_StampeStatistiche
             Throw ex
         Finally
             '20130206 - Nuova gestione  connessione al database
-            DBG.KillConn(ConnSQL)
+            GestioneDB.KillConn(ConnSQL)
             '20130206___________________________________________
         End Try
         Return dt
@@ -150,8 +150,8 @@ Partial Public Class A091_StampeStatistiche
             Dim listaParametri(2) As _Strutture.ParametroReport
             ' Data2 holds the start and Data1 the end, the reverse of what the names suggest. The
             ' call below passes them in start, end order.
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
             listaParametri(0).Valore = Data2.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
@@ -207,7 +207,7 @@ Partial Public Class A091_StampeStatistiche
             '20130206 - Nuova gestione  connessione al database
             If IsNothing(ConnSQL) Then ConnSQL = New SqlClient.SqlConnection
 
-            ConnSQL.ConnectionString = DBG.CNS(0)
+            ConnSQL.ConnectionString = GestioneDB.CNS(0)
 
             ConnSQL.Open()
 
@@ -235,7 +235,7 @@ Partial Public Class A091_StampeStatistiche
             Throw ex
         Finally
             '20130206 - Nuova gestione  connessione al database
-            DBG.KillConn(ConnSQL)
+            GestioneDB.KillConn(ConnSQL)
             '20130206___________________________________________
         End Try
         Return dt
@@ -254,8 +254,8 @@ Partial Public Class A091_StampeStatistiche
             Dim FILTROsuFatture As Integer
 
             Dim listaParametri(2) As _Strutture.ParametroReport
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
             listaParametri(0).Valore = Data2.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
@@ -314,7 +314,7 @@ Partial Public Class A091_StampeStatistiche
             '20130206 - Nuova gestione  connessione al database
             If IsNothing(ConnSQL) Then ConnSQL = New SqlClient.SqlConnection
 
-            ConnSQL.ConnectionString = DBG.CNS(0)
+            ConnSQL.ConnectionString = GestioneDB.CNS(0)
 
             ConnSQL.Open()
 
@@ -345,7 +345,7 @@ Partial Public Class A091_StampeStatistiche
             Throw ex
         Finally
             '20130206 - Nuova gestione  connessione al database
-            DBG.KillConn(ConnSQL)
+            GestioneDB.KillConn(ConnSQL)
             '20130206___________________________________________
         End Try
         Return dt
@@ -363,8 +363,8 @@ Partial Public Class A091_StampeStatistiche
             Dim Data2 As DateTime
 
             Dim listaParametri(3) As _Strutture.ParametroReport
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
             listaParametri(0).Valore = Data2.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
@@ -418,7 +418,7 @@ Partial Public Class A091_StampeStatistiche
             '20130206 - Nuova gestione  connessione al database
             If IsNothing(ConnSQL) Then ConnSQL = New SqlClient.SqlConnection
 
-            ConnSQL.ConnectionString = DBG.CNS(0)
+            ConnSQL.ConnectionString = GestioneDB.CNS(0)
 
             ConnSQL.Open()
 
@@ -466,7 +466,7 @@ Partial Public Class A091_StampeStatistiche
             Throw ex
         Finally
             '20130206 - Nuova gestione  connessione al database
-            DBG.KillConn(ConnSQL)
+            GestioneDB.KillConn(ConnSQL)
             '20130206___________________________________________
         End Try
         Return dt
@@ -484,8 +484,8 @@ Partial Public Class A091_StampeStatistiche
             Dim Data2 As DateTime
 
             Dim listaParametri(2) As _Strutture.ParametroReport
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
             listaParametri(0).Valore = Data2.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
@@ -524,7 +524,7 @@ Partial Public Class A091_StampeStatistiche
             '20130206 - Nuova gestione  connessione al database
             If IsNothing(ConnSQL) Then ConnSQL = New SqlClient.SqlConnection
 
-            ConnSQL.ConnectionString = DBG.CNS(0)
+            ConnSQL.ConnectionString = GestioneDB.CNS(0)
 
             ConnSQL.Open()
 
@@ -562,7 +562,7 @@ Partial Public Class A091_StampeStatistiche
             Throw ex
         Finally
             '20130206 - Nuova gestione  connessione al database
-            DBG.KillConn(ConnSQL)
+            GestioneDB.KillConn(ConnSQL)
             '20130206___________________________________________
         End Try
         Return dt
@@ -578,8 +578,8 @@ Partial Public Class A091_StampeStatistiche
             Dim dataF As DateTime
 
             Dim listaParametri(2) As _Strutture.ParametroReport
-            dataI = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            dataF = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            dataI = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            dataF = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
             listaParametri(0).Valore = dataI.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
@@ -615,7 +615,7 @@ Partial Public Class A091_StampeStatistiche
             '20130206 - Nuova gestione  connessione al database
             If IsNothing(ConnSQL) Then ConnSQL = New SqlClient.SqlConnection
 
-            ConnSQL.ConnectionString = DBG.CNS(0)
+            ConnSQL.ConnectionString = GestioneDB.CNS(0)
 
             ConnSQL.Open()
 
@@ -644,7 +644,7 @@ Partial Public Class A091_StampeStatistiche
             Throw ex
         Finally
             '20130206 - Nuova gestione  connessione al database
-            DBG.KillConn(ConnSQL)
+            GestioneDB.KillConn(ConnSQL)
             '20130206___________________________________________
         End Try
         Return dt

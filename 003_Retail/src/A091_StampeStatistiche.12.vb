@@ -10,8 +10,8 @@ Partial Public Class A091_StampeStatistiche
             ' boxes. Empty or non-numeric text makes Integer.Parse throw. An hour above 23 or a
             ' minute above 59 makes the DateTime constructor throw. Both end in the message shown
             ' by the Catch.
-            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
 
             ' VB bounds are inclusive, so (2) gives three parameters, indexes 0 to 2.
@@ -50,7 +50,7 @@ Partial Public Class A091_StampeStatistiche
 
         Try
             If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = DBG.CNS(0)
+            s.ConnectionString = GestioneDB.CNS(0)
             s.Open()
 
             cmd = s.CreateCommand
@@ -86,7 +86,7 @@ Partial Public Class A091_StampeStatistiche
         Finally
             ' Runs on both success and failure, so the connection is handed back even when Fill
             ' throws.
-            DBG.KillConn(s)
+            GestioneDB.KillConn(s)
         End Try
         Return dt
 
@@ -99,8 +99,8 @@ Partial Public Class A091_StampeStatistiche
 
             Cursor.Current = Cursors.WaitCursor
 
-            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
 
             ' Four parameters, indexes 0 to 3. The fourth carries the company name used by the
@@ -154,25 +154,25 @@ Partial Public Class A091_StampeStatistiche
 
         Try
 
-            s.ConnectionString = DBG.CNS(0)
+            s.ConnectionString = GestioneDB.CNS(0)
             s.Open()
 
             Dim param(6) As SqlClient.SqlParameter
 
-            param(0) = DBG.GP__IN("@DATAINIZIORICERCA", dal, SqlDbType.SmallDateTime, 0)
-            param(1) = DBG.GP__IN("@DATAFINERICERCA", al, SqlDbType.SmallDateTime, 0)
-            param(2) = DBG.GP__IN("@CODAZ", GetCodAziendaByDenominazione, SqlDbType.NChar, 3)
-            param(3) = DBG.GP__IN("@CODPOSTAZIONE", _codPostazione, SqlDbType.NChar, 10)
-            param(4) = DBG.GP__IN("@POSTAZIONECHIAMANTE", AppParameters.Postazione, SqlDbType.NChar, 10)
-            param(5) = DBG.GP__IN("@type", _tipoArchivioSelezionato, SqlDbType.TinyInt, 0)
-            param(6) = DBG.GP__IN("@noVenditeWsMachines", escludiVenditeVendingMachineWithWs, SqlDbType.Bit, 0)
+            param(0) = GestioneDB.GetPar__IN("@DATAINIZIORICERCA", dal, SqlDbType.SmallDateTime, 0)
+            param(1) = GestioneDB.GetPar__IN("@DATAFINERICERCA", al, SqlDbType.SmallDateTime, 0)
+            param(2) = GestioneDB.GetPar__IN("@CODAZ", GetCodAziendaByDenominazione, SqlDbType.NChar, 3)
+            param(3) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", _codPostazione, SqlDbType.NChar, 10)
+            param(4) = GestioneDB.GetPar__IN("@POSTAZIONECHIAMANTE", AppParameters.Postazione, SqlDbType.NChar, 10)
+            param(5) = GestioneDB.GetPar__IN("@type", _tipoArchivioSelezionato, SqlDbType.TinyInt, 0)
+            param(6) = GestioneDB.GetPar__IN("@noVenditeWsMachines", escludiVenditeVendingMachineWithWs, SqlDbType.Bit, 0)
             ' Only the execution matters here, and no result set is read.
-            DBG.ExecSP(s, Nothing, "SP_REPORT_RIEPILOGO_CASSA_BASEDATI", param, 0)
+            GestioneDB.EseguiSPInTransazione(s, Nothing, "SP_REPORT_RIEPILOGO_CASSA_BASEDATI", param, 0)
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(s)
+            GestioneDB.KillConn(s)
         End Try
     End Sub
 
@@ -187,15 +187,15 @@ Partial Public Class A091_StampeStatistiche
             dtEntrate = New DataTable(nomeDt)
 
             ' The connection is disposed at End Using whether or not the fill succeeds.
-            Using cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 Dim param(4) As SqlClient.SqlParameter
 
-                param(0) = DBG.GP__IN("@DATAINIZIORICERCA", dal, SqlDbType.SmallDateTime, 0)
-                param(1) = DBG.GP__IN("@DATAFINERICERCA", al, SqlDbType.SmallDateTime, 0)
-                param(2) = DBG.GP__IN("@CODAZ", GetCodAziendaByDenominazione, SqlDbType.NChar, 3)
-                param(3) = DBG.GP__IN("@POSTAZIONECHIAMANTE", AppParameters.Postazione, SqlDbType.NChar, 10)
-                param(4) = DBG.GP__IN("@FILTRO", filtro, SqlDbType.NVarChar, 100)
-                DBG.FillDTBySP(cn, Nothing, "SP_REPORT_RIEPILOGO_CASSA", param, dtEntrate)
+                param(0) = GestioneDB.GetPar__IN("@DATAINIZIORICERCA", dal, SqlDbType.SmallDateTime, 0)
+                param(1) = GestioneDB.GetPar__IN("@DATAFINERICERCA", al, SqlDbType.SmallDateTime, 0)
+                param(2) = GestioneDB.GetPar__IN("@CODAZ", GetCodAziendaByDenominazione, SqlDbType.NChar, 3)
+                param(3) = GestioneDB.GetPar__IN("@POSTAZIONECHIAMANTE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                param(4) = GestioneDB.GetPar__IN("@FILTRO", filtro, SqlDbType.NVarChar, 100)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_REPORT_RIEPILOGO_CASSA", param, dtEntrate)
             End Using
 
         Catch ex As Exception
@@ -211,8 +211,8 @@ Partial Public Class A091_StampeStatistiche
     Private Sub ResiMaggiorazioni()
         Try
 
-            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
 
             Dim rptVal(2) As _Strutture.ParametroReport
@@ -250,7 +250,7 @@ Partial Public Class A091_StampeStatistiche
 
         Try
             If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = DBG.CNS(0)
+            s.ConnectionString = GestioneDB.CNS(0)
             s.Open()
 
             cmd = s.CreateCommand
@@ -277,7 +277,7 @@ Partial Public Class A091_StampeStatistiche
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             Throw ex
         Finally
-            DBG.KillConn(s)
+            GestioneDB.KillConn(s)
         End Try
         Return dt
 
@@ -288,8 +288,8 @@ Partial Public Class A091_StampeStatistiche
     Private Sub ProdottiNONMovimentati()
         Try
 
-            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
 
             ' Index 3 is filled only after the fetch, because its value comes from the procedure's
@@ -334,7 +334,7 @@ Partial Public Class A091_StampeStatistiche
 
         Try
             If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = DBG.CNS(0)
+            s.ConnectionString = GestioneDB.CNS(0)
             s.Open()
 
             cmd = s.CreateCommand
@@ -360,7 +360,7 @@ Partial Public Class A091_StampeStatistiche
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(s)
+            GestioneDB.KillConn(s)
         End Try
         Return dt
 
@@ -375,8 +375,8 @@ Partial Public Class A091_StampeStatistiche
             ' Unlike the other reports, the range here is sent as DateTime, so seconds count. The
             ' start is fixed at second 0 and the end at 59.999 so the whole final minute is
             ' included. For example, 08:00 to 18:45 becomes 08:00:00.000 to 18:45:59.999.
-            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0, 0)
-            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 59, 999)
+            Dim DATAINIZIO As DateTime = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0, 0)
+            Dim DATAFINE As DateTime = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 59, 999)
 
 
             ' Index 3 is set after the fetch from the @AZIENDA output parameter.
@@ -422,7 +422,7 @@ Partial Public Class A091_StampeStatistiche
 
         Try
             If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = DBG.CNS(0)
+            s.ConnectionString = GestioneDB.CNS(0)
             s.Open()
 
             cmd = s.CreateCommand
@@ -451,7 +451,7 @@ Partial Public Class A091_StampeStatistiche
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(s)
+            GestioneDB.KillConn(s)
         End Try
         Return dt
     End Function

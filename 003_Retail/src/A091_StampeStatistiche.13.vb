@@ -16,13 +16,13 @@ Partial Public Class A091_StampeStatistiche
             nomeReport = String.Empty
 
             'costruisce date intere con ore,minuti,secondi
-            DIni = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            DIni = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
             ' Both bounds take the picker's day plus the masked hour and minute, with seconds
             ' fixed at 0. For example, hour 08 and minute 30 give that day at 08:30:00. An empty
             ' or non-numeric box makes Integer.Parse throw, and an hour above 23 or a minute above
             ' 59 makes the Date constructor throw. Either case ends in the Catch below and nothing
             ' is printed.
-            DFin = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            DFin = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
             Dim totsingoli As Object = String.Empty
             Dim totConfezioni As String = String.Empty
@@ -107,7 +107,7 @@ Partial Public Class A091_StampeStatistiche
             Dim PARS() As SqlClient.SqlParameter
             Const nomeSP As String = "SP_NEW_ORDINI_INTERNI_PREGET_STATISTICHE"
             Try
-                Conn.ConnectionString = DBG.CNS(0)
+                Conn.ConnectionString = GestioneDB.CNS(0)
                 Conn.Open()
                 ReDim PARS(4)
                 PARS(0) = GetPar__IN("@keyAz", AppParameters.Azienda, SqlDbType.NChar, 3)
@@ -127,7 +127,7 @@ Partial Public Class A091_StampeStatistiche
         Finally
             ' Conn is created before the outer Try, so this Finally always has a connection to
             ' release, whether Open failed or the procedure threw.
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -144,7 +144,7 @@ Partial Public Class A091_StampeStatistiche
             Dim PARS() As SqlClient.SqlParameter
             Const nomeSP As String = "SP_NEW_ORDINI_INTERNI_STATISTICHE_PRODOTTO"
             Try
-                Conn.ConnectionString = DBG.CNS(0)
+                Conn.ConnectionString = GestioneDB.CNS(0)
                 Conn.Open()
                 ReDim PARS(5)
                 PARS(0) = GetPar__IN("@codProdotto", _codProdotto, SqlDbType.NChar, 16)
@@ -164,7 +164,7 @@ Partial Public Class A091_StampeStatistiche
                 Throw ex
             End Try
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return Dt
     End Function
@@ -179,7 +179,7 @@ Partial Public Class A091_StampeStatistiche
             Dim PARS() As SqlClient.SqlParameter
             Const nomeSP As String = "SP_NEW_ORDINI_INTERNI_STATISTICHE_CATEGORIA"
             Try
-                Conn.ConnectionString = DBG.CNS(0)
+                Conn.ConnectionString = GestioneDB.CNS(0)
                 Conn.Open()
                 ReDim PARS(5)
                 PARS(0) = GetPar__IN("@codCategoria", _codCategoria, SqlDbType.NChar, 16)
@@ -197,7 +197,7 @@ Partial Public Class A091_StampeStatistiche
                 Throw ex
             End Try
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return Dt
     End Function
@@ -213,8 +213,8 @@ Partial Public Class A091_StampeStatistiche
             Dim DFin As DateTime
             Dim _VC_ParRep() As _Strutture.ParametroReport
             'costruisce date intere con ore,minuti,secondi
-            DIni = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            DFin = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            DIni = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            DFin = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
             Dim totsingoli As String = String.Empty
             Dim totConfezioni As String = String.Empty
@@ -321,7 +321,7 @@ Partial Public Class A091_StampeStatistiche
             Dim PARS() As SqlClient.SqlParameter
             Const nomeSP As String = "SP_NEW_ORDINI_PREGET_STATISTICHE"
             Try
-                Conn.ConnectionString = DBG.CNS(0)
+                Conn.ConnectionString = GestioneDB.CNS(0)
                 Conn.Open()
                 ReDim PARS(5)
                 PARS(0) = GetPar__IN("@keyAz", AppParameters.Azienda, SqlDbType.NChar, 3)
@@ -351,7 +351,7 @@ Partial Public Class A091_StampeStatistiche
                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             End Try
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -362,7 +362,7 @@ Partial Public Class A091_StampeStatistiche
             Dim PARS() As SqlClient.SqlParameter
             Const nomeSP As String = "SP_NEW_ORDINI_STATISTICHE_PRODOTTO"
             Try
-                Conn.ConnectionString = DBG.CNS(0)
+                Conn.ConnectionString = GestioneDB.CNS(0)
                 Conn.Open()
                 ReDim PARS(7)
                 PARS(0) = GetPar__IN("@codProdotto", _codProdotto, SqlDbType.NChar, 16)
@@ -394,7 +394,7 @@ Partial Public Class A091_StampeStatistiche
                 Throw ex
             End Try
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return Dt
     End Function
@@ -405,7 +405,7 @@ Partial Public Class A091_StampeStatistiche
             Dim PARS() As SqlClient.SqlParameter
             Const nomeSP As String = "SP_NEW_ORDINI_STATISTICHE_CATEGORIA"
             Try
-                Conn.ConnectionString = DBG.CNS(0)
+                Conn.ConnectionString = GestioneDB.CNS(0)
                 Conn.Open()
                 ReDim PARS(7)
                 PARS(0) = GetPar__IN("@codCategoria", _codCategoria, SqlDbType.NChar, 16)
@@ -432,7 +432,7 @@ Partial Public Class A091_StampeStatistiche
                 Throw ex
             End Try
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return Dt
     End Function
@@ -443,7 +443,7 @@ Partial Public Class A091_StampeStatistiche
             Dim PARS() As SqlClient.SqlParameter
             Const nomeSP As String = "SP_NEW_ORDINI_STATISTICHE_FORNITORE"
             Try
-                Conn.ConnectionString = DBG.CNS(0)
+                Conn.ConnectionString = GestioneDB.CNS(0)
                 Conn.Open()
                 ReDim PARS(7)
                 ' The supplier procedure also receives _codCategoria, whatever its value, next to
@@ -474,7 +474,7 @@ Partial Public Class A091_StampeStatistiche
                 Throw ex
             End Try
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return Dt
     End Function

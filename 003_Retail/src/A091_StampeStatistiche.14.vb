@@ -20,7 +20,7 @@ Partial Public Class A091_StampeStatistiche
         Dim TBload As New DataTable("RPT_NEWORDINI_ESTERNI")
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             ' Dim(5) creates six slots, 0 to 5, one for each parameter below.
@@ -59,7 +59,7 @@ Partial Public Class A091_StampeStatistiche
             Throw ex
         Finally
             ' The connection is released on both success and failure.
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
         End Try
 
         Return TBload
@@ -75,7 +75,7 @@ Partial Public Class A091_StampeStatistiche
         Dim TBload As New DataTable("RPT_NEWORDINI_ESTERNI")
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim _parameters(5) As SqlClient.SqlParameter
@@ -105,7 +105,7 @@ Partial Public Class A091_StampeStatistiche
             Call GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
         End Try
 
         Return TBload
@@ -121,7 +121,7 @@ Partial Public Class A091_StampeStatistiche
             If _
                 IsNothing(_connection) Then _
                     _connection = New SqlClient.SqlConnection
-            _connection.ConnectionString = DBG.CNS(0)
+            _connection.ConnectionString = GestioneDB.CNS(0)
             _connection.Open()
             _command = _connection.CreateCommand()
             With _command
@@ -156,7 +156,7 @@ Partial Public Class A091_StampeStatistiche
             Call GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             Throw ex
         Finally
-            Call DBG.KillConn(_connection)
+            Call GestioneDB.KillConn(_connection)
         End Try
 
         Return sqlDataTableInstance
@@ -331,12 +331,12 @@ Partial Public Class A091_StampeStatistiche
             ' above 59 makes the Date constructor throw. Both end up in the Catch below. Example:
             ' day chosen, 08 and 30 give 08:30:00 on that day.
             Dim dataInizio As New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), _
-                                           Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), _
+                                           DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), _
                                            Integer.Parse(_txtBoxMinIn.Text), 0)
             ' The end time here stops at second 0 of the chosen minute. VenditeXagio and
             ' SpostamentiMerce instead add 59 seconds and 999 milliseconds.
             Dim dataFine As New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), _
-                                               Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), _
+                                               DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), _
                                                Integer.Parse(_txtBoxMinFi.Text), 0)
 
             listaParametri(0).NomeCampo = "dataInizioVendita"
@@ -377,7 +377,7 @@ Partial Public Class A091_StampeStatistiche
             If _
                 IsNothing(_connection) Then _
                     _connection = New SqlClient.SqlConnection
-            _connection.ConnectionString = DBG.CNS(0)
+            _connection.ConnectionString = GestioneDB.CNS(0)
             _connection.Open()
             _command = _connection.CreateCommand()
             With _command
@@ -410,7 +410,7 @@ Partial Public Class A091_StampeStatistiche
             ' No logging happens here. The caller's Catch traces the error and shows it.
             Throw ex
         Finally
-            Call DBG.KillConn(_connection)
+            Call GestioneDB.KillConn(_connection)
         End Try
 
         Return sqlDataTableInstance
@@ -458,10 +458,10 @@ Partial Public Class A091_StampeStatistiche
         Try
 
             Dim listaParametri(3) As _Strutture.ParametroReport
-            Dim dataInizio As New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0, 0)
+            Dim dataInizio As New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0, 0)
             ' The end carries 59 seconds and 999 milliseconds, so 18:30 becomes 18:30:59.999. It
             ' is passed as DateTime, not SmallDateTime, which keeps seconds in the value sent.
-            Dim dataFine As New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 59, 999)
+            Dim dataFine As New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 59, 999)
             listaParametri(0).NomeCampo = "dataInizioVendita"
             listaParametri(0).Valore = dataInizio.ToString()
             listaParametri(1).NomeCampo = "dataFineVendita"
@@ -505,7 +505,7 @@ Partial Public Class A091_StampeStatistiche
             If _
                 IsNothing(_connection) Then _
                     _connection = New SqlClient.SqlConnection
-            _connection.ConnectionString = DBG.CNS(0)
+            _connection.ConnectionString = GestioneDB.CNS(0)
             _connection.Open()
             _command = _connection.CreateCommand()
             With _command
@@ -535,7 +535,7 @@ Partial Public Class A091_StampeStatistiche
         Catch ex As Exception
             Throw ex
         Finally
-            Call DBG.KillConn(_connection)
+            Call GestioneDB.KillConn(_connection)
         End Try
 
 
@@ -554,8 +554,8 @@ Partial Public Class A091_StampeStatistiche
                 Call Msg.Info("Selezionare l'oggetto Specifico", True, 0)
                 Exit Sub
             End If
-            Dim dataInizio As New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0, 0)
-            Dim dataFine As New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 59, 999)
+            Dim dataInizio As New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0, 0)
+            Dim dataFine As New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 59, 999)
             Dim listaParametri(4) As _Strutture.ParametroReport
 
             listaParametri(0).NomeCampo = "dataInizio"

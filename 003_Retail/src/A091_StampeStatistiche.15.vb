@@ -37,7 +37,7 @@ Partial Public Class A091_StampeStatistiche
             End If
 
             If IsNothing(cnLibDoc) Then cnLibDoc = New SqlClient.SqlConnection
-            cnLibDoc.ConnectionString = DBG.CNS
+            cnLibDoc.ConnectionString = GestioneDB.CNS
             cnLibDoc.Open()
 
             cmd = cnLibDoc.CreateCommand
@@ -99,10 +99,10 @@ Partial Public Class A091_StampeStatistiche
             ' Integer.Parse throws on empty or non-numeric hour and minute text. The DateTime
             ' constructor throws on an hour over 23 or a minute over 59. Both land in the catch
             ' below and are shown to the user.
-            Dim dataIni As New DateTime(Year(Me._dtpDalladata.Value), Month(Me._dtpDalladata.Value), Day(Me._dtpDalladata.Value), Integer.Parse(Me._txtBoxOraIn.Text), Integer.Parse(Me._txtBoxMinIn.Text), 0, 0)
+            Dim dataIni As New DateTime(Year(Me._dtpDalladata.Value), Month(Me._dtpDalladata.Value), DateAndTime.Day(Me._dtpDalladata.Value), Integer.Parse(Me._txtBoxOraIn.Text), Integer.Parse(Me._txtBoxMinIn.Text), 0, 0)
             ' The end time takes second 59 and millisecond 999, so the whole end minute is
             ' included. For example, 18:30 becomes 18:30:59.999.
-            Dim dataFin As New DateTime(Year(Me._dtpAlladata.Value), Month(Me._dtpAlladata.Value), Day(Me._dtpAlladata.Value), Integer.Parse(Me._txtBoxOraFi.Text), Integer.Parse(Me._txtBoxMinFi.Text), 59, 999)
+            Dim dataFin As New DateTime(Year(Me._dtpAlladata.Value), Month(Me._dtpAlladata.Value), DateAndTime.Day(Me._dtpAlladata.Value), Integer.Parse(Me._txtBoxOraFi.Text), Integer.Parse(Me._txtBoxMinFi.Text), 59, 999)
 
             ' ************* PREPARAZIONE REPORT *****************************
 
@@ -166,7 +166,7 @@ Partial Public Class A091_StampeStatistiche
         Try
 
             If IsNothing(cn) Then cn = New SqlClient.SqlConnection
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             cmd = cn.CreateCommand
@@ -264,7 +264,7 @@ Partial Public Class A091_StampeStatistiche
             Dim conn As New SqlClient.SqlConnection
             Dim tran As SqlClient.SqlTransaction = Nothing
             Try
-                conn.ConnectionString = DBG.CNS
+                conn.ConnectionString = GestioneDB.CNS
                 conn.Open()
                 tran = conn.BeginTransaction(IsolationLevel.ReadCommitted)
 
@@ -281,7 +281,7 @@ Partial Public Class A091_StampeStatistiche
                 If Not IsNothing(tran) Then tran.Rollback()
                 Throw ex
             Finally
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End Try
 
         Catch ex As Exception
@@ -294,7 +294,7 @@ Partial Public Class A091_StampeStatistiche
         Dim dtEsito As New DataTable("T")
         Dim conn As New SqlClient.SqlConnection
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_LSRV_SELECT_SETTINGS", Nothing, dtEsito)
         Catch ex As Exception
@@ -303,7 +303,7 @@ Partial Public Class A091_StampeStatistiche
             dtEsito.Clear()
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return dtEsito
     End Function
@@ -322,31 +322,31 @@ Partial Public Class A091_StampeStatistiche
                     ' string throws. Rows without a product code are skipped, not saved.
                     If row("CodiceFit") = String.Empty Then Continue For
                     Dim prmGP(12) As SqlClient.SqlParameter
-                    prmGP(0) = DBG.GP__IN("@tipo", 1, SqlDbType.TinyInt, 0)
-                    prmGP(1) = DBG.GP__IN("@id", -1, SqlDbType.Int, 0)
-                    prmGP(2) = DBG.GP__IN("@data", String.Empty, SqlDbType.NVarChar, 100)
-                    prmGP(3) = DBG.GP__IN("@codeProdotto", row("CodiceFit"), SqlDbType.NVarChar, 100)  'CodiceFit
+                    prmGP(0) = GestioneDB.GetPar__IN("@tipo", 1, SqlDbType.TinyInt, 0)
+                    prmGP(1) = GestioneDB.GetPar__IN("@id", -1, SqlDbType.Int, 0)
+                    prmGP(2) = GestioneDB.GetPar__IN("@data", String.Empty, SqlDbType.NVarChar, 100)
+                    prmGP(3) = GestioneDB.GetPar__IN("@codeProdotto", row("CodiceFit"), SqlDbType.NVarChar, 100)  'CodiceFit
                     ' Qta is parsed as Italian text with only a decimal point allowed. The comma
                     ' is the separator, so "12,5" gives 12.5, while "-1" or "1.000" fail. Any
                     ' failure throws and rolls back the whole save.
                     If Decimal.TryParse(row("Qta").ToString, Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CreateSpecificCulture("it-IT"), qta) Then
-                        prmGP(4) = DBG.GPDecimal__IN("@qta", qta, 18, 9, 0)
+                        prmGP(4) = GestioneDB.GetParDecimal__IN("@qta", qta, 18, 9, 0)
                     Else
                         Throw New Exception("Conversione qta non riuscita")
                     End If
-                    prmGP(5) = DBG.GP__IN("@ean", row("Barcode"), SqlDbType.NVarChar, 100)             'EAN
+                    prmGP(5) = GestioneDB.GetPar__IN("@ean", row("Barcode"), SqlDbType.NVarChar, 100)             'EAN
                     ' Machines return no price, so 0 is sent.
-                    prmGP(6) = DBG.GPDecimal__IN("@prezzo", 0, 18, 9, 0)                               'prezzo
-                    prmGP(7) = DBG.GP_OUT("@esito", False, SqlDbType.Bit, 0)                           'esito
+                    prmGP(6) = GestioneDB.GetParDecimal__IN("@prezzo", 0, 18, 9, 0)                               'prezzo
+                    prmGP(7) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit, 0)                           'esito
                     ' CInt throws on a null or non-numeric MaxLevel, which aborts the save.
-                    prmGP(8) = DBG.GP__IN("@maxLevel", CInt(row("MaxLevel")), SqlDbType.Int, 0)        'maxLevel
+                    prmGP(8) = GestioneDB.GetPar__IN("@maxLevel", CInt(row("MaxLevel")), SqlDbType.Int, 0)        'maxLevel
                     ' Archive and insert use the same workstation code, so they act on the same
                     ' set of rows.
-                    prmGP(9) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)  'Postazione
-                    prmGP(10) = DBG.GP__IN("@lastId", -1, SqlDbType.Int, 0)                            'lastId
-                    prmGP(11) = DBG.GP__IN("@colonna", row("Motore"), SqlDbType.NVarChar, 100)         'Colonna
-                    prmGP(12) = DBG.GP__IN("@IdSettaggio", CInt(row("IDSETTAGGIO")), SqlDbType.Int, 0)
-                    DBG.ExecSP(conn, tran, "SP_LSRV_INSERT", prmGP, 0)
+                    prmGP(9) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)  'Postazione
+                    prmGP(10) = GestioneDB.GetPar__IN("@lastId", -1, SqlDbType.Int, 0)                            'lastId
+                    prmGP(11) = GestioneDB.GetPar__IN("@colonna", row("Motore"), SqlDbType.NVarChar, 100)         'Colonna
+                    prmGP(12) = GestioneDB.GetPar__IN("@IdSettaggio", CInt(row("IDSETTAGGIO")), SqlDbType.Int, 0)
+                    GestioneDB.EseguiSPInTransazione(conn, tran, "SP_LSRV_INSERT", prmGP, 0)
 
                     ' A false @esito from the procedure is turned into an exception, which rolls
                     ' back the archive and all rows inserted so far.
@@ -461,7 +461,7 @@ Partial Public Class A091_StampeStatistiche
             Dim conn As New SqlClient.SqlConnection
             Dim tran As SqlClient.SqlTransaction = Nothing
             Try
-                conn.ConnectionString = DBG.CNS
+                conn.ConnectionString = GestioneDB.CNS
                 conn.Open()
                 tran = conn.BeginTransaction(IsolationLevel.ReadCommitted)
 
@@ -478,7 +478,7 @@ Partial Public Class A091_StampeStatistiche
                 If Not IsNothing(tran) Then tran.Rollback()
                 Throw ex
             Finally
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End Try
 
         Catch ex As Exception
@@ -491,7 +491,7 @@ Partial Public Class A091_StampeStatistiche
         Dim dtEsito As New DataTable("T")
         Dim conn As New SqlClient.SqlConnection
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_EVX_SELECT_SETTINGS", Nothing, dtEsito)
         Catch ex As Exception
@@ -500,7 +500,7 @@ Partial Public Class A091_StampeStatistiche
             dtEsito.Clear()
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return dtEsito
     End Function
@@ -519,28 +519,28 @@ Partial Public Class A091_StampeStatistiche
                     ' string throws. Rows without a product code are skipped.
                     If row("CodiceFit") = String.Empty Then Continue For
                     Dim prmGP(12) As SqlClient.SqlParameter
-                    prmGP(0) = DBG.GP__IN("@tipo", 1, SqlDbType.TinyInt, 0)
-                    prmGP(1) = DBG.GP__IN("@id", -1, SqlDbType.Int, 0)
-                    prmGP(2) = DBG.GP__IN("@data", String.Empty, SqlDbType.NVarChar, 100)
-                    prmGP(3) = DBG.GP__IN("@codeProdotto", row("CodiceFit").trim, SqlDbType.NVarChar, 100)     'CodiceFit
+                    prmGP(0) = GestioneDB.GetPar__IN("@tipo", 1, SqlDbType.TinyInt, 0)
+                    prmGP(1) = GestioneDB.GetPar__IN("@id", -1, SqlDbType.Int, 0)
+                    prmGP(2) = GestioneDB.GetPar__IN("@data", String.Empty, SqlDbType.NVarChar, 100)
+                    prmGP(3) = GestioneDB.GetPar__IN("@codeProdotto", row("CodiceFit").trim, SqlDbType.NVarChar, 100)     'CodiceFit
                     ' Same Italian parsing as the LaserVideo save. "3,0" gives 3, and a sign or
                     ' thousands separator fails and rolls back everything.
                     If Decimal.TryParse(row("Qta").ToString, Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CreateSpecificCulture("it-IT"), qta) Then
-                        prmGP(4) = DBG.GPDecimal__IN("@qta", qta, 18, 9, 0)
+                        prmGP(4) = GestioneDB.GetParDecimal__IN("@qta", qta, 18, 9, 0)
                     Else
                         Throw New Exception("Conversione qta non riuscita")
                     End If
-                    prmGP(5) = DBG.GP__IN("@ean", row("Barcode").trim, SqlDbType.NVarChar, 100)                'EAN
-                    prmGP(6) = DBG.GPDecimal__IN("@prezzo", 0, 18, 9, 0)                                       'prezzo
-                    prmGP(7) = DBG.GP_OUT("@esito", False, SqlDbType.Bit, 0)                                   'esito
+                    prmGP(5) = GestioneDB.GetPar__IN("@ean", row("Barcode").trim, SqlDbType.NVarChar, 100)                'EAN
+                    prmGP(6) = GestioneDB.GetParDecimal__IN("@prezzo", 0, 18, 9, 0)                                       'prezzo
+                    prmGP(7) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit, 0)                                   'esito
                     ' MaxLevel is a string column here, so CInt parses its text and throws if it
                     ' is not numeric.
-                    prmGP(8) = DBG.GP__IN("@maxLevel", CInt(row("MaxLevel")), SqlDbType.Int, 0)                'maxLevel
-                    prmGP(9) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)     'Postazione
-                    prmGP(10) = DBG.GP__IN("@lastId", -1, SqlDbType.Int, 0)                                    'lastId
-                    prmGP(11) = DBG.GP__IN("@colonna", row("COLONNA"), SqlDbType.NVarChar, 100)                'colonna
-                    prmGP(12) = DBG.GP__IN("@IdSettaggio", CInt(row("IDSETTAGGIO")), SqlDbType.Int, 0)
-                    DBG.ExecSP(conn, tran, "SP_EVX_INSERT", prmGP, 0)
+                    prmGP(8) = GestioneDB.GetPar__IN("@maxLevel", CInt(row("MaxLevel")), SqlDbType.Int, 0)                'maxLevel
+                    prmGP(9) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)     'Postazione
+                    prmGP(10) = GestioneDB.GetPar__IN("@lastId", -1, SqlDbType.Int, 0)                                    'lastId
+                    prmGP(11) = GestioneDB.GetPar__IN("@colonna", row("COLONNA"), SqlDbType.NVarChar, 100)                'colonna
+                    prmGP(12) = GestioneDB.GetPar__IN("@IdSettaggio", CInt(row("IDSETTAGGIO")), SqlDbType.Int, 0)
+                    GestioneDB.EseguiSPInTransazione(conn, tran, "SP_EVX_INSERT", prmGP, 0)
 
                     ' A false @esito is turned into an exception, which rolls back the archive and
                     ' all rows inserted so far.

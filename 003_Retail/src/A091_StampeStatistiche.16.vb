@@ -180,7 +180,7 @@ Partial Public Class A091_StampeStatistiche
                 cn.Open()
 
                 'VERIFICO CHE SIA ATTIVO WINEVAS
-                FillDTBySP(cn, Nothing, "SP_VENDING_MACHINES_LIST_MACHINES", Nothing, dtCheck)
+                FillDataTableBySPInTransazione(cn, Nothing, "SP_VENDING_MACHINES_LIST_MACHINES", Nothing, dtCheck)
 
             End Using
 

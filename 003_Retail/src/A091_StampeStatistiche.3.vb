@@ -42,7 +42,7 @@ Partial Public Class A091_StampeStatistiche
             CaricaImmagini()
             ' load testi
             CaricaTesti()
-            If Libreria_Impostazioni._VG_errMode = _Enumerazioni.EM.NO_LOG Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Release Then
             End If
             _ds = New DataSet
             ' The company box starts with the last name returned by the database, or empty when
@@ -69,7 +69,7 @@ Partial Public Class A091_StampeStatistiche
         Dim str As String = ""
         Try
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             Dim cmd As SqlClient.SqlCommand = _conn.CreateCommand
             With cmd
@@ -92,7 +92,7 @@ Partial Public Class A091_StampeStatistiche
         Finally
             ' This runs on success and on error, so the connection is always released. It is
             ' reopened on every call.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
         Return str
     End Function
@@ -356,7 +356,7 @@ Partial Public Class A091_StampeStatistiche
     Private Sub _cmbAziende_DropDown(sender As Object, e As EventArgs) Handles _cmbAziende.DropDown
         Try
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             Dim cmd As SqlClient.SqlCommand = _conn.CreateCommand
             With cmd
@@ -377,7 +377,7 @@ Partial Public Class A091_StampeStatistiche
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -520,9 +520,9 @@ Partial Public Class A091_StampeStatistiche
             ' DateTime.Parse reads it with the current thread culture. If the hour or minute box
             ' is empty or not a number, Parse throws, the Catch reports it and the search dialog
             ' is never shown.
-            Dim DataInizioStringa As String = Day(Me._dtpDalladata.Value).ToString & "/" & Month(Me._dtpDalladata.Value) & "/" & Year(Me._dtpDalladata.Value) & " " & _txtBoxOraIn.Text & ":" & _txtBoxMinIn.Text & ":00"
+            Dim DataInizioStringa As String = DateAndTime.Day(Me._dtpDalladata.Value).ToString & "/" & Month(Me._dtpDalladata.Value) & "/" & Year(Me._dtpDalladata.Value) & " " & _txtBoxOraIn.Text & ":" & _txtBoxMinIn.Text & ":00"
             Dim dataInizio As DateTime = DateTime.Parse(DataInizioStringa)
-            Dim DataFineStringa As String = Day(Me._dtpAlladata.Value).ToString & "/" & Month(Me._dtpAlladata.Value) & "/" & Year(Me._dtpAlladata.Value) & " " & _txtBoxOraFi.Text & ":" & _txtBoxMinFi.Text & ":00"
+            Dim DataFineStringa As String = DateAndTime.Day(Me._dtpAlladata.Value).ToString & "/" & Month(Me._dtpAlladata.Value) & "/" & Year(Me._dtpAlladata.Value) & " " & _txtBoxOraFi.Text & ":" & _txtBoxMinFi.Text & ":00"
             Dim dataFine As DateTime = DateTime.Parse(DataFineStringa)
 
             RicercaGenerica.DataInizio = dataInizio

@@ -619,10 +619,10 @@ Partial Public Class A091_StampeStatistiche
             ' throw. An hour outside 0-23 or a minute outside 0-59 makes the DateTime constructor
             ' throw. Both errors land in the Catch below and the viewer is not shown. For example,
             ' a start day picked with "8" and "30" in the boxes starts at 08:30:00 on that day.
-            frmViewer.DataInizioVendita = New DateTime(Year(Me._dtpDalladata.Value), Month(Me._dtpDalladata.Value), Day(Me._dtpDalladata.Value), Int32.Parse(Me._txtBoxOraIn.Text), Int32.Parse(Me._txtBoxMinIn.Text), 0)
+            frmViewer.DataInizioVendita = New DateTime(Year(Me._dtpDalladata.Value), Month(Me._dtpDalladata.Value), DateAndTime.Day(Me._dtpDalladata.Value), Int32.Parse(Me._txtBoxOraIn.Text), Int32.Parse(Me._txtBoxMinIn.Text), 0)
             ' The end moment is built the same way and also stops at the whole minute, so "23" and
             ' "59" end at 23:59:00 rather than at the end of that minute.
-            frmViewer.DataFineVendita = New DateTime(Year(Me._dtpAlladata.Value), Month(Me._dtpAlladata.Value), Day(Me._dtpAlladata.Value), Int32.Parse(Me._txtBoxOraFi.Text), Int32.Parse(Me._txtBoxMinFi.Text), 0)
+            frmViewer.DataFineVendita = New DateTime(Year(Me._dtpAlladata.Value), Month(Me._dtpAlladata.Value), DateAndTime.Day(Me._dtpAlladata.Value), Int32.Parse(Me._txtBoxOraFi.Text), Int32.Parse(Me._txtBoxMinFi.Text), 0)
 
             'passo i dati filtrati al viewer
             frmViewer.codSettore = _codSettore
@@ -682,7 +682,7 @@ Partial Public Class A091_StampeStatistiche
                 _CONN = New SqlConnection()
             End If
 
-            _CONN.ConnectionString = DBG.CNS
+            _CONN.ConnectionString = GestioneDB.CNS
             _CONN.Open()
 
 

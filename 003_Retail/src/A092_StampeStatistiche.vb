@@ -302,7 +302,7 @@ Public Class A092_StampeStatistiche
         Dim param() As SqlClient.SqlParameter
         Try
             TABELLARIGHEAZIENDE.Rows.Clear()
-            cnAziende.ConnectionString = DBG.get_CNS(0)
+            cnAziende.ConnectionString = GestioneDB.CNS(0)
             cnAziende.Open()
 
             ReDim param(0)
@@ -314,7 +314,7 @@ Public Class A092_StampeStatistiche
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             Exit Sub
         Finally
-            DBG.KillConn(cnAziende)
+            GestioneDB.KillConn(cnAziende)
         End Try
     End Sub
 
@@ -322,7 +322,7 @@ Public Class A092_StampeStatistiche
         Dim cnAziende As New SqlClient.SqlConnection
         Dim param() As SqlClient.SqlParameter
         Try
-            cnAziende.ConnectionString = DBG.get_CNS(0)
+            cnAziende.ConnectionString = GestioneDB.CNS(0)
             cnAziende.Open()
 
             ReDim param(3)
@@ -337,7 +337,7 @@ Public Class A092_StampeStatistiche
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             Exit Sub
         Finally
-            DBG.KillConn(cnAziende)
+            GestioneDB.KillConn(cnAziende)
         End Try
     End Sub
     Private Sub _dgvListaAziende_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles _dgvListaAziende.CellContentClick
@@ -501,7 +501,7 @@ Public Class A092_StampeStatistiche
 
             End If
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand()
@@ -538,7 +538,7 @@ Public Class A092_StampeStatistiche
 
         Finally
 
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
 
         End Try
 
@@ -557,7 +557,7 @@ Public Class A092_StampeStatistiche
 
             End If
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand()
@@ -612,7 +612,7 @@ Public Class A092_StampeStatistiche
 
         Finally
 
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
 
         End Try
 
@@ -687,7 +687,7 @@ Public Class A092_StampeStatistiche
             End If
 
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand()
@@ -716,7 +716,7 @@ Public Class A092_StampeStatistiche
 
         Finally
 
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
 
         End Try
 
@@ -791,7 +791,7 @@ Public Class A092_StampeStatistiche
 
             End If
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand()
@@ -830,7 +830,7 @@ Public Class A092_StampeStatistiche
 
         Finally
 
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
 
         End Try
 
@@ -889,7 +889,7 @@ Public Class A092_StampeStatistiche
                 cn = New SqlClient.SqlConnection
             End If
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand()
@@ -909,7 +909,7 @@ Public Class A092_StampeStatistiche
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return dt
     End Function
@@ -1010,24 +1010,24 @@ Public Class A092_StampeStatistiche
 
         Try
             dt = New DataTable("REPORT_MOVIMENTICAUSALIONDEMAND")
-            Using cn As New SqlClient.SqlConnection(DBG.get_CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 ReDim params(6)
-                params(0) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                params(0) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
                 If _rbCausale.Checked Then
-                    params(1) = DBG.GP__IN("@codCausale", _codCausale, SqlDbType.NChar, 16)
+                    params(1) = GestioneDB.GetPar__IN("@codCausale", _codCausale, SqlDbType.NChar, 16)
                 Else
-                    params(1) = DBG.GP__IN("@codProdotto", _codProdotto, SqlDbType.NChar, 16)
+                    params(1) = GestioneDB.GetPar__IN("@codProdotto", _codProdotto, SqlDbType.NChar, 16)
                 End If
-                params(2) = DBG.GP__IN("@dal", _dataInizio, SqlDbType.SmallDateTime, 0)
-                params(3) = DBG.GP__IN("@al", _dataFine, SqlDbType.SmallDateTime, 0)
-                params(4) = DBG.GP_OUT("@msg", String.Empty, SqlDbType.NVarChar, 4000)
-                params(5) = DBG.GP_OUT("@totIntero", 0, SqlDbType.Float, 0)
-                params(6) = DBG.GP_OUT("@totSfuso", 0, SqlDbType.Float, 0)
+                params(2) = GestioneDB.GetPar__IN("@dal", _dataInizio, SqlDbType.SmallDateTime, 0)
+                params(3) = GestioneDB.GetPar__IN("@al", _dataFine, SqlDbType.SmallDateTime, 0)
+                params(4) = GestioneDB.GetPar_OUT("@msg", String.Empty, SqlDbType.NVarChar, 4000)
+                params(5) = GestioneDB.GetPar_OUT("@totIntero", 0, SqlDbType.Float, 0)
+                params(6) = GestioneDB.GetPar_OUT("@totSfuso", 0, SqlDbType.Float, 0)
 
                 ' The procedure chosen here and the parameter placed in slot 1 above both follow
                 ' _rbCausale.Checked. Change both tests together, or a reason code reaches the
                 ' product procedure or the reverse.
-                DBG.FillDTBySP(cn, Nothing, CStr(IIf(_rbCausale.Checked, "SP_REPORT_MOVIMENTI_CAUSALI_ON_DEMAND", "SP_REPORT_MOVIMENTI_PRODOTTI_CAUSALI_ON_DEMAND")), params, dt)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, CStr(IIf(_rbCausale.Checked, "SP_REPORT_MOVIMENTI_CAUSALI_ON_DEMAND", "SP_REPORT_MOVIMENTI_PRODOTTI_CAUSALI_ON_DEMAND")), params, dt)
                 ' A non-empty @msg is the failure signal: its text becomes the exception message
                 ' and the totals are not read.
                 If CStr(params(4).Value) <> String.Empty Then
@@ -1086,15 +1086,15 @@ Public Class A092_StampeStatistiche
 
         Try
             dt = New DataTable("REPORT_MOVIMENTICAUSALIONDEMAND")
-            Using cn As New SqlClient.SqlConnection(DBG.get_CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 ReDim params(4)
-                params(0) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
-                params(1) = DBG.GP__IN("@dal", _dataInizio, SqlDbType.SmallDateTime, 0)
-                params(2) = DBG.GP__IN("@al", _dataFine, SqlDbType.SmallDateTime, 0)
-                params(3) = DBG.GP_OUT("@msg", String.Empty, SqlDbType.NVarChar, 4000)
-                params(4) = DBG.GP_OUT("@denAz", String.Empty, SqlDbType.NVarChar, 4000)
+                params(0) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                params(1) = GestioneDB.GetPar__IN("@dal", _dataInizio, SqlDbType.SmallDateTime, 0)
+                params(2) = GestioneDB.GetPar__IN("@al", _dataFine, SqlDbType.SmallDateTime, 0)
+                params(3) = GestioneDB.GetPar_OUT("@msg", String.Empty, SqlDbType.NVarChar, 4000)
+                params(4) = GestioneDB.GetPar_OUT("@denAz", String.Empty, SqlDbType.NVarChar, 4000)
 
-                DBG.FillDTBySP(cn, Nothing, "SP_REPORT_MOVIMENTI_ALL_CAUSALI_ON_DEMAND", params, dt)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_REPORT_MOVIMENTI_ALL_CAUSALI_ON_DEMAND", params, dt)
                 If CStr(params(3).Value) <> String.Empty Then
                     Throw New Exception(CStr(params(3).Value))
                 End If
@@ -1123,7 +1123,7 @@ Public Class A092_StampeStatistiche
         _listaCausali(0) = String.Empty
         Try
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_CAUSALI_ON_DEMAND_SELECT", Nothing, dr)
             While dr.Read
@@ -1138,7 +1138,7 @@ Public Class A092_StampeStatistiche
                 dr.Close()
             End If
             dr = Nothing
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub _cmbCausali_selected(sender As Object, e As System.EventArgs) Handles _cmbCausali.SelectedIndexChanged
@@ -1247,7 +1247,7 @@ Public Class A092_StampeStatistiche
             End If
 
             TABELLARICERCACOD.Rows.Clear()
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             If _txt_codice.Text.Length > 0 And Not (_txt_codice.Text.Equals("")) Then
@@ -1287,7 +1287,7 @@ Public Class A092_StampeStatistiche
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -1307,7 +1307,7 @@ Public Class A092_StampeStatistiche
             End If
 
             TABELLARICERCADESC.Rows.Clear()
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             If _txt_descrizione.Text.Length > 0 And Not (_txt_descrizione.Text.Equals("")) Then
@@ -1343,7 +1343,7 @@ Public Class A092_StampeStatistiche
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -1746,9 +1746,9 @@ Public Class A092_StampeStatistiche
         Dim dtRes As DataTable = Nothing
         Try
             dtRes = New DataTable("T")
-            Using cn As New SqlClient.SqlConnection(DBG.get_CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
-                DBG.FillDTBySP(cn, Nothing, "SP_VENDING_MACHINES_LIST_MACHINES", Nothing, dtRes)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_VENDING_MACHINES_LIST_MACHINES", Nothing, dtRes)
             End Using
             If dtRes.Rows.Count > 0 Then
                 Return True

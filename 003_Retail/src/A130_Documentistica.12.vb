@@ -34,7 +34,7 @@ Partial Public Class A130_Documentistica
         aggiungiElementoMatriceStringhe(_listaCausali)
         _listaCausali(0) = String.Empty
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim commandText As String = "SP_CAUSALI_ON_DEMAND_SELECT"
             GestioneDB.FillReaderBySPInTransazione(cn, Nothing, commandText, Nothing, rd)
@@ -52,7 +52,7 @@ Partial Public Class A130_Documentistica
         Finally
             rd.Close()
             rd = Nothing
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -393,14 +393,14 @@ Partial Public Class A130_Documentistica
         Dim blnRet As Boolean
 
         Try
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
                 '--- eseguo SP
                 Dim parametersOfSp(1) As SqlParameter
                 parametersOfSp(0) = GestioneDB.GetPar__IN("@cliente", _clienteCorrente.codice, SqlDbType.NChar, 16)
                 parametersOfSp(1) = GestioneDB.GetPar_OUT("@result", False, SqlDbType.Bit)
-                DBG.ExecSP(cn, Nothing, "SP_ADE_CHECK_CLIENTE", parametersOfSp, False)
+                GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_ADE_CHECK_CLIENTE", parametersOfSp, False)
 
                 blnRet = parametersOfSp(1).Value
             End Using
@@ -565,17 +565,17 @@ Partial Public Class A130_Documentistica
 
             Dim dtPar(6) As SqlParameter
 
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
-                dtPar(0) = DBG.GP__IN("@idconto", _contoAttivo, SqlDbType.BigInt)
-                dtPar(1) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                dtPar(2) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
-                dtPar(3) = DBG.GP__IN("@forFE", isForFE(), SqlDbType.Bit)
-                dtPar(4) = DBG.GP__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit)
-                dtPar(5) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit)
-                dtPar(6) = DBG.GP__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
-                DBG.FillDTBySP(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO", dtPar, _DatiLineeDoc)
+                dtPar(0) = GestioneDB.GetPar__IN("@idconto", _contoAttivo, SqlDbType.BigInt)
+                dtPar(1) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                dtPar(2) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                dtPar(3) = GestioneDB.GetPar__IN("@forFE", isForFE(), SqlDbType.Bit)
+                dtPar(4) = GestioneDB.GetPar__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit)
+                dtPar(5) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit)
+                dtPar(6) = GestioneDB.GetPar__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO", dtPar, _DatiLineeDoc)
             End Using
 
             If _DatiLineeDoc.Rows.Count = 0 Then
@@ -600,18 +600,18 @@ Partial Public Class A130_Documentistica
 
             Dim dtPar(7) As SqlParameter
 
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
-                dtPar(0) = DBG.GP__IN("@idconto", _contoAttivo, SqlDbType.BigInt)
-                dtPar(1) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                dtPar(2) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
-                dtPar(3) = DBG.GP__IN("@forFE", isForFE(), SqlDbType.Bit)
-                dtPar(4) = DBG.GP__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit)
-                dtPar(5) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit)
-                dtPar(6) = DBG.GP__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
-                dtPar(7) = DBG.GP__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int)
-                DBG.FillDTBySP(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO_ESTERE", dtPar, _DatiLineeDoc)
+                dtPar(0) = GestioneDB.GetPar__IN("@idconto", _contoAttivo, SqlDbType.BigInt)
+                dtPar(1) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                dtPar(2) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                dtPar(3) = GestioneDB.GetPar__IN("@forFE", isForFE(), SqlDbType.Bit)
+                dtPar(4) = GestioneDB.GetPar__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit)
+                dtPar(5) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit)
+                dtPar(6) = GestioneDB.GetPar__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
+                dtPar(7) = GestioneDB.GetPar__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO_ESTERE", dtPar, _DatiLineeDoc)
             End Using
 
             If _DatiLineeDoc.Rows.Count = 0 Then
@@ -632,21 +632,21 @@ Partial Public Class A130_Documentistica
             Dim ParametersOfSp(7) As SqlParameter
 
             'Dati Riepilogo
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
 
-                ParametersOfSp(0) = DBG.GP__IN("@contoAttivo", _contoAttivo, SqlDbType.BigInt)
-                ParametersOfSp(1) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                ParametersOfSp(0) = GestioneDB.GetPar__IN("@contoAttivo", _contoAttivo, SqlDbType.BigInt)
+                ParametersOfSp(1) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
                 ' The eligibility enum is sent by its name, at most 2 characters.
-                ParametersOfSp(2) = DBG.GP__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString(), SqlDbType.NVarChar, 2)
-                ParametersOfSp(3) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                ParametersOfSp(4) = DBG.GP_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
-                ParametersOfSp(5) = DBG.GP_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
-                ParametersOfSp(6) = DBG.GP_OUT("@errCode", 0, SqlDbType.Int)
-                ParametersOfSp(7) = DBG.GP_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
+                ParametersOfSp(2) = GestioneDB.GetPar__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString(), SqlDbType.NVarChar, 2)
+                ParametersOfSp(3) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                ParametersOfSp(4) = GestioneDB.GetPar_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
+                ParametersOfSp(5) = GestioneDB.GetPar_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
+                ParametersOfSp(6) = GestioneDB.GetPar_OUT("@errCode", 0, SqlDbType.Int)
+                ParametersOfSp(7) = GestioneDB.GetPar_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
 
-                DBG.FillDTBySP(cn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_CONTO", ParametersOfSp, _DatiRiepilogoDoc)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_CONTO", ParametersOfSp, _DatiRiepilogoDoc)
             End Using
 
             ' A DBNull error code makes CInt throw, which ends in errCode -1.

@@ -15,22 +15,22 @@ Partial Public Class A130_Documentistica
             ' never mix in.
             _DatiRiepilogoDoc = New DataTable("ADE_FT_ORDINARIA_DATI_RIEPILOGO")
             Dim ArrParam(8) As SqlClient.SqlParameter
-            Using conn As New SqlConnection(DBG.CNS)
+            Using conn As New SqlConnection(GestioneDB.CNS)
                 conn.Open()
 
-                ArrParam(0) = DBG.GP__IN("@contoAttivo", _contoAttivo, SqlDbType.BigInt, 0)
-                ArrParam(1) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                ArrParam(0) = GestioneDB.GetPar__IN("@contoAttivo", _contoAttivo, SqlDbType.BigInt, 0)
+                ArrParam(1) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
                 ' Throws when no VAT-chargeability entry is selected. The catch turns this into
                 ' errCode -1.
-                ArrParam(2) = DBG.GP__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString(), SqlDbType.NVarChar, 2)
-                ArrParam(3) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                ArrParam(4) = DBG.GP_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
-                ArrParam(5) = DBG.GP_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
-                ArrParam(6) = DBG.GP_OUT("@errCode", 0, SqlDbType.Int, 0)
-                ArrParam(7) = DBG.GP_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
-                ArrParam(8) = DBG.GP__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
+                ArrParam(2) = GestioneDB.GetPar__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString(), SqlDbType.NVarChar, 2)
+                ArrParam(3) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                ArrParam(4) = GestioneDB.GetPar_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
+                ArrParam(5) = GestioneDB.GetPar_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
+                ArrParam(6) = GestioneDB.GetPar_OUT("@errCode", 0, SqlDbType.Int, 0)
+                ArrParam(7) = GestioneDB.GetPar_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
+                ArrParam(8) = GestioneDB.GetPar__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
 
-                DBG.FillDTBySP(conn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_CONTO_ESTERE", ArrParam, _DatiRiepilogoDoc)
+                GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_CONTO_ESTERE", ArrParam, _DatiRiepilogoDoc)
 
                 ' A nonzero @errCode from the procedure maps to -2. CInt on a DBNull output
                 ' throws, and that is caught and reported as -1. On success errCode is left
@@ -274,13 +274,13 @@ Partial Public Class A130_Documentistica
     End Function
     Private Function ADE_returnCodicePagamentoBELNEZA() As String
         Try
-            Using conn As New SqlConnection(DBG.CNS)
+            Using conn As New SqlConnection(GestioneDB.CNS)
                 conn.Open()
                 Dim ArrPar(1) As SqlClient.SqlParameter
                 ArrPar(0) = GestioneDB.GetPar__IN("@adeCode", _cmbDenPagamento.SelectedValue.ToString(), SqlDbType.NChar, 4)
                 ' An NChar(16) output comes back space-padded to 16 characters.
                 ArrPar(1) = GestioneDB.GetPar_OUT("@result", String.Empty, SqlDbType.NChar, 16)
-                DBG.ExecSP(conn, Nothing, "SP_ADE_RETURN_CODE_PAGAMENTO_BELNEZA", ArrPar, 0)
+                GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_ADE_RETURN_CODE_PAGAMENTO_BELNEZA", ArrPar, 0)
 
                 Return CStr(ArrPar(1).Value)
             End Using

@@ -30,10 +30,10 @@ Partial Public Class A130_Documentistica
 
             dt = New DataTable("T")
 
-            Using conn As New SqlClient.SqlConnection(DBG.CNS)
+            Using conn As New SqlClient.SqlConnection(GestioneDB.CNS)
 
                 conn.Open()
-                DBG.FillDTBySP(conn, Nothing, "SP_ALIQUOTE_SELECT", Nothing, dt)
+                GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_ALIQUOTE_SELECT", Nothing, dt)
 
             End Using
 

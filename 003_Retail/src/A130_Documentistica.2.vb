@@ -321,7 +321,7 @@ Partial Public Class A130_Documentistica
 
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             _comm = _conn.CreateCommand
@@ -354,7 +354,7 @@ Partial Public Class A130_Documentistica
 
         Finally
             ' This is in Finally so it also runs when Open or the procedure fails.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
     ''' <summary>
@@ -368,7 +368,7 @@ Partial Public Class A130_Documentistica
         Dim conn As SqlConnection = Nothing
         Try
             If IsNothing(conn) Then conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim comm As SqlCommand = conn.CreateCommand
@@ -459,7 +459,7 @@ Partial Public Class A130_Documentistica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return cliente
     End Function
@@ -470,7 +470,7 @@ Partial Public Class A130_Documentistica
     Private Function GetComuneByCode(ByVal code As String) As String
         Dim conn As SqlConnection = Nothing
         If IsNothing(conn) Then conn = New SqlConnection
-        conn.ConnectionString = DBG.CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         Dim comm As SqlCommand = conn.CreateCommand
         Dim param As New SqlParameter
@@ -493,7 +493,7 @@ Partial Public Class A130_Documentistica
 
                 .Parameters.Add(param)
                 comm.ExecuteNonQuery()
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
             Throw ex
@@ -508,7 +508,7 @@ Partial Public Class A130_Documentistica
     Private Function GetComune_Dati_ByCode(ByVal code As String, ByVal tipo As Integer) As String
         Dim conn As SqlConnection = Nothing
         If IsNothing(conn) Then conn = New SqlConnection
-        conn.ConnectionString = DBG.CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         Dim comm As SqlCommand = conn.CreateCommand
         Dim param As New SqlParameter
@@ -531,7 +531,7 @@ Partial Public Class A130_Documentistica
 
                 .Parameters.Add(param)
                 comm.ExecuteNonQuery()
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
             Throw ex
@@ -545,7 +545,7 @@ Partial Public Class A130_Documentistica
     Private Function GetTipologiaPagamentoByCode(ByVal code As String) As String
         Dim conn As SqlConnection = Nothing
         If IsNothing(conn) Then conn = New SqlConnection
-        conn.ConnectionString = DBG.CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         Dim comm As SqlCommand = conn.CreateCommand
         Dim param As New SqlParameter
@@ -566,7 +566,7 @@ Partial Public Class A130_Documentistica
 
                 .Parameters.Add(param)
                 comm.ExecuteNonQuery()
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
             Throw ex

@@ -10,7 +10,7 @@ Partial Public Class A130_Documentistica
         Dim cmd As SqlClient.SqlCommand = Nothing
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             cmd = conn.CreateCommand
             With cmd
@@ -24,7 +24,7 @@ Partial Public Class A130_Documentistica
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot)
             errCode = -1
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return p.Value
@@ -38,7 +38,7 @@ Partial Public Class A130_Documentistica
 
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             cmd = conn.CreateCommand
             datareader = Nothing
@@ -60,7 +60,7 @@ Partial Public Class A130_Documentistica
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot)
             errCode = -1
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return result
@@ -326,7 +326,7 @@ Partial Public Class A130_Documentistica
             Dim txt As String = _cmbDenPagamento.Text
 
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -354,7 +354,7 @@ Partial Public Class A130_Documentistica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -392,7 +392,7 @@ Partial Public Class A130_Documentistica
 
         Try
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             cmd = _conn.CreateCommand
             With cmd
@@ -414,7 +414,7 @@ Partial Public Class A130_Documentistica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 

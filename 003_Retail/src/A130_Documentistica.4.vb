@@ -329,7 +329,7 @@ Partial Public Class A130_Documentistica
                 If IsNothing(_conn) Then
                     _conn = New SqlConnection()
                 End If
-                _conn.ConnectionString = DBG.CNS
+                _conn.ConnectionString = GestioneDB.CNS
                 _conn.Open()
                 trans = _conn.BeginTransaction(IsolationLevel.ReadCommitted)
                 cmd = _conn.CreateCommand()
@@ -398,7 +398,7 @@ Partial Public Class A130_Documentistica
                 End If
                 Throw ex
             Finally
-                DBG.KillConn(_conn)
+                GestioneDB.KillConn(_conn)
             End Try
 
             If cashMachineEnabled() Then
@@ -473,7 +473,7 @@ Partial Public Class A130_Documentistica
     Private Sub VentilazioneVariazioneSuTotale()
         Dim conn As New SqlConnection()
         Try
-            conn.ConnectionString = DBG.CNS  ' apro la connessione
+            conn.ConnectionString = GestioneDB.CNS  ' apro la connessione
             conn.Open()
 
             ' dp(6) declares seven elements, indexes 0 to 6.
@@ -495,7 +495,7 @@ Partial Public Class A130_Documentistica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 #End Region
@@ -549,22 +549,22 @@ Partial Public Class A130_Documentistica
             _tabellaAliquote.Clear()         ' svuoto la tabella
             Dim params(8) As SqlParameter    ' preparo i parametri
 
-            Using conn As New SqlConnection(DBG.CNS)
+            Using conn As New SqlConnection(GestioneDB.CNS)
                 conn.Open()
-                params(0) = DBG.GP__IN("@contoAttivo", _contoAttivo, SqlDbType.BigInt, 0)
-                params(1) = DBG.GP__IN("@codOperatore", Operatore._codice, SqlDbType.NChar, 16)
-                params(2) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                params(0) = GestioneDB.GetPar__IN("@contoAttivo", _contoAttivo, SqlDbType.BigInt, 0)
+                params(1) = GestioneDB.GetPar__IN("@codOperatore", Operatore._codice, SqlDbType.NChar, 16)
+                params(2) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
                 Dim decimali As Byte = IIf(_VG_PRECISIONEPREZZI_Attivo, 4, 2)
-                params(3) = DBG.GP__IN("@decimali", decimali, SqlDbType.TinyInt, 0)
+                params(3) = GestioneDB.GetPar__IN("@decimali", decimali, SqlDbType.TinyInt, 0)
 
-                params(4) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                params(4) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
 
-                params(5) = DBG.GPDecimal_OUT("@totaleImponibile", 0, 18, 9, 0)
-                params(6) = DBG.GPDecimal_OUT("@totaleIva", 0, 18, 9, 0)
-                params(7) = DBG.GPDecimal_OUT("@totaleMerce", 0, 18, 9, 0)
-                params(8) = DBG.GPDecimal_OUT("@totaleVariazione", 0, 18, 9, 0)
+                params(5) = GestioneDB.GetParDecimal_OUT("@totaleImponibile", 0, 18, 9, 0)
+                params(6) = GestioneDB.GetParDecimal_OUT("@totaleIva", 0, 18, 9, 0)
+                params(7) = GestioneDB.GetParDecimal_OUT("@totaleMerce", 0, 18, 9, 0)
+                params(8) = GestioneDB.GetParDecimal_OUT("@totaleVariazione", 0, 18, 9, 0)
 
-                DBG.FillDTBySP(conn, Nothing, "SP_CALCOLO_TOTALI_BY_CONTOATTIVO", params, _tabellaAliquote)  ' eseguo la sp che mi calcola la tabella degli elementi
+                GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_CALCOLO_TOTALI_BY_CONTOATTIVO", params, _tabellaAliquote)  ' eseguo la sp che mi calcola la tabella degli elementi
             End Using
 
             ' riporto i valori ai totali della struttura
@@ -595,7 +595,7 @@ Partial Public Class A130_Documentistica
         Dim conn As New SqlConnection()
         Dim Esito As Boolean = False
         Try
-            conn.ConnectionString = DBG.CNS  ' apro la connessione
+            conn.ConnectionString = GestioneDB.CNS  ' apro la connessione
             conn.Open()
 
             Dim pars(5) As SqlParameter
@@ -616,7 +616,7 @@ Partial Public Class A130_Documentistica
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return Esito

@@ -33,7 +33,7 @@ Partial Public Class A130_Documentistica
                 dbConn = New SqlConnection
             End If
 
-            dbConn.ConnectionString = DBG.CNS
+            dbConn.ConnectionString = GestioneDB.CNS
             dbConn.Open()
 
             cmd = dbConn.CreateCommand

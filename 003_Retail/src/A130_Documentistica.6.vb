@@ -187,14 +187,14 @@ Partial Public Class A130_Documentistica
             Dim SqlParam(2) As SqlClient.SqlParameter
 
             ' Using closes the connection even when filling throws.
-            Using cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
 
-                SqlParam(0) = DBG.GP__IN("@idconto", _contoAttivo, SqlDbType.BigInt, 0)
-                SqlParam(1) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                SqlParam(2) = DBG.GP__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                SqlParam(0) = GestioneDB.GetPar__IN("@idconto", _contoAttivo, SqlDbType.BigInt, 0)
+                SqlParam(1) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                SqlParam(2) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
 
-                DBG.FillDTBySP(cn, Nothing, "SP_GET_ATT_IMMEDIATI", SqlParam, _DatiLineeDoc)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_GET_ATT_IMMEDIATI", SqlParam, _DatiLineeDoc)
 
             End Using
 

@@ -163,15 +163,200 @@ Partial Public Class A131_FatturazioneDifferita
             ' The table is created before the query, so a failure returns an empty table rather
             ' than Nothing.
             ListaAliquote = New DataTable("T")
-            Using conn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using conn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 conn.Open()
-                DBG.FillDTBySP(conn, Nothing, "SP_ALIQUOTE_SELECT", Nothing, ListaAliquote)
+                GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_ALIQUOTE_SELECT", Nothing, ListaAliquote)
             End Using
         Catch ex As Exception
             ListaAliquote.Clear()
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
     End Function
+
+#End Region
+
+#Region "Numerazione Documenti con Buchi"
+
+    ''' <summary>
+    ''' The columns bind by DataPropertyName to NUMDOC and DATA, so the stored procedure's result
+    ''' must use these column names or the cells stay blank.
+    ''' </summary>
+    Private Sub formattagrigliaHoles()
+        Try
+            Dim _colonnaNDoc As DataGridViewTextBoxColumn
+            Dim _colonnaData As DataGridViewTextBoxColumn
+
+            'Setto le intestazioni della griglia
+            With _dgv_ListaNumDoc
+                .RowHeadersVisible = False
+                .ColumnHeadersVisible = False
+                .Columns.Clear()
+
+                'Backcolor e ForeColor di default delle celle
+                .DefaultCellStyle.BackColor = Color.White
+                .DefaultCellStyle.ForeColor = Color.Black
+
+                'disabilito multiselezione
+                .MultiSelect = False
+
+                'se è true seleziona tutta la riga altrimenti permette la selezione della singola cella 
+                .SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            End With
+
+            'Creo la colonna del numero
+            _colonnaNDoc = New DataGridViewTextBoxColumn
+            With _colonnaNDoc
+                .Visible = True
+                .HeaderText = ""
+                .DataPropertyName = "NUMDOC"
+                .Name = "NUMDOC"
+                .Width = 30
+                .HeaderCell.Style.ForeColor = Color.SteelBlue
+                .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                .CellTemplate.Style.Format = ""
+                .ReadOnly = True
+                .ValueType = GetType(System.String)
+            End With
+
+            'Creo la colonna della data
+            _colonnaData = New DataGridViewTextBoxColumn
+            With _colonnaData
+                .Visible = True
+                .HeaderText = ""
+                .DataPropertyName = "DATA"
+                .Name = "DATA"
+                .Width = 100
+                .HeaderCell.Style.ForeColor = Color.SteelBlue
+                .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                .CellTemplate.Style.Format = ""
+                .ReadOnly = True
+                .ValueType = GetType(System.String)
+            End With
+
+            _dgv_ListaNumDoc.Columns.Add(_colonnaNDoc)
+            _dgv_ListaNumDoc.Columns.Add(_colonnaData)
+
+            For Each colonna As DataGridViewColumn In _dgv_ListaNumDoc.Columns
+                'disabilita l'ordinamento della griglia per evitare errori sul SortedColumn
+                colonna.SortMode = DataGridViewColumnSortMode.NotSortable
+            Next
+
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Toggles the list of free numbers: hiding it empties its table, showing it reloads it.
+    ''' </summary>
+    Private Sub _bn_ManualDrop_Click(sender As System.Object, e As System.EventArgs) Handles _bn_ManualDrop.Click
+        Try
+            If _dgv_ListaNumDoc.Visible Then
+                _dgv_ListaNumDoc.Visible = False
+                TABELLAHOLES.Rows.Clear()
+            Else
+                ManualDropDown()
+            End If
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the numbers left free in the numbering of the document being generated: invoices
+    ''' (type 7) or attestati (type 8), the types regDocPossibile checks, for the year of the
+    ''' document date, the company and the chosen merchant. The list shows only when it has rows.
+    ''' </summary>
+    Private Sub ManualDropDown()
+        Dim _conn As New SqlClient.SqlConnection
+        Try
+            TABELLAHOLES.Rows.Clear()
+
+            _conn.ConnectionString = GestioneDB.CNS(0)
+            _conn.Open()
+
+            Dim _arPar(3) As SqlClient.SqlParameter
+            _arPar(0) = GestioneDB.GetPar__IN("@codazienda", AppParameters.Azienda, SqlDbType.NChar, 3)
+            _arPar(1) = GestioneDB.GetPar__IN("@anno", Year(_dtp_DataFatturaDifferita.Value), SqlDbType.Int, 0)
+            _arPar(2) = GestioneDB.GetPar__IN("@tipoDoc", IIf(_rbAttestati.Checked, 8, 7), SqlDbType.TinyInt, 0)
+            _arPar(3) = GestioneDB.GetPar__IN("@codEsercente", _Esercente._codice, SqlDbType.NChar, 16)
+
+            GestioneDB.FillDataTableBySPInTransazione(_conn, Nothing, "SP_NEWDOCUMENTI_SELECT_HOLES", _arPar, TABELLAHOLES)
+
+            If TABELLAHOLES.Rows.Count > 0 Then
+                _dgv_ListaNumDoc.DataSource = TABELLAHOLES
+                _dgv_ListaNumDoc.Visible = True
+                _dgv_ListaNumDoc.BringToFront()
+            End If
+
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            GestioneDB.KillConn(_conn)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Down moves into the first row of the open list; any other key hides the list.
+    ''' </summary>
+    Private Sub _txtNumeroDoc_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _txtNumeroDoc.KeyUp
+        Try
+            If e.KeyData = Keys.Down And _dgv_ListaNumDoc.Visible Then
+                _dgv_ListaNumDoc.ClearSelection()
+                _dgv_ListaNumDoc.Rows(0).Cells(0).Selected = True
+                _dgv_ListaNumDoc.Select()
+            Else
+                _dgv_ListaNumDoc.Visible = False
+            End If
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A click on a row copies its number into the number field, then hides and empties the list.
+    ''' </summary>
+    Private Sub _dgv_ListaNumDoc_CellMouseClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_ListaNumDoc.CellMouseClick
+
+        ' A click on the column header arrives with row -1 and is ignored.
+        If e.RowIndex = -1 Then Exit Sub
+
+        Dim _grigliaNumDoc As DataGridView = Nothing
+        Try
+            _grigliaNumDoc = CType(sender, DataGridView)
+            _txtNumeroDoc.Text = _grigliaNumDoc("NUMDOC", _grigliaNumDoc.CurrentCell.RowIndex).Value
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            If Not IsNothing(_grigliaNumDoc) Then
+                _grigliaNumDoc.Visible = False
+                _grigliaNumDoc = Nothing
+                TABELLAHOLES.Rows.Clear()
+            End If
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Enter copies the current row's number like a click; other keys move within the list.
+    ''' </summary>
+    Private Sub _dgv_ListaNumDoc_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaNumDoc.KeyDown
+
+        Dim _grigliaNumDocKey As DataGridView = Nothing
+        Try
+            If e.KeyData = Keys.Enter Then
+                _grigliaNumDocKey = CType(sender, DataGridView)
+                _txtNumeroDoc.Text = _grigliaNumDocKey("NUMDOC", _grigliaNumDocKey.CurrentCell.RowIndex).Value
+            End If
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            If e.KeyData = Keys.Enter AndAlso Not IsNothing(_grigliaNumDocKey) Then
+                _grigliaNumDocKey.Visible = False
+                _grigliaNumDocKey = Nothing
+                TABELLAHOLES.Rows.Clear()
+            End If
+        End Try
+    End Sub
 
 #End Region
 

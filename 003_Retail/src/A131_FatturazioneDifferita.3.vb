@@ -122,10 +122,10 @@ Partial Public Class A131_FatturazioneDifferita
                     cmd = Nothing
                     Trans = Nothing
                     Try
-                        ' _conn is reused across calls. DBG.KillConn in the Finally block runs on
+                        ' _conn is reused across calls. GestioneDB.KillConn in the Finally block runs on
                         ' every exit.
                         If IsNothing(_conn) Then _conn = New SqlConnection
-                        _conn.ConnectionString = DBG.CNS
+                        _conn.ConnectionString = GestioneDB.CNS
                         _conn.Open()
 
                         Trans = _conn.BeginTransaction(IsolationLevel.ReadCommitted)
@@ -197,7 +197,7 @@ Partial Public Class A131_FatturazioneDifferita
                             Trans.Rollback() : Trans = Nothing
                         End If
                     Finally
-                        DBG.KillConn(_conn)
+                        GestioneDB.KillConn(_conn)
                     End Try
             End Select
         Catch ex As Exception
@@ -216,7 +216,7 @@ Partial Public Class A131_FatturazioneDifferita
         Trans = Nothing
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             Trans = _conn.BeginTransaction(IsolationLevel.ReadUncommitted)
             cmd = _conn.CreateCommand
@@ -309,7 +309,7 @@ Partial Public Class A131_FatturazioneDifferita
                 IO.File.Delete(_reportPathSave)
             End If
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 #End Region
@@ -342,7 +342,7 @@ Partial Public Class A131_FatturazioneDifferita
         Dim conn As New SqlConnection
         Dim res As Boolean = False
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             Dim prm(5) As SqlParameter
             prm(0) = GestioneDB.GetPar__IN("@codAzienda", AppParameters.Azienda, SqlDbType.NChar, 16)
@@ -360,7 +360,7 @@ Partial Public Class A131_FatturazioneDifferita
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return res
     End Function
@@ -373,7 +373,7 @@ Partial Public Class A131_FatturazioneDifferita
         Dim cmd As SqlCommand = Nothing
         Try
             If IsNothing(conn) Then conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             cmd = conn.CreateCommand
@@ -398,7 +398,7 @@ Partial Public Class A131_FatturazioneDifferita
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
     ''' <summary>
@@ -529,7 +529,7 @@ Partial Public Class A131_FatturazioneDifferita
         Try
 
             If IsNothing(conn) Then conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             cmd = conn.CreateCommand
@@ -553,7 +553,7 @@ Partial Public Class A131_FatturazioneDifferita
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 #End Region

@@ -250,7 +250,7 @@ Partial Public Class A131_FatturazioneDifferita
                 Exit Sub
             End If
 
-            conn.ConnectionString = DBG.get_CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             ' The transaction only wraps reads. ReadUncommitted lets the totals include rows other
@@ -290,7 +290,7 @@ Partial Public Class A131_FatturazioneDifferita
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub

@@ -527,7 +527,7 @@ Partial Public Class A131_FatturazioneDifferita
         Dim cns As New Data.SqlClient.SqlConnection
 
         Try
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
 
             ' The rows are cleared before the fill, so a failed query leaves an empty list rather
@@ -551,7 +551,7 @@ Partial Public Class A131_FatturazioneDifferita
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
 
         Finally
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
             Cursor.Current = Cursors.Default
 
         End Try
@@ -572,7 +572,7 @@ Partial Public Class A131_FatturazioneDifferita
 
             If _Cliente.codice = Nothing Then Exit Sub
 
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
 
             ' Dim pars(5) gives six slots, indexes 0 to 5.
@@ -601,7 +601,7 @@ Partial Public Class A131_FatturazioneDifferita
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
 
         Finally
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
             Cursor.Current = Cursors.Default
 
         End Try

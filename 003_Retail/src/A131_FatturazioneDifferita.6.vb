@@ -287,7 +287,7 @@ proseguiConElaborazione:
         Dim dt As New DataTable("RPT_NEW_DOCUMENTO")
 
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             ' Upper bound 2 gives three parameters when an excluded group is configured, otherwise
@@ -314,7 +314,7 @@ proseguiConElaborazione:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         ' After an error the message has already been shown, and the table comes back empty or
@@ -333,7 +333,7 @@ proseguiConElaborazione:
             _tabellaAliquote.Clear()
 
             cn = New SqlConnection()
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             pars(0) = GestioneDB.GetPar__IN("@tipoDoc", IIf(_rbFatture.Checked, 1, 6), SqlDbType.TinyInt)
@@ -361,7 +361,7 @@ proseguiConElaborazione:
             ' preview follows a failed calculation.
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -372,7 +372,7 @@ proseguiConElaborazione:
 
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             pars(0) = GestioneDB.GetPar__IN("@codazienda", AppParameters.Azienda, SqlDbType.NChar, 3)
@@ -395,7 +395,7 @@ proseguiConElaborazione:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub

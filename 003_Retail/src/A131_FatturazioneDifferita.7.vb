@@ -157,7 +157,7 @@ Partial Public Class A131_FatturazioneDifferita
     Private Function ADE_CheckCessionario() As Boolean
         Try
 
-            Using cn As New SqlConnection(DBG.CNS(0))
+            Using cn As New SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
 
                 ' VB array bounds are upper indices: param(1) holds two parameters, param(10)
@@ -167,7 +167,7 @@ Partial Public Class A131_FatturazioneDifferita
                 param(0) = GestioneDB.GetPar__IN("@cliente", Me._Cliente.codice, SqlDbType.NChar, 16)
                 param(1) = GestioneDB.GetPar_OUT("@result", False, SqlDbType.Bit, 0)
 
-                DBG.ExecSP(cn, Nothing, "SP_ADE_CHECK_CLIENTE", param, 0)
+                GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_ADE_CHECK_CLIENTE", param, 0)
 
                 ' A DBNull output fails the Boolean conversion and ends in the catch, returning
                 ' False. Returning inside Using still closes the connection.
@@ -328,24 +328,24 @@ Partial Public Class A131_FatturazioneDifferita
             _DatiRiepilogoDoc = New DataTable("ADE_FT_ORDINARIA_DATI_RIEPILOGO")
 
             Dim param(10) As SqlClient.SqlParameter
-            Using cn As New SqlConnection(DBG.CNS(0))
+            Using cn As New SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
 
-                param(0) = DBG.GP__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
-                param(1) = DBG.GP__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
+                param(0) = GestioneDB.GetPar__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
+                param(1) = GestioneDB.GetPar__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
                 ' SmallDateTime keeps whole minutes and covers 1900-01-01 to 2079-06-06. 23:59:30
                 ' rounds up to 00:00 of the next day, and dates outside the range fail.
-                param(2) = DBG.GP__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
-                param(3) = DBG.GP__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
-                param(4) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                param(5) = DBG.GP__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString, SqlDbType.NVarChar, 2)
-                param(6) = DBG.GP__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
-                param(7) = DBG.GP_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
-                param(8) = DBG.GP_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
-                param(9) = DBG.GP_OUT("@errCode", 0, SqlDbType.Int, 0)
-                param(10) = DBG.GP_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
+                param(2) = GestioneDB.GetPar__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
+                param(3) = GestioneDB.GetPar__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
+                param(4) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                param(5) = GestioneDB.GetPar__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString, SqlDbType.NVarChar, 2)
+                param(6) = GestioneDB.GetPar__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
+                param(7) = GestioneDB.GetPar_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
+                param(8) = GestioneDB.GetPar_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
+                param(9) = GestioneDB.GetPar_OUT("@errCode", 0, SqlDbType.Int, 0)
+                param(10) = GestioneDB.GetPar_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
 
-                DBG.FillDTBySP(cn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO", param, _DatiRiepilogoDoc)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO", param, _DatiRiepilogoDoc)
 
             End Using
 
@@ -377,23 +377,23 @@ Partial Public Class A131_FatturazioneDifferita
             _DatiRiepilogoDoc = New DataTable("ADE_FT_ORDINARIA_DATI_RIEPILOGO")
 
             Dim param(11) As SqlClient.SqlParameter
-            Using cn As New SqlConnection(DBG.CNS(0))
+            Using cn As New SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
 
-                param(0) = DBG.GP__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
-                param(1) = DBG.GP__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
-                param(2) = DBG.GP__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
-                param(3) = DBG.GP__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
-                param(4) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                param(5) = DBG.GP__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString, SqlDbType.NVarChar, 2)
-                param(6) = DBG.GP__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
-                param(7) = DBG.GP_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
-                param(8) = DBG.GP_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
-                param(9) = DBG.GP_OUT("@errCode", 0, SqlDbType.Int, 0)
-                param(10) = DBG.GP_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
-                param(11) = DBG.GP__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
+                param(0) = GestioneDB.GetPar__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
+                param(1) = GestioneDB.GetPar__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
+                param(2) = GestioneDB.GetPar__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
+                param(3) = GestioneDB.GetPar__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
+                param(4) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                param(5) = GestioneDB.GetPar__IN("@esigibilitaIVA", _cmbListaEsigibilitaIVA.SelectedValue.ToString, SqlDbType.NVarChar, 2)
+                param(6) = GestioneDB.GetPar__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
+                param(7) = GestioneDB.GetPar_OUT("@importoTotaleDocumento", String.Empty, SqlDbType.NVarChar, 50)
+                param(8) = GestioneDB.GetPar_OUT("@arrotondamento", String.Empty, SqlDbType.NVarChar, 50)
+                param(9) = GestioneDB.GetPar_OUT("@errCode", 0, SqlDbType.Int, 0)
+                param(10) = GestioneDB.GetPar_OUT("@importoTotalePagamento", String.Empty, SqlDbType.NVarChar, 50)
+                param(11) = GestioneDB.GetPar__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
 
-                DBG.FillDTBySP(cn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO_ESTERE", param, _DatiRiepilogoDoc)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO_ESTERE", param, _DatiRiepilogoDoc)
 
             End Using
 
@@ -436,25 +436,25 @@ Partial Public Class A131_FatturazioneDifferita
             _DatiLineeDoc = New DataTable("ADE_FT_ORDINARIA_DETTAGLIO_LINEE")
 
             Dim param(11) As SqlClient.SqlParameter
-            Using cn As New SqlConnection(DBG.CNS(0))
+            Using cn As New SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
 
-                param(0) = DBG.GP__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
-                param(1) = DBG.GP__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
-                param(2) = DBG.GP__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
-                param(3) = DBG.GP__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
-                param(4) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                param(5) = DBG.GP__IN("@isDettagliata", _rbDettagliata.Checked, SqlDbType.Bit, 0)
-                param(6) = DBG.GP__IN("@forFE", isForFE(), SqlDbType.Bit, 0)
+                param(0) = GestioneDB.GetPar__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
+                param(1) = GestioneDB.GetPar__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
+                param(2) = GestioneDB.GetPar__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
+                param(3) = GestioneDB.GetPar__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
+                param(4) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                param(5) = GestioneDB.GetPar__IN("@isDettagliata", _rbDettagliata.Checked, SqlDbType.Bit, 0)
+                param(6) = GestioneDB.GetPar__IN("@forFE", isForFE(), SqlDbType.Bit, 0)
 
                 ' This screen never asks for grouped lines.
-                param(7) = DBG.GP__IN("@isRaggruppata", False, SqlDbType.Bit, 0)
-                param(8) = DBG.GP__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
-                param(9) = DBG.GP__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
-                param(10) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
-                param(11) = DBG.GP__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
+                param(7) = GestioneDB.GetPar__IN("@isRaggruppata", False, SqlDbType.Bit, 0)
+                param(8) = GestioneDB.GetPar__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
+                param(9) = GestioneDB.GetPar__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
+                param(10) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
+                param(11) = GestioneDB.GetPar__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
 
-                DBG.FillDTBySP(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", param, _DatiLineeDoc)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", param, _DatiLineeDoc)
 
             End Using
 
@@ -489,25 +489,25 @@ Partial Public Class A131_FatturazioneDifferita
             _DatiLineeDoc = New DataTable("ADE_FT_ORDINARIA_DETTAGLIO_LINEE")
 
             Dim param(12) As SqlClient.SqlParameter
-            Using cn As New SqlConnection(DBG.CNS(0))
+            Using cn As New SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
 
-                param(0) = DBG.GP__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
-                param(1) = DBG.GP__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
-                param(2) = DBG.GP__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
-                param(3) = DBG.GP__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
-                param(4) = DBG.GP__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
-                param(5) = DBG.GP__IN("@isDettagliata", _rbDettagliata.Checked, SqlDbType.Bit, 0)
-                param(6) = DBG.GP__IN("@forFE", isForFE(), SqlDbType.Bit, 0)
+                param(0) = GestioneDB.GetPar__IN("@codazienda", _wrapperAzienda, SqlDbType.NChar, 3)
+                param(1) = GestioneDB.GetPar__IN("@dataInizioRicerca", _dtpDalladata.Value, SqlDbType.SmallDateTime, 0)
+                param(2) = GestioneDB.GetPar__IN("@dataFineRicerca", _dtpAlladata.Value, SqlDbType.SmallDateTime, 0)
+                param(3) = GestioneDB.GetPar__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
+                param(4) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
+                param(5) = GestioneDB.GetPar__IN("@isDettagliata", _rbDettagliata.Checked, SqlDbType.Bit, 0)
+                param(6) = GestioneDB.GetPar__IN("@forFE", isForFE(), SqlDbType.Bit, 0)
 
-                param(7) = DBG.GP__IN("@isRaggruppata", False, SqlDbType.Bit, 0)
-                param(8) = DBG.GP__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
-                param(9) = DBG.GP__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
-                param(10) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
-                param(11) = DBG.GP__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
-                param(12) = DBG.GP__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
+                param(7) = GestioneDB.GetPar__IN("@isRaggruppata", False, SqlDbType.Bit, 0)
+                param(8) = GestioneDB.GetPar__IN("@codesercente", _Esercente._codice, SqlDbType.NChar, 16)
+                param(9) = GestioneDB.GetPar__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
+                param(10) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
+                param(11) = GestioneDB.GetPar__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
+                param(12) = GestioneDB.GetPar__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
 
-                DBG.FillDTBySP(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO_ESTERE", param, _DatiLineeDoc)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO_ESTERE", param, _DatiLineeDoc)
 
             End Using
 

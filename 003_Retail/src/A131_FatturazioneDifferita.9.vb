@@ -196,7 +196,7 @@ Partial Public Class A131_FatturazioneDifferita
         Try
 
 
-            connRighe.ConnectionString = DBG.get_CNS(0)
+            connRighe.ConnectionString = GestioneDB.CNS(0)
             connRighe.Open()
 
             Dim parDCMs(6) As SqlParameter
@@ -204,9 +204,9 @@ Partial Public Class A131_FatturazioneDifferita
             parDCMs(1) = GestioneDB.GetPar__IN("@codGruppoEscluso", _VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
             parDCMs(2) = GestioneDB.GetPar__IN("@forFE", False, SqlDbType.Bit, 0)
             parDCMs(3) = GestioneDB.GetPar__IN("@button", 0, SqlDbType.TinyInt, 0)
-            parDCMs(4) = DBG.GP__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
-            parDCMs(5) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
-            parDCMs(6) = DBG.GP__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
+            parDCMs(4) = GestioneDB.GetPar__IN("@CodProdottoEnabled", _VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
+            parDCMs(5) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", _VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
+            parDCMs(6) = GestioneDB.GetPar__IN("@CodiceTipo", _VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
 
             Dim trans As SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(connRighe, trans, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO", parDCMs, DatiDettaglioLinee)
@@ -219,7 +219,7 @@ Partial Public Class A131_FatturazioneDifferita
             Throw ex
         Finally
             ' The connection is killed here on both success and failure.
-            DBG.KillConn(connRighe)
+            GestioneDB.KillConn(connRighe)
         End Try
 
         Return DatiDettaglioLinee
@@ -236,7 +236,7 @@ Partial Public Class A131_FatturazioneDifferita
             ' kills it after every call.
             If IsNothing(_conn) OrElse Not _conn.State = ConnectionState.Open Then
                 _conn = New SqlConnection
-                _conn.ConnectionString = DBG.get_CNS(0)
+                _conn.ConnectionString = GestioneDB.CNS(0)
                 _conn.Open()
             End If
 
@@ -294,7 +294,7 @@ Partial Public Class A131_FatturazioneDifferita
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub

@@ -197,7 +197,7 @@ Public Class A134_DocumentisticaDatiRicerca
         Try
 
             If IsNothing(cn) Then cn = New SqlConnection()
-            cn.ConnectionString = _DBG.CNS(_DBG._VG_Global_Azienda)
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             cmd = cn.CreateCommand
             With cmd
@@ -291,7 +291,7 @@ Public Class A134_DocumentisticaDatiRicerca
         Dim cn As New SqlConnection
         Try
             If IsNothing(cn) Then cn = New SqlConnection()
-            cn.ConnectionString = _DBG.CNS(_DBG._VG_Global_Azienda)
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             cmd = cn.CreateCommand
             With cmd

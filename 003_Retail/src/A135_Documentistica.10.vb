@@ -19,7 +19,7 @@ Partial Public Class A135_Documentistica
 
             If IsNothing(myConn) Then myConn = New SqlConnection()
 
-            myConn.ConnectionString = DBG.CNS(0)
+            myConn.ConnectionString = GestioneDB.CNS(0)
             myConn.Open()
 
             cmd = myConn.CreateCommand
@@ -103,7 +103,7 @@ Partial Public Class A135_Documentistica
         Finally
             ' Exit Sub inside Try still runs Finally, so the connection is released on the error
             ' path too.
-            DBG.KillConn(myConn)
+            GestioneDB.KillConn(myConn)
         End Try
 
     End Sub
@@ -117,7 +117,7 @@ Partial Public Class A135_Documentistica
         Dim myConn As SqlConnection = New SqlConnection()
 
         Try
-            myConn.ConnectionString = DBG.CNS(0)
+            myConn.ConnectionString = GestioneDB.CNS(0)
             myConn.Open()
 
             ' A VB array bound is the last index, so (6) holds seven parameters, indices 0 to 6.
@@ -127,9 +127,9 @@ Partial Public Class A135_Documentistica
             sqlParam(1) = GestioneDB.GetPar__IN("@codGruppoEscluso", Libreria_Impostazioni._VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
             sqlParam(2) = GestioneDB.GetPar__IN("@forFE", isForFE(), SqlDbType.Bit, 0)
             sqlParam(3) = GestioneDB.GetPar__IN("@button", _bnAttivo, SqlDbType.TinyInt, 0)
-            sqlParam(4) = DBG.GP__IN("@CodProdottoEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
-            sqlParam(5) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
-            sqlParam(6) = DBG.GP__IN("@CodiceTipo", Libreria_Impostazioni._VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
+            sqlParam(4) = GestioneDB.GetPar__IN("@CodProdottoEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
+            sqlParam(5) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
+            sqlParam(6) = GestioneDB.GetPar__IN("@CodiceTipo", Libreria_Impostazioni._VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
 
             Dim tmpTs As SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(myConn, tmpTs, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO", sqlParam, tmpLine)
@@ -141,7 +141,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myConn)
+            GestioneDB.KillConn(myConn)
         End Try
 
         Return tmpLine
@@ -157,7 +157,7 @@ Partial Public Class A135_Documentistica
         Dim myConn As SqlConnection = New SqlConnection()
 
         Try
-            myConn.ConnectionString = DBG.CNS(0)
+            myConn.ConnectionString = GestioneDB.CNS(0)
             myConn.Open()
 
             ' Eight parameters, because @idAliquota is added at index 7.
@@ -167,10 +167,10 @@ Partial Public Class A135_Documentistica
             sqlParam(1) = GestioneDB.GetPar__IN("@codGruppoEscluso", Libreria_Impostazioni._VG_DOCUMENTI_GRUPPO_ESCLUSO, SqlDbType.NChar, 16)
             sqlParam(2) = GestioneDB.GetPar__IN("@forFE", isForFE(), SqlDbType.Bit, 0)
             sqlParam(3) = GestioneDB.GetPar__IN("@button", _bnAttivo, SqlDbType.TinyInt, 0)
-            sqlParam(4) = DBG.GP__IN("@CodProdottoEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
-            sqlParam(5) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
-            sqlParam(6) = DBG.GP__IN("@CodiceTipo", Libreria_Impostazioni._VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
-            sqlParam(7) = DBG.GP__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
+            sqlParam(4) = GestioneDB.GetPar__IN("@CodProdottoEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoEnabled, SqlDbType.Bit, 0)
+            sqlParam(5) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
+            sqlParam(6) = GestioneDB.GetPar__IN("@CodiceTipo", Libreria_Impostazioni._VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
+            sqlParam(7) = GestioneDB.GetPar__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
 
             Dim tmpTs As SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(myConn, tmpTs, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO_ESTERE", sqlParam, tmpLine)
@@ -180,7 +180,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myConn)
+            GestioneDB.KillConn(myConn)
         End Try
 
         Return tmpLine
@@ -196,7 +196,7 @@ Partial Public Class A135_Documentistica
         Dim myConn As SqlConnection = New SqlConnection()
 
         Try
-            myConn.ConnectionString = DBG.CNS(0)
+            myConn.ConnectionString = GestioneDB.CNS(0)
             myConn.Open()
 
             ' Three parameters, indices 0 to 2.
@@ -216,7 +216,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(myConn)
+            GestioneDB.KillConn(myConn)
         End Try
 
         Return tmpLine

@@ -420,7 +420,7 @@ Partial Public Class A135_Documentistica
         Try
             Dim nextId As SqlParameter = Nothing
             If IsNothing(cn) Then cn = New SqlConnection
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             cm = cn.CreateCommand
 
@@ -448,7 +448,7 @@ Partial Public Class A135_Documentistica
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -461,7 +461,7 @@ Partial Public Class A135_Documentistica
         Dim trn As SqlTransaction = Nothing
         Dim par(16) As SqlParameter
 
-        Using cn As New SqlConnection(DBG.CNS(0))
+        Using cn As New SqlConnection(GestioneDB.CNS(0))
             Try
                 cn.Open()
                 trn = cn.BeginTransaction(IsolationLevel.ReadCommitted)
@@ -497,7 +497,7 @@ Partial Public Class A135_Documentistica
                 par(14) = GestioneDB.GetPar__IN("@TipoSezionale", _EsercenteAttuale._FE_TipoSezionale, SqlDbType.Bit, 0)
                 par(15) = GestioneDB.GetPar__IN("@NO_ADE_MODALITY_Pagamento", noAdEPagamenti(), SqlDbType.Bit, 0)
                 par(16) = GestioneDB.GetPar__IN("@tipologiapagamento", _clienteCorrente.TipologiaPagamento, SqlDbType.NVarChar, 100)
-                DBG.ExecSP(cn, trn, "SP_FATTURA_NOTE_DI_CREDITO_INSERT", par, 0)
+                GestioneDB.EseguiSPInTransazione(cn, trn, "SP_FATTURA_NOTE_DI_CREDITO_INSERT", par, 0)
 
                 ' Only an @esito of 0 counts as failure. Any other value is accepted.
                 If CInt(par(6).Value) = 0 Then Throw New Exception("Errore nella creazione della nota di credito")

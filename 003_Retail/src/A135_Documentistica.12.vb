@@ -391,11 +391,11 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
     Private Function recuperaFatturaFromNotaCredito() As String
         Dim myPars(1) As SqlParameter
         Try
-            Using myConnection As New SqlConnection(DBG.CNS(0))
+            Using myConnection As New SqlConnection(GestioneDB.CNS(0))
                 myConnection.Open()
                 myPars(0) = GestioneDB.GetPar__IN("@codeDocumento", _codDocumento, SqlDbType.NChar, 16)
                 myPars(1) = GestioneDB.GetPar_OUT("@numOUT", String.Empty, SqlDbType.NVarChar, -1)
-                DBG.ExecSP(myConnection, Nothing, "SP_FATTURA_NOTE_DI_CREDITO_RETURN", myPars, 0)
+                GestioneDB.EseguiSPInTransazione(myConnection, Nothing, "SP_FATTURA_NOTE_DI_CREDITO_RETURN", myPars, 0)
                 Return myPars(1).Value
             End Using
         Catch ex As Exception
@@ -410,12 +410,12 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Function ADE_CheckCessionario() As Boolean
         Try
-            Using myConnection As New SqlConnection(DBG.CNS(0))
+            Using myConnection As New SqlConnection(GestioneDB.CNS(0))
                 myConnection.Open()
                 Dim myPars(1) As SqlParameter
                 myPars(0) = GestioneDB.GetPar__IN("@cliente", _codCliente, SqlDbType.NChar, 16)
                 myPars(1) = GestioneDB.GetPar_OUT("@result", False, SqlDbType.Bit, 0)
-                DBG.ExecSP(myConnection, Nothing, "SP_ADE_CHECK_CLIENTE", myPars, 0)
+                GestioneDB.EseguiSPInTransazione(myConnection, Nothing, "SP_ADE_CHECK_CLIENTE", myPars, 0)
                 Return myPars(1).Value
             End Using
         Catch ex As Exception

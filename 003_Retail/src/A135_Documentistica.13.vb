@@ -55,7 +55,7 @@ Partial Public Class A135_Documentistica
         Dim sqlConnect As New SqlClient.SqlConnection
         Dim Ris As Boolean = False
         Try
-            sqlConnect.ConnectionString = DBG.CNS
+            sqlConnect.ConnectionString = GestioneDB.CNS
             sqlConnect.Open()
 
             ' The array has six elements, indexes 0 to 5.
@@ -78,7 +78,7 @@ Partial Public Class A135_Documentistica
             Msg.Err(GestioneErrori.TraceErr(ex))
         Finally
             ' The connection is closed whether or not the procedure ran.
-            DBG.KillConn(sqlConnect)
+            GestioneDB.KillConn(sqlConnect)
         End Try
         Return Ris
     End Function
@@ -232,10 +232,10 @@ Partial Public Class A135_Documentistica
         Try
             res = New DataTable("T")
 
-            Using cn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 cn.Open()
                 'PART SET ALIQUOTE
-                DBG.FillDTBySP(cn, Nothing, "SP_ALIQUOTE_SELECT", Nothing, res)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_ALIQUOTE_SELECT", Nothing, res)
             End Using
 
         Catch ex As Exception

@@ -39,14 +39,14 @@ Partial Public Class A135_Documentistica
     Public Function docXml() As String
         docXml = String.Empty
         Try
-            Using conn As New SqlClient.SqlConnection(DBG.CNS)
+            Using conn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 conn.Open()
                 Dim parSPLst(1) As SqlClient.SqlParameter
                 ' The document code is sent as a fixed-length NChar of 16.
                 parSPLst(0) = GestioneDB.GetPar__IN("@codDoc", _codDocumento, SqlDbType.NChar, 16)
                 parSPLst(1) = GestioneDB.GetPar_OUT("@docXML", String.Empty, SqlDbType.NVarChar)
-                DBG.ExecSP(conn, Nothing, "SP_ADE_SELECT_INFO_FILE_BY_CODDOC", parSPLst, Libreria_Impostazioni._VG_errMode)
-                ' Read only after ExecSP, because that call fills the output parameter.
+                GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_ADE_SELECT_INFO_FILE_BY_CODDOC", parSPLst, Libreria_Impostazioni._VG_errMode)
+                ' Read only after EseguiSPInTransazione, because that call fills the output parameter.
                 docXml = parSPLst(1).Value
             End Using
         Catch ex As Exception

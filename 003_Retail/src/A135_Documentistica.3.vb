@@ -238,7 +238,7 @@ Partial Public Class A135_Documentistica
         Dim r As DataRow
         Dim t As New DataTable("NUMERI")
         Try
-            CONNECTION.ConnectionString = DBG.CNS
+            CONNECTION.ConnectionString = GestioneDB.CNS
             CONNECTION.Open()
             'Salvo i valori correnti
             Dim parameters(1) As SqlParameter
@@ -274,7 +274,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.KillConn(CONNECTION)
+            GestioneDB.KillConn(CONNECTION)
         End Try
 
     End Sub
@@ -284,7 +284,7 @@ Partial Public Class A135_Documentistica
         Dim CONNECTION As New SqlConnection
 
         Try
-            CONNECTION.ConnectionString = DBG.CNS
+            CONNECTION.ConnectionString = GestioneDB.CNS
             CONNECTION.Open()
 
             'Salvo i valori correnti
@@ -322,7 +322,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.KillConn(CONNECTION)
+            GestioneDB.KillConn(CONNECTION)
             ' Reloading and resetting in Finally means the boxes always show what the database
             ' holds, and the user has to select the document type again before the next change.
             recuperoProxNumeri()
@@ -481,7 +481,7 @@ Partial Public Class A135_Documentistica
         Dim CONNECTION As New SqlConnection
 
         Try
-            CONNECTION.ConnectionString = DBG.CNS
+            CONNECTION.ConnectionString = GestioneDB.CNS
             CONNECTION.Open()
 
             'Salvo i valori correnti
@@ -505,7 +505,7 @@ Partial Public Class A135_Documentistica
             ' Errors are passed on to the caller, which shows them.
             Throw ex
         Finally
-            DBG.KillConn(CONNECTION)
+            GestioneDB.KillConn(CONNECTION)
         End Try
     End Sub
 #End Region

@@ -295,7 +295,7 @@ Partial Public Class A135_Documentistica
         _listaClienti(0) = ""
         Try
             '   Apro la connessione con il database a partita IVA
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
 
             '   Prelevo i clienti attualmente in archibio
@@ -315,7 +315,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -641,7 +641,7 @@ Partial Public Class A135_Documentistica
         Try
 
 
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
 
             ''RITORNA OUT DATA
@@ -679,7 +679,7 @@ Partial Public Class A135_Documentistica
             Throw ex
         Finally
             ' The connection is closed here whether the update succeeded or failed.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return rit

@@ -93,7 +93,7 @@ Partial Public Class A135_Documentistica
 
         Try
 
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
 
             CNS.Open()
 
@@ -130,7 +130,7 @@ Partial Public Class A135_Documentistica
         Finally
 
             ' The connection is closed in Finally, on success or failure.
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -231,7 +231,7 @@ Partial Public Class A135_Documentistica
 
         Try
 
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
 
             CNS.Open()
 
@@ -268,7 +268,7 @@ Partial Public Class A135_Documentistica
 
         Finally
 
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -291,7 +291,7 @@ Partial Public Class A135_Documentistica
 
             End If
 
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
 
             CNS.Open()
 
@@ -326,7 +326,7 @@ Partial Public Class A135_Documentistica
 
         Finally
 
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -355,7 +355,7 @@ Partial Public Class A135_Documentistica
 
             End If
 
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
 
             CNS.Open()
 
@@ -402,7 +402,7 @@ Partial Public Class A135_Documentistica
 
         Finally
 
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 

@@ -3,7 +3,7 @@ Imports System.Data
 Imports System.Data.SqlClient
 Imports System.ComponentModel
 Imports System.Drawing
-Imports Retail.DBG
+Imports Retail.GestioneDB
 Imports System.IO.File
 Imports System.Windows.Forms
 Imports System.Web.HttpUtility

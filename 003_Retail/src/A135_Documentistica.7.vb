@@ -21,7 +21,7 @@ Partial Public Class A135_Documentistica
             TABELLARICERCADESC.Rows.Clear()
 
 
-            CNDESC.ConnectionString = DBG.CNS
+            CNDESC.ConnectionString = GestioneDB.CNS
             CNDESC.Open()
 
 
@@ -73,7 +73,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, String.Empty, String.Empty, _VG_errMode), True)
         Finally
-            DBG.KillConn(CNDESC)
+            GestioneDB.KillConn(CNDESC)
         End Try
     End Sub
 
@@ -148,7 +148,7 @@ Partial Public Class A135_Documentistica
 
         Dim CN As New SqlClient.SqlConnection
         Try
-            CN.ConnectionString = DBG.CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim Par(5) As SqlClient.SqlParameter
@@ -177,7 +177,7 @@ Partial Public Class A135_Documentistica
             Throw ex
         Finally
 
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
 
         End Try
 
@@ -385,7 +385,7 @@ Partial Public Class A135_Documentistica
         Dim res As String = String.Empty
 
         Try
-            Using CN As New SqlConnection(DBG.CNS)
+            Using CN As New SqlConnection(GestioneDB.CNS)
 
                 CN.Open()
 
@@ -424,7 +424,7 @@ Partial Public Class A135_Documentistica
             _tabellaAliquote.Clear()
 
             CN = New SqlConnection()
-            CN.ConnectionString = DBG.CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim Par(7) As SqlClient.SqlParameter
@@ -466,7 +466,7 @@ Partial Public Class A135_Documentistica
             Throw ex
 
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
 
         End Try
 

@@ -33,7 +33,7 @@ Partial Public Class A135_Documentistica
         Dim ConnOrig As SqlConnection = Nothing
         Try
             ConnOrig = New SqlConnection
-            ConnOrig.ConnectionString = DBG._CNS
+            ConnOrig.ConnectionString = GestioneDB.CNS
 
             ConnOrig.Open()
             Dim Par(4) As SqlParameter
@@ -58,7 +58,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(ConnOrig)
+            GestioneDB.KillConn(ConnOrig)
         End Try
 
     End Sub
@@ -194,7 +194,7 @@ Partial Public Class A135_Documentistica
             If IsNothing(ConnOrig) = True Then
                 ConnOrig = New SqlConnection
             End If
-            ConnOrig.ConnectionString = DBG._CNS
+            ConnOrig.ConnectionString = GestioneDB.CNS
             ConnOrig.Open()
             cmd = ConnOrig.CreateCommand
 
@@ -218,7 +218,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
         Finally
-            DBG.KillConn(ConnOrig)
+            GestioneDB.KillConn(ConnOrig)
         End Try
 
         Return RptDataTable
@@ -235,7 +235,7 @@ Partial Public Class A135_Documentistica
 
         Try
 
-            ConnOrig.ConnectionString = DBG._CNS
+            ConnOrig.ConnectionString = GestioneDB.CNS
             ConnOrig.Open()
 
 
@@ -263,7 +263,7 @@ Partial Public Class A135_Documentistica
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
 
         Finally
-            DBG.KillConn(ConnOrig)
+            GestioneDB.KillConn(ConnOrig)
         End Try
 
         Return RptDataTable
@@ -289,7 +289,7 @@ Partial Public Class A135_Documentistica
                 conn = New SqlConnection
             End If
 
-            conn.ConnectionString = DBG._CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             CMD = conn.CreateCommand
@@ -384,7 +384,7 @@ Partial Public Class A135_Documentistica
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
 
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
 
         End Try
 
@@ -401,7 +401,7 @@ Partial Public Class A135_Documentistica
             conn = New SqlConnection
         End If
 
-        conn.ConnectionString = DBG._CNS
+        conn.ConnectionString = GestioneDB.CNS
         conn.Open()
         Dim command As SqlCommand
         command = conn.CreateCommand
@@ -420,7 +420,7 @@ Partial Public Class A135_Documentistica
                 End With
                 .Parameters.Add(par)
                 command.ExecuteNonQuery()
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
             Throw ex
@@ -438,7 +438,7 @@ Partial Public Class A135_Documentistica
             conn = New SqlConnection
         End If
 
-        conn.ConnectionString = DBG._CNS
+        conn.ConnectionString = GestioneDB.CNS
         conn.Open()
         Dim command As SqlCommand
         command = conn.CreateCommand
@@ -458,7 +458,7 @@ Partial Public Class A135_Documentistica
                 End With
                 .Parameters.Add(par)
                 command.ExecuteNonQuery()
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
             Throw ex
@@ -474,7 +474,7 @@ Partial Public Class A135_Documentistica
             conn = New SqlConnection
         End If
 
-        conn.ConnectionString = DBG._CNS
+        conn.ConnectionString = GestioneDB.CNS
         conn.Open()
 
         Dim command As SqlCommand
@@ -494,7 +494,7 @@ Partial Public Class A135_Documentistica
                 End With
                 .Parameters.Add(par)
                 command.ExecuteNonQuery()
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
             Throw ex
@@ -525,7 +525,7 @@ Partial Public Class A135_Documentistica
 
         Try
 
-            ConnOrig.ConnectionString = DBG._CNS
+            ConnOrig.ConnectionString = GestioneDB.CNS
             ConnOrig.Open()
 
             Dim Par(6) As SqlParameter
@@ -557,7 +557,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(ConnOrig)
+            GestioneDB.KillConn(ConnOrig)
         End Try
 
     End Sub

@@ -4,7 +4,7 @@ Imports System.IO
 Imports System.Drawing
 
 Imports Retail.Libreria_Impostazioni
-Imports Retail.DBG
+Imports Retail.GestioneDB
 
 Partial Public Class A140_Impostazioni
     Inherits System.Windows.Forms.Form

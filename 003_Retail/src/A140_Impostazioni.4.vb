@@ -13,7 +13,7 @@ Partial Public Class A140_Impostazioni
             End If
             ' ConnectionString cannot be set while the connection is open. This relies on KillConn
             ' in each method's Finally leaving the shared _conn closed.
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             ' The relative path resolves against the current working directory, not the
@@ -42,7 +42,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -53,7 +53,7 @@ Partial Public Class A140_Impostazioni
         Dim DA As SqlClient.SqlDataAdapter
         Dim DS As New DataSet
         Try
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             CMD = _conn.CreateCommand
 
@@ -82,7 +82,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -92,7 +92,7 @@ Partial Public Class A140_Impostazioni
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             CMD = _conn.CreateCommand
 
@@ -109,7 +109,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -119,7 +119,7 @@ Partial Public Class A140_Impostazioni
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             CMD = _conn.CreateCommand
 
@@ -138,7 +138,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -149,7 +149,7 @@ Partial Public Class A140_Impostazioni
             If IsNothing(_conn) Then
                 _conn = New SqlClient.SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             PAR_external = Nothing
             CMD = _conn.CreateCommand
@@ -171,7 +171,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -329,7 +329,7 @@ Partial Public Class A140_Impostazioni
         Dim _conn As New SqlClient.SqlConnection()
 
         Try
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
 
             _conn.Open()
 
@@ -354,7 +354,7 @@ Partial Public Class A140_Impostazioni
             per_validazioneOrari = False
             Throw ex
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
         Return per_validazioneOrari
 
@@ -429,7 +429,7 @@ Partial Public Class A140_Impostazioni
         _listaFornitori = Nothing
         _cmb_fornitore.Items.Clear()
         Try
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             GestioneDB.FillReaderBySPInTransazione(_conn, Nothing, "SP_SELECT_FORNITORE_DENOMINAZIONE", Nothing, DR)
 
@@ -444,7 +444,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 
@@ -478,7 +478,7 @@ Partial Public Class A140_Impostazioni
 
         Dim PARS() As SqlClient.SqlParameter = Nothing
         Try
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
             ' 16 slots, 0 to 15. Slot 15 is the @esito output read after the call.
             ReDim PARS(15)
@@ -566,7 +566,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 End Class

@@ -173,7 +173,7 @@ Partial Public Class A140_Impostazioni
             End If
             ' Setting ConnectionString on an open SqlConnection throws, so every method sharing
             ' _conn must leave it closed in its Finally.
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             command = _conn.CreateCommand
@@ -194,7 +194,7 @@ Partial Public Class A140_Impostazioni
 
 
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
         End Try
     End Sub
@@ -212,7 +212,7 @@ Partial Public Class A140_Impostazioni
             If IsNothing(_conn) Then
                 _conn = New SqlConnection
             End If
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             Dim par_denominazione As SqlParameter = Nothing
@@ -327,7 +327,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
         End Try
 
@@ -565,7 +565,7 @@ Partial Public Class A140_Impostazioni
                 If _txt_CopertoCodprodotto.Text.Trim.Length > 0 Then
 
 
-                    conn.ConnectionString = DBG.CNS
+                    conn.ConnectionString = GestioneDB.CNS
                     conn.Open()
 
                     Dim pars(0) As SqlParameter
@@ -605,7 +605,7 @@ Partial Public Class A140_Impostazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub
@@ -705,7 +705,7 @@ Partial Public Class A140_Impostazioni
 
             If IsNothing(_conn) Then _conn = New SqlConnection
 
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             command = _conn.CreateCommand
@@ -736,7 +736,7 @@ Partial Public Class A140_Impostazioni
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             If Not IsNothing(dataReader) Then dataReader.Close()
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
         End Try
 

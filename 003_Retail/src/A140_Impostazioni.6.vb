@@ -51,15 +51,15 @@ Partial Public Class A140_Impostazioni
             Dim selectedEsercente As Esercente = CType(DirectCast(sender, ComboBox).SelectedValue, Esercente)
 
             '// Database: Setta il parametro SETTINGS_DEFAULT_ESERCETE per ciascuna destinazione d'uso della postazione
-            Using cn = New SqlClient.SqlConnection(DBG.CNS)
+            Using cn = New SqlClient.SqlConnection(GestioneDB.CNS)
                 cn.Open()
                 ' An upper bound of 1 gives two parameters.
                 Dim prm(1) As SqlClient.SqlParameter
 
-                prm(0) = DBG.GP__IN("@CODPOSTAZIONE", Postazione, SqlDbType.NChar, 10)
-                prm(1) = DBG.GP__IN("@CODESERCENTE", selectedEsercente._codice, SqlDbType.NChar, 16)
+                prm(0) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", Postazione, SqlDbType.NChar, 10)
+                prm(1) = GestioneDB.GetPar__IN("@CODESERCENTE", selectedEsercente._codice, SqlDbType.NChar, 16)
 
-                DBG.ExecSP(cn, Nothing, "SP_ESERCENTE_ASSEGNA_DEFAULT_PER_POSTAZIONE", prm)
+                GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_ESERCENTE_ASSEGNA_DEFAULT_PER_POSTAZIONE", prm)
 
             End Using
 

@@ -1,10 +1,14 @@
 Partial Public Class A180_MapTouch
     Inherits System.Windows.Forms.UserControl
 
-    Public ReadOnly Property DATA_ATTUALE() As DateTime
+    Public Property DATA_ATTUALE() As DateTime
         Get
             DATA_ATTUALE = _dataAttuale
         End Get
+        Set(ByVal value As DateTime)
+            _dataAttuale = value
+            _lblData.Text = GetNomeGiorno(value.DayOfWeek()) + " " + value.Day.ToString() + " " + GetNomeMese(value.Month()) + " " + value.Year.ToString()
+        End Set
     End Property
 
     'timer mostra led se è previsto qualcosa oggi

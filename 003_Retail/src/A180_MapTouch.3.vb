@@ -386,7 +386,7 @@ Partial Public Class A180_MapTouch
             ' This compares the buffered table with a fresh read for the group on screen. It never
             ' updates _buffer_DT_PulsantiTouch, so the caller must refresh the buffer itself, or
             ' every later call keeps returning True.
-            If Not DBG.dataTablesAreEqual(_buffer_DT_PulsantiTouch, Get_DT_PulsantiTouch(AppParameters.Radice.ToUpper(), AppParameters.Azienda.ToUpper(), AppParameters.Postazione, _gruppoVisualizzato)) Then
+            If Not GestioneDB.dataTablesAreEqual(_buffer_DT_PulsantiTouch, Get_DT_PulsantiTouch(AppParameters.Radice.ToUpper(), AppParameters.Azienda.ToUpper(), AppParameters.Postazione, _gruppoVisualizzato)) Then
                 DatiPulsantiGruppoCambiati = True
             End If
 

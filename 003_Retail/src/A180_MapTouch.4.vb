@@ -240,7 +240,7 @@ Partial Public Class A180_MapTouch
             ' The connection is opened only when an account above 5000 is found. KillConn in
             ' Finally runs either way.
             If numeroContoTrovato > 5000 Then
-                CNS.ConnectionString = DBG.get_CNS(0)
+                CNS.ConnectionString = GestioneDB.CNS(0)
 
                 CNS.Open()
 
@@ -250,7 +250,7 @@ Partial Public Class A180_MapTouch
 
                 Dim ARG_RESULT As Object = Nothing
 
-                DBG.ExecCMDScalar(CNS, Nothing, myQuery, ARG_RESULT)
+                GestioneDB.ExecCMDScalar(CNS, Nothing, myQuery, ARG_RESULT)
 
                 If Not IsNothing(ARG_RESULT) Then
                     risultato = ARG_RESULT.ToString
@@ -262,7 +262,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(TraceErr(errZ, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -473,7 +473,7 @@ Partial Public Class A180_MapTouch
         Dim CNS As New SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
 
             CNS.Open()
 
@@ -489,7 +489,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(TraceErr(errZ, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -499,7 +499,7 @@ Partial Public Class A180_MapTouch
         Dim CNS As New SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
 
             Dim vDbPar(2) As SqlParameter
@@ -514,7 +514,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(TraceErr(errZ, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -526,7 +526,7 @@ Partial Public Class A180_MapTouch
         Dim CNS As New SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
 
             CNS.Open()
 
@@ -542,7 +542,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(TraceErr(errZ, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -554,7 +554,7 @@ Partial Public Class A180_MapTouch
         Dim CNS As New SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
 
             CNS.Open()
 
@@ -573,7 +573,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(TraceErr(errZ, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 
@@ -585,7 +585,7 @@ Partial Public Class A180_MapTouch
         Dim CNS As New SqlConnection
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
 
             CNS.Open()
 
@@ -602,7 +602,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(TraceErr(errZ, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
 
         End Try
 

@@ -48,7 +48,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' This runs even when Open threw, so the connection is released on every path.
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -79,7 +79,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -105,7 +105,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -133,7 +133,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return NumeroConto
     End Function
@@ -171,7 +171,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return CodiceCliente
     End Function
@@ -192,7 +192,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -212,7 +212,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -232,7 +232,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -251,7 +251,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -274,7 +274,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -303,7 +303,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
         Return Libero
     End Function
@@ -338,7 +338,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -364,7 +364,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 
@@ -388,7 +388,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
     End Sub
 

@@ -132,7 +132,7 @@ Partial Public Class A180_MapTouch
     Private Sub RETRANSFERALLROWS(ByVal IDConto As Long, IDContoNew As Long)
         Dim cns As New SqlConnection
         Try
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
             Dim params(2) As SqlParameter
             params(0) = GestioneDB.GetPar__IN("@IDConto", IDConto, SqlDbType.BigInt)
@@ -142,13 +142,13 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
         End Try
     End Sub
     Private Sub Elimina_Occupazione(ByVal nomeTavolo As String)
         Dim cns As New SqlConnection
         Try
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
             Dim params(0) As SqlParameter
             params(0) = GestioneDB.GetPar__IN("@NOMETAVOLO", nomeTavolo, SqlDbType.NVarChar, 50)
@@ -156,14 +156,14 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
         End Try
     End Sub
     Private Function GetDTContiUnitiSorgente(ByVal codiceCliente As String, ByVal codiceAzienda As String, numeroTavolo As String) As DataTable
         Dim dt As New DataTable("RESULT")
         Dim cns As New SqlConnection
         Try
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
             Dim params(2) As SqlParameter
             params(0) = GestioneDB.GetPar__IN("@KCLI", codiceCliente, SqlDbType.NChar, 3)
@@ -173,7 +173,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
         End Try
         Return dt
     End Function
@@ -185,7 +185,7 @@ Partial Public Class A180_MapTouch
                               ByVal numeroTavoloSorgente As String, ByVal numeroContoDestinazione As Int64, ByVal numeroTavoloDestinazione As String)
         Dim cns As New SqlConnection
         Try
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
             Dim params(4) As SqlParameter
             params(0) = GestioneDB.GetPar__IN("@KCLI", codiceCliente, SqlDbType.NChar, 3)
@@ -197,7 +197,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
         End Try
     End Sub
     ''' <summary>
@@ -221,7 +221,7 @@ Partial Public Class A180_MapTouch
         Dim sqlCommand As SqlCommand = Nothing
         Try
             If IsNothing(cns) Then cns = New SqlConnection()
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
             sqlCommand = cns.CreateCommand()
             ' The key is "COMM" plus the id padded to at least six digits: 5012 gives "COMM005012"
@@ -251,7 +251,7 @@ Partial Public Class A180_MapTouch
         Dim sqlCommand As SqlCommand = Nothing
         Try
             If IsNothing(cns) Then cns = New SqlConnection()
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
             sqlCommand = cns.CreateCommand()
             Dim postazione As String = "COMM" + Format(ID, "000000")
@@ -274,7 +274,7 @@ Partial Public Class A180_MapTouch
         Dim sqlCommand As SqlCommand = Nothing
         Try
             If IsNothing(cns) Then cns = New SqlConnection()
-            cns.ConnectionString = DBG.CNS
+            cns.ConnectionString = GestioneDB.CNS
             cns.Open()
             sqlCommand = cns.CreateCommand()
             Dim postazione As String = "COMM" + Format(ID, "000000")
@@ -290,7 +290,7 @@ Partial Public Class A180_MapTouch
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(cns)
+            GestioneDB.KillConn(cns)
         End Try
     End Sub
     Private Sub _pbp_T07_Check_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _pbp_T07_Check.Click

@@ -299,8 +299,8 @@ Partial Public Class A180_MapTouch
 
             Dim postazione As String = AppParameters.Postazione             'POSTAZIONE CORRENTE
             Dim p(1) As SqlParameter                                        'SQL_PARAM DA PASSARE A FORM.RICERCA
-            p(0) = DBG.GP__IN("@idConto", conto, SqlDbType.BigInt, 0)
-            p(1) = DBG.GP__IN("@codPostazione", postazione, SqlDbType.NChar, 10)
+            p(0) = GestioneDB.GetPar__IN("@idConto", conto, SqlDbType.BigInt, 0)
+            p(1) = GestioneDB.GetPar__IN("@codPostazione", postazione, SqlDbType.NChar, 10)
 
             '################################################################
             '#RICERCA SOLO SE NON E' GIA' APERTO
@@ -392,7 +392,7 @@ Partial Public Class A180_MapTouch
         _conn = New SqlClient.SqlConnection
 
         Try
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             Dim p(3) As SqlParameter                            '---------------------------------------------------------SQL_PARAM DA PASSARE ALLA SP                            
@@ -403,7 +403,7 @@ Partial Public Class A180_MapTouch
             p(3) = GestioneDB.GetPar__IN("@nonInibire", IIf(_VG_RISTO_Comande_StampaSempreSuTutte, 1, 0), SqlDbType.Int, 0)
 
             '------------------------------------------------------------------.richiamo sp
-            DBG.FillDTBySP(_conn, , "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_STAMPA_COMANDE_STORICO", p, DT)
+            GestioneDB.FillDataTableBySPInTransazione(_conn, Nothing, "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_STAMPA_COMANDE_STORICO", p, DT)
             ' An empty result prints nothing and shows no message.
             If DT.Rows.Count > 0 Then
 
@@ -432,7 +432,7 @@ Partial Public Class A180_MapTouch
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
             '##########################################
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
         End Try
 

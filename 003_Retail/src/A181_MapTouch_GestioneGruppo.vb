@@ -351,7 +351,7 @@ Public Class A181_MapTouch_GestioneGruppo
 
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim cmd As SqlClient.SqlParameter() = Nothing
@@ -377,7 +377,7 @@ Public Class A181_MapTouch_GestioneGruppo
         Finally
 
             ' This also runs when Open fails, so the connection is released on every path.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
 
         End Try
 
@@ -391,7 +391,7 @@ Public Class A181_MapTouch_GestioneGruppo
 
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim cmd As SqlClient.SqlParameter() = Nothing
@@ -412,7 +412,7 @@ Public Class A181_MapTouch_GestioneGruppo
 
         Finally
 
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
 
         End Try
 
@@ -426,7 +426,7 @@ Public Class A181_MapTouch_GestioneGruppo
 
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim cmd As SqlClient.SqlParameter() = Nothing
@@ -445,7 +445,7 @@ Public Class A181_MapTouch_GestioneGruppo
 
         Finally
 
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
 
         End Try
 
@@ -459,7 +459,7 @@ Public Class A181_MapTouch_GestioneGruppo
 
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim cmd As SqlClient.SqlParameter() = Nothing
@@ -479,7 +479,7 @@ Public Class A181_MapTouch_GestioneGruppo
 
         Finally
 
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
 
         End Try
 

@@ -121,7 +121,7 @@ Public Class A182_MapTouch_GestionePulsante
             CaricaImmagini()
             CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = enumErrorMode.DEBUG Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
                 'errore trapped
             Else
                 'errore non trapped
@@ -476,7 +476,7 @@ Public Class A182_MapTouch_GestionePulsante
         Dim ok As Boolean = False
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             ' VB arrays are declared by upper bound, so this holds seven parameters. Index 6 is
@@ -501,7 +501,7 @@ Public Class A182_MapTouch_GestionePulsante
         Finally
             ' Running this in Finally releases the connection whether the procedure succeeded or
             ' failed.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ok
@@ -514,7 +514,7 @@ Public Class A182_MapTouch_GestionePulsante
 
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim args(10) As SqlClient.SqlParameter
@@ -539,7 +539,7 @@ Public Class A182_MapTouch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -549,7 +549,7 @@ Public Class A182_MapTouch_GestionePulsante
 
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim args(8) As SqlClient.SqlParameter
@@ -568,7 +568,7 @@ Public Class A182_MapTouch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -577,7 +577,7 @@ Public Class A182_MapTouch_GestionePulsante
         Dim ok As Boolean = False
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim args(6) As SqlClient.SqlParameter
@@ -598,7 +598,7 @@ Public Class A182_MapTouch_GestionePulsante
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ok

@@ -140,7 +140,7 @@ Public Class A183_MapTouch_Prenotazioni
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = enumTracciaErrori.Debug Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             With Me
@@ -356,7 +356,7 @@ Public Class A183_MapTouch_Prenotazioni
 
     Private Sub _lblOrario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lblOrario.Click
         Try
-            Dim SELETTORE As New V020_CommonTimeSelector(Me, Nothing, 0, 0, _ora, _minuti)
+            Dim SELETTORE As New V021_CommonTimeSelector2(Me, Nothing, 0, 0, _ora, _minuti)
             SELETTORE.ShowDialog(Me)
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
@@ -474,7 +474,7 @@ Public Class A183_MapTouch_Prenotazioni
             ElseIf _rdbSoloTavoloSelezionato.Checked Then
                 FILTRO_NUMEROTAVOLO = _pulsante.label2
             End If
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             ' A VB array declaration gives the upper bound, so PAR(3) holds four parameters.
             Dim PAR(3) As SqlClient.SqlParameter
@@ -486,7 +486,7 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return dt
     End Function
@@ -495,7 +495,7 @@ Public Class A183_MapTouch_Prenotazioni
         Dim cn As New SqlClient.SqlConnection
         Try
 
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim PAR(9) As SqlClient.SqlParameter
             PAR(0) = GestioneDB.GetPar__IN("@KCLI", codiceCliente, SqlDbType.NChar, 3)
@@ -513,14 +513,14 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
     Private Sub Assegna_tavolo(ByVal ID As Int64, ByVal numeroTavolo As String)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim PAR(1) As SqlClient.SqlParameter
             PAR(0) = GestioneDB.GetPar__IN("@ID", ID, SqlDbType.BigInt)
@@ -530,14 +530,14 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
     Private Sub Occupa_tavolo(ByVal ID As Int64, ByVal numeroTavolo As String)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim PAR(1) As SqlClient.SqlParameter
             PAR(0) = GestioneDB.GetPar__IN("@ID", ID, SqlDbType.BigInt)
@@ -547,14 +547,14 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
     Private Sub Sposta_tavolo(ByVal ID As Int64, ByVal numeroTavolo As String)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim PAR(1) As SqlClient.SqlParameter
             PAR(0) = GestioneDB.GetPar__IN("@ID", ID, SqlDbType.BigInt)
@@ -564,14 +564,14 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
     Private Sub Elimina_Prenotazione(ByVal ID As Int64)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim PAR(0) As SqlClient.SqlParameter
             PAR(0) = GestioneDB.GetPar__IN("@ID", ID, SqlDbType.BigInt)
@@ -580,7 +580,7 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -589,7 +589,7 @@ Public Class A183_MapTouch_Prenotazioni
         Dim tavoloLibero As Boolean = False
         Try
 
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim PAR(3) As SqlClient.SqlParameter
             PAR(0) = GestioneDB.GetPar__IN("@KCLI", codiceCliente, SqlDbType.NChar, 3)
@@ -604,7 +604,7 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return tavoloLibero
     End Function
@@ -803,7 +803,7 @@ Public Class A183_MapTouch_Prenotazioni
             ' The data is re-read every tick (1000 ms) and rebound only when it differs, so the
             ' grid is left alone when nothing changed. When it does differ, the query runs a
             ' second time for the rebind.
-            If DBG.dataTablesAreEqual(_DT_Prenotazioni, Get_DT_Prenotazioni(Retail.AppParameters.Radice.ToUpper, Retail.AppParameters.Azienda.ToUpper)) Then
+            If GestioneDB.dataTablesAreEqual(_DT_Prenotazioni, Get_DT_Prenotazioni(Retail.AppParameters.Radice.ToUpper, Retail.AppParameters.Azienda.ToUpper)) Then
                 'identici, non fare nulla
                 Exit Sub
             End If
@@ -956,7 +956,7 @@ Public Class A183_MapTouch_Prenotazioni
         Dim cn As New SqlClient.SqlConnection
         Dim dt As New DataTable("RPT_STAMPA_MAPPE")
         Try
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim PAR(7) As SqlClient.SqlParameter
             PAR(0) = GestioneDB.GetPar__IN("@kcli", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
@@ -993,7 +993,7 @@ Public Class A183_MapTouch_Prenotazioni
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return dt
     End Function

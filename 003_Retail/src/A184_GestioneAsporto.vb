@@ -80,7 +80,7 @@ Public Class A184_GestioneAsporto
 
         Try
 
-            Dim selector As New V025_CommonDataSelector(Me,,,, DATA_PRENOTAZIONE)
+            Dim selector As New V025_CommonDataSelector(Me, Nothing, 0, 0, DATA_PRENOTAZIONE)
             selector.ShowDialog(Me)
 
         Catch ex As Exception
@@ -151,7 +151,7 @@ Public Class A184_GestioneAsporto
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = _Enumerazioni.mode.debug Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
             End If
 
@@ -269,7 +269,7 @@ Public Class A184_GestioneAsporto
 
             ' Rebinds the grid only when the stored procedure result differs from what is shown.
             ' Rebinding every second would reset the grid's selection each tick.
-            If DBG.dataTablesAreEqual(_DT_Asporto, Get_DT_Asporto(AppParameters.Radice.ToUpper(), AppParameters.Azienda.ToUpper())) Then Exit Sub
+            If GestioneDB.dataTablesAreEqual(_DT_Asporto, Get_DT_Asporto(AppParameters.Radice.ToUpper(), AppParameters.Azienda.ToUpper())) Then Exit Sub
 
             _DT_Asporto = Nothing
             _DT_Asporto = Get_DT_Asporto(AppParameters.Radice.ToUpper(), AppParameters.Azienda.ToUpper())
@@ -284,7 +284,7 @@ Public Class A184_GestioneAsporto
 
             ' Get_DT_Asporto sends _lblFiltro.Text as @filtro, so a new filter takes effect on the
             ' next timer tick.
-            Dim selector As New V014_CommonKeyboard(_chiamante,, 0, 0, _lblFiltro.Text,, _lblFiltro)
+            Dim selector As New V014_CommonKeyboard(_chiamante, Nothing, 0, 0, _lblFiltro.Text, "", _lblFiltro)
             With selector
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' here explicitly.
@@ -298,7 +298,7 @@ Public Class A184_GestioneAsporto
     Private Sub _lblNomePrenotazione_Click(sender As Object, e As EventArgs) Handles _lblNomePrenotazione.Click
         Try
 
-            Dim selector As New V014_CommonKeyboard(_chiamante,, 0, 0, _lblNomePrenotazione.Text,, _lblNomePrenotazione)
+            Dim selector As New V014_CommonKeyboard(_chiamante, Nothing, 0, 0, _lblNomePrenotazione.Text, "", _lblNomePrenotazione)
             With selector
                 .ShowDialog() : .Dispose() : _btnInserisci.Focus()
             End With
@@ -371,7 +371,7 @@ Public Class A184_GestioneAsporto
 
             ' The selector receives this form. ORE and MINUTI are the public setters that update
             ' _ora, _minuti and the label together.
-            Dim pop As New V021_CommonTimeSelector2(Me,,, , _ora, _minuti)
+            Dim pop As New V021_CommonTimeSelector2(Me, Nothing, 0, 0, _ora, _minuti)
             pop.ShowDialog(Me)
 
         Catch ex As Exception
@@ -405,7 +405,7 @@ Public Class A184_GestioneAsporto
 
             ' Without the VENDITA_VENDITAACLIENTI permission the button does nothing.
             If Operatore._permessi.VENDITA_VENDITAACLIENTI = True Then
-                Dim selector As New B015_SelezioneCliente(Me,,,, False)
+                Dim selector As New B015_SelezioneCliente(Me, Nothing, 0, 0, False)
                 selector.ShowDialog(Me)
             End If
 
@@ -431,7 +431,7 @@ Public Class A184_GestioneAsporto
 
             Try
 
-                Dim SELECTOR As New Z010_RicercaGeneralizzata(Me,, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General)
+                Dim SELECTOR As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General)
                 _bufferCliente = SELECTOR.getfullclientebycode(value)
                 SELECTOR = Nothing
                 _lblNomePrenotazione.Text = _bufferCliente.denominazione.Trim & " via " & _bufferCliente.via.Trim & " comune " & _bufferCliente.nomecomune.Trim & " tel " & _bufferCliente.telefono.Trim
@@ -502,7 +502,7 @@ Public Class A184_GestioneAsporto
 
         Try
 
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             ' VB array bounds are inclusive, so (2) holds three parameters.
@@ -517,7 +517,7 @@ Public Class A184_GestioneAsporto
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Function
@@ -530,7 +530,7 @@ Public Class A184_GestioneAsporto
 
         Try
 
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             ' Seven slots. Index 6 is the @NUMEROCONTO output read after execution.
@@ -552,7 +552,7 @@ Public Class A184_GestioneAsporto
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Function
@@ -563,7 +563,7 @@ Public Class A184_GestioneAsporto
 
         Try
 
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             Dim SQLA_parameters(0) As SqlClient.SqlParameter
@@ -576,7 +576,7 @@ Public Class A184_GestioneAsporto
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub

@@ -96,7 +96,7 @@ Public Class A185_OrdiniFast
             Me.CaricaImmagini()
             Me.CaricaTesti()
 
-            If _VG_errMode = errorMode.Log Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' The progress box, the info label and the open-order button stay hidden or disabled
@@ -285,7 +285,7 @@ Public Class A185_OrdiniFast
         Dim dr As SqlClient.SqlDataReader
         Dim j As Integer
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             cmd = cn.CreateCommand
@@ -469,7 +469,7 @@ Public Class A185_OrdiniFast
         Dim cn As New SqlClient.SqlConnection
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim params() As SqlParameter = New SqlParameter(13) {}
@@ -531,7 +531,7 @@ Public Class A185_OrdiniFast
         Dim cn As New SqlClient.SqlConnection
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim params() As SqlParameter = New SqlParameter(7) {}
@@ -613,7 +613,7 @@ Public Class A185_OrdiniFast
 
             dataInizio = dataInizio.AddDays((_ggStat - 1) * -1)
 
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
 
@@ -757,7 +757,7 @@ Public Class A185_OrdiniFast
     Private Sub segnalaEventualiErroriGenerazione()
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim params() As SqlParameter = New SqlParameter(1) {}
@@ -843,7 +843,7 @@ Public Class A185_OrdiniFast
     Private Sub eliminaLogBugs()
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim params() As SqlParameter = New SqlParameter(0) {}
@@ -870,7 +870,7 @@ Public Class A185_OrdiniFast
     Private Sub eliminaRigheOrdineForAbort()
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim params() As SqlParameter = New SqlParameter(0) {}
@@ -897,7 +897,7 @@ Public Class A185_OrdiniFast
         Dim retvalue As Boolean = False
 
         Try
-            Using cn As New SqlConnection(DBG.CNS(0))
+            Using cn As New SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
 
                 Dim params() As SqlParameter = New SqlParameter(0) {}
@@ -978,7 +978,7 @@ Public Class A185_OrdiniFast
         Dim dt As New DataTable("TABELLA")
         Try
 
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
 
@@ -1014,7 +1014,7 @@ Public Class A185_OrdiniFast
         Dim cn As New SqlClient.SqlConnection
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim params() As SqlParameter = New SqlParameter(4) {}

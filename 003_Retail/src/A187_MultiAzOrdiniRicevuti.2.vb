@@ -507,7 +507,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Dim transazione As SqlClient.SqlTransaction = Nothing
         Try
             conn = New SqlConnection
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             ' Under RepeatableRead, rows read here stay locked until commit or rollback, and that
             ' includes the time the preview and the confirmation question are on screen.
@@ -631,7 +631,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             Throw ex
         Finally
             transazione = Nothing
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub
@@ -669,7 +669,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Dim conn As New SqlClient.SqlConnection
         Try
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim p(2) As SqlClient.SqlParameter
@@ -689,7 +689,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Function

@@ -112,7 +112,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Dim DettaglioLinee As New DataTable("ADE_FT_ORDINARIA_DETTAGLIO_LINEE")
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim par(5) As SqlParameter
@@ -137,7 +137,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return DettaglioLinee
     End Function
@@ -148,13 +148,13 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
     ''' </summary>
     Private Function ADE_CheckCessionario() As Boolean
         Try
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
                 Dim par(1) As SqlParameter
                 par(0) = GestioneDB.GetPar__IN("@cliente", _clienteCorrente.codice, SqlDbType.NChar, 16)
                 par(1) = GestioneDB.GetPar_OUT("@result", False, SqlDbType.Bit)
 
-                Call DBG.ExecSP(cn, Nothing, "SP_ADE_CHECK_CLIENTE", par)
+                Call GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_ADE_CHECK_CLIENTE", par)
 
                 Return CBool(par(1).Value)
             End Using

@@ -30,6 +30,132 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         End Try
 
     End Sub
+    ''' <summary>
+    ''' Keeps the fulfilled quantity the row had before the edit. CellEndEdit compares against it
+    ''' and writes it back when the new value is not saved. It works from CurrentCell, so
+    ''' _chk_EvadiAllRows_CheckedChanged can call it with Nothing arguments.
+    ''' </summary>
+    Private Sub CellbeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles _dgv_lista.CellBeginEdit
+        Try
+            _qta = CDec(_dgv_lista.Item("QTAEVASA", _dgv_lista.CurrentCell.RowIndex).Value)
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Saves a changed QTAEVASA and marks its row as updated (gold, the edited cell green). The
+    ''' handler is detached while it writes to the grid, and the Finally puts back in the cell the
+    ''' quantity kept in _qta: the saved value, or the old one when the save is refused or fails.
+    ''' </summary>
+    Private Sub CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles _dgv_lista.CellEndEdit
+        Try
+            RemoveHandler _dgv_lista.CellEndEdit, AddressOf CellEndEdit
+
+            If _dgv_lista.Rows.Count = 0 Then Exit Sub
+
+            Select Case _dgv_lista.Columns(_dgv_lista.CurrentCell.ColumnIndex).DataPropertyName
+                Case "QTAEVASA"
+                    If IsDBNull(_dgv_lista.CurrentCell.Value) Then Exit Sub
+                    If _qta = CDec(_dgv_lista.Item("QTAEVASA", _dgv_lista.CurrentCell.RowIndex).Value) Then Exit Sub
+                Case Else
+                    Exit Sub
+            End Select
+
+            If aggiornaQuantitaEvasa() Then
+                _dgv_lista.Item("UPDATED", _dgv_lista.CurrentCell.RowIndex).Value = True
+
+                If penultimaRigaModificata IsNot Nothing Then
+                    penultimaRigaModificata.Style.BackColor = Color.Gold
+                End If
+                _dgv_lista.CurrentCell.Style.BackColor = Color.LightGreen
+
+                Dim rowStyle As New DataGridViewCellStyle
+                rowStyle.BackColor = Color.Gold
+                _dgv_lista.Rows(_dgv_lista.CurrentCell.RowIndex).DefaultCellStyle = rowStyle
+                penultimaRigaModificata = _dgv_lista.Rows(_dgv_lista.CurrentCell.RowIndex).Cells("QTAEVASA")
+            End If
+
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
+        Finally
+            If _dgv_lista.Rows.Count > 0 Then
+                _dgv_lista.Item("QTAEVASA", _dgv_lista.CurrentCell.RowIndex).Value = _qta
+            End If
+            AddHandler _dgv_lista.CellEndEdit, AddressOf CellEndEdit
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Saves the current row's QTAEVASA, rounded to the 9 decimals of the decimal(18,9)
+    ''' parameter. _qta takes the saved value only when the procedure accepts it.
+    ''' </summary>
+    Private Function aggiornaQuantitaEvasa() As Boolean
+        Dim conn As New SqlClient.SqlConnection
+        Dim esito As Boolean = False
+        Try
+            conn.ConnectionString = GestioneDB.CNS
+            conn.Open()
+
+            Dim qtaEvasa As Decimal = Math.Round(CDec(_dgv_lista.Item("QTAEVASA", _dgv_lista.CurrentCell.RowIndex).Value), 9, MidpointRounding.AwayFromZero)
+
+            Dim par(2) As SqlClient.SqlParameter
+            par(0) = GetPar__IN("@idriga", CLng(_dgv_lista.Item("IDRIGA", _dgv_lista.CurrentCell.RowIndex).Value), SqlDbType.BigInt)
+            par(1) = GetParDecimal__IN("@qtaEvasa", qtaEvasa, 18, 9)
+            par(2) = GetPar_OUT("@esito", False, SqlDbType.Bit)
+            EseguiSPInTransazione(conn, Nothing, "SP_MULTIAZ_UPDATE_ORDINI_RICEVUTI_DA_CENTRALE", par)
+
+            esito = CBool(par(2).Value)
+            If esito Then _qta = qtaEvasa
+
+        Catch ex As Exception
+            Throw ex
+        Finally
+            KillConn(conn)
+        End Try
+        Return esito
+    End Function
+
+    ''' <summary>
+    ''' The grid reuses one editing TextBox, so the key filter and its Leave cleanup are attached
+    ''' each time it is shown; EditingControl_Leave removes them.
+    ''' </summary>
+    Private Sub _dgv_lista_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles _dgv_lista.EditingControlShowing
+        Try
+            If TypeOf e.Control Is TextBox Then
+                Dim txtEditing As TextBox = CType(e.Control, TextBox)
+                AddHandler txtEditing.KeyPress, AddressOf EditingControl_KeyPress
+                AddHandler txtEditing.Leave, AddressOf EditingControl_Leave
+            End If
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Changing the filter (all, partial or completed lines) reloads the selected order's lines.
+    ''' Only the button that becomes checked reloads, so one change loads once.
+    ''' </summary>
+    Private Sub _rb_righe_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _rb_completateRighe.CheckedChanged, _rb_parzialirighe.CheckedChanged, _rb_tutterighe.CheckedChanged
+        Try
+            If Not CType(sender, RadioButton).Checked Then Exit Sub
+            If _codiceOrdine <> String.Empty Then riempigrigliaOrdini()
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The discount rate takes digits and at most 2 decimals, with no sign.
+    ''' </summary>
+    Private Sub _txt_aliqSconto_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles _txt_aliqSconto.KeyPress
+        Try
+            consentiSoloNumeriDecimali(sender, e, -1, 2, False, True)
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
+        End Try
+    End Sub
+
     Private Sub _dgv_lista_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles _dgv_lista.MouseDoubleClick
         Try
             If Msg.Question("Eliminare il prodotto Selezionato?") = True Then
@@ -52,7 +178,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Dim conn As New SqlClient.SqlConnection
         eliminarigaOrdine = False
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             Dim par(1) As SqlClient.SqlParameter
             par(0) = GetPar__IN("@idriga", idriga, SqlDbType.BigInt)
@@ -123,7 +249,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             ' Staging and merging share one Serializable transaction. A failure in either step
             ' takes the catch path before Commit, so no half-merged set of orders is kept.
@@ -243,7 +369,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Dim conn As New SqlClient.SqlConnection
         Dim TABELLA As New DataTable("PRODOTTI")
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             ' Empty text only hides the list. The stored codes from the last search stay as they
             ' are.
@@ -342,7 +468,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Dim conn As New SqlClient.SqlConnection
         insertProdottoInOrdine = 0
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             Dim par(6) As SqlClient.SqlParameter
             par(0) = GetPar__IN("@codOrdine", _codiceOrdine, SqlDbType.NChar, 16)
@@ -395,7 +521,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         InsertProdottoByBarcode = 0
         Dim conn As New SqlClient.SqlConnection
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             Dim par(3) As SqlClient.SqlParameter
             par(0) = GetPar__IN("@prefx", barcode, SqlDbType.VarChar, 255)
@@ -439,7 +565,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         _TABELLA.Rows.Clear()
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim par(1) As SqlClient.SqlParameter

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports Retail.DBG
 Imports Retail.GestioneDB
 Imports Retail.GestioneErrori
 Imports Retail.Libreria_Impostazioni

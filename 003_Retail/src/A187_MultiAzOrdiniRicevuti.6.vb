@@ -162,7 +162,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             Dim arrPar() As SqlClient.SqlParameter
 
             ris = New DataTable("T")
-            cnLocale.ConnectionString = DBG.CNS(0)
+            cnLocale.ConnectionString = GestioneDB.CNS(0)
             cnLocale.Open()
 
             ReDim arrPar(1)
@@ -178,7 +178,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(cnLocale)
+            GestioneDB.KillConn(cnLocale)
         End Try
 
         Return ris

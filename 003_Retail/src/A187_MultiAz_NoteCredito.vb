@@ -90,7 +90,7 @@ Public Class A187_MultiAz_NoteCredito
 
             '
             '-------------------- ERROR HANDLER -------------------------
-            If _VG_errMode = _typErrMode.debugMODE Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
             ' imposto la data iniziale a sei mesi fa
             Dim adesso As DateTime = New DateTime(Now.Year, Now.Month, Now.Day, 0, 0, 0)
@@ -323,7 +323,7 @@ Public Class A187_MultiAz_NoteCredito
             ' _dtp_dallaData.
             AzzeraControlli()
 
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             Dim par(0) As SqlClient.SqlParameter
@@ -353,7 +353,7 @@ Public Class A187_MultiAz_NoteCredito
                 rd.Close()
                 rd = Nothing
             End If
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
     End Sub
 
@@ -405,7 +405,7 @@ Public Class A187_MultiAz_NoteCredito
 
         Try
             If IsNothing(Cn) Then Cn = New SqlConnection
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             SQLcmd = Cn.CreateCommand
@@ -448,7 +448,7 @@ Public Class A187_MultiAz_NoteCredito
             errCode = -1 'Connessione assente ?
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
     End Function
 
@@ -460,7 +460,7 @@ Public Class A187_MultiAz_NoteCredito
 
         Try
             If IsNothing(Cn) Then Cn = New SqlConnection
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             SQLcmd = Cn.CreateCommand
@@ -488,7 +488,7 @@ Public Class A187_MultiAz_NoteCredito
             errCode = -1 'Connessione assente ?
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
     End Function
 
@@ -749,7 +749,7 @@ Public Class A187_MultiAz_NoteCredito
         _TABELLA.Rows.Clear()
 
         Try
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             Dim par(0) As SqlClient.SqlParameter
@@ -774,7 +774,7 @@ Public Class A187_MultiAz_NoteCredito
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub
@@ -863,7 +863,7 @@ Public Class A187_MultiAz_NoteCredito
 
         Try
 
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
             myTrans = Cn.BeginTransaction(IsolationLevel.RepeatableRead)
 
@@ -894,7 +894,7 @@ Public Class A187_MultiAz_NoteCredito
             Throw ex
         Finally
             myTrans = Nothing
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
         aggiornaQuantita = esito
@@ -979,7 +979,7 @@ Public Class A187_MultiAz_NoteCredito
         eliminariga = False
 
         Try
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
             Dim par(1) As SqlClient.SqlParameter
             par(0) = GestioneDB.GetPar__IN("@idriga", idriga, SqlDbType.BigInt, 0)
@@ -992,7 +992,7 @@ Public Class A187_MultiAz_NoteCredito
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Function
@@ -1002,7 +1002,7 @@ Public Class A187_MultiAz_NoteCredito
         regDocPossibile = False
 
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim par(5) As SqlClient.SqlParameter
             par(0) = GestioneDB.GetPar__IN("@codAzienda", AppParameters.Azienda, SqlDbType.NChar, 16)
@@ -1018,7 +1018,7 @@ Public Class A187_MultiAz_NoteCredito
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Function
 
@@ -1029,7 +1029,7 @@ Public Class A187_MultiAz_NoteCredito
         Dim cn As New System.Data.SqlClient.SqlConnection
 
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim par(1) As SqlParameter
@@ -1044,7 +1044,7 @@ Public Class A187_MultiAz_NoteCredito
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Function
@@ -1109,7 +1109,7 @@ Public Class A187_MultiAz_NoteCredito
 
         Try
 
-            Cn.ConnectionString = DBG.get_CNS(0) : Cn.Open()
+            Cn.ConnectionString = GestioneDB.CNS(0) : Cn.Open()
 
             Dim Par(11) As SqlClient.SqlParameter
 
@@ -1143,7 +1143,7 @@ Public Class A187_MultiAz_NoteCredito
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub
@@ -1401,7 +1401,7 @@ Public Class A187_MultiAz_NoteCredito
         GetDatiForDocumento = New DataTable("RPT_NEW_DOCUMENTO")
 
         Try
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             Dim Par(1) As System.Data.SqlClient.SqlParameter
@@ -1416,7 +1416,7 @@ Public Class A187_MultiAz_NoteCredito
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
     End Function
 
@@ -1428,7 +1428,7 @@ Public Class A187_MultiAz_NoteCredito
 
             _tabellaAliquote.Clear()
             Cn = New SqlClient.SqlConnection
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             Dim Par(5) As SqlClient.SqlParameter
@@ -1451,7 +1451,7 @@ Public Class A187_MultiAz_NoteCredito
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
 

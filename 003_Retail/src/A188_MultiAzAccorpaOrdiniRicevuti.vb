@@ -47,7 +47,7 @@ Public Class A188_MultiAzAccorpaOrdiniRicevuti
             Me.CaricaImmagini()
             Me.CaricaTesti()
 
-            If _VG_errMode = eTraceMode.debugSQL Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             Me._datafiltro = dataFiltro
@@ -112,7 +112,7 @@ Public Class A188_MultiAzAccorpaOrdiniRicevuti
 
         Try
 
-            connection.ConnectionString = DBG.get_CNS(0)
+            connection.ConnectionString = GestioneDB.CNS(0)
             connection.Open()
 
             Dim TRAN As SqlClient.SqlTransaction = Nothing
@@ -131,7 +131,7 @@ Public Class A188_MultiAzAccorpaOrdiniRicevuti
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
 
     End Sub
@@ -159,7 +159,7 @@ Public Class A188_MultiAzAccorpaOrdiniRicevuti
 
         Try
 
-            connection.ConnectionString = DBG.get_CNS(0)
+            connection.ConnectionString = GestioneDB.CNS(0)
             connection.Open()
 
             ' With no company chosen, no query runs and the list is left as it is.
@@ -201,7 +201,7 @@ Public Class A188_MultiAzAccorpaOrdiniRicevuti
                 Catch ex As Exception
                     Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
                 Finally
-                    DBG.KillConn(connection)
+                    GestioneDB.KillConn(connection)
                 End Try
 
             End If

@@ -71,7 +71,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
             CaricaTesti()
 
 
-            If _VG_errMode = TraceErrMode.ControlloScaling Then
+            If _VG_errMode = enErrorMode.eM_ControlloScaling Then
             End If
             _dgv_lista.DataSource = _TABELLA
             ' Must be set before riempigrigliaOrdini, which passes it to the stored procedure as
@@ -697,7 +697,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
         Dim CN As New SqlConnection
         Dim esito As Boolean = False
         Try
-            CN.ConnectionString = DBG.get_CNS()
+            CN.ConnectionString = GestioneDB.CNS()
             CN.Open()
             'definisco array parametri da passare alla store
             Dim PARAMETRI(2) As SqlParameter
@@ -713,7 +713,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
         Finally
             ' The connection is released here on success and on error. Errors go on to the caller,
             ' which shows them.
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
         Return esito
     End Function
@@ -724,7 +724,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
         ' Only the rows are cleared; the columns created by the first fill stay on the table.
         _TABELLA.Rows.Clear()
         Try
-            CN.ConnectionString = DBG.get_CNS()
+            CN.ConnectionString = GestioneDB.CNS()
             CN.Open()
             ' Lancio la store procedure per estrarre gli ordini precedenti all'ordine selezionato inevasi/parzialmente inevasi prima di eseguire il passaggio
             Dim PARAMETRI(0) As SqlParameter
@@ -750,7 +750,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
     End Sub
 
@@ -790,7 +790,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
         Dim CN As New SqlConnection
         Dim esito As Boolean = False
         Try
-            CN.ConnectionString = DBG.get_CNS()
+            CN.ConnectionString = GestioneDB.CNS()
             CN.Open()
             'definisco array parametri da passare alla store
             Dim PARAMETRI(4) As SqlParameter
@@ -809,7 +809,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
 
         Return esito

@@ -11,7 +11,7 @@ Partial Public Class A190_New_Ordini
         Dim _ret As Boolean = False
         Dim _cn As SqlConnection = New SqlConnection
         Try
-            _cn.ConnectionString = DBG.CNS(0)
+            _cn.ConnectionString = GestioneDB.CNS(0)
             _cn.Open()
             ' The bound 18 gives 19 slots, 0 to 18. The outputs below are read back by these same
             ' indexes, so a new parameter needs a larger bound and a matching read.
@@ -77,7 +77,7 @@ Partial Public Class A190_New_Ordini
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' Runs on success and on failure, so the connection is released either way.
-            DBG.KillConn(_cn)
+            GestioneDB.KillConn(_cn)
         End Try
         Return _ret
     End Function
@@ -211,7 +211,7 @@ Partial Public Class A190_New_Ordini
             _txt_descrizione.Text = ""
             _txt_ricercaFornitore.Text = ""
 
-            Select Case _tipoOrdine
+            Select Case CInt(_tipoOrdine)
                 Case -1
                     Exit Sub
                 Case 0
@@ -400,7 +400,7 @@ Partial Public Class A190_New_Ordini
             End If
             ' Cleared before each query so results never pile up.
             TABELLARICERCACOD.Rows.Clear()
-            _cn.ConnectionString = DBG.CNS(0)
+            _cn.ConnectionString = GestioneDB.CNS(0)
             _cn.Open()
             ' Empty text hides the list without calling the procedure.
             If (_txt_codice.Text.Length > 0 And Not _txt_codice.Text.Equals("")) Then
@@ -446,7 +446,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_cn)
+            GestioneDB.KillConn(_cn)
         End Try
     End Sub
 
@@ -465,7 +465,7 @@ Partial Public Class A190_New_Ordini
             End If
 
             TABELLARICERCADESC.Rows.Clear()
-            _cn.ConnectionString = DBG.CNS(0)
+            _cn.ConnectionString = GestioneDB.CNS(0)
             _cn.Open()
             If (_txt_descrizione.Text.Length > 0 And Not _txt_descrizione.Text.Equals("")) Then
                 Dim _VECTparamIN() As SqlParameter = New SqlParameter(4) {}
@@ -505,7 +505,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_cn)
+            GestioneDB.KillConn(_cn)
         End Try
     End Sub
 

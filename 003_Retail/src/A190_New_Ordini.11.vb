@@ -128,7 +128,7 @@ Partial Public Class A190_New_Ordini
                 Me._txt_ricercaFornitore.Visible = False
             Else
 
-                cons.ConnectionString = DBG.CNS(0)
+                cons.ConnectionString = GestioneDB.CNS(0)
 
                 cons.Open()
 
@@ -166,7 +166,7 @@ Partial Public Class A190_New_Ordini
             ' The Finally block still closes the connection after Exit Sub.
             Exit Sub
         Finally
-            DBG.KillConn(cons)
+            GestioneDB.KillConn(cons)
         End Try
 
     End Sub
@@ -319,7 +319,7 @@ Partial Public Class A190_New_Ordini
                 Exit Sub
             End If
 
-            cons.ConnectionString = DBG.CNS(0)
+            cons.ConnectionString = GestioneDB.CNS(0)
 
             cons.Open()
 
@@ -354,7 +354,7 @@ Partial Public Class A190_New_Ordini
             ' in Finally.
             Throw ex
         Finally
-            DBG.KillConn(cons)
+            GestioneDB.KillConn(cons)
         End Try
 
 
@@ -382,7 +382,7 @@ Partial Public Class A190_New_Ordini
 
             End If
 
-            cons.ConnectionString = DBG.CNS(0)
+            cons.ConnectionString = GestioneDB.CNS(0)
 
             cons.Open()
 
@@ -451,7 +451,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cons)
+            GestioneDB.KillConn(cons)
             ' The dialog reference is dropped after every insert, so each insert with
             ' _rigaMultipla 2 opens a new dialog.
             frmSelezioneCliente = Nothing
@@ -479,7 +479,7 @@ Partial Public Class A190_New_Ordini
 
             End If
 
-            cons.ConnectionString = DBG.CNS(0)
+            cons.ConnectionString = GestioneDB.CNS(0)
 
             cons.Open()
 
@@ -559,7 +559,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cons)
+            GestioneDB.KillConn(cons)
             ' The inputs are cleared whatever the outcome, including when an exception is
             ' rethrown, so the next entry starts empty.
             Me._txt_descrizione.Text = ""

@@ -41,7 +41,7 @@ Partial Public Class A190_New_Ordini
         ' Exceptions go back to the caller instead of being shown here. The Finally releases the
         ' connection on success, failure and exception alike.
         Try
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' Par(21) declares 22 slots, 0 to 21, and each must be filled before the call. The
@@ -107,7 +107,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return esito
@@ -130,7 +130,7 @@ Partial Public Class A190_New_Ordini
         Dim esito As Boolean = False
         Try
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim Par(4) As SqlClient.SqlParameter
@@ -147,7 +147,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return esito
@@ -174,7 +174,7 @@ Partial Public Class A190_New_Ordini
         Dim esito As Boolean = False
         Try
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim Par(12) As SqlClient.SqlParameter
@@ -212,7 +212,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return esito
@@ -233,7 +233,7 @@ Partial Public Class A190_New_Ordini
         Dim esito As Boolean = False
         Try
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim Par(21) As SqlClient.SqlParameter
@@ -275,7 +275,7 @@ Partial Public Class A190_New_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return esito
@@ -360,7 +360,7 @@ frmAssociaBc._przAcquisto, False)
         Dim conn As New SqlConnection()
         Try
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim Par(4) As SqlClient.SqlParameter
@@ -376,7 +376,7 @@ frmAssociaBc._przAcquisto, False)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -483,12 +483,12 @@ frmAssociaBc._przAcquisto, False)
             'key: 1A
 
             If Strings.Left(out, 2) = "1A" Then
-                ' Leaving the Try by GoTo still runs the Finally, so DBG.KillConn is called on a
+                ' Leaving the Try by GoTo still runs the Finally, so GestioneDB.KillConn is called on a
                 ' connection that was never opened.
                 GoTo usaArt
             End If
 
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             Dim Par(1) As SqlClient.SqlParameter
             Par(0) = GestioneDB.GetPar__IN("@codConfezione", codprodotto, SqlDbType.NChar, 16)
@@ -501,7 +501,7 @@ frmAssociaBc._przAcquisto, False)
             out = ""
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return out
 usaArt:

@@ -112,7 +112,7 @@ Partial Public Class A190_New_Ordini
             conn.Open()
             Dim p(0) As SqlParameter
             p(0) = GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
-            ExecSP(conn, Nothing, "SP_NEW_ORDINI_SPEDIZIONE_ORDINE", p)
+            EseguiSPInTransazione(conn, Nothing, "SP_NEW_ORDINI_SPEDIZIONE_ORDINE", p)
             ' This is reached only when the stored procedure raised no exception. It enables mail
             ' and export in the completion handler.
             _spedisciOk = True
@@ -186,7 +186,7 @@ Partial Public Class A190_New_Ordini
             p(1) = GetPar__IN("@codoperatore", Operatore._codice, SqlDbType.NChar, 16)
             p(2) = GetPar__IN("@exp", exp, SqlDbType.TinyInt, 0)
             p(3) = GetPar__IN("@CODCAUSALE", _codCausale, SqlDbType.NChar, 16)
-            ExecSP(conn, Nothing, "SP_NEW_ORDINI_RICEZIONE_ORDINE", p)
+            EseguiSPInTransazione(conn, Nothing, "SP_NEW_ORDINI_RICEZIONE_ORDINE", p)
             'fine - ricevi ordine
         Catch ex As Exception
             ' This flag stops the completion handler from offering a sales document for a receipt
@@ -207,7 +207,7 @@ Partial Public Class A190_New_Ordini
                 p(0) = GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
                 p(1) = GetPar_OUT("@result", False, SqlDbType.Bit)
                 p(2) = GetPar_OUT("@dataEvasione", String.Empty, SqlDbType.NVarChar, 50)
-                ExecSP(c, Nothing, "SP_NEW_ORDINI_CHECK_ORDINE_EVASO", p)
+                EseguiSPInTransazione(c, Nothing, "SP_NEW_ORDINI_CHECK_ORDINE_EVASO", p)
             End Using
 
             ' dataEvasione is filled only when @result is true. Otherwise the caller's empty
@@ -268,7 +268,7 @@ Partial Public Class A190_New_Ordini
             Dim p(1) As SqlParameter
             p(0) = GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
             p(1) = GetPar_OUT("@esito", False, SqlDbType.Bit)
-            ExecSP(conn, Nothing, "SP_NEW_ORDINI_DELETE_ORDINE", p)
+            EseguiSPInTransazione(conn, Nothing, "SP_NEW_ORDINI_DELETE_ORDINE", p)
             ' If an exception occurs, the function ends without Return and gives the default
             ' False. The caller then shows its not-deleted message after the error message.
             Return CBool(p(1).Value)
@@ -401,7 +401,7 @@ Partial Public Class A190_New_Ordini
             Dim p(1) As SqlParameter
             p(0) = GetPar__IN("@idriga", idriga, SqlDbType.BigInt, 0)
             p(1) = GetPar_OUT("@esito", False, SqlDbType.Bit)
-            ExecSP(conn, Nothing, "SP_NEW_ORDINI_DELETE_RIGA_ORDINE", p)
+            EseguiSPInTransazione(conn, Nothing, "SP_NEW_ORDINI_DELETE_RIGA_ORDINE", p)
             ' If this returns False, including after an exception, the delete loop stops at this
             ' row. Rows deleted before it stay deleted.
             Return CBool(p(1).Value)
@@ -420,7 +420,7 @@ Partial Public Class A190_New_Ordini
             conn.Open()
             Dim p(0) As SqlParameter
             p(0) = GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
-            ExecSP(conn, Nothing, "SP_NEW_ORDINI_DELETE_ONLY_ROWS", p)
+            EseguiSPInTransazione(conn, Nothing, "SP_NEW_ORDINI_DELETE_ONLY_ROWS", p)
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot))
         Finally

@@ -169,7 +169,7 @@ Partial Public Class A190_New_Ordini
             CaricaImmagini()
             CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = Library_Noesis.TRACE_MODE.PRODUCTION Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Release Then
             End If
 
             ' Today at midnight minus six months. AddMonths clamps the day, so 31 August becomes
@@ -444,7 +444,7 @@ Partial Public Class A190_New_Ordini
     ''' Decimal version of the filter, with the same rules. limiteImmissioneDecimali caps the digits
     ''' after the comma, and -1 means no cap.
     ''' </summary>
-    Private Function consentiSoloNumeriDecimali(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs, ByVal limiteImmissioneCaratteri As Short, ByVal limiteImmissioneDecimali As Short, ByVal segno As Boolean, ByVal consentiZeroFirstchar As Boolean) As Boolean
+    Private Function consentiSoloNumeriDecimali(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs, Optional ByVal limiteImmissioneCaratteri As Short = -1, Optional ByVal limiteImmissioneDecimali As Short = -1, Optional ByVal segno As Boolean = False, Optional ByVal consentiZeroFirstchar As Boolean = True) As Boolean
         consentiSoloNumeriDecimali = False
 
         Try
@@ -654,10 +654,10 @@ Partial Public Class A190_New_Ordini
     ''' </summary>
     Private Function returnInfoMultiForntiori(codprodotto As String) As String
         Dim ret As String = String.Empty
-        With New DBG.Conn
+        With New GestioneDB.Conn
             Try
                 ' Open connection
-                .ConnString = DBG.CNS(DBG.CNS_TYPE.RETAIL)
+                .ConnString = GestioneDB.CNS(GestioneDB.CNS_TYPE.RETAIL)
                 .Open()
 
                 ' Dim param(1) declares two elements: index 0 is the input and index 1 is the
@@ -677,7 +677,7 @@ Partial Public Class A190_New_Ordini
                 Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
             Finally
                 ' Close connection
-                DBG.KillConn(.ConnSQL)
+                GestioneDB.KillConn(.ConnSQL)
             End Try
         End With
 

@@ -377,7 +377,7 @@ _dgv_ListaXCodiceFornitore.KeyDown
             ' Clearing before the fill stops a refill from appending rows. If the fill fails, the
             ' table stays empty.
             TABELLAFORNITORI.Rows.Clear()
-            CONNECTION.ConnectionString = DBG.get_CNS(0)
+            CONNECTION.ConnectionString = GestioneDB.CNS(0)
             CONNECTION.Open()
 
             Dim TRANSAZIONE As SqlTransaction = Nothing
@@ -392,7 +392,7 @@ _dgv_ListaXCodiceFornitore.KeyDown
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' The connection is closed even when the fill fails.
-            DBG.KillConn(CONNECTION)
+            GestioneDB.KillConn(CONNECTION)
         End Try
     End Sub
     'GRIGLIA TIPO ORDINI
@@ -401,7 +401,7 @@ _dgv_ListaXCodiceFornitore.KeyDown
         Dim CONNECTION As New SqlConnection
         Try
             TABELLATIPOORDINE.Rows.Clear()
-            CONNECTION.ConnectionString = DBG.get_CNS(0)
+            CONNECTION.ConnectionString = GestioneDB.CNS(0)
             CONNECTION.Open()
 
             ' par(4) declares five elements, 0 to 4, one per procedure parameter. In
@@ -428,7 +428,7 @@ _dgv_ListaXCodiceFornitore.KeyDown
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CONNECTION)
+            GestioneDB.KillConn(CONNECTION)
         End Try
     End Sub
     'GRIGLIA NUMERO ORDINE
@@ -436,7 +436,7 @@ _dgv_ListaXCodiceFornitore.KeyDown
         Dim CONNECTION As New SqlConnection
         Try
             TABELLAORDINE.Rows.Clear()
-            CONNECTION.ConnectionString = DBG.get_CNS(0)
+            CONNECTION.ConnectionString = GestioneDB.CNS(0)
             CONNECTION.Open()
 
             Dim par(3) As SqlParameter
@@ -455,7 +455,7 @@ _dgv_ListaXCodiceFornitore.KeyDown
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CONNECTION)
+            GestioneDB.KillConn(CONNECTION)
         End Try
     End Sub
 #End Region

@@ -21,7 +21,7 @@ Partial Public Class A190_New_Ordini
 
                 TABELLARIGHEMAXI.Rows.Clear()
 
-                cn.ConnectionString = DBG.CNS
+                cn.ConnectionString = GestioneDB.CNS
                 cn.Open()
 
 
@@ -68,7 +68,7 @@ Partial Public Class A190_New_Ordini
 
                 TABELLARIGHE.Rows.Clear()
 
-                cn.ConnectionString = DBG.CNS
+                cn.ConnectionString = GestioneDB.CNS
                 cn.Open()
 
 
@@ -110,7 +110,7 @@ Partial Public Class A190_New_Ordini
         Finally
 
             ' The connection is released on every path, including after a failed fill.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
 
         End Try
     End Sub
@@ -122,7 +122,7 @@ Partial Public Class A190_New_Ordini
         Dim cn As New SqlClient.SqlConnection
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             TABELLACLIENTI.Rows.Clear()
@@ -134,7 +134,7 @@ Partial Public Class A190_New_Ordini
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
 
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -146,7 +146,7 @@ Partial Public Class A190_New_Ordini
         Dim cn As New SqlClient.SqlConnection
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             TABELLAUNITA.Rows.Clear()
@@ -158,7 +158,7 @@ Partial Public Class A190_New_Ordini
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
 
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

@@ -9,7 +9,7 @@ Partial Public Class A190_New_Ordini
             ' Cleared first so rows from a previous supplier cannot remain in the table.
             TABELLALAYOUT.Rows.Clear()
 
-            Sqlconn.ConnectionString = DBG.CNS
+            Sqlconn.ConnectionString = GestioneDB.CNS
 
             Sqlconn.Open()
 
@@ -90,7 +90,7 @@ Partial Public Class A190_New_Ordini
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' Runs whether or not the load failed, so the connection is never left open.
-            Call DBG.KillConn(Sqlconn)
+            Call GestioneDB.KillConn(Sqlconn)
         End Try
     End Sub
 

@@ -215,12 +215,12 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmbFornitori.Items.Clear()
         Try
 
-            dbconnectionGroup.ConnectionString = DBG.get_CNS(Cns:=DBG.CnsType.Gita)
+            dbconnectionGroup.ConnectionString = GestioneDB.CNS(GestioneDB.CNS_TYPE.Gita)
 
             dbconnectionGroup.Open()
             ' No transaction and no parameters are passed; the stored procedure returns the code
             ' in column 0 and the name in column 1.
-            GestioneDB.FillReaderBySPInTransazione(cn:=dbconnectionGroup, tr:=DirectCast(Nothing, SqlTransaction), SP:="SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", param:=Nothing, reader:=dbreaderGroup)
+            GestioneDB.FillReaderBySPInTransazione(dbconnectionGroup, DirectCast(Nothing, SqlTransaction), "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, dbreaderGroup)
             ' eseguo la query sul database
             While dbreaderGroup.Read()
                 ' Column 0 (the code) goes into the last slot of _listaFornitori, and column 1,
@@ -237,7 +237,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
             ' The connection is released here on both success and failure.
-            DBG.KillConn(conn:=dbconnectionGroup)
+            GestioneDB.KillConn(dbconnectionGroup)
         End Try
     End Sub
 

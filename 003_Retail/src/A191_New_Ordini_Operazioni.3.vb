@@ -22,7 +22,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 _codFornitore = _listaFornitori(_cmbFornitori.SelectedIndex)
             End If
 
-            Cn.ConnectionString = DBG.CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             Dim _PARs(0) As SqlParameter
@@ -124,7 +124,7 @@ Partial Public Class A191_New_Ordini_Operazioni
 
         Try
 
-            Cn.ConnectionString = DBG.CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             ' VB arrays take the upper bound, so this holds 39 parameters (0 to 38). Adding a
@@ -204,7 +204,7 @@ Partial Public Class A191_New_Ordini_Operazioni
 
         Try
 
-            Cn.ConnectionString = DBG.CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             Dim _PARs(38) As SqlParameter

@@ -243,7 +243,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             ' Clearing first stops the refill from appending to rows already loaded.
             ' TABELLORDINIELIMINATI must already exist when this runs.
             TABELLORDINIELIMINATI.Rows.Clear()
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
             GestioneDB.FillDataTableBySPInTransazione(CNS, Nothing, "SP_NEW_ORDINI_SELECT_ORDINI_ELIMINATI", Nothing, TABELLORDINIELIMINATI)
 
@@ -258,7 +258,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' Runs on every path, including when the fill throws.
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
     End Sub
 
@@ -297,7 +297,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim _par() As SqlParameter
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
             ' On an Integer, Nothing equals 0. This test therefore only stops the restore when no
             ' row has been clicked since the form opened. The Exit Sub still passes through
@@ -325,7 +325,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
 
     End Sub
@@ -339,7 +339,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim _par(4) As SqlParameter
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
 
             ' ToUpper makes the setting match "SI" in any case. When automatic export is active,
@@ -377,7 +377,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
 
     End Sub
@@ -400,7 +400,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             ' no seconds.
             dataADaFine = CStr(_dtp_a.Value.Day) + "/" + CStr(_dtp_a.Value.Month) + "/" + CStr(_dtp_a.Value.Year) + " 23:59:00"
 
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
 
             ' Both bounds go as SmallDateTime, which has minute precision.
@@ -424,7 +424,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Msg.Err("Archiviazione Ordini NON Effettuata!", True, 0)
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
     End Sub
 
@@ -440,7 +440,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmbFornitoriForImpo.Items.Clear()
 
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
             GestioneDB.FillReaderBySPInTransazione(CNS, Nothing, "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, RS)
 
@@ -459,7 +459,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Finally
             ' The connection is closed even when reading fails partway. Items added up to that
             ' point stay in the combo.
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
     End Sub
 

@@ -23,7 +23,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 _codFornitore = _listaFornitori(_cmbFornitoriForImpo.SelectedIndex)
             End If
 
-            CNSGD.ConnectionString = DBG.CNS(0)
+            CNSGD.ConnectionString = GestioneDB.CNS(0)
             CNSGD.Open()
 
             ' Output values are read back by position (param(1) to param(18)), so indices here and
@@ -162,7 +162,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmb_tastoFocus.Items.Clear()
 
         Try
-            CNSDD.ConnectionString = DBG.CNS(0)
+            CNSDD.ConnectionString = GestioneDB.CNS(0)
             CNSDD.Open()
             GestioneDB.FillReaderBySPInTransazione(CNSDD, Nothing, "SP_NEW_ORDINI_SELECT_PULSANTI", Nothing, RDCD)
 
@@ -201,7 +201,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         returnNomeTastoFocusFromCode = ""
         Dim cns As New SqlConnection
         Try
-            cns.ConnectionString = DBG.CNS(0)
+            cns.ConnectionString = GestioneDB.CNS(0)
             cns.Open()
 
             Dim param(1) As SqlClient.SqlParameter
@@ -402,7 +402,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim CNSBP As New SqlConnection
         Dim param(18) As SqlClient.SqlParameter
         Try
-            CNSBP.ConnectionString = DBG.CNS(0)
+            CNSBP.ConnectionString = GestioneDB.CNS(0)
             CNSBP.Open()
             ' The button is recognised by its Name string, so renaming _bn_varieTuttiIfornitori in
             ' the designer sends every click down the per-supplier path.

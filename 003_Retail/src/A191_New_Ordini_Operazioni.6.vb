@@ -11,7 +11,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim connLocal As New SqlClient.SqlConnection
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             ' The connection is opened before the question is asked. The Finally block closes it
             ' whether the user confirms, declines or an error occurs.
             connLocal.Open()
@@ -48,7 +48,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -111,7 +111,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmb_CategoriaTabacchi.Items.Clear()
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             GestioneDB.FillReaderBySPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_CATEGORIE", Nothing, rLocal)
@@ -133,7 +133,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -151,7 +151,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 codCat = _listeTabacchi(_cmb_CategoriaTabacchi.SelectedIndex)
             End If
 
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
             Dim parameters(0) As SqlClient.SqlParameter
             parameters(0) = GestioneDB.GetPar__IN("@codCategoria", codCat, SqlDbType.NChar, 16)
@@ -160,7 +160,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -177,7 +177,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmb_FornitoreTabacchi.Items.Clear()
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             GestioneDB.FillReaderBySPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, rLocal)
@@ -194,7 +194,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -209,7 +209,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 codFornitore = _listeTabacchi(_cmb_FornitoreTabacchi.SelectedIndex)
             End If
 
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
             Dim parameters(0) As SqlClient.SqlParameter
             parameters(0) = GestioneDB.GetPar__IN("@codFornitore", codFornitore, SqlDbType.NChar, 16)
@@ -220,7 +220,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -238,7 +238,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmbArticoloTabacchi.Items.Clear()
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             GestioneDB.FillReaderBySPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_PRODOTTO_DEFAULT_TABACCHI", Nothing, rLocal)
@@ -255,7 +255,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -270,7 +270,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 codArticolo = _listeTabacchi(_cmbArticoloTabacchi.SelectedIndex)
             End If
 
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
             Dim parameters(0) As SqlClient.SqlParameter
             parameters(0) = GestioneDB.GetPar__IN("@codArticolo", codArticolo, SqlDbType.NChar, 16)
@@ -279,7 +279,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -319,7 +319,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 tipoInvio = _listeTabacchi(_cmb_invioProdottiTabacchi.SelectedIndex)
             End If
 
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
             Dim parameters(0) As SqlClient.SqlParameter
             ' The send mode is stored as a single character, so only one-digit codes fit.
@@ -329,7 +329,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -340,7 +340,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim connLocal As New SqlClient.SqlConnection
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             Dim parameters(4) As SqlClient.SqlParameter
@@ -375,7 +375,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -386,7 +386,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim connLocal As New SqlClient.SqlConnection
         Try
 
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
             Dim parameters(0) As SqlClient.SqlParameter
             ' The path is trimmed before saving. Its size of 8000 matches the @percorsoLogista
@@ -397,7 +397,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 
@@ -415,7 +415,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmb_fornitoreForImportExport.Items.Clear()
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             ' This uses its own array _listaFornitori, so loading it does not disturb the codes in
@@ -434,7 +434,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Sub
 

@@ -37,7 +37,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Try
 
             With Cn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
 
@@ -104,7 +104,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Finally
 
             ' Runs on every path, including the early Exit Sub after a procedure message.
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub
@@ -125,7 +125,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             If _idRigaImportExport > 0 Then
 
                 With Cn
-                    .ConnectionString = DBG.CNS
+                    .ConnectionString = GestioneDB.CNS
                     .Open()
                 End With
 
@@ -153,7 +153,7 @@ Partial Public Class A191_New_Ordini_Operazioni
 
         Finally
 
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub
@@ -178,7 +178,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             _idRigaImportExport = CInt(g.Item("ID", g.CurrentCell.RowIndex).Value)
 
             With Cn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
 
@@ -258,7 +258,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Finally
 
             t = Nothing
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
             If Not IsNothing(g) Then
                 g = Nothing
             End If
@@ -350,7 +350,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             TABELLAIMPORT.Rows.Clear()
 
             With Cn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
 
@@ -365,7 +365,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
 
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub
@@ -387,7 +387,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             TABELLAEXPORT.Rows.Clear()
 
             With Cn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
 
@@ -402,7 +402,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
 
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub

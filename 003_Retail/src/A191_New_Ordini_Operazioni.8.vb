@@ -340,7 +340,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         _cmbFornitoreXgenerazione.Items.Clear()
 
         Try
-            _connPcassa.ConnectionString = DBG.CNS(0)
+            _connPcassa.ConnectionString = GestioneDB.CNS(0)
 
             _connPcassa.Open()
 
@@ -366,7 +366,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' The connection is released even if the reader fails partway through.
-            Call DBG.KillConn(_connPcassa)
+            Call GestioneDB.KillConn(_connPcassa)
         End Try
 
     End Sub
@@ -405,7 +405,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim _tran_Set As SqlTransaction = Nothing
 
         Try
-            _connPcassa.ConnectionString = DBG.CNS(0)
+            _connPcassa.ConnectionString = GestioneDB.CNS(0)
             _connPcassa.Open()
 
             ' Opened before the delete so that the delete and every following insert share it.
@@ -463,7 +463,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' Runs on success and on failure, so the connection is always released.
-            Call DBG.KillConn(_connPcassa)
+            Call GestioneDB.KillConn(_connPcassa)
         End Try
 
     End Sub

@@ -12,7 +12,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             ' Rows are cleared before connecting, so a failed load leaves the table empty instead
             ' of holding the previous supplier's stations.
             _TABELLAPOSTAZIONIITSELF.Rows.Clear()
-            Conn.ConnectionString = DBG.CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim par(0) As SqlClient.SqlParameter
@@ -25,7 +25,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             ' table.
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
 
     End Sub
@@ -38,7 +38,7 @@ Partial Public Class A191_New_Ordini_Operazioni
 
             ' Cleared first for the same reason as the stations table.
             _TABELLACATESCLUSE.Rows.Clear()
-            Conn.ConnectionString = DBG.CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim par(0) As SqlClient.SqlParameter
@@ -48,7 +48,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Conn)
+            GestioneDB.KillConn(Conn)
         End Try
 
     End Sub

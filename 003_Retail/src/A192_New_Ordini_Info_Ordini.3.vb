@@ -114,7 +114,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             Call CaricaTesti()
 
             '-------------------------------------------------------------------------------------------Verifica se bisogna attivare la modalità DEBUG e quindi visualizzare o meno le istruzioni che tracciano l'applicazione
-            If _VG_errMode = AbsoluteMode.DEBUG Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
             End If
 

@@ -126,7 +126,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Try
 
             'APRO CONNESSIONE (COMUNE)
-            connSel.ConnectionString = DBG.CNS
+            connSel.ConnectionString = GestioneDB.CNS
             connSel.Open()
 
             Dim SelPar(4) As SqlParameter
@@ -156,7 +156,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             ' failed check.
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(connSel)
+            GestioneDB.KillConn(connSel)
         End Try
     End Sub
 
@@ -330,7 +330,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Dim DtTable As New DataTable("RPT_NEW_ORDINI_REPORT")
 
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim SelPar(11) As SqlClient.SqlParameter
@@ -364,7 +364,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
             ' The connection is released whether or not the fill succeeded.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         ' After an error this is the table as far as it was filled, possibly empty, so the report

@@ -212,7 +212,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
         Try
 
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim par(5) As SqlClient.SqlParameter
@@ -238,7 +238,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return TBL
@@ -356,7 +356,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
         Try
 
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim par(5) As SqlClient.SqlParameter
@@ -374,7 +374,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return TBL
 
@@ -484,7 +484,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
         Try
 
-            cn.ConnectionString = DBG.get_CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim par(5) As SqlClient.SqlParameter
@@ -502,7 +502,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             ' table and the report still opens.
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return TBL
 

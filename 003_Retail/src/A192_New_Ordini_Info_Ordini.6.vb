@@ -89,7 +89,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Dim par(5) As SqlClient.SqlParameter
 
         Try
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             par(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -99,7 +99,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             par(4) = GestioneDB.GetPar__IN("@nOrdine", _numeroOrdine, SqlDbType.BigInt)
             par(5) = GestioneDB.GetPar__IN("@codCliente", _codCliente, SqlDbType.NChar, 16)
 
-            GestioneDB.FillDataTableBySPInTransazione(conn, , "SP_NEW_ORDINI_GET_CORPO_FOR_VALORI_BOLLATI", par, dt)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_NEW_ORDINI_GET_CORPO_FOR_VALORI_BOLLATI", par, dt)
             ' A non-empty @msg is only shown as information; the rows already filled are still
             ' returned and the report still runs.
             If par(3).Value <> "" Then Msg.Info(par(3).Value)
@@ -108,7 +108,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Catch ex As Exception
             Msg.Err(Retail.GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         ' On error the message is already shown and the table comes back empty, which makes the
@@ -197,7 +197,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Dim par(4) As SqlClient.SqlParameter
 
         Try
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             par(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -206,11 +206,11 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             par(3) = GestioneDB.GetPar__IN("@codCliente", _codCliente, SqlDbType.NChar, 16)
             ' Boolean goes to SQL bit: True is 1, False is 0.
             par(4) = GestioneDB.GetPar__IN("@escludiValoriAZero", _escludiValoriAZero, SqlDbType.Bit)
-            GestioneDB.FillDataTableBySPInTransazione(conn, , "SP_NEW_ORDINI_GET_CORPO_FOR_REPORT_U88_PATENTINO", par, dt)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_NEW_ORDINI_GET_CORPO_FOR_REPORT_U88_PATENTINO", par, dt)
         Catch ex As Exception
             Msg.Err(Retail.GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return dt
@@ -227,11 +227,11 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
         Try
 
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
             par(0) = GestioneDB.GetPar__IN("@code", _fornitore, SqlDbType.NChar, 16)
 
-            GestioneDB.FillReaderBySPInTransazione(conn, , "SP_SELECT_FULL_FORNITORE_FROM_CODICE", par, reader)
+            GestioneDB.FillReaderBySPInTransazione(conn, Nothing, "SP_SELECT_FULL_FORNITORE_FROM_CODICE", par, reader)
             ' If the procedure returns no row, _anaFornitore keeps whatever it held before; with
             ' several rows the last one wins.
             While reader.Read()
@@ -274,7 +274,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Catch ex As Exception
             Msg.Err(Retail.GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         ' Returns the form field itself, so the loaded record also stays on the form.
         Return _anaFornitore
@@ -288,7 +288,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         If IsNothing(conn) Then
             conn = New SqlClient.SqlConnection
         End If
-        conn.ConnectionString = DBG.get_CNS()
+        conn.ConnectionString = GestioneDB.CNS()
         conn.Open()
 
         Dim cmd As SqlClient.SqlCommand = conn.CreateCommand
@@ -309,7 +309,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             .Parameters.Add(par)
         End With
         cmd.ExecuteNonQuery()
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
         ' Output values are set on the parameter once the command has run, so they can still be
         ' read after the connection is closed.
         GetComuneByCode = par.Value
@@ -320,7 +320,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         If IsNothing(conn) Then
             conn = New SqlClient.SqlConnection
         End If
-        conn.ConnectionString = DBG.get_CNS()
+        conn.ConnectionString = GestioneDB.CNS()
         conn.Open()
 
         Dim cmd As SqlClient.SqlCommand = conn.CreateCommand
@@ -342,7 +342,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             .Parameters.Add(par)
         End With
         cmd.ExecuteNonQuery()
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
         GetComune_Dati_ByCode = par.Value
     End Function
 
@@ -351,7 +351,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         If IsNothing(conn) Then
             conn = New SqlClient.SqlConnection
         End If
-        conn.ConnectionString = DBG.get_CNS()
+        conn.ConnectionString = GestioneDB.CNS()
         conn.Open()
 
         Dim cmd As SqlClient.SqlCommand = conn.CreateCommand
@@ -371,7 +371,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             .Parameters.Add(par)
         End With
         cmd.ExecuteNonQuery()
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
         GetTipologiaPagamentoByCode = par.Value
     End Function
 
@@ -389,9 +389,9 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         ' through its -1 check.
         Me._cmb_cliente.Items.Clear()
         Try
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
-            GestioneDB.FillReaderBySPInTransazione(conn, , "SP_NEW_ORDINI_SELECT_CLIENTI_FOR_REPORT", Nothing, reader)
+            GestioneDB.FillReaderBySPInTransazione(conn, Nothing, "SP_NEW_ORDINI_SELECT_CLIENTI_FOR_REPORT", Nothing, reader)
             While reader.Read()
                 aggiungiElementoMatriceStringhe(_listaClienti)
                 ' The new code goes in the last slot so it has the same index as the item added on
@@ -406,7 +406,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Catch ex As Exception
             Msg.Err(Retail.GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -459,14 +459,14 @@ Partial Public Class A192_New_Ordini_Info_Ordini
     Private Sub ModificaSconto()
         Dim conn As New SqlClient.SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
             Dim par(2) As SqlClient.SqlParameter
             par(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
             ' An empty box is saved as a zero discount; the value is sent as decimal(18,9).
             par(1) = GestioneDB.GetParDecimal__IN("@scontoFin", IIf(_txtPlusScontoFin.Text.Trim = String.Empty, "0", _txtPlusScontoFin.Text), 18, 9)
             par(2) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit)
-            GestioneDB.EseguiSPInTransazione(conn, , "SP_NEW_ORDINI_UPDATE_SCONTO_SU_TOTALE", par, 0)
+            GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_NEW_ORDINI_UPDATE_SCONTO_SU_TOTALE", par, 0)
 
             ' @esito false means the procedure did not apply the discount; the throw only routes
             ' into the catch below, which shows the message.
@@ -477,7 +477,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
         Catch ex As Exception
             Msg.Err(Retail.GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 

@@ -78,7 +78,7 @@ Public Class A193_New_Ordini_Note
             CaricaTesti()
             '
 
-            If _VG_errMode = Lingua.ITA Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
             Else
 

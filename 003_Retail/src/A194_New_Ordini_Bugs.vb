@@ -216,7 +216,7 @@ Public Class A194_New_Ordini_Bugs
             ' replaced.
             TABELLARIGHE.Rows.Clear()
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim PARAMETRI(0) As SqlParameter
@@ -227,7 +227,7 @@ Public Class A194_New_Ordini_Bugs
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -305,7 +305,7 @@ Public Class A194_New_Ordini_Bugs
         Dim CN As New SqlConnection
 
         Try
-            CN.ConnectionString = DBG.CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim PARAMETRI(1) As SqlParameter
@@ -320,7 +320,7 @@ Public Class A194_New_Ordini_Bugs
             Throw ex
         Finally
 
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
 
         End Try
 
@@ -367,7 +367,7 @@ Public Class A194_New_Ordini_Bugs
         Dim dati As New DataTable("RPT_NEW_ORDINI_BUGS")
         Dim CN As New SqlConnection
         Try
-            CN.ConnectionString = DBG.CNS
+            CN.ConnectionString = GestioneDB.CNS
             CN.Open()
 
             Dim PARAMETRI(1) As SqlParameter
@@ -379,7 +379,7 @@ Public Class A194_New_Ordini_Bugs
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         Finally
-            DBG.KillConn(CN)
+            GestioneDB.KillConn(CN)
         End Try
 
         Return dati

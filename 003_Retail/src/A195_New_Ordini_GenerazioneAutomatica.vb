@@ -303,8 +303,8 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
             _numMaxGiorniChiusuraPossibili = 0
             _lblGiorniVendite.Text = "gg 1"
         Else
-            Dim DataInizioAnalisi As Date = New Date(Year(Me._dtpDataInizio.Value), Month(Me._dtpDataInizio.Value), Day(Me._dtpDataInizio.Value), 0, 0, 0)
-            Dim DataFineAnalisi As Date = New Date(Year(Me._dtpDataFine.Value), Month(Me._dtpDataFine.Value), Day(Me._dtpDataFine.Value), 0, 0, 0)
+            Dim DataInizioAnalisi As Date = New Date(Year(Me._dtpDataInizio.Value), Month(Me._dtpDataInizio.Value), DateAndTime.Day(Me._dtpDataInizio.Value), 0, 0, 0)
+            Dim DataFineAnalisi As Date = New Date(Year(Me._dtpDataFine.Value), Month(Me._dtpDataFine.Value), DateAndTime.Day(Me._dtpDataFine.Value), 0, 0, 0)
 
             ' DateDiff counts midnight boundaries, so adding 1 makes the range inclusive: the 1st
             ' to the 10th gives 10 days. At most numeroGiorni - 1 closure days can be set, which
@@ -335,8 +335,8 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
             _numMaxGiorniChiusuraPossibili = 0
             _lblGiorniVendite.Text = "gg 1"
         Else
-            Dim DataInizioAnalisi As Date = New Date(Year(Me._dtpDataInizio.Value), Month(Me._dtpDataInizio.Value), Day(Me._dtpDataInizio.Value), 0, 0, 0)
-            Dim DataFineAnalisi As Date = New Date(Year(Me._dtpDataFine.Value), Month(Me._dtpDataFine.Value), Day(Me._dtpDataFine.Value), 0, 0, 0)
+            Dim DataInizioAnalisi As Date = New Date(Year(Me._dtpDataInizio.Value), Month(Me._dtpDataInizio.Value), DateAndTime.Day(Me._dtpDataInizio.Value), 0, 0, 0)
+            Dim DataFineAnalisi As Date = New Date(Year(Me._dtpDataFine.Value), Month(Me._dtpDataFine.Value), DateAndTime.Day(Me._dtpDataFine.Value), 0, 0, 0)
 
             Dim numeroGiorni As Integer = CInt(DateDiff(DateInterval.Day, DataInizioAnalisi, DataFineAnalisi, vbSunday, vbFirstJan1)) + 1
             If numeroGiorni > 0 Then
@@ -781,7 +781,7 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
                 ggApprovigionamento = CInt(DateDiff(DateInterval.Day, Today, Me._DtpConsegnaOrdine.Value.Date, vbSunday, vbFirstJan1))
             End If
 
-            cn.ConnectionString = DBG.get_CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
 
             '############################################################################################
@@ -912,7 +912,7 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -1017,7 +1017,7 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
             Dim giorniCopertura As Integer = 0
             Dim ggApprovigionamento As Integer = 0
 
-            cn.ConnectionString = DBG.get_CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
 
             '############################################################################################
@@ -1104,7 +1104,7 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -1116,7 +1116,7 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
         Dim ok As Boolean = False
         Try
 
-            Using cn As New SqlConnection(DBG.get_CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
                 Dim par(0 To 0) As SqlParameter

@@ -265,7 +265,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
         Try
 
-            cnn.ConnectionString = Retail.DBG.Cns
+            cnn.ConnectionString = Retail.GestioneDB.Cns
             cnn.Open()
 
             ' The upper bound 6 gives seven slots, one for each parameter below.
@@ -297,7 +297,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             ' Rethrown to the Load handler, which shows the error.
             Throw ex
         Finally
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
 
 
@@ -309,7 +309,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
         Try
 
-            cnn.ConnectionString = Retail.DBG.Cns
+            cnn.ConnectionString = Retail.GestioneDB.Cns
             cnn.Open()
 
             Dim pars() As SqlClient.SqlParameter = New SqlClient.SqlParameter(2) {}
@@ -345,7 +345,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(cnn)
+            GestioneDB.KillConn(cnn)
         End Try
 
 

@@ -74,7 +74,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
             If _txt_qtaInConf.Text = "" Then _txt_qtaInConf.Text = 0
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -163,7 +163,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
             ' Runs on every path, including the early exit after a refusal message.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -388,7 +388,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
         _cmb_Categoria.Items.Clear()
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SELECT_CATEGORIE", Nothing, rd)
@@ -403,7 +403,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -450,7 +450,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
     Private Sub recuperaValoreIvaAgioFromCategoria()
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Dim prmArr(3) As SqlParameter
             prmArr(0) = GestioneDB.GetPar__IN("@codCategoria", _codCategoria, SqlDbType.NChar, 16)
@@ -465,7 +465,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -517,7 +517,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 ' Cleared first so a search with no matches leaves the table empty.
                 TABELLARICERCA.Rows.Clear()
 
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
 
                 If c.Text.Length > 0 And Not c.Text.Equals("") Then
@@ -544,7 +544,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             Catch ex As Exception
                 Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             Finally
-                DBG.KillConn(cn)
+                GestioneDB.KillConn(cn)
             End Try
         End With
     End Sub

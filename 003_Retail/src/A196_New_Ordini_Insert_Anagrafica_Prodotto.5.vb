@@ -188,7 +188,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         _cmbFornitori.Items.Clear()
 
         Try
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             GestioneDB.FillReaderBySPInTransazione(CNS, Nothing, "SP_NEW_ORDINI_SELECT_FORNITORI", Nothing, myReaderArt)
@@ -212,7 +212,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Finally
             ' Runs on every path, so the connection reaches KillConn even when opening or reading
             ' fails.
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
 
     End Sub
@@ -276,7 +276,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             Else
                 TABELLARICERCA.Rows.Clear()
 
-                cn.ConnectionString = DBG.CNS
+                cn.ConnectionString = GestioneDB.CNS
                 cn.Open()
 
                 'CREO I PARAMETRI NECESSARI ALLA QUERY
@@ -313,7 +313,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -496,7 +496,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         _cmb_umr.Items.Clear()
 
         Try
-            CNS.ConnectionString = DBG.CNS
+            CNS.ConnectionString = GestioneDB.CNS
             CNS.Open()
 
             GestioneDB.FillReaderBySPInTransazione(CNS, Nothing, "SP_NEW_ORDINI_SELECT_UDM_FOR_RIGHE_ORDINE", Nothing, myReaderArt)
@@ -525,7 +525,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
 
     End Sub
@@ -598,7 +598,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             Else
                 TABELLAUNITA.Rows.Clear()
 
-                cn.ConnectionString = DBG.CNS
+                cn.ConnectionString = GestioneDB.CNS
                 cn.Open()
 
                 'CREO I PARAMETRI NECESSARI ALLA QUERY
@@ -636,7 +636,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

@@ -651,7 +651,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             ' È necessario resettare la tabella TABELLARIGHE poichè la griglia le aggiunge le righe dinamicamente e quindi non è consentito fare l'assegnazione di massa del datatable
 
             '' Preparo la connessione
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' Preparo i parametri
@@ -697,7 +697,7 @@ Public Class A198_New_Ordini_Controllo_Easy
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -965,7 +965,7 @@ Public Class A198_New_Ordini_Controllo_Easy
 
         Try
             '' Preparo la connessione
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' Preparo i parametri
@@ -1027,7 +1027,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             ' Rilancio di nuovo la gestione all'esterno della routine!
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Function
@@ -1079,7 +1079,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             Dim param(0) As SqlParameter
 
             ' Preparo la connessione
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             param(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -1101,7 +1101,7 @@ Public Class A198_New_Ordini_Controllo_Easy
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub
@@ -1175,7 +1175,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             Dim param(7) As SqlParameter
 
             ' Preparo la connessione
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
 
@@ -1209,7 +1209,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             ' Se si è attivato anche solo un errore ferma tutto
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return ID
@@ -1465,7 +1465,7 @@ Public Class A198_New_Ordini_Controllo_Easy
 
         Try
             ' Preparo la connessione
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim param(3) As SqlParameter
@@ -1480,7 +1480,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             ' Se si è attivato anche solo un errore ferma tutto
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return dt
@@ -1656,7 +1656,7 @@ Public Class A198_New_Ordini_Controllo_Easy
         Dim conn As New System.Data.SqlClient.SqlConnection
         Try
             '' Preparo la connessione
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' Preparo i parametri
@@ -1705,7 +1705,7 @@ Public Class A198_New_Ordini_Controllo_Easy
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub
@@ -1716,7 +1716,7 @@ Public Class A198_New_Ordini_Controllo_Easy
         Dim conn As New System.Data.SqlClient.SqlConnection
         Try
             '' Preparo la connessione
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim param(7) As SqlParameter
@@ -1764,7 +1764,7 @@ Public Class A198_New_Ordini_Controllo_Easy
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub

@@ -94,7 +94,7 @@ Public Class A199_New_Ordini_ImportExport
          'Carico i testi nei controlli
          CaricaTesti()
 
-         If _VG_errMode = Errors.TestBatch Then
+         If _VG_errMode = enErrorMode.eM_Debug Then
          End If
          _dgv_clienti.DataSource = dtClienti
          _dgv_Lista.DataSource = TABELLAELENCOFILES
@@ -349,7 +349,7 @@ Public Class A199_New_Ordini_ImportExport
       Dim conn As New SqlConnection
 
       Try
-         conn.ConnectionString = DBG.get_CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
          Dim params() As SqlParameter
          ReDim params(2)
@@ -361,7 +361,7 @@ Public Class A199_New_Ordini_ImportExport
       Catch ex As Exception
          Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
       Finally
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
       End Try
       Return dt
    End Function
@@ -371,7 +371,7 @@ Public Class A199_New_Ordini_ImportExport
       Dim conn As New SqlConnection
 
       Try
-         conn.ConnectionString = DBG.get_CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
          Dim params() As SqlParameter
          ReDim params(2)
@@ -383,7 +383,7 @@ Public Class A199_New_Ordini_ImportExport
       Catch ex As Exception
          Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
       Finally
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
       End Try
       Return dt
    End Function
@@ -395,7 +395,7 @@ Public Class A199_New_Ordini_ImportExport
       Dim conn As New SqlConnection
 
       Try
-         conn.ConnectionString = DBG.get_CNS(0)
+         conn.ConnectionString = GestioneDB.CNS(0)
          conn.Open()
          Dim params() As SqlParameter
          ReDim params(3)
@@ -411,7 +411,7 @@ Public Class A199_New_Ordini_ImportExport
       Catch ex As Exception
          Throw ex
       Finally
-         DBG.KillConn(conn)
+         GestioneDB.KillConn(conn)
       End Try
 
       Return dt
@@ -1028,7 +1028,7 @@ Public Class A199_New_Ordini_ImportExport
       Dim myTrans As SqlTransaction = Nothing
 
       Try
-         myConn.ConnectionString = DBG.get_CNS(0)
+         myConn.ConnectionString = GestioneDB.CNS(0)
          myConn.Open()
          myTrans = myConn.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -1068,7 +1068,7 @@ Public Class A199_New_Ordini_ImportExport
          Throw ex
       Finally
          myTrans = Nothing
-         DBG.KillConn(myConn)
+         GestioneDB.KillConn(myConn)
       End Try
    End Sub
 
@@ -1077,7 +1077,7 @@ Public Class A199_New_Ordini_ImportExport
       Dim myTrans As SqlTransaction = Nothing
 
       Try
-         myConn.ConnectionString = DBG.get_CNS(0)
+         myConn.ConnectionString = GestioneDB.CNS(0)
          myConn.Open()
          myTrans = myConn.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -1111,7 +1111,7 @@ Public Class A199_New_Ordini_ImportExport
          Throw ex
       Finally
          myTrans = Nothing
-         DBG.KillConn(myConn)
+         GestioneDB.KillConn(myConn)
       End Try
    End Sub
 

@@ -91,7 +91,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             CaricaImmagini()
             CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = Enumerators.enErjMode.zDEBUG Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
                 ' DA VERIFICARE
             End If
 
@@ -178,7 +178,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
         Dim cn As New SqlConnection
         Try
             TABELLALISTA.Rows.Clear()
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
             ' par(2) gives three parameters, indexes 0 to 2.
@@ -197,7 +197,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
             ' Runs on every path, so the connection is closed even when the fill fails.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -206,7 +206,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
         Try
 
             TABELLARIGHE.Rows.Clear()
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -219,7 +219,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -296,7 +296,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
         Dim ConnRead As New SqlConnection
         Dim transazione As SqlTransaction = Nothing
         Try
-            ConnRead.ConnectionString = DBG.CNS
+            ConnRead.ConnectionString = GestioneDB.CNS
             ConnRead.Open()
 
             ' Read-uncommitted isolation applies to every call made through this transaction.
@@ -338,7 +338,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             ' Cleared on every path so the next import never reuses the previous order's code.
             _codOrdine = String.Empty
             transazione = Nothing
-            DBG.KillConn(ConnRead)
+            GestioneDB.KillConn(ConnRead)
         End Try
     End Sub
 
@@ -350,7 +350,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
     Private Sub setImpostazionivarie()
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             ' VB arrays are sized by upper bound, so par(18) holds 19 parameters, indexes 0 to 18.
@@ -391,7 +391,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
 
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -420,7 +420,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             ' SmallDateTime's minute precision; for example 14:37:52 becomes 14:37:00. The row is
             ' the list grid's current row, the same one the mouse-up handler read the order code
             ' from.
-            Dim myDataOrdine As New Date(Year(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), Month(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), Day(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), Hour(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), Minute(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), 0)
+            Dim myDataOrdine As New Date(Year(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), Month(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), DateAndTime.Day(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), Hour(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), Minute(CType(_dgv_Lista.Item("DATA", _dgv_Lista.CurrentCell.RowIndex).Value, Date)), 0)
 
             par(7) = GestioneDB.GetPar__IN("@dataevento", myDataOrdine, SqlDbType.SmallDateTime)
 
@@ -494,7 +494,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
     Private Sub segnalaEventualiErroriGenerazione()
         Dim conSegnalaBUGS As New SqlConnection
         Try
-            conSegnalaBUGS.ConnectionString = DBG.CNS
+            conSegnalaBUGS.ConnectionString = GestioneDB.CNS
             conSegnalaBUGS.Open()
             Dim par3(1) As SqlParameter
             par3(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -520,7 +520,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             ' Cleared in Finally so no reference to the disposed bugs form is kept between
             ' imports.
             frmBugsOrdine = Nothing
-            DBG.KillConn(conSegnalaBUGS)
+            GestioneDB.KillConn(conSegnalaBUGS)
         End Try
 
     End Sub

@@ -555,7 +555,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 TABELLARICERCACOD.Rows.Clear()
 
                 'Carico l' originator
-                Cn.ConnectionString = DBG.get_CNS(0)
+                Cn.ConnectionString = GestioneDB.CNS(0)
                 Cn.Open()
 
                 ' When the box is empty, no query runs, the table stays empty and the grid is
@@ -598,7 +598,7 @@ Public Class A201_New_Ordini_AssociaBarcode
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
     End Sub
     Private Sub LoadGridRicercaForDesc(ByVal spostaSuGriglia As Boolean)
@@ -625,7 +625,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 TABELLARICERCADESC.Rows.Clear()
 
                 'Carico l' originator
-                Cn.ConnectionString = DBG.get_CNS(0)
+                Cn.ConnectionString = GestioneDB.CNS(0)
                 Cn.Open()
 
                 ' carico la ricerca su Descrizione
@@ -667,7 +667,7 @@ Public Class A201_New_Ordini_AssociaBarcode
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub
@@ -776,7 +776,7 @@ Public Class A201_New_Ordini_AssociaBarcode
         Dim Cn As New SqlConnection
 
         Try
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
             Cn.Open()
 
             Dim Parametri(7) As SqlClient.SqlParameter
@@ -803,7 +803,7 @@ Public Class A201_New_Ordini_AssociaBarcode
             ' open, because _chiudi is still False there.
             Throw ex
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
 
     End Sub

@@ -391,7 +391,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Try
             ' Rows are cleared first, so the grid stays empty after a failed query.
             TABELLARIGHE.Rows.Clear()
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
             Dim pars(3) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -412,7 +412,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -748,7 +748,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Dim cn As New SqlConnection
         Dim esito As Boolean = False
         Try
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
             Dim pars(5) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@univoco", univoco, SqlDbType.Char, 16)
@@ -778,7 +778,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return esito
     End Function
@@ -873,7 +873,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         ' this, so items must not be sorted or added anywhere else.
         _listaClienti(0) = ""
         Try
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
             Dim pars(0) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@prefx", String.Empty, SqlDbType.NVarChar, 100)
@@ -891,7 +891,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -950,7 +950,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
     Private Function clienteSceltoPresenteInOrdine() As Integer
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
             Dim pars(2) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@codCliente", _codCliente, SqlDbType.NChar, 16)
@@ -964,7 +964,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
             ' customer not in the order.
             Return 0
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Function
 
@@ -1099,7 +1099,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Dim cn As New SqlConnection
         Dim esito As Boolean = False
         Try
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
             Dim pars(1) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.Char, 16)
@@ -1109,7 +1109,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return esito
     End Function
@@ -1126,7 +1126,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Dim cn As New SqlConnection
         Dim _dt As New DataTable("T")
         Try
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
             Dim pars(0) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -1134,7 +1134,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return _dt
     End Function
@@ -1142,7 +1142,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
     Private Sub ChiudiRigheProcessate(ByVal univoco As Long, ByVal codiceScontrino As String, ByVal quantita As Decimal)
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS()
+            cn.ConnectionString = GestioneDB.CNS()
             cn.Open()
             Dim pars(3) As SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@univoco", univoco, SqlDbType.BigInt)
@@ -1158,7 +1158,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

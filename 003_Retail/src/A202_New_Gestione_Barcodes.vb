@@ -572,7 +572,7 @@ Public Class A202_New_Gestione_Barcodes
 
             TABELLARICERCACOD.Rows.Clear()
 
-            CONN.ConnectionString = DBG.get_CNS
+            CONN.ConnectionString = GestioneDB.CNS
 
             CONN.Open()
 
@@ -616,7 +616,7 @@ Public Class A202_New_Gestione_Barcodes
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         Finally
             ' Also runs after the Exit Sub statements, so the connection is closed on every path.
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
         End Try
     End Sub
 
@@ -634,7 +634,7 @@ Public Class A202_New_Gestione_Barcodes
 
             TABELLARICERCADESC.Rows.Clear()
 
-            CONN.ConnectionString = DBG.get_CNS
+            CONN.ConnectionString = GestioneDB.CNS
 
             CONN.Open()
 
@@ -673,7 +673,7 @@ Public Class A202_New_Gestione_Barcodes
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
         End Try
     End Sub
 
@@ -708,7 +708,7 @@ Public Class A202_New_Gestione_Barcodes
     Private Sub returnCodeByEan()
         Dim conn As New SqlClient.SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim arParam(4) As SqlClient.SqlParameter
@@ -741,7 +741,7 @@ Public Class A202_New_Gestione_Barcodes
             _txt_descrizione.Text = ""
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -927,7 +927,7 @@ Public Class A202_New_Gestione_Barcodes
             ' previous product's barcodes.
             TABELLAEAN.Rows.Clear()
 
-            conn.ConnectionString = DBG.get_CNS
+            conn.ConnectionString = GestioneDB.CNS
 
             conn.Open()
 
@@ -941,7 +941,7 @@ Public Class A202_New_Gestione_Barcodes
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
 
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -987,7 +987,7 @@ Public Class A202_New_Gestione_Barcodes
 
                 Try
 
-                    conn.ConnectionString = DBG.get_CNS
+                    conn.ConnectionString = GestioneDB.CNS
 
                     conn.Open()
 
@@ -998,7 +998,7 @@ Public Class A202_New_Gestione_Barcodes
                     Throw ex
 
                 Finally
-                    DBG.KillConn(conn)
+                    GestioneDB.KillConn(conn)
                 End Try
 
                 _txtEanSingolo.Text = String.Empty
@@ -1130,7 +1130,7 @@ Public Class A202_New_Gestione_Barcodes
         Try
 
             'apertura connessione...
-            conn.ConnectionString = DBG.get_CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             'INIZIO TRANSAZIONE...
@@ -1245,14 +1245,14 @@ Public Class A202_New_Gestione_Barcodes
             If Not IsNothing(TB) Then
                 TB = Nothing
             End If
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
     Private Sub eliminaRigaEAN(ByVal ean As String, ByVal codProdotto As String)
         Dim conn As New SqlClient.SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim arParam(2) As SqlClient.SqlParameter
@@ -1269,7 +1269,7 @@ Public Class A202_New_Gestione_Barcodes
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
     End Sub

@@ -712,7 +712,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
         Dim sqlnewtransaction As SqlClient.SqlTransaction = Nothing
 
         Try
-            sqlnewconnection.ConnectionString = DBG.get_CNS(0)
+            sqlnewconnection.ConnectionString = GestioneDB.CNS(0)
             sqlnewconnection.Open()
             ' The transaction is open before the question below is asked, but no statement has run
             ' yet. The answer is sent as the @ripristinaQta bit.
@@ -750,7 +750,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             sqlnewtransaction = Nothing
-            DBG.KillConn(sqlnewconnection)
+            GestioneDB.KillConn(sqlnewconnection)
         End Try
 
     End Sub
@@ -792,7 +792,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
 
         Try
 
-            SQLnewConnection.ConnectionString = DBG.get_CNS(0)
+            SQLnewConnection.ConnectionString = GestioneDB.CNS(0)
             SQLnewConnection.Open()
 
             Dim parametriSP(3) As SqlClient.SqlParameter
@@ -811,7 +811,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(SQLnewConnection)
+            GestioneDB.KillConn(SQLnewConnection)
         End Try
     End Sub
 
@@ -842,7 +842,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
 
         Try
 
-            newSQLConnection.ConnectionString = DBG.get_CNS(0)
+            newSQLConnection.ConnectionString = GestioneDB.CNS(0)
             newSQLConnection.Open()
             '######################################################################################
 
@@ -871,7 +871,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(newSQLConnection)
+            GestioneDB.KillConn(newSQLConnection)
         End Try
 
     End Sub
@@ -904,7 +904,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
         Try
             TABELLARIGHEART.Rows.Clear()
 
-            SQLnewConnection.ConnectionString = DBG.get_CNS(0)
+            SQLnewConnection.ConnectionString = GestioneDB.CNS(0)
             SQLnewConnection.Open()
 
             Dim parametriSP(6) As SqlClient.SqlParameter
@@ -965,7 +965,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(SQLnewConnection)
+            GestioneDB.KillConn(SQLnewConnection)
         End Try
     End Sub
 

@@ -106,7 +106,7 @@ Public Class A204_LottiScadenze
             CaricaTesti()
 
 
-            If _VG_errMode = ERR_MODE.RELEASE Then
+            If _VG_errMode = enErrorMode.eM_Release Then
             End If
 
             ' RIEMPIMENTO GRIGLIE
@@ -359,14 +359,14 @@ Public Class A204_LottiScadenze
         _TABELLA.Rows.Clear()
         Try
             Try
-                CONN.ConnectionString = get_CNS()
+                CONN.ConnectionString = CNS()
                 CONN.Open()
                 Dim PARS(1) As SqlParameter
                 ' SmallDateTime keeps minute precision and covers only 1900 to 2079; picker dates
                 ' outside that range make the call fail and the error is shown.
-                PARS(0) = GP__IN("@DALLA", _dtp_dallaData.Value, SqlDbType.SmallDateTime)
-                PARS(1) = GP__IN("@ALLA", _dtp_allaData.Value, SqlDbType.SmallDateTime)
-                FillDTBySP(CONN, Nothing, "SP_SELECT_LOTTOSCADENZA_LISTA", PARS, _TABELLA)
+                PARS(0) = GetPar__IN("@DALLA", _dtp_dallaData.Value, SqlDbType.SmallDateTime)
+                PARS(1) = GetPar__IN("@ALLA", _dtp_allaData.Value, SqlDbType.SmallDateTime)
+                FillDataTableBySPInTransazione(CONN, Nothing, "SP_SELECT_LOTTOSCADENZA_LISTA", PARS, _TABELLA)
             Catch ex As Exception
                 Msg.Err(TraceErr(ex, _VG_errRoot, "", MSGPREFX & NOMEFORM, _VG_errMode))
 
@@ -450,7 +450,7 @@ Public Class A204_LottiScadenze
             If Strings.Left(returnArtSingolo, 2) = "1A" Then
                 Exit Function
             Else
-                CONN.ConnectionString = get_CNS()
+                CONN.ConnectionString = CNS()
                 CONN.Open()
                 Dim PAR(1) As SqlClient.SqlParameter
                 PAR(0) = GetPar__IN("@codConfezione", codprodotto, SqlDbType.NChar, 16)
@@ -523,16 +523,16 @@ Public Class A204_LottiScadenze
 
         Try
 
-            CONN.ConnectionString = get_CNS()
+            CONN.ConnectionString = CNS()
             CONN.Open()
-            ReDim pars(1) : pars(0) = DBG.GP__IN("@DALLA", _dtp_dallaData.Value, SqlDbType.SmallDateTime)
-            pars(1) = DBG.GP__IN("@ALLA", _dtp_allaData.Value, SqlDbType.SmallDateTime)
-            FillDTBySP(CONN, Nothing, "SP_SELECT_LOTTOSCADENZA_LISTA", pars, returnTable)
+            ReDim pars(1) : pars(0) = GestioneDB.GetPar__IN("@DALLA", _dtp_dallaData.Value, SqlDbType.SmallDateTime)
+            pars(1) = GestioneDB.GetPar__IN("@ALLA", _dtp_allaData.Value, SqlDbType.SmallDateTime)
+            FillDataTableBySPInTransazione(CONN, Nothing, "SP_SELECT_LOTTOSCADENZA_LISTA", pars, returnTable)
         Catch ex As Exception
             ' Passed up to the caller; the Finally still closes the connection first.
             Throw ex
         Finally
-            DBG.KillConn(CONN)
+            GestioneDB.KillConn(CONN)
         End Try
         Return returnTable
     End Function

@@ -280,7 +280,7 @@ Public Class A205_GiacenzeEasy
             ' Rows are cleared before the query. A failed load therefore leaves the list empty
             ' rather than stale.
             Me.TABELLARIGHE.Rows.Clear()
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
             '( @inventario bigint,@codpostazione nchar(10) )
             Dim PARS(1) As SqlClient.SqlParameter
@@ -295,7 +295,7 @@ Public Class A205_GiacenzeEasy
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
     End Sub
 
@@ -363,7 +363,7 @@ Public Class A205_GiacenzeEasy
         Dim str_codProdotto As String = String.Empty
         Dim CNS As New SqlClient.SqlConnection
         Try
-            CNS.ConnectionString = DBG.get_CNS(0)
+            CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
             Dim PARS(1) As SqlClient.SqlParameter
             ' Only trailing spaces are removed. The text is already upper case because of
@@ -380,7 +380,7 @@ Public Class A205_GiacenzeEasy
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
         Return str_codProdotto
     End Function

@@ -181,7 +181,7 @@ Partial Public Class A206_SpostamentiMerci
             ' The rows are cleared first so that a repeated call replaces the grid contents
             ' instead of appending to them.
             TABELLARIGHE.Rows.Clear()
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             '-------------
             Dim parNames(3) As SqlClient.SqlParameter
@@ -199,21 +199,21 @@ Partial Public Class A206_SpostamentiMerci
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' The connection is released on every path, including after an error has been shown.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
     Private Sub riempiGrigliaUnita()
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             TABELLAUNITA.Rows.Clear()
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SELECT_UDM_FOR_RIGHE_ORDINE", Nothing, TABELLAUNITA)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -221,7 +221,7 @@ Partial Public Class A206_SpostamentiMerci
         Dim cn As New SqlClient.SqlConnection
         Try
             TABELLAPARTENZE_DESTINAZIONI.Rows.Clear()
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             '-------------
             Dim parNames(0) As SqlClient.SqlParameter
@@ -232,7 +232,7 @@ Partial Public Class A206_SpostamentiMerci
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

@@ -394,7 +394,7 @@ Partial Public Class A206_SpostamentiMerci
             ' The table is the grid's data source, so clearing it also empties the list on screen.
             Me.TABELLARICERCACOD.Rows.Clear()
 
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
 
             Cn.Open()
 
@@ -435,7 +435,7 @@ Partial Public Class A206_SpostamentiMerci
         Finally
             ' Runs on every path, including the early Exit Sub, so the connection is always handed
             ' back.
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
     End Sub
 
@@ -451,7 +451,7 @@ Partial Public Class A206_SpostamentiMerci
 
             Me.TABELLARICERCADESC.Rows.Clear()
 
-            Cn.ConnectionString = DBG.get_CNS(0)
+            Cn.ConnectionString = GestioneDB.CNS(0)
 
             Cn.Open()
             If Me._txt_descrizione.Text.Length > 0 And Me._txt_descrizione.Text.Equals("") = False Then
@@ -484,7 +484,7 @@ Partial Public Class A206_SpostamentiMerci
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
         Finally
-            DBG.KillConn(Cn)
+            GestioneDB.KillConn(Cn)
         End Try
     End Sub
 

@@ -53,7 +53,7 @@ Partial Public Class A206_SpostamentiMerci
         Dim conn As New SqlConnection
 
         Try
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             ' Dim par(12) declares 13 slots, numbered 0 to 12, and every slot is filled before the
@@ -94,7 +94,7 @@ Partial Public Class A206_SpostamentiMerci
 
         Finally
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -105,7 +105,7 @@ Partial Public Class A206_SpostamentiMerci
 
 
         Try
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             ' Dim par(9) declares 10 slots, numbered 0 to 9.
@@ -147,7 +147,7 @@ Partial Public Class A206_SpostamentiMerci
 
         Finally
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
 
             _txt_descrizione.Text = ""
             _txt_codice.Text = ""
@@ -166,7 +166,7 @@ Partial Public Class A206_SpostamentiMerci
         Dim conn As New SqlConnection
 
         Try
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             Dim par(7) As SqlParameter
@@ -196,7 +196,7 @@ Partial Public Class A206_SpostamentiMerci
 
         Finally
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -208,7 +208,7 @@ Partial Public Class A206_SpostamentiMerci
         Dim conn As New SqlConnection
 
         Try
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             Dim par(6) As SqlParameter
@@ -239,7 +239,7 @@ Partial Public Class A206_SpostamentiMerci
 
         Finally
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -248,7 +248,7 @@ Partial Public Class A206_SpostamentiMerci
         Dim conn As New SqlConnection
 
         Try
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             Dim par(5) As SqlParameter
@@ -275,7 +275,7 @@ Partial Public Class A206_SpostamentiMerci
 
         Finally
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -283,7 +283,7 @@ Partial Public Class A206_SpostamentiMerci
         Dim conn As New SqlConnection
 
         Try
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             conn.Open()
 
             Dim par(4) As SqlParameter
@@ -305,7 +305,7 @@ Partial Public Class A206_SpostamentiMerci
 
         Finally
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -316,7 +316,7 @@ Partial Public Class A206_SpostamentiMerci
 
         Try
             'Imposto la stringa di connessione.
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             'Apro la connessione.
             conn.Open()
             Dim par(1) As SqlParameter
@@ -331,7 +331,7 @@ Partial Public Class A206_SpostamentiMerci
         Finally
 
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Function
 
@@ -395,7 +395,7 @@ Partial Public Class A206_SpostamentiMerci
         Try
             ds = New DataTable("RPT_STORICO_SPOSTAMENTI")
             'Imposto la stringa di connessione.
-            conn.ConnectionString = DBG.CNS()
+            conn.ConnectionString = GestioneDB.CNS()
             'Apro la connessione.
             conn.Open()
             ''imposto i parametri.
@@ -418,7 +418,7 @@ Partial Public Class A206_SpostamentiMerci
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         Finally
             'Chiudo la connessione.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         ' The table is created before the connection opens, so after a database error an empty

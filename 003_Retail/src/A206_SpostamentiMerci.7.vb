@@ -30,7 +30,7 @@ Partial Public Class A206_SpostamentiMerci
         Dim dt As DataTable = Nothing
         Try
             dt = New DataTable("RPT_STORICO_SPOSTAMENTI_STORICO")
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim pr(8) As SqlClient.SqlParameter
             ' Seconds are subtracted before the values go out as SmallDateTime, which SQL Server
@@ -56,7 +56,7 @@ Partial Public Class A206_SpostamentiMerci
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             ' The connection is released in Finally, so it is released on both success and error.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         ' This is Nothing only if the DataTable itself could not be created.
         Return dt
@@ -82,7 +82,7 @@ Partial Public Class A206_SpostamentiMerci
         aggiungiElementoMatriceStringhe(Me._listaFiltri)
         Me._listaFiltri(0) = String.Empty
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim pr(0) As SqlClient.SqlParameter
             pr(0) = GestioneDB.GetPar__IN("@TIPOOGGETTO", Libreria_Impostazioni._VG_STORICO_SPOSTAMENTI_TIPOOGGETTO, SqlDbType.NVarChar, 400)
@@ -100,7 +100,7 @@ Partial Public Class A206_SpostamentiMerci
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -141,7 +141,7 @@ Partial Public Class A206_SpostamentiMerci
         aggiungiElementoMatriceStringhe(Me._listaFiltri)
         Me._listaFiltri(0) = String.Empty
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim pr(0) As SqlClient.SqlParameter
             pr(0) = GestioneDB.GetPar__IN("@TIPOOGGETTO", Libreria_Impostazioni._VG_STORICO_SPOSTAMENTI_TIPOOGGETTO, SqlDbType.NVarChar, 400)
@@ -156,7 +156,7 @@ Partial Public Class A206_SpostamentiMerci
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

@@ -132,7 +132,7 @@ Partial Public Class A207_ResoFornitore
             'PULISCO LE GRIGLIE
             add_Handler(False)
             TABELLAPRODOTTI.Rows.Clear()
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             ' Upper bound 12 gives thirteen parameters; outputs are read back by index below, so
             ' positions must stay as they are.
@@ -189,14 +189,14 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub riempiGrigliaUnita()
         Dim cn As New SqlConnection
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             Me.TABELLAUNITA.Rows.Clear()
 
@@ -208,7 +208,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 #End Region
@@ -222,7 +222,7 @@ Partial Public Class A207_ResoFornitore
             '*** PULISCO LE GRIGLIE ***
             TABELLARIFORDINE.Rows.Clear()
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -254,7 +254,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 #End Region
@@ -453,7 +453,7 @@ Partial Public Class A207_ResoFornitore
             ' Results of the previous search are dropped before each new query.
             Me.TABELLARICERCACOD.Rows.Clear()
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             ' With an empty code box no query runs and the result list is hidden.
@@ -491,7 +491,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

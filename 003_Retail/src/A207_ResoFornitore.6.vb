@@ -20,7 +20,7 @@ Partial Public Class A207_ResoFornitore
             ' The grid is bound to this same table, so clearing it also empties the visible list
             ' before it is refilled.
             TABELLARICERCADESC.Rows.Clear()
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             ' An empty description never queries the database. It only hides the result list.
@@ -65,7 +65,7 @@ Partial Public Class A207_ResoFornitore
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", , _VG_errMode))
 
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -148,7 +148,7 @@ Partial Public Class A207_ResoFornitore
         Dim idriga As Long = 0
 
         Try
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
                 ' The upper bound is 12, so this array holds 13 parameters.
@@ -200,7 +200,7 @@ Partial Public Class A207_ResoFornitore
 
         Dim cn As New SqlConnection()
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim _par(8) As SqlParameter
@@ -234,7 +234,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return ret
     End Function
@@ -244,7 +244,7 @@ Partial Public Class A207_ResoFornitore
         Dim ret As Boolean = False
         Dim cn As New SqlConnection()
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim _par(5) As SqlParameter
@@ -269,7 +269,7 @@ Partial Public Class A207_ResoFornitore
             ' Unlike aggiornaRiga, errors here are passed to the caller instead of being shown.
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ret
@@ -302,7 +302,7 @@ Partial Public Class A207_ResoFornitore
         Dim ret As Boolean
         Dim cn As New SqlConnection()
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim _par(5) As SqlParameter
@@ -326,7 +326,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ret
@@ -423,7 +423,7 @@ Partial Public Class A207_ResoFornitore
         Dim ret As Boolean
         Dim cn As New SqlConnection()
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim _par(1) As SqlParameter
@@ -439,7 +439,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ret
@@ -460,7 +460,7 @@ Partial Public Class A207_ResoFornitore
         _listaFornitori(0) = String.Empty
 
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, rd)
@@ -482,7 +482,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 

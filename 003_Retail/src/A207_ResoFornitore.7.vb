@@ -24,7 +24,7 @@ Partial Public Class A207_ResoFornitore
         _listaCausali(0) = String.Empty
         '---------------------
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             GestioneDB.FillReaderBySPInTransazione(conn, Nothing, "SP_CAUSALI_ON_DEMAND_SELECT", Nothing, dr)
@@ -42,7 +42,7 @@ Partial Public Class A207_ResoFornitore
         Finally
             If dr IsNot Nothing Then dr.Close()
             dr = Nothing
-            DBG.killConn(conn)
+            GestioneDB.killConn(conn)
         End Try
 
     End Sub
@@ -77,7 +77,7 @@ Partial Public Class A207_ResoFornitore
         aggiungiElementoMatriceStringhe(_listaDocStorici)
         _listaDocStorici(0) = String.Empty
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim ParArr(0) As SqlParameter
@@ -97,7 +97,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.killConn(conn)
+            GestioneDB.killConn(conn)
         End Try
 
     End Sub
@@ -408,7 +408,7 @@ Partial Public Class A207_ResoFornitore
 
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             mycmd = conn.CreateCommand
             Dim _out As SqlParameter = Nothing
@@ -429,7 +429,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.killConn(conn)
+            GestioneDB.killConn(conn)
         End Try
     End Sub
 
@@ -439,7 +439,7 @@ Partial Public Class A207_ResoFornitore
 
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim ParArr(5) As SqlParameter
@@ -459,7 +459,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.killConn(conn)
+            GestioneDB.killConn(conn)
         End Try
 
         Return VL_bTest
@@ -525,7 +525,7 @@ Partial Public Class A207_ResoFornitore
             Cursor.Current = Cursors.WaitCursor
 
             'REGISTRAZIONE PRIMA TESTATA POI RIGHE
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim ParArr(8) As SqlParameter
@@ -567,7 +567,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.killConn(conn)
+            GestioneDB.killConn(conn)
             Cursor.Current = Cursors.Default
         End Try
 
@@ -580,7 +580,7 @@ Partial Public Class A207_ResoFornitore
         Try
 
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             Dim ParArr(8) As SqlParameter
@@ -612,7 +612,7 @@ Partial Public Class A207_ResoFornitore
             myreturn = False
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.killConn(conn)
+            GestioneDB.killConn(conn)
         End Try
 
         Return myreturn

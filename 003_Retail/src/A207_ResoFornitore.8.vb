@@ -196,7 +196,7 @@ Partial Public Class A207_ResoFornitore
         Dim dati As New DataTable("RPT_NEW_DOCUMENTO")
 
         Try
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
 
             _conn.Open()
 
@@ -211,7 +211,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return dati
@@ -236,7 +236,7 @@ Partial Public Class A207_ResoFornitore
             _tabellaAliquote.Clear()
 
             _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             Dim _arPar(5) As SqlClient.SqlParameter
@@ -264,7 +264,7 @@ Partial Public Class A207_ResoFornitore
             ' reports them in its own catch, and no report opens.
             Throw ex
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub
@@ -275,7 +275,7 @@ Partial Public Class A207_ResoFornitore
         Dim _rsDati As SqlClient.SqlDataReader = Nothing
 
         Try
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
 
             _conn.Open()
 
@@ -321,7 +321,7 @@ Partial Public Class A207_ResoFornitore
         Finally
             _rsDati.Close()
             _rsDati = Nothing
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return _anaFornitore
@@ -336,7 +336,7 @@ Partial Public Class A207_ResoFornitore
             _cn = New SqlClient.SqlConnection
         End If
 
-        _cn.ConnectionString = DBG.CNS(0)
+        _cn.ConnectionString = GestioneDB.CNS(0)
 
         _cn.Open()
 
@@ -362,7 +362,7 @@ Partial Public Class A207_ResoFornitore
 
         _cmd.ExecuteNonQuery()
 
-        DBG.KillConn(_cn)
+        GestioneDB.KillConn(_cn)
 
         Return _outPar.Value
 
@@ -379,7 +379,7 @@ Partial Public Class A207_ResoFornitore
             _cn = New SqlClient.SqlConnection
         End If
 
-        _cn.ConnectionString = DBG.CNS(0)
+        _cn.ConnectionString = GestioneDB.CNS(0)
 
         _cn.Open()
 
@@ -407,7 +407,7 @@ Partial Public Class A207_ResoFornitore
 
         _cmd.ExecuteNonQuery()
 
-        DBG.KillConn(_cn)
+        GestioneDB.KillConn(_cn)
 
         Return _outPar.Value
 
@@ -421,7 +421,7 @@ Partial Public Class A207_ResoFornitore
             _cn = New SqlClient.SqlConnection
         End If
 
-        _cn.ConnectionString = DBG.CNS(0)
+        _cn.ConnectionString = GestioneDB.CNS(0)
 
         _cn.Open()
 
@@ -447,7 +447,7 @@ Partial Public Class A207_ResoFornitore
 
         _cmd.ExecuteNonQuery()
 
-        DBG.KillConn(_cn)
+        GestioneDB.KillConn(_cn)
 
         Return _outPar.Value
 
@@ -600,7 +600,7 @@ Partial Public Class A207_ResoFornitore
             ' query.
             TABELLAHOLES.Rows.Clear()
 
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             Dim _arPar(3) As SqlClient.SqlParameter
@@ -622,7 +622,7 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
     End Sub

@@ -239,7 +239,7 @@ Public Class A208_GestioneCassetto
         Dim rowsAffected As Integer = CInt(Nothing)
 
         Try
-            conndb.ConnectionString = DBG.CNS(0)
+            conndb.ConnectionString = GestioneDB.CNS(0)
             conndb.Open()
             ' The header and all detail rows are written in one transaction and committed only
             ' after the last row. Any exception rolls everything back, so no header is left
@@ -308,7 +308,7 @@ Public Class A208_GestioneCassetto
             transaction.Rollback()
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conndb)
+            GestioneDB.KillConn(conndb)
         End Try
 
     End Sub
@@ -324,7 +324,7 @@ Public Class A208_GestioneCassetto
 
         '#367 dirottare il controllo in db come da movimenti
         Try
-            conndb.ConnectionString = DBG.CNS(0)
+            conndb.ConnectionString = GestioneDB.CNS(0)
             conndb.Open()
 
             ReDim params(5)
@@ -361,7 +361,7 @@ Public Class A208_GestioneCassetto
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conndb)
+            GestioneDB.KillConn(conndb)
         End Try
 
 
@@ -436,7 +436,7 @@ Public Class A208_GestioneCassetto
         Dim dt As New DataTable("RPT_CONTEGGIO_CASSETTO")
 
         Try
-            conndb.ConnectionString = DBG.CNS(0)
+            conndb.ConnectionString = GestioneDB.CNS(0)
             conndb.Open()
 
             Dim params() As SqlParameter
@@ -453,7 +453,7 @@ Public Class A208_GestioneCassetto
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conndb)
+            GestioneDB.KillConn(conndb)
         End Try
         Return dt
     End Function
@@ -677,7 +677,7 @@ Public Class A208_GestioneCassetto
         Dim conndb As New SqlConnection
 
         Try
-            conndb.ConnectionString = DBG.CNS(0)
+            conndb.ConnectionString = GestioneDB.CNS(0)
             conndb.Open()
 
             ' Cleared first, so a reload does not append to the rows already shown.
@@ -701,14 +701,14 @@ Public Class A208_GestioneCassetto
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conndb)
+            GestioneDB.KillConn(conndb)
         End Try
     End Sub
     Private Sub CaricaGrigliaPrelevati()
         Dim conndb As New SqlConnection
 
         Try
-            conndb.ConnectionString = DBG.CNS(0)
+            conndb.ConnectionString = GestioneDB.CNS(0)
             conndb.Open()
 
             ' Cleared first, so a reload does not append.
@@ -729,7 +729,7 @@ Public Class A208_GestioneCassetto
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conndb)
+            GestioneDB.KillConn(conndb)
         End Try
     End Sub
 

@@ -257,7 +257,7 @@ Public Class A209_New_OrdiniOnScontrino
         Try
             ' The table is cleared before the fill, so a reload does not append duplicate rows.
             TABELLATESTATE.Rows.Clear()
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim tr As SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(cn, tr, "SP_NEW_ORDINI_ON_VENDITA_SELECT_TESTATE", Nothing, TABELLATESTATE)
@@ -268,7 +268,7 @@ Public Class A209_New_OrdiniOnScontrino
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             'fare sempre quando ho aperto connesione e creato comando
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub _dgv_Testate_KeyDown(ByVal sender As Object, e As KeyEventArgs) Handles _dgv_Testate.KeyDown
@@ -383,7 +383,7 @@ Public Class A209_New_OrdiniOnScontrino
         Dim dtRighe As DataTable = Nothing
         Try
             dtRighe = New DataTable("T")
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim par_ins(0) As SqlParameter
@@ -421,7 +421,7 @@ Public Class A209_New_OrdiniOnScontrino
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
             If Not IsNothing(dtRighe) Then dtRighe = Nothing
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return ctSp
     End Function
@@ -478,14 +478,14 @@ Public Class A209_New_OrdiniOnScontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return dtResult
     End Function
     Private Function deleteOrdine() As Boolean
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             Dim par(1) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@codiceOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -508,7 +508,7 @@ Public Class A209_New_OrdiniOnScontrino
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
             ' The grid is reloaded whether or not the delete succeeded, so it always matches the
             ' database.
             riempiGrigliaTestate()

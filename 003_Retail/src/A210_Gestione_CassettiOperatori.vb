@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Retail.DBG
+Imports Retail.GestioneDB
 Imports Retail.GestioneErrori
 Imports Retail.Msg
 Imports Retail.F_Application
@@ -74,7 +74,7 @@ Public Class A210_Gestione_CassettiOperatori
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = CLS_ERROR.NO_ERR Then
+            If _VG_errMode = enErrorMode.eM_Release Then
             End If
 
             ' A passed drawer switches the form to counting that deferred drawer. Otherwise the
@@ -334,12 +334,12 @@ Public Class A210_Gestione_CassettiOperatori
         Dim tabella As DataTable = Nothing
         Try
             tabella = New DataTable("TabellaRegistratoriRapporti")
-            Using CNS As New SqlConnection(DBG.CNS)
+            Using CNS As New SqlConnection(GestioneDB.CNS)
                 CNS.Open()
                 Dim parametriSP(1) As SqlParameter
-                parametriSP(0) = DBG.GP__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
-                parametriSP(1) = DBG.GP_OUT("@MINRULLO", 0, SqlDbType.Int, 0)
-                DBG.FillDTBySP(CNS, Nothing, "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", parametriSP, tabella)
+                parametriSP(0) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                parametriSP(1) = GestioneDB.GetPar_OUT("@MINRULLO", 0, SqlDbType.Int, 0)
+                GestioneDB.FillDataTableBySPInTransazione(CNS, Nothing, "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", parametriSP, tabella)
             End Using
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
@@ -353,12 +353,12 @@ Public Class A210_Gestione_CassettiOperatori
         Try
             tabella = New DataTable("TabellaRegistratori")
 
-            Using CNS As New SqlConnection(DBG.CNS)
+            Using CNS As New SqlConnection(GestioneDB.CNS)
                 CNS.Open()
                 Dim parametriSP(1) As SqlParameter
-                parametriSP(0) = DBG.GP__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
-                parametriSP(1) = DBG.GP_OUT("@MINRULLO", 0, SqlDbType.Int, 0)
-                DBG.FillDTBySP(CNS, Nothing, "SP_REGISTRATORI_MISCONF_POSTAZIONE", parametriSP, tabella)
+                parametriSP(0) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                parametriSP(1) = GestioneDB.GetPar_OUT("@MINRULLO", 0, SqlDbType.Int, 0)
+                GestioneDB.FillDataTableBySPInTransazione(CNS, Nothing, "SP_REGISTRATORI_MISCONF_POSTAZIONE", parametriSP, tabella)
                 ' The reduced layout is chosen when @MINRULLO is below 80.
                 _prospettoRidotto = IIf((CType(parametriSP(1).Value, Int32) < 80), True, False)
             End Using
@@ -533,13 +533,13 @@ Public Class A210_Gestione_CassettiOperatori
         Try
             Dim NumeroValidi As Byte = 0
             _dt = New DataTable("T")
-            Using CNS As New SqlConnection(DBG.CNS)
+            Using CNS As New SqlConnection(GestioneDB.CNS)
                 CNS.Open()
 
                 Dim parametriSP(0) As SqlParameter
-                parametriSP(0) = DBG.GP__IN("@TIPO", banconota, SqlDbType.Bit, 0)
+                parametriSP(0) = GestioneDB.GetPar__IN("@TIPO", banconota, SqlDbType.Bit, 0)
 
-                DBG.FillDTBySP(CNS, Nothing, "SP_BANCONOTE_SELECT_ELENCO", parametriSP, _dt)
+                GestioneDB.FillDataTableBySPInTransazione(CNS, Nothing, "SP_BANCONOTE_SELECT_ELENCO", parametriSP, _dt)
             End Using
 
             ' Returns an empty list. The caller fails only if both kinds come back empty.
@@ -799,10 +799,10 @@ Public Class A210_Gestione_CassettiOperatori
         _listaCausali(0) = String.Empty
         Try
             With CNS
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
-                param(0) = DBG.GP__IN("@DEFAULT", _CausaleDefault, SqlDbType.Bit, 0)
-                DBG.FillRDBySP(CNS, Nothing, "SP_CASSETTI_OPERATORI_SELECT_CAUSALI", param, RDR)
+                param(0) = GestioneDB.GetPar__IN("@DEFAULT", _CausaleDefault, SqlDbType.Bit, 0)
+                GestioneDB.FillReaderBySPInTransazione(CNS, Nothing, "SP_CASSETTI_OPERATORI_SELECT_CAUSALI", param, RDR)
                 While RDR.Read
                     aggiungiElementoMatriceStringhe(_listaCausali)
                     ' The array keeps the code from column 1, while the combo shows the trimmed
@@ -817,7 +817,7 @@ Public Class A210_Gestione_CassettiOperatori
         Finally
             RDR.Close()
             RDR = Nothing
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
         End Try
     End Sub
 
@@ -868,22 +868,22 @@ Public Class A210_Gestione_CassettiOperatori
         Dim CNS As New SqlConnection
         Try
             With CNS
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
                 Dim param(5) As SqlParameter
-                param(0) = DBG.GP__IN("@key", AppParameters.Radice, SqlDbType.NChar, 3)
-                param(1) = DBG.GP__IN("@keyAz", AppParameters.Azienda, SqlDbType.NChar, 3)
-                param(2) = DBG.GP__IN("@descrizione", Trim(_cmbCausali.Text.ToUpper), SqlDbType.VarChar, 4000)
-                param(3) = DBG.GP__IN("@isDefault", False, SqlDbType.Bit, 0)
-                param(4) = DBG.GP__IN("@tipo", 1, SqlDbType.TinyInt, 0)
-                param(5) = DBG.GP_OUT("@codCausale", String.Empty, SqlDbType.NChar, 16)
-                DBG.ExecSP(CNS, Nothing, "SP_CAUSALI_INSERT", param, 0)
+                param(0) = GestioneDB.GetPar__IN("@key", AppParameters.Radice, SqlDbType.NChar, 3)
+                param(1) = GestioneDB.GetPar__IN("@keyAz", AppParameters.Azienda, SqlDbType.NChar, 3)
+                param(2) = GestioneDB.GetPar__IN("@descrizione", Trim(_cmbCausali.Text.ToUpper), SqlDbType.VarChar, 4000)
+                param(3) = GestioneDB.GetPar__IN("@isDefault", False, SqlDbType.Bit, 0)
+                param(4) = GestioneDB.GetPar__IN("@tipo", 1, SqlDbType.TinyInt, 0)
+                param(5) = GestioneDB.GetPar_OUT("@codCausale", String.Empty, SqlDbType.NChar, 16)
+                GestioneDB.EseguiSPInTransazione(CNS, Nothing, "SP_CAUSALI_INSERT", param, 0)
                 _codiceCausale = CType(param(5).Value, String)
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNS)
+            GestioneDB.KillConn(CNS)
             ' Hidden again whether or not the insert succeeded.
             _bnAddOnflyAnaCausali.Visible = False
         End Try
@@ -992,9 +992,9 @@ Public Class A210_Gestione_CassettiOperatori
         Dim _dt As DataTable = Nothing
         Try
             _dt = New DataTable("T")
-            Using CNS As New SqlConnection(DBG.CNS)
+            Using CNS As New SqlConnection(GestioneDB.CNS)
                 CNS.Open()
-                DBG.FillDTBySP(CNS, Nothing, "SP_CASSETTI_DISTINTA_SELECT", Nothing, _dt)
+                GestioneDB.FillDataTableBySPInTransazione(CNS, Nothing, "SP_CASSETTI_DISTINTA_SELECT", Nothing, _dt)
             End Using
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

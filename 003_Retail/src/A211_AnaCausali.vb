@@ -90,7 +90,7 @@ Public Class A211_AnaCausali
             'carica dizionario
             CaricaTesti()
 
-            If _VG_errMode = GestioneErrori.EnErr_mode.Std Then
+            If _VG_errMode = enErrorMode.eM_Release Then
 
             End If
 
@@ -176,7 +176,7 @@ Public Class A211_AnaCausali
             If IsNothing(CONN) Then
                 CONN = New System.Data.SqlClient.SqlConnection
             End If
-            CONN.ConnectionString = DBG.CNS(0)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
 
             COMMAND = CONN.CreateCommand
@@ -228,7 +228,7 @@ Public Class A211_AnaCausali
             ' This runs on success and on failure, so after a database error the typed text and
             ' the selected code are lost.
             bn_ripulisci_Click(Nothing, Nothing)
-            Call DBG.KillConn(CONN)
+            Call GestioneDB.KillConn(CONN)
         End Try
     End Sub
 
@@ -242,7 +242,7 @@ Public Class A211_AnaCausali
             If IsNothing(CONN) Then
                 CONN = New System.Data.SqlClient.SqlConnection
             End If
-            CONN.ConnectionString = DBG.CNS(0)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
 
             COMMAND = CONN.CreateCommand
@@ -265,7 +265,7 @@ Public Class A211_AnaCausali
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             bn_ripulisci_Click(Nothing, Nothing)
-            Call DBG.KillConn(CONN)
+            Call GestioneDB.KillConn(CONN)
         End Try
     End Sub
 
@@ -511,7 +511,7 @@ Public Class A211_AnaCausali
                 ' not remain.
                 TABELLA.Rows.Clear()
 
-                CONN.ConnectionString = DBG.CNS(0)
+                CONN.ConnectionString = GestioneDB.CNS(0)
                 CONN.Open()
 
                 If (_txtDenominazione.Text.Length > 0) And (_txtDenominazione.Text.Equals("") = False) Then
@@ -553,7 +553,7 @@ Public Class A211_AnaCausali
         Catch ex As System.Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(CONN)
+            Call GestioneDB.KillConn(CONN)
         End Try
     End Sub
 

@@ -66,7 +66,7 @@ Public Class A212_CassettiOperatoriBackOffice
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = enMode.TEST Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             Else
             End If
 
@@ -249,7 +249,7 @@ Public Class A212_CassettiOperatoriBackOffice
             ' stale or duplicated rows.
             TABELLARIGHE.Rows.Clear()
 
-            _CONN.ConnectionString = DBG.get_CNS()
+            _CONN.ConnectionString = GestioneDB.CNS()
             _CONN.Open()
 
             Dim parList(0) As SqlParameter
@@ -261,7 +261,7 @@ Public Class A212_CassettiOperatoriBackOffice
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.KillConn(_CONN)
+            GestioneDB.KillConn(_CONN)
         End Try
     End Sub
 

@@ -74,7 +74,7 @@ Partial Public Class A213_Esercente
             ' carico i testi
             Me.CaricaTesti()
 
-            If (_VG_errMode = GestioneErrori.types.Mode.TST) Then
+            If (_VG_errMode = enErrorMode.eM_Debug) Then
 
             End If
 

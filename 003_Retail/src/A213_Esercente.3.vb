@@ -217,17 +217,17 @@ Partial Public Class A213_Esercente
             End If
 
 
-            Using _cn As New SqlConnection(DBG.CNS)
+            Using _cn As New SqlConnection(GestioneDB.CNS)
 
                 _cn.Open()
 
                 ' The parameter order matters: the output bit is read back as _pp(1) after the
                 ' procedure runs.
                 Dim _pp() As SqlParameter = {
-                    DBG.GP__IN("@CODE", _esoInCombo._codice, SqlDbType.NChar, 16),
-                    DBG.GP_OUT("@RESULT", False, SqlDbType.Bit, 0)}
+                    GestioneDB.GetPar__IN("@CODE", _esoInCombo._codice, SqlDbType.NChar, 16),
+                    GestioneDB.GetPar_OUT("@RESULT", False, SqlDbType.Bit, 0)}
 
-                Call DBG.ExecSP(_cn, Nothing, "SP_ESERCENTE_ELIMINA", _pp, 0)
+                Call GestioneDB.EseguiSPInTransazione(_cn, Nothing, "SP_ESERCENTE_ELIMINA", _pp, 0)
 
                 ' A False result raises an exception, so the reload below and ripulisciControlli
                 ' are skipped and the handler shows the error instead.

@@ -195,9 +195,9 @@ Public Class A214_AdE_Corrispettivi
                 Dim _p(1) As SqlClient.SqlParameter
                 ' SmallDateTime keeps only minutes. The end picker's value also carries its time
                 ' of day, while the start is at midnight.
-                _p(0) = GP__IN("@STARTDATE", CType(_dtp_DataDocDALLA.Value, Date), SqlDbType.SmallDateTime, 0)
-                _p(1) = GP__IN("@ENDDATE", CType(_dtp_DataDocALLA.Value, Date), SqlDbType.SmallDateTime, 0)
-                FillDTBySP(CNT, Nothing, "SP_DOCUMENTI_VENDITA_CORRISPETTIVI_LIST", _p, day_list)
+                _p(0) = GetPar__IN("@STARTDATE", CType(_dtp_DataDocDALLA.Value, Date), SqlDbType.SmallDateTime, 0)
+                _p(1) = GetPar__IN("@ENDDATE", CType(_dtp_DataDocALLA.Value, Date), SqlDbType.SmallDateTime, 0)
+                FillDataTableBySPInTransazione(CNT, Nothing, "SP_DOCUMENTI_VENDITA_CORRISPETTIVI_LIST", _p, day_list)
             End Using
 
             For Each day_row As DataRow In day_list.Rows
@@ -205,11 +205,11 @@ Public Class A214_AdE_Corrispettivi
                 Using CNT As New SqlClient.SqlConnection(CNS(0))
                     CNT.Open()
                     Dim _p(1) As SqlClient.SqlParameter
-                    _p(0) = GP__IN("@DATAINIZIO", CType(day_row("DATAINIZIO"), Date), SqlDbType.SmallDateTime, 0)
+                    _p(0) = GetPar__IN("@DATAINIZIO", CType(day_row("DATAINIZIO"), Date), SqlDbType.SmallDateTime, 0)
                     ' Both parameters take the same DATAINIZIO, so each call reads the totals of
                     ' that one day only.
-                    _p(1) = GP__IN("@DATAFINE", CType(day_row("DATAINIZIO"), Date), SqlDbType.SmallDateTime, 0)
-                    FillDTBySP(CNT, Nothing, "SP_DOCUMENTI_VENDITA_CORRISPETTIVI_DATI_RIEPILOGO_FROM_STORICO", _p, day_corr)
+                    _p(1) = GetPar__IN("@DATAFINE", CType(day_row("DATAINIZIO"), Date), SqlDbType.SmallDateTime, 0)
+                    FillDataTableBySPInTransazione(CNT, Nothing, "SP_DOCUMENTI_VENDITA_CORRISPETTIVI_DATI_RIEPILOGO_FROM_STORICO", _p, day_corr)
                 End Using
                 ' Add throws if the list returns the same date twice; the catch below then empties
                 ' the whole result, not just that day.

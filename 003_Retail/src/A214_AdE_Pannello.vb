@@ -271,7 +271,7 @@ Public Class A214_AdE_Pannello
         Dim dt As New DataTable("T")
         Try
 
-            Using Conn As New SqlClient.SqlConnection(get_CNS())
+            Using Conn As New SqlClient.SqlConnection(CNS())
                 Conn.Open()
 
                 ' Eight parameters, indexes 0 to 7. @FILTRO is the name of the selected enum
@@ -282,19 +282,19 @@ Public Class A214_AdE_Pannello
                 ' The seconds are removed before sending as SmallDateTime, which keeps only
                 ' minutes and rounds 30 seconds or more up. For example, 14:37:45 becomes 14:37:00
                 ' and stays in minute 14:37 instead of rounding to 14:38.
-                Param(0) = GP__IN("@DATADALLA", _dtp_DataDocDALLA.Value.AddSeconds(0 - _dtp_DataDocDALLA.Value.Second), SqlDbType.SmallDateTime)
-                Param(1) = GP__IN("@ORADALLA", _dtp_OraDocDALLA.Value.AddSeconds(0 - _dtp_OraDocDALLA.Value.Second), SqlDbType.SmallDateTime)
-                Param(2) = GP__IN("@DATAALLA", _dtp_DataDocALLA.Value.AddSeconds(0 - _dtp_DataDocALLA.Value.Second), SqlDbType.SmallDateTime)
-                Param(3) = GP__IN("@ORAALLA", _dtp_OraDocALLA.Value.AddSeconds(0 - _dtp_OraDocALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(0) = GetPar__IN("@DATADALLA", _dtp_DataDocDALLA.Value.AddSeconds(0 - _dtp_DataDocDALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(1) = GetPar__IN("@ORADALLA", _dtp_OraDocDALLA.Value.AddSeconds(0 - _dtp_OraDocDALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(2) = GetPar__IN("@DATAALLA", _dtp_DataDocALLA.Value.AddSeconds(0 - _dtp_DataDocALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(3) = GetPar__IN("@ORAALLA", _dtp_OraDocALLA.Value.AddSeconds(0 - _dtp_OraDocALLA.Value.Second), SqlDbType.SmallDateTime)
 
                 '-------------------------filtri-------------------------------
-                Param(4) = GP__IN("@FILTRO", _cmbFiltri.SelectedValue.ToString.ToUpper, SqlDbType.NChar, 2)
+                Param(4) = GetPar__IN("@FILTRO", _cmbFiltri.SelectedValue.ToString.ToUpper, SqlDbType.NChar, 2)
                 '--------------------------------------------------------------
-                Param(5) = GP__IN("@SERVICEENABLED", Libreria_Impostazioni._VG_ADE_serviceEnabled, SqlDbType.Bit)   'se ADE Manager è abilitato
-                Param(6) = GP__IN("@SERVICETYPE", Libreria_Impostazioni._VG_ADE_serviceType, SqlDbType.TinyInt)     'se ADE Manager è abilitato, allora specifico 1 se è service Cloud Locale 2 se è Hosting
-                Param(7) = GP__IN("@LOADELIMINATI", _chkVisualizzaAncheEliminati.Checked, SqlDbType.Bit)             'passo 1 se voglio visualizzare gli eliminati da BELNEZA; 0 altrimenti
+                Param(5) = GetPar__IN("@SERVICEENABLED", Libreria_Impostazioni._VG_ADE_serviceEnabled, SqlDbType.Bit)   'se ADE Manager è abilitato
+                Param(6) = GetPar__IN("@SERVICETYPE", Libreria_Impostazioni._VG_ADE_serviceType, SqlDbType.TinyInt)     'se ADE Manager è abilitato, allora specifico 1 se è service Cloud Locale 2 se è Hosting
+                Param(7) = GetPar__IN("@LOADELIMINATI", _chkVisualizzaAncheEliminati.Checked, SqlDbType.Bit)             'passo 1 se voglio visualizzare gli eliminati da BELNEZA; 0 altrimenti
 
-                FillDTBySP(Conn, Nothing, "SP_ADE_STORICO_SELECT", Param, dt)
+                FillDataTableBySPInTransazione(Conn, Nothing, "SP_ADE_STORICO_SELECT", Param, dt)
 
             End Using
         Catch ex As Exception
@@ -308,26 +308,26 @@ Public Class A214_AdE_Pannello
         Dim dt As New DataTable("T")
         Try
 
-            Using Conn As New SqlClient.SqlConnection(get_CNS())
+            Using Conn As New SqlClient.SqlConnection(CNS())
                 Conn.Open()
 
                 Dim Param(8) As SqlClient.SqlParameter
 
-                Param(0) = GP__IN("@DATADALLA", _dtp_DataDocDALLA.Value.AddSeconds(0 - _dtp_DataDocDALLA.Value.Second), SqlDbType.SmallDateTime)
-                Param(1) = GP__IN("@ORADALLA", _dtp_OraDocDALLA.Value.AddSeconds(0 - _dtp_OraDocDALLA.Value.Second), SqlDbType.SmallDateTime)
-                Param(2) = GP__IN("@DATAALLA", _dtp_DataDocALLA.Value.AddSeconds(0 - _dtp_DataDocALLA.Value.Second), SqlDbType.SmallDateTime)
-                Param(3) = GP__IN("@ORAALLA", _dtp_OraDocALLA.Value.AddSeconds(0 - _dtp_OraDocALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(0) = GetPar__IN("@DATADALLA", _dtp_DataDocDALLA.Value.AddSeconds(0 - _dtp_DataDocDALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(1) = GetPar__IN("@ORADALLA", _dtp_OraDocDALLA.Value.AddSeconds(0 - _dtp_OraDocDALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(2) = GetPar__IN("@DATAALLA", _dtp_DataDocALLA.Value.AddSeconds(0 - _dtp_DataDocALLA.Value.Second), SqlDbType.SmallDateTime)
+                Param(3) = GetPar__IN("@ORAALLA", _dtp_OraDocALLA.Value.AddSeconds(0 - _dtp_OraDocALLA.Value.Second), SqlDbType.SmallDateTime)
 
                 ' Day limits from the settings, one for private customers and one for public
                 ' administration.
-                Param(4) = GP__IN("@ggSdIPrivati", Libreria_Impostazioni._VG_ADE_ggResponseSdIPrivati, SqlDbType.Int)
-                Param(5) = GP__IN("@ggSdIPA", Libreria_Impostazioni._VG_ADE_ggResponseSdIPA, SqlDbType.Int)
+                Param(4) = GetPar__IN("@ggSdIPrivati", Libreria_Impostazioni._VG_ADE_ggResponseSdIPrivati, SqlDbType.Int)
+                Param(5) = GetPar__IN("@ggSdIPA", Libreria_Impostazioni._VG_ADE_ggResponseSdIPA, SqlDbType.Int)
 
-                Param(6) = GP__IN("@SERVICEENABLED", Libreria_Impostazioni._VG_ADE_serviceEnabled, SqlDbType.Bit)   'se ADE Manager è abilitato
-                Param(7) = GP__IN("@SERVICETYPE", Libreria_Impostazioni._VG_ADE_serviceType, SqlDbType.TinyInt)     'se ADE Manager è abilitato, allora specifico 1 se è service Cloud Locale 2 se è Hosting
-                Param(8) = GP__IN("@LOADELIMINATI", _chkVisualizzaAncheEliminati.Checked, SqlDbType.Bit)                 'passo 1 se voglio visualizzare gli eliminati da BELNEZA; 0 altrimenti
+                Param(6) = GetPar__IN("@SERVICEENABLED", Libreria_Impostazioni._VG_ADE_serviceEnabled, SqlDbType.Bit)   'se ADE Manager è abilitato
+                Param(7) = GetPar__IN("@SERVICETYPE", Libreria_Impostazioni._VG_ADE_serviceType, SqlDbType.TinyInt)     'se ADE Manager è abilitato, allora specifico 1 se è service Cloud Locale 2 se è Hosting
+                Param(8) = GetPar__IN("@LOADELIMINATI", _chkVisualizzaAncheEliminati.Checked, SqlDbType.Bit)                 'passo 1 se voglio visualizzare gli eliminati da BELNEZA; 0 altrimenti
 
-                FillDTBySP(Conn, Nothing, "SP_ADE_STORICO_SELECT_SOLONOTIFICHE", Param, dt)
+                FillDataTableBySPInTransazione(Conn, Nothing, "SP_ADE_STORICO_SELECT_SOLONOTIFICHE", Param, dt)
 
             End Using
         Catch ex As Exception
@@ -972,21 +972,21 @@ Public Class A214_AdE_Pannello
     Private Sub bloccaAvvisi(stato As Boolean)
         Try
             Dim Param(2) As SqlClient.SqlParameter
-            Using Conn As New SqlClient.SqlConnection(get_CNS())
+            Using Conn As New SqlClient.SqlConnection(CNS())
                 Conn.Open()
 
                 ' The identifier is sent as NChar(16), the same size used by every lookup by
                 ' UNIVOCO in this form.
-                Param(0) = GP__IN("@univoco", _univocoRiga, SqlDbType.NChar, 16)
-                Param(1) = GP__IN("@blocca", stato, SqlDbType.Bit)
+                Param(0) = GetPar__IN("@univoco", _univocoRiga, SqlDbType.NChar, 16)
+                Param(1) = GetPar__IN("@blocca", stato, SqlDbType.Bit)
 
-                Param(2) = GP_OUT("@esito", 0, SqlDbType.TinyInt)
+                Param(2) = GetPar_OUT("@esito", 0, SqlDbType.TinyInt)
 
-                ExecSP(Conn, Nothing, "SP_ADE_STORICO_UPDATE_BLOCCO_AVVISI", Param)
+                EseguiSPInTransazione(Conn, Nothing, "SP_ADE_STORICO_UPDATE_BLOCCO_AVVISI", Param)
 
             End Using
 
-            ' The output parameter can be read after the connection is closed, because ExecSP has
+            ' The output parameter can be read after the connection is closed, because EseguiSPInTransazione has
             ' already run the procedure.
             If CByte(Param(2).Value) = 0 Then Throw New Exception("Errore nel blocco della riga")
 
@@ -1323,12 +1323,12 @@ Public Class A214_AdE_Pannello
         Try
             Dim Param(0) As SqlClient.SqlParameter
 
-            Using Conn As New SqlClient.SqlConnection(get_CNS())
+            Using Conn As New SqlClient.SqlConnection(CNS())
                 Conn.Open()
 
-                Param(0) = GP__IN("@univoco", _univocoRiga, SqlDbType.NChar, 16)
+                Param(0) = GetPar__IN("@univoco", _univocoRiga, SqlDbType.NChar, 16)
 
-                FillDTBySP(Conn, Nothing, "SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO", Param, dt)
+                FillDataTableBySPInTransazione(Conn, Nothing, "SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO", Param, dt)
 
             End Using
         Catch ex As Exception
@@ -1346,12 +1346,12 @@ Public Class A214_AdE_Pannello
         Try
             Dim Param(0) As SqlClient.SqlParameter
 
-            Using Conn As New SqlClient.SqlConnection(get_CNS())
+            Using Conn As New SqlClient.SqlConnection(CNS())
                 Conn.Open()
 
-                Param(0) = GP__IN("@univoco", univoco, SqlDbType.NChar, 16)
+                Param(0) = GetPar__IN("@univoco", univoco, SqlDbType.NChar, 16)
 
-                FillDTBySP(Conn, Nothing, "SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO", Param, dt)
+                FillDataTableBySPInTransazione(Conn, Nothing, "SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO", Param, dt)
 
             End Using
         Catch ex As Exception
@@ -1462,7 +1462,7 @@ Public Class A214_AdE_Pannello
                 sqlConn = New SqlClient.SqlConnection
             End If
 
-            sqlConn.ConnectionString = DBG.get_CNS()
+            sqlConn.ConnectionString = GestioneDB.CNS()
             sqlConn.Open()
 
             Dim cmd As SqlClient.SqlCommand = sqlConn.CreateCommand()
@@ -1553,7 +1553,7 @@ Public Class A214_AdE_Pannello
         If IsNothing(sqlconn) Then
             sqlconn = New SqlClient.SqlConnection
         End If
-        sqlconn.ConnectionString = DBG.get_CNS()
+        sqlconn.ConnectionString = GestioneDB.CNS()
         sqlconn.Open()
 
         Dim sqlCmd As SqlClient.SqlCommand = sqlconn.CreateCommand
@@ -1596,7 +1596,7 @@ Public Class A214_AdE_Pannello
         If IsNothing(sqlconn) Then
             sqlconn = New SqlClient.SqlConnection
         End If
-        sqlconn.ConnectionString = DBG.get_CNS()
+        sqlconn.ConnectionString = GestioneDB.CNS()
         sqlconn.Open()
 
         Dim sqlCmd As SqlClient.SqlCommand = sqlconn.CreateCommand
@@ -1636,7 +1636,7 @@ Public Class A214_AdE_Pannello
         If IsNothing(sqlconn) Then
             sqlconn = New SqlClient.SqlConnection
         End If
-        sqlconn.ConnectionString = DBG.get_CNS()
+        sqlconn.ConnectionString = GestioneDB.CNS()
         sqlconn.Open()
 
         Dim sqlCmd As SqlClient.SqlCommand = sqlconn.CreateCommand

@@ -442,22 +442,22 @@ Public Class A215_AdE_Esito_Invii
 
             ' This gives five slots, indexes 0 to 4, one for each parameter of the procedure.
             ReDim dbParam(4)
-            Using myConn As New SqlClient.SqlConnection(DBG.CNS)
+            Using myConn As New SqlClient.SqlConnection(GestioneDB.CNS)
 
                 myConn.Open()
 
                 ' The key is sent as NChar of length 16.
-                dbParam(0) = DBG.GP__IN("@univoco", _univocoRiga, SqlDbType.NChar, 16)
+                dbParam(0) = GestioneDB.GetPar__IN("@univoco", _univocoRiga, SqlDbType.NChar, 16)
                 ' The initial -1 is read back as "no id" when the text boxes are filled after the
                 ' call.
-                dbParam(1) = DBG.GP_OUT("@hsIdOperazione", -1, SqlDbType.BigInt, 0)
-                dbParam(2) = DBG.GP_OUT("@hsIdOkFattura", -1, SqlDbType.BigInt, 0)
-                dbParam(3) = DBG.GP_OUT("@hsMsg", String.Empty, SqlDbType.NVarChar, -1)
-                dbParam(4) = DBG.GP_OUT("@suggerimento", String.Empty, SqlDbType.NVarChar, 400)
+                dbParam(1) = GestioneDB.GetPar_OUT("@hsIdOperazione", -1, SqlDbType.BigInt, 0)
+                dbParam(2) = GestioneDB.GetPar_OUT("@hsIdOkFattura", -1, SqlDbType.BigInt, 0)
+                dbParam(3) = GestioneDB.GetPar_OUT("@hsMsg", String.Empty, SqlDbType.NVarChar, -1)
+                dbParam(4) = GestioneDB.GetPar_OUT("@suggerimento", String.Empty, SqlDbType.NVarChar, 400)
 
                 ' The output parameters are read after the connection is closed. Their values stay
                 ' on the parameter objects.
-                Call DBG.FillDTBySP(myConn, Nothing, "SP_ADE_STORICO_SELECT_ESITO_HS", dbParam, TDT)
+                Call GestioneDB.FillDataTableBySPInTransazione(myConn, Nothing, "SP_ADE_STORICO_SELECT_ESITO_HS", dbParam, TDT)
 
             End Using
 

@@ -86,7 +86,7 @@ Public Class A216_Ade_Impostazioni
             CaricaImmagini()                                        ' Caricamento delle immagini
             CaricaTesti()                                           ' Caricamento delle etichette
 
-            If _VG_errMode = MODE.DEBUG Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
         Catch ex As System.Exception
@@ -268,7 +268,7 @@ Public Class A216_Ade_Impostazioni
         Try
             ' A service type other than "Disabilitato" requires a timing other than
             ' "Disabilitato". Exit Try leaves before the connection is opened, so nothing is
-            ' written. Every later Exit Try runs before ExecSP, so a failed check never leaves a
+            ' written. Every later Exit Try runs before EseguiSPInTransazione, so a failed check never leaves a
             ' partial save. The comparisons use the enum member names ("NO", "PE", "HO", "MM",
             ' "HH") as text, so renaming a member of TipoServizio or TimingInvii changes what is
             ' saved.
@@ -285,41 +285,41 @@ Public Class A216_Ade_Impostazioni
                     Exit Try
                 End If
             End If
-            Using cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
                 Dim PARs(26) As SqlClient.SqlParameter
-                PARs(0) = DBG.GP__IN("@ADE_stop", _chkAde_stop.Checked, SqlDbType.Bit, 0)
+                PARs(0) = GestioneDB.GetPar__IN("@ADE_stop", _chkAde_stop.Checked, SqlDbType.Bit, 0)
                 ' The service-enabled flag is not a separate control. It is derived from the
                 ' service type: any choice but "Disabilitato" saves True.
-                PARs(1) = DBG.GP__IN("@ADE_serviceEnabled", IIf(_cmbTipoServizio.SelectedValue.ToString <> "NO", True, False), SqlDbType.Bit, 0)
-                PARs(2) = DBG.GP__IN("@ADE_forzaControlloPIVA", _chkAdeForzaPiva.Checked, SqlDbType.Bit, 0)
+                PARs(1) = GestioneDB.GetPar__IN("@ADE_serviceEnabled", IIf(_cmbTipoServizio.SelectedValue.ToString <> "NO", True, False), SqlDbType.Bit, 0)
+                PARs(2) = GestioneDB.GetPar__IN("@ADE_forzaControlloPIVA", _chkAdeForzaPiva.Checked, SqlDbType.Bit, 0)
                 ' Both day counts accept 0 to 15 inclusive. If the text is not an integer, CInt
                 ' throws and the error handler reports it.
                 If CInt(_txtGGResponseSdIPA.Text) < 0 OrElse CInt(_txtGGResponseSdIPA.Text) > 15 Then Msg.Info("I Valori consentiti per i giorni di risposta SdI per la P.A. vanno da 0 a 15", True, 0) : Exit Try
-                PARs(3) = DBG.GP__IN("@ADE_ggResponseSdIPA", CInt(_txtGGResponseSdIPA.Text), SqlDbType.Int, 0)
+                PARs(3) = GestioneDB.GetPar__IN("@ADE_ggResponseSdIPA", CInt(_txtGGResponseSdIPA.Text), SqlDbType.Int, 0)
                 If CInt(_txtGGResponseSdIPrivati.Text) < 0 OrElse CInt(_txtGGResponseSdIPrivati.Text) > 15 Then Msg.Info("I Valori consentiti per i giorni di risposta SdI per i Privati vanno da 0 a 10", True, 0) : Exit Try
-                PARs(4) = DBG.GP__IN("@ADE_ggResponseSdIPRIVATI", CInt(_txtGGResponseSdIPrivati.Text), SqlDbType.Int, 0)
+                PARs(4) = GestioneDB.GetPar__IN("@ADE_ggResponseSdIPRIVATI", CInt(_txtGGResponseSdIPrivati.Text), SqlDbType.Int, 0)
 
 
-                PARs(5) = DBG.GP__IN("@ADE_generaFisicamenteFileXML", _chkGeneraFileXML.Checked, SqlDbType.Bit, 0)
-                PARs(6) = DBG.GP__IN("@ADE_generaFisicamenteFilePDF", _chkGeneraFilePDF.Checked, SqlDbType.Bit, 0)
-                PARs(7) = DBG.GP__IN("@ADE_generaXMLIndentato", _chkIndentaFileXML.Checked, SqlDbType.Bit, 0)
+                PARs(5) = GestioneDB.GetPar__IN("@ADE_generaFisicamenteFileXML", _chkGeneraFileXML.Checked, SqlDbType.Bit, 0)
+                PARs(6) = GestioneDB.GetPar__IN("@ADE_generaFisicamenteFilePDF", _chkGeneraFilePDF.Checked, SqlDbType.Bit, 0)
+                PARs(7) = GestioneDB.GetPar__IN("@ADE_generaXMLIndentato", _chkIndentaFileXML.Checked, SqlDbType.Bit, 0)
                 ' The file-name code is always sent empty, since no control on this form edits it.
-                PARs(8) = DBG.GP__IN("@ADE_codiceNomeFileXML", String.Empty, SqlDbType.NVarChar, 3)
-                PARs(9) = DBG.GP__IN("@ADE_xsiFileXMLEnabled", _chkAddSchemaXsi.Checked, SqlDbType.Bit, 0)
-                PARs(10) = DBG.GP__IN("@ADE_xsiprefixSchemaFileXML", _txtSchemaXsi.Text.Trim, SqlDbType.NVarChar, 50)
-                PARs(11) = DBG.GP__IN("@ADE_xsiUriSchemaFileXML", _txtUriSchemaXsi.Text.Trim, SqlDbType.NVarChar, 400)
-                PARs(12) = DBG.GP__IN("@ADE_dsFileXMLEnabled", _chkAddSchemaDs.Checked, SqlDbType.Bit, 0)
+                PARs(8) = GestioneDB.GetPar__IN("@ADE_codiceNomeFileXML", String.Empty, SqlDbType.NVarChar, 3)
+                PARs(9) = GestioneDB.GetPar__IN("@ADE_xsiFileXMLEnabled", _chkAddSchemaXsi.Checked, SqlDbType.Bit, 0)
+                PARs(10) = GestioneDB.GetPar__IN("@ADE_xsiprefixSchemaFileXML", _txtSchemaXsi.Text.Trim, SqlDbType.NVarChar, 50)
+                PARs(11) = GestioneDB.GetPar__IN("@ADE_xsiUriSchemaFileXML", _txtUriSchemaXsi.Text.Trim, SqlDbType.NVarChar, 400)
+                PARs(12) = GestioneDB.GetPar__IN("@ADE_dsFileXMLEnabled", _chkAddSchemaDs.Checked, SqlDbType.Bit, 0)
 
-                PARs(13) = DBG.GP__IN("@ADE_dsprefixSchemaFileXML", _txtSchemaDs.Text.Trim, SqlDbType.NVarChar, 50)
-                PARs(14) = DBG.GP__IN("@ADE_dsUriSchemaFileXML", _txtUriSchemaDs.Text.Trim, SqlDbType.NVarChar, 400)
+                PARs(13) = GestioneDB.GetPar__IN("@ADE_dsprefixSchemaFileXML", _txtSchemaDs.Text.Trim, SqlDbType.NVarChar, 50)
+                PARs(14) = GestioneDB.GetPar__IN("@ADE_dsUriSchemaFileXML", _txtUriSchemaDs.Text.Trim, SqlDbType.NVarChar, 400)
                 ' The stored code is 0 for "Disabilitato", 1 for PEC and 2 for Hosting.
                 ' loadImpostazioni maps these same numbers back. A stored value outside 0 to 2
                 ' matches none of its branches and leaves the combo as it was.
                 Dim _tipologia As Byte = 0
                 If _cmbTipoServizio.SelectedValue.ToString = "PE" Then _tipologia = 1
                 If _cmbTipoServizio.SelectedValue.ToString = "HO" Then _tipologia = 2
-                PARs(15) = DBG.GP__IN("@ADE_service_tipologia", _tipologia, SqlDbType.TinyInt, 0)
+                PARs(15) = GestioneDB.GetPar__IN("@ADE_service_tipologia", _tipologia, SqlDbType.TinyInt, 0)
                 Dim _timingMinuti As Integer = -1
                 Dim _timingVal_mm As Integer = 0
                 ' Timing is stored in two columns. MM sends the interval in @ADE_timingMinuti and
@@ -341,23 +341,23 @@ Public Class A216_Ade_Impostazioni
                     _timingMinuti = CInt(_txtTiming.Text)
                     If _timingMinuti < 0 OrElse _timingMinuti > 23 Then Msg.Info("Ora impostata non corretta", True, 0) : Exit Try
                 End If
-                PARs(16) = DBG.GP__IN("@ADE_timingMinuti", _timingVal_mm, SqlDbType.Int, 0)
-                PARs(17) = DBG.GP__IN("@ADE_timingOraEsatta", _timingMinuti, SqlDbType.Int, 0)
+                PARs(16) = GestioneDB.GetPar__IN("@ADE_timingMinuti", _timingVal_mm, SqlDbType.Int, 0)
+                PARs(17) = GestioneDB.GetPar__IN("@ADE_timingOraEsatta", _timingMinuti, SqlDbType.Int, 0)
 
                 ' Only negative delays are refused, and @ADE_OutOfRangeHH is not range-checked.
                 ' Both values are sent even when the timing is not MM and their fields are hidden.
                 If CInt(_txtHHritardoInvio.Text) < 0 Then Msg.Info("Valore di ritardo invio file non corretto", True, 0) : Exit Try
-                PARs(18) = DBG.GP__IN("@ADE_HHritardoInvio", CInt(_txtHHritardoInvio.Text), SqlDbType.Int, 0)
+                PARs(18) = GestioneDB.GetPar__IN("@ADE_HHritardoInvio", CInt(_txtHHritardoInvio.Text), SqlDbType.Int, 0)
 
-                PARs(19) = DBG.GP__IN("@ADE_OutOfRangeHH", CInt(_txtOutOfRangeHH.Text), SqlDbType.Int, 0)
-                PARs(20) = DBG.GP_OUT("@esito", 0, SqlDbType.TinyInt, 0)
-                PARs(21) = DBG.GP__IN("@ADE_linkHosting", _txtUriHosting.Text.Trim, SqlDbType.NVarChar, 1000)
-                PARs(22) = DBG.GP__IN("@ADE_ForzaPagamento", _chk_ForzaTipologiaPagamento.Checked, SqlDbType.Bit, 0)
-                PARs(23) = DBG.GP__IN("@CodProdottoEnabled", _chkCodProdottoEnabled.Checked, SqlDbType.Bit, 0)
-                PARs(24) = DBG.GP__IN("@CodProdottoOnDescrizioneEnabled", _chkCodProdottoOnDescrizioneEnabled.Checked, SqlDbType.Bit, 0)
-                PARs(25) = DBG.GP__IN("@CodiceTipo", _txtXMLCodiceTipo.Text.Trim, SqlDbType.NVarChar, 35)
-                PARs(26) = DBG.GP__IN("@risposteTramiteId", _chkRichiediEsitiTramiteID.Checked, SqlDbType.Bit, 0)
-                DBG.ExecSP(cn, Nothing, "SP_ADE_INSERT_IMPOSTAZIONI_GENERALI", PARs, 0)
+                PARs(19) = GestioneDB.GetPar__IN("@ADE_OutOfRangeHH", CInt(_txtOutOfRangeHH.Text), SqlDbType.Int, 0)
+                PARs(20) = GestioneDB.GetPar_OUT("@esito", 0, SqlDbType.TinyInt, 0)
+                PARs(21) = GestioneDB.GetPar__IN("@ADE_linkHosting", _txtUriHosting.Text.Trim, SqlDbType.NVarChar, 1000)
+                PARs(22) = GestioneDB.GetPar__IN("@ADE_ForzaPagamento", _chk_ForzaTipologiaPagamento.Checked, SqlDbType.Bit, 0)
+                PARs(23) = GestioneDB.GetPar__IN("@CodProdottoEnabled", _chkCodProdottoEnabled.Checked, SqlDbType.Bit, 0)
+                PARs(24) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", _chkCodProdottoOnDescrizioneEnabled.Checked, SqlDbType.Bit, 0)
+                PARs(25) = GestioneDB.GetPar__IN("@CodiceTipo", _txtXMLCodiceTipo.Text.Trim, SqlDbType.NVarChar, 35)
+                PARs(26) = GestioneDB.GetPar__IN("@risposteTramiteId", _chkRichiediEsitiTramiteID.Checked, SqlDbType.Bit, 0)
+                GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_ADE_INSERT_IMPOSTAZIONI_GENERALI", PARs, 0)
                 ' An @esito of 0 from the procedure means the settings were not saved. Throwing
                 ' here skips the workstation rows and the reload.
                 If CByte(PARs(20).Value) = 0 Then Throw New Exception("Errore nel salvataggio delle impostazioni")
@@ -366,10 +366,10 @@ Public Class A216_Ade_Impostazioni
                 ' set in formattagrigliaRighe, so those names must stay in step.
                 For Each riga As DataGridViewRow In _dgwListaPostazioni.Rows
                     Dim PARs2(2) As SqlClient.SqlParameter
-                    PARs2(0) = DBG.GP__IN("@ADE_CODPOSTAZIONE", CStr(_dgwListaPostazioni.Item("CODPOSTAZIONE", riga.Index).Value), SqlDbType.NChar, 10)
-                    PARs2(1) = DBG.GP__IN("@ADE_ABILITATA", CBool(_dgwListaPostazioni.Item("ABILITA", riga.Index).Value), SqlDbType.Bit, 0)
-                    PARs2(2) = DBG.GP_OUT("@ESITO", 0, SqlDbType.TinyInt, 0)
-                    DBG.ExecSP(cn, Nothing, "SP_ADE_INSERT_POSTAZIONI", PARs2, 0)
+                    PARs2(0) = GestioneDB.GetPar__IN("@ADE_CODPOSTAZIONE", CStr(_dgwListaPostazioni.Item("CODPOSTAZIONE", riga.Index).Value), SqlDbType.NChar, 10)
+                    PARs2(1) = GestioneDB.GetPar__IN("@ADE_ABILITATA", CBool(_dgwListaPostazioni.Item("ABILITA", riga.Index).Value), SqlDbType.Bit, 0)
+                    PARs2(2) = GestioneDB.GetPar_OUT("@ESITO", 0, SqlDbType.TinyInt, 0)
+                    GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_ADE_INSERT_POSTAZIONI", PARs2, 0)
                 Next
             End Using
             ' This reload refreshes the _VG_ADE_ globals from the database. The call to
@@ -487,11 +487,11 @@ Public Class A216_Ade_Impostazioni
     Private Function listaPostazioni() As DataTable
         Dim TBT As New DataTable("T")
         Try
-            Using cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
                 Dim PARs(0) As SqlClient.SqlParameter
-                PARs(0) = DBG.GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
-                DBG.FillDTBySP(cn, Nothing, "SP_ADE_STORICO_SELECT_POSTAZIONI", PARs, TBT)
+                PARs(0) = GestioneDB.GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_ADE_STORICO_SELECT_POSTAZIONI", PARs, TBT)
             End Using
             For Each riga As DataRow In TBT.Rows
                 ' CODPOSTAZIONE comes from an NChar column, which is padded with spaces, so it is
@@ -545,16 +545,16 @@ Public Class A216_Ade_Impostazioni
         Try
             Dim TBT As New DataTable("T")
             Dim PARs(6) As SqlClient.SqlParameter
-            Using cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 cn.Open()
-                PARs(0) = DBG.GP_OUT("@ADE_service_tipologia", 0, SqlDbType.TinyInt, 0) 'output
-                PARs(1) = DBG.GP_OUT("@ADE_timingMinuti", 0, SqlDbType.Int, 0)      'output
-                PARs(2) = DBG.GP_OUT("@ADE_timingOraEsatta", 0, SqlDbType.Int, 0)   'output
-                PARs(3) = DBG.GP_OUT("@ADE_HHritardoInvio", 0, SqlDbType.Int, 0) 'output
-                PARs(4) = DBG.GP_OUT("@ADE_OutOfRangeHH", 0, SqlDbType.Int, 0)
-                PARs(5) = DBG.GP_OUT("@esito", 0, SqlDbType.TinyInt, 0)
-                PARs(6) = DBG.GP_OUT("@ADE_risposteTramiteId", False, SqlDbType.Bit, 0)
-                DBG.FillDTBySP(cn, Nothing, "SP_ADE_SELECT_IMPOSTAZIONI_GENERALI", PARs, TBT)
+                PARs(0) = GestioneDB.GetPar_OUT("@ADE_service_tipologia", 0, SqlDbType.TinyInt, 0) 'output
+                PARs(1) = GestioneDB.GetPar_OUT("@ADE_timingMinuti", 0, SqlDbType.Int, 0)      'output
+                PARs(2) = GestioneDB.GetPar_OUT("@ADE_timingOraEsatta", 0, SqlDbType.Int, 0)   'output
+                PARs(3) = GestioneDB.GetPar_OUT("@ADE_HHritardoInvio", 0, SqlDbType.Int, 0) 'output
+                PARs(4) = GestioneDB.GetPar_OUT("@ADE_OutOfRangeHH", 0, SqlDbType.Int, 0)
+                PARs(5) = GestioneDB.GetPar_OUT("@esito", 0, SqlDbType.TinyInt, 0)
+                PARs(6) = GestioneDB.GetPar_OUT("@ADE_risposteTramiteId", False, SqlDbType.Bit, 0)
+                GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_ADE_SELECT_IMPOSTAZIONI_GENERALI", PARs, TBT)
                 If CByte(PARs(5).Value) = 0 Then Throw New Exception("Errore nel recupero delle impostazioni")
             End Using
             _VG_ADE_serviceType = CByte(PARs(0).Value)

@@ -64,7 +64,7 @@ Public Class A217_VisualizzaUltimeVendite
                 595, 550)
             CaricaImmagini()
             CaricaTesti()
-            If _VG_errMode = VG_ERRORMODE.Debug Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
             End If
         Catch ex As Exception
@@ -495,13 +495,13 @@ Public Class A217_VisualizzaUltimeVendite
         Dim _dt As DataTable = Nothing
         Try
             _dt = New DataTable("T")
-            Using _cn As New SqlConnection(DBG.CNS(0))
+            Using _cn As New SqlConnection(GestioneDB.CNS(0))
                 Dim _params(1) As SqlParameter
                 ' The station code is passed as NChar(10), and the range is the value set from the
                 ' combo.
-                _params(0) = DBG.GP__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
-                _params(1) = DBG.GP__IN("@RANGE", _filtro, SqlDbType.Int, 0)
-                DBG.FillDTBySP(_cn, Nothing, "SP_ULTIMAVENDITA_OTTIENI_ULTIME_VENDITE", _params, _dt)
+                _params(0) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                _params(1) = GestioneDB.GetPar__IN("@RANGE", _filtro, SqlDbType.Int, 0)
+                GestioneDB.FillDataTableBySPInTransazione(_cn, Nothing, "SP_ULTIMAVENDITA_OTTIENI_ULTIME_VENDITE", _params, _dt)
             End Using
         Catch ex As Exception
             If Not IsNothing(_dt) Then
@@ -516,12 +516,12 @@ Public Class A217_VisualizzaUltimeVendite
         Dim _dt As DataTable = Nothing
         Try
             _dt = New DataTable("T")
-            Using _cn As New SqlConnection(DBG.CNS(0))
+            Using _cn As New SqlConnection(GestioneDB.CNS(0))
                 Dim _params(1) As SqlParameter
                 ' The receipt code is passed as NChar(16). @PAGAMENTO comes back as NVarChar(100).
-                _params(0) = DBG.GP__IN("@CODSCONTRINO", _codScontrino, SqlDbType.NChar, 16)
-                _params(1) = DBG.GP_OUT("@PAGAMENTO", String.Empty, SqlDbType.NVarChar, 100)
-                DBG.FillDTBySP(_cn, Nothing, "SP_ULTIMAVENDITA_OTTIENI_DETTAGLIO_SCONTRINO", _params, _dt)
+                _params(0) = GestioneDB.GetPar__IN("@CODSCONTRINO", _codScontrino, SqlDbType.NChar, 16)
+                _params(1) = GestioneDB.GetPar_OUT("@PAGAMENTO", String.Empty, SqlDbType.NVarChar, 100)
+                GestioneDB.FillDataTableBySPInTransazione(_cn, Nothing, "SP_ULTIMAVENDITA_OTTIENI_DETTAGLIO_SCONTRINO", _params, _dt)
                 ' The output parameter is read only after the procedure has run and while the
                 ' connection is still open inside the Using block.
                 _txtPagamento.Text = CStr(_params(1).Value)

@@ -98,7 +98,7 @@ Public Class A218_AnnulloScontrinoRT
             CaricaTesti()
 
             ' ''#Azioni su riapertura
-            If _VG_errMode = T_ERR.IMMAGINE Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' When the group is disabled its fields cannot be clicked, so the tick images stay

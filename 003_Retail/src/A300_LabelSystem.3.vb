@@ -702,11 +702,6 @@ AGGIORNA_CONTROLLI:
 
 #Region "QUERY PREDEFINITE"
 
-    Private Structure queryPredefinita
-        Dim titoloQ As String
-        Dim queryText As String
-    End Structure
-
     ''' <summary>
     ''' Upper bound 4 gives five entries, indices 0 to 4.
     ''' </summary>

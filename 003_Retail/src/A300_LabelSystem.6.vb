@@ -15,14 +15,14 @@ Partial Public Class A300_LabelSystem
         Try
             If _rdbTabella.Checked Then
                 Dim tb As New DataTable
-                Dim cs As New SqlConnection(DBG.CNS(0))
+                Dim cs As New SqlConnection(GestioneDB.CNS(0))
                 Dim sql As String = "SELECT T.TABLE_NAME AS [Tabella]" & vbCrLf & _
                                     "FROM INFORMATION_SCHEMA.Tables T" & vbCrLf & _
                                     "WHERE T.TABLE_NAME NOT LIKE 'sys%'" & vbCrLf & _
                                     "AND T.TABLE_NAME <> 'dtproperties'" & vbCrLf & _
                                     "AND T.TABLE_SCHEMA <> 'INFORMATION_SCHEMA'" & vbCrLf & _
                                     "ORDER BY T.TABLE_NAME"
-                If DBG.FillDTByCMD(cs, Nothing, sql, tb) <> 0 Then
+                If GestioneDB.FillDTByCMD(cs, Nothing, sql, tb) <> 0 Then
                     Exit Sub
                 End If
                 ' Clearing the text raises TextChanged when it was not already empty, which
@@ -70,13 +70,13 @@ Partial Public Class A300_LabelSystem
             If _cmbTABELLA.Text <> "" Then
                 If _rdbTabella.Checked Then
                     Dim tb As New DataTable
-                    Dim cs As New SqlConnection(DBG.CNS(0))
+                    Dim cs As New SqlConnection(GestioneDB.CNS(0))
                     Dim sql As String = "SELECT T.COLUMN_NAME AS [Colonna]" & vbCrLf & _
                                         "FROM INFORMATION_SCHEMA.COLUMNS T" & vbCrLf & _
                                         "WHERE T.TABLE_NAME = '" & Replace(_cmbTABELLA.Text, "'", "''") & "'" & vbCrLf & _
                                         "AND T.TABLE_SCHEMA <> 'INFORMATION_SCHEMA'" & vbCrLf & _
                                         "ORDER BY T.COLUMN_NAME"
-                    If DBG.FillDTByCMD(cs, Nothing, sql, tb) <> 0 Then
+                    If GestioneDB.FillDTByCMD(cs, Nothing, sql, tb) <> 0 Then
                         Exit Sub
                     End If
                     For Each row As DataRow In tb.Rows
@@ -84,7 +84,7 @@ Partial Public Class A300_LabelSystem
                     Next
                 Else
                     Dim tbResult As New DataTable
-                    Dim csResult As New SqlConnection(DBG.CNS(0))
+                    Dim csResult As New SqlConnection(GestioneDB.CNS(0))
                     ' This relies on the combo index matching the array index, which holds because
                     ' the list was filled in array order.
                     Dim stringaQueryPredefinita As String = _matriceQueryPredefinite(_cmbTABELLA.SelectedIndex).stringaQuery
@@ -92,11 +92,11 @@ Partial Public Class A300_LabelSystem
                     If _matriceQueryPredefinite(_cmbTABELLA.SelectedIndex).isStoredProcedure Then
                         ' Stored procedures are called without parameters. Only the column names
                         ' of the result are used here.
-                        If DBG.FillDTBySP(csResult, Nothing, stringaSP, Nothing, tbResult) <> 0 Then
+                        If GestioneDB.FillDataTableBySPInTransazione(csResult, Nothing, stringaSP, Nothing, tbResult) <> 0 Then
                             Exit Sub
                         End If
                     Else
-                        If DBG.FillDTByCMD(csResult, Nothing, stringaQueryPredefinita, tbResult) <> 0 Then
+                        If GestioneDB.FillDTByCMD(csResult, Nothing, stringaQueryPredefinita, tbResult) <> 0 Then
                             Exit Sub
                         End If
                     End If
@@ -157,7 +157,7 @@ Partial Public Class A300_LabelSystem
     Private Sub AGGIORNA_ASSOCIAZIONE_CAMPI_CASELLE()
         Try
             Dim tbResult As New DataTable
-            Dim csResult As New SqlConnection(DBG.CNS(0))
+            Dim csResult As New SqlConnection(GestioneDB.CNS(0))
             Dim stringaSelect, stringaOrderBy, stringaWhere, stringaSQL, stringaSP As String
             If _rdbTabella.Checked Then
                 If _cmbTABELLA.Text <> "" Then
@@ -172,7 +172,7 @@ Partial Public Class A300_LabelSystem
                     End If
                     ' If the load fails the method leaves before the count and the bound values
                     ' are recomputed, so they keep their previous contents.
-                    If DBG.FillDTByCMD(csResult, Nothing, stringaSelect, tbResult) <> 0 Then
+                    If GestioneDB.FillDTByCMD(csResult, Nothing, stringaSelect, tbResult) <> 0 Then
                         Exit Sub
                     End If
                 End If
@@ -187,12 +187,12 @@ Partial Public Class A300_LabelSystem
                             ' procedures get no such filter.
                             stringaSQL = stringaSQL & " AND " & _lblFiltro.Text & " IN (SELECT TESTO FROM _CUSTOM)"
                         End If
-                        If DBG.FillDTByCMD(csResult, Nothing, stringaSQL, tbResult) <> 0 Then
+                        If GestioneDB.FillDTByCMD(csResult, Nothing, stringaSQL, tbResult) <> 0 Then
                             Exit Sub
                         End If
                     Else
                         stringaSP = _matriceQueryPredefinite(_cmbTABELLA.SelectedIndex).nomeStoredProcedure
-                        If DBG.FillDTBySP(csResult, Nothing, stringaSP, Nothing, tbResult) <> 0 Then
+                        If GestioneDB.FillDataTableBySPInTransazione(csResult, Nothing, stringaSP, Nothing, tbResult) <> 0 Then
                             Exit Sub
                         End If
                     End If
@@ -475,11 +475,11 @@ Partial Public Class A300_LabelSystem
     Private Sub loadTabellaCustom()
         Try
             _tabCUSTOM = New DataTable
-            Dim csC As New SqlConnection(DBG.CNS(0))
+            Dim csC As New SqlConnection(GestioneDB.CNS(0))
             ' Rows come newest first. Column 0 is the ID and column 1 the text. The list box is
             ' filled in the same order, so its index is also the row index in _tabCUSTOM.
             Dim sqlC As String = "SELECT * FROM _CUSTOM ORDER BY ID DESC"
-            If DBG.FillDTByCMD(csC, Nothing, sqlC, _tabCUSTOM) <> 0 Then
+            If GestioneDB.FillDTByCMD(csC, Nothing, sqlC, _tabCUSTOM) <> 0 Then
                 Exit Sub
             End If
 
@@ -504,9 +504,9 @@ Partial Public Class A300_LabelSystem
                 ' The table is reloaded each time the tab is shown, so its row order matches the
                 ' list box. The delete button relies on that.
                 _tabCUSTOM = New DataTable
-                Dim csC As New SqlConnection(DBG.CNS(0))
+                Dim csC As New SqlConnection(GestioneDB.CNS(0))
                 Dim sqlC As String = "SELECT * FROM _CUSTOM ORDER BY ID DESC"
-                If DBG.FillDTByCMD(csC, Nothing, sqlC, _tabCUSTOM) <> 0 Then
+                If GestioneDB.FillDTByCMD(csC, Nothing, sqlC, _tabCUSTOM) <> 0 Then
                     Exit Sub
                 End If
 
@@ -522,9 +522,9 @@ Partial Public Class A300_LabelSystem
                 ' The filter tab reloads only _tabCUSTOM, not the list box. The custom-list filter
                 ' is applied only when this table is not Nothing.
                 _tabCUSTOM = New DataTable
-                Dim csC As New SqlConnection(DBG.CNS(0))
+                Dim csC As New SqlConnection(GestioneDB.CNS(0))
                 Dim sqlC As String = "SELECT * FROM _CUSTOM ORDER BY ID DESC"
-                If DBG.FillDTByCMD(csC, Nothing, sqlC, _tabCUSTOM) <> 0 Then
+                If GestioneDB.FillDTByCMD(csC, Nothing, sqlC, _tabCUSTOM) <> 0 Then
                     Exit Sub
                 End If
             End If
@@ -548,13 +548,13 @@ Partial Public Class A300_LabelSystem
         Try
             Dim newRecord As String = _txtElencoCUSTOM.Text.Trim
             If newRecord <> "" Then
-                Dim cs As New SqlConnection(DBG.CNS(0))
+                Dim cs As New SqlConnection(GestioneDB.CNS(0))
                 ' The statement gives one value and no column list, so _CUSTOM must have exactly
                 ' one column that takes a value. Every other column, such as ID, must be filled by
                 ' the server.
                 Dim sql As String = "INSERT INTO _CUSTOM VALUES('" & Replace(newRecord, "'", "''") & "')"
                 cs.Open()
-                DBG.ExecCMD(cs, Nothing, sql, 0)
+                GestioneDB.ExecCMD(cs, Nothing, sql, 0)
                 cs.Close()
 
                 ' Calling the tab handler reloads the table and the list only while the
@@ -570,11 +570,11 @@ Partial Public Class A300_LabelSystem
         Try
             Dim rigaSelezionata As Integer = _lsbElencoCUSTOM.SelectedIndex
             If rigaSelezionata > -1 Then
-                Dim cs As New SqlConnection(DBG.CNS(0))
+                Dim cs As New SqlConnection(GestioneDB.CNS(0))
                 ' The ID comes from the row at the same index as the selected list item.
                 Dim sql As String = "DELETE _CUSTOM WHERE ID = " & _tabCUSTOM.Rows(rigaSelezionata).Item(0)
                 cs.Open()
-                DBG.ExecCMD(cs, Nothing, sql, 0)
+                GestioneDB.ExecCMD(cs, Nothing, sql, 0)
                 cs.Close()
 
                 CONSOLE_SelectedIndexChanged(Nothing, Nothing)

@@ -51,11 +51,11 @@ Partial Public Class A300_LabelSystem
         Try
             '
             If Msg.Question("Eliminare tutto l'elenco?", True, 0) Then
-                cn = New SqlClient.SqlConnection(DBG.CNS(0))
+                cn = New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 ' Removes every row of _CUSTOM, with no filter, once the user confirms.
                 MySQL = "DELETE _CUSTOM"
                 cn.Open()
-                DBG.ExecCMD(cn, Nothing, MySQL, 0)
+                GestioneDB.ExecCMD(cn, Nothing, MySQL, 0)
                 '
                 cn.Close()
                 '

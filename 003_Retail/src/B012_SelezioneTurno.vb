@@ -230,7 +230,7 @@ Public Class B012_SelezioneTurno
 
             ' The connection object is reused, so the connection string is set again before every
             ' Open.
-            Me._conn.ConnectionString = DBG.CNS
+            Me._conn.ConnectionString = GestioneDB.CNS
             Me._conn.Open()
 
             cmd = Me._conn.CreateCommand

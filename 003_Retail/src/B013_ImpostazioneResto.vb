@@ -87,7 +87,7 @@ Public Class B013_ImpostazioneResto
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = SeverityLevel.DEBUG Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             _txtRestoRifSco = txtRestoRifSco
@@ -217,7 +217,7 @@ Public Class B013_ImpostazioneResto
                 ' index 2, so 6 - 2 = 4 > 3 and it becomes "12,34". Changing Text fires this
                 ' handler again, and the shorter text then passes.
                 If Me._txtContante.Text.Length - Me._txtContante.Text.IndexOf(",") > 3 Then
-                    Me._txtContante.Text = F_Stringa.RimuoviUltimoCarattere(Me._txtContante.Text)
+                    Me._txtContante.Text = GestioneStringhe.RimuoviUltimoCarattere(Me._txtContante.Text)
                 End If
             End If
 

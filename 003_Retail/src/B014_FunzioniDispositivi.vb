@@ -440,7 +440,7 @@ Public Class B014_FunzioniDispositivi
             'CREO LA CONNESSIONE
             If IsNothing(Conn) Then Conn = New SqlConnection
             'AGGANCIO LA CONNSTRING dati ditta
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
             'CREO IL COMMAND
             cmd = Conn.CreateCommand
@@ -925,7 +925,7 @@ Public Class B014_FunzioniDispositivi
         Try
             _datiMail.Clear()
             'creo connessione
-            Conn.ConnectionString = DBG.get_CNS(0)
+            Conn.ConnectionString = GestioneDB.CNS(0)
             Conn.Open()
 
             Dim cmd As String = "SP_CHIUSURE_FISCALE_LOAD_DATI_MAIL"
@@ -983,7 +983,7 @@ Public Class B014_FunzioniDispositivi
         Try
 
             'creo connessione
-            CONN.ConnectionString = DBG.get_CNS(0)
+            CONN.ConnectionString = GestioneDB.CNS(0)
             CONN.Open()
             ReDim pram(0)
             pram(0) = GetPar__IN("@prefx", String.Empty, SqlDbType.NVarChar, 100)

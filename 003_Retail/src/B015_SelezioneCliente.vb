@@ -389,7 +389,7 @@ Public Class B015_SelezioneCliente
                                     Case "Retail.A012_Scontrino"
                                         CType(_chiamante, A012_Scontrino).ClienteCambiatoDaFormSelezione(_codCliente)
                                         CType(_chiamante, A012_Scontrino).SetClienteCorrente(_codCliente, True)
-                                        CType(_chiamante, A012_Scontrino).REFOCUS()
+                                        CType(_chiamante, A012_Scontrino).REFOCUS(Nothing, Nothing)
                                         ' Hidden before closing the bill on the caller so this
                                         ' form does not sit over whatever that step shows.
                                         Me.Visible = False
@@ -416,7 +416,7 @@ Public Class B015_SelezioneCliente
                             Case "Retail.A012_Scontrino"
                                 CType(_chiamante, A012_Scontrino).ClienteCambiatoDaFormSelezione(_codCliente)
                                 CType(_chiamante, A012_Scontrino).SetClienteCorrente(_codCliente, True)
-                                CType(_chiamante, A012_Scontrino).REFOCUS()
+                                CType(_chiamante, A012_Scontrino).REFOCUS(Nothing, Nothing)
                                 Me.Visible = False
                                 CType(_chiamante, A012_Scontrino)._btnChiudiConto_Click(Nothing, Nothing)
                         End Select
@@ -553,7 +553,7 @@ Public Class B015_SelezioneCliente
                             If Not longclick Then
                                 CType(_chiamante, A012_Scontrino).ClienteCambiatoDaFormSelezione(tb.Rows(_rigaCliccata).Item("CODCLIENTE"))
                                 CType(_chiamante, A012_Scontrino).SetClienteCorrente(tb.Rows(_rigaCliccata).Item("CODCLIENTE"), True)
-                                CType(_chiamante, A012_Scontrino).REFOCUS()
+                                CType(_chiamante, A012_Scontrino).REFOCUS(Nothing, Nothing)
                             Else
                                 ' The form is hidden before the modal customer dialog so the two
                                 ' do not overlap. It is still closed below once that dialog
@@ -618,14 +618,14 @@ Public Class B015_SelezioneCliente
     Private Function ADE_CheckCessionario(ByVal codcliente As String) As Boolean
 
         Try
-            Using _conn As SqlConnection = New SqlConnection(DBG.CNS)
+            Using _conn As SqlConnection = New SqlConnection(GestioneDB.CNS)
                 _conn.Open()
 
                 Dim PARS_(1) As SqlParameter
                 ' The customer code is sent as NChar(16).
                 PARS_(0) = GetPar__IN("@cliente", codcliente, SqlDbType.NChar, 16)
                 PARS_(1) = GetPar_OUT("@result", False, SqlDbType.Bit, 0)
-                ExecSP(_conn, Nothing, "SP_ADE_CHECK_CLIENTE", PARS_)
+                EseguiSPInTransazione(_conn, Nothing, "SP_ADE_CHECK_CLIENTE", PARS_)
 
                 Return CBool(PARS_(1).Value)
 
@@ -659,7 +659,7 @@ Public Class B015_SelezioneCliente
                 Case "Retail.A012_Scontrino"
                     CType(_chiamante, A012_Scontrino).ClienteCambiatoDaFormSelezione("")
                     CType(_chiamante, A012_Scontrino).SetClienteGenerico()
-                    CType(_chiamante, A012_Scontrino).REFOCUS()
+                    CType(_chiamante, A012_Scontrino).REFOCUS(Nothing, Nothing)
                 Case "Retail.A183_MapTouch_Prenotazioni"
                     CType(_chiamante, A183_MapTouch_Prenotazioni).NOME_PRENOTAZIONE = "CLIENTE GENERICO"
                     CType(_chiamante, A183_MapTouch_Prenotazioni).CODICE_CLIENTE = ""

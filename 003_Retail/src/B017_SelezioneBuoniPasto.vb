@@ -129,7 +129,7 @@ Public Class B017_SelezioneBuoniPasto
             ' total is assigned below. Otherwise that total would be overwritten.
             CaricaTesti()
 
-            If _VG_errMode = ErrorMode.NONE Then
+            If _VG_errMode = enErrorMode.eM_Release Then
 
 
             End If

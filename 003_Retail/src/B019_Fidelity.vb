@@ -96,7 +96,7 @@ Public Class B019_Fidelity
             ' CARICAMENTO TESTI
             Me.CaricaTesti()
 
-            If (Libreria_Impostazioni._VG_errMode = vbVerbose.VERBOSE) Then
+            If (Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug) Then
             End If
 
             If (Libreria_Impostazioni._VG_CLEAR_FIDELITY_VISIBLE = False) Then
@@ -318,7 +318,7 @@ Public Class B019_Fidelity
 
             ' ConnectionString can be set only on a closed SqlConnection. _conn is reused here and
             ' in movimentoFidelity, so this relies on the Finally leaving it closed.
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             ' creazione command
@@ -522,12 +522,17 @@ Public Class B019_Fidelity
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return res
 
     End Function
+    Private Enum TipoLed As Integer
+        Red = 1
+        Green = 2
+    End Enum
+
     ''' <summary>
     ''' Any nonzero mode shows both LEDs. Only TipoLed.Red and TipoLed.Green change their colours,
     ''' so other modes keep the current colours.
@@ -566,7 +571,7 @@ Public Class B019_Fidelity
 
             If IsNothing(_conn) Then _conn = New SqlConnection
 
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             ' creazione command
@@ -624,7 +629,7 @@ Public Class B019_Fidelity
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
         Finally
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
 
         Return res
@@ -742,7 +747,7 @@ Public Class B019_Fidelity
 
             If IsNothing(cn) Then cn = New SqlConnection
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             stParMinRullo = Nothing
@@ -824,7 +829,7 @@ Public Class B019_Fidelity
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -1017,7 +1022,7 @@ EndOfSub:
         Try
 
             If IsNothing(cnSTp) Then cnSTp = New SqlConnection
-            cnSTp.ConnectionString = DBG.get_CNS(0)
+            cnSTp.ConnectionString = GestioneDB.CNS(0)
             cnSTp.Open()
 
             ' creazione command
@@ -1047,7 +1052,7 @@ EndOfSub:
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cnSTp)
+            GestioneDB.KillConn(cnSTp)
         End Try
         Return result
     End Function
@@ -1064,7 +1069,7 @@ EndOfSub:
         Try
 
             If IsNothing(cnSTp) Then cnSTp = New SqlConnection
-            cnSTp.ConnectionString = DBG.get_CNS(0)
+            cnSTp.ConnectionString = GestioneDB.CNS(0)
             cnSTp.Open()
 
             ' creazione command
@@ -1093,7 +1098,7 @@ EndOfSub:
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cnSTp)
+            GestioneDB.KillConn(cnSTp)
         End Try
 
         Return result
@@ -1133,7 +1138,7 @@ EndOfSub:
 
             If IsNothing(cn) Then cn = New SqlConnection
 
-            cn.ConnectionString = DBG.get_CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             ' Creazione command
@@ -1161,7 +1166,7 @@ EndOfSub:
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return res

@@ -81,7 +81,7 @@ Public Class B020_SelezioneVariante
             Me.CaricaTesti()
 
             ' traduzione testi specifici
-            If _VG_errMode = eErrorMode.TraduzioneTesti Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             With Me
@@ -170,7 +170,7 @@ Public Class B020_SelezioneVariante
 
             If IsNothing(_conn) Then _conn = New SqlConnection
 
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             cmd = _conn.CreateCommand()
@@ -255,7 +255,7 @@ Public Class B020_SelezioneVariante
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            Call DBG.KillConn(_conn)
+            Call GestioneDB.KillConn(_conn)
             cmd = Nothing
         End Try
     End Sub
@@ -274,7 +274,7 @@ Public Class B020_SelezioneVariante
 
         Try
 
-            dblConn.ConnectionString = DBG.CNS
+            dblConn.ConnectionString = GestioneDB.CNS
             Call dblConn.Open()
 
             ' parametri x sp
@@ -296,7 +296,7 @@ Public Class B020_SelezioneVariante
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            Call DBG.KillConn(dblConn)
+            Call GestioneDB.KillConn(dblConn)
         End Try
 
         Return denominazioneVariante
@@ -312,7 +312,7 @@ Public Class B020_SelezioneVariante
 
         Try
 
-            dblConn.ConnectionString = DBG.CNS
+            dblConn.ConnectionString = GestioneDB.CNS
             Call dblConn.Open()
 
             ' parametri x sp
@@ -335,7 +335,7 @@ Public Class B020_SelezioneVariante
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            Call DBG.KillConn(dblConn)
+            Call GestioneDB.KillConn(dblConn)
         End Try
 
         Return variazioneVariante
@@ -351,7 +351,7 @@ Public Class B020_SelezioneVariante
 
         Try
 
-            dblConn.ConnectionString = DBG.CNS
+            dblConn.ConnectionString = GestioneDB.CNS
             Call dblConn.Open()
 
             ' parametri x sp
@@ -373,7 +373,7 @@ Public Class B020_SelezioneVariante
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            Call DBG.KillConn(dblConn)
+            Call GestioneDB.KillConn(dblConn)
         End Try
 
         Return variazioneVariante
@@ -810,15 +810,15 @@ Public Class B020_SelezioneVariante
         Dim dC As SqlClient.SqlConnection = New SqlClient.SqlConnection
         Try
             ' conn
-            dC.ConnectionString = DBG.CNS
+            dC.ConnectionString = GestioneDB.CNS
 
             Call dC.Open()
 
             ' parametri x sp
             Dim param(7) As SqlParameter
             ' Both keys are sent upper-cased.
-            param(0) = GestioneDB.GetPar__IN("@key", _VG_aziendale_RADICE.ToUpper, SqlDbType.NChar, 3)
-            param(1) = GestioneDB.GetPar__IN("@keyaz", _VG_aziendale_AZIENDA.ToUpper, SqlDbType.NChar, 3)
+            param(0) = GestioneDB.GetPar__IN("@key", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
+            param(1) = GestioneDB.GetPar__IN("@keyaz", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
             param(2) = GestioneDB.GetPar_OUT("@codiceVariante", "", SqlDbType.NChar, GetLunghezzaCampo(Tabelle.Varianti, "CODVARIANTE"))
             param(3) = GestioneDB.GetPar__IN("@DENOMINAZIONE", denominazione, SqlDbType.VarChar, GetLunghezzaCampo(Tabelle.Varianti, "DENOMINAZIONE"))
             param(4) = GestioneDB.GetPar__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, GetLunghezzaCampo(Tabelle.Varianti, "UTENTE"))
@@ -837,7 +837,7 @@ Public Class B020_SelezioneVariante
         Catch ex As Exception
             Throw ex
         Finally
-            Call DBG.KillConn(dC)
+            Call GestioneDB.KillConn(dC)
         End Try
 
         Return resultCode

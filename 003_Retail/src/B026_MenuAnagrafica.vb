@@ -40,7 +40,7 @@ Public Class B026_MenuAnagrafica
 
     Friend WithEvents _frmRicerca As X010_RicercaGeneralizzata
     Private _ricercaMODE As Integer = 0
-    Friend WithEvents _frmRicercaGrafica As X011_RicercaGeneralizzataGrafica
+    Friend WithEvents _frmRicercaGrafica As X010_RicercaGeneralizzata
     Private _ricercaGraficaMODE As Integer = 0
 
 #End Region
@@ -534,7 +534,7 @@ Public Class B026_MenuAnagrafica
                 pars(2) = GestioneDB.GetPar__IN("@ID", IDGruppoTouch, SqlDbType.NVarChar, 100)
                 If (IsNothing(_frmRicercaGrafica)) Then
                     _ricercaGraficaMODE = 0
-                    _frmRicercaGrafica = New X011_RicercaGeneralizzataGrafica(Me, Nothing, 0, 0, 500, 1, pars)
+                    _frmRicercaGrafica = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 500, 1, pars)
                     _frmRicercaGrafica.ShowDialog(Me)
                 Else
                     Exit Sub
@@ -542,7 +542,7 @@ Public Class B026_MenuAnagrafica
             Else
                 If (IsNothing(_frmRicercaGrafica)) Then
                     _ricercaGraficaMODE = 0
-                    _frmRicercaGrafica = New X011_RicercaGeneralizzataGrafica(Me, Nothing, 0, 0, 100, 1)
+                    _frmRicercaGrafica = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 100, 1)
                     _frmRicercaGrafica.ShowDialog(Me)
                 Else
                     Exit Sub
@@ -876,7 +876,7 @@ Public Class B026_MenuAnagrafica
             _CODPORTATAfromRicerca = ""
             If (IsNothing(_frmRicerca)) Then
                 _ricercaMODE = 2
-                Me._frmRicerca = New X010_RicercaGeneralizzata(Me)
+                Me._frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 1, 1)
                 Me._frmRicerca.ShowDialog(Me)
             Else
                 Exit Sub
@@ -1245,7 +1245,7 @@ Public Class B026_MenuAnagrafica
         Using cn
             Dim pars(4) As SqlClient.SqlParameter
             Try
-                cn.ConnectionString = DBG.CNS()
+                cn.ConnectionString = GestioneDB.CNS()
                 cn.Open()
                 pars(0) = GestioneDB.GetPar__IN("@KCLI", codiceCliente, SqlDbType.NChar, 3)                                  'nel parametro devo passare:
                 pars(1) = GestioneDB.GetPar__IN("@KAZI", codiceAzienda, SqlDbType.NChar, 3)                                  'nell'ordine giusto CoDeCliE + CodeAziendA + TUTTO IL RESTO
@@ -1260,7 +1260,7 @@ Public Class B026_MenuAnagrafica
             Catch ex As Exception
                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             Finally
-                DBG.KillConn(cn)
+                GestioneDB.KillConn(cn)
             End Try
         End Using
         Return result

@@ -29,6 +29,57 @@ Public Class B040_DispositivoAzzurra
 
 #Region " Metodi "
 
+    Public Sub New(ByVal chiamante As Object, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal)
+        Try
+            InitializeComponent()
+
+            _chiamante = chiamante
+
+            _contenitoreMDI = contenitoreMDI
+            _offsetMDIX = offsetMDIX
+            _offsetMDIY = offsetMDIY
+
+            Dim myWidth As Integer = 500
+            Dim myHeight As Integer = 500
+
+            Dim myX As Integer = ((1024 - myWidth) / 2)
+            Dim myY As Integer = ((768 - myHeight) / 2)
+
+            With Me
+                .Width = myWidth
+                .Height = myHeight
+
+                .Font = New Drawing.Font(.Font.FontFamily, CSng(8.25D), .Font.Style)
+
+                If Not IsNothing(_contenitoreMDI) Then
+                    .Location = New Point(0, 0)
+                Else
+                    .Location = New Point(myX, myY)
+                End If
+                If Not IsNothing(._contenitoreMDI) Then
+                    .MdiParent = ._contenitoreMDI
+                Else
+                    ._offsetMDIX = 0D
+                    ._offsetMDIY = 0D
+                End If
+            End With
+
+            _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, myWidth, myHeight)
+
+            AddHandler Me.Deactivate, AddressOf Me_Deactivate
+            AddHandler Me.Closing, AddressOf Me_Closing
+            AddHandler Me.FormClosed, AddressOf Me_FormClosed
+
+            CaricaImmagini()
+            CaricaTesti()
+
+            AGGIORNA_DATI()
+
+        Catch ex As Exception
+            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub CaricaImmagini()
         Try
             With Me
@@ -452,7 +503,7 @@ Public Class B040_DispositivoAzzurra
     Private _DataDal As Date
     ''' <summary>
     ''' Setting the date also refreshes the label. The write uses this stored value, not the label
-    ''' text, and within this form the date is set only when an area is read.
+    ''' text. The date is set when an area is read and when the operator picks it on the label.
     ''' </summary>
     Private Property DATA_DAL() As Date
         Get
@@ -588,6 +639,63 @@ Public Class B040_DispositivoAzzurra
 
                     _lblAccessiGiornalieri.Text = CInt(_bufferTastierino)
                 End With
+            End If
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Picks the start date with V025_CommonDataSelector, which hands it back in _BufferData and
+    ''' raises _BufferRicevuto. A start after the end moves the end to it, so DAL never follows AL.
+    ''' </summary>
+    Private Sub _lblValidaDal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _lblValidaDal.Click
+        Try
+            If Not (_rdbAREA_0.Checked Or _
+                _rdbAREA_1.Checked Or _
+                _rdbAREA_2.Checked Or _
+                _rdbAREA_3.Checked Or _
+                _rdbAREA_4.Checked Or _
+                _rdbAREA_5.Checked) Then
+                Exit Sub
+            End If
+
+            _BufferRicevuto = False
+            Using selettore As New V025_CommonDataSelector(Me, Nothing, 0, 0, DATA_DAL)
+                selettore.ShowDialog(Me)
+            End Using
+
+            If _BufferRicevuto Then
+                DATA_DAL = _BufferData.Date
+                If DATA_DAL > DATA_AL Then DATA_AL = DATA_DAL
+            End If
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Picks the end date the same way. An end before the start pulls the start back to it.
+    ''' </summary>
+    Private Sub _lblFinoAl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _lblFinoAl.Click
+        Try
+            If Not (_rdbAREA_0.Checked Or _
+                _rdbAREA_1.Checked Or _
+                _rdbAREA_2.Checked Or _
+                _rdbAREA_3.Checked Or _
+                _rdbAREA_4.Checked Or _
+                _rdbAREA_5.Checked) Then
+                Exit Sub
+            End If
+
+            _BufferRicevuto = False
+            Using selettore As New V025_CommonDataSelector(Me, Nothing, 0, 0, DATA_AL)
+                selettore.ShowDialog(Me)
+            End Using
+
+            If _BufferRicevuto Then
+                DATA_AL = _BufferData.Date
+                If DATA_AL < DATA_DAL Then DATA_DAL = DATA_AL
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)

@@ -73,8 +73,8 @@ Public Class B041_DispositivoSafePay
             CaricaImmagini()
 
             CaricaTesti()
-            ' The output and error labels are shown only in the Prolix and Errors modes.
-            If _VG_errMode = ErrModes.Prolix Or _VG_errMode = ErrModes.Errors Then
+            ' The output and error labels are shown only in the debug and test-error modes.
+            If _VG_errMode = enErrorMode.eM_Debug Or _VG_errMode = enErrorMode.eM_TestErrori Then
                 _lblOUTPUT.Visible = True
                 _lblERR.Visible = True
             End If

@@ -81,7 +81,7 @@ Public Class B057_DispositivoMisterUp
       Me.CaricaTesti()
 
 
-      If _VG_errMode = TraceLevelPRG.DebugBYPASS Then
+      If _VG_errMode = enErrorMode.eM_Debug Then
       End If
 
       ' Sends a cancel and removes any old reply first, so the poll cannot pick up the result of

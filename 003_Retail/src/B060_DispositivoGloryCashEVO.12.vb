@@ -18,11 +18,6 @@ Imports System.Data.SqlClient
 
 Partial Public Class B060_DispositivoGloryCashEVO
     Inherits System.Windows.Forms.Form
-    ''' <summary>
-    ''' Stato del controller.
-    ''' </summary>
-    ''' <remarks></remarks>
-    Property statoController As Integer
 #Region "Funzioni di utilita"
 
     Private Function GetDevicePositionIDString(ByVal strID As Long) As String

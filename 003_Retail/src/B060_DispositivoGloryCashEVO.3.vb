@@ -87,7 +87,6 @@ Partial Public Class B060_DispositivoGloryCashEVO
     ''' The signature must match AgglsbEventi, because the delegate is passed to Invoke with a
     ''' single string argument.
     ''' </summary>
-    Private Delegate Sub AgglsbEventiCallback(ByVal [mess] As String)
 
 #End Region
 

@@ -5,8 +5,6 @@ Imports Retail.com.glory.fcc.service
 Partial Public Class B060_DispositivoGloryCashEVO
     Inherits System.Windows.Forms.Form
 
-    Public Property statoController As Integer
-
     '###########################################################################
     ' GESTIONE CONTROLLER
     '###########################################################################

@@ -19,7 +19,6 @@ Partial Public Class B060_DispositivoGloryCashEVO
 #End Region
 
 #Region "Vari"
-    Delegate Sub SetWarningLabelCallback(ByVal proc As Integer, ByVal devid As String, ByVal fv As String)
 
     Public Sub SetWarningLabel(ByVal proc As Integer, ByVal devid As String, ByVal fv As String)
         ' Device callbacks can arrive off the UI thread, so the call is sent back to the form's

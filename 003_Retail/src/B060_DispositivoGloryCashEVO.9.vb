@@ -159,7 +159,6 @@ Partial Public Class B060_DispositivoGloryCashEVO
         End Try
     End Sub
 
-    Delegate Sub StartReplenishmentFromCassetteCallback()
 
     ''' <summary>
     ''' Starts a replenishment from the cassette and may be called from any thread. It never changes

@@ -100,30 +100,9 @@ Partial Public Class B064_DispositivoCustomCashKeeper
     Private _AUTOCLOSE_ON_SUCCESS As Boolean
 
     ''' <summary>
-    ''' No member has an explicit value, so they are numbered from 0 in the order declared:
-    ''' DEP_STAMPANTE_ERR is 0, DEP_OK is 6, DEP_OK_CON_RESTO is 7 and DEV_OK is 8. Inserting or
-    ''' reordering a member shifts every later number, so any stored or compared integer form of
-    ''' these states would change meaning.
+    ''' Until it is assigned, this field holds 0, which is SPENTO.
     ''' </summary>
-    Enum STATIDISPOSITIVO
-        DEP_STAMPANTE_ERR
-        DEP_TANICA_ERR
-        DEP_POS_ERR
-        DEP_CASSA_ERR
-        DEP_COMUNICAZIONE_ERR
-        DEP_IN_STANDBY
-        DEP_OK
-        DEP_OK_CON_RESTO
-
-
-        DEV_OK
-
-    End Enum
-    ''' <summary>
-    ''' Until it is assigned, this field holds 0, which is DEP_STAMPANTE_ERR. An unset state
-    ''' therefore reads as a printer error, not as OK.
-    ''' </summary>
-    Dim _STATODISPOSITIVO As STATIDISPOSITIVO
+    Dim STATODISPOSITIVO As STATIDISPOSITIVO
     Friend WithEvents _tastNum As V006_CommonKeypad
 
     ''' <summary>

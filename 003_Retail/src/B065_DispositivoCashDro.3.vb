@@ -164,7 +164,7 @@ Partial Public Class B065_DispositivoCashDro
         Catch ex As Exception
             ' Any exception, including CInt on a missing field, is reported here and polling goes
             ' on at the next tick.
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
             Exit Sub
         Finally
             inEsecuzione = False
@@ -247,7 +247,7 @@ Partial Public Class B065_DispositivoCashDro
             End If
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
         End Try
 
 
@@ -315,7 +315,7 @@ Partial Public Class B065_DispositivoCashDro
             End If
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
         End Try
 
     End Sub
@@ -430,7 +430,7 @@ Partial Public Class B065_DispositivoCashDro
             End If
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
         End Try
 
     End Sub
@@ -448,7 +448,7 @@ Partial Public Class B065_DispositivoCashDro
 
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
             Exit Sub
 
         End Try
@@ -470,7 +470,7 @@ Partial Public Class B065_DispositivoCashDro
 
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
 
         End Try
 
@@ -485,7 +485,7 @@ Partial Public Class B065_DispositivoCashDro
 
         Try
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
 
         End Try
 
@@ -498,7 +498,7 @@ Partial Public Class B065_DispositivoCashDro
             _bufferAnnulloTastierino = True
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, errClassModuleName:="", errFunctionName:="", NO_WRITE_ERR:=_VG_errMode))
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, messaggio:="", addInfo:="", debugMode:=_VG_errMode))
 
         End Try
 

@@ -197,7 +197,7 @@ Partial Public Class B065_DispositivoCashDro
     ''' empty string or empty list instead of Nothing. A key present with a null value still sets
     ''' Nothing.
     ''' </summary>
-    Private Class Models
+    Friend Class Models
         Public Class RESP_GENERIC_RESPONSE
             Public code As Integer = 0
             ''' <summary>

@@ -148,7 +148,7 @@ Public Class Bolla
 
         Try
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             ' All rows of the note share one transaction. A failure on any row rolls back every
             ' earlier insert, update and counter increment from the same note.
@@ -201,7 +201,7 @@ Public Class Bolla
             End If
             tran = Nothing
             ' The connection is released on success and on failure.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -223,9 +223,9 @@ Public Class Bolla
 
         Try
             Dim params(1) As SqlClient.SqlParameter
-            params(0) = DBG.GP__IN("@codeinforete", codiceInforete, SqlDbType.NVarChar, 150)
-            params(1) = DBG.GP_OUT("@isNotPresent", True, SqlDbType.Bit)
-            DBG.ExecSP(conn, tran, "SP_CHECK_CODEINFORETE_IS_NOT_PRESENT_FOR_RALRETOR", params)
+            params(0) = GestioneDB.GetPar__IN("@codeinforete", codiceInforete, SqlDbType.NVarChar, 150)
+            params(1) = GestioneDB.GetPar_OUT("@isNotPresent", True, SqlDbType.Bit)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_CHECK_CODEINFORETE_IS_NOT_PRESENT_FOR_RALRETOR", params)
             ' The procedure reports "not present", so the value is negated. True is only the
             ' initial value of the output parameter.
             retVal = Not CBool(params(1).Value)
@@ -240,10 +240,10 @@ Public Class Bolla
 
         Try
             Dim params(1) As SqlClient.SqlParameter
-            params(0) = DBG.GP__IN("@codInforete", codiceInforete, SqlDbType.NVarChar, 150)
+            params(0) = GestioneDB.GetPar__IN("@codInforete", codiceInforete, SqlDbType.NVarChar, 150)
             ' The article code comes back through a 16-character NChar output parameter.
-            params(1) = DBG.GP_OUT("@codArticolo", "", SqlDbType.NChar, 16)
-            DBG.ExecSP(conn, tran, "SP_GET_CODARTICOLO_BY_CODINFORETE", params)
+            params(1) = GestioneDB.GetPar_OUT("@codArticolo", "", SqlDbType.NChar, 16)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_GET_CODARTICOLO_BY_CODINFORETE", params)
             retVal = CStr(params(1).Value)
         Catch ex As Exception
             Throw ex
@@ -255,42 +255,42 @@ Public Class Bolla
         Try
             Dim params(29) As SqlClient.SqlParameter
             ''codArticolo
-            params(0) = DBG.GP__IN("@keyaz", Me._ART_KEYAZ, SqlDbType.NChar, 3)
-            params(1) = DBG.GP__IN("@code", codiceArticolo, SqlDbType.NChar, 16)
+            params(0) = GestioneDB.GetPar__IN("@keyaz", Me._ART_KEYAZ, SqlDbType.NChar, 3)
+            params(1) = GestioneDB.GetPar__IN("@code", codiceArticolo, SqlDbType.NChar, 16)
             ' CBool(0) is False and CBool(1) is True. The flags are sent as bits.
-            params(2) = DBG.GP__IN("@inpromozione", CBool(0), SqlDbType.Bit)
-            params(3) = DBG.GP__IN("@inconfezione", CBool(0), SqlDbType.Bit)
-            params(4) = DBG.GP__IN("@utente", Me._ART_UTENTE, SqlDbType.NChar, 16)
-            params(5) = DBG.GP__IN("@codazienda", "", SqlDbType.VarChar, 10)
+            params(2) = GestioneDB.GetPar__IN("@inpromozione", CBool(0), SqlDbType.Bit)
+            params(3) = GestioneDB.GetPar__IN("@inconfezione", CBool(0), SqlDbType.Bit)
+            params(4) = GestioneDB.GetPar__IN("@utente", Me._ART_UTENTE, SqlDbType.NChar, 16)
+            params(5) = GestioneDB.GetPar__IN("@codazienda", "", SqlDbType.VarChar, 10)
             ' The same run date set through _OGGI_ is used for every row.
-            params(6) = DBG.GP__IN("@dataultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
+            params(6) = GestioneDB.GetPar__IN("@dataultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
 
-            params(7) = DBG.GP__IN("@denominazione", titolo, SqlDbType.VarChar, 100)
-            params(8) = DBG.GP__IN("@destouch", stitolo, SqlDbType.VarChar, 100)
-            params(9) = DBG.GP__IN("@codmarca", Me._ART_MARCA, SqlDbType.NChar, 16)
-            params(10) = DBG.GP__IN("@codfornitore", Me._ART_FORNITORE, SqlDbType.NChar, 16)
-            params(11) = DBG.GP__IN("@codartfornitore", codiceInforete, SqlDbType.NChar, 16)
+            params(7) = GestioneDB.GetPar__IN("@denominazione", titolo, SqlDbType.VarChar, 100)
+            params(8) = GestioneDB.GetPar__IN("@destouch", stitolo, SqlDbType.VarChar, 100)
+            params(9) = GestioneDB.GetPar__IN("@codmarca", Me._ART_MARCA, SqlDbType.NChar, 16)
+            params(10) = GestioneDB.GetPar__IN("@codfornitore", Me._ART_FORNITORE, SqlDbType.NChar, 16)
+            params(11) = GestioneDB.GetPar__IN("@codartfornitore", codiceInforete, SqlDbType.NChar, 16)
 
-            params(12) = DBG.GP__IN("@dazio", 0, SqlDbType.Float, 0)
-            params(13) = DBG.GP__IN("@permanenza", 0, SqlDbType.Int, 0)
-            params(14) = DBG.GP__IN("@peso", 0, SqlDbType.Float, 0)
-            params(15) = DBG.GP__IN("@annotazioni", "", SqlDbType.VarChar, 255)
-            params(16) = DBG.GP__IN("@eliminato", CBool(0), SqlDbType.Bit)
-            params(17) = DBG.GP__IN("@isfornitoredefault", CBool(1), SqlDbType.Bit)
-            params(18) = DBG.GP__IN("@modeacquisto", "PEZZI", SqlDbType.NVarChar, 5)
-            params(19) = DBG.GP__IN("@modevendita", "PEZZI", SqlDbType.NVarChar, 5)
-            params(20) = DBG.GP__IN("@udmriordino", "PEZZI", SqlDbType.NVarChar, 5)
-            params(21) = DBG.GP__IN("@codcategoria", Me._ART_CATEGORIA, SqlDbType.NChar, 16)
-            params(22) = DBG.GP__IN("@codgruppo", Me._ART_GRUPPO, SqlDbType.NChar, 16)
+            params(12) = GestioneDB.GetPar__IN("@dazio", 0, SqlDbType.Float, 0)
+            params(13) = GestioneDB.GetPar__IN("@permanenza", 0, SqlDbType.Int, 0)
+            params(14) = GestioneDB.GetPar__IN("@peso", 0, SqlDbType.Float, 0)
+            params(15) = GestioneDB.GetPar__IN("@annotazioni", "", SqlDbType.VarChar, 255)
+            params(16) = GestioneDB.GetPar__IN("@eliminato", CBool(0), SqlDbType.Bit)
+            params(17) = GestioneDB.GetPar__IN("@isfornitoredefault", CBool(1), SqlDbType.Bit)
+            params(18) = GestioneDB.GetPar__IN("@modeacquisto", "PEZZI", SqlDbType.NVarChar, 5)
+            params(19) = GestioneDB.GetPar__IN("@modevendita", "PEZZI", SqlDbType.NVarChar, 5)
+            params(20) = GestioneDB.GetPar__IN("@udmriordino", "PEZZI", SqlDbType.NVarChar, 5)
+            params(21) = GestioneDB.GetPar__IN("@codcategoria", Me._ART_CATEGORIA, SqlDbType.NChar, 16)
+            params(22) = GestioneDB.GetPar__IN("@codgruppo", Me._ART_GRUPPO, SqlDbType.NChar, 16)
 
-            params(23) = DBG.GP__IN("@prezzoacquisto", CDbl(przAcq), SqlDbType.Float, 0)
-            params(24) = DBG.GP__IN("@prezzovendita", CDbl(przVen), SqlDbType.Float, 0)
-            params(25) = DBG.GP__IN("@barcode", "", SqlDbType.NChar, 20)
-            params(26) = DBG.GP__IN("@venditaLibera", CBool(0), SqlDbType.Bit)
-            params(27) = DBG.GP__IN("@livelloGiacenza", 1, SqlDbType.Float, 0)
-            params(28) = DBG.GP__IN("@nConfDaScartare", 0, SqlDbType.Float, 0)
-            params(29) = DBG.GP__IN("@qtaSingoli", CDbl(qta), SqlDbType.Float, 0)
-            DBG.ExecSP(conn, tran, "SP_UPDATE_ARTICOLI_BY_RALRETOR_UPDATEDAT", params)
+            params(23) = GestioneDB.GetPar__IN("@prezzoacquisto", CDbl(przAcq), SqlDbType.Float, 0)
+            params(24) = GestioneDB.GetPar__IN("@prezzovendita", CDbl(przVen), SqlDbType.Float, 0)
+            params(25) = GestioneDB.GetPar__IN("@barcode", "", SqlDbType.NChar, 20)
+            params(26) = GestioneDB.GetPar__IN("@venditaLibera", CBool(0), SqlDbType.Bit)
+            params(27) = GestioneDB.GetPar__IN("@livelloGiacenza", 1, SqlDbType.Float, 0)
+            params(28) = GestioneDB.GetPar__IN("@nConfDaScartare", 0, SqlDbType.Float, 0)
+            params(29) = GestioneDB.GetPar__IN("@qtaSingoli", CDbl(qta), SqlDbType.Float, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_UPDATE_ARTICOLI_BY_RALRETOR_UPDATEDAT", params)
         Catch ex As Exception
             Throw ex
         End Try
@@ -306,7 +306,7 @@ Public Class Bolla
                         "     SOTTOTITOLO = '" & stitolo.Replace("'", "''") & "'" &
                        " WHERE CODICEINFORETE = '" & codiceInforete.Replace("'", "''") & "'"
 
-            DBG.ExecCMD(conn, tran, Sql)
+            GestioneDB.ExecCMD(conn, tran, Sql)
         Catch ex As Exception
             Throw ex
         End Try
@@ -314,18 +314,18 @@ Public Class Bolla
     Private Sub Update_Barcodes_Testate(ByVal conn As SqlClient.SqlConnection, ByVal tran As SqlClient.SqlTransaction, ByVal codiceInforete As String, ByVal ean As String, ByVal addon As String, ByVal tipoPubblicazione As String, ByVal numerocopertina As Int32, ByVal datauscita As String, ByVal przVen As Decimal, ByVal qta As Int32, ByVal codpubblicazione As Long)
         Try
             Dim params(13) As SqlClient.SqlParameter
-            params(0) = DBG.GP__IN("@barcode", ean, SqlDbType.NChar, 20)
-            params(1) = DBG.GP__IN("@barcodeuscita", addon, SqlDbType.NChar, 5)
-            params(2) = DBG.GP__IN("@codinforete", codiceInforete, SqlDbType.NVarChar, 150)
+            params(0) = GestioneDB.GetPar__IN("@barcode", ean, SqlDbType.NChar, 20)
+            params(1) = GestioneDB.GetPar__IN("@barcodeuscita", addon, SqlDbType.NChar, 5)
+            params(2) = GestioneDB.GetPar__IN("@codinforete", codiceInforete, SqlDbType.NVarChar, 150)
             ' The cover number arrives as an integer, so any leading zeros from the file are gone,
             ' for example "00000042" is sent as "42".
-            params(3) = DBG.GP__IN("@numerocopertina", CStr(numerocopertina), SqlDbType.NVarChar, 8)
-            params(4) = DBG.GP__IN("@datapubblicazione", datauscita, SqlDbType.NChar, 8)
-            params(5) = DBG.GP__IN("@periodicita", tipoPubblicazione, SqlDbType.NVarChar, 3)
-            params(6) = DBG.GP__IN("@iva", "00", SqlDbType.NChar, 2)
+            params(3) = GestioneDB.GetPar__IN("@numerocopertina", CStr(numerocopertina), SqlDbType.NVarChar, 8)
+            params(4) = GestioneDB.GetPar__IN("@datapubblicazione", datauscita, SqlDbType.NChar, 8)
+            params(5) = GestioneDB.GetPar__IN("@periodicita", tipoPubblicazione, SqlDbType.NVarChar, 3)
+            params(6) = GestioneDB.GetPar__IN("@iva", "00", SqlDbType.NChar, 2)
             ' Decimal with precision 7 and scale 2 holds prices up to 99999.99.
-            params(7) = DBG.GPDecimal__IN("@prezzo", przVen, 7, 2)
-            params(8) = DBG.GP__IN("@codicehotkey", "", SqlDbType.NChar, 13)
+            params(7) = GestioneDB.GetParDecimal__IN("@prezzo", przVen, 7, 2)
+            params(8) = GestioneDB.GetPar__IN("@codicehotkey", "", SqlDbType.NChar, 13)
 
             ' The quantity is sent as a sign plus at least six digits, for example 25 becomes
             ' "+000025" and -3 becomes "-000003". That fills the 7-character parameter only while
@@ -339,12 +339,12 @@ Public Class Bolla
                 tempstr = "+" + Format(temp, "000000")
             End If
 
-            params(9) = DBG.GP__IN("@fornito", tempstr, SqlDbType.NChar, 7)
-            params(10) = DBG.GP__IN("@idtitolo", CStr(codpubblicazione), SqlDbType.NChar, 12)
-            params(11) = DBG.GP__IN("@filler", "", SqlDbType.NChar, 8)
-            params(12) = DBG.GP__IN("@codazienda", Me._ART_KEYAZ, SqlDbType.NChar, 16)
-            params(13) = DBG.GP__IN("@datatultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
-            DBG.ExecSP(conn, tran, "SP_UPDATE_BARCODE_TESTATE_UPDATEDAT", params)
+            params(9) = GestioneDB.GetPar__IN("@fornito", tempstr, SqlDbType.NChar, 7)
+            params(10) = GestioneDB.GetPar__IN("@idtitolo", CStr(codpubblicazione), SqlDbType.NChar, 12)
+            params(11) = GestioneDB.GetPar__IN("@filler", "", SqlDbType.NChar, 8)
+            params(12) = GestioneDB.GetPar__IN("@codazienda", Me._ART_KEYAZ, SqlDbType.NChar, 16)
+            params(13) = GestioneDB.GetPar__IN("@datatultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_UPDATE_BARCODE_TESTATE_UPDATEDAT", params)
         Catch ex As Exception
             Throw ex
         End Try
@@ -360,8 +360,8 @@ Public Class Bolla
             Dim params(0) As SqlClient.SqlParameter
             ' retVal only seeds the output parameter. The value used is what the procedure
             ' returns.
-            params(0) = DBG.GP_OUT("@progid", retVal, SqlDbType.Int)
-            DBG.ExecSP(conn, tran, "SP_SELECT_PROGID_ARTICOLI", params)
+            params(0) = GestioneDB.GetPar_OUT("@progid", retVal, SqlDbType.Int)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_SELECT_PROGID_ARTICOLI", params)
             retVal = CType(params(0).Value, Integer)
         Catch ex As Exception
             Throw ex
@@ -375,51 +375,51 @@ Public Class Bolla
         Try
             Dim params(33) As SqlClient.SqlParameter
             ''codArticolo
-            params(0) = DBG.GP__IN("@key", Me._ART_KEYCLI, SqlDbType.NChar, 3)
-            params(1) = DBG.GP__IN("@keyaz", Me._ART_KEYAZ, SqlDbType.NChar, 3)
-            params(2) = DBG.GP__IN("@progid", countArticoli, SqlDbType.Int)
-            params(3) = DBG.GP__IN("@inpromozione", CBool(0), SqlDbType.Bit)
-            params(4) = DBG.GP__IN("@inconfezione", CBool(0), SqlDbType.Bit)
-            params(5) = DBG.GP__IN("@utente", Me._ART_UTENTE, SqlDbType.NChar, 16)
-            params(6) = DBG.GP__IN("@codazienda", "", SqlDbType.NChar, 16)
-            params(7) = DBG.GP__IN("@dataultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
+            params(0) = GestioneDB.GetPar__IN("@key", Me._ART_KEYCLI, SqlDbType.NChar, 3)
+            params(1) = GestioneDB.GetPar__IN("@keyaz", Me._ART_KEYAZ, SqlDbType.NChar, 3)
+            params(2) = GestioneDB.GetPar__IN("@progid", countArticoli, SqlDbType.Int)
+            params(3) = GestioneDB.GetPar__IN("@inpromozione", CBool(0), SqlDbType.Bit)
+            params(4) = GestioneDB.GetPar__IN("@inconfezione", CBool(0), SqlDbType.Bit)
+            params(5) = GestioneDB.GetPar__IN("@utente", Me._ART_UTENTE, SqlDbType.NChar, 16)
+            params(6) = GestioneDB.GetPar__IN("@codazienda", "", SqlDbType.NChar, 16)
+            params(7) = GestioneDB.GetPar__IN("@dataultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
 
-            params(8) = DBG.GP__IN("@denominazione", titolo, SqlDbType.NVarChar)
+            params(8) = GestioneDB.GetPar__IN("@denominazione", titolo, SqlDbType.NVarChar)
             ' A new article uses the title for both the name and the touch description. The
             ' subtitle goes only into TESTATE, while Update_Anaarticoli writes the subtitle into
             ' @destouch.
-            params(9) = DBG.GP__IN("@destouch", titolo, SqlDbType.NVarChar)
-            params(10) = DBG.GP__IN("@codmarca", Me._ART_MARCA, SqlDbType.NChar, 16)
-            params(11) = DBG.GP__IN("@codfornitore", Me._ART_FORNITORE, SqlDbType.NChar, 16)
-            params(12) = DBG.GP__IN("@codartfornitore", codiceInforete, SqlDbType.NChar, 16)
+            params(9) = GestioneDB.GetPar__IN("@destouch", titolo, SqlDbType.NVarChar)
+            params(10) = GestioneDB.GetPar__IN("@codmarca", Me._ART_MARCA, SqlDbType.NChar, 16)
+            params(11) = GestioneDB.GetPar__IN("@codfornitore", Me._ART_FORNITORE, SqlDbType.NChar, 16)
+            params(12) = GestioneDB.GetPar__IN("@codartfornitore", codiceInforete, SqlDbType.NChar, 16)
 
-            params(13) = DBG.GP__IN("@image", "", SqlDbType.VarChar, 255)
-            params(14) = DBG.GP__IN("@formato", 0, SqlDbType.Int)
-            params(15) = DBG.GP__IN("@dazio", 0, SqlDbType.Float, 0)
-            params(16) = DBG.GP__IN("@permanenza", 0, SqlDbType.Int, 0)
-            params(17) = DBG.GP__IN("@peso", 0, SqlDbType.Float, 0)
-            params(18) = DBG.GP__IN("@annotazioni", "", SqlDbType.VarChar, 255)
-            params(19) = DBG.GP__IN("@eliminato", CBool(0), SqlDbType.Bit)
+            params(13) = GestioneDB.GetPar__IN("@image", "", SqlDbType.VarChar, 255)
+            params(14) = GestioneDB.GetPar__IN("@formato", 0, SqlDbType.Int)
+            params(15) = GestioneDB.GetPar__IN("@dazio", 0, SqlDbType.Float, 0)
+            params(16) = GestioneDB.GetPar__IN("@permanenza", 0, SqlDbType.Int, 0)
+            params(17) = GestioneDB.GetPar__IN("@peso", 0, SqlDbType.Float, 0)
+            params(18) = GestioneDB.GetPar__IN("@annotazioni", "", SqlDbType.VarChar, 255)
+            params(19) = GestioneDB.GetPar__IN("@eliminato", CBool(0), SqlDbType.Bit)
 
-            params(20) = DBG.GP__IN("@modeacquisto", "PEZZI", SqlDbType.NVarChar, 5)
-            params(21) = DBG.GP__IN("@modevendita", "PEZZI", SqlDbType.NVarChar, 5)
-            params(22) = DBG.GP__IN("@udmriordino", "PEZZI", SqlDbType.NVarChar, 5)
-            params(23) = DBG.GP__IN("@codcategoria", Me._ART_CATEGORIA, SqlDbType.NChar, 16)
-            params(24) = DBG.GP__IN("@codgruppo", Me._ART_GRUPPO, SqlDbType.NChar, 16)
+            params(20) = GestioneDB.GetPar__IN("@modeacquisto", "PEZZI", SqlDbType.NVarChar, 5)
+            params(21) = GestioneDB.GetPar__IN("@modevendita", "PEZZI", SqlDbType.NVarChar, 5)
+            params(22) = GestioneDB.GetPar__IN("@udmriordino", "PEZZI", SqlDbType.NVarChar, 5)
+            params(23) = GestioneDB.GetPar__IN("@codcategoria", Me._ART_CATEGORIA, SqlDbType.NChar, 16)
+            params(24) = GestioneDB.GetPar__IN("@codgruppo", Me._ART_GRUPPO, SqlDbType.NChar, 16)
 
-            params(25) = DBG.GP__IN("@prezzoacquisto", CDbl(przAcq), SqlDbType.Float, 0)
-            params(26) = DBG.GP__IN("@prezzovendita", CDbl(przVen), SqlDbType.Float, 0)
-            params(27) = DBG.GP__IN("@barcode", "", SqlDbType.NVarChar)
-            params(28) = DBG.GP__IN("@qtaSingoli", CDbl(qta), SqlDbType.Float, 0)
-            params(29) = DBG.GP__IN("@venditaLibera", CBool(0), SqlDbType.Bit)
-            params(30) = DBG.GP__IN("@livelloGiacenza", 1, SqlDbType.Float, 0)
-            params(31) = DBG.GP__IN("@nConfDaScartare", 0, SqlDbType.Float, 0)
-            params(32) = DBG.GP__IN("@isralretor", CBool(1), SqlDbType.Bit)
+            params(25) = GestioneDB.GetPar__IN("@prezzoacquisto", CDbl(przAcq), SqlDbType.Float, 0)
+            params(26) = GestioneDB.GetPar__IN("@prezzovendita", CDbl(przVen), SqlDbType.Float, 0)
+            params(27) = GestioneDB.GetPar__IN("@barcode", "", SqlDbType.NVarChar)
+            params(28) = GestioneDB.GetPar__IN("@qtaSingoli", CDbl(qta), SqlDbType.Float, 0)
+            params(29) = GestioneDB.GetPar__IN("@venditaLibera", CBool(0), SqlDbType.Bit)
+            params(30) = GestioneDB.GetPar__IN("@livelloGiacenza", 1, SqlDbType.Float, 0)
+            params(31) = GestioneDB.GetPar__IN("@nConfDaScartare", 0, SqlDbType.Float, 0)
+            params(32) = GestioneDB.GetPar__IN("@isralretor", CBool(1), SqlDbType.Bit)
 
             ' The new article code is produced by the procedure and read back from this output
             ' parameter. It is then used for the Inforete link.
-            params(33) = DBG.GP_OUT("@code", "", SqlDbType.NChar, 16)
-            DBG.ExecSP(conn, tran, "SP_INSERT_ARTICOLI_BY_RALRETOR", params)
+            params(33) = GestioneDB.GetPar_OUT("@code", "", SqlDbType.NChar, 16)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_INSERT_ARTICOLI_BY_RALRETOR", params)
             retVal = CStr(params(33).Value)
         Catch ex As Exception
             Throw ex
@@ -430,8 +430,8 @@ Public Class Bolla
     Private Sub Increment_Count_Anaarticoli(ByRef conn As SqlClient.SqlConnection, ByRef tran As SqlClient.SqlTransaction, ByVal countArticoli As Integer)
         Try
             Dim params(0) As SqlClient.SqlParameter
-            params(0) = DBG.GP__IN("@count", countArticoli, SqlDbType.Int)
-            DBG.ExecSP(conn, tran, "SP_INSERT_CONTATOREARTICOLI", params)
+            params(0) = GestioneDB.GetPar__IN("@count", countArticoli, SqlDbType.Int)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_INSERT_CONTATOREARTICOLI", params)
         Catch ex As Exception
             Throw ex
         End Try
@@ -439,11 +439,11 @@ Public Class Bolla
     Private Sub Insert_Anaarticoli_Ralretor(ByRef conn As SqlClient.SqlConnection, ByRef tran As SqlClient.SqlTransaction, ByVal codiceArticolo As String, ByVal codiceInforete As String)
         Try
             Dim params(2) As SqlClient.SqlParameter
-            params(0) = DBG.GP__IN("@codarticolo", codiceArticolo, SqlDbType.NChar, 16)
-            params(1) = DBG.GP__IN("@codinforete", codiceInforete, SqlDbType.NVarChar, 150)
+            params(0) = GestioneDB.GetPar__IN("@codarticolo", codiceArticolo, SqlDbType.NChar, 16)
+            params(1) = GestioneDB.GetPar__IN("@codinforete", codiceInforete, SqlDbType.NVarChar, 150)
             ' The link row carries the same run date as the article rows.
-            params(2) = DBG.GP__IN("@datatultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
-            DBG.ExecSP(conn, tran, "SP_INSERT_ANAARTICOLI_RALRETOR", params)
+            params(2) = GestioneDB.GetPar__IN("@datatultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_INSERT_ANAARTICOLI_RALRETOR", params)
         Catch ex As Exception
             Throw ex
         End Try
@@ -453,7 +453,7 @@ Public Class Bolla
             ' Quotes are doubled for the same reason as in Update_Testate.
             Dim Sql As String = "INSERT INTO TESTATE(CODICEINFORETE,TITOLO,SOTTOTITOLO)" &
                        " VALUES('" & codiceInforete.Replace("'", "''") & "','" & titolo.Replace("'", "''") & "','" & stitolo.Replace("'", "''") & "')"
-            DBG.ExecCMD(conn, tran, Sql)
+            GestioneDB.ExecCMD(conn, tran, Sql)
         Catch ex As Exception
             Throw ex
         End Try
@@ -461,16 +461,16 @@ Public Class Bolla
     Private Sub Insert_Barcodes_Testate(ByRef conn As SqlClient.SqlConnection, ByRef tran As SqlClient.SqlTransaction, ByVal codiceInforete As String, ByVal ean As String, ByVal addon As String, ByVal tipoPubblicazione As String, ByVal numerocopertina As Int32, ByVal datauscita As String, ByVal przVen As Decimal, ByVal qta As Int32, ByVal codpubblicazione As Long)
         Try
             Dim params(13) As SqlClient.SqlParameter
-            params(0) = DBG.GP__IN("@barcode", ean, SqlDbType.NChar, 20)
-            params(1) = DBG.GP__IN("@barcodeuscita", addon, SqlDbType.NChar, 5)
-            params(2) = DBG.GP__IN("@codinforete", codiceInforete, SqlDbType.NVarChar, 150)
+            params(0) = GestioneDB.GetPar__IN("@barcode", ean, SqlDbType.NChar, 20)
+            params(1) = GestioneDB.GetPar__IN("@barcodeuscita", addon, SqlDbType.NChar, 5)
+            params(2) = GestioneDB.GetPar__IN("@codinforete", codiceInforete, SqlDbType.NVarChar, 150)
 
-            params(3) = DBG.GP__IN("@numerocopertina", CStr(numerocopertina), SqlDbType.NVarChar, 8)
-            params(4) = DBG.GP__IN("@datapubblicazione", datauscita, SqlDbType.NChar, 8)
-            params(5) = DBG.GP__IN("@periodicita", tipoPubblicazione, SqlDbType.NVarChar, 3)
-            params(6) = DBG.GP__IN("@iva", "00", SqlDbType.NChar, 2)
-            params(7) = DBG.GPDecimal__IN("@prezzo", przVen, 7, 2)
-            params(8) = DBG.GP__IN("@codicehotkey", "", SqlDbType.NChar, 13)
+            params(3) = GestioneDB.GetPar__IN("@numerocopertina", CStr(numerocopertina), SqlDbType.NVarChar, 8)
+            params(4) = GestioneDB.GetPar__IN("@datapubblicazione", datauscita, SqlDbType.NChar, 8)
+            params(5) = GestioneDB.GetPar__IN("@periodicita", tipoPubblicazione, SqlDbType.NVarChar, 3)
+            params(6) = GestioneDB.GetPar__IN("@iva", "00", SqlDbType.NChar, 2)
+            params(7) = GestioneDB.GetParDecimal__IN("@prezzo", przVen, 7, 2)
+            params(8) = GestioneDB.GetPar__IN("@codicehotkey", "", SqlDbType.NChar, 13)
 
             ' Same sign-and-six-digit encoding as in Update_Barcodes_Testate, for example 0
             ' becomes "+000000".
@@ -483,15 +483,15 @@ Public Class Bolla
                 tempstr = "+" + Format(temp, "000000")
             End If
 
-            params(9) = DBG.GP__IN("@fornito", tempstr, SqlDbType.NChar, 7)
+            params(9) = GestioneDB.GetPar__IN("@fornito", tempstr, SqlDbType.NChar, 7)
             ' The publication code is a Long here, so it is sent without leading zeros and can be
             ' shorter than 12 characters.
-            params(10) = DBG.GP__IN("@idtitolo", CStr(codpubblicazione), SqlDbType.NChar, 12)
-            params(11) = DBG.GP__IN("@filler", "", SqlDbType.NChar, 8)
-            params(12) = DBG.GP__IN("@codazienda", Me._ART_KEYAZ, SqlDbType.NChar, 16)
-            params(13) = DBG.GP__IN("@datatultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
+            params(10) = GestioneDB.GetPar__IN("@idtitolo", CStr(codpubblicazione), SqlDbType.NChar, 12)
+            params(11) = GestioneDB.GetPar__IN("@filler", "", SqlDbType.NChar, 8)
+            params(12) = GestioneDB.GetPar__IN("@codazienda", Me._ART_KEYAZ, SqlDbType.NChar, 16)
+            params(13) = GestioneDB.GetPar__IN("@datatultimoaggiornamento", Me._OGGI, SqlDbType.SmallDateTime)
 
-            DBG.ExecSP(conn, tran, "SP_INSERT_BARCODE_TESTATE", params)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_INSERT_BARCODE_TESTATE", params)
         Catch ex As Exception
             Throw ex
         End Try

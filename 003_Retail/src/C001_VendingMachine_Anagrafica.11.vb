@@ -10,7 +10,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim ret As Boolean = False
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             ' VB array bounds are upper indexes, so prm(3) holds four parameters. The last one is
@@ -32,7 +32,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             ' in Finally either way.
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return ret
     End Function
@@ -190,7 +190,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim ret As Boolean = False
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             ' This holds five parameters, indexes 0 to 4. Index 4 is the output @esito.
@@ -214,7 +214,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return ret
     End Function
@@ -336,7 +336,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim ret As Boolean = False
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim prm(3) As SqlClient.SqlParameter
@@ -356,7 +356,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return ret
     End Function

@@ -160,7 +160,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             CaricaTesti()
 
 
-            If _VG_errMode = EnumGestioneErrori.DebugTree Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
             End If
 

@@ -215,10 +215,10 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
         Dim Dbconn As New SqlConnection
         Try
-            Dbconn.ConnectionString = DBG.CNS
+            Dbconn.ConnectionString = GestioneDB.CNS
             ' ToggleConn is called once here and once in Finally, so the pair runs even when the
             ' fill fails.
-            DBG.ToggleConn(Dbconn)
+            GestioneDB.ToggleConn(Dbconn)
 
             TABELLACLIENTI.Rows.Clear()
 
@@ -229,7 +229,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.ToggleConn(Dbconn)
+            GestioneDB.ToggleConn(Dbconn)
         End Try
     End Sub
 
@@ -237,8 +237,8 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
         Dim Dbconn As New SqlConnection
         Try
-            Dbconn.ConnectionString = DBG.CNS
-            DBG.ToggleConn(Dbconn)
+            Dbconn.ConnectionString = GestioneDB.CNS
+            GestioneDB.ToggleConn(Dbconn)
 
             TABELLAPOSTAZIONI.Rows.Clear()
 
@@ -252,7 +252,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.ToggleConn(Dbconn)
+            GestioneDB.ToggleConn(Dbconn)
         End Try
     End Sub
 
@@ -260,8 +260,8 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim Dbconn As New SqlConnection
 
         Try
-            Dbconn.ConnectionString = DBG.CNS
-            DBG.ToggleConn(Dbconn)
+            Dbconn.ConnectionString = GestioneDB.CNS
+            GestioneDB.ToggleConn(Dbconn)
 
             TABELLAOPERATORI.Rows.Clear()
 
@@ -275,7 +275,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.ToggleConn(Dbconn)
+            GestioneDB.ToggleConn(Dbconn)
         End Try
     End Sub
 

@@ -43,9 +43,9 @@ Partial Public Class C001_VendingMachine_Anagrafica
         aggiornaClienteRiga = False
 
         Try
-            ' Each update opens its own connection. The connection is passed to DBG.KillConn in
+            ' Each update opens its own connection. The connection is passed to GestioneDB.KillConn in
             ' Finally, so it is released on success, on error, and on early exit.
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             Dim _Uguale As Boolean
@@ -67,7 +67,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Function
     ''' <summary>
@@ -79,7 +79,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         aggiornaOperatoreRiga = False
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             Dim _Uguale As Boolean
@@ -97,7 +97,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Function
     ''' <summary>
@@ -109,7 +109,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         aggiornaPostazioneRiga = False
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             Dim _Uguale As Boolean
@@ -127,7 +127,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Function
     ''' <summary>
@@ -140,7 +140,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         aggiornaIdTouchRiga = False
 
         Try
-            connLocal.ConnectionString = DBG.CNS(0)
+            connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
             Dim parameters() As SqlParameter
@@ -165,7 +165,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(connLocal)
+            GestioneDB.KillConn(connLocal)
         End Try
     End Function
 

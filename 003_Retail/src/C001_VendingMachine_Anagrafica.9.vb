@@ -433,7 +433,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim CN0 As New SqlClient.SqlConnection
 
         Try
-            CN0.ConnectionString = DBG.CNS
+            CN0.ConnectionString = GestioneDB.CNS
             CN0.Open()
 
             '--------------------------------------------------------------------------
@@ -456,7 +456,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
             ' Runs whether Open succeeded or not, so the connection is released on every path.
-            DBG.KillConn(CN0)
+            GestioneDB.KillConn(CN0)
         End Try
 
         Return Dtb
@@ -486,7 +486,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim CN0 As New SqlClient.SqlConnection
 
         Try
-            CN0.ConnectionString = DBG.CNS
+            CN0.ConnectionString = GestioneDB.CNS
             CN0.Open()
             '--------------------------------------------------------------------------
             Dim sSQL As String
@@ -520,7 +520,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(CN0)
+            GestioneDB.KillConn(CN0)
         End Try
 
         Return Dtb
@@ -553,7 +553,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim CN0 As New SqlClient.SqlConnection
 
         Try
-            CN0.ConnectionString = DBG.CNS
+            CN0.ConnectionString = GestioneDB.CNS
             CN0.Open()
             '--------------------------------------------------------------------------
             Dim sSQL As String
@@ -572,7 +572,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(CN0)
+            GestioneDB.KillConn(CN0)
         End Try
 
         Return Dtb
@@ -605,7 +605,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim CN0 As New SqlClient.SqlConnection
 
         Try
-            CN0.ConnectionString = DBG.CNS
+            CN0.ConnectionString = GestioneDB.CNS
             CN0.Open()
             '--------------------------------------------------------------------------
             Dim sSQL As String
@@ -624,7 +624,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(CN0)
+            GestioneDB.KillConn(CN0)
         End Try
 
         Return Dtb
@@ -659,7 +659,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Dim CN0 As New SqlClient.SqlConnection
 
         Try
-            CN0.ConnectionString = DBG.CNS
+            CN0.ConnectionString = GestioneDB.CNS
             CN0.Open()
 
             '--------------------------------------------------------------------------
@@ -679,7 +679,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(CN0)
+            GestioneDB.KillConn(CN0)
         End Try
 
         Return Dtb

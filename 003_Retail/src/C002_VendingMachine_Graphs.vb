@@ -268,7 +268,7 @@ Public Class C002_VendingMachine_Graphs
         Me._cmbListMachines.Items.Clear()
 
         Try
-            connection.ConnectionString = DBG.CNS
+            connection.ConnectionString = GestioneDB.CNS
             connection.Open()
             GestioneDB.FillReaderBySPInTransazione(connection, Nothing, "SP_VENDING_MACHINES_LIST_MACHINES", Nothing, reader)
 
@@ -285,7 +285,7 @@ Public Class C002_VendingMachine_Graphs
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", MSGPREFX, _VG_errMode), True)
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
     End Sub
 
@@ -781,7 +781,7 @@ Public Class C002_VendingMachine_Graphs
         Dim result As New DataTable("T")
         Using connection As New SqlConnection
             Try
-                connection.ConnectionString() = DBG.CNS
+                connection.ConnectionString() = GestioneDB.CNS
                 connection.Open()
                 Dim parameters(0) As SqlParameter
                 parameters(0) = GestioneDB.GetPar__IN("@codPostazione", _postazione, SqlDbType.NChar, 10)
@@ -831,7 +831,7 @@ Public Class C002_VendingMachine_Graphs
             Try
                 ' If an exception escapes before Commit, disposing the connection drops the open
                 ' transaction, and SQL Server rolls it back.
-                Using connection As New SqlConnection(DBG.CNS)
+                Using connection As New SqlConnection(GestioneDB.CNS)
                     connection.Open()
 
                     Dim tr As SqlTransaction
@@ -944,14 +944,14 @@ Public Class C002_VendingMachine_Graphs
         ''' </summary>
         Private Function generateCodeBill() As String
             Try
-                Using connection As New SqlConnection(DBG.CNS)
+                Using connection As New SqlConnection(GestioneDB.CNS)
                     connection.Open()
                     Dim err As Decimal = 0
 
                     Dim param(2) As SqlParameter
-                    param(0) = GestioneDB.getPar__IN("@key", AppParameters.Radice, SqlDbType.NChar, 3)
-                    param(1) = GestioneDB.getPar__IN("@keyAz", AppParameters.Azienda, SqlDbType.NChar, 3)
-                    param(2) = GestioneDB.getPar_OUT("@code", String.Empty, SqlDbType.NChar, 16)
+                    param(0) = GestioneDB.GetPar__IN("@key", AppParameters.Radice, SqlDbType.NChar, 3)
+                    param(1) = GestioneDB.GetPar__IN("@keyAz", AppParameters.Azienda, SqlDbType.NChar, 3)
+                    param(2) = GestioneDB.GetPar_OUT("@code", String.Empty, SqlDbType.NChar, 16)
 
                     GestioneDB.EseguiSPInTransazione(connection, Nothing, "SP_AUTOINCID_SCONTRINI", param, err)
 
@@ -972,11 +972,11 @@ Public Class C002_VendingMachine_Graphs
                 Dim par(4) As SqlParameter
                 ' Checkpoint for a manual import: no last id and no machine id, with @manualInsert
                 ' set.
-                par(0) = GestioneDB.getPar__IN("@lastId", 0, SqlDbType.BigInt)
-                par(1) = GestioneDB.getPar__IN("@idMachine", "", SqlDbType.NVarChar, 100)
-                par(2) = GestioneDB.getPar_OUT("@esito", False, SqlDbType.Bit)
-                par(3) = GestioneDB.getPar__IN("@manualInsert", True, SqlDbType.Bit)
-                par(4) = GestioneDB.getPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                par(0) = GestioneDB.GetPar__IN("@lastId", 0, SqlDbType.BigInt)
+                par(1) = GestioneDB.GetPar__IN("@idMachine", "", SqlDbType.NVarChar, 100)
+                par(2) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit)
+                par(3) = GestioneDB.GetPar__IN("@manualInsert", True, SqlDbType.Bit)
+                par(4) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
                 GestioneDB.EseguiSPInTransazione(sqlcnn, tr, "SP_AM_SAVE_CHECKPOINT", par)
                 If Not CBool(par(2).Value) Then
                     Throw New Exception("Errore nella storicizzazione delle vendite. Operazione Annullata.")

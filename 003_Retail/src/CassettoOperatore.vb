@@ -87,18 +87,18 @@ Public NotInheritable Class CassettoOperatore
 
                 ' CASSETTI_OPERATORI INSERT
                 Dim p(7) As SqlClient.SqlParameter
-                p(0) = GP__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
-                p(1) = GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                p(0) = GetPar__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
+                p(1) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
 
-                p(2) = GP__IN("@CODPOSTAZIONE", Me._codPostazione, SqlDbType.NChar, 10)
-                p(3) = GP__IN("@CODOPERATORE", Me._codOperatore, SqlDbType.NChar, 16)
-                p(4) = GP_OUT("@ESITO", False, SqlDbType.Bit)
-                p(5) = GP_OUT("@CODICE_CASSETTO", String.Empty, SqlDbType.NChar, 16)
+                p(2) = GetPar__IN("@CODPOSTAZIONE", Me._codPostazione, SqlDbType.NChar, 10)
+                p(3) = GetPar__IN("@CODOPERATORE", Me._codOperatore, SqlDbType.NChar, 16)
+                p(4) = GetPar_OUT("@ESITO", False, SqlDbType.Bit)
+                p(5) = GetPar_OUT("@CODICE_CASSETTO", String.Empty, SqlDbType.NChar, 16)
                 ' Opening always sends an empty reason code. _codCausale is used only by Modifica.
-                p(6) = GP__IN("@CODICE_CAUSALE", String.Empty, SqlDbType.NChar, 16)
-                p(7) = GP_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
+                p(6) = GetPar__IN("@CODICE_CAUSALE", String.Empty, SqlDbType.NChar, 16)
+                p(7) = GetPar_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
 
-                ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_CASSETTO", p)
+                EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_CASSETTO", p)
 
                 ' A false @ESITO means the procedure refused the insert. The transaction is rolled
                 ' back without logging, so the caller sees only False.
@@ -114,15 +114,15 @@ Public NotInheritable Class CassettoOperatore
                     If kvp.Value._qta_ = 0 Then Continue For
 
                     Dim p1(4) As SqlClient.SqlParameter
-                    p1(0) = GP__IN("@QTA", kvp.Value._qta_)
-                    p1(1) = GP__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
+                    p1(0) = GetPar__IN("@QTA", kvp.Value._qta_)
+                    p1(1) = GetPar__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
                     ' Every detail row is tied to the status code the header insert just returned,
                     ' inside the same transaction, so the rows exist only if the header does.
-                    p1(2) = GP__IN("@CODICE_STATO", CType(p(7).Value, String).Trim, SqlDbType.NChar, 16)
-                    p1(3) = GPDecimal__IN("@VALORE", kvp.Value._valore_)
-                    p1(4) = GP_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
+                    p1(2) = GetPar__IN("@CODICE_STATO", CType(p(7).Value, String).Trim, SqlDbType.NChar, 16)
+                    p1(3) = GetParDecimal__IN("@VALORE", kvp.Value._valore_)
+                    p1(4) = GetPar_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
 
-                    ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p1)
+                    EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p1)
 
                     ' An empty @ESITO means success. Any other text is the procedure's error
                     ' message, which is logged after rolling back.
@@ -138,13 +138,13 @@ Public NotInheritable Class CassettoOperatore
                     If kvp.Value._qta_ = 0 Then Continue For
 
                     Dim p2(4) As SqlClient.SqlParameter
-                    p2(0) = GP__IN("@QTA", kvp.Value._qta_)
-                    p2(1) = GP__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
-                    p2(2) = GP__IN("@CODICE_STATO", CType(p(7).Value, String).Trim, SqlDbType.NChar, 16)
-                    p2(3) = GPDecimal__IN("@VALORE", kvp.Value._valore_)
-                    p2(4) = GP_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
+                    p2(0) = GetPar__IN("@QTA", kvp.Value._qta_)
+                    p2(1) = GetPar__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
+                    p2(2) = GetPar__IN("@CODICE_STATO", CType(p(7).Value, String).Trim, SqlDbType.NChar, 16)
+                    p2(3) = GetParDecimal__IN("@VALORE", kvp.Value._valore_)
+                    p2(4) = GetPar_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
 
-                    ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p2)
+                    EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p2)
 
                     If CType(p2(4).Value, String).Trim <> String.Empty Then
                         tr.Rollback()
@@ -183,17 +183,17 @@ Public NotInheritable Class CassettoOperatore
 
                 ' CASSETTI_OPERATORI UPDATE
                 Dim p(6) As SqlClient.SqlParameter
-                p(0) = GP__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
-                p(1) = GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                p(0) = GetPar__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
+                p(1) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
 
-                p(2) = GP_OUT("@ESITO", False, SqlDbType.Bit)
-                p(3) = GP__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
-                p(4) = GP__IN("@CODICE_CAUSALE", Me._codCausale.Trim, SqlDbType.NChar, 16)
-                p(5) = GP_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
+                p(2) = GetPar_OUT("@ESITO", False, SqlDbType.Bit)
+                p(3) = GetPar__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
+                p(4) = GetPar__IN("@CODICE_CAUSALE", Me._codCausale.Trim, SqlDbType.NChar, 16)
+                p(5) = GetPar_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
                 ' The Byte state goes to the procedure as TINYINT, so it always lies within 0-255.
-                p(6) = GP__IN("@TIPO_STATO", Me._statoCassetto, SqlDbType.TinyInt)
+                p(6) = GetPar__IN("@TIPO_STATO", Me._statoCassetto, SqlDbType.TinyInt)
 
-                ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_UPDATE_CASSETTO", p)
+                EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_UPDATE_CASSETTO", p)
 
                 If Not CType(p(2).Value, Boolean) Then
                     tr.Rollback()
@@ -205,13 +205,13 @@ Public NotInheritable Class CassettoOperatore
                     If kvp.Value._qta_ = 0 Then Continue For
 
                     Dim p1(4) As SqlClient.SqlParameter
-                    p1(0) = GP__IN("@QTA", kvp.Value._qta_)
-                    p1(1) = GP__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
-                    p1(2) = GP__IN("@CODICE_STATO", CType(p(5).Value, String).Trim, SqlDbType.NChar, 16)
-                    p1(3) = GPDecimal__IN("@VALORE", kvp.Value._valore_)
-                    p1(4) = GP_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
+                    p1(0) = GetPar__IN("@QTA", kvp.Value._qta_)
+                    p1(1) = GetPar__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
+                    p1(2) = GetPar__IN("@CODICE_STATO", CType(p(5).Value, String).Trim, SqlDbType.NChar, 16)
+                    p1(3) = GetParDecimal__IN("@VALORE", kvp.Value._valore_)
+                    p1(4) = GetPar_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
 
-                    ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p1)
+                    EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p1)
 
                     If CType(p1(4).Value, String).Trim <> String.Empty Then
                         tr.Rollback()
@@ -225,13 +225,13 @@ Public NotInheritable Class CassettoOperatore
                     If kvp.Value._qta_ = 0 Then Continue For
 
                     Dim p2(4) As SqlClient.SqlParameter
-                    p2(0) = GP__IN("@QTA", kvp.Value._qta_)
-                    p2(1) = GP__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
-                    p2(2) = GP__IN("@CODICE_STATO", CType(p(5).Value, String).Trim, SqlDbType.NChar, 16)
-                    p2(3) = GPDecimal__IN("@VALORE", kvp.Value._valore_)
-                    p2(4) = GP_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
+                    p2(0) = GetPar__IN("@QTA", kvp.Value._qta_)
+                    p2(1) = GetPar__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
+                    p2(2) = GetPar__IN("@CODICE_STATO", CType(p(5).Value, String).Trim, SqlDbType.NChar, 16)
+                    p2(3) = GetParDecimal__IN("@VALORE", kvp.Value._valore_)
+                    p2(4) = GetPar_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
 
-                    ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p2)
+                    EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p2)
 
                     If CType(p2(4).Value, String).Trim <> String.Empty Then
                         tr.Rollback()
@@ -266,19 +266,19 @@ Public NotInheritable Class CassettoOperatore
 
                 ' CASSETTI_OPERATORI UPDATE
                 Dim p(5) As SqlClient.SqlParameter
-                p(0) = GP__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
-                p(1) = GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                p(0) = GetPar__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
+                p(1) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
 
-                p(2) = GP__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
-                p(3) = GP_OUT("@ESITO", False, SqlDbType.Bit)
-                p(4) = GP_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
+                p(2) = GetPar__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
+                p(3) = GetPar_OUT("@ESITO", False, SqlDbType.Bit)
+                p(4) = GetPar_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
                 ' @POSTICIPATA is 2 for a deferred count and 0 for a normal close. The
                 ' parameterless Chiudi sends 1, so the procedures see three distinct values.
-                p(5) = GP__IN("@POSTICIPATA", IIf(conteggiosuPosticipato, 2, 0), SqlDbType.TinyInt)
+                p(5) = GetPar__IN("@POSTICIPATA", IIf(conteggiosuPosticipato, 2, 0), SqlDbType.TinyInt)
 
                 ' The same flag also picks which procedure runs, and both procedures get the same
                 ' parameters.
-                ExecSP(cn, tr, CStr(IIf(conteggiosuPosticipato, "SP_CASSETTI_OPERATORI_CONTEGGIO_CASSETTO_POSTICIPATO", "SP_CASSETTI_OPERATORI_CHIUSURA_CASSETTO")), p)
+                EseguiSPInTransazione(cn, tr, CStr(IIf(conteggiosuPosticipato, "SP_CASSETTI_OPERATORI_CONTEGGIO_CASSETTO_POSTICIPATO", "SP_CASSETTI_OPERATORI_CHIUSURA_CASSETTO")), p)
 
                 If Not CType(p(3).Value, Boolean) Then
                     tr.Rollback()
@@ -290,13 +290,13 @@ Public NotInheritable Class CassettoOperatore
                     If kvp.Value._qta_ = 0 Then Continue For
 
                     Dim p1(4) As SqlClient.SqlParameter
-                    p1(0) = GP__IN("@QTA", kvp.Value._qta_)
-                    p1(1) = GP__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
-                    p1(2) = GP__IN("@CODICE_STATO", CType(p(4).Value, String).Trim, SqlDbType.NChar, 16)
-                    p1(3) = GPDecimal__IN("@VALORE", kvp.Value._valore_)
-                    p1(4) = GP_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
+                    p1(0) = GetPar__IN("@QTA", kvp.Value._qta_)
+                    p1(1) = GetPar__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
+                    p1(2) = GetPar__IN("@CODICE_STATO", CType(p(4).Value, String).Trim, SqlDbType.NChar, 16)
+                    p1(3) = GetParDecimal__IN("@VALORE", kvp.Value._valore_)
+                    p1(4) = GetPar_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
 
-                    ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p1)
+                    EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p1)
 
                     If CType(p1(4).Value, String).Trim <> String.Empty Then
                         tr.Rollback()
@@ -310,13 +310,13 @@ Public NotInheritable Class CassettoOperatore
                     If kvp.Value._qta_ = 0 Then Continue For
 
                     Dim p2(4) As SqlClient.SqlParameter
-                    p2(0) = GP__IN("@QTA", kvp.Value._qta_)
-                    p2(1) = GP__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
-                    p2(2) = GP__IN("@CODICE_STATO", CType(p(4).Value, String).Trim, SqlDbType.NChar, 16)
-                    p2(3) = GPDecimal__IN("@VALORE", kvp.Value._valore_)
-                    p2(4) = GP_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
+                    p2(0) = GetPar__IN("@QTA", kvp.Value._qta_)
+                    p2(1) = GetPar__IN("@CODICE_TAGLIO", kvp.Value._univoco_, SqlDbType.NChar, 16)
+                    p2(2) = GetPar__IN("@CODICE_STATO", CType(p(4).Value, String).Trim, SqlDbType.NChar, 16)
+                    p2(3) = GetParDecimal__IN("@VALORE", kvp.Value._valore_)
+                    p2(4) = GetPar_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
 
-                    ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p2)
+                    EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", p2)
 
                     If CType(p2(4).Value, String).Trim <> String.Empty Then
                         tr.Rollback()
@@ -331,12 +331,12 @@ Public NotInheritable Class CassettoOperatore
                 If distintaPagamenti.Count > 0 Then
                     For Each kvp As KeyValuePair(Of String, Decimal) In distintaPagamenti
                         Dim p3(3) As SqlClient.SqlParameter
-                        p3(0) = GP__IN("@CODICE", kvp.Key, SqlDbType.NChar, 16)
-                        p3(1) = GPDecimal__IN("@VALORE", kvp.Value)
-                        p3(2) = GP__IN("@CODICE_STATO", CType(p(4).Value, String).Trim, SqlDbType.NChar, 16)
-                        p3(3) = GP_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
+                        p3(0) = GetPar__IN("@CODICE", kvp.Key, SqlDbType.NChar, 16)
+                        p3(1) = GetParDecimal__IN("@VALORE", kvp.Value)
+                        p3(2) = GetPar__IN("@CODICE_STATO", CType(p(4).Value, String).Trim, SqlDbType.NChar, 16)
+                        p3(3) = GetPar_OUT("@ESITO", String.Empty, SqlDbType.NVarChar, 200)
 
-                        ExecSP(cn, tr, "SP_CASSETTI_DISTINTA_INSERT", p3)
+                        EseguiSPInTransazione(cn, tr, "SP_CASSETTI_DISTINTA_INSERT", p3)
 
                         If CType(p3(3).Value, String).Trim <> String.Empty Then
                             TraceErr(New Exception(CType(p3(3).Value, String).Trim), _VG_errRoot, , , _VG_errMode)
@@ -363,15 +363,15 @@ Public NotInheritable Class CassettoOperatore
 
                 ' CASSETTI_OPERATORI UPDATE
                 Dim p(5) As SqlClient.SqlParameter
-                p(0) = GP__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
-                p(1) = GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                p(0) = GetPar__IN("@KEY", AppParameters.Radice, SqlDbType.NChar, 3)
+                p(1) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
 
-                p(2) = GP__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
-                p(3) = GP_OUT("@ESITO", False, SqlDbType.Bit)
-                p(4) = GP_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
-                p(5) = GP__IN("@POSTICIPATA", 1, SqlDbType.TinyInt)
+                p(2) = GetPar__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
+                p(3) = GetPar_OUT("@ESITO", False, SqlDbType.Bit)
+                p(4) = GetPar_OUT("@CODICE_STATO", String.Empty, SqlDbType.NChar, 16)
+                p(5) = GetPar__IN("@POSTICIPATA", 1, SqlDbType.TinyInt)
 
-                ExecSP(cn, tr, "SP_CASSETTI_OPERATORI_CHIUSURA_CASSETTO", p)
+                EseguiSPInTransazione(cn, tr, "SP_CASSETTI_OPERATORI_CHIUSURA_CASSETTO", p)
 
                 If Not CType(p(3).Value, Boolean) Then
                     tr.Rollback()
@@ -396,12 +396,12 @@ Public NotInheritable Class CassettoOperatore
 
                 ' CASSETTI_OPERATORI UPDATE
                 Dim p(2) As SqlClient.SqlParameter
-                p(0) = GP__IN("@CODOPERATORE", codOperatore, SqlDbType.NChar, 16)
-                p(1) = GP__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
+                p(0) = GetPar__IN("@CODOPERATORE", codOperatore, SqlDbType.NChar, 16)
+                p(1) = GetPar__IN("@CODICE_CASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
 
-                p(2) = GP_OUT("@ESITO", False, SqlDbType.Bit)
+                p(2) = GetPar_OUT("@ESITO", False, SqlDbType.Bit)
 
-                ExecSP(cn, Nothing, "SP_CASSETTI_OPERATORI_CAMBIA_OPERATORE", p)
+                EseguiSPInTransazione(cn, Nothing, "SP_CASSETTI_OPERATORI_CAMBIA_OPERATORE", p)
 
                 If Not CType(p(2).Value, Boolean) Then
                     Return False
@@ -427,11 +427,11 @@ Public NotInheritable Class CassettoOperatore
                 cn.Open()
 
                 Dim p(1) As SqlClient.SqlParameter
-                p(0) = GP__IN("@CODPOSTAZIONE", Me._codPostazione, SqlDbType.NChar, 10)
+                p(0) = GetPar__IN("@CODPOSTAZIONE", Me._codPostazione, SqlDbType.NChar, 10)
 
-                p(1) = GP_OUT("@CODICE_CASSETTO", String.Empty, SqlDbType.NChar, 16)
+                p(1) = GetPar_OUT("@CODICE_CASSETTO", String.Empty, SqlDbType.NChar, 16)
 
-                ExecSP(cn, Nothing, "SP_CASSETTI_OPERATORI_CHECK_STATO_POSTAZIONE", p)
+                EseguiSPInTransazione(cn, Nothing, "SP_CASSETTI_OPERATORI_CHECK_STATO_POSTAZIONE", p)
 
                 Me._codCassetto = CType(p(1).Value, String).Trim
             End Using
@@ -452,11 +452,11 @@ Public NotInheritable Class CassettoOperatore
                 cn.Open()
 
                 Dim p(1) As SqlClient.SqlParameter
-                p(0) = GP__IN("@CODOPERATORE", Me._codOperatore, SqlDbType.NChar, 16)
+                p(0) = GetPar__IN("@CODOPERATORE", Me._codOperatore, SqlDbType.NChar, 16)
 
-                p(1) = GP_OUT("@ESITO", 0, SqlDbType.Int)
+                p(1) = GetPar_OUT("@ESITO", 0, SqlDbType.Int)
 
-                ExecSP(cn, Nothing, "SP_CASSETTI_OPERATORI_CHECK_STATO_OPERATORE", p)
+                EseguiSPInTransazione(cn, Nothing, "SP_CASSETTI_OPERATORI_CHECK_STATO_OPERATORE", p)
 
                 esito = CType(p(1).Value, Integer)
             End Using
@@ -480,14 +480,14 @@ Public NotInheritable Class CassettoOperatore
 
                 ' CASSETTI_OPERATORI SELECT
                 Dim p(5) As SqlClient.SqlParameter
-                p(0) = GP__IN("@CODCASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
-                p(1) = GP__IN("@CODICE_STATO", Me._codStato, SqlDbType.NChar, 16)
-                p(2) = GP__IN("@DECIMALI", 2, SqlDbType.TinyInt)
-                p(3) = GP__IN("@RED", reduction, SqlDbType.Bit)
-                p(4) = GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
-                p(5) = GP__IN("@POSTICIPATA", posticipata, SqlDbType.Bit)
+                p(0) = GetPar__IN("@CODCASSETTO", Me._codCassetto, SqlDbType.NChar, 16)
+                p(1) = GetPar__IN("@CODICE_STATO", Me._codStato, SqlDbType.NChar, 16)
+                p(2) = GetPar__IN("@DECIMALI", 2, SqlDbType.TinyInt)
+                p(3) = GetPar__IN("@RED", reduction, SqlDbType.Bit)
+                p(4) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                p(5) = GetPar__IN("@POSTICIPATA", posticipata, SqlDbType.Bit)
 
-                FillDTBySP(cn, Nothing, "SP_CASSETTI_OPERATORI_REPORT", p, dt)
+                FillDataTableBySPInTransazione(cn, Nothing, "SP_CASSETTI_OPERATORI_REPORT", p, dt)
 
             End Using
         Catch ex As Exception

@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' Stateless helper. Each method opens its own connection from DBG.CNS and passes it to
-''' DBG.KillConn in Finally, so no connection is kept between calls.
+''' Stateless helper. Each method opens its own connection from GestioneDB.CNS and passes it to
+''' GestioneDB.KillConn in Finally, so no connection is kept between calls.
 ''' </summary>
 Public NotInheritable Class DBG_COMMON
 
@@ -24,11 +24,11 @@ Public NotInheritable Class DBG_COMMON
             ' the unopened connection.
             If ID < 1 Then Exit Function
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
-            cms(0) = GP__IN("@ID", ID, SqlDbType.Int)
-            DBG.FillDTBySP(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_BY_ID", cms, dtRis)
+            cms(0) = GetPar__IN("@ID", ID, SqlDbType.Int)
+            GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_BY_ID", cms, dtRis)
 
             cRis = dtRis.Rows.Count
             Select Case cRis
@@ -40,7 +40,7 @@ Public NotInheritable Class DBG_COMMON
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return output
@@ -64,11 +64,11 @@ Public NotInheritable Class DBG_COMMON
             ' throws on Trim.
             If ABICAB.Trim.Length <> 10 Then Return output
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
-            cms(0) = GP__IN("@ABICAB", ABICAB, SqlDbType.Char, 10)
-            DBG.FillDTBySP(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_BY_ABICAB", cms, dtRis)
+            cms(0) = GetPar__IN("@ABICAB", ABICAB, SqlDbType.Char, 10)
+            GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_BY_ABICAB", cms, dtRis)
 
             cRis = dtRis.Rows.Count
             Select Case cRis
@@ -83,7 +83,7 @@ Public NotInheritable Class DBG_COMMON
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return output
@@ -97,22 +97,22 @@ Public NotInheritable Class DBG_COMMON
 
             If ABICAB.Trim.Length <> 10 Then Return output
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
-            cms(0) = GP__IN("@ABICAB", ABICAB, SqlDbType.Char, 10)
+            cms(0) = GetPar__IN("@ABICAB", ABICAB, SqlDbType.Char, 10)
             ' -1 is the starting value of the output parameter.
-            cms(1) = GP_OUT("@ID", -1, SqlDbType.Int)
+            cms(1) = GetPar_OUT("@ID", -1, SqlDbType.Int)
 
-            DBG.ExecSP(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_GET_ID_BY_ABICAB", cms)
-            ' Read only after ExecSP, because output parameter values are set when the command
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_GET_ID_BY_ABICAB", cms)
+            ' Read only after EseguiSPInTransazione, because output parameter values are set when the command
             ' completes.
             output = cms(1).Value
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return output
@@ -140,25 +140,25 @@ Public NotInheritable Class DBG_COMMON
 
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
-            cms(0) = GP__IN("@ABICAB", abicab, SqlDbType.Char, 10)
-            cms(1) = GP__IN("@BANCA", banca, SqlDbType.VarChar, 250)
-            cms(2) = GP__IN("@AGENZIA", agenzia, SqlDbType.VarChar, 250)
-            cms(3) = GP__IN("@INDIRIZZO", indirizzo, SqlDbType.VarChar, 250)
-            cms(4) = GP__IN("@CAP", cap, SqlDbType.Char, 5)
-            cms(5) = GP__IN("@COMUNE", comune, SqlDbType.VarChar, 250)
-            cms(6) = GP__IN("@PROVINCIA", provincia, SqlDbType.Char, 2)
-            cms(7) = GP__IN("@RECAPITO", recapito, SqlDbType.VarChar, 250)
-            cms(8) = GP__IN("@LOGO", logo, SqlDbType.VarChar, 250)
-            cms(9) = GP__IN("@UTENTE", utente, SqlDbType.NChar, 16)
-            DBG.ExecSP(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_INSERT", cms)
+            cms(0) = GetPar__IN("@ABICAB", abicab, SqlDbType.Char, 10)
+            cms(1) = GetPar__IN("@BANCA", banca, SqlDbType.VarChar, 250)
+            cms(2) = GetPar__IN("@AGENZIA", agenzia, SqlDbType.VarChar, 250)
+            cms(3) = GetPar__IN("@INDIRIZZO", indirizzo, SqlDbType.VarChar, 250)
+            cms(4) = GetPar__IN("@CAP", cap, SqlDbType.Char, 5)
+            cms(5) = GetPar__IN("@COMUNE", comune, SqlDbType.VarChar, 250)
+            cms(6) = GetPar__IN("@PROVINCIA", provincia, SqlDbType.Char, 2)
+            cms(7) = GetPar__IN("@RECAPITO", recapito, SqlDbType.VarChar, 250)
+            cms(8) = GetPar__IN("@LOGO", logo, SqlDbType.VarChar, 250)
+            cms(9) = GetPar__IN("@UTENTE", utente, SqlDbType.NChar, 16)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_INSERT", cms)
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Public Shared Sub ARCHIVIO_BANCHE_AGENZIE_UPDATE(
@@ -181,26 +181,26 @@ Public NotInheritable Class DBG_COMMON
 
             If ID < 1 Then Exit Sub
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
-            cms(0) = GP__IN("@ID", ID, SqlDbType.Int)
-            cms(1) = GP__IN("@ABICAB", abicab, SqlDbType.Char, 10)
-            cms(2) = GP__IN("@BANCA", banca, SqlDbType.VarChar, 250)
-            cms(3) = GP__IN("@AGENZIA", agenzia, SqlDbType.VarChar, 250)
-            cms(4) = GP__IN("@INDIRIZZO", indirizzo, SqlDbType.VarChar, 250)
-            cms(5) = GP__IN("@CAP", cap, SqlDbType.Char, 5)
-            cms(6) = GP__IN("@COMUNE", comune, SqlDbType.VarChar, 250)
-            cms(7) = GP__IN("@PROVINCIA", provincia, SqlDbType.Char, 2)
-            cms(8) = GP__IN("@RECAPITO", recapito, SqlDbType.VarChar, 250)
-            cms(9) = GP__IN("@LOGO", logo, SqlDbType.VarChar, 250)
-            cms(10) = GP__IN("@UTENTE", utente, SqlDbType.NChar, 16)
-            DBG.ExecSP(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_UPDATE", cms)
+            cms(0) = GetPar__IN("@ID", ID, SqlDbType.Int)
+            cms(1) = GetPar__IN("@ABICAB", abicab, SqlDbType.Char, 10)
+            cms(2) = GetPar__IN("@BANCA", banca, SqlDbType.VarChar, 250)
+            cms(3) = GetPar__IN("@AGENZIA", agenzia, SqlDbType.VarChar, 250)
+            cms(4) = GetPar__IN("@INDIRIZZO", indirizzo, SqlDbType.VarChar, 250)
+            cms(5) = GetPar__IN("@CAP", cap, SqlDbType.Char, 5)
+            cms(6) = GetPar__IN("@COMUNE", comune, SqlDbType.VarChar, 250)
+            cms(7) = GetPar__IN("@PROVINCIA", provincia, SqlDbType.Char, 2)
+            cms(8) = GetPar__IN("@RECAPITO", recapito, SqlDbType.VarChar, 250)
+            cms(9) = GetPar__IN("@LOGO", logo, SqlDbType.VarChar, 250)
+            cms(10) = GetPar__IN("@UTENTE", utente, SqlDbType.NChar, 16)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_UPDATE", cms)
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     ''' <summary>
@@ -217,17 +217,17 @@ Public NotInheritable Class DBG_COMMON
 
             If ID < 1 Then Exit Sub
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
-            cms(0) = GP__IN("@ID", ID, SqlDbType.Int)
-            cms(1) = GP__IN("@UTENTE", utente, SqlDbType.NChar, 16)
-            DBG.ExecSP(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_DELETE", cms)
+            cms(0) = GetPar__IN("@ID", ID, SqlDbType.Int)
+            cms(1) = GetPar__IN("@UTENTE", utente, SqlDbType.NChar, 16)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z0_ARCHIVIO_BANCHE_AGENZIE_DELETE", cms)
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -243,21 +243,21 @@ Public NotInheritable Class DBG_COMMON
 
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim cms(1) As SqlClient.SqlParameter
-            cms(0) = GP__IN("@postazione", postazione, SqlDbType.NChar, 10)
-            cms(1) = GP_OUT("@stato", False, SqlDbType.Bit)
+            cms(0) = GetPar__IN("@postazione", postazione, SqlDbType.NChar, 10)
+            cms(1) = GetPar_OUT("@stato", False, SqlDbType.Bit)
 
-            DBG.ExecSP(cn, Nothing, "SP_INFOSEC_GET_STATO", cms)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_INFOSEC_GET_STATO", cms)
             ' The result is the bit returned in the @stato output parameter.
             ris = cms(1).Value
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ris
@@ -277,20 +277,20 @@ Public NotInheritable Class DBG_COMMON
             ' opened one after another and never overlap.
             Dim currState As Boolean = INFOSEC_GetAttachState(postazione)
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
             Dim cms(5) As SqlClient.SqlParameter
-            cms(0) = GP__IN("@postazione", postazione, SqlDbType.NChar, 10)
-            cms(1) = GP__IN("@attach", Not currState, SqlDbType.Bit)
+            cms(0) = GetPar__IN("@postazione", postazione, SqlDbType.NChar, 10)
+            cms(1) = GetPar__IN("@attach", Not currState, SqlDbType.Bit)
             ' The path and the file names come from AppParameters and are limited to 200 and 50
             ' characters.
-            cms(2) = GP__IN("@path", AppParameters._infoSec_Path, SqlDbType.VarChar, 200)
-            cms(3) = GP__IN("@filemdf", AppParameters._infoSec_Mdf, SqlDbType.VarChar, 50)
-            cms(4) = GP__IN("@fileldf", AppParameters._infoSec_Ldf, SqlDbType.VarChar, 50)
-            cms(5) = GP_OUT("@esito", False, SqlDbType.TinyInt)
+            cms(2) = GetPar__IN("@path", AppParameters._infoSec_Path, SqlDbType.VarChar, 200)
+            cms(3) = GetPar__IN("@filemdf", AppParameters._infoSec_Mdf, SqlDbType.VarChar, 50)
+            cms(4) = GetPar__IN("@fileldf", AppParameters._infoSec_Ldf, SqlDbType.VarChar, 50)
+            cms(5) = GetPar_OUT("@esito", False, SqlDbType.TinyInt)
 
-            DBG.ExecSP(cn, Nothing, "SP_INFOSEC_ATTACH_DETACH", cms)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_INFOSEC_ATTACH_DETACH", cms)
 
             ' Re-read on a fresh connection once the switch procedure has returned.
             ris = INFOSEC_GetAttachState(postazione)
@@ -298,7 +298,7 @@ Public NotInheritable Class DBG_COMMON
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ris

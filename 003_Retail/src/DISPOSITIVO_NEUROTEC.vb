@@ -269,6 +269,34 @@ Public Class DISPOSITIVO_NEUROTEC
 
 #Region " Form legati "
     ''' <summary>
+    ''' Creates the template file when it is missing, starts capturing on every scanner found and
+    ''' starts the thread that hands each captured image to elaborazioneCattura.
+    ''' </summary>
+    Public Sub New(ByVal DBPath As String, ByVal DBFile As String, ByVal container As Form)
+        Try
+            Me.DBPath = DBPath
+            Me.DBFile = DBFile
+            Me._container = container
+
+            Dim gestoreDBImpronte As New DISPOSITIVO_NEUROTEC.GestoreDBSQLite
+            gestoreDBImpronte.CreazioneDataBase(Me.DBPath, Me.DBFile)
+
+            gestoreScanner = New NDeviceManager()
+            For Each scanner As NFScanner In gestoreScanner.Devices
+                AddHandler scanner.Preview, AddressOf scanner_ImmagineScansionata_NEW
+                scanner.StartCapturing()
+            Next
+
+            Me._SCAN_STOP = False
+            Me._mioThread = New Thread(AddressOf CicloCattura)
+            Me._mioThread.IsBackground = True
+            Me._mioThread.Start()
+        Catch ex As Exception
+            GestoreErroriInterna(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Stops scanning first, then disposes the device manager, then releases the three licensed
     ''' components.
     ''' </summary>
@@ -311,6 +339,30 @@ Public Class DISPOSITIVO_NEUROTEC
         ' Keeps a copy of the last preview. Each new preview overwrites the previous one.
         _CAPTURE_Image = ea.Image.Clone()
         _CAPTURE_LogText = String.Format("Image scanned from scanner {0}", CType(sender, NFScanner).Id)
+    End Sub
+
+    ''' <summary>
+    ''' Takes the last image that the scanner left and processes it on the container's thread, since
+    ''' the events it raises open windows; on this thread when there is no container window.
+    ''' </summary>
+    Private Sub CicloCattura()
+        While Not Me._SCAN_STOP
+            Try
+                Dim immagine As NGrayscaleImage = Interlocked.Exchange(Me._CAPTURE_Image, Nothing)
+                If Not IsNothing(immagine) Then
+                    If Not IsNothing(Me._container) AndAlso Me._container.IsHandleCreated Then
+                        Me._container.Invoke(New elaborazioneCatturaDEL(AddressOf elaborazioneCattura), immagine, Me._CAPTURE_LogText, False)
+                    Else
+                        elaborazioneCattura(immagine, Me._CAPTURE_LogText, False)
+                    End If
+                End If
+            Catch ex As ThreadAbortException
+                Exit While
+            Catch ex As Exception
+                GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            End Try
+            Thread.Sleep(100)
+        End While
     End Sub
 
     Private Sub elaborazioneCattura(ByVal image As NGrayscaleImage, ByVal logText As String, ByVal fromFile As Boolean)

@@ -89,12 +89,12 @@ Public Class Entita_Cliente
 
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
 
-            cms(0) = GP__IN("@code", _codice, SqlDbType.NChar, 16)
+            cms(0) = GetPar__IN("@code", _codice, SqlDbType.NChar, 16)
 
-            FillRDBySP(cn, Nothing, "SP_SELECT_FULL_CLIENTE_FROM_CODICE", cms, dr)
+            FillReaderBySPInTransazione(cn, Nothing, "SP_SELECT_FULL_CLIENTE_FROM_CODICE", cms, dr)
             ' If no row is found, this throws a SystemException whose message includes the code.
             If dr.HasRows Then
                 ' If the procedure returns several rows, the values from the last row win.

@@ -146,15 +146,15 @@ Public Class Entita_MENU_COMPONENTE
         '~~> apro  la connessione al DB
         Try
 
-            CON.ConnectionString = DBG.CNS(0)
+            CON.ConnectionString = GestioneDB.CNS(0)
             CON.Open()
 
             '~~> definisco i parametri
             Dim prm(0) As SqlParameter
-            prm(0) = DBG.GP__IN("@ID", _ID, SqlDbType.NChar, 16)
+            prm(0) = GestioneDB.GetPar__IN("@ID", _ID, SqlDbType.NChar, 16)
 
             '~~> eseguo la query
-            DBG.FillRDBySP(CON, Nothing, "SP_" & _SPNAME & "_SELECT", prm, DR)
+            GestioneDB.FillReaderBySPInTransazione(CON, Nothing, "SP_" & _SPNAME & "_SELECT", prm, DR)
 
             '~~> leggo i valori 
             If DR.HasRows = True Then
@@ -187,7 +187,7 @@ Public Class Entita_MENU_COMPONENTE
             Throw ex
         Finally
             '~~> rilascio la connessione 
-            DBG.KillConn(CON)
+            GestioneDB.KillConn(CON)
         End Try
 
     End Sub
@@ -207,24 +207,24 @@ Public Class Entita_MENU_COMPONENTE
         Try
 
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS(0)
+                conn.ConnectionString = GestioneDB.CNS(0)
                 conn.Open()
             End If
 
             Dim parn(6) As SqlParameter '~~> array di parametri "automatici"
 
-            parn(0) = DBG.GP_OUT("@ID", "", SqlDbType.NChar, 16)
-            parn(1) = DBG.GP__IN("@KCLI", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
-            parn(2) = DBG.GP__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
-            parn(3) = DBG.GP__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
+            parn(0) = GestioneDB.GetPar_OUT("@ID", "", SqlDbType.NChar, 16)
+            parn(1) = GestioneDB.GetPar__IN("@KCLI", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
+            parn(2) = GestioneDB.GetPar__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
+            parn(3) = GestioneDB.GetPar__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
             '---------------------------------- inizio parametri custom ---------------------------------------------------
-            parn(4) = DBG.GP__IN("@IDMENU", _IDMENU, SqlDbType.NChar, 16)
-            parn(5) = DBG.GP__IN("@QTA", _QTA, SqlDbType.Int, 0)
-            parn(6) = DBG.GP__IN("@IDPORTATA", _IDPORTATA, SqlDbType.NChar, 16)
+            parn(4) = GestioneDB.GetPar__IN("@IDMENU", _IDMENU, SqlDbType.NChar, 16)
+            parn(5) = GestioneDB.GetPar__IN("@QTA", _QTA, SqlDbType.Int, 0)
+            parn(6) = GestioneDB.GetPar__IN("@IDPORTATA", _IDPORTATA, SqlDbType.NChar, 16)
             '---------------------------------- fine parametri custom ---------------------------------------------------
 
             '~~> eseguo la query
-            DBG.ExecSP(conn, tran, "SP_" & _SPNAME & "_INSERT", parn, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_INSERT", parn, 0)
 
             '~~> ripesco l'eventuale ID assegnato 
             Me._ID = parn(0).Value
@@ -236,7 +236,7 @@ Public Class Entita_MENU_COMPONENTE
             Throw ex
         Finally
             '~~> rilascio la connessione
-            If IsNothing(tran) Then DBG.KillConn(conn)
+            If IsNothing(tran) Then GestioneDB.KillConn(conn)
         End Try
 
     End Sub
@@ -254,23 +254,23 @@ Public Class Entita_MENU_COMPONENTE
         Try
 
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS(0)
+                conn.ConnectionString = GestioneDB.CNS(0)
                 conn.Open()
             End If
 
             Dim parn(5) As SqlParameter '~~> array di parametri "automatici" 
 
-            parn(0) = DBG.GP__IN("@ID", _ID, SqlDbType.NChar, 16)
-            parn(1) = DBG.GP__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
-            parn(2) = DBG.GP__IN("@ELIMINATO", _ELIMINATO, SqlDbType.Bit, 0)
+            parn(0) = GestioneDB.GetPar__IN("@ID", _ID, SqlDbType.NChar, 16)
+            parn(1) = GestioneDB.GetPar__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
+            parn(2) = GestioneDB.GetPar__IN("@ELIMINATO", _ELIMINATO, SqlDbType.Bit, 0)
             '---------------------------------- inizio parametri custom ---------------------------------------------------
-            parn(3) = DBG.GP__IN("@IDMENU", _IDMENU, SqlDbType.NChar, 16)
-            parn(4) = DBG.GP__IN("@QTA", _QTA, SqlDbType.Int, 0)
-            parn(5) = DBG.GP__IN("@IDPORTATA", _IDPORTATA, SqlDbType.NChar, 16)
+            parn(3) = GestioneDB.GetPar__IN("@IDMENU", _IDMENU, SqlDbType.NChar, 16)
+            parn(4) = GestioneDB.GetPar__IN("@QTA", _QTA, SqlDbType.Int, 0)
+            parn(5) = GestioneDB.GetPar__IN("@IDPORTATA", _IDPORTATA, SqlDbType.NChar, 16)
             '---------------------------------- fine parametri custom ------------------------------------------------------
 
             '~~> eseguo la query
-            DBG.ExecSP(conn, tran, "SP_" & _SPNAME & "_UPDATE", parn, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_UPDATE", parn, 0)
 
             '~~> ricarico le proprieta da db
             If _ELIMINATO = False Then ValorizzaEntitaDaDB()
@@ -279,7 +279,7 @@ Public Class Entita_MENU_COMPONENTE
             Throw ex
         Finally
             '~~> rilascio la connessione
-            If IsNothing(tran) Then DBG.KillConn(conn)
+            If IsNothing(tran) Then GestioneDB.KillConn(conn)
         End Try
 
     End Sub
@@ -374,24 +374,24 @@ Public Class Entita_MENU_COMPONENTE
 
         Try
 
-            CON.ConnectionString = DBG.CNS(0)
+            CON.ConnectionString = GestioneDB.CNS(0)
             CON.Open()
 
             '~~> definisco i parametri
             Dim prm(3) As SqlParameter
-            prm(0) = DBG.GP__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
-            prm(1) = DBG.GP__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
-            prm(2) = DBG.GP__IN("@ricercaPer", ricercaPer, SqlDbType.Int, 0)
-            prm(3) = DBG.GP__IN("@IDMENU", parIDMENU, SqlDbType.NChar, 16)
+            prm(0) = GestioneDB.GetPar__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
+            prm(1) = GestioneDB.GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
+            prm(2) = GestioneDB.GetPar__IN("@ricercaPer", ricercaPer, SqlDbType.Int, 0)
+            prm(3) = GestioneDB.GetPar__IN("@IDMENU", parIDMENU, SqlDbType.NChar, 16)
 
             '~~> eseguo la query
-            DBG.FillDTBySP(CON, Nothing, "SP_MENU_COMPONENTI_SELECT_FULL", prm, myRet)
+            GestioneDB.FillDataTableBySPInTransazione(CON, Nothing, "SP_MENU_COMPONENTI_SELECT_FULL", prm, myRet)
 
         Catch ex As Exception
             Throw ex
         Finally
             '~~> rilascio la connessione
-            DBG.KillConn(CON)
+            GestioneDB.KillConn(CON)
         End Try
 
         Return myRet

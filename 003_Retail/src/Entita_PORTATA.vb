@@ -129,9 +129,9 @@ Public Class Entita_PORTATA
             conn.Open()
 
             ReDim par(0)
-            par(0) = GP__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
+            par(0) = GetPar__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
 
-            Call FillRDBySP(conn, Nothing, "SP_" & _SPNAME & "_SELECT", par, rd)
+            Call FillReaderBySPInTransazione(conn, Nothing, "SP_" & _SPNAME & "_SELECT", par, rd)
 
             ' Se trova il record valorizza l'oggetto...
             If rd.HasRows Then
@@ -191,15 +191,15 @@ Public Class Entita_PORTATA
             ReDim par(5)
             ' ID and ORDINE come back from the procedure. The ORDINE property is not sent, so a
             ' value set before insert is replaced.
-            par(0) = GP_OUT("@ID", "", System.Data.SqlDbType.NChar, 16)
+            par(0) = GetPar_OUT("@ID", "", System.Data.SqlDbType.NChar, 16)
             ' Client and company codes are sent upper-cased, three characters wide.
-            par(1) = GP__IN("@KCLI", Radice.ToUpper(), System.Data.SqlDbType.NChar, 3)
-            par(2) = GP__IN("@KAZI", Azienda.ToUpper(), System.Data.SqlDbType.NChar, 3)
-            par(3) = GP__IN("@UTENTE", Operatore._codice, System.Data.SqlDbType.NChar, 16)
-            par(4) = GP__IN("@DENOMINAZIONE", Me._DENOMINAZIONE, System.Data.SqlDbType.NVarChar, 200)
-            par(5) = GP_OUT("@ORDINE", 0, System.Data.SqlDbType.Int, 0)
+            par(1) = GetPar__IN("@KCLI", Radice.ToUpper(), System.Data.SqlDbType.NChar, 3)
+            par(2) = GetPar__IN("@KAZI", Azienda.ToUpper(), System.Data.SqlDbType.NChar, 3)
+            par(3) = GetPar__IN("@UTENTE", Operatore._codice, System.Data.SqlDbType.NChar, 16)
+            par(4) = GetPar__IN("@DENOMINAZIONE", Me._DENOMINAZIONE, System.Data.SqlDbType.NVarChar, 200)
+            par(5) = GetPar_OUT("@ORDINE", 0, System.Data.SqlDbType.Int, 0)
 
-            Call ExecSP(conn, tran, "SP_" & _SPNAME & "_INSERT", par, 0)
+            Call EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_INSERT", par, 0)
 
             ' The reread below opens its own connection from CNS, outside conn and tran.
             Me._ID = par(0).Value
@@ -231,13 +231,13 @@ Public Class Entita_PORTATA
             ' ORDINE is not among the parameters. Order changes only through AumentaOrdine and
             ' DiminuisciOrdine, and the reread overwrites a value set locally.
             ReDim par(3)
-            par(0) = GP__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
-            par(1) = GP__IN("@UTENTE", Operatore._codice, System.Data.SqlDbType.NChar, 16)
+            par(0) = GetPar__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
+            par(1) = GetPar__IN("@UTENTE", Operatore._codice, System.Data.SqlDbType.NChar, 16)
             ' Carries the deletion flag, so EliminaEntitaNelDB can reuse this update.
-            par(2) = GP__IN("@ELIMINATO", Me._ELIMINATO, System.Data.SqlDbType.Bit, 0)
-            par(3) = GP__IN("@DENOMINAZIONE", Me._DENOMINAZIONE, System.Data.SqlDbType.NVarChar, 200)
+            par(2) = GetPar__IN("@ELIMINATO", Me._ELIMINATO, System.Data.SqlDbType.Bit, 0)
+            par(3) = GetPar__IN("@DENOMINAZIONE", Me._DENOMINAZIONE, System.Data.SqlDbType.NVarChar, 200)
 
-            Call ExecSP(conn, tran, "SP_" & _SPNAME & "_UPDATE", par, 0)
+            Call EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_UPDATE", par, 0)
 
             ' Replaces local values with the stored ones and sets _SYNC to True.
             Call Me.ValorizzaEntitaDaDB()
@@ -322,11 +322,11 @@ Public Class Entita_PORTATA
             conn.Open()
 
             ReDim par(2)
-            par(0) = GP__IN("@KAZI", Azienda.ToUpper(), SqlDbType.NChar, 3)
-            par(1) = GP__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
-            par(2) = GP__IN("@ricercaPer", ricercaPer, SqlDbType.Int, 0)
+            par(0) = GetPar__IN("@KAZI", Azienda.ToUpper(), SqlDbType.NChar, 3)
+            par(1) = GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
+            par(2) = GetPar__IN("@ricercaPer", ricercaPer, SqlDbType.Int, 0)
 
-            Call FillDTBySP(conn, Nothing, "SP_" & _SPNAME & "_SELECT_FULL", par, dt)
+            Call FillDataTableBySPInTransazione(conn, Nothing, "SP_" & _SPNAME & "_SELECT_FULL", par, dt)
 
         Catch ex As Exception
             Throw ex
@@ -364,11 +364,11 @@ Public Class Entita_PORTATA
             conn.Open()
 
             ReDim par(0)
-            par(0) = GP__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
+            par(0) = GetPar__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
 
             ' Only this instance is reread afterwards. Other instances in memory keep their
             ' previous ORDINE.
-            Call ExecSP(conn, Nothing, "SP_" & _SPNAME & "_ORDINE_UP", par, 0)
+            Call EseguiSPInTransazione(conn, Nothing, "SP_" & _SPNAME & "_ORDINE_UP", par, 0)
 
             Call Me.ValorizzaEntitaDaDB()
 
@@ -393,9 +393,9 @@ Public Class Entita_PORTATA
             conn.Open()
 
             ReDim par(0)
-            par(0) = GP__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
+            par(0) = GetPar__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
 
-            Call ExecSP(conn, Nothing, "SP_" & _SPNAME & "_ORDINE_DOWN", par, 0)
+            Call EseguiSPInTransazione(conn, Nothing, "SP_" & _SPNAME & "_ORDINE_DOWN", par, 0)
 
             Call Me.ValorizzaEntitaDaDB()
 

@@ -126,13 +126,13 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         Dim rec As SqlClient.SqlDataReader = Nothing
         Dim tran As SqlClient.SqlTransaction = Nothing
         Try 'RECUPERO L'ENTITA DAL DB
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim inParams(0) As SqlClient.SqlParameter
-            inParams(0) = DBG.GP__IN("@ID", Me._ID, SqlDbType.NChar, 16)
+            inParams(0) = GestioneDB.GetPar__IN("@ID", Me._ID, SqlDbType.NChar, 16)
 
-            DBG.FillRDBySP(conn, tran, "SP_PORTATE_CONFIGURAZIONI_SELECT", inParams, rec)
+            GestioneDB.FillReaderBySPInTransazione(conn, tran, "SP_PORTATE_CONFIGURAZIONI_SELECT", inParams, rec)
             If rec.HasRows Then
                 ' If the procedure returns more than one row, the values of the last row are kept.
                 Do While rec.Read()
@@ -168,7 +168,7 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -185,25 +185,25 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         Dim inoutParams(8) As SqlClient.SqlParameter
         Try
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS(0)
+                conn.ConnectionString = GestioneDB.CNS(0)
                 conn.Open()
             End If
-            inoutParams(0) = DBG.GP_OUT("@ID", "", SqlDbType.NChar, 16)
+            inoutParams(0) = GestioneDB.GetPar_OUT("@ID", "", SqlDbType.NChar, 16)
             ' The row is stamped with the current company and root in upper case, and reads filter
             ' on the same upper-cased company code.
-            inoutParams(1) = DBG.GP__IN("@KCLI", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
-            inoutParams(2) = DBG.GP__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
-            inoutParams(3) = DBG.GP__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
-            inoutParams(4) = DBG.GP__IN("@MODE", Me._MODE, SqlDbType.TinyInt, 0)
-            inoutParams(5) = DBG.GP__IN("@NELGIORNO", Me._NELGIORNO, SqlDbType.TinyInt, 0)
+            inoutParams(1) = GestioneDB.GetPar__IN("@KCLI", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
+            inoutParams(2) = GestioneDB.GetPar__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
+            inoutParams(3) = GestioneDB.GetPar__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
+            inoutParams(4) = GestioneDB.GetPar__IN("@MODE", Me._MODE, SqlDbType.TinyInt, 0)
+            inoutParams(5) = GestioneDB.GetPar__IN("@NELGIORNO", Me._NELGIORNO, SqlDbType.TinyInt, 0)
             ' INDATA has no initial value, so it defaults to Date.MinValue, which is outside the
             ' SmallDateTime range (1900-01-01 to 2079-06-06). It must be set before insert or
             ' update. SmallDateTime also rounds the time to the minute.
-            inoutParams(6) = DBG.GP__IN("@INDATA", Me._INDATA, SqlDbType.SmallDateTime, 0)
-            inoutParams(7) = DBG.GP__IN("@IDPORTATA", Me._IDPORTATA, SqlDbType.NChar, 16)
-            inoutParams(8) = DBG.GP__IN("@CODARTICOLO", Me._CODARTICOLO, SqlDbType.NChar, 16)
+            inoutParams(6) = GestioneDB.GetPar__IN("@INDATA", Me._INDATA, SqlDbType.SmallDateTime, 0)
+            inoutParams(7) = GestioneDB.GetPar__IN("@IDPORTATA", Me._IDPORTATA, SqlDbType.NChar, 16)
+            inoutParams(8) = GestioneDB.GetPar__IN("@CODARTICOLO", Me._CODARTICOLO, SqlDbType.NChar, 16)
 
-            DBG.ExecSP(conn, tran, "SP_PORTATE_CONFIGURAZIONI_INSERT", inoutParams, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_PORTATE_CONFIGURAZIONI_INSERT", inoutParams, 0)
 
             ' The new ID comes back in the output parameter. The reload then fills KAZI, UTENTE
             ' and the timestamps from the stored row. The reload opens its own connection rather
@@ -213,7 +213,7 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         Catch ex As Exception
             Throw ex
         Finally
-            If IsNothing(tran) Then DBG.KillConn(conn)
+            If IsNothing(tran) Then GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -227,20 +227,20 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         Dim inoutParams(7) As SqlClient.SqlParameter
         Try
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS(0)
+                conn.ConnectionString = GestioneDB.CNS(0)
                 conn.Open()
             End If
-            inoutParams(0) = DBG.GP__IN("@ID", _ID, SqlDbType.NChar, 16)
-            inoutParams(1) = DBG.GP__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
-            inoutParams(2) = DBG.GP__IN("@ELIMINATO", Me._ELIMINATO, SqlDbType.Bit, 0)
+            inoutParams(0) = GestioneDB.GetPar__IN("@ID", _ID, SqlDbType.NChar, 16)
+            inoutParams(1) = GestioneDB.GetPar__IN("@UTENTE", Operatore._codice, SqlDbType.NChar, 16)
+            inoutParams(2) = GestioneDB.GetPar__IN("@ELIMINATO", Me._ELIMINATO, SqlDbType.Bit, 0)
 
-            inoutParams(3) = DBG.GP__IN("@MODE", Me._MODE, SqlDbType.TinyInt, 0)
-            inoutParams(4) = DBG.GP__IN("@NELGIORNO", Me._NELGIORNO, SqlDbType.TinyInt, 0)
-            inoutParams(5) = DBG.GP__IN("@INDATA", Me._INDATA, SqlDbType.SmallDateTime, 0)
-            inoutParams(6) = DBG.GP__IN("@IDPORTATA", Me._IDPORTATA, SqlDbType.NChar, 16)
-            inoutParams(7) = DBG.GP__IN("@CODARTICOLO", Me._CODARTICOLO, SqlDbType.NChar, 16)
+            inoutParams(3) = GestioneDB.GetPar__IN("@MODE", Me._MODE, SqlDbType.TinyInt, 0)
+            inoutParams(4) = GestioneDB.GetPar__IN("@NELGIORNO", Me._NELGIORNO, SqlDbType.TinyInt, 0)
+            inoutParams(5) = GestioneDB.GetPar__IN("@INDATA", Me._INDATA, SqlDbType.SmallDateTime, 0)
+            inoutParams(6) = GestioneDB.GetPar__IN("@IDPORTATA", Me._IDPORTATA, SqlDbType.NChar, 16)
+            inoutParams(7) = GestioneDB.GetPar__IN("@CODARTICOLO", Me._CODARTICOLO, SqlDbType.NChar, 16)
 
-            DBG.ExecSP(conn, tran, "SP_PORTATE_CONFIGURAZIONI_UPDATE", inoutParams, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_PORTATE_CONFIGURAZIONI_UPDATE", inoutParams, 0)
 
             ' A soft-deleted row is not reloaded, so the local fields and the SYNC flag stay as
             ' they were before the call.
@@ -250,7 +250,7 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         Catch ex As Exception
             Throw ex
         Finally
-            If IsNothing(tran) Then DBG.KillConn(conn)
+            If IsNothing(tran) Then GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -320,24 +320,24 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         DTEntita.Clear()
         Dim inParams(6) As SqlClient.SqlParameter
         Try
-            conn.ConnectionString = DBG.CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
-            inParams(0) = DBG.GP__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
-            inParams(1) = DBG.GP__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
-            inParams(2) = DBG.GP__IN("@ricercaPer", ricercaPer, SqlDbType.Int, 0)
+            inParams(0) = GestioneDB.GetPar__IN("@KAZI", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
+            inParams(1) = GestioneDB.GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
+            inParams(2) = GestioneDB.GetPar__IN("@ricercaPer", ricercaPer, SqlDbType.Int, 0)
 
-            inParams(3) = DBG.GP__IN("@MODE", parMODE, SqlDbType.TinyInt, 0)
-            inParams(4) = DBG.GP__IN("@NELGIORNO", parNELGIORNO, SqlDbType.TinyInt, 0)
-            inParams(5) = DBG.GP__IN("@INDATA", parINDATA, SqlDbType.SmallDateTime, 0)
-            inParams(6) = DBG.GP__IN("@IDPORTATA", parIDPORTATA, SqlDbType.NChar, 16)
+            inParams(3) = GestioneDB.GetPar__IN("@MODE", parMODE, SqlDbType.TinyInt, 0)
+            inParams(4) = GestioneDB.GetPar__IN("@NELGIORNO", parNELGIORNO, SqlDbType.TinyInt, 0)
+            inParams(5) = GestioneDB.GetPar__IN("@INDATA", parINDATA, SqlDbType.SmallDateTime, 0)
+            inParams(6) = GestioneDB.GetPar__IN("@IDPORTATA", parIDPORTATA, SqlDbType.NChar, 16)
 
             ' The list query always runs on its own connection with no transaction, so it does not
             ' see uncommitted changes made on another connection.
-            DBG.FillDTBySP(conn, Nothing, "SP_PORTATE_CONFIGURAZIONI_SELECT_FULL", inParams, DTEntita)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_PORTATE_CONFIGURAZIONI_SELECT_FULL", inParams, DTEntita)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return DTEntita
     End Function

@@ -115,16 +115,16 @@ Public Class Entita_StrutturaRiordinoArticolo
 
             ' ReDim par(7) makes eight slots, 0 to 7: one input and seven outputs.
             ReDim par(7)
-            par(0) = GP__IN("@codarticolo", Me._codice, SqlDbType.NChar, 16)
-            par(1) = GP_OUT("@lottominimo", 0, SqlDbType.Float, 0)
-            par(2) = GP_OUT("@tipocalcolo", 0, SqlDbType.TinyInt, 0)
-            par(3) = GP_OUT("@qtafissa", 0, SqlDbType.Float, 0)
-            par(4) = GP_OUT("@livellogiac", 0, SqlDbType.Float, 0)
-            par(5) = GP_OUT("@qtafissalivello", 0, SqlDbType.Float, 0)
-            par(6) = GP_OUT("@scorta", 0, SqlDbType.Float, 0)
-            par(7) = GP_OUT("@ggscorta", 0, SqlDbType.Float, 0)
+            par(0) = GetPar__IN("@codarticolo", Me._codice, SqlDbType.NChar, 16)
+            par(1) = GetPar_OUT("@lottominimo", 0, SqlDbType.Float, 0)
+            par(2) = GetPar_OUT("@tipocalcolo", 0, SqlDbType.TinyInt, 0)
+            par(3) = GetPar_OUT("@qtafissa", 0, SqlDbType.Float, 0)
+            par(4) = GetPar_OUT("@livellogiac", 0, SqlDbType.Float, 0)
+            par(5) = GetPar_OUT("@qtafissalivello", 0, SqlDbType.Float, 0)
+            par(6) = GetPar_OUT("@scorta", 0, SqlDbType.Float, 0)
+            par(7) = GetPar_OUT("@ggscorta", 0, SqlDbType.Float, 0)
 
-            Call ExecSP(conn, Nothing, k_SPNAME, par, 0)
+            Call EseguiSPInTransazione(conn, Nothing, k_SPNAME, par, 0)
 
             With Me
                 ' A NULL output reads as 0, and the Float values are converted to Decimal on
@@ -161,17 +161,17 @@ Public Class Entita_StrutturaRiordinoArticolo
             Const k_SPNAME As String = "SP_INSERT_PARAMETRI_ORDINE_ARTICOLO"
 
             ReDim par(7)
-            par(0) = GP__IN("@codarticolo", Me._codice, SqlDbType.NChar, 16)
-            par(1) = GP__IN("@lottominimo", Me._lottoMinimo, SqlDbType.Float, 0)
+            par(0) = GetPar__IN("@codarticolo", Me._codice, SqlDbType.NChar, 16)
+            par(1) = GetPar__IN("@lottominimo", Me._lottoMinimo, SqlDbType.Float, 0)
             ' TinyInt holds only 0 to 255, so _tipoCalcolo must stay in that range.
-            par(2) = GP__IN("@tipocalcolo", Me._tipoCalcolo, SqlDbType.TinyInt, 0)
-            par(3) = GP__IN("@qtafissa", Me._quantitaFissa, SqlDbType.Float, 0)
-            par(4) = GP__IN("@livellogiac", Me._livelloGiacenza, SqlDbType.Float, 0)
-            par(5) = GP__IN("@qtafissalivello", Me._quantitaFissaLivello, SqlDbType.Float, 0)
-            par(6) = GP__IN("@scorta", Me._scorta, SqlDbType.Float, 0)
-            par(7) = GP__IN("@ggscorta", Me._giorniScorta, SqlDbType.Float, 0)
+            par(2) = GetPar__IN("@tipocalcolo", Me._tipoCalcolo, SqlDbType.TinyInt, 0)
+            par(3) = GetPar__IN("@qtafissa", Me._quantitaFissa, SqlDbType.Float, 0)
+            par(4) = GetPar__IN("@livellogiac", Me._livelloGiacenza, SqlDbType.Float, 0)
+            par(5) = GetPar__IN("@qtafissalivello", Me._quantitaFissaLivello, SqlDbType.Float, 0)
+            par(6) = GetPar__IN("@scorta", Me._scorta, SqlDbType.Float, 0)
+            par(7) = GetPar__IN("@ggscorta", Me._giorniScorta, SqlDbType.Float, 0)
 
-            Call ExecSP(conn, Nothing, k_SPNAME, par, 0)
+            Call EseguiSPInTransazione(conn, Nothing, k_SPNAME, par, 0)
 
         Catch ex As Exception
             Throw ex
@@ -193,9 +193,9 @@ Public Class Entita_StrutturaRiordinoArticolo
             Const k_SPNAME As String = "SP_DELETE_PARAMETRI_ORDINE_ARTICOLO"
 
             ReDim par(0)
-            par(0) = GP__IN("@codarticolo", Me._codice, SqlDbType.NChar, 16)
+            par(0) = GetPar__IN("@codarticolo", Me._codice, SqlDbType.NChar, 16)
 
-            Call ExecSP(conn, Nothing, k_SPNAME, par, 0)
+            Call EseguiSPInTransazione(conn, Nothing, k_SPNAME, par, 0)
 
         Catch ex As Exception
             Throw ex

@@ -199,7 +199,7 @@ Public Class Evx
             listOfColonnes = New Dictionary(Of String, colonnaVendingMachineWithWS)
 
 
-            Using ConnessioneLocale As New SqlConnection(DBG.CNS)
+            Using ConnessioneLocale As New SqlConnection(GestioneDB.CNS)
 
                 ConnessioneLocale.Open()
 

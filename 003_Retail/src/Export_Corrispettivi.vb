@@ -17,7 +17,7 @@ Public NotInheritable Class Exp_Corrispettivi
             ' in memory.
             Using CN As New SqlConnection(CNS(0))
                 CN.Open()
-                FillDTBySP(CN, Nothing, "SP_EXPORT_CORRISPETTIVI", Nothing, dtbQuery)
+                FillDataTableBySPInTransazione(CN, Nothing, "SP_EXPORT_CORRISPETTIVI", Nothing, dtbQuery)
             End Using
             If dtbQuery.Rows.Count = 0 Then
                 Return lst
@@ -60,8 +60,8 @@ Public NotInheritable Class Exp_Corrispettivi
                 CN.Open()
                 Dim p() As SqlClient.SqlParameter
                 ReDim p(0)
-                p(0) = GP__IN("@prefx", String.Empty, SqlDbType.NVarChar, 100)
-                FillDTBySP(CN, Nothing, "SP_SELECT_POSTAZIONI", p, dtbQuery)
+                p(0) = GetPar__IN("@prefx", String.Empty, SqlDbType.NVarChar, 100)
+                FillDataTableBySPInTransazione(CN, Nothing, "SP_SELECT_POSTAZIONI", p, dtbQuery)
             End Using
             If dtbQuery.Rows.Count = 0 Then
                 Return result
@@ -99,15 +99,15 @@ Public NotInheritable Class Exp_Corrispettivi
                 Cn.Open()
                 ReDim pp(6)
                 ' The company key is sent as NChar(3) and the station as NChar(10).
-                pp(0) = GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
-                pp(1) = GP__IN("@CODPOSTAZIONE", codpostazione, SqlDbType.NChar, 10)
-                pp(2) = GP__IN("@TABACCHI", catTabacchi, SqlDbType.NVarChar, 200)
-                pp(3) = GP__IN("@GRATTA", catGratta, SqlDbType.NVarChar, 200)
-                pp(4) = GP__IN("@NOMEFILE", nomeFile, SqlDbType.NVarChar, 1000)
+                pp(0) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                pp(1) = GetPar__IN("@CODPOSTAZIONE", codpostazione, SqlDbType.NChar, 10)
+                pp(2) = GetPar__IN("@TABACCHI", catTabacchi, SqlDbType.NVarChar, 200)
+                pp(3) = GetPar__IN("@GRATTA", catGratta, SqlDbType.NVarChar, 200)
+                pp(4) = GetPar__IN("@NOMEFILE", nomeFile, SqlDbType.NVarChar, 1000)
 
-                pp(5) = GP_OUT("@PERCORSO", String.Empty, SqlDbType.NVarChar, 4000)
-                pp(6) = GP_OUT("@PERCORSOBCK", String.Empty, SqlDbType.NVarChar, 4000)
-                FillDTBySP(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_01", pp, dtbCorrispettivo)
+                pp(5) = GetPar_OUT("@PERCORSO", String.Empty, SqlDbType.NVarChar, 4000)
+                pp(6) = GetPar_OUT("@PERCORSOBCK", String.Empty, SqlDbType.NVarChar, 4000)
+                FillDataTableBySPInTransazione(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_01", pp, dtbCorrispettivo)
                 ' The final file path is the configured folder followed by the file part returned
                 ' in the output parameter, for example "C:\exp\" & "x.txt". Output values are read
                 ' only after the procedure has completed.
@@ -155,10 +155,10 @@ Public NotInheritable Class Exp_Corrispettivi
             Using Cn As New SqlConnection(CNS(0))
                 Cn.Open()
                 ReDim pp(2)
-                pp(0) = GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
-                pp(1) = GP_OUT("@PERCORSO", String.Empty, SqlDbType.NVarChar, 4000)
-                pp(2) = GP_OUT("@PERCORSOBCK", String.Empty, SqlDbType.NVarChar, 4000)
-                FillDTBySP(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_02", pp, dtbCorrispettivo)
+                pp(0) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                pp(1) = GetPar_OUT("@PERCORSO", String.Empty, SqlDbType.NVarChar, 4000)
+                pp(2) = GetPar_OUT("@PERCORSOBCK", String.Empty, SqlDbType.NVarChar, 4000)
+                FillDataTableBySPInTransazione(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_02", pp, dtbCorrispettivo)
                 p = percorso & CStr(pp(1).Value)
                 pBck = percorsoBck & CStr(pp(2).Value)
             End Using
@@ -227,8 +227,8 @@ Public NotInheritable Class Exp_Corrispettivi
                 Cn.Open()
                 Dim ppBASE() As SqlParameter
                 ReDim ppBASE(0)
-                ppBASE(0) = GP__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
-                FillDTBySP(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_04_LIST", ppBASE, dtbCorrispettivo)
+                ppBASE(0) = GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                FillDataTableBySPInTransazione(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_04_LIST", ppBASE, dtbCorrispettivo)
             End Using
             For Each r As DataRow In dtbCorrispettivo.Rows
                 Dim dtbBase As New DataTable("T")
@@ -236,12 +236,12 @@ Public NotInheritable Class Exp_Corrispettivi
                     Cn.Open()
                     Dim pp() As SqlParameter
                     ReDim pp(2)
-                    pp(0) = GP__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
-                    pp(1) = GP__IN("@DATAINIZIO", r("DATAINIZIO"), SqlDbType.SmallDateTime, 0)
+                    pp(0) = GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                    pp(1) = GetPar__IN("@DATAINIZIO", r("DATAINIZIO"), SqlDbType.SmallDateTime, 0)
                     ' Start and end are both the row's DATAINIZIO, so each call covers that single
                     ' day only.
-                    pp(2) = GP__IN("@DATAFINE", r("DATAINIZIO"), SqlDbType.SmallDateTime, 0)
-                    FillDTBySP(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_04", pp, dtbBase)
+                    pp(2) = GetPar__IN("@DATAFINE", r("DATAINIZIO"), SqlDbType.SmallDateTime, 0)
+                    FillDataTableBySPInTransazione(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_04", pp, dtbBase)
 
                 End Using
                 ' File name pattern is yyyyMMdd_<seconds since 1970 UTC>_<trimmed station>.csv.
@@ -267,12 +267,12 @@ Public NotInheritable Class Exp_Corrispettivi
                     Cn.Open()
                     Dim pp() As SqlParameter
                     ReDim pp(1)
-                    pp(0) = GP__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                    pp(0) = GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
                     ' The checkpoint is stored only after the day's file has been written and
                     ' closed. A failed write therefore leaves the checkpoint unchanged for that
                     ' day.
-                    pp(1) = GP__IN("@CHECKPOINT", r("DATAINIZIO"), SqlDbType.SmallDateTime, 0)
-                    ExecSP(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_04_CHECKPOINT", pp, 0)
+                    pp(1) = GetPar__IN("@CHECKPOINT", r("DATAINIZIO"), SqlDbType.SmallDateTime, 0)
+                    EseguiSPInTransazione(Cn, Nothing, "SP_EXPORT_CORRISPETTIVI_04_CHECKPOINT", pp, 0)
                 End Using
                 ' The backup folder is created, and the copy made, only when a non-blank backup
                 ' path is given.

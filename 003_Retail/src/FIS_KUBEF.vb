@@ -13,7 +13,7 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 Public Class FIS_KUBEF
 
-    Inherits InterfacciaGenerale
+    Implements InterfacciaGenerale
 
 #Region "Dichiarazioni"
     ''' <summary>
@@ -90,7 +90,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' Metodo che va a caricare le variabili globali della classe
     ''' </summary>
     Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, ByVal TOTALESCONTRINO As Decimal, ByVal PAGTICKET As Decimal, ByVal PAGCREDITO As Decimal,
-                         ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal, ByVal SCONTRINOFINALE As Boolean, ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal POTS As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer, ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String, ByVal TABSCOPARLANTE As DataTable, ByVal RESIDUOBP As Decimal, ByVal DESCRESIDUOBP As String, ByVal FORMAPAGAMENTO_DESCRIZIONE As String, ByVal FORMAPAGAMENTO_CODICE As String, ByVal TOTALE_COMPLESSIVO As Decimal)
+                         ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal, ByVal SCONTRINOFINALE As Boolean, ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal POTS As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer, ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String, ByVal TABSCOPARLANTE As DataTable, ByVal RESIDUOBP As Decimal, ByVal DESCRESIDUOBP As String, ByVal FORMAPAGAMENTO_DESCRIZIONE As String, ByVal FORMAPAGAMENTO_CODICE As String, ByVal TOTALE_COMPLESSIVO As Decimal) Implements InterfacciaGenerale.SET_CLASS
 
         Try
             Me._VARIAZIONESUTOT = VARIAZIONESUTOT
@@ -139,7 +139,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' path is set, 1 when the open is refused, and 5 on an exception, for example a setting that
     ''' Byte.Parse rejects.
     ''' </summary>
-    Public Function COM_CTRL() As Integer
+    Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
         Dim SysError As Integer
         Dim iRes As Integer
         Try
@@ -167,7 +167,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' TCP port 9100. A nonzero result is raised as an exception, so callers never go on sending on
     ''' a link that failed to open.
     ''' </summary>
-    Public Sub COM_OPEN()
+    Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Try
             Dim Risultato As Integer
             Dim SysError As Integer
@@ -193,7 +193,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' buffer to a file in that folder named from GetDataStandard(Now, 3). The buffer itself is
     ''' cleared only at the next open.
     ''' </summary>
-    Public Sub COM_CLOSE()
+    Public Sub COM_CLOSE() Implements InterfacciaGenerale.COM_CLOSE
         Try
             Dim Risultato As Integer
             Dim SysError As Integer
@@ -217,7 +217,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' is sent with "7101R" before any item: closure number, receipt number, date as ddMMyy and
     ''' printer serial.
     ''' </summary>
-    Public Sub FIS_OPEN(ByVal ANNULLORESO As String, ByVal numeroChiusuraFiscale As String, ByVal numeroScontrinoFiscale As String, ByVal dataScontrinoFiscale As Date, ByVal serialeStampanteFiscale As String)
+    Public Sub FIS_OPEN(ByVal ANNULLORESO As String, ByVal numeroChiusuraFiscale As String, ByVal numeroScontrinoFiscale As String, ByVal dataScontrinoFiscale As Date, ByVal serialeStampanteFiscale As String) Implements InterfacciaGenerale.FIS_OPEN
         Try
             Call Me.COM_OPEN()
 
@@ -243,7 +243,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     End Sub
 
     'AGGIUNTA ARTICOLO
-    Public Sub FIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal barcode As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True)
+    Public Sub FIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal barcode As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.FIS_ADDART
         ' Sends one fiscal item. A quantity of 1 or -1 sends prezzo alone. Any other quantity,
         ' zero included, first prints a "price X quantity" comment row and then the item with the
         ' line total prezzoPerQuantita.
@@ -289,7 +289,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     End Sub
 
     'AGGIUNTA SCONTO O MAGGIORAZIONE
-    Public Sub FIS_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1)
+    Public Sub FIS_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements InterfacciaGenerale.FIS_ADDSCOMAG
         ' A zero change sends nothing. Reparto -1 applies the change to the subtotal; any other
         ' value ties it to that department through UniformaReparto. The compatibility flag selects
         ' 10-character descriptions and, on subtotal changes, the "3003" prefix.
@@ -366,7 +366,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     End Sub
 
     'CHIUSURA SCONTRINO
-    Public Sub FIS_CLOSE(ByVal numeroOrdinazione As Integer, ByVal righeAggiuntive As String, ByVal descrizioneOrdinazione As String)
+    Public Sub FIS_CLOSE(ByVal numeroOrdinazione As Integer, ByVal righeAggiuntive As String, ByVal descrizioneOrdinazione As String) Implements InterfacciaGenerale.FIS_CLOSE
         ' Finishes the receipt in this order: payments, customer rows, order rows, extra rows,
         ' then "3011", the cut, the drawer and closing the link. Each payment is sent only when
         ' above zero, in the order voucher, credit, then cash or card.
@@ -551,7 +551,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' hold the final total before this call. The printed number comes from the global
     ''' _VG_ADE_NumDocAttuale. The date is Now.Date turned into text by VB's implicit conversion.
     ''' </summary>
-    Public Sub DOC_OPEN(ByVal denominazione As String, ByVal indirizzo As String, ByVal cap As String, ByVal codiceFiscale As String, ByVal partitaIva As String, ByVal numeroFattura As Integer, ByVal provenienza As String)
+    Public Sub DOC_OPEN(ByVal denominazione As String, ByVal indirizzo As String, ByVal cap As String, ByVal codiceFiscale As String, ByVal partitaIva As String, ByVal numeroFattura As Integer, ByVal provenienza As String) Implements InterfacciaGenerale.DOC_OPEN
         Try
             Dim STressData As String = ""
             STressData = Now.Date()
@@ -627,7 +627,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' as "4011R". Example: quantity 2 at a line total of 7.00 in department 3 gives "4011R" +
     ''' "000000700" + "0002000" + "03".
     ''' </summary>
-    Public Sub DOC_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIVA As Decimal, Optional ByVal rigaMultipla As Boolean = True)
+    Public Sub DOC_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIVA As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.DOC_ADDART
         Try
             Dim STRINGA As String = ""
 
@@ -655,7 +655,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' Printing only. A zero change prints nothing, and the amount is printed without negation.
     ''' </summary>
-    Public Sub DOC_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1)
+    Public Sub DOC_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements InterfacciaGenerale.DOC_ADDSCOMAG
         Try
             Dim Descrizione As String = ""
             Dim STRINGA As String = ""
@@ -693,7 +693,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' cut is skipped. Without the flag, the cut comes before "4006". The drawer and closing the
     ''' link follow in both cases.
     ''' </summary>
-    Public Sub DOC_CLOSE()
+    Public Sub DOC_CLOSE() Implements InterfacciaGenerale.DOC_CLOSE
         Try
 
             Dim STressData As String = ""
@@ -762,7 +762,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' Opens the link and a non-fiscal slip. Each header line is centered on 32 characters,
     ''' followed by an empty row and "EURO" right-aligned.
     ''' </summary>
-    Public Sub NFIS_OPEN(ByVal intestazionePersonalizzata As String)
+    Public Sub NFIS_OPEN(ByVal intestazionePersonalizzata As String) Implements InterfacciaGenerale.NFIS_OPEN
         Try
             Call COM_OPEN()
 
@@ -800,7 +800,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub NFIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True)
+    Public Sub NFIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.NFIS_ADDART
 
         Try
             ' Stampa su due righe 
@@ -827,7 +827,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
 
     End Sub
 
-    Public Sub NFIS_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1)
+    Public Sub NFIS_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements InterfacciaGenerale.NFIS_ADDSCOMAG
         Try
             Dim Descrizione As String = ""
             Dim STRINGA As String = ""
@@ -864,7 +864,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' The total rows print only when _TOTALESCONTRINO is not negative.
     ''' </summary>
-    Public Sub NFIS_CLOSE(ByVal numeroOrdinazione As Integer, ByVal descrizioneOrdinazione As String)
+    Public Sub NFIS_CLOSE(ByVal numeroOrdinazione As Integer, ByVal descrizioneOrdinazione As String) Implements InterfacciaGenerale.NFIS_CLOSE
         Try
             Dim STRINGA As String = ""
 
@@ -937,7 +937,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' A standalone slip for _RESIDUOBP and its text _DESCRESIDUOBP. It opens and closes the link
     ''' itself.
     ''' </summary>
-    Public Sub NFIS_RESBP()
+    Public Sub NFIS_RESBP() Implements InterfacciaGenerale.NFIS_RESBP
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -989,7 +989,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' Does not open the link. "30160" is sent before "40011", and NFIS_CLOSEDOC mirrors this with
     ''' "4004" then "30161".
     ''' </summary>
-    Public Sub NFIS_OPENDOC()
+    Public Sub NFIS_OPENDOC() Implements InterfacciaGenerale.NFIS_OPENDOC
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1009,7 +1009,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' "€" becomes "E" after padding. One character replaces one, so the row keeps its 32
     ''' characters.
     ''' </summary>
-    Public Sub NFIS_FREEROW(ByVal stringa As String, Optional ByVal opzioni As Integer = 0)
+    Public Sub NFIS_FREEROW(ByVal stringa As String, Optional ByVal opzioni As Integer = 0) Implements InterfacciaGenerale.NFIS_FREEROW
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1022,7 +1022,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub NFIS_CLOSEDOC()
+    Public Sub NFIS_CLOSEDOC() Implements InterfacciaGenerale.NFIS_CLOSEDOC
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1042,7 +1042,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' Opens the link, which NFIS_CLOSEPROS closes. Rows go through NFIS_FREEROW, so "€" is
     ''' replaced.
     ''' </summary>
-    Public Sub NFIS_OPENPROS(ByVal intestazioneProspetto As String)
+    Public Sub NFIS_OPENPROS(ByVal intestazioneProspetto As String) Implements InterfacciaGenerale.NFIS_OPENPROS
         Try
             Call COM_OPEN()
 
@@ -1070,7 +1070,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub NFIS_ADDARTPROS(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True)
+    Public Sub NFIS_ADDARTPROS(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.NFIS_ADDARTPROS
         Try
 
             Dim STRINGA As String = ""
@@ -1084,7 +1084,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub NFIS_ADDSCOMAGPROS(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1)
+    Public Sub NFIS_ADDSCOMAGPROS(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements InterfacciaGenerale.NFIS_ADDSCOMAGPROS
         Try
             Dim descrizione As String = ""
             Dim STRINGA As String = ""
@@ -1115,7 +1115,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' With nascondiTotale True, the separator and TOTALE rows are left out. The trailer and "4004"
     ''' are always sent.
     ''' </summary>
-    Public Sub NFIS_CLOSEPROS(ByVal codaProspetto As String, ByVal nascondiTotale As Boolean)
+    Public Sub NFIS_CLOSEPROS(ByVal codaProspetto As String, ByVal nascondiTotale As Boolean) Implements InterfacciaGenerale.NFIS_CLOSEPROS
         Try
             Dim STRINGA As String = ""
             Dim CMD As String = ""
@@ -1162,7 +1162,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' Opens the link, which NFIS_CLOSECMDA closes.
     ''' </summary>
-    Public Sub NFIS_OPENCMDA(ByVal intestazioneComanda As String)
+    Public Sub NFIS_OPENCMDA(ByVal intestazioneComanda As String) Implements InterfacciaGenerale.NFIS_OPENCMDA
         Try
             Call COM_OPEN()
 
@@ -1185,7 +1185,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub NFIS_ADDARTCMDA(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, ByVal dedicata As Boolean, Optional ByVal rigaMultipla As Boolean = True)
+    Public Sub NFIS_ADDARTCMDA(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, ByVal dedicata As Boolean, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.NFIS_ADDARTCMDA
         Try
             Dim STRINGA As String = ""
 
@@ -1199,7 +1199,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub NFIS_ADDSCOMAGCMDA(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1)
+    Public Sub NFIS_ADDSCOMAGCMDA(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements InterfacciaGenerale.NFIS_ADDSCOMAGCMDA
         Try
 
         Catch ex As Exception
@@ -1207,7 +1207,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub NFIS_CLOSECMDA(ByVal codaComanda As String)
+    Public Sub NFIS_CLOSECMDA(ByVal codaComanda As String) Implements InterfacciaGenerale.NFIS_CLOSECMDA
         Try
             Dim STRINGA As String = ""
             Dim CMD As String = ""
@@ -1246,7 +1246,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' The display takes one 40-character string; longer messages are cut.
     ''' </summary>
-    Public Sub DISP_LOAD(ByVal messaggio As String)
+    Public Sub DISP_LOAD(ByVal messaggio As String) Implements InterfacciaGenerale.DISP_LOAD
         Dim iRes As Integer = 0
         Dim SysError As Integer = 0
         Dim CMD As String = ""
@@ -1264,7 +1264,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' Each text is cut or padded to 20 characters, so the second text fills characters 21 to 40 of
     ''' the message.
     ''' </summary>
-    Public Sub DISP_LOAD2R(ByVal primaRiga As String, ByVal secondaRiga As String)
+    Public Sub DISP_LOAD2R(ByVal primaRiga As String, ByVal secondaRiga As String) Implements InterfacciaGenerale.DISP_LOAD2R
         Try
             Dim STRINGA1 As String = ""
             Dim STRINGA2 As String = ""
@@ -1297,7 +1297,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         End Try
     End Sub
 
-    Public Sub DISP_LOADTOTRES()
+    Public Sub DISP_LOADTOTRES() Implements InterfacciaGenerale.DISP_LOADTOTRES
         Try
             Dim STRINGA1 As String = ""
             Dim STRINGA2 As String = ""
@@ -1315,7 +1315,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
 #End Region
 
 #Region "Funzioni Fiscali"
-    Public Sub FUNZ_RPTX()
+    Public Sub FUNZ_RPTX() Implements InterfacciaGenerale.FUNZ_RPTX
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1332,7 +1332,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' "2002" is sent before "2102".
     ''' </summary>
-    Public Sub FUNZ_RPTZ()
+    Public Sub FUNZ_RPTZ() Implements InterfacciaGenerale.FUNZ_RPTZ
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1352,7 +1352,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' Sends "70081" then "1109". The close methods call this while the link is still open.
     ''' </summary>
-    Public Sub FUNZ_OPENCASS()
+    Public Sub FUNZ_OPENCASS() Implements InterfacciaGenerale.FUNZ_OPENCASS
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1372,7 +1372,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' The default False sends "3013"; taglioCompleto True sends "3015".
     ''' </summary>
-    Public Sub FUNZ_CUT(Optional ByVal taglioCompleto As Boolean = False)
+    Public Sub FUNZ_CUT(Optional ByVal taglioCompleto As Boolean = False) Implements InterfacciaGenerale.FUNZ_CUT
         Try
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1393,7 +1393,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' <summary>
     ''' Needs an open link. Sends "1004" and reads the reply into a 1001-byte buffer.
     ''' </summary>
-    Public Function NEXT_NSCONTRINO() As String
+    Public Function NEXT_NSCONTRINO() As String Implements InterfacciaGenerale.NEXT_NSCONTRINO
         Dim Ris As String = ""
         Try
             Dim CMD As String = ""
@@ -1419,7 +1419,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
         Return Ris
     End Function
 
-    Public Function FIS_ANNULLO(ByVal numeroChiusuraFiscale As String, ByVal numeroScontrinoFiscale As String, ByVal dataScontrinoFiscale As Date, ByVal serialeStampanteFiscale As String) As Integer
+    Public Function FIS_ANNULLO(ByVal numeroChiusuraFiscale As String, ByVal numeroScontrinoFiscale As String, ByVal dataScontrinoFiscale As Date, ByVal serialeStampanteFiscale As String) As Integer Implements InterfacciaGenerale.FIS_ANNULLO
         FIS_ANNULLO = -1
         Try
 

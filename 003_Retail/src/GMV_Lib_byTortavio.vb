@@ -137,8 +137,8 @@ Public Class GMV_Lib_byTortavio
 
 
         Try
-            Using client As New Sockets.TcpClient(serverIP, serverPort)
-                Using stream As Sockets.NetworkStream = client.GetStream()
+            Using client As New Net.Sockets.TcpClient(serverIP, serverPort)
+                Using stream As Net.Sockets.NetworkStream = client.GetStream()
                     stream.WriteTimeout = secondiTimeOut * 1000
                     stream.Write(matBytes, 0, matBytes.Length)
 

@@ -70,12 +70,12 @@ Public NotInheritable Class GenerazioneEan
                 ' An upper bound of 3 gives four parameters, indexes 0 to 3.
                 Dim cmd(3) As SqlClient.SqlParameter
 
-                cmd(0) = GP__IN("@LENGHT", _eanlenght, SqlDbType.Int, 0)
-                cmd(1) = GP__IN("@FIRSTCHAREAN", _eanFirstChar, SqlDbType.NVarChar, 1)
-                cmd(2) = GP_OUT("@RESULT", String.Empty, SqlDbType.NVarChar, 20)
-                cmd(3) = GP_OUT("@MSG", String.Empty, SqlDbType.NVarChar, 4000)
+                cmd(0) = GetPar__IN("@LENGHT", _eanlenght, SqlDbType.Int, 0)
+                cmd(1) = GetPar__IN("@FIRSTCHAREAN", _eanFirstChar, SqlDbType.NVarChar, 1)
+                cmd(2) = GetPar_OUT("@RESULT", String.Empty, SqlDbType.NVarChar, 20)
+                cmd(3) = GetPar_OUT("@MSG", String.Empty, SqlDbType.NVarChar, 4000)
 
-                ExecSP(cn, Nothing, "SP_NEW_BARCODES_GENERA_EAN_NUMERICO", cmd, 0)
+                EseguiSPInTransazione(cn, Nothing, "SP_NEW_BARCODES_GENERA_EAN_NUMERICO", cmd, 0)
 
                 ' A non-empty @MSG means the procedure reported an error. It is raised before
                 ' @RESULT is read.

@@ -3,7 +3,7 @@ Imports System.IO
 
 
 
-Public Class GestioneErrori
+Partial Public Module GestioneErrori
 
 #Region "Membri"
 
@@ -19,7 +19,7 @@ Public Class GestioneErrori
     ''' <summary>
     ''' Gestione tracciatura dell'errore su file TXT in aree non transazionali
     ''' </summary>
-    Public Shared Sub TraceFile(ByVal eccezione As Exception, Optional ByVal percorsoRoot As String = Nothing)
+    Public Sub TraceFile(ByVal eccezione As Exception, Optional ByVal percorsoRoot As String = Nothing)
         ' Any failure while writing, including a path that cannot be opened, is shown through
         ' Msg.Err and not rethrown to the caller.
         Try
@@ -33,7 +33,7 @@ Public Class GestioneErrori
             flussoTxt.WriteLine("=========================================================================================")
             flussoTxt.WriteLine("Data/Ora: " & Date.Now())
             flussoTxt.WriteLine("Postazione: " & AppParameters.Postazione)
-            flussoTxt.WriteLine("Errore riferito all'utente: " & Operatore.Nome)
+            flussoTxt.WriteLine("Errore riferito all'utente: " & Operatore._nome)
             flussoTxt.WriteLine("Testo: " & eccezione.Message)
             flussoTxt.WriteLine("Stack: " & eccezione.StackTrace)
             flussoTxt.WriteLine(" ")
@@ -56,11 +56,11 @@ Public Class GestioneErrori
     ''' Try
     '''     component    
     ''' Catch ex As Exception
-    '''     stack = GestioneErrori.TraceErr(...)
+    '''     stack = GestioneErrori.TraceErrDB(...)
     '''     Throw New Exception(stack)
     ''' End Try
     ''' </summary>
-    Public Shared Function TraceErr(ByVal eccezione As Exception, _
+    Public Function TraceErrDB(ByVal eccezione As Exception, _
                                     Optional ByVal percorsoRoot As String = Nothing, _
                                     Optional ByVal codProgramma As String = "", _
                                     Optional ByVal modulo As String = "", _
@@ -82,15 +82,15 @@ Public Class GestioneErrori
             msgom = AppParameters.Azienda + ";" + _
                     Date.Now() + ";" + _
                     Operatore._codice + ";" + _
-                    Operatore.Nome + ";" + _
+                    Operatore._nome + ";" + _
                     eccezione.Message + ";" + _
                     eccezione.StackTrace + ";" + _
                     AppParameters.Postazione
 
         End If
 
-        TraceErr = msgom
+        TraceErrDB = msgom
     End Function
 #End Region
 
-End Class
+End Module

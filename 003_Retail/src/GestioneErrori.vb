@@ -1,4 +1,4 @@
-Public Module GestioneErrori
+Partial Public Module GestioneErrori
 
     ''' <summary>
     ''' Formatta la traccia dell'errore.
@@ -7,7 +7,7 @@ Public Module GestioneErrori
     ''' <param name="messaggio">Messaggio d'errore</param>
     ''' <param name="addInfo">Ulteriori informazioni</param>
     ''' <param name="pathFileTrace">Percorso dove salvare il file di traccia</param>
-    Public Function TraceErr(eccezione As Exception, pathFileTrace As String, messaggio As String, addInfo As String, Optional debugMode As Integer = 0) As String
+    Public Function TraceErr(eccezione As Exception, Optional pathFileTrace As String = "", Optional messaggio As String = "", Optional addInfo As String = "", Optional debugMode As Integer = 0) As String
         ' Any failure below, including a Nothing exception or a file error, is swallowed by the
         ' empty Catch, and the text built so far is returned. The file always gets the full frame;
         ' debugMode only decides what is returned.
@@ -133,7 +133,7 @@ Public Module GestioneErrori
     ''' <param name="messaggio">Messaggio da stampare</param>
     ''' <param name="addInfo">Informazioni aggiuntive</param>
     ''' <param name="pathFileTrace">Percorso dove salvare il file</param>
-    Public Sub TraceMsg(pathFileTrace As String, messaggio As String, addInfo As String, Optional onlyMsg As Boolean = False)
+    Public Sub TraceMsg(pathFileTrace As String, messaggio As String, Optional addInfo As String = "", Optional onlyMsg As Boolean = False)
         ' Writes to the same Trace.log as TraceErr, with the same path rules, and swallows any
         ' error. With onlyMsg the message is appended bare, with no box, date or addInfo.
         Dim streamWriter As Object

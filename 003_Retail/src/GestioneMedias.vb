@@ -182,26 +182,26 @@ Public NotInheritable Class GestioneMedias
         Try
             'ARTICOLI MEDIA
             Dim pars(17) As SqlClient.SqlParameter
-            pars(0) = DBG.GP__IN("@IDRELEASE", _releaseIdDiscogs, SqlDbType.BigInt, 0)
-            pars(1) = DBG.GP__IN("@QTAFORMATO", _formatQty, SqlDbType.Int, 0)
-            pars(2) = DBG.GPDecimal__IN("@PRZLORDO", _przLordo, 18, 9, 0)
-            pars(3) = DBG.GPDecimal__IN("@SCONTOPERC", _sconto, 18, 9, 0)
-            pars(4) = DBG.GP__IN("@ACCETTAOFFERTE", _acceptOffer, SqlDbType.Bit, 0)
-            pars(5) = DBG.GP__IN("@ETICHETTA", _etichetta, SqlDbType.NVarChar, 4000)
-            pars(6) = DBG.GP__IN("@TITOLO", _titolo, SqlDbType.NVarChar, 4000)
-            pars(7) = DBG.GP__IN("@AUTORE", _autore, SqlDbType.NVarChar, 4000)
-            pars(8) = DBG.GP__IN("@LOCATION", _location, SqlDbType.NVarChar, 4000)
-            pars(9) = DBG.GP__IN("@CODCONDDISCO", _condizioneDisco, SqlDbType.NChar, 16)
-            pars(10) = DBG.GP__IN("@CODCONDCOPERTINA", _condizioneCopertina, SqlDbType.NChar, 16)
-            pars(11) = DBG.GP__IN("@CODREPARTO", _reparto, SqlDbType.NChar, 16)
-            pars(12) = DBG.GP__IN("@CODCATEGORIA", _categoria, SqlDbType.NChar, 16)
-            pars(13) = DBG.GP__IN("@CODPRODOTTO", _codProdotto, SqlDbType.NChar, 16)
-            pars(14) = DBG.GP__IN("@KEYAZ", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
-            pars(15) = DBG.GP__IN("@KEYCLI", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
-            pars(16) = DBG.GP__IN("@CODOPER", Operatore._codice, SqlDbType.NChar, 16)
-            pars(17) = DBG.GP_OUT("@MSG", String.Empty, SqlDbType.NVarChar, 100)
+            pars(0) = GestioneDB.GetPar__IN("@IDRELEASE", _releaseIdDiscogs, SqlDbType.BigInt, 0)
+            pars(1) = GestioneDB.GetPar__IN("@QTAFORMATO", _formatQty, SqlDbType.Int, 0)
+            pars(2) = GestioneDB.GetParDecimal__IN("@PRZLORDO", _przLordo, 18, 9, 0)
+            pars(3) = GestioneDB.GetParDecimal__IN("@SCONTOPERC", _sconto, 18, 9, 0)
+            pars(4) = GestioneDB.GetPar__IN("@ACCETTAOFFERTE", _acceptOffer, SqlDbType.Bit, 0)
+            pars(5) = GestioneDB.GetPar__IN("@ETICHETTA", _etichetta, SqlDbType.NVarChar, 4000)
+            pars(6) = GestioneDB.GetPar__IN("@TITOLO", _titolo, SqlDbType.NVarChar, 4000)
+            pars(7) = GestioneDB.GetPar__IN("@AUTORE", _autore, SqlDbType.NVarChar, 4000)
+            pars(8) = GestioneDB.GetPar__IN("@LOCATION", _location, SqlDbType.NVarChar, 4000)
+            pars(9) = GestioneDB.GetPar__IN("@CODCONDDISCO", _condizioneDisco, SqlDbType.NChar, 16)
+            pars(10) = GestioneDB.GetPar__IN("@CODCONDCOPERTINA", _condizioneCopertina, SqlDbType.NChar, 16)
+            pars(11) = GestioneDB.GetPar__IN("@CODREPARTO", _reparto, SqlDbType.NChar, 16)
+            pars(12) = GestioneDB.GetPar__IN("@CODCATEGORIA", _categoria, SqlDbType.NChar, 16)
+            pars(13) = GestioneDB.GetPar__IN("@CODPRODOTTO", _codProdotto, SqlDbType.NChar, 16)
+            pars(14) = GestioneDB.GetPar__IN("@KEYAZ", AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
+            pars(15) = GestioneDB.GetPar__IN("@KEYCLI", AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
+            pars(16) = GestioneDB.GetPar__IN("@CODOPER", Operatore._codice, SqlDbType.NChar, 16)
+            pars(17) = GestioneDB.GetPar_OUT("@MSG", String.Empty, SqlDbType.NVarChar, 100)
 
-            DBG.ExecSP(conn, tran, "SP_ARTICOLI_MEDIA_INSERT", pars, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_ARTICOLI_MEDIA_INSERT", pars, 0)
             ' The procedure reports a failure as text in @MSG. Any non-empty message becomes the
             ' exception text.
             If CStr(pars(17).Value) <> String.Empty Then Throw New Exception(CStr(pars(17).Value))
@@ -220,13 +220,13 @@ Public NotInheritable Class GestioneMedias
         Dim sdr As SqlClient.SqlDataReader = Nothing
         Try
             Dim pars(1) As SqlClient.SqlParameter
-            Using cn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
                 'ARTICOLI MEDIA
-                pars(0) = DBG.GP__IN("@CODPRODOTTO", _codProdotto, SqlDbType.NChar, 16)
-                pars(1) = DBG.GP__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
-                DBG.FillRDBySP(cn, Nothing, "SP_ARTICOLI_MEDIA_SELECT", pars, sdr)
+                pars(0) = GestioneDB.GetPar__IN("@CODPRODOTTO", _codProdotto, SqlDbType.NChar, 16)
+                pars(1) = GestioneDB.GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
+                GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_ARTICOLI_MEDIA_SELECT", pars, sdr)
 
                 ' With no rows or an empty product code, the method returns without touching any
                 ' field, so values from an earlier record stay in place. Exit Sub still runs
@@ -272,13 +272,13 @@ Public NotInheritable Class GestioneMedias
         Try
 
             Dim pars(2) As SqlClient.SqlParameter
-            pars(0) = DBG.GP__IN("@UNIVOCO", _univoco, SqlDbType.NVarChar, 27)
-            pars(1) = DBG.GP__IN("@CODOPER", Operatore._codice, SqlDbType.NChar, 16)
+            pars(0) = GestioneDB.GetPar__IN("@UNIVOCO", _univoco, SqlDbType.NVarChar, 27)
+            pars(1) = GestioneDB.GetPar__IN("@CODOPER", Operatore._codice, SqlDbType.NChar, 16)
             ' @ESITO starts False, so the delete only counts as done when the procedure sets it
             ' True.
-            pars(2) = DBG.GP_OUT("@ESITO", False, SqlDbType.Bit, 0)
+            pars(2) = GestioneDB.GetPar_OUT("@ESITO", False, SqlDbType.Bit, 0)
 
-            DBG.ExecSP(conn, tran, "SP_ARTICOLI_MEDIA_DELETE", pars, 0)
+            GestioneDB.EseguiSPInTransazione(conn, tran, "SP_ARTICOLI_MEDIA_DELETE", pars, 0)
             If Not CBool(pars(2).Value) Then
                 Throw New Exception("Errore nell'eliminazione del prodotto nella tabella ArticoliMedia, contattare Assistenza.")
             End If
@@ -341,12 +341,12 @@ Public NotInheritable Class GestioneMedias
         Dim ris As New Dictionary(Of String, String)
         Try
             Dim pars(0) As SqlClient.SqlParameter
-            Using cn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
                 ' tipo is a Byte, matching the TinyInt range 0 to 255.
                 pars(0) = GestioneDB.GetPar__IN("@TIPO", tipo, SqlDbType.TinyInt, 0)
-                DBG.FillRDBySP(cn, Nothing, "SP_ARTICOLI_MEDIA_SELECT_TIPO_CONDIZIONI", pars, sdr)
+                GestioneDB.FillReaderBySPInTransazione(cn, Nothing, "SP_ARTICOLI_MEDIA_SELECT_TIPO_CONDIZIONI", pars, sdr)
                 If Not sdr.HasRows Then Return ris
                 While sdr.Read
                     ' Dictionary.Add throws ArgumentException on a repeated CODICE, which aborts

@@ -78,7 +78,7 @@ Public Class King
     Private Sub MakeDictionary()
         Dim conn As New SqlConnection
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             ' ID and DENOMINAZIONE are excluded because they have their own fields. An unknown
             ' table name returns no rows and leaves the dictionary empty.
@@ -107,7 +107,7 @@ Public Class King
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -136,11 +136,11 @@ Public Class King
         Dim dr As SqlClient.SqlDataReader = Nothing
         Try
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS
+                conn.ConnectionString = GestioneDB.CNS
                 conn.Open()
             End If
             ' _ID is an Integer, so only digits are concatenated into the query.
-            DBG.FillRDByCMD(conn, tran, _
+            GestioneDB.FillRDByCMD(conn, tran, _
                            "SELECT * FROM " & NomeTabellaSql(_TABLENAME) & " WHERE ID = " & _ID & ";", _
                            dr _
                            )
@@ -169,7 +169,7 @@ Public Class King
             Throw ex
         Finally
             If IsNothing(tran) Then
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End If
         End Try
     End Sub
@@ -215,16 +215,16 @@ Public Class King
         Dim conn As New SqlConnection
         rDT.Clear()
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
-            Dim p() As SqlParameter = {DBG.GP__IN("@AUX", "", SqlDbType.NVarChar, 16), DBG.GP__IN("@filtro", filtro, SqlDbType.NVarChar, 200), DBG.GP__IN("@ricercaPer", ricercaPer, SqlDbType.Int)}
+            Dim p() As SqlParameter = {GestioneDB.GetPar__IN("@AUX", "", SqlDbType.NVarChar, 16), GestioneDB.GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200), GestioneDB.GetPar__IN("@ricercaPer", ricercaPer, SqlDbType.Int)}
             ' The procedure name is built as SP_<table>_SELECT_FULL, so one procedure must
             ' exist per table.
-            DBG.FillDTBySP(conn, Nothing, "SP_" & nomeTabella & "_SELECT_FULL", p, rDT)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_" & nomeTabella & "_SELECT_FULL", p, rDT)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return rDT
     End Function
@@ -234,7 +234,7 @@ Public Class King
         Dim conn As New SqlConnection
         rDT.Clear()
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             ' Prefix match: an empty or Nothing filter returns every row with a non-null
             ' DENOMINAZIONE. % and _ typed in the filter act as LIKE wildcards.
@@ -247,7 +247,7 @@ Public Class King
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return rDT
     End Function
@@ -341,9 +341,9 @@ Public Class Prince
         Dim conn As New SqlClient.SqlConnection
         Dim dr As SqlClient.SqlDataReader = Nothing
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
-            DBG.FillRDByCMD(conn, Nothing, _
+            GestioneDB.FillRDByCMD(conn, Nothing, _
                            "SELECT * FROM " & NomeTabellaSql(_TABLENAME) & " WHERE ID = " & _ID & ";", _
                            dr _
                            )
@@ -361,7 +361,7 @@ Public Class Prince
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -396,14 +396,14 @@ Public Class Prince
         Dim conn As New SqlConnection
         rDT.Clear()
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
-            Dim p() As SqlParameter = {DBG.GP__IN("@AUX", "", SqlDbType.NVarChar, 16), DBG.GP__IN("@filtro", filtro, SqlDbType.NVarChar, 200), DBG.GP__IN("@ricercaPer", ricercaPer, SqlDbType.Int)}
-            DBG.FillDTBySP(conn, Nothing, "SP_" & nomeTabella & "_SELECT_FULL", p, rDT)
+            Dim p() As SqlParameter = {GestioneDB.GetPar__IN("@AUX", "", SqlDbType.NVarChar, 16), GestioneDB.GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200), GestioneDB.GetPar__IN("@ricercaPer", ricercaPer, SqlDbType.Int)}
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_" & nomeTabella & "_SELECT_FULL", p, rDT)
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return rDT
     End Function
@@ -413,7 +413,7 @@ Public Class Prince
         Dim conn As New SqlConnection
         rDT.Clear()
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             Using cmd As New SqlCommand("SELECT * FROM " & NomeTabellaSql(nomeTabella) & " WHERE DENOMINAZIONE LIKE(@filtro + '%') ORDER BY DENOMINAZIONE;", conn)
                 cmd.Parameters.AddWithValue("@filtro", If(filtro, ""))
@@ -424,7 +424,7 @@ Public Class Prince
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return rDT
     End Function

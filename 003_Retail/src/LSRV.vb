@@ -223,7 +223,7 @@ Public Class LSRV
             listOfColonnes = New Dictionary(Of String, colonnaVendingMachineWithWS)
 
 
-            Using ConnessioneLocale As New SqlConnection(DBG.CNS)
+            Using ConnessioneLocale As New SqlConnection(GestioneDB.CNS)
 
                 ConnessioneLocale.Open()
 

@@ -26,6 +26,17 @@ Public Module Libreria_Impostazioni
     ''' </summary>
     Public _VG_errRoot As String = ""
     Public _VG_errMode As Integer = 0
+    ''' <summary>
+    ''' Values of the errMode setting (_VG_errMode). 0 is production; 144 makes TraceErr return the
+    ''' full trace; 800 lets the main window rescale its fonts from the keyboard; 900 lets F9
+    ''' raise a test error message.
+    ''' </summary>
+    Public Enum enErrorMode As Integer
+        eM_Release = 0
+        eM_Debug = 144
+        eM_ControlloScaling = 800
+        eM_TestErrori = 900
+    End Enum
     Public _VG_serialeMode As Integer = 0
     Public _VG_imageRoot As String = ""
     Public _VG_lingua As String = ""
@@ -118,8 +129,8 @@ Public Module Libreria_Impostazioni
         Dim cn As New SqlClient.SqlConnection
         Dim result As Boolean = False
         Try
-            ' Always uses the first entry of DBG.CNS.
-            cn.ConnectionString = DBG.CNS(0)
+            ' Always uses the first entry of GestioneDB.CNS.
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
             ' Single quotes in the code are doubled so they stay inside the string literal: O'B is
             ' sent as 'O''B'. ISNULL turns a NULL flag into 0, meaning False, and TOP(1) keeps a
@@ -130,7 +141,7 @@ Public Module Libreria_Impostazioni
                                 "TIPOLOGIECLIENTI.CODTIPOLOGIACLIENTE = ANACLIENTI.CODTIPOLOGIACLIENTE AND " & _
                                 "TIPOLOGIECLIENTI.ELIMINATO = 0;"
             Dim retValue As Object = Nothing
-            DBG.ExecCMDScalar(cn, Nothing, cmd, retValue)
+            GestioneDB.ExecCMDScalar(cn, Nothing, cmd, retValue)
             ' If retValue stays Nothing, the result stays False. CType accepts a bit value or a
             ' number, and any non-zero number gives True.
             If Not IsNothing(retValue) Then result = CType(retValue, Boolean)
@@ -140,7 +151,7 @@ Public Module Libreria_Impostazioni
             result = False
         Finally
             ' Runs on every path, including a failed Open.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return result
     End Function
@@ -667,6 +678,14 @@ Public Module Libreria_Impostazioni
     Public _VG_ADE_stop As Boolean = False
     Public _VG_ADE_serviceEnabled As Boolean = False
     Public _VG_ADE_serviceType As Byte = 0 '0=predefinito,1=ACG,2=MGA
+    ''' <summary>
+    ''' Values of _VG_ADE_serviceType other than 0 (no service): 1 sends through PEC, 2 through
+    ''' hosting (see A216_Ade_Impostazioni).
+    ''' </summary>
+    Public Enum enumServiceTypeADE As Byte
+        Service_Exe = 1
+        Service_Hosting = 2
+    End Enum
     Public _VG_ADE_forzaControlloPIVA As Boolean = False
     Public _VG_ADE_ggResponseSdIPrivati As Integer = 0
     Public _VG_ADE_ggResponseSdIPA As Integer = 0 '0=disabilitato

@@ -7,14 +7,29 @@ Imports System.Windows.Forms
 Public NotInheritable Class Msg
 #Disable Warning BC42105
 #Disable Warning BC42105
-    Public Shared Sub Err(ByVal messaggio As String, Optional ByVal suono As Boolean = True, Optional ByVal opzioniAggiuntive As Integer = 0)
+    Public Shared Function Err(ByVal messaggio As String, Optional ByVal suono As Boolean = True, Optional ByVal opzioniAggiuntive As Integer = 0) As Boolean
         Try
             If suono Then F_Media.MessageBeep(F_Media.MessageBeepType.Error)
-            MSGOK(messaggio, Libreria_Impostazioni._LG_intestazioneErrore, 3, opzioniAggiuntive)
+            ' True when the viewer is closed with OK (1)
+            Return MSGOK(messaggio, Libreria_Impostazioni._LG_intestazioneErrore, 3, opzioniAggiuntive) = 1
         Catch ex As Exception
             Throw ex
         End Try
-    End Sub
+    End Function
+    ''' <summary>
+    ''' Asks for a confirmation: Yes when the viewer is closed with OK, No otherwise. Non-empty
+    ''' informazioniAggiuntive are shown under the message after a blank line.
+    ''' </summary>
+    Public Shared Function Conf(ByVal messaggio As String, ByVal intestazione As String, Optional ByVal informazioniAggiuntive As String = "", Optional ByVal suono As Boolean = True, Optional ByVal opzioniAggiuntive As Integer = 0) As DialogResult
+        Try
+            If suono Then F_Media.MessageBeep(F_Media.MessageBeepType.Question)
+            If informazioniAggiuntive <> "" Then messaggio &= vbCrLf & vbCrLf & informazioniAggiuntive
+            If MSGYN(messaggio, intestazione, 2, opzioniAggiuntive) = 1 Then Return DialogResult.Yes
+            Return DialogResult.No
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
     Public Shared Sub Info(ByVal messaggio As String, Optional ByVal suono As Boolean = True, Optional ByVal opzioniAggiuntive As Integer = 0)
         Try
             If suono Then F_Media.MessageBeep(F_Media.MessageBeepType.Information)

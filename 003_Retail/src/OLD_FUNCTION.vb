@@ -131,7 +131,7 @@ Public Module OLD_FUNCTION
         myConn = New SqlClient.SqlConnection
 
         Try
-            myConn.ConnectionString = get_CNS()
+            myConn.ConnectionString = CNS()
             myConn.Open()
             myTrans = myConn.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -161,7 +161,7 @@ Public Module OLD_FUNCTION
             If Not IsNothing(myTrans) Then myTrans = Nothing
 
             ' Runs on every path, so the connection is released after both commit and rollback.
-            DBG.KillConn(myConn)
+            GestioneDB.KillConn(myConn)
 
         End Try
     End Sub
@@ -180,7 +180,7 @@ Public Module OLD_FUNCTION
         Try
             If _VG_REGISTRATORI_RT_Mode = True Then
 
-                Using myConn As New SqlClient.SqlConnection(DBG.get_CNS)
+                Using myConn As New SqlClient.SqlConnection(GestioneDB.CNS)
                     myConn.Open()
                     'aggiorno il data table
                     Tabella_categoria_registratori = New DataTable("T")

@@ -252,7 +252,7 @@ Public NotInheritable Class Operatore
         Dim ok As Boolean = False
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -285,7 +285,7 @@ Public NotInheritable Class Operatore
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ok
@@ -305,7 +305,7 @@ Public NotInheritable Class Operatore
                 Exit Try
             End If
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -328,7 +328,7 @@ Public NotInheritable Class Operatore
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ok
@@ -347,7 +347,7 @@ Public NotInheritable Class Operatore
                 Exit Try
             End If
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -370,7 +370,7 @@ Public NotInheritable Class Operatore
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ok
@@ -385,7 +385,7 @@ Public NotInheritable Class Operatore
         Dim rd As SqlDataReader = Nothing
 
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -586,7 +586,7 @@ Public NotInheritable Class Operatore
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return ret
@@ -792,7 +792,7 @@ Public NotInheritable Class Operatore
         Dim rd As SqlDataReader = Nothing
 
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -820,7 +820,7 @@ Public NotInheritable Class Operatore
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -830,7 +830,7 @@ Public NotInheritable Class Operatore
         Dim cn As New SqlConnection
 
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -854,17 +854,17 @@ Public NotInheritable Class Operatore
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
 
-    Public Shared Sub TRACE_LOGIN(ByVal codice As String, ByVal postazione As String, ByVal azienda As String, ByVal DataIn As DateTime?, ByVal success As Boolean, ByVal logAutomatico As Boolean, ByVal withBc As Boolean, ByVal note As String, ByVal DataOut As DateTime?, ByVal login As Boolean, Optional ByVal utilizzo As String = "")
+    Public Shared Sub TRACE_LOGIN(ByVal codice As String, ByVal postazione As String, ByVal azienda As String, ByVal DataIn As DateTime?, ByVal success As Boolean, Optional ByVal logAutomatico As Boolean = False, Optional ByVal withBc As Boolean = False, Optional ByVal note As String = "", Optional ByVal DataOut As DateTime? = Nothing, Optional ByVal login As Boolean = True, Optional ByVal utilizzo As String = "")
         Dim cn As New SqlConnection
 
         Try
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -882,12 +882,12 @@ Public NotInheritable Class Operatore
             prm(9) = GestioneDB.GetPar__IN("@DATALOGOUT", IIf(Not DataOut.HasValue, DBNull.Value, DataOut), SqlDbType.DateTime, 0)
             prm(10) = GestioneDB.GetPar__IN("@IN", login, SqlDbType.Bit, 0)
 
-            DBG.ExecSP(cn, Nothing, "SP_NEW_TRACCIAMENTO_LOGIN_OPERATORI_INSERT", prm, 0)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_NEW_TRACCIAMENTO_LOGIN_OPERATORI_INSERT", prm, 0)
 
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -898,7 +898,7 @@ Public NotInheritable Class Operatore
 
             Dim prm(7) As SqlParameter
 
-            Using cn As New SqlConnection(DBG.CNS)
+            Using cn As New SqlConnection(GestioneDB.CNS)
                 cn.Open()
 
                 prm(0) = GestioneDB.GetPar__IN("@codOperatore", _codice, SqlDbType.NChar, 16)

@@ -116,7 +116,7 @@ Public NotInheritable Class OrdineCliente
     Private Sub chiudiOrdine()
         Dim cnInt As New SqlClient.SqlConnection
         Try
-            cnInt.ConnectionString = DBG.CNS
+            cnInt.ConnectionString = GestioneDB.CNS
             cnInt.Open()
             Dim pars(1) As SqlClient.SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@codiceOrdine", _codOrdine, SqlDbType.NChar, 16)
@@ -131,7 +131,7 @@ Public NotInheritable Class OrdineCliente
             Throw ex
         Finally
             ' KillConn runs whether or not the call succeeded.
-            DBG.KillConn(cnInt)
+            GestioneDB.KillConn(cnInt)
         End Try
     End Sub
     ''' <summary>
@@ -162,7 +162,7 @@ Public NotInheritable Class OrdineCliente
 
         Dim cnInt As New SqlClient.SqlConnection
         Try
-            cnInt.ConnectionString = DBG.CNS
+            cnInt.ConnectionString = GestioneDB.CNS
             cnInt.Open()
             Dim pars(4) As SqlClient.SqlParameter
             pars(0) = GestioneDB.GetPar__IN("@idRigaConto", idRigaConto, SqlDbType.BigInt, 0)
@@ -177,7 +177,7 @@ Public NotInheritable Class OrdineCliente
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cnInt)
+            GestioneDB.KillConn(cnInt)
         End Try
     End Sub
 

@@ -125,6 +125,13 @@ Public Class PanelTouch2
         Dim immagine As Image
         Dim codice As String
         Dim identita As Object
+        ''' <summary>
+        ''' Font of the text (PanelTouch of A013). An empty FONT_Name keeps Arial 14. FONT_Centrato
+        ''' centres the text over the whole button also when it has an icon.
+        ''' </summary>
+        Dim FONT_Name As String
+        Dim FONT_Size As Integer
+        Dim FONT_Centrato As Boolean
     End Structure
 #End Region
 
@@ -164,6 +171,9 @@ Public Class PanelTouch2
         Private _codice As String = ""
         Private _identita As Object = Nothing
         Private _imagePath As String = ""
+        Public FONT_Name As String = ""
+        Public FONT_Size As Integer = 14
+        Public FONT_Centrato As Boolean = False
 #End Region
 
 #Region " Proprieta' Pubbliche del PictureTouch "
@@ -425,11 +435,12 @@ Public Class PanelTouch2
                     Dim iconHight As Single = 5.0F
                     pe.Graphics.DrawImage(_icon, 0.0F + iconWidth, 0.0F + iconHight, Me.Width - 2 * iconWidth, Me.Height - 2 * iconHight)
                     Dim layoutRettangolo_testoF As New RectangleF(0, Me.Height * 0.6, Me.Width, Me.Height * 0.4)
+                    If FONT_Centrato Then layoutRettangolo_testoF = New RectangleF(0, 0, Me.Width, Me.Height)
                     Dim testoFormat As New StringFormat(StringFormatFlags.LineLimit)
                     testoFormat.Alignment = StringAlignment.Center
                     testoFormat.LineAlignment = StringAlignment.Center
 
-                    Dim fontStringa As New Font("Arial", 14, FontStyle.Regular)
+                    Dim fontStringa As Font = FontTesto()
                     Dim Z As Integer = 0
                     Z = PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
                     PaintScriviStringa(pe, Me.TESTO, fontStringa, Brushes.Black, layoutRettangolo_testoF, testoFormat, True, Brushes.White)
@@ -447,7 +458,7 @@ Public Class PanelTouch2
                     testoFormat.Alignment = StringAlignment.Center
                     testoFormat.LineAlignment = StringAlignment.Center
 
-                    Dim fontStringa As New Font("Arial", 14, FontStyle.Regular)
+                    Dim fontStringa As Font = FontTesto()
                     Dim Z As Integer = 0
                     Z = PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
                     PaintScriviStringa(pe, Me.TESTO, fontStringa, Brushes.Black, layoutRettangolo_testoF, testoFormat, True, Brushes.White)
@@ -456,6 +467,11 @@ Public Class PanelTouch2
                 Throw ex
             End Try
         End Sub
+
+        Private Function FontTesto() As Font
+            If String.IsNullOrEmpty(FONT_Name) Or FONT_Size <= 0 Then Return New Font("Arial", 14, FontStyle.Regular)
+            Return New Font(FONT_Name, FONT_Size, FontStyle.Regular)
+        End Function
 
         ''' <summary>
         ''' Shrinks the font by a quarter while the wrapped text is taller than the rectangle and
@@ -763,6 +779,9 @@ Public Class PanelTouch2
                 .FORMA = pulsToAdd.forma
                 .XINGRID = pulsToAdd.posX
                 .YINGRID = pulsToAdd.posY
+                .FONT_Name = pulsToAdd.FONT_Name
+                .FONT_Size = pulsToAdd.FONT_Size
+                .FONT_Centrato = pulsToAdd.FONT_Centrato
 
                 .Left = Me.WMIN * (pulsToAdd.posX - 1)
                 .Top = Me.HMIN * (pulsToAdd.posY - 1)
@@ -844,6 +863,7 @@ Public Class PanelTouch2
                     .pathImmagine = Pic.ICONPATH
                     .immagine = Pic.ICON
                     .codice = Pic.CODICE
+                    .FONT_Name = Pic.FONT_Name : .FONT_Size = Pic.FONT_Size : .FONT_Centrato = Pic.FONT_Centrato
                     ' identita is stored on each button but always returned as Nothing in the
                     ' PULSANTE passed to events.
                     .identita = Nothing
@@ -875,6 +895,7 @@ Public Class PanelTouch2
                     .pathImmagine = Pic.ICONPATH
                     .immagine = Pic.ICON
                     .codice = Pic.CODICE
+                    .FONT_Name = Pic.FONT_Name : .FONT_Size = Pic.FONT_Size : .FONT_Centrato = Pic.FONT_Centrato
                     .identita = Nothing
                 End With
                 RaiseEvent PULSANTE_CLICK(p)
@@ -1001,6 +1022,7 @@ Public Class PanelTouch2
                             .pathImmagine = _ControlloRichiedente.ICONPATH
                             .immagine = _ControlloRichiedente.ICON
                             .codice = _ControlloRichiedente.CODICE
+                            .FONT_Name = _ControlloRichiedente.FONT_Name : .FONT_Size = _ControlloRichiedente.FONT_Size : .FONT_Centrato = _ControlloRichiedente.FONT_Centrato
                             .identita = Nothing
                         End With
                         ' Raised after the button is updated. pulsanteNew already carries the new

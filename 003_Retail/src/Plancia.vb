@@ -78,9 +78,9 @@ Public NotInheritable Class Plancia
     ' DICHIARAZ. STAMPANTI NON FISCALE
     '
     Private Shared Classe_NFI_DI_SISTEMA As New NFI_STAMPANTE_SISTEMA
-    Private Shared Classe_NFI_DI_SISTEMA_CM As New NFI_STAMPANTE_SISTEMA_CM
+    Private Shared Classe_NFI_DI_SISTEMA_CM As New NFI_STAMPANTE_SISTEMA
     Private Shared Classe_FIS_RCH_MULTISERVIZIO As New FIS_RCH_MULTISERVIZIO
-    Private Shared Classe_FIS_EPSON_T86F As New FIS_EPSON_T86F
+    Private Shared Classe_FIS_EPSON_T86F As New FIS_EPSONFPMATE
     '
     Private Shared IfG As InterfacciaGenerale = Nothing
     '

@@ -75,7 +75,7 @@ Public Class Queen
             _SYNC = False
         End Set
     End Property
-    Default Public Property FIELDS(nomeCampo As String) As Object
+    Default Public Property Item(nomeCampo As String) As Object
         Get
             Return _DicCAMPI.Item(nomeCampo)
         End Get
@@ -134,12 +134,12 @@ Public Class Queen
         Dim dr As DataRow
 
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
             trans = Nothing
 
             'recupero struttura tebella eccetto metacampi
-            DBG.FillDTByCMD(conn, trans,
+            GestioneDB.FillDTByCMD(conn, trans,
                             "SELECT name,system_type_id " &
                             "FROM sys.columns " &
                             "WHERE OBJECT_NAME(object_id) = '" & Replace(_TABLENAME, "'", "''") & "' AND name NOT IN (SELECT FIELDNAME FROM " & DBConst_TB_FIELDS & ");", _dtSTRUCTURE)
@@ -161,7 +161,7 @@ Public Class Queen
         Catch ex As Exception
             Throw (ex)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -180,11 +180,11 @@ Public Class Queen
         Try
             'Apertura connessione
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS
+                conn.ConnectionString = GestioneDB.CNS
                 conn.Open()
             End If
 
-            DBG.FillRDByCMD(conn, tran,
+            GestioneDB.FillRDByCMD(conn, tran,
                             "SELECT * FROM " & _TABLENAME & " WHERE ID = '" & Replace(_ID.Trim, "'", "''") & "';",
                             reader)
 
@@ -220,7 +220,7 @@ Public Class Queen
         Finally
             'Chiusura
             If IsNothing(tran) Then
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End If
         End Try
     End Sub
@@ -249,14 +249,14 @@ Public Class Queen
         Try
             'Apertura connessione
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS
+                conn.ConnectionString = GestioneDB.CNS
                 conn.Open()
             End If
             '----------------------------------------------------------------------------------------------------
             'Calcolo l'ID consecutivo
             '----------------------------------------------------------------------------------------------------
             risultatoSCALAR = Nothing
-            DBG.ExecCMDScalar(conn, tran,
+            GestioneDB.ExecCMDScalar(conn, tran,
                               "SET DATEFORMAT dmy; SET LANGUAGE italian; SELECT" & vbTab &
                               "ISNULL(MAX(CAST(SUBSTRING(ID,9,8) AS INT)),0) + 1 " &
                               "FROM " & _TABLENAME & ";",
@@ -277,11 +277,11 @@ Public Class Queen
             nuovoID = _IDPrefix & PaddingSTRING & progressivo.ToString
 
             ReDim pArray(2)
-            pArray(0) = DBG.GP_I_O("@DEFAULTVALUE", _DEFAULTVALUE, SqlDbType.Bit)
-            pArray(1) = DBG.GP__IN("@UTENTE", _UTENTE, SqlDbType.NVarChar, 16)
-            pArray(2) = DBG.GP__IN("@TABLENAME", _TABLENAME, SqlDbType.NVarChar, 200)
+            pArray(0) = GestioneDB.GetPar_I_O("@DEFAULTVALUE", _DEFAULTVALUE, SqlDbType.Bit)
+            pArray(1) = GestioneDB.GetPar__IN("@UTENTE", _UTENTE, SqlDbType.NVarChar, 16)
+            pArray(2) = GestioneDB.GetPar__IN("@TABLENAME", _TABLENAME, SqlDbType.NVarChar, 200)
 
-            DBG.ExecSP(conn, tran, DBConst_SP_DEFAULT_ON_INSERT, pArray)
+            GestioneDB.EseguiSPInTransazione(conn, tran, DBConst_SP_DEFAULT_ON_INSERT, pArray)
             _DEFAULTVALUE = CBool(pArray(0).Value)
 
             '----------------------------------------------------------------------------------------------------
@@ -333,7 +333,7 @@ Public Class Queen
             '----------------------------------------------------------------------------------------------------
             'esecuzione del comando di INSERT
             '----------------------------------------------------------------------------------------------------
-            DBG.ExecCMD(conn, tran, stringaSQL_1)
+            GestioneDB.ExecCMD(conn, tran, stringaSQL_1)
             _ID = nuovoID
             Get_DB(conn, tran)
 
@@ -342,7 +342,7 @@ Public Class Queen
         Finally
             'Chiusura
             If IsNothing(tran) Then
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End If
         End Try
     End Sub
@@ -371,20 +371,20 @@ Public Class Queen
 
             'Apertura connessione
             If IsNothing(tran) Then
-                conn.ConnectionString = DBG.CNS
+                conn.ConnectionString = GestioneDB.CNS
                 conn.Open()
             End If
             '----------------------------------------------------------------------------------------------------
             'Dichiarazione parametri della chiamata alla Stored Procedure di UPDATE in Default
             '----------------------------------------------------------------------------------------------------
             ReDim pArray(4)
-            pArray(0) = DBG.GP__IN("@ID", _ID, SqlDbType.NVarChar, 16)
-            pArray(1) = DBG.GP_I_O("@DEFAULTVALUE", _DEFAULTVALUE, SqlDbType.Bit)
-            pArray(2) = DBG.GP__IN("@UTENTE", _UTENTE, SqlDbType.NVarChar, 16)
-            pArray(3) = DBG.GP__IN("@ELIMINATO", _ELIMINATO, SqlDbType.Bit)
-            pArray(4) = DBG.GP__IN("@TABLENAME", _TABLENAME, SqlDbType.NVarChar, 200)
+            pArray(0) = GestioneDB.GetPar__IN("@ID", _ID, SqlDbType.NVarChar, 16)
+            pArray(1) = GestioneDB.GetPar_I_O("@DEFAULTVALUE", _DEFAULTVALUE, SqlDbType.Bit)
+            pArray(2) = GestioneDB.GetPar__IN("@UTENTE", _UTENTE, SqlDbType.NVarChar, 16)
+            pArray(3) = GestioneDB.GetPar__IN("@ELIMINATO", _ELIMINATO, SqlDbType.Bit)
+            pArray(4) = GestioneDB.GetPar__IN("@TABLENAME", _TABLENAME, SqlDbType.NVarChar, 200)
 
-            DBG.ExecSP(conn, tran, DBConst_SP_DEFAULT_ON_UPDATE, pArray)
+            GestioneDB.EseguiSPInTransazione(conn, tran, DBConst_SP_DEFAULT_ON_UPDATE, pArray)
             _DEFAULTVALUE = CBool(pArray(1).Value)
 
             '----------------------------------------------------------------------------------------------------
@@ -431,7 +431,7 @@ Public Class Queen
             '----------------------------------------------------------------------------------------------------
             'esecuzione del comando di UPDATE
             '----------------------------------------------------------------------------------------------------
-            DBG.ExecCMD(conn, tran, stringaSQL)
+            GestioneDB.ExecCMD(conn, tran, stringaSQL)
             Get_DB(conn, tran)
 
         Catch ex As Exception
@@ -439,7 +439,7 @@ Public Class Queen
         Finally
             'Chiusura
             If IsNothing(tran) Then
-                DBG.KillConn(conn)
+                GestioneDB.KillConn(conn)
             End If
         End Try
 
@@ -519,22 +519,22 @@ Public Class Queen
 
         dt.Clear()
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
             ReDim parm(2)
-            parm(0) = DBG.GP__IN("@AUX", "", SqlDbType.NVarChar, 16)
-            parm(1) = DBG.GP__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
-            parm(2) = DBG.GP__IN("@ricercaPer", ricercaPer, SqlDbType.Int)
+            parm(0) = GestioneDB.GetPar__IN("@AUX", "", SqlDbType.NVarChar, 16)
+            parm(1) = GestioneDB.GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
+            parm(2) = GestioneDB.GetPar__IN("@ricercaPer", ricercaPer, SqlDbType.Int)
 
-            DBG.FillDTBySP(conn, Nothing,
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing,
                            "SP_" & nomeTabella & "_SELECT_FULL",
                            parm, dt)
 
         Catch ex As Exception
             Throw (ex)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return dt
@@ -545,17 +545,17 @@ Public Class Queen
 
         dt.Clear()
         Try
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
-            DBG.FillDTByCMD(conn, Nothing,
+            GestioneDB.FillDTByCMD(conn, Nothing,
                            "SELECT * FROM " & nomeTabella & " WHERE DENOMINAZIONE LIKE('" & Replace(filtro, "'", "''") & "' + '%') AND ELIMINATO = 0 ORDER BY DENOMINAZIONE;",
                            dt)
 
         Catch ex As Exception
             Throw (ex)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return dt
@@ -574,10 +574,10 @@ Public Class Queen
             'Se non ho un SocietaPM di riferimento esco ritornando una matrice uguale a NOTHING
             If IDmotherValue.Trim = "" Then Exit Sub
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
-            DBG.FillDTByCMD(conn, trans,
+            GestioneDB.FillDTByCMD(conn, trans,
                             "SELECT " & bridgeTable & ".ID FROM " & bridgeTable & "," & childTable &
                             " WHERE " &
                                 bridgeTable & "." & IDmotherName & " = '" & Replace(IDmotherValue, "'", "''") & "' AND " & bridgeTable & ".ELIMINATO = 0 AND " &
@@ -599,7 +599,7 @@ Public Class Queen
         Catch ex As Exception
             Throw (ex)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
     Public Shared Sub FormatMatrixBridge2(ByVal IDmotherName As String, ByVal IDmotherValue As String, ByVal bridgeTable As String, ByVal orderByString As String, ByRef matriceEntita() As Queen)
@@ -615,10 +615,10 @@ Public Class Queen
             'Se non ho un SocietaPM di riferimento esco ritornando una matrice uguale a NOTHING
             If IDmotherValue.Trim = "" Then Exit Sub
 
-            conn.ConnectionString = DBG.CNS
+            conn.ConnectionString = GestioneDB.CNS
             conn.Open()
 
-            DBG.FillDTByCMD(conn, trans,
+            GestioneDB.FillDTByCMD(conn, trans,
                             "SELECT * FROM " & bridgeTable &
                             " WHERE " &
                                 bridgeTable & "." & IDmotherName & " = '" & Replace(IDmotherValue, "'", "''") & "' AND " & bridgeTable & ".ELIMINATO = 0 " &
@@ -639,7 +639,7 @@ Public Class Queen
         Catch ex As Exception
             Throw (ex)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
     Public Shared Sub AddNewMatrixElement(ByRef matriceEntita() As Queen, ByVal entityTable As String)
@@ -694,7 +694,7 @@ Public Class Queen
             For nIdx = 0 To UBound(matriceEntita)
                 With matriceEntita(nIdx)
                     'inizializzazione campi di Entità
-                    .FIELDS(nomeCampo) = valoreCampo
+                    .Item(nomeCampo) = valoreCampo
                 End With
             Next
         Catch ex As Exception
@@ -748,7 +748,7 @@ Public Class Queen
                 If exceptionID.Trim = "" Then
                     'Caso INSERIMENTO (non ho un ID da cui escludere l'entità)
                     For nIdx As Integer = 0 To UBound(matriceEntita)
-                        If matriceEntita(nIdx).FIELDS(fieldName) = fieldValueSTRING _
+                        If matriceEntita(nIdx).Item(fieldName) = fieldValueSTRING _
                             AndAlso matriceEntita(nIdx).LOGICALDELETED = False Then
                             univoco = False
                             Exit Try
@@ -757,7 +757,7 @@ Public Class Queen
                 Else
                     'Caso MODIFICA
                     For nIdx As Integer = 0 To UBound(matriceEntita)
-                        If matriceEntita(nIdx).FIELDS(fieldName) = fieldValueSTRING _
+                        If matriceEntita(nIdx).Item(fieldName) = fieldValueSTRING _
                             AndAlso matriceEntita(nIdx).ID.Trim <> exceptionID.Trim _
                             AndAlso matriceEntita(nIdx).LOGICALDELETED = False Then
                             univoco = False
@@ -773,18 +773,18 @@ Public Class Queen
             'Se la matrice è vuota ma non ho un ID vuol dire che il Utente c'è in DB, ma non è su matrice.
             '------------------------------------------------------------
             If entityTable.Trim <> "" Then
-                conn.ConnectionString = DBG.CNS
+                conn.ConnectionString = GestioneDB.CNS
                 conn.Open()
 
                 If exceptionID.Trim = "" Then
                     'Caso INSERIMENTO (non ho un ID da cui escludere l'entità)
-                    DBG.FillDTByCMD(conn, trans,
+                    GestioneDB.FillDTByCMD(conn, trans,
                                     "SELECT " & entityTable & ".ID FROM " & entityTable &
                                     " WHERE " & entityTable & "." & fieldName & " = '" & Replace(fieldValueSTRING, "'", "''") & "' AND " & entityTable & ".ELIMINATO = 0;",
                                    dt)
                 Else
                     'Caso MODIFICA
-                    DBG.FillDTByCMD(conn, trans,
+                    GestioneDB.FillDTByCMD(conn, trans,
                                     "SELECT " & entityTable & ".ID FROM " & entityTable &
                                     " WHERE " & entityTable & "." & fieldName & " = '" & Replace(fieldValueSTRING, "'", "''") & "' AND " & entityTable & ".ID <> '" & Replace(exceptionID.Trim, "'", "''") & "' AND " & entityTable & ".ELIMINATO = 0;",
                                    dt)
@@ -800,7 +800,7 @@ Public Class Queen
         Catch ex As Exception
             Throw (ex)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
 
         Return univoco

@@ -333,7 +333,7 @@ Partial Public Class ReportViewer
             ' The connection object is created once and then reused. Its connection string is set
             ' again before every Open.
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = DBG.CNS
+            _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
 
             command = _conn.CreateCommand
@@ -357,7 +357,7 @@ Partial Public Class ReportViewer
         Finally
             ' Finally also runs after the Exit Sub in the Try block, so the connection is released
             ' on both the success and the error path.
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
         End Try
     End Sub
 

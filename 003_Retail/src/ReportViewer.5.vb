@@ -5,7 +5,7 @@ Partial Public Class ReportViewer
 #Region "Fill report"
     ''' <summary>
     ''' Loads the rows for the report chosen in _reportToView into the matching table of
-    ''' _dsMivoDor, over one connection shared by every adapter in the chosen case. Each table name
+    ''' _dsRefTeg, over one connection shared by every adapter in the chosen case. Each table name
     ''' passed to tables.Item must match the dataset table the report is bound to. A report value
     ''' with no Case, or with an empty Case, leaves the dataset as it was.
     ''' </summary>
@@ -19,11 +19,11 @@ Partial Public Class ReportViewer
         ' already open connection open after Fill, so cases with two fills do not reopen it. The
         ' Finally block closes it.
         cn.Open()
-        Dim tables As System.Data.DataTableCollection = _dsMivoDor.Tables
+        Dim tables As System.Data.DataTableCollection = _dsRefTeg.Tables
         ' Stored procedure results may not satisfy the keys or non-null columns declared in the
         ' typed dataset. With constraints off, Fill does not throw ConstraintException for such
         ' rows. Nothing in this method turns them back on.
-        _dsMivoDor.EnforceConstraints = False
+        _dsRefTeg.EnforceConstraints = False
         Try
             Select Case _reportToView
                 Case _Enumerazioni.Report.LISTAARTICOLICONFEZIONIINDATA, _Enumerazioni.Report.LISTAARTICOLICONFEZIONIINDATAALLAZIENDE

@@ -25,7 +25,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -50,7 +50,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -129,7 +129,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -166,7 +166,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -215,7 +215,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -273,7 +273,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -325,7 +325,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -354,7 +354,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand
@@ -396,7 +396,7 @@ Partial Public Class ReportViewer
                 _conn = New SqlConnection
             End If
             With _conn
-                .ConnectionString = DBG.CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
             Dim cmd As SqlCommand = _conn.CreateCommand

@@ -15,7 +15,7 @@ Partial Public Class ReportViewer
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
             ' SqlConnection rejects a ConnectionString change while open, so this relies on
             ' KillConn having closed the connection after the previous call.
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -53,7 +53,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -83,7 +83,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -113,7 +113,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -144,7 +144,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -173,7 +173,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -202,7 +202,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -231,7 +231,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -257,7 +257,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -283,7 +283,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
             Dim retValue As SqlClient.SqlParameter
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -317,7 +317,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
 
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD
@@ -350,7 +350,7 @@ Partial Public Class ReportViewer
             Dim CMD As SqlClient.SqlCommand
 
             If IsNothing(_conn) = True Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             CMD = _conn.CreateCommand
             With CMD

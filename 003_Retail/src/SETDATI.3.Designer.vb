@@ -5,7 +5,7 @@ Partial Public Class SETDATI
     Inherits Global.System.Data.DataSet
     
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-    Friend Sub InitVars(ByVal initTable As Boolean)
+    Friend Overloads Sub InitVars(ByVal initTable As Boolean)
         Me.tableRPT_FATTURASEMPLIFICATA = CType(MyBase.Tables("RPT_FATTURASEMPLIFICATA"),RPT_FATTURASEMPLIFICATADataTable)
         If (initTable = true) Then
             If (Not (Me.tableRPT_FATTURASEMPLIFICATA) Is Nothing) Then

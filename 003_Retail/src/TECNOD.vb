@@ -165,7 +165,7 @@ Public Class TECNOD
 
             ' The rows are copied into DTListStoredSells and the connection is closed before
             ' the loop, so the loop works on memory only.
-            Using connectionDB As New SqlConnection(DBG.CNS(0))
+            Using connectionDB As New SqlConnection(GestioneDB.CNS(0))
                 connectionDB.Open()
 
                 Dim arPar(0) As SqlClient.SqlParameter

@@ -106,8 +106,8 @@ Public Class V006_CommonKeypad
                    ByVal consentiNegativi As Boolean, ByVal consentiVirgola As Boolean,
                    ByVal consentiPercentuale As Boolean, ByVal maxDecimaliConsentiti As Integer,
                    ByVal flagNumeroNegativo As Boolean, ByVal flagInPercentuale As Boolean,
-                   ByVal variazioneMode As Integer,
-                   ByVal passwordMode As Boolean, ByVal cleanAtFirstClick As Boolean, Optional ByVal virgolaMobile As Boolean = False)
+                   Optional ByVal variazioneMode As Integer = 0,
+                   Optional ByVal passwordMode As Boolean = False, Optional ByVal cleanAtFirstClick As Boolean = True, Optional ByVal virgolaMobile As Boolean = False)
         Try
 
             ' Chiamata richiesta da Progettazione Windows Form.
@@ -239,7 +239,7 @@ Public Class V006_CommonKeypad
                 Throw New Exception("Error on cleaning GC.")
             End If
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("0")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -267,7 +267,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("1")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -279,7 +279,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("2")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -291,7 +291,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("3")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -303,7 +303,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("4")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -315,7 +315,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("5")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -327,7 +327,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("6")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -339,7 +339,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("7")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -351,7 +351,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("8")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -363,7 +363,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiCifra("9")
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -375,7 +375,7 @@ Public Class V006_CommonKeypad
             End If
             AggiungiVirgola()
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -386,7 +386,7 @@ Public Class V006_CommonKeypad
             End If
             Resetta()
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -397,7 +397,7 @@ Public Class V006_CommonKeypad
             End If
             PositivoNegativo()
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -408,7 +408,7 @@ Public Class V006_CommonKeypad
             End If
             RimuoviCarattere()
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -426,7 +426,7 @@ Public Class V006_CommonKeypad
             _flagInPercentuale = Not _flagInPercentuale
             Me.valore = Me.valore
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
 
     End Sub
@@ -440,7 +440,7 @@ Public Class V006_CommonKeypad
             _flagSuSingolo = True
             Me.valore = Me.valore
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -451,7 +451,7 @@ Public Class V006_CommonKeypad
             _flagSuSingolo = False
             Me.valore = Me.valore
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -464,7 +464,7 @@ Public Class V006_CommonKeypad
             _valoreConfermato = True
             Me.Close()
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -472,7 +472,7 @@ Public Class V006_CommonKeypad
         Try
             Me.Close()
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 #End Region
@@ -531,7 +531,7 @@ Public Class V006_CommonKeypad
                 End If
             End If
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -570,7 +570,7 @@ Public Class V006_CommonKeypad
                 End If
             End If
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -589,7 +589,7 @@ Public Class V006_CommonKeypad
                 Me.valore = Decimal.Parse(Replace(_stringaNumero, ",", ""))
             End If
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -615,7 +615,7 @@ Public Class V006_CommonKeypad
                 End If
             End If
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -635,7 +635,7 @@ Public Class V006_CommonKeypad
             End If
             Me.valore = Decimal.Parse(_stringaNumero)
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -681,7 +681,7 @@ Public Class V006_CommonKeypad
 
             End Select
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
@@ -691,7 +691,7 @@ Public Class V006_CommonKeypad
             ' KeyDown is wired to GestionePressioneTasti.
             _btnInvio.Focus()
         Catch ex As Exception
-            PrOgrAmMaZiOnE.Msg.Err(PrOgrAmMaZiOnE.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Retail.Msg.Err(Retail.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 #End Region

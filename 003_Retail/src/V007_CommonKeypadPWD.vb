@@ -152,7 +152,7 @@ Partial Public Class V007_CommonKeypadPWD
                                                              _VG_SCALING_antisbordo,
                                                              374, 362)
 
-                If _VG_errMode = msgModeLevel.DBG Then
+                If _VG_errMode = enErrorMode.eM_Debug Then
 
 
                 End If

@@ -72,19 +72,19 @@ Public Class Vendite
         Dim ts As SqlTransaction = Nothing
 
         Try
-            cn.ConnectionString = DBG.getConstr
+            cn.ConnectionString = GestioneDB.CNS
             cn.Open()
             ' Reads without waiting on locks held by other sessions, so rows still being written
             ' elsewhere can be picked up.
             ts = cn.BeginTransaction(IsolationLevel.ReadUncommitted)
             Dim PARAM(4) As SqlParameter
-            PARAM(0) = DBG.GP_OUT("@ultimaRigaScontriniDaEsportare", 0, SqlDbType.Int)
-            PARAM(1) = DBG.GP_OUT("@msg", String.Empty, SqlDbType.VarChar, 4000)
-            PARAM(2) = DBG.GP__IN("@tipoExport", _VG_SMARTEDI_ENABLED_TYPE, SqlDbType.TinyInt)
-            PARAM(3) = DBG.GP__IN("@dl", _dl, SqlDbType.VarChar, 3)
-            PARAM(4) = DBG.GP__IN("@pv", _pv, SqlDbType.VarChar, 4)
+            PARAM(0) = GestioneDB.GetPar_OUT("@ultimaRigaScontriniDaEsportare", 0, SqlDbType.Int)
+            PARAM(1) = GestioneDB.GetPar_OUT("@msg", String.Empty, SqlDbType.VarChar, 4000)
+            PARAM(2) = GestioneDB.GetPar__IN("@tipoExport", _VG_SMARTEDI_ENABLED_TYPE, SqlDbType.TinyInt)
+            PARAM(3) = GestioneDB.GetPar__IN("@dl", _dl, SqlDbType.VarChar, 3)
+            PARAM(4) = GestioneDB.GetPar__IN("@pv", _pv, SqlDbType.VarChar, 4)
 
-            DBG.FillRDBySP(cn, ts, "SP_SMARTEDI_MOVIMENTI", PARAM, rsVendite)
+            GestioneDB.FillReaderBySPInTransazione(cn, ts, "SP_SMARTEDI_MOVIMENTI", PARAM, rsVendite)
             ' A non-empty @msg from the procedure is raised as an exception with that text.
             If PARAM(1).Value <> String.Empty Then Throw New Exception(PARAM(1).Value)
             If Not rsVendite.HasRows Then Return
@@ -126,7 +126,7 @@ Public Class Vendite
             Throw exVendite
         Finally
             If Not IsNothing(rsVendite) Then rsVendite.Dispose()
-            Call DBG.KillConn(cn)
+            Call GestioneDB.KillConn(cn)
         End Try
     End Sub
 

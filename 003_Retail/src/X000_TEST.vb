@@ -581,10 +581,10 @@ Public Class X000_TEST
 
 
             'Azzero tutto sul database
-            Using conn As New SqlClient.SqlConnection(DBG.get_CNS)
+            Using conn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 conn.Open()
-                DBG.ExecCMD(conn, Nothing, "DELETE Z0_ARCHIVIO_COMUNI WHERE UTENTE = '##STATICO';", 0)
-                DBG.INSERT_BULK(conn, DT_TO_CARICARE, 12, "Z0_ARCHIVIO_COMUNI")
+                GestioneDB.ExecCMD(conn, Nothing, "DELETE Z0_ARCHIVIO_COMUNI WHERE UTENTE = '##STATICO';", 0)
+                GestioneDB.INSERT_BULK(conn, DT_TO_CARICARE, 12, "Z0_ARCHIVIO_COMUNI")
                 conn.Close()
             End Using
 
@@ -646,12 +646,12 @@ Public Class X000_TEST
 
 
             'Azzero tutto sul database
-            Using conn As New SqlClient.SqlConnection(DBG.get_CNS)
+            Using conn As New SqlClient.SqlConnection(GestioneDB.CNS)
                 conn.Open()
-                DBG.ExecCMD(conn, Nothing, "DELETE Z0_ARCHIVIO_BANCHE_AGENZIE WHERE UTENTE = '##STATICO';", 0)
-                DBG.INSERT_BULK(conn, DT_TO_CARICARE, 12, "Z0_ARCHIVIO_BANCHE_AGENZIE")
+                GestioneDB.ExecCMD(conn, Nothing, "DELETE Z0_ARCHIVIO_BANCHE_AGENZIE WHERE UTENTE = '##STATICO';", 0)
+                GestioneDB.INSERT_BULK(conn, DT_TO_CARICARE, 12, "Z0_ARCHIVIO_BANCHE_AGENZIE")
                 Dim sql As String = "UPDATE Z0_ARCHIVIO_BANCHE_AGENZIE SET COMUNE = ISNULL((SELECT TOP(1) COMUNE FROM Z0_ARCHIVIO_COMUNI WHERE Z0_ARCHIVIO_COMUNI.CAP = Z0_ARCHIVIO_BANCHE_AGENZIE.CAP),''),PROVINCIA = ISNULL((SELECT TOP(1) TARGA FROM Z0_ARCHIVIO_COMUNI WHERE Z0_ARCHIVIO_COMUNI.CAP = Z0_ARCHIVIO_BANCHE_AGENZIE.CAP),'');"
-                DBG.ExecCMD(conn, Nothing, sql, 0)
+                GestioneDB.ExecCMD(conn, Nothing, sql, 0)
                 sql = "UPDATE Z0_ARCHIVIO_BANCHE_AGENZIE SET COMUNE = " & _
                         vbTab & "CASE  (SELECT ISNULL((SELECT COMUNE FROM Z0_ARCHIVIO_COMUNI WHERE CAP = Z0_ARCHIVIO_BANCHE_AGENZIE.CAP AND ELIMINATO = 0),'')) " & _
                             vbTab & "WHEN '' THEN " & _
@@ -668,7 +668,7 @@ Public Class X000_TEST
                         vbTab & "ELSE (SELECT TARGA FROM Z0_ARCHIVIO_COMUNI WHERE CAP = Z0_ARCHIVIO_BANCHE_AGENZIE.CAP AND ELIMINATO = 0) END " & _
                         vbTab & "WHERE COMUNE = '' "
 
-                DBG.ExecCMD(conn, Nothing, sql, 0)
+                GestioneDB.ExecCMD(conn, Nothing, sql, 0)
                 conn.Close()
             End Using
 
@@ -763,20 +763,20 @@ Public Class X000_TEST
         Dim dt As New DataTable("MAPPA")
         Try
             With con
-                .ConnectionString = DBG.get_CNS()
+                .ConnectionString = GestioneDB.CNS()
                 .Open()
                 Dim PARS(3) As SqlClient.SqlParameter
                 PARS(0) = GestioneDB.GetPar__IN("@ID_MAP", id_map, SqlDbType.SmallInt)
                 PARS(1) = GestioneDB.GetPar__IN("@DAL", dal, SqlDbType.DateTime)
                 PARS(2) = GestioneDB.GetPar__IN("@AL", al, SqlDbType.DateTime)
                 PARS(3) = GestioneDB.GetPar__IN("@TODAY", oggi, SqlDbType.DateTime)
-                DBG.FillDTBySP(con, Nothing, "Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", PARS, dt)
+                GestioneDB.FillDataTableBySPInTransazione(con, Nothing, "Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", PARS, dt)
             End With
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
             'chiusura della connessione
-            DBG.KillConn(con)
+            GestioneDB.KillConn(con)
         End Try
         Return dt
     End Function

@@ -245,7 +245,7 @@ Public Class X010_RicercaGeneralizzata
                             AddColonnaDGV(_dgvRicerca, "Denominazione", "DENOMINAZIONE", 600)
                         Case Else
                     End Select
-                Case 100
+                Case 100, 500
                     Select Case _ricercaPer
                         Case 1
                             _lblTitolo.Text = "RICERCA ARTICOLO PER DENOMINAZIONE"
@@ -672,7 +672,7 @@ Public Class X010_RicercaGeneralizzata
         _tabRISULTATI.Clear()
         Try
 
-            connection.ConnectionString = DBG.CNS(0)
+            connection.ConnectionString = GestioneDB.CNS(0)
             connection.Open()
             Select Case _storedSelezione
 
@@ -709,17 +709,17 @@ Public Class X010_RicercaGeneralizzata
                     ' Example: with 2 extras the array is MyParams(4), five slots, with the extras
                     ' in 3 and 4.
                     Dim MyParams(2 + countPSaggiuntivi) As SqlParameter
-                    MyParams(0) = GP__IN("@KAZI", AppParameters.Azienda, SqlDbType.NChar, 3)
-                    MyParams(1) = GP__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
-                    MyParams(2) = GP__IN("@ricercaPer", _ricercaPer, SqlDbType.Int)
+                    MyParams(0) = GetPar__IN("@KAZI", AppParameters.Azienda, SqlDbType.NChar, 3)
+                    MyParams(1) = GetPar__IN("@filtro", filtro, SqlDbType.NVarChar, 200)
+                    MyParams(2) = GetPar__IN("@ricercaPer", _ricercaPer, SqlDbType.Int)
                     If countPSaggiuntivi > 0 Then
                         ' The caller's SqlParameter objects are never handed to the call. Only
                         ' their name, value, type and size are read, on every search.
                         For i = 0 To UBound(_parametriAggiuntivi)
-                            MyParams(3 + i) = GP__IN(_parametriAggiuntivi(i).ParameterName, _parametriAggiuntivi(i).Value, _parametriAggiuntivi(i).SqlDbType, _parametriAggiuntivi(i).Size)
+                            MyParams(3 + i) = GetPar__IN(_parametriAggiuntivi(i).ParameterName, _parametriAggiuntivi(i).Value, _parametriAggiuntivi(i).SqlDbType, _parametriAggiuntivi(i).Size)
                         Next
                     End If
-                    FillDTBySP(connection, Nothing, _storedSelezione, MyParams, _tabRISULTATI)
+                    FillDataTableBySPInTransazione(connection, Nothing, _storedSelezione, MyParams, _tabRISULTATI)
 
             End Select
 
@@ -747,7 +747,7 @@ Public Class X010_RicercaGeneralizzata
         Finally
             ' Runs on success and on error, including the preloaded branch, which also opens a
             ' connection.
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
     End Sub
 

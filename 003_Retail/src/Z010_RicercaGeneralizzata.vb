@@ -64,7 +64,7 @@ Public Class Z010_RicercaGeneralizzata
 #Region " CORE "
 
 
-    Public Sub New(ByVal chiamante As Object, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal, ByVal nomeTabella As String, ByVal valueToReturned As _Enumerazioni.ValueCallerToReturned, ByVal modalita As _Enumerazioni.ModalityQuery, ByVal kFiltroRicerca As String)
+    Public Sub New(ByVal chiamante As Object, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal, ByVal nomeTabella As String, ByVal valueToReturned As _Enumerazioni.ValueCallerToReturned, ByVal modalita As _Enumerazioni.ModalityQuery, Optional ByVal kFiltroRicerca As String = "")
 
         MyBase.New()
 
@@ -120,7 +120,7 @@ Public Class Z010_RicercaGeneralizzata
             'carico i testi
             Call CaricaTesti()
 
-            If _VG_errMode = _Enumerazioni.ERRMODE.ASSERT Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             _ds = New DataSet
@@ -589,9 +589,9 @@ Public Class Z010_RicercaGeneralizzata
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
             ' Setting ConnectionString on an open SqlConnection throws, so _conn must be closed
             ' whenever a method that shares it starts. Every method here that opens _conn ends
-            ' with DBG.KillConn(_conn). None of them may be called while another one still has a
+            ' with GestioneDB.KillConn(_conn). None of them may be called while another one still has a
             ' reader open on _conn.
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
 
             'comando
@@ -674,7 +674,7 @@ Public Class Z010_RicercaGeneralizzata
         Finally
             ' This also runs after the Exit Sub taken when no company code is set, so the
             ' connection opened above is released on every path.
-            Call DBG.KillConn(_conn)
+            Call GestioneDB.KillConn(_conn)
         End Try
 
     End Sub
@@ -1273,7 +1273,7 @@ Label_CloseForm:
         Dim param As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1293,7 +1293,7 @@ Label_CloseForm:
         'eseguo la query
         cmd.ExecuteNonQuery()
         'chiudo connessione
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
 
         Return CType(param.Value, String)
 
@@ -1308,7 +1308,7 @@ Label_CloseForm:
         Dim param As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1328,7 +1328,7 @@ Label_CloseForm:
         'eseguo la query
         cmd.ExecuteNonQuery()
         'chiudo connessione
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
 
         Return CType(param.Value, String)
 
@@ -1343,7 +1343,7 @@ Label_CloseForm:
         Dim param As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1363,7 +1363,7 @@ Label_CloseForm:
         'eseguo la query
         cmd.ExecuteNonQuery()
         'chiudo connessione
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
 
         Return CType(param.Value, String)
     End Function
@@ -1377,7 +1377,7 @@ Label_CloseForm:
         Dim param As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1397,7 +1397,7 @@ Label_CloseForm:
         'eseguo la query
         cmd.ExecuteNonQuery()
         'chiudo connessione
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
 
         Return CType(param.Value, String)
     End Function
@@ -1413,7 +1413,7 @@ Label_CloseForm:
         Dim param As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1434,7 +1434,7 @@ Label_CloseForm:
         'eseguo la query
         cmd.ExecuteNonQuery()
         'chiudo connessione
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
 
         Return CType(param.Value, String)
     End Function
@@ -1449,7 +1449,7 @@ Label_CloseForm:
         Dim param As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1469,7 +1469,7 @@ Label_CloseForm:
         'eseguo la query
         cmd.ExecuteNonQuery()
         'chiudo connessione
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
 
         Return CType(param.Value, String)
     End Function
@@ -1490,7 +1490,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             'preparo comando
             cmd = conn.CreateCommand
@@ -1534,7 +1534,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return fornitore
@@ -1554,7 +1554,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             'preparo comando
             cmd = conn.CreateCommand
@@ -1581,7 +1581,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return _categoria
@@ -1595,7 +1595,7 @@ Label_CloseForm:
         Dim paramT As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1627,7 +1627,7 @@ Label_CloseForm:
         agio = CType(param.Value, Double)
 
         'chiudo connesssione
-        Call DBG.KillConn(conn)
+        Call GestioneDB.KillConn(conn)
 
     End Sub
 
@@ -1645,7 +1645,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             'preparo comando
             cmd = conn.CreateCommand
@@ -1669,7 +1669,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return _gruppo
@@ -1684,7 +1684,7 @@ Label_CloseForm:
         Dim param As New SqlClient.SqlParameter
 
         conn = New SqlClient.SqlConnection
-        conn.ConnectionString = DBG.get_CNS(0)
+        conn.ConnectionString = GestioneDB.CNS(0)
         conn.Open()
         'preparo comando
         cmd = conn.CreateCommand
@@ -1704,7 +1704,7 @@ Label_CloseForm:
         'eseguo la query
         cmd.ExecuteNonQuery()
         'chiudo connessione
-        DBG.KillConn(conn)
+        GestioneDB.KillConn(conn)
 
         Return CType(param.Value, String)
 
@@ -1728,7 +1728,7 @@ Label_CloseForm:
         Try
             'creo e apro connessione se non esisteva
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'preparo comando
             cmd = _conn.CreateCommand
@@ -1748,7 +1748,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(_conn)
+            Call GestioneDB.KillConn(_conn)
         End Try
 
 
@@ -1762,7 +1762,7 @@ Label_CloseForm:
         Try
             'creo e apro connessione se non esisteva
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'preparo comando
             cmd = _conn.CreateCommand
@@ -1781,7 +1781,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(_conn)
+            Call GestioneDB.KillConn(_conn)
         End Try
 
 
@@ -1797,7 +1797,7 @@ Label_CloseForm:
         Try
             'creo e apro connessione se non esisteva
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'preparo comando
             cmd = _conn.CreateCommand
@@ -1816,7 +1816,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(_conn)
+            Call GestioneDB.KillConn(_conn)
         End Try
 
 
@@ -1835,7 +1835,7 @@ Label_CloseForm:
         'creo nuova connessione
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
         'apro connessione
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         'creo comando
         cmd = _conn.CreateCommand
@@ -1900,7 +1900,7 @@ Label_CloseForm:
         End While
         'chiudo il reader e la connessione
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
 
         Return articolorestituito
 
@@ -1924,7 +1924,7 @@ Label_CloseForm:
             'creo connessione se non esisteva
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
             'apro connessione
-            _conn.ConnectionString = DBG.get_CNS(0)
+            _conn.ConnectionString = GestioneDB.CNS(0)
             _conn.Open()
             'preparo comando
             cmd = _conn.CreateCommand
@@ -1962,12 +1962,12 @@ Label_CloseForm:
             End While
             'chiudo il reader e la connessione
             rd.Close()
-            DBG.KillConn(_conn)
+            GestioneDB.KillConn(_conn)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(_conn)
+            Call GestioneDB.KillConn(_conn)
         End Try
         Return ArticoloEdicola
     End Function
@@ -1980,7 +1980,7 @@ Label_CloseForm:
         'creo nuova connessione
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
         'apro connessione
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         'creo comando
         cmd = _conn.CreateCommand
@@ -2023,7 +2023,7 @@ Label_CloseForm:
         End While
         'chiudo il reader e la connessione
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
 
         Return articolorestituito
 
@@ -2041,7 +2041,7 @@ Label_CloseForm:
 
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2061,7 +2061,7 @@ Label_CloseForm:
         End While
         rd.Close()
         'assegno valore a funzione
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
 
         Return barcode
     End Function
@@ -2077,7 +2077,7 @@ Label_CloseForm:
         Dim cmbs As _Strutture.ConfezioneQuantita
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2098,7 +2098,7 @@ Label_CloseForm:
         End While
         rd.Close()
         'assegno valore a funzione
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
 
         Return cmbs
     End Function
@@ -2110,7 +2110,7 @@ Label_CloseForm:
         Dim cm As _Strutture.Confezione
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2154,7 +2154,7 @@ Label_CloseForm:
             cm = f
         End While
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
 
         'assegno valore a funzione
         Return cm
@@ -2172,7 +2172,7 @@ Label_CloseForm:
         Dim cmbs As _Strutture.Confezione
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2211,7 +2211,7 @@ Label_CloseForm:
             cmbs = c
         End While
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
         'assegno valore a funzione
         Return cmbs
     End Function
@@ -2226,7 +2226,7 @@ Label_CloseForm:
         Dim tipo As _Strutture.TipologiePagamenti
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2246,7 +2246,7 @@ Label_CloseForm:
             tipo = t
         End While
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
         'assegno valore a funzione
         Return tipo
     End Function
@@ -2260,7 +2260,7 @@ Label_CloseForm:
         Dim _settore As _Strutture.Settore
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2277,7 +2277,7 @@ Label_CloseForm:
             End With
         End While
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
         'assegno valore a funzione
         Return _settore
     End Function
@@ -2289,7 +2289,7 @@ Label_CloseForm:
         Dim _marca As _Strutture.Marca
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2306,7 +2306,7 @@ Label_CloseForm:
             End With
         End While
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
         'assegno valore a funzione
         Return _marca
     End Function
@@ -2325,7 +2325,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             'preparo comando
             cmd = conn.CreateCommand
@@ -2360,7 +2360,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return _vettore
@@ -2378,7 +2378,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             'inizializzo vettore da restituire
@@ -2448,7 +2448,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return op
@@ -2477,7 +2477,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             'inizializzo vettore da restituire
@@ -2566,7 +2566,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return cl
@@ -2585,7 +2585,7 @@ Label_CloseForm:
         conn = Nothing
         Try
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             emo = Nothing
@@ -2634,7 +2634,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return emo
@@ -2654,7 +2654,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             'inizializzo vettore da restituire
@@ -2686,7 +2686,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return tur
@@ -2704,7 +2704,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             'inizializzo vettore da restituire
@@ -2744,7 +2744,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return art
@@ -2761,7 +2761,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             'inizializzo vettore da restituire
@@ -2793,20 +2793,20 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return val
     End Function
 
     ''' <summary>
-    ''' Shared, so it needs no instance. The Using disposes the connection even after DBG.KillConn
+    ''' Shared, so it needs no instance. The Using disposes the connection even after GestioneDB.KillConn
     ''' has run, and the Return inside the Using still disposes it.
     ''' </summary>
     Shared Function GetFullPostazioneByCode(ByVal code As String) As _Strutture.Postazione
 
         Using conn As New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim cmd As SqlClient.SqlCommand = conn.CreateCommand
@@ -2832,7 +2832,7 @@ Label_CloseForm:
             End While
 
             rd.Close()
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
 
             Return post
 
@@ -2850,7 +2850,7 @@ Label_CloseForm:
         Dim ali As Aliquota
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2869,7 +2869,7 @@ Label_CloseForm:
             ali = a
         End While
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
 
         'assegno valore a funzione
         Return ali
@@ -2884,7 +2884,7 @@ Label_CloseForm:
         Dim _comune As _Strutture.Comune
 
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        _conn.ConnectionString = DBG.get_CNS(0)
+        _conn.ConnectionString = GestioneDB.CNS(0)
         _conn.Open()
         cmd = _conn.CreateCommand
         With cmd
@@ -2904,7 +2904,7 @@ Label_CloseForm:
             End With
         End While
         rd.Close()
-        DBG.KillConn(_conn)
+        GestioneDB.KillConn(_conn)
         'assegno valore a funzione
         Return _comune
     End Function
@@ -2954,7 +2954,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             'preparo comando
             cmd = conn.CreateCommand
@@ -3003,7 +3003,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return padre
@@ -3034,7 +3034,7 @@ Label_CloseForm:
         Try
 
             conn = New SqlClient.SqlConnection
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
             'preparo comando
             cmd = conn.CreateCommand
@@ -3068,7 +3068,7 @@ Label_CloseForm:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            Call DBG.KillConn(conn)
+            Call GestioneDB.KillConn(conn)
         End Try
 
         Return figlio

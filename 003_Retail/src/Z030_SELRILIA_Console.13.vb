@@ -488,7 +488,7 @@ Partial Public Class Z030_SELRILIA_Console
                 Dim myConn2 As New SqlConnection
                 Dim myTrans2 As SqlTransaction = Nothing
                 Try
-                    myConn2.ConnectionString = DBG.CNS
+                    myConn2.ConnectionString = GestioneDB.CNS
                     myConn2.Open()
 
                     ' Header and rows are written in one transaction, so a failure part way rolls
@@ -508,7 +508,7 @@ Partial Public Class Z030_SELRILIA_Console
                     myTrans2.Rollback()
                     Throw ex_Transaction
                 Finally
-                    DBG.KillConn(myConn2)
+                    GestioneDB.KillConn(myConn2)
                 End Try
 
 

@@ -38,10 +38,10 @@ Partial Public Class Z030_SELRILIA_Console
                 _btn_SELRILIA_Mappa3.Text = Libreria_Impostazioni._VG_SELRILIA_MAP3_text
                 _btn_SELRILIA_Mappa4.Text = Libreria_Impostazioni._VG_SELRILIA_MAP4_text
 
-                ' The default property indexed with False is the start of the range and
+                ' SELRILIA_DATA_DAL(False) is the start of the range and
                 ' SELRILIA_DATA_AL(False) is the end. Together they cover one whole day, from today
                 ' at 00:00 to tomorrow at 00:00.
-                Me(False) = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
+                SELRILIA_DATA_DAL(False) = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
                 Me.SELRILIA_DATA_AL(False) = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0).AddDays(1)
 
                 SELRILIA_ModalitySelector(Me._btn_SELRILIA_Normal, Nothing)
@@ -302,7 +302,7 @@ Partial Public Class Z030_SELRILIA_Console
 
             ' The map id is passed negated when HIDE_HAND is set, so map 2 is requested as -2. The
             ' second and third arguments are the date range set in WELCOME_TO_SELRILIA.
-            _SELRILIA_DT_MAPPA = MAPPA_GET_DT(IIf(Not HIDE_HAND, ID_MAPPA, -ID_MAPPA), Me(False), Me.SELRILIA_DATA_AL(False), Me._SELRILIA_DATA_TODAY, AppParameters.Postazione)
+            _SELRILIA_DT_MAPPA = MAPPA_GET_DT(IIf(Not HIDE_HAND, ID_MAPPA, -ID_MAPPA), Me.SELRILIA_DATA_DAL(False), Me.SELRILIA_DATA_AL(False), Me._SELRILIA_DATA_TODAY, AppParameters.Postazione)
 
             ' The background follows _SELRILIA_ACTUAL_MAP, not the ID_MAPPA argument. Values other
             ' than 1 to 4 keep the previous background.

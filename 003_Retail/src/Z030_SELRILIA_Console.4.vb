@@ -359,21 +359,21 @@ Partial Public Class Z030_SELRILIA_Console
                 ' A start later than the current moment, time included, makes this a tentative
                 ' booking (4). Otherwise the booking is checked in directly (20).
                 If _SELRILIA_DATA_DAL > Now Then
-                    ._Item("STATO") = 4 ''TENTATIVO DI PRENOTAZIONE
+                    .Item("STATO") = 4 ''TENTATIVO DI PRENOTAZIONE
                 Else
-                    ._Item("STATO") = 20 ''CHECK IN
+                    .Item("STATO") = 20 ''CHECK IN
                 End If
-                ._Item("NOTE") = "Nessuna"
-                ._Item("PAGATO") = 0
-                ._Item("ACCONTO") = 0
-                ._Item("CODSCONTRINO") = ""
-                ._Item("CODCLIENTE") = IMPEGNI_GET_CODE_CLIENTE_GENERICO("")
+                .Item("NOTE") = "Nessuna"
+                .Item("PAGATO") = 0
+                .Item("ACCONTO") = 0
+                .Item("CODSCONTRINO") = ""
+                .Item("CODCLIENTE") = IMPEGNI_GET_CODE_CLIENTE_GENERICO("")
                 ' For a generic client code starting with "TMP", the name is built from the rest
                 ' of the code instead of a client lookup.
-                If Mid(._Item("CODCLIENTE"), 1, 3) = "TMP" Then
-                    ._Item("DENOMINAZIONE") = "Pren. cliente " & Mid(._Item("CODCLIENTE"), 4)
+                If Mid(.Item("CODCLIENTE"), 1, 3) = "TMP" Then
+                    .Item("DENOMINAZIONE") = "Pren. cliente " & Mid(.Item("CODCLIENTE"), 4)
                 Else
-                    ._Item("DENOMINAZIONE") = "Pren. cliente " & IMPEGNI_GET_DENOMINAZIONE_CLIENTE(._Item("CODCLIENTE"))
+                    .Item("DENOMINAZIONE") = "Pren. cliente " & IMPEGNI_GET_DENOMINAZIONE_CLIENTE(.Item("CODCLIENTE"))
                 End If
             End With
             'creazione dettaglio impegni 
@@ -385,24 +385,24 @@ Partial Public Class Z030_SELRILIA_Console
                     Dim IDOGGETTOMAPPA As String = arrObj(x)
                     Queen.AddNewMatrixElement(_ImpegniOggettiQueen, _ImpegniOggettiTableName)
                     With _ImpegniOggettiQueen(UBound(_ImpegniOggettiQueen))
-                        ._Item("IDIMPEGNO") = _ImpegniQueen.ID
-                        ._Item("ID_OBJ") = IDOGGETTOMAPPA
-                        ._Item("QUANTITA") = 1
+                        .Item("IDIMPEGNO") = _ImpegniQueen.ID
+                        .Item("ID_OBJ") = IDOGGETTOMAPPA
+                        .Item("QUANTITA") = 1
                         ' Each detail row copies the header's period and state, so all umbrellas
                         ' share them.
-                        ._Item("DAL") = _ImpegniQueen("DAL")
-                        ._Item("AL") = _ImpegniQueen("AL")
-                        ._Item("STATO") = _ImpegniQueen("STATO")
+                        .Item("DAL") = _ImpegniQueen("DAL")
+                        .Item("AL") = _ImpegniQueen("AL")
+                        .Item("STATO") = _ImpegniQueen("STATO")
                         'AGGIORNAMENTO PREZZO SECONDO PREVISIONE...
-                        ._Item("TOTALE") = MAPPA_GET_PRICE_OBJ(_SELRILIA_ACTUAL_MAP, ._Item("ID_OBJ"), ._Item("DAL"), ._Item("AL")) 'IVA COMPRESA
-                        ._Item("ALIVA") = 0
+                        .Item("TOTALE") = MAPPA_GET_PRICE_OBJ(_SELRILIA_ACTUAL_MAP, .Item("ID_OBJ"), .Item("DAL"), .Item("AL")) 'IVA COMPRESA
+                        .Item("ALIVA") = 0
                     End With
                 Next x
             End If
             Dim cn As New SqlConnection
             Dim sqlTrans As SqlClient.SqlTransaction = Nothing
             Try
-                cn.ConnectionString = DBG.CNS(0)
+                cn.ConnectionString = GestioneDB.CNS(0)
                 cn.Open()
                 ' The header and its rows are written in one transaction: either all are
                 ' committed, or the error path rolls them back.
@@ -419,7 +419,7 @@ Partial Public Class Z030_SELRILIA_Console
                 Throw ex
             Finally
                 ' The connection is released on both success and failure.
-                DBG.KillConn(cn)
+                GestioneDB.KillConn(cn)
             End Try
             ' The booking state is cleared and the map reloaded, so the new occupancy shows and
             ' the next selection starts fresh.

@@ -388,7 +388,7 @@ Partial Public Class Z030_SELRILIA_Console
         Dim DT As New DataTable("MAPPA")
         Dim conn As New SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' A VB array bound is the upper index, so this declares five parameters, indexes 0 to
@@ -401,12 +401,12 @@ Partial Public Class Z030_SELRILIA_Console
             ' The workstation code is sent as NChar(10).
             _params(4) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", codicePostazione, SqlDbType.NChar, 10) ' @CODPOSTAZIONE
 
-            DBG.FillDTBySP(conn, Nothing, "Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", _params, DT)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", _params, DT)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             ' The connection is released on both success and failure.
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return DT
     End Function
@@ -418,7 +418,7 @@ Partial Public Class Z030_SELRILIA_Console
         Dim DT As New DataTable("PLANNING")
         Dim conn As New SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim _params(3) As SqlParameter
@@ -427,11 +427,11 @@ Partial Public Class Z030_SELRILIA_Console
             _params(2) = GestioneDB.GetPar__IN("@MESI", mesi, SqlDbType.TinyInt, 0) ' @MESI
             _params(3) = GestioneDB.GetPar__IN("@TODAY", today, SqlDbType.DateTime, 0) ' @TODAY
 
-            DBG.FillDTBySP(conn, Nothing, "Z1_SELRILIA_PLANNING_SELECT_BY_DAL_AL", _params, DT)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "Z1_SELRILIA_PLANNING_SELECT_BY_DAL_AL", _params, DT)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return DT
     End Function
@@ -442,18 +442,18 @@ Partial Public Class Z030_SELRILIA_Console
         Dim DT As New DataTable("PLANNING")
         Dim conn As New SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim _params(1) As SqlParameter
             _params(0) = GestioneDB.GetPar__IN("@DAL", dal, SqlDbType.DateTime, 0) ' @DAL
             _params(1) = GestioneDB.GetPar__IN("@TODAY", today, SqlDbType.DateTime, 0) ' @TODAY
 
-            DBG.FillDTBySP(conn, Nothing, "Z1_SELRILIA_PLANNING_SELECT_GENERAL", _params, DT)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "Z1_SELRILIA_PLANNING_SELECT_GENERAL", _params, DT)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
         Return DT
     End Function
@@ -465,7 +465,7 @@ Partial Public Class Z030_SELRILIA_Console
     Private Sub MAPPA_INSERT_BULK(ByVal dataTableToInsert As DataTable, ByVal colNumber As Integer, ByVal destinationTable As String)
         Dim conn As New SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Using bulkCopy As New SqlBulkCopy(conn)
@@ -483,7 +483,7 @@ Partial Public Class Z030_SELRILIA_Console
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
     ''' <summary>
@@ -492,7 +492,7 @@ Partial Public Class Z030_SELRILIA_Console
     Private Sub MAPPA_FIX_ID_OBJ(ByVal id_map As Short, ByVal id_obj_PREFX As String, ByVal noText As Boolean)
         Dim conn As New SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             Dim _params(2) As SqlParameter
@@ -500,17 +500,17 @@ Partial Public Class Z030_SELRILIA_Console
             _params(1) = GestioneDB.GetPar__IN("@ID_OBJ_prefx", id_obj_PREFX, SqlDbType.NChar, 3)
             _params(2) = GestioneDB.GetPar__IN("@noText", noText, SqlDbType.Bit, 0)
 
-            DBG.ExecSP(conn, Nothing, "Z1_SELRILIA_MAP_FIX_ID_OBJ", _params, 0)
+            GestioneDB.EseguiSPInTransazione(conn, Nothing, "Z1_SELRILIA_MAP_FIX_ID_OBJ", _params, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
     Private Sub MAPPA_INSERT_OBJ(ByVal id_map As Short, ByVal id_obj_PREFX As String, ByVal id_obj_type As Short, ByVal id_obj_texture As Short, ByVal z_order As Short, ByVal pos_x As Short, ByVal pos_y As Short, ByVal aux_x As Short, ByVal aux_y As Short, ByVal testo_1 As String, ByVal testo_2 As String, ByVal testo_3 As String, ByVal testo_4 As String, ByVal testo_5 As String)
         Dim conn As New SqlConnection
         Try
-            conn.ConnectionString = DBG.get_CNS(0)
+            conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
             ' Fourteen parameters, indexes 0 to 13.
@@ -532,11 +532,11 @@ Partial Public Class Z030_SELRILIA_Console
             _params(12) = GestioneDB.GetPar__IN("@TESTO_4", testo_4, SqlDbType.NVarChar, 50)
             _params(13) = GestioneDB.GetPar__IN("@TESTO_5", testo_5, SqlDbType.NVarChar, 50)
 
-            DBG.ExecSP(conn, Nothing, "Z1_SELRILIA_MAP_INSERT", _params, 0)
+            GestioneDB.EseguiSPInTransazione(conn, Nothing, "Z1_SELRILIA_MAP_INSERT", _params, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(conn)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 

@@ -22,7 +22,7 @@ Partial Public Class Z030_SELRILIA_Console
         '------------------------------
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -35,14 +35,14 @@ Partial Public Class Z030_SELRILIA_Console
             pars(0) = GetPar__IN("@ID_MAP", id_map, SqlDbType.SmallInt)
             pars(1) = GetPar__IN("@ID_OBJ", id_obj, SqlDbType.NVarChar, 50)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_MAP_DELETE", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_MAP_DELETE", pars)
             '-----------------------------------------------------------------------------------------------
 DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
             ' Runs even when Open fails, so the connection is released on every path.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -57,7 +57,7 @@ DO_ONE_EXIT:
         '------------------------------
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -67,13 +67,13 @@ DO_ONE_EXIT:
 
             pars(0) = GetPar__IN("@ID_MAP", id_map, SqlDbType.SmallInt)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_MAP_DELETE_FAST", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_MAP_DELETE_FAST", pars)
             '-----------------------------------------------------------------------------------------------
 DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -88,7 +88,7 @@ DO_ONE_EXIT:
         '------------------------------
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -101,13 +101,13 @@ DO_ONE_EXIT:
             pars(2) = GetPar__IN("@NEW_POS_X", new_pos_X, SqlDbType.SmallInt)
             pars(3) = GetPar__IN("@NEW_POS_Y", new_pos_Y, SqlDbType.SmallInt)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_MAP_MOVE", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_MAP_MOVE", pars)
             '-----------------------------------------------------------------------------------------------
 DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -123,7 +123,7 @@ DO_ONE_EXIT:
         '------------------------------
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -138,7 +138,7 @@ DO_ONE_EXIT:
 
             ' Reads POS_Y for the object. The value is used only as the sector index below, not as
             ' a position.
-            DBG.ExecCMDScalar(cn, Nothing, quer, ID_TAVOLO)
+            GestioneDB.ExecCMDScalar(cn, Nothing, quer, ID_TAVOLO)
 
             Dim result As Decimal = 0
             Dim count_giorni As Integer = DateDiff(DateInterval.Day, dal, al)
@@ -199,7 +199,7 @@ DO_ONE_EXIT:
                 pars(2) = GetPar__IN("@IDGIORNO", GetIDByDay(pt.Day, pt.Month), SqlDbType.SmallInt)
                 pars(3) = GetParDecimal_OUT("@PREZZO", 0D, 18, 9)
 
-                DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_PREZZI_GET", pars)
+                GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_PREZZI_GET", pars)
 
                 ' If any day fails, the exception skips the assignment below, so the function
                 ' returns 0 rather than a partial sum.
@@ -214,7 +214,7 @@ DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return _result
     End Function
@@ -278,7 +278,7 @@ DO_ONE_EXIT:
         '------------------------------
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -289,7 +289,7 @@ DO_ONE_EXIT:
 
             Dim ret As Object = Nothing
 
-            DBG.ExecCMDScalar(cn, Nothing, quer, ret)
+            GestioneDB.ExecCMDScalar(cn, Nothing, quer, ret)
 
             '-----------------------------------------------------------------------------------------------
 
@@ -299,7 +299,7 @@ DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return _result
     End Function
@@ -317,14 +317,14 @@ DO_ONE_EXIT:
             'Replace dell'apostrofo con niente per evitare errore su inserimento -> Es. (I campioni) -> CAMPIONI
             testo_2 = testo_2.Replace("'", "")
 
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
             'DEFINIZIONI PARAMETRI E ESECUZIONE
             Dim quer As String = "UPDATE Z1_SELRILIA_MAP SET TESTO_2 = '" & testo_2 & "' WHERE ID_OBJ = '" & Replace(id_obj, "'", "''") & "' AND ID_MAP ='" & id_map & "';"
 
-            DBG.ExecCMD(cn, Nothing, quer)
+            GestioneDB.ExecCMD(cn, Nothing, quer)
 
             '-----------------------------------------------------------------------------------------------
 
@@ -332,7 +332,7 @@ DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -354,7 +354,7 @@ DO_ONE_EXIT:
         '------------------------------
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -366,7 +366,7 @@ DO_ONE_EXIT:
             ' The manual name parameter holds 30 characters, so longer text is cut.
             pars(1) = GetPar__IN("@DENOMINAZIONE_MANUALE", denominazioneManuale, SqlDbType.NVarChar, 30)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_IMPEGNI_GET_CODE_CLIENTE_GENERICO", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_IMPEGNI_GET_CODE_CLIENTE_GENERICO", pars)
             _result = pars(0).Value
             '-----------------------------------------------------------------------------------------------
 DO_ONE_EXIT:
@@ -374,7 +374,7 @@ DO_ONE_EXIT:
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             _result = ""
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         Return _result
     End Function
@@ -392,7 +392,7 @@ DO_ONE_EXIT:
 
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -402,7 +402,7 @@ DO_ONE_EXIT:
 
             pars(0) = GetPar__IN("@ID", ID, SqlDbType.NVarChar, 16)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_IMPEGNI_OCCUPA", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_IMPEGNI_OCCUPA", pars)
             ' The map refresh is requested only when the procedure above did not throw, so a
             ' failed occupy leaves the map request untouched.
             SELRILIA_SINCRONIZZA_MAPPA()
@@ -414,7 +414,7 @@ DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -432,7 +432,7 @@ DO_ONE_EXIT:
 
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -442,7 +442,7 @@ DO_ONE_EXIT:
 
             pars(0) = GetPar__IN("@ID", ID, SqlDbType.NVarChar, 16)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_IMPEGNI_CONCLUDI", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_IMPEGNI_CONCLUDI", pars)
             ' The refresh opens its own connection. If it fails, its error is shown but the
             ' booking stays closed.
             SELRILIA_SINCRONIZZA_MAPPA()
@@ -454,7 +454,7 @@ DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
     End Sub
@@ -469,7 +469,7 @@ DO_ONE_EXIT:
         Dim _result As Boolean = False
 
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -479,7 +479,7 @@ DO_ONE_EXIT:
 
             pars(0) = GetPar__IN("@ID", ID, SqlDbType.NVarChar, 16)
             pars(1) = GetPar_OUT("@PAGATO", False, SqlDbType.Bit)
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_IMPEGNI_GET_PAGATO", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_IMPEGNI_GET_PAGATO", pars)
             _result = pars(1).Value
             '-----------------------------------------------------------------------------------------------
 
@@ -491,7 +491,7 @@ DO_ONE_EXIT:
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             _result = False
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return _result
@@ -505,13 +505,13 @@ DO_ONE_EXIT:
         Dim _result As String = ""
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim quer As String = "SELECT TOP(1) ISNULL(ANACLIENTI.DENOMINAZIONE,'') FROM ANACLIENTI WHERE ANACLIENTI.CODCLIENTE = '" & Replace(codiceCliente, "'", "''") & "';"
 
             Dim ret As Object = Nothing
-            DBG.ExecCMDScalar(cn, Nothing, quer, ret)
+            GestioneDB.ExecCMDScalar(cn, Nothing, quer, ret)
             If Not IsNothing(ret) Then
                 _result = ret.ToString.Trim
             End If
@@ -522,7 +522,7 @@ DO_ONE_EXIT:
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             _result = False
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return _result
@@ -536,13 +536,13 @@ DO_ONE_EXIT:
         Dim _result As String = ""
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim quer As String = "SELECT TOP(1) ISNULL(Z1_SELRILIA_PACCHETTI.DENOMINAZIONE,'') FROM Z1_SELRILIA_PACCHETTI WHERE Z1_SELRILIA_PACCHETTI.ID = '" & Replace(idPacchetto, "'", "''") & "';"
 
             Dim ret As Object = Nothing
-            DBG.ExecCMDScalar(cn, Nothing, quer, ret)
+            GestioneDB.ExecCMDScalar(cn, Nothing, quer, ret)
             If Not IsNothing(ret) Then
                 _result = ret.ToString.Trim
             End If
@@ -553,7 +553,7 @@ DO_ONE_EXIT:
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             _result = False
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return _result
@@ -567,13 +567,13 @@ DO_ONE_EXIT:
         Dim _result As String = ""
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             Dim quer As String = "SELECT TOP(1) ISNULL(Z1_SELRILIA_CONVENZIONI.DENOMINAZIONE,'') FROM Z1_SELRILIA_CONVENZIONI WHERE Z1_SELRILIA_CONVENZIONI.ID = '" & Replace(idConvenzione, "'", "''") & "';"
 
             Dim ret As Object = Nothing
-            DBG.ExecCMDScalar(cn, Nothing, quer, ret)
+            GestioneDB.ExecCMDScalar(cn, Nothing, quer, ret)
             If Not IsNothing(ret) Then
                 _result = ret.ToString.Trim
             End If
@@ -584,7 +584,7 @@ DO_ONE_EXIT:
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             _result = False
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return _result
@@ -644,7 +644,7 @@ DO_ONE_EXIT:
         '------------------------------
         Dim cn As New SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -655,7 +655,7 @@ DO_ONE_EXIT:
             ' The workstation code is sent as NChar(10), so a longer code is cut to 10 characters.
             pars(0) = GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_RICHIESTA_AGGIORNAMENTO_MAPPA", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_RICHIESTA_AGGIORNAMENTO_MAPPA", pars)
 
 
             '-----------------------------------------------------------------------------------------------
@@ -663,7 +663,7 @@ DO_ONE_EXIT:
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -681,7 +681,7 @@ DO_ONE_EXIT:
             ' unopened connection.
             If idimpegno.Trim = "" Then GoTo DO_ONE_EXIT
 
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -692,7 +692,7 @@ DO_ONE_EXIT:
             pars(0) = GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             pars(1) = GetPar_OUT("@IDCONTO", -1, SqlDbType.Int)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_GET_IDCONTO", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_GET_IDCONTO", pars)
             _result = pars(1).Value
             '-----------------------------------------------------------------------------------------------
 
@@ -701,7 +701,7 @@ DO_ONE_EXIT:
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             _result = -1
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return _result
@@ -717,7 +717,7 @@ DO_ONE_EXIT:
         Dim _result As Integer = -1
         Try
 
-            cn.ConnectionString = DBG.CNS(0)
+            cn.ConnectionString = GestioneDB.CNS(0)
             cn.Open()
 
             '-----------------------------------------------------------------------------------------------
@@ -728,7 +728,7 @@ DO_ONE_EXIT:
             pars(0) = GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             pars(1) = GetPar_OUT("@IDCONTO", -1, SqlDbType.Int)
 
-            DBG.ExecSP(cn, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_INSERT_IDCONTO", pars)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_INSERT_IDCONTO", pars)
             _result = pars(1).Value
             '-----------------------------------------------------------------------------------------------
 
@@ -737,7 +737,7 @@ DO_ONE_EXIT:
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
             _result = -1
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return _result

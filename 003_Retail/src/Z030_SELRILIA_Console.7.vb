@@ -18,18 +18,18 @@ Partial Public Class Z030_SELRILIA_Console
         If idimpegno.Trim = "" Then Exit Sub
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Dim p(0) As SqlClient.SqlParameter
             p(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
 
-            DBG.ExecSP(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_RESET", p, 0)
+            GestioneDB.EseguiSPInTransazione(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_RESET", p, 0)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
     ''' <summary>
@@ -40,19 +40,19 @@ Partial Public Class Z030_SELRILIA_Console
         If idimpegno.Trim = "" Then Exit Sub
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Dim p(1) As SqlClient.SqlParameter
             p(0) = GestioneDB.GetPar__IN("@ID", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GestioneDB.GetPar__IN("@CODSCONTRINO", codscontrino, SqlDbType.NVarChar, 16)
 
-            DBG.ExecSP(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_SET_PAGATO", p, 0)
+            GestioneDB.EseguiSPInTransazione(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_CONTI_SET_PAGATO", p, 0)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
     '----------------------------------------------------------------------
@@ -60,18 +60,18 @@ Partial Public Class Z030_SELRILIA_Console
         If idimpegno.Trim = "" Then Exit Sub
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Dim p(0) As SqlClient.SqlParameter
             p(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
 
-            DBG.ExecSP(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_RESET_SYNC", p, 0)
+            GestioneDB.EseguiSPInTransazione(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_RESET_SYNC", p, 0)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
     Private Function LINK_GET_IDRIGA(ByVal idimpegno As String, ByVal idimpegnooggetto As String) As Integer
@@ -79,14 +79,14 @@ Partial Public Class Z030_SELRILIA_Console
         LINK_GET_IDRIGA = -1
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Dim p(2) As SqlClient.SqlParameter
             p(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GestioneDB.GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             p(2) = GestioneDB.GetPar_OUT("@IDRIGA", -1, SqlDbType.Int, 0)
-            DBG.ExecSP(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_GET_IDRIGA", p, 0)
+            GestioneDB.EseguiSPInTransazione(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_GET_IDRIGA", p, 0)
             ' If the procedure leaves @IDRIGA null, CInt throws and the catch returns -1. Callers
             ' therefore see -1 both for "no row" and for an error.
             LINK_GET_IDRIGA = CInt(p(2).Value)
@@ -95,7 +95,7 @@ Partial Public Class Z030_SELRILIA_Console
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             LINK_GET_IDRIGA = -1
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Function
     ''' <summary>
@@ -104,19 +104,19 @@ Partial Public Class Z030_SELRILIA_Console
     Private Sub LINK_INSERT_IDRIGA(ByVal idimpegno As String, ByVal idimpegnooggetto As String, ByVal idriga As Integer)
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Dim p(2) As SqlClient.SqlParameter
             p(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GestioneDB.GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             p(2) = GestioneDB.GetPar__IN("@IDRIGA", idriga, SqlDbType.Int, 0)
-            DBG.ExecSP(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", p, 0)
+            GestioneDB.EseguiSPInTransazione(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", p, 0)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
     ''' <summary>
@@ -125,26 +125,26 @@ Partial Public Class Z030_SELRILIA_Console
     Private Sub LINK_SET_SYNC_IDRIGA(ByVal idimpegno As String, ByVal idimpegnooggetto As String, ByVal idriga As Integer)
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Dim p(2) As SqlClient.SqlParameter
             p(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GestioneDB.GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             p(2) = GestioneDB.GetPar__IN("@IDRIGA", idriga, SqlDbType.Int, 0)
-            DBG.ExecSP(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_SET_SYNC_IDRIGA", p, 0)
+            GestioneDB.EseguiSPInTransazione(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_SET_SYNC_IDRIGA", p, 0)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
     '----------------------------------------------------------------------
     Private Sub LINK_DELETE_UNSYNC(idconto As Integer, ByVal idimpegno As String)
         Dim CNT As New SqlClient.SqlConnection
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
             Dim p(2) As SqlClient.SqlParameter
@@ -152,12 +152,12 @@ Partial Public Class Z030_SELRILIA_Console
             p(1) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             ' The delete is limited to this workstation's code, sent as NChar(10).
             p(2) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
-            DBG.ExecSP(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_DELETE_UNSYNC", p, 0)
+            GestioneDB.EseguiSPInTransazione(CNT, Nothing, "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_DELETE_UNSYNC", p, 0)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Sub
 
@@ -173,15 +173,15 @@ Partial Public Class Z030_SELRILIA_Console
         Dim CNT As New SqlClient.SqlConnection
 
         Try
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
 
-            DBG.FillDTBySP(CNT, Nothing, "Z1_SELRILIA_SETTORI_SELECT", Nothing, SETTORI_GET_DT)
+            GestioneDB.FillDataTableBySPInTransazione(CNT, Nothing, "Z1_SELRILIA_SETTORI_SELECT", Nothing, SETTORI_GET_DT)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Function
 
@@ -205,14 +205,14 @@ Partial Public Class Z030_SELRILIA_Console
             End If
 
             Dim NT As String = "Z1_SELRILIA_SETTORI"
-            Using CNT As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using CNT As New SqlClient.SqlConnection(GestioneDB.CNS(0))
 
                 CNT.Open()
                 ' The truncate runs before the bulk insert and outside any transaction, so if the
                 ' insert fails the table stays empty. When the matrix is Nothing, the table is
                 ' emptied and nothing is inserted.
-                DBG.ExecCMD(CNT, Nothing, "TRUNCATE TABLE " & NT & ";", 0)
-                DBG.INSERT_BULK(CNT, DTx_IMPEGNO, 3, NT)
+                GestioneDB.ExecCMD(CNT, Nothing, "TRUNCATE TABLE " & NT & ";", 0)
+                GestioneDB.INSERT_BULK(CNT, DTx_IMPEGNO, 3, NT)
 
                 CNT.Close()
             End Using
@@ -231,14 +231,14 @@ Partial Public Class Z030_SELRILIA_Console
             ' A blank code returns -1 without opening the connection. Finally still calls KillConn
             ' on the unopened connection.
             If codicePostazione.Trim = "" Then Exit Function
-            CNT.ConnectionString = DBG.CNS(0)
+            CNT.ConnectionString = GestioneDB.CNS(0)
             CNT.Open()
             ' Single quotes are doubled because the code is placed inside a quoted SQL literal.
             Dim codiceSql As String = codicePostazione.Replace("'", "''")
             Dim CMD As String = "DELETE FROM Z1_SELRILIA_IMPEGNI WHERE AUX = '" & codiceSql & "';" &
                                 "DELETE FROM Z1_SELRILIA_IMPEGNI_OGGETTI WHERE AUX = '" & codiceSql & "';"
             Dim ScalarResult As Object = Nothing
-            DBG.ExecCMDScalar(CNT, Nothing, CMD, ScalarResult)
+            GestioneDB.ExecCMDScalar(CNT, Nothing, CMD, ScalarResult)
             SELEZIONE_SINCRONIZZATA_RESET = CInt(ScalarResult)
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -246,7 +246,7 @@ Partial Public Class Z030_SELRILIA_Console
             ' back for the two deletes.
             SELEZIONE_SINCRONIZZATA_RESET = -1
         Finally
-            DBG.KillConn(CNT)
+            GestioneDB.KillConn(CNT)
         End Try
     End Function
 

@@ -152,7 +152,7 @@ Partial Public Class Z030_SELRILIA_Console
                 tr = Nothing
                 Try
 
-                    cn.ConnectionString = DBG.CNS(0)
+                    cn.ConnectionString = GestioneDB.CNS(0)
                     cn.Open()
 
                     tr = cn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -177,7 +177,7 @@ Partial Public Class Z030_SELRILIA_Console
                     If tr IsNot Nothing Then tr.Rollback()
                     Throw ex
                 Finally
-                    DBG.KillConn(cn)
+                    GestioneDB.KillConn(cn)
                 End Try
 
 
@@ -376,7 +376,7 @@ Partial Public Class Z030_SELRILIA_Console
                 tr = Nothing
                 Try
 
-                    cn.ConnectionString = DBG.CNS(0)
+                    cn.ConnectionString = GestioneDB.CNS(0)
                     cn.Open()
 
                     tr = cn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -396,7 +396,7 @@ Partial Public Class Z030_SELRILIA_Console
                     If tr IsNot Nothing Then tr.Rollback()
                     Throw ex
                 Finally
-                    DBG.KillConn(cn)
+                    GestioneDB.KillConn(cn)
                 End Try
 
                 If Not IsNothing(sender) Then
@@ -489,7 +489,7 @@ Partial Public Class Z030_SELRILIA_Console
                 tr = Nothing
                 Try
 
-                    cn.ConnectionString = DBG.CNS(0)
+                    cn.ConnectionString = GestioneDB.CNS(0)
                     cn.Open()
 
                     tr = cn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -522,7 +522,7 @@ Partial Public Class Z030_SELRILIA_Console
                     If tr IsNot Nothing Then tr.Rollback()
                     Throw ex
                 Finally
-                    DBG.KillConn(cn)
+                    GestioneDB.KillConn(cn)
                 End Try
 
 

@@ -295,8 +295,8 @@ Partial Public Class Z030_SELRILIA_Console
                     ' A null ID becomes "", which leaves both dates untouched.
                     _ImpegniQueen = New Queen(_ImpegniTableName, IIf(IsDBNull(valore("ID")), "", valore("ID")))
                     If _ImpegniQueen.ID <> "" Then
-                        DATA(True) = _ImpegniQueen("DAL")
-                        _SELRILIA_DATA_AL(True) = _ImpegniQueen("AL")
+                        SELRILIA_DATA_DAL(True) = _ImpegniQueen("DAL")
+                        SELRILIA_DATA_AL(True) = _ImpegniQueen("AL")
                     End If
 
                     'Impegni Oggetti
@@ -333,16 +333,16 @@ Partial Public Class Z030_SELRILIA_Console
                             ' of adding to them, and the GAM calls below always append fresh rows.
                             Call IMPEGNO_MAPPA_ResetOggettiMappa()
 
-                            ' The end date is counted from DATA(False). GSM 0 adds VALORE days, 1
+                            ' The end date is counted from SELRILIA_DATA_DAL(False). GSM 0 adds VALORE days, 1
                             ' adds VALORE weeks (VALORE 2 gives 14 days), and 2 adds VALORE
                             ' months. Any other GSM leaves the end date as it was.
                             Select Case valore("GSM")
                                 Case 0
-                                    _SELRILIA_DATA_AL(False) = DATA(False).AddDays(CInt(valore("VALORE")))
+                                    SELRILIA_DATA_AL(False) = SELRILIA_DATA_DAL(False).AddDays(CInt(valore("VALORE")))
                                 Case 1
-                                    _SELRILIA_DATA_AL(False) = DATA(False).AddDays(CInt(valore("VALORE")) * 7)
+                                    SELRILIA_DATA_AL(False) = SELRILIA_DATA_DAL(False).AddDays(CInt(valore("VALORE")) * 7)
                                 Case 2
-                                    _SELRILIA_DATA_AL(False) = DATA(False).AddMonths(CInt(valore("VALORE")))
+                                    SELRILIA_DATA_AL(False) = SELRILIA_DATA_DAL(False).AddMonths(CInt(valore("VALORE")))
                             End Select
 
                             _ImpegniQueen("IDPACCHETTO") = IIf(IsDBNull(valore("ID")), "", valore("ID"))
@@ -509,8 +509,8 @@ Partial Public Class Z030_SELRILIA_Console
                 _ImpegniQueen = Nothing
                 _ImpegniQueen = New Queen(_ImpegniTableName, _SELRILIA_ImpegnoSelezionatoHome)
                 If _ImpegniQueen.ID <> "" Then
-                    DATA(True) = _ImpegniQueen("DAL")
-                    _SELRILIA_DATA_AL(True) = _ImpegniQueen("AL")
+                    SELRILIA_DATA_DAL(True) = _ImpegniQueen("DAL")
+                    SELRILIA_DATA_AL(True) = _ImpegniQueen("AL")
                 End If
 
                 'Impegni Oggetti

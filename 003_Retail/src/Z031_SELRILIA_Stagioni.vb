@@ -40,6 +40,61 @@ Public Class Z031_SELRILIA_Stagioni
 
 #Region "    Form Manager"
 
+    Public Sub New(ByVal chiamante As Object, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal)
+        Try
+            InitializeComponent()
+
+            _chiamante = chiamante
+
+            _contenitoreMDI = contenitoreMDI
+            _offsetMDIX = offsetMDIX
+            _offsetMDIY = offsetMDIY
+
+            Dim myWidth As Integer = 874
+            Dim myHeight As Integer = 550
+
+            Dim myX As Integer = ((1024 - myWidth) / 2)
+            Dim myY As Integer = ((768 - myHeight) / 2)
+
+            With Me
+                .Width = myWidth
+                .Height = myHeight
+
+                .Font = New Drawing.Font(.Font.FontFamily, CSng(8.25D), .Font.Style)
+
+                If Not IsNothing(_contenitoreMDI) Then
+                    .Location = New Point(0, 0)
+                Else
+                    .Location = New Point(myX, myY)
+                End If
+                If Not IsNothing(._contenitoreMDI) Then
+                    .MdiParent = ._contenitoreMDI
+                Else
+                    ._offsetMDIX = 0D
+                    ._offsetMDIY = 0D
+                End If
+            End With
+
+            _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, myWidth, myHeight)
+
+            AddHandler Me.Deactivate, AddressOf Me_Deactivate
+            AddHandler Me.Closing, AddressOf Me_Closing
+            AddHandler Me.FormClosed, AddressOf Me_FormClosed
+
+            CaricaImmagini()
+            CaricaTesti()
+
+            ReDim _MATRICE_Stagioni(365)
+            _oggi = Now.Date
+            _SEL_Start = -1
+            _SEL_Stop = -1
+            INIZIALIZZA()
+
+        Catch ex As Exception
+            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub CaricaImmagini()
         Try
             With Me
@@ -436,19 +491,19 @@ Public Class Z031_SELRILIA_Stagioni
 
         Try
             With _CNS
-                .ConnectionString = DBG.get_CNS
+                .ConnectionString = GestioneDB.CNS
                 .Open()
             End With
 
             Dim _TRN As SqlTransaction = Nothing
             Dim _CMD As String = "Z1_SELRILIA_STAGIONI_SELECT"
             Dim _PARAM() As SqlParameter = Nothing
-            DBG.FillDTBySP(_CNS, _TRN, _CMD, _PARAM, _DtMemoria)
+            GestioneDB.FillDataTableBySPInTransazione(_CNS, _TRN, _CMD, _PARAM, _DtMemoria)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
-            DBG.KillConn(_CNS)
+            GestioneDB.KillConn(_CNS)
         End Try
 
         Return _DtMemoria
@@ -472,10 +527,10 @@ Public Class Z031_SELRILIA_Stagioni
                 Next
             End If
             Dim _tableName As String = "Z1_SELRILIA_STAGIONI"
-            Using connection As New SqlConnection(DBG.get_CNS)
+            Using connection As New SqlConnection(GestioneDB.CNS)
                 connection.Open()
-                DBG.ExecCMD(connection, Nothing, "TRUNCATE TABLE " & _tableName & ";")
-                DBG.INSERT_BULK(connection, _dt, 2, _tableName)
+                GestioneDB.ExecCMD(connection, Nothing, "TRUNCATE TABLE " & _tableName & ";")
+                GestioneDB.INSERT_BULK(connection, _dt, 2, _tableName)
                 connection.Close()
             End Using
         Catch ex As Exception

@@ -448,7 +448,7 @@ Public Class Z032_SELRILIA_Prezzi
                 Dim tmpPar() As System.Data.SqlClient.SqlParameter = Nothing
 
                 tmpSP = "Z1_SELRILIA_PREZZI_SELECT"
-                FillDTBySP(tmpCnn, Nothing, tmpSP, tmpPar, _rstDT)
+                FillDataTableBySPInTransazione(tmpCnn, Nothing, tmpSP, tmpPar, _rstDT)
             End With
 
         Catch ex As Exception

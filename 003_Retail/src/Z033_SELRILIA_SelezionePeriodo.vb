@@ -78,6 +78,72 @@ Partial Public Class Z033_SELRILIA_SelezionePeriodo
     ' ***
     ' ******************************************************************************
 
+    ''' <summary>
+    ''' dataDAL and dataAL are the first and the last selected day, both inclusive. They are also
+    ''' kept as the period that the cancel button restores.
+    ''' </summary>
+    Public Sub New(ByVal chiamante As Object, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal, ByVal dataDAL As Date, ByVal dataAL As Date)
+        Try
+            InitializeComponent()
+
+            _chiamante = chiamante
+
+            _contenitoreMDI = contenitoreMDI
+            _offsetMDIX = offsetMDIX
+            _offsetMDIY = offsetMDIY
+
+            Dim myWidth As Integer = 950
+            Dim myHeight As Integer = 700
+
+            Dim myX As Integer = ((1024 - myWidth) / 2)
+            Dim myY As Integer = ((768 - myHeight) / 2)
+
+            With Me
+                .Width = myWidth
+                .Height = myHeight
+
+                .Font = New Drawing.Font(.Font.FontFamily, CSng(8.25D), .Font.Style)
+
+                If Not IsNothing(_contenitoreMDI) Then
+                    .Location = New Point(0, 0)
+                Else
+                    .Location = New Point(myX, myY)
+                End If
+                If Not IsNothing(._contenitoreMDI) Then
+                    .MdiParent = ._contenitoreMDI
+                Else
+                    ._offsetMDIX = 0D
+                    ._offsetMDIY = 0D
+                End If
+            End With
+
+            _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, myWidth, myHeight)
+
+            AddHandler Me.Deactivate, AddressOf Me_Deactivate
+            AddHandler Me.Closing, AddressOf Me_Closing
+            AddHandler Me.FormClosed, AddressOf Me_FormClosed
+
+            CaricaImmagini()
+            CaricaTesti()
+
+            ReDim _MATRICE_Periodo(365)
+            _oggi = Now.Date
+            _SEL_Start = -1
+            _SEL_Stop = -1
+            stringaComposizioneVeloce = ""
+
+            _dataDAL = dataDAL
+            _dataAL = dataAL
+            _dataDALbufferAnnulla = dataDAL
+            _dataALbufferAnnulla = dataAL
+
+            INIZIALIZZA()
+
+        Catch ex As Exception
+            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub CaricaImmagini()
         Try
 

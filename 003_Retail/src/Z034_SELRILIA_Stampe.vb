@@ -35,6 +35,55 @@ Public Class Z034_SELRILIA_Stampe
 
 #Region " Immagini "
 
+    Public Sub New(ByVal chiamante As Object, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal)
+        Try
+            InitializeComponent()
+
+            _chiamante = chiamante
+
+            _contenitoreMDI = contenitoreMDI
+            _offsetMDIX = offsetMDIX
+            _offsetMDIY = offsetMDIY
+
+            Dim myWidth As Integer = 805
+            Dim myHeight As Integer = 382
+
+            Dim myX As Integer = ((1024 - myWidth) / 2)
+            Dim myY As Integer = ((768 - myHeight) / 2)
+
+            With Me
+                .Width = myWidth
+                .Height = myHeight
+
+                .Font = New Drawing.Font(.Font.FontFamily, CSng(8.25D), .Font.Style)
+
+                If Not IsNothing(_contenitoreMDI) Then
+                    .Location = New Point(0, 0)
+                Else
+                    .Location = New Point(myX, myY)
+                End If
+                If Not IsNothing(._contenitoreMDI) Then
+                    .MdiParent = ._contenitoreMDI
+                Else
+                    ._offsetMDIX = 0D
+                    ._offsetMDIY = 0D
+                End If
+            End With
+
+            _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, myWidth, myHeight)
+
+            CaricaImmagini()
+            CaricaTesti()
+
+            _dataInizioStampa = Now.Date
+            _dataFineStampa = Now.Date.AddDays(1).AddMinutes(-1)
+            AGGIORNA_DATI()
+
+        Catch ex As Exception
+            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub CaricaImmagini()
         Try
             With Me
@@ -415,7 +464,7 @@ Public Class Z034_SELRILIA_Stampe
         Dim cm As SqlClient.SqlCommand = Nothing
 
         Try
-            cn.ConnectionString = DBG.Get_CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -443,7 +492,7 @@ Public Class Z034_SELRILIA_Stampe
         Finally
             ' This is in Finally, so the connection is released whether the fill succeeds or
             ' throws.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -494,7 +543,7 @@ Public Class Z034_SELRILIA_Stampe
         Dim cm As SqlClient.SqlCommand = Nothing
 
         Try
-            cn.ConnectionString = DBG.Get_CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -512,7 +561,7 @@ Public Class Z034_SELRILIA_Stampe
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -526,7 +575,7 @@ Public Class Z034_SELRILIA_Stampe
         Dim cm As SqlClient.SqlCommand = Nothing
 
         Try
-            cn.ConnectionString = DBG.Get_CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -536,7 +585,7 @@ Public Class Z034_SELRILIA_Stampe
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -597,7 +646,7 @@ Public Class Z034_SELRILIA_Stampe
         Dim cm As SqlClient.SqlCommand = Nothing
 
         Try
-            cn.ConnectionString = DBG.Get_CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -615,7 +664,7 @@ Public Class Z034_SELRILIA_Stampe
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -664,7 +713,7 @@ Public Class Z034_SELRILIA_Stampe
         Dim cm As SqlClient.SqlCommand = Nothing
 
         Try
-            cn.ConnectionString = DBG.Get_CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -681,7 +730,7 @@ Public Class Z034_SELRILIA_Stampe
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -695,7 +744,7 @@ Public Class Z034_SELRILIA_Stampe
         Dim cm As SqlClient.SqlCommand = Nothing
 
         Try
-            cn.ConnectionString = DBG.Get_CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -711,7 +760,7 @@ Public Class Z034_SELRILIA_Stampe
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -887,7 +936,7 @@ Public Class Z034_SELRILIA_Stampe
         Dim cn As New SqlConnection
 
         Try
-            cn.ConnectionString = DBG.Get_CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -902,14 +951,14 @@ Public Class Z034_SELRILIA_Stampe
             ' NChar(10) is fixed width, so SQL Server pads a shorter code with spaces.
             params(4) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", CodicePostazione, SqlDbType.NChar, 10)
 
-            GestioneDB.FillDTBySP(cn, "Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", params, dt)
+            GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", params, dt)
 
         Catch ex As Exception
             ' Errors are shown here rather than thrown, and the table is returned as filled so
             ' far. The openings report therefore still opens, showing only the blank grid.
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
         MAPPA_GET_DT = dt
     End Function

@@ -1,19 +1,9 @@
 Imports System.Data.SqlClient
 Imports Retail.GestioneDB
 
-Partial Public Class Z130_BELMEVEL_Console
+Partial Public Class Z130_EXCELSIOR_Console
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents _dgvPlanning As System.Windows.Forms.DataGridView
-    Friend WithEvents _pcbPlVerde As System.Windows.Forms.PictureBox
-    Friend WithEvents _pcbPlRosso As System.Windows.Forms.PictureBox
-    Friend WithEvents _pcbPlGiallo As System.Windows.Forms.PictureBox
-    Friend WithEvents _pcbPlBlu As System.Windows.Forms.PictureBox
-    Friend WithEvents _pcbPlGrigia As System.Windows.Forms.PictureBox
-    Friend WithEvents _pcbPlBianca As System.Windows.Forms.PictureBox
-    Friend WithEvents _btn_Belmevel_Elimina_I As System.Windows.Forms.Button
-    Friend WithEvents _btn_Belmevel_InsAgg_I As System.Windows.Forms.Button
-    Friend WithEvents _lbl_Belmevel_INFO_I As System.Windows.Forms.Label
 
     'GESTIONE IMPEGNI
     Private Sub LINK_INSERT_IDRIGA(idimpegno As String, idimpegnooggetto As String, idriga As Integer)
@@ -21,41 +11,41 @@ Partial Public Class Z130_BELMEVEL_Console
         ' the user and not rethrown, so the caller carries on.
         Dim d As New SqlConnection
         Try
-            d.ConnectionString = DBG.CNS(0)
+            d.ConnectionString = GestioneDB.CNS(0)
             d.Open()
             Dim p(2) As SqlParameter
             p(0) = GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             p(2) = GetPar__IN("@IDRIGA", idriga, SqlDbType.Int, 0)
 
-            DBG.ExecSP(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", p, 0)
+            GestioneDB.EseguiSPInTransazione(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", p, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(d)
+            GestioneDB.KillConn(d)
         End Try
     End Sub
     Private Sub LINK_SET_SYNC_IDRIGA(idimpegno As String, idimpegnooggetto As String, idriga As Integer)
         Dim d As New SqlConnection
         Try
-            d.ConnectionString = DBG.CNS(0)
+            d.ConnectionString = GestioneDB.CNS(0)
             d.Open()
             Dim p(2) As SqlParameter
             p(0) = GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             p(2) = GetPar__IN("@IDRIGA", idriga, SqlDbType.Int, 0)
 
-            DBG.ExecSP(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_SET_SYNC_IDRIGA", p, 0)
+            GestioneDB.EseguiSPInTransazione(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_SET_SYNC_IDRIGA", p, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(d)
+            GestioneDB.KillConn(d)
         End Try
     End Sub
     Private Sub LINK_DELETE_UNSYNC(idconto As Integer, idimpegno As String)
         Dim d As New SqlConnection
         Try
-            d.ConnectionString = DBG.CNS(0)
+            d.ConnectionString = GestioneDB.CNS(0)
             d.Open()
             Dim p(2) As SqlParameter
             p(0) = GetPar__IN("@IDCONTO", idconto, SqlDbType.Int, 0)
@@ -63,16 +53,16 @@ Partial Public Class Z130_BELMEVEL_Console
             ' The delete is limited to rows of this workstation.
             p(2) = GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
 
-            DBG.ExecSP(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_DELETE_UNSYNC", p, 0)
+            GestioneDB.EseguiSPInTransazione(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_DELETE_UNSYNC", p, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            DBG.KillConn(d)
+            GestioneDB.KillConn(d)
         End Try
     End Sub
 
     'Metodo per Aggiornamento Dati Impegni
-    Private Sub BELMEVEL_IMPEGNI_AGGIORNA_DATI()
+    Private Sub EXCELSIOR_IMPEGNI_AGGIORNA_DATI()
         Try
             With Me
                 ' These defaults apply only to a booking without an ID.
@@ -89,9 +79,9 @@ Partial Public Class Z130_BELMEVEL_Console
                 End If
 
                 If ._ImpegniQueen.ID.Trim = "" Then
-                    ._lbl_Belmevel_INFO_I.Text = "Nuova prenotazione"
+                    ._lbl_Excelsior_INFO_I.Text = "Nuova prenotazione"
                 Else
-                    ._lbl_Belmevel_INFO_I.Text = CStr(._ImpegniQueen.Item("DENOMINAZIONE"))
+                    ._lbl_Excelsior_INFO_I.Text = CStr(._ImpegniQueen.Item("DENOMINAZIONE"))
                 End If
 
                 ' This must run before the loop below, which sets the _SEL flags for the live
@@ -121,11 +111,11 @@ Partial Public Class Z130_BELMEVEL_Console
                         ' The first three characters pick the daily price. Any other prefix keeps
                         ' Prezzo at 0, so that item totals 0.
                         Select Case Mid(CStr(._ImpegniOggettiQueen(i).Item("ID_OBJ")), 1, 3)
-                            Case "CA1" : Prezzo = _VG_BELMEVEL_CA1_Prezzo
-                            Case "CA2" : Prezzo = _VG_BELMEVEL_CA2_Prezzo
-                            Case "CA3" : Prezzo = _VG_BELMEVEL_CA3_Prezzo
-                            Case "CA4" : Prezzo = _VG_BELMEVEL_CA4_Prezzo
-                            Case "CA5" : Prezzo = _VG_BELMEVEL_CA5_Prezzo
+                            Case "CA1" : Prezzo = _VG_EXCELSIOR_CA1_Prezzo
+                            Case "CA2" : Prezzo = _VG_EXCELSIOR_CA2_Prezzo
+                            Case "CA3" : Prezzo = _VG_EXCELSIOR_CA3_Prezzo
+                            Case "CA4" : Prezzo = _VG_EXCELSIOR_CA4_Prezzo
+                            Case "CA5" : Prezzo = _VG_EXCELSIOR_CA5_Prezzo
                         End Select
                         ' Days are counted with DateDiff, so the end day is not charged: DAL on
                         ' the 10th and AL on the 13th give 3 days, and at a price of 50 the total
@@ -139,11 +129,11 @@ Partial Public Class Z130_BELMEVEL_Console
                 ' The button text and the visibility of the delete button follow whether the
                 ' booking has an ID.
                 If ._ImpegniQueen.ID.Trim = "" Then             'nuovo impegno
-                    ._btn_Belmevel_InsAgg_I.Text = "INSERISCI"
-                    ._btn_Belmevel_Elimina_I.Visible = False
+                    ._btn_Excelsior_InsAgg_I.Text = "INSERISCI"
+                    ._btn_Excelsior_Elimina_I.Visible = False
                 Else    'aggiornamento impegno
-                    ._btn_Belmevel_InsAgg_I.Text = "AGGIORNA"
-                    ._btn_Belmevel_Elimina_I.Visible = True
+                    ._btn_Excelsior_InsAgg_I.Text = "AGGIORNA"
+                    ._btn_Excelsior_Elimina_I.Visible = True
                 End If
             End With
         Catch ex As Exception
@@ -189,7 +179,7 @@ Partial Public Class Z130_BELMEVEL_Console
         End Try
     End Function
 
-    Private Sub JOLLY_INSERISCI_Click(sender As Object, e As EventArgs) Handles _btn_Belmevel_InsAgg_I.Click
+    Private Sub JOLLY_INSERISCI_Click(sender As Object, e As EventArgs) Handles _btn_Excelsior_InsAgg_I.Click
         Try
             ' Editing is blocked only for saved bookings whose bill is already closed. A new
             ' booking skips this check.
@@ -209,7 +199,7 @@ Partial Public Class Z130_BELMEVEL_Console
             Dim t As SqlTransaction = Nothing
             Dim idconto As Integer
             Try
-                d.ConnectionString = DBG.CNS(0)
+                d.ConnectionString = GestioneDB.CNS(0)
                 d.Open()
                 t = d.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -230,7 +220,7 @@ Partial Public Class Z130_BELMEVEL_Console
                 t.Rollback()
                 Throw ex
             Finally
-                DBG.KillConn(d)
+                GestioneDB.KillConn(d)
             End Try
 
             ' The bill lookup runs after the commit on a separate connection. A value of -1 or
@@ -248,19 +238,19 @@ Partial Public Class Z130_BELMEVEL_Console
             ' After a save, the form starts a fresh empty booking but keeps the chosen date range.
             _ImpegniQueen = New Queen(_ImpegniTableName, "")
             _ImpegniOggettiQueen = Nothing
-            _ImpegniQueen.Item("DAL") = _BELMEVEL_DATA_DAL
-            _ImpegniQueen.Item("AL") = _BELMEVEL_DATA_AL
+            _ImpegniQueen.Item("DAL") = _EXCELSIOR_DATA_DAL
+            _ImpegniQueen.Item("AL") = _EXCELSIOR_DATA_AL
 
-            BELMEVEL_IMPEGNI_AGGIORNA_DATI()
-            Me._btn_Belmevel_InsAgg_I.Focus()
+            EXCELSIOR_IMPEGNI_AGGIORNA_DATI()
+            Me._btn_Excelsior_InsAgg_I.Focus()
 
             ' The map is reloaded so it shows the saved state.
-            MAPPA_DB_LOAD(_BELMEVEL_ACTUAL_MAP)
+            MAPPA_DB_LOAD(_EXCELSIOR_ACTUAL_MAP)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub JOLLY_ELIMINA_Click(sender As Object, e As EventArgs) Handles _btn_Belmevel_Elimina_I.Click
+    Private Sub JOLLY_ELIMINA_Click(sender As Object, e As EventArgs) Handles _btn_Excelsior_Elimina_I.Click
         Try
             If Not Msg.Question("Eliminare?", True, 0) Then Exit Sub
 
@@ -283,7 +273,7 @@ Partial Public Class Z130_BELMEVEL_Console
             Dim d As New SqlConnection
             Dim t As SqlTransaction = Nothing
             Try
-                d.ConnectionString = DBG.CNS(0)
+                d.ConnectionString = GestioneDB.CNS(0)
                 d.Open()
                 t = d.BeginTransaction(IsolationLevel.ReadUncommitted)
 
@@ -312,7 +302,7 @@ Partial Public Class Z130_BELMEVEL_Console
                 t.Rollback()
                 Throw ex
             Finally
-                DBG.KillConn(d)
+                GestioneDB.KillConn(d)
             End Try
 
 
@@ -320,21 +310,19 @@ Partial Public Class Z130_BELMEVEL_Console
 
             _ImpegniQueen = New Queen(_ImpegniTableName, "")
             _ImpegniOggettiQueen = Nothing
-            _ImpegniQueen.Item("DAL") = _BELMEVEL_DATA_DAL
-            _ImpegniQueen.Item("AL") = _BELMEVEL_DATA_AL
+            _ImpegniQueen.Item("DAL") = _EXCELSIOR_DATA_DAL
+            _ImpegniQueen.Item("AL") = _EXCELSIOR_DATA_AL
 
-            BELMEVEL_IMPEGNI_AGGIORNA_DATI()
-            Me._btn_Belmevel_InsAgg_I.Focus()
+            EXCELSIOR_IMPEGNI_AGGIORNA_DATI()
+            Me._btn_Excelsior_InsAgg_I.Focus()
 
-            MAPPA_DB_LOAD(_BELMEVEL_ACTUAL_MAP)
+            MAPPA_DB_LOAD(_EXCELSIOR_ACTUAL_MAP)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
     '---------FORM RICERCA GENERALIZZATA
-    Friend WithEvents _frmRicerca As X010_RicercaGeneralizzata
-    Private _ricercaMODE As Integer
 
     Private Sub _frmRicerca_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles _frmRicerca.FormClosed
         Try
@@ -356,39 +344,29 @@ Partial Public Class Z130_BELMEVEL_Console
                     ' The dates are copied only for an existing booking. A new one keeps the
                     ' current range.
                     If _ImpegniQueen.ID <> "" Then
-                        Me(True) = CDate(_ImpegniQueen.Item("DAL"))
-                        BELMEVEL_DATA_AL(True) = CDate(_ImpegniQueen.Item("AL"))
+                        EXCELSIOR_DATA_DAL(True) = CDate(_ImpegniQueen.Item("DAL"))
+                        EXCELSIOR_DATA_AL(True) = CDate(_ImpegniQueen.Item("AL"))
                     End If
                     _ImpegniOggettiQueen = Nothing
                     ' This loads the items whose IDIMPEGNO matches the booking, replacing the
                     ' previous array.
                     Queen.FormatMatrixBridge2("IDIMPEGNO", _ImpegniQueen.ID, _ImpegniOggettiTableName, "", _ImpegniOggettiQueen)
-                    BELMEVEL_IMPEGNI_AGGIORNA_DATI()
-                    Me._btn_Belmevel_InsAgg_I.Focus()
+                    EXCELSIOR_IMPEGNI_AGGIORNA_DATI()
+                    Me._btn_Excelsior_InsAgg_I.Focus()
             End Select
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
-    Private _BELMEVEL_DATA_DAL As DateTime
-    Private _BELMEVEL_DATA_AL As DateTime
-    Private _BELMEVEL_ACTUAL_MAP As Integer
-    Private _PE() As bufferDatiObjMappa
-    Private _SEL() As Boolean
-    Private _BELMEVEL_OggettoSelezionatoHome As Int32
 
-    Private _ImpegniTableName As String
-    Private _ImpegniQueen As Queen
-    Private _ImpegniOggettiTableName As String
-    Private _ImpegniOggettiQueen() As Queen
 
 
     Private Sub PLANNING_DB_LOAD(ID_OBJ As String, DAL As Date, MESI As Byte, TODAY As Date)
         Try
-            ' The header text comes from _PE at _BELMEVEL_OggettoSelezionatoHome, not from ID_OBJ,
+            ' The header text comes from _PE at _EXCELSIOR_OggettoSelezionatoHome, not from ID_OBJ,
             ' so that index must point at the same item.
-            Me._dgvPlanning.Columns(0).HeaderCell.Value = _PE(_BELMEVEL_OggettoSelezionatoHome)._Testo_2  'descrizione oggetto ID_OBJ
+            Me._dgvPlanning.Columns(0).HeaderCell.Value = _PE(_EXCELSIOR_OggettoSelezionatoHome)._Testo_2  'descrizione oggetto ID_OBJ
 
             Dim dt As DataTable = Nothing
             dt = PLANNING_GET_DT(ID_OBJ, DAL, MESI, TODAY)

@@ -17,7 +17,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -30,13 +30,13 @@ Partial Public Class Z130_EXCELSIOR_Console
             ' No transaction is passed. Each helper opens its own connection, so two helpers
             ' called one after the other are never atomic together.
             Dim sTrans As SqlTransaction = Nothing
-            DBG.FillDTBySP(cn, sTrans, "Z5_EXCELSIOR_MAP_SELECT_BY_DAL_AL", par, dt)
+            GestioneDB.FillDataTableBySPInTransazione(cn, sTrans, "Z5_EXCELSIOR_MAP_SELECT_BY_DAL_AL", par, dt)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
             ' Runs on every path, including when Open itself failed.
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -46,7 +46,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -57,12 +57,12 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(2) = GestioneDB.GetPar__IN("@MESI", mesi, SqlDbType.TinyInt)
             par(3) = GestioneDB.GetPar__IN("@TODAY", today, SqlDbType.DateTime)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.FillDTBySP(cn, sTrans, "Z5_EXCELSIOR_PLANNING_SELECT_BY_DAL_AL", par, dt)
+            GestioneDB.FillDataTableBySPInTransazione(cn, sTrans, "Z5_EXCELSIOR_PLANNING_SELECT_BY_DAL_AL", par, dt)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -72,7 +72,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -80,12 +80,12 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(0) = GestioneDB.GetPar__IN("@DAL", dal, SqlDbType.DateTime)
             par(1) = GestioneDB.GetPar__IN("@TODAY", today, SqlDbType.DateTime)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.FillDTBySP(cn, sTrans, "Z5_EXCELSIOR_PLANNING_SELECT_GENERAL", par, dt)
+            GestioneDB.FillDataTableBySPInTransazione(cn, sTrans, "Z5_EXCELSIOR_PLANNING_SELECT_GENERAL", par, dt)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return dt
@@ -98,7 +98,7 @@ Partial Public Class Z130_EXCELSIOR_Console
     Private Sub MAPPA_INSERT_BULK(ByVal dataTableToInsert As DataTable, ByVal colNumber As Integer, ByVal destinationTable As String)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -122,13 +122,13 @@ Partial Public Class Z130_EXCELSIOR_Console
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub MAPPA_FIX_ID_OBJ(ByVal id_map As Int16, ByVal id_obj_PREFX As String, ByVal noText As Boolean)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -138,18 +138,18 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(1) = GestioneDB.GetPar__IN("@ID_OBJ_prefx", id_obj_PREFX, SqlDbType.NChar, 3)
             par(2) = GestioneDB.GetPar__IN("@noText", noText, SqlDbType.Bit)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_MAP_FIX_ID_OBJ", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_MAP_FIX_ID_OBJ", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub MAPPA_DELETE_OBJ(ByVal id_map As Int16, ByVal id_obj As String)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -157,36 +157,36 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(0) = GestioneDB.GetPar__IN("@ID_MAP", id_map, SqlDbType.SmallInt)
             par(1) = GestioneDB.GetPar__IN("@ID_OBJ", id_obj, SqlDbType.NVarChar, 50)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_MAP_DELETE", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_MAP_DELETE", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub MAPPA_FIX_DELETE_OBJ(ByVal id_map As Int16)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
             Dim par(0) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@ID_MAP", id_map, SqlDbType.SmallInt)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_MAP_DELETE_FAST", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_MAP_DELETE_FAST", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub MAPPA_MOVE_OBJ(ByVal id_map As Int16, ByVal id_obj As String, ByVal new_pos_X As Int16, ByVal new_pos_Y As Int16)
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -196,12 +196,12 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(2) = GestioneDB.GetPar__IN("@NEW_POS_X", new_pos_X, SqlDbType.SmallInt)
             par(3) = GestioneDB.GetPar__IN("@NEW_POS_Y", new_pos_Y, SqlDbType.SmallInt)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_MAP_MOVE", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_MAP_MOVE", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Function MAPPA_CHANGE_OBJ(ByVal id_map As Int16, ByVal id_obj As String, ByVal id_obj_type_new As Int16) As Integer
@@ -209,7 +209,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -219,7 +219,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(2) = GestioneDB.GetPar__IN("@ID_OBJ_TYPE_NEW", id_obj_type_new, SqlDbType.SmallInt)
             par(3) = GestioneDB.GetPar_OUT("@RESULT", -1, SqlDbType.SmallInt)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_MAP_CHANGE_OBJECT", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_MAP_CHANGE_OBJECT", par)
 
             ' If the procedure leaves @RESULT NULL, CInt throws on DBNull and the catch below
             ' turns it into -1 with an error message.
@@ -229,7 +229,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             result = -1
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return result
@@ -243,14 +243,14 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
             Dim par(0) As SqlParameter
             par(0) = GestioneDB.GetPar_OUT("@CODE", "", SqlDbType.NVarChar, 50)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_GET_CODE_CLIENTE_GENERICO", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_GET_CODE_CLIENTE_GENERICO", par)
 
             ' CStr throws on a DBNull output, which the catch turns into "".
             code = CStr(par(0).Value)
@@ -259,7 +259,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             code = ""
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return code
@@ -273,19 +273,19 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
             Dim par(0) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@ID", ID, SqlDbType.NVarChar, 16)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_OCCUPA", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_OCCUPA", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub IMPEGNI_CONCLUDI(ByVal ID As String)
@@ -297,19 +297,19 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
             Dim par(0) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@ID", ID, SqlDbType.NVarChar, 16)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_CONCLUDI", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_CONCLUDI", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     ''' <summary>
@@ -321,7 +321,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -329,7 +329,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(0) = GestioneDB.GetPar__IN("@ID", ID, SqlDbType.NVarChar, 16)
             par(1) = GestioneDB.GetPar_OUT("@PAGATO", False, SqlDbType.Bit)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_GET_PAGATO", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_IMPEGNI_GET_PAGATO", par)
 
             ' A NULL @PAGATO makes CBool throw, so it also ends as False.
             result = CBool(par(1).Value)
@@ -338,7 +338,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             result = False
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return result
@@ -358,7 +358,7 @@ Partial Public Class Z130_EXCELSIOR_Console
                 Exit Try
             End If
 
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -366,7 +366,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             par(1) = GestioneDB.GetPar_OUT("@IDCONTO", -1, SqlDbType.Int)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_GET_IDCONTO", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_GET_IDCONTO", par)
 
             idconto = CInt(par(1).Value)
 
@@ -374,7 +374,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             idconto = -1
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return idconto
@@ -384,7 +384,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -392,7 +392,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             par(1) = GestioneDB.GetPar_OUT("@IDCONTO", -1, SqlDbType.Int)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_INSERT_IDCONTO", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_INSERT_IDCONTO", par)
 
             oldidconto = CInt(par(1).Value)
 
@@ -400,7 +400,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             oldidconto = -1
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return oldidconto
@@ -413,19 +413,19 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
             Dim par(0) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_RESET", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_RESET", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub LINK_SET_PAGATO(ByVal idimpegno As String, ByVal codscontrino As String)
@@ -437,7 +437,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -445,12 +445,12 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(0) = GestioneDB.GetPar__IN("@ID", idimpegno, SqlDbType.NVarChar, 16)
             par(1) = GestioneDB.GetPar__IN("@CODSCONTRINO", codscontrino, SqlDbType.NVarChar, 16)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_SET_PAGATO", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_SET_PAGATO", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub LINK_RESET_SYNC(ByVal idimpegno As String)
@@ -461,19 +461,19 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
             Dim par(0) As SqlParameter
             par(0) = GestioneDB.GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_OGGETTI_CONTI_RESET_SYNC", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_OGGETTI_CONTI_RESET_SYNC", par)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     ''' <summary>
@@ -485,7 +485,7 @@ Partial Public Class Z130_EXCELSIOR_Console
 
         Dim cn As New SqlClient.SqlConnection
         Try
-            cn.ConnectionString = DBG.CNS
+            cn.ConnectionString = GestioneDB.CNS
 
             cn.Open()
 
@@ -494,7 +494,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             par(1) = GestioneDB.GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             par(2) = GestioneDB.GetPar_OUT("@IDRIGA", -1, SqlDbType.Int)
             Dim sTrans As SqlTransaction = Nothing
-            DBG.ExecSP(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_OGGETTI_CONTI_GET_IDRIGA", par)
+            GestioneDB.EseguiSPInTransazione(cn, sTrans, "Z5_EXCELSIOR_LINK_IMPEGNI_OGGETTI_CONTI_GET_IDRIGA", par)
 
             idriga = CInt(par(2).Value)
 
@@ -502,7 +502,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             idriga = -1
         Finally
-            DBG.KillConn(cn)
+            GestioneDB.KillConn(cn)
         End Try
 
         Return idriga

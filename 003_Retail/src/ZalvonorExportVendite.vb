@@ -1,5 +1,5 @@
 Imports Retail.DataBaseManager
-Imports Retail.DBG
+Imports Retail.GestioneDB
 Imports Retail.Libreria_Impostazioni
 Imports Retail.Utilities
 Imports Retail.Utilities.invii
@@ -353,14 +353,14 @@ Public Class ZalvonorExportVendite
     End Function
 
     ''' <summary>
-    ''' Runs qry on DBG.CNS. ExecuteScalar gives Nothing when there are no rows, which yields
+    ''' Runs qry on GestioneDB.CNS. ExecuteScalar gives Nothing when there are no rows, which yields
     ''' False. A NULL first value comes back as DBNull, which is not Nothing, so it counts as
     ''' True. Any exception yields False.
     ''' </summary>
     Public Function TargetDbOK(qry As String) As Boolean
 
         Try
-            Using cn As New SqlClient.SqlConnection(DBG.CNS)
+            Using cn As New SqlClient.SqlConnection(GestioneDB.CNS)
 
                 Using cmd As SqlClient.SqlCommand = New SqlClient.SqlCommand(qry, cn)
                     cn.Open()

@@ -3,7 +3,7 @@ Imports System
 ''' <summary>
 ''' Container for the shared enums only; it declares no other members.
 ''' </summary>
-Public NotInheritable Class _Enumerazioni
+Partial Public NotInheritable Class _Enumerazioni
     ''' <summary>
     ''' Values are implicit, from 0 in declaration order: Insert is 0, Total is 4. Inserting or
     ''' reordering a member renumbers the ones after it, so any integer kept elsewhere would name a

@@ -1,4 +1,4 @@
-Public NotInheritable Class _Enumerazioni
+Partial Public NotInheritable Class _Enumerazioni
     Public Enum TypeStatistica
         Incassi
         Vendite
@@ -23,21 +23,6 @@ Public NotInheritable Class _Enumerazioni
         CommerciogasLibera = 4
         CommerciogasTessera = 5
         Consortium = 6
-    End Enum
-
-    Public Enum TypeOrdine
-        Ordine
-        OrdineEvaso
-        Scarico
-        NonAssegnato
-        AreaRiassortimento
-        AreaRiassortimentoEvaso
-        DDT
-        DDTFornitore
-        Richiesta
-        TrasferimentoAree
-        StatoOrdineSQL
-        Preventivo
     End Enum
 
     Public Enum CausaleDDTCliente
@@ -190,6 +175,15 @@ Public NotInheritable Class _Enumerazioni
         VendutoNonRegistrato
         VendutoRegistratoEvas
         VendutoNonRegistratoEvas
+    End Enum
+
+    ''' <summary>
+    ''' Card types of _tipologiaFidelity that the receipt treats apart (values of TipoFidelity).
+    ''' </summary>
+    Public Enum FidelityType
+        Carta_Sconti_30 = TipoFidelity.CostoVinto
+        Carta_Punti_30 = TipoFidelity.CostoFisso
+        Carta_Punti_Oro = TipoFidelity.CostoCalmierato
     End Enum
 
     Public Enum TypeVendita

@@ -242,7 +242,7 @@ Public Class A133_FatturazioneBuoniPastoDati
             If IsNothing(_conn) Then _conn = New SqlConnection
             ' The connection opens before validation, but the Finally block still closes it when
             ' validation exits early.
-            _conn.ConnectionString = get_CNS(0)
+            _conn.ConnectionString = CNS(0)
             _conn.Open()
             ' Controlla che non ci siano textbox vuote
             If CheckIsEmpty() Then

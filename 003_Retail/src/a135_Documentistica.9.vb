@@ -196,7 +196,7 @@ Partial Public Class A135_Documentistica
                 ' customers.
                 TABELLARICERCACLIENTI.Rows.Clear()
 
-                connection.ConnectionString = DBG.CNS
+                connection.ConnectionString = GestioneDB.CNS
                 connection.Open()
                 If _txt_ricercaCliente.Text.Length > 0 And _txt_ricercaCliente.Text.Equals("") = False Then
                     Dim param() As SqlClient.SqlParameter = New SqlClient.SqlParameter(0) {}
@@ -225,7 +225,7 @@ Partial Public Class A135_Documentistica
         Finally
             ' The connection is closed on every path, including the navigation branch that never
             ' opened it.
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
     End Sub
 
@@ -308,7 +308,7 @@ Partial Public Class A135_Documentistica
 
         Try
 
-            connection.ConnectionString = DBG.CNS
+            connection.ConnectionString = GestioneDB.CNS
             connection.Open()
             GestioneDB.FillReaderBySPInTransazione(connection, Nothing, "SP_CAUSALI_ON_DEMAND_SELECT", Nothing, reader)
             While reader.Read()
@@ -325,7 +325,7 @@ Partial Public Class A135_Documentistica
         ' The Catch does not rethrow, so this cleanup always runs.
         If reader IsNot Nothing Then reader.Close()
         reader = Nothing
-        DBG.KillConn(connection)
+        GestioneDB.KillConn(connection)
     End Sub
 
     Private Sub _cmbCausali_selected(sender As System.Object, e As System.EventArgs) Handles _cmbCausali.SelectedIndexChanged
@@ -662,7 +662,7 @@ Partial Public Class A135_Documentistica
             If IsNothing(connection) Then
                 connection = New SqlClient.SqlConnection
             End If
-            connection.ConnectionString = DBG.CNS
+            connection.ConnectionString = GestioneDB.CNS
             connection.Open()
             cmd = connection.CreateCommand
 
@@ -737,7 +737,7 @@ Partial Public Class A135_Documentistica
         Catch ex As Exception
             Throw ex
         Finally
-            DBG.KillConn(connection)
+            GestioneDB.KillConn(connection)
         End Try
     End Sub
 

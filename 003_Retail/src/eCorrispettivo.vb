@@ -296,11 +296,11 @@ Public Class eCorrispettivo
     Private Function Progressivo() As String
         Dim ris As String = String.Empty
         Try
-            Using cn As New SqlClient.SqlConnection(Retail.DBG.CNS)
+            Using cn As New SqlClient.SqlConnection(Retail.GestioneDB.CNS)
                 cn.Open()
                 Dim vp(0) As SqlClient.SqlParameter
-                vp(0) = Retail.DBG.GP_OUT("@PROGINVIO", String.Empty, SqlDbType.NVarChar, 100)
-                Retail.DBG.ExecSP(cn, Nothing, "SP_ADE_CORR_AUTOINCID_PROG_INVIO", vp)
+                vp(0) = Retail.GestioneDB.GetPar_OUT("@PROGINVIO", String.Empty, SqlDbType.NVarChar, 100)
+                Retail.GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_ADE_CORR_AUTOINCID_PROG_INVIO", vp)
                 ' The value is left-padded with zeros to five characters, e.g. "42" becomes
                 ' "00042". A longer value is kept as it is.
                 ris = CType(vp(0).Value, String).PadLeft(5, "0"c)

@@ -103,7 +103,7 @@ Public NotInheritable Class listOfEsercenti
 
     Public Function TargetDbOK(ByVal qry As String) As Boolean
         Try
-            Using Cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using Cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 Using Cmd As New SqlClient.SqlCommand(qry, Cn)
                     Cn.Open()
                     ' An empty result set gives Nothing and so False. A first column holding NULL
@@ -127,13 +127,13 @@ Public NotInheritable Class listOfEsercenti
 
         Try
             lista_esercenti = New List(Of Esercente)
-            Using Cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using Cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 Cn.Open()
                 Dim ParamOutput(0) As SqlParameter
 
-                ParamOutput(0) = DBG.GP__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
+                ParamOutput(0) = GestioneDB.GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
 
-                DBG.FillRDBySP(Cn, Nothing, "SP_ESERCENTE_CARICADATI", ParamOutput, dr)
+                GestioneDB.FillReaderBySPInTransazione(Cn, Nothing, "SP_ESERCENTE_CARICADATI", ParamOutput, dr)
 
                 ' With no rows the method returns an empty list, never Nothing. The Finally block
                 ' still closes the reader.
@@ -339,17 +339,17 @@ Public NotInheritable Class listOfEsercenti
             Dim dtImpostazioni As New DataTable("T")
             Dim ParBuilder(3) As SqlParameter
 
-            Using Cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using Cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 'APRO LA CONNESSIONE
                 Cn.Open()
 
-                ParBuilder(0) = DBG.GP_OUT("@ADE_service_tipologia", (0), SqlDbType.TinyInt, 0)
-                ParBuilder(1) = DBG.GP_OUT("@esito", (0), SqlDbType.TinyInt, 0)
-                ParBuilder(2) = DBG.GP__IN("@ADE_postazione", AppParameters.Postazione, SqlDbType.NChar, 10)
-                ParBuilder(3) = DBG.GP_OUT("@ADE_postazioneAvvisiAbilitata", (0), SqlDbType.Bit, 0)
+                ParBuilder(0) = GestioneDB.GetPar_OUT("@ADE_service_tipologia", (0), SqlDbType.TinyInt, 0)
+                ParBuilder(1) = GestioneDB.GetPar_OUT("@esito", (0), SqlDbType.TinyInt, 0)
+                ParBuilder(2) = GestioneDB.GetPar__IN("@ADE_postazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+                ParBuilder(3) = GestioneDB.GetPar_OUT("@ADE_postazioneAvvisiAbilitata", (0), SqlDbType.Bit, 0)
 
                 'ESEGUO PER AFFERMATO
-                DBG.FillDTBySP(Cn, Nothing, "SP_ADE_LOAD_IMPOSTAZIONI_GENERALI", ParBuilder, dtImpostazioni)
+                GestioneDB.FillDataTableBySPInTransazione(Cn, Nothing, "SP_ADE_LOAD_IMPOSTAZIONI_GENERALI", ParBuilder, dtImpostazioni)
             End Using
 
             ' An @esito of 0 means the procedure could not load the settings. These defaults must
@@ -486,11 +486,11 @@ Public NotInheritable Class listOfEsercenti
             ' or holds only the rows added before the error.
             _VG_ADE_dictOfSpecialXmlChrs = New Dictionary(Of String, String)
             Dim dtSpecialChars As New DataTable("T")
-            Using Cn As New SqlClient.SqlConnection(DBG.CNS(0))
+            Using Cn As New SqlClient.SqlConnection(GestioneDB.CNS(0))
                 'APRO LA CONNESSIONE
                 Cn.Open()
                 'ESEGUO PER AFFERMATO
-                DBG.FillDTBySP(Cn, Nothing, "SP_ADE_LOAD_CARATTERI_SPECIALI", Nothing, dtSpecialChars)
+                GestioneDB.FillDataTableBySPInTransazione(Cn, Nothing, "SP_ADE_LOAD_CARATTERI_SPECIALI", Nothing, dtSpecialChars)
             End Using
 
             For Each r As DataRow In dtSpecialChars.Rows

@@ -24,9 +24,9 @@ Public NotInheritable Class listsOFVendingMachine
         Dim dread As SqlClient.SqlDataReader = Nothing
 
         Try
-            Using connectionDB As New SqlConnection(DBG.CNS(0))
+            Using connectionDB As New SqlConnection(GestioneDB.CNS(0))
                 connectionDB.Open()
-                DBG.FillRDBySP(connectionDB, Nothing, "SP_VENDING_MACHINES_LIST_MACHINES",
+                GestioneDB.FillReaderBySPInTransazione(connectionDB, Nothing, "SP_VENDING_MACHINES_LIST_MACHINES",
                                Nothing, dread)
 
                 ' Exit Sub still passes through the Finally, which closes the reader.
@@ -60,14 +60,14 @@ Public NotInheritable Class listsOFVendingMachine
                                 ' The first connection is busy with the open reader and cannot
                                 ' run another command unless MARS is on. A second connection
                                 ' avoids depending on that.
-                                Using connectionDBTOUCHSLAVE As New SqlConnection(DBG.CNS(0))
+                                Using connectionDBTOUCHSLAVE As New SqlConnection(GestioneDB.CNS(0))
                                     connectionDBTOUCHSLAVE.Open()
 
                                     Dim digit As New DataTable("T")
 
                                     Dim Pars(0) As SqlClient.SqlParameter
-                                    Pars(0) = DBG.GP__IN("@idRiga", ._IDRIGA, SqlDbType.Int, 0)
-                                    DBG.FillDTBySP(connectionDBTOUCHSLAVE, Nothing, "SP_VENDING_MACHINES_LIST_OF_MASTER_SLAVE", Pars, digit)
+                                    Pars(0) = GestioneDB.GetPar__IN("@idRiga", ._IDRIGA, SqlDbType.Int, 0)
+                                    GestioneDB.FillDataTableBySPInTransazione(connectionDBTOUCHSLAVE, Nothing, "SP_VENDING_MACHINES_LIST_OF_MASTER_SLAVE", Pars, digit)
 
                                     'se ha degli slave
                                     ._IS_MASTER = CBool(IIf(._IDTOUCH > 0, True, False))
@@ -127,7 +127,7 @@ Public NotInheritable Class listsOFVendingMachine
 
         Try
 
-            Using connectionDB As New SqlConnection(DBG.CNS(0)), comando As New SqlClient.SqlCommand(qry, connectionDB)
+            Using connectionDB As New SqlConnection(GestioneDB.CNS(0)), comando As New SqlClient.SqlCommand(qry, connectionDB)
 
                 connectionDB.Open()
 

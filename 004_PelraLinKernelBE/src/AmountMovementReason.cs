@@ -46,6 +46,14 @@ namespace PelraLin.Kernel.BE
 		/// This amount movement is for a deposit for resale
 		/// </summary>
 		[Description("AmountMovementDepositForSale")]
-		Sale = 8
+		Sale = 8,
+
+		// Other names of the same reasons, as the money-card manager (EldeRa) names them: writing
+		// a card loads it, its caution is a deposit, a card refund is a refund, and a sale charged
+		// to a card is a sale.
+		WriteCard = Loading,
+		Caution = Deposit,
+		CardRefund = Refund,
+		VipCardSaleRecharge = Sale
 	}
 }

@@ -63,5 +63,34 @@ namespace PelraLin.Kernel.BE
 		/// </summary>
 		[Description("CardTypeAssignment")]
 		Assignment,
+		/// <summary>
+		/// Card kinds that only the chip-card layer (NormeNo) and the money-card manager (EldeRa)
+		/// name. Their numbers follow the ones above.
+		/// </summary>
+		ForTowelConfig = 13,
+		ForBarConfig = 14,
+		ForSTDInformation = 15,
+		ForSTDConfig = 16,
+		ForAPKeller = 17,
+		CardMedium = 18,
+		CardLarge = 19,
+
+		// Other names of the same kinds. The chip-card layer and the money-card manager name each
+		// kind after the one-letter code it carries on the card (U, F, V, R, S, T, D, C, L, M, N).
+		Invalid = UnknownType,
+		None = UnknownType,
+		ForUser = AnonymousUser,
+		ForFilling = Fidelity,
+		VIP = Vip,
+		ForVerification = Vip,
+		ForRefund = Restaurant,
+		Special = Service,
+		TransportableData = Technical,
+		FingerCard = FingerPrinter,
+		ForDiscount = FingerPrinter,
+		Manager = ForTowelConfig,
+		Maintenance = ForBarConfig,
+		PlantMaintenance = ForSTDInformation,
+		PlantAdministration = ForSTDConfig,
 	}
 }

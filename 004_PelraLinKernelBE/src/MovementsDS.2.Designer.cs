@@ -292,8 +292,8 @@ namespace PelraLin.Kernel.BE {
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             protected override void OnRowChanged(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowChanged(e);
-                if ((this.AmountsMovementsForUlyssesRowChanged != null)) {
-                    this.AmountsMovementsForUlyssesRowChanged(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
+                if ((this.ex != null)) {
+                    this.ex(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
                 }
             }
             
@@ -301,8 +301,8 @@ namespace PelraLin.Kernel.BE {
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             protected override void OnRowChanging(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowChanging(e);
-                if ((this.AmountsMovementsForUlyssesRowChanging != null)) {
-                    this.AmountsMovementsForUlyssesRowChanging(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
+                if ((this.ew != null)) {
+                    this.ew(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
                 }
             }
             
@@ -310,8 +310,8 @@ namespace PelraLin.Kernel.BE {
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             protected override void OnRowDeleted(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowDeleted(e);
-                if ((this.AmountsMovementsForUlyssesRowDeleted != null)) {
-                    this.AmountsMovementsForUlyssesRowDeleted(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
+                if ((this.ez != null)) {
+                    this.ez(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
                 }
             }
             
@@ -319,8 +319,8 @@ namespace PelraLin.Kernel.BE {
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]
             protected override void OnRowDeleting(global::System.Data.DataRowChangeEventArgs e) {
                 base.OnRowDeleting(e);
-                if ((this.AmountsMovementsForUlyssesRowDeleting != null)) {
-                    this.AmountsMovementsForUlyssesRowDeleting(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
+                if ((this.ey != null)) {
+                    this.ey(this, new AmountsMovementsForUlyssesRowChangeEvent(((AmountsMovementsForUlyssesRow)(e.Row)), e.Action));
                 }
             }
             

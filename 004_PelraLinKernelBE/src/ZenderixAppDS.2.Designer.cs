@@ -2,96 +2,11 @@ namespace PelraLin.Kernel.BE {
     /// <summary>
     ///Represents a strongly typed in-memory cache of data.
     ///</summary>
-    [global::System.Serializable()]
-    [global::System.ComponentModel.DesignerCategoryAttribute("code")]
-    [global::System.ComponentModel.ToolboxItem(true)]
-    [global::System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedDataSetSchema")]
-    [global::System.Xml.Serialization.XmlRootAttribute("ZenderixAppDS")]
-    [global::System.ComponentModel.Design.HelpKeywordAttribute("vs.data.DataSet")]
     public partial class ZenderixAppDS : global::System.Data.DataSet {
         /// <summary>
         ///Represents the strongly named DataTable class.
         ///</summary>
-        [global::System.Serializable()]
-        [global::System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedTableSchema")]
         public partial class MyTastesDataTable : global::System.Data.TypedTableBase<MyTastesRow> {
-            
-            private global::System.Data.DataColumn columnAmountsMovementID;
-            private global::System.Data.DataColumn columnWineID;
-            private global::System.Data.DataColumn columnBarCode;
-            private global::System.Data.DataColumn columnLabelName;
-            private global::System.Data.DataColumn columnLabelOnDispenser;
-            private global::System.Data.DataColumn columnYearOfWine;
-            private global::System.Data.DataColumn columnWineTypologyID;
-            private global::System.Data.DataColumn columnWineTypologyDescription;
-            private global::System.Data.DataColumn columnWineSubTypologyID;
-            private global::System.Data.DataColumn columnWineSubTypologyDescription;
-            private global::System.Data.DataColumn columnPurchasePrice;
-            private global::System.Data.DataColumn columnBottleVolume;
-            private global::System.Data.DataColumn columnBottleReserve;
-            private global::System.Data.DataColumn columnBottleSalesPrice;
-            private global::System.Data.DataColumn columnTestPrice;
-            private global::System.Data.DataColumn columnHalfGlassPrice;
-            private global::System.Data.DataColumn columnFullGlassPrice;
-            private global::System.Data.DataColumn columnHappyHourOffer;
-            private global::System.Data.DataColumn columnHappyHourTestPrice;
-            private global::System.Data.DataColumn columnHappyHourHalfGlassPrice;
-            private global::System.Data.DataColumn columnHappyHourFullGlassPrice;
-            private global::System.Data.DataColumn columnNote;
-            private global::System.Data.DataColumn columnProducerID;
-            private global::System.Data.DataColumn columnSupplierID;
-            private global::System.Data.DataColumn columnEnabled;
-            private global::System.Data.DataColumn columnLabelNameAndYearOfWine;
-            private global::System.Data.DataColumn columnTax;
-            private global::System.Data.DataColumn columnDensityTypologyID;
-            private global::System.Data.DataColumn columnBottleTypologyID;
-            private global::System.Data.DataColumn columnToReplicate;
-            private global::System.Data.DataColumn columnExternalID;
-            private global::System.Data.DataColumn columnZone;
-            private global::System.Data.DataColumn columnProducerDesc;
-            private global::System.Data.DataColumn columnWineTypologyDesc;
-            private global::System.Data.DataColumn columnWineSubTypologyDesc;
-            private global::System.Data.DataColumn columnBottleMeasuredPressure;
-            private global::System.Data.DataColumn columnProducerDeclaredPressure;
-            private global::System.Data.DataColumn columnBottleMeasuredPressureDate;
-            private global::System.Data.DataColumn columnSupplierDesc;
-            private global::System.Data.DataColumn columnLongDescription;
-            private global::System.Data.DataColumn columnBlend;
-            private global::System.Data.DataColumn columnAlcool;
-            private global::System.Data.DataColumn columnEye;
-            private global::System.Data.DataColumn columnNose;
-            private global::System.Data.DataColumn columnMouth;
-            private global::System.Data.DataColumn columnFoodPairings;
-            private global::System.Data.DataColumn columnZoneLatitude;
-            private global::System.Data.DataColumn columnZoneLongitude;
-            private global::System.Data.DataColumn columnMapZoomFactor;
-            private global::System.Data.DataColumn columnInDispenser;
-            private global::System.Data.DataColumn columnDecanterWineCode;
-            private global::System.Data.DataColumn columnTastingNotes;
-            private global::System.Data.DataColumn columnProducerName;
-            private global::System.Data.DataColumn columnOfferID;
-            private global::System.Data.DataColumn columnTestPriceOffer;
-            private global::System.Data.DataColumn columnHalfGlassPriceOffer;
-            private global::System.Data.DataColumn columnFullGlassPriceOffer;
-            private global::System.Data.DataColumn columnHappyHourTestPriceOffer;
-            private global::System.Data.DataColumn columnHappyHourHalfGlassPriceOffer;
-            private global::System.Data.DataColumn columnHappyHourFullGlassPriceOffer;
-            private global::System.Data.DataColumn columnHappyHourOfferOffer;
-            private global::System.Data.DataColumn columnTasted;
-            private global::System.Data.DataColumn columnDispenserCode;
-            private global::System.Data.DataColumn columnPositionTap;
-            private global::System.Data.DataColumn columnDispenserDescription;
-            private global::System.Data.DataColumn columnZenderixAppDispenserDescription;
-            private global::System.Data.DataColumn columnIsNewWine;
-            private global::System.Data.DataColumn columnDispenserProductCode;
-            private global::System.Data.DataColumn columnDispenserTypologyCode;
-            private global::System.Data.DataColumn columnDispenserPicture;
-            private global::System.Data.DataColumn columnMovementDate;
-            private global::System.Data.DataColumn columnCardID;
-            private global::System.Data.DataColumn columnCardPlantFinal;
-            private global::System.Data.DataColumn columnAmount;
-            private global::System.Data.DataColumn columnVolume;
-            private global::System.Data.DataColumn columnVote;
 
             [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
             [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")]

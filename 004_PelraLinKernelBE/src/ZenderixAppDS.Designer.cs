@@ -3,19 +3,11 @@ namespace PelraLin.Kernel.BE {
     ///Rappresenta un insieme 
     ///fortemente tipizzato di dati.
     ///</summary>
-    [global::System.Serializable()]
-    [global::System.ComponentModel.DesignerCategoryAttribute("code")]
-    [global::System.ComponentModel.ToolboxItem(true)]
-    [global::System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedDataSetSchema")]
-    [global::System.Xml.Serialization.XmlRootAttribute("ZenderixAppDS")]
-    [global::System.ComponentModel.Design.HelpKeywordAttribute("vs.data.DataSet")]
     public partial class ZenderixAppDS : global::System.Data.DataSet
     {
         /// <summary>
         ///Rappresenta la tabella fortemente tipizzata di dati di 'WinesExDataTable'.
         ///</summary>
-        [global::System.Serializable()]
-        [global::System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedTableSchema")]
         public partial class WinesExDataTable : global::System.Data.TypedTableBase<WinesExRow> {
             
             private global::System.Data.DataColumn columnWineID;

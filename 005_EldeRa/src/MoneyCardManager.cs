@@ -6,8 +6,8 @@ using System.Linq;
 using System.Runtime.InteropServices;
 using System.Text;
 using NormeNo;
-using NormeNo.ZenderixCardAdvancedManager;
-using NormeNo.ZenderixCardManager;
+using static NormeNo.ZenderixCardAdvancedManager;
+using static NormeNo.ZenderixCardManager;
 using EldeRa.BusinessLayer.Cards;
 using EldeRa.BusinessLayer.Master;
 using EldeRa.BusinessLayer.Movements;
@@ -278,17 +278,17 @@ namespace EldeRa
             this._isCardInserted = true;
             this._isVirginCard = e.IsVirginCard;
             this._isPscValidated = e.IsPscValidated;
-            // Content and descriptor are taken only when the card was validated by signature.
-            // Otherwise they keep whatever the previous removal left, which is null, and every
-            // field getter below returns its default.
-            if (e.Validation == NormeNo.ZenderixCardAdvancedManager.ValidationTypes.Signature)
+            // Content and descriptor are taken only when the card was validated as a card of this
+            // plant. Otherwise they keep whatever the previous removal left, which is null, and
+            // every field getter below returns its default.
+            if (e.Validation == NormeNo.ZenderixCardAdvancedManager.ValidationTypes.PlantCard)
             {
                 this._cardContent = e.CardContent;
                 this._smartCardDescriptor = e.Descriptor;
             }
 
             // Copio i dati della smart card nell'oggetto SmartCardAdvancedInsertedEventArgs
-            CardType cardType = this._cardContent != null ? (CardType)Enum.Parse(typeof(CardType), this.GetCurrentCardType().ToString()) : CardType.None;
+            CardType cardType = this._cardContent != null ? (CardType)this.GetCurrentCardType() : CardType.None;
             string plantCode = this.GetCardStringFieldValue("PlantCode");
             string plantFinal = this.GetCardStringFieldValue("PlantFinal");
             int cardNumber = this.GetCardIntFieldValue("CardNumber");
@@ -316,8 +316,8 @@ namespace EldeRa
             DateTime dailyAvailabilityStartTime = this.GetCardTimeFieldValue("DailyAvailabilityStartTime");
             DateTime dailyAvailabilityStopTime = this.GetCardTimeFieldValue("DailyAvailabilityStopTime");
 
-            // The validation type is mapped by member name in the same way, and has the same
-            // requirement that the names match.
+            // The validation type is mapped by member name, so ValidationTypes carries the NormeNo
+            // names too.
             ValidationTypes validationType = (ValidationTypes)Enum.Parse(typeof(ValidationTypes), e.Validation.ToString());
 
             OnSmartCardAdvancedInserted(new SmartCardAdvancedInsertedEventArgs(e.IsPelraLinCard, e.IsPscValidated, e.IsVirginCard, validationType,

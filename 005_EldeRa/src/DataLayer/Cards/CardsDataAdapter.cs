@@ -1,7 +1,6 @@
 using PelraLin.Kernel.BE;
 using System.Data;
 using PelraLin.Kernel;
-using PelraLin.Kernel.Configuration;
 
 namespace EldeRa.DataLayer.Cards
 {

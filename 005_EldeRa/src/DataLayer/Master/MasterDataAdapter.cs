@@ -1,9 +1,7 @@
 using System.Data.OleDb;
 using System.Data;
 using PelraLin.Kernel.BE;
-using PelraLin.Kernel.BE.Specialized;
 using PelraLin.Kernel;
-using PelraLin.Kernel.Configuration;
 
 namespace EldeRa.DataLayer.Master
 {

@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using PelraLin.Kernel.BE;
-using PelraLin.Kernel.BE.Specialized;
 using System.Data.OleDb;
 
 namespace EldeRa.DataLayer.Movements.MSJet

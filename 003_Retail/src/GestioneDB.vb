@@ -5,7 +5,7 @@ Imports System.Text
 ''' Il modulo tiene insieme tutto il necessario per
 ''' dialogare con il server SQL
 ''' </summary>
-Public NotInheritable Class DBG
+Public NotInheritable Class GestioneDB
     'stringa di connessione globale (ciascuno si setta la sua)
     Private Shared _CNS As String
 
@@ -202,7 +202,7 @@ Public NotInheritable Class DBG
     ''' altri  = causa di un errore (da verificare nella documentazione di supporto)
     ''' in ogni caso se c'è errore solleva una eccezione che va gestita
     ''' </remarks>
-    Public Shared Function ExecSP(ByRef connessione As SqlClient.SqlConnection, _
+    Public Shared Function EseguiSPInTransazione(ByRef connessione As SqlClient.SqlConnection, _
                                ByRef transazione As SqlClient.SqlTransaction, _
                                ByVal stringaProcedura As String, _
                                ByRef matriceParametri() As SqlClient.SqlParameter, _
@@ -268,7 +268,7 @@ Public NotInheritable Class DBG
         End Try
 
         Return esito
-    End Function 'ExecSP
+    End Function 'EseguiSPInTransazione
 
     ''' <summary>
     ''' Esegue una procedura di tipo INTERROGAZIONE con lettura di un valore scalare
@@ -436,7 +436,7 @@ Public NotInheritable Class DBG
     ''' altri  = causa di un errore (da verificare nella documentazione di supporto)
     ''' in ogni caso se c'è errore solleva una eccezione che va gestita
     ''' </remarks>
-    Public Shared Function FillDTBySP(ByRef connessione As SqlClient.SqlConnection, _
+    Public Shared Function FillDataTableBySPInTransazione(ByRef connessione As SqlClient.SqlConnection, _
                                        ByRef transazione As SqlClient.SqlTransaction, _
                                        ByVal stringaProcedura As String, _
                                        ByRef matriceParametri() As SqlClient.SqlParameter, _
@@ -503,7 +503,7 @@ Public NotInheritable Class DBG
         End Try
 
         Return esito
-    End Function 'FillDTBySP
+    End Function 'FillDataTableBySPInTransazione
 
     ''' <summary>
     ''' Riempe un data reader partendo da una query SQL/T-SQL
@@ -586,7 +586,7 @@ Public NotInheritable Class DBG
     ''' altri  = causa di un errore (da verificare nella documentazione di supporto)
     ''' in ogni caso se c'è errore solleva una eccezione che va gestita
     ''' </remarks>
-    Public Shared Function FillRDBySP(ByRef connessione As SqlClient.SqlConnection, _
+    Public Shared Function FillReaderBySPInTransazione(ByRef connessione As SqlClient.SqlConnection, _
                                        ByRef transazione As SqlClient.SqlTransaction, _
                                        ByVal stringaProcedura As String, _
                                        ByRef matriceParametri() As SqlClient.SqlParameter, _
@@ -643,7 +643,7 @@ Public NotInheritable Class DBG
         End Try
 
         Return esito
-    End Function 'FillRDBySP
+    End Function 'FillReaderBySPInTransazione
 
 
     ''' <summary>
@@ -655,21 +655,21 @@ Public NotInheritable Class DBG
     ''' <param name="lunghezza">Lunghezza (se non specificata già la specifica il tipo)</param>
     ''' <returns>parametro associato</returns>
     ''' <remarks>In caso di errore solleva una eccezione che va gestita</remarks>
-    Public Shared Function GP__IN(ByVal nome As String, _
+    Public Shared Function GetPar__IN(ByVal nome As String, _
                                   ByVal valore As Object, _
-                                  ByVal tipo As SqlClient.SqlDbType, _
+                                  Optional ByVal tipo As SqlDbType? = Nothing, _
                                   Optional ByVal lunghezza As Integer = 0) As SqlClient.SqlParameter
-        GP__IN = New SqlClient.SqlParameter
+        GetPar__IN = New SqlClient.SqlParameter
         Try        '<=== TRY di function
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-            With GP__IN
+            With GetPar__IN
                 .ParameterName = nome
                 .Direction = ParameterDirection.Input
                 ' Value is set before SqlDbType, so the type given in tipo replaces the one
                 ' inferred from the value.
                 .Value = valore
-                .SqlDbType = tipo
+                If tipo.HasValue Then .SqlDbType = tipo.Value
                 ' Size 0 lets SqlClient take the size from the value for variable-length types. A
                 ' positive size cuts longer string and binary values to that length.
                 .Size = lunghezza
@@ -681,7 +681,7 @@ Public NotInheritable Class DBG
             Throw ex
 
         End Try
-    End Function 'GP__IN
+    End Function 'GetPar__IN
 
     ''' <summary>
     ''' Funzione che restituisce un parametro "OUT" ma DI TIPO SQLCLIENT da passare a una procedura stored
@@ -692,15 +692,15 @@ Public NotInheritable Class DBG
     ''' <param name="lunghezza">Lunghezza (se non specificata già la specifica il tipo)</param>
     ''' <returns>parametro associato</returns>
     ''' <remarks>In caso di errore solleva una eccezione che va gestita</remarks>
-    Public Shared Function GP_OUT(ByVal nome As String, _
+    Public Shared Function GetPar_OUT(ByVal nome As String, _
                                   ByVal valore As Object, _
-                                  ByVal tipo As SqlClient.SqlDbType, _
+                                  Optional ByVal tipo As SqlDbType? = Nothing, _
                                   Optional ByVal lunghezza As Integer = 0) As SqlClient.SqlParameter
-        GP_OUT = New SqlClient.SqlParameter
+        GetPar_OUT = New SqlClient.SqlParameter
         Try        '<=== TRY di function
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-            With GP_OUT
+            With GetPar_OUT
                 .ParameterName = nome
                 .Direction = ParameterDirection.Output
                 ' For an Output parameter this value is not sent. After execution Value holds what
@@ -708,7 +708,7 @@ Public NotInheritable Class DBG
                 ' because an output string parameter with size 0 is rejected when the command
                 ' runs.
                 .Value = valore
-                .SqlDbType = tipo
+                If tipo.HasValue Then .SqlDbType = tipo.Value
                 .Size = lunghezza
             End With
 
@@ -718,7 +718,7 @@ Public NotInheritable Class DBG
             Throw ex
 
         End Try
-    End Function 'GP_OUT
+    End Function 'GetPar_OUT
 
     ''' <summary>
     ''' Funzione che restituisce un parametro "IN/OUT" ma DI TIPO SQLCLIENT da passare a una procedura stored
@@ -729,15 +729,15 @@ Public NotInheritable Class DBG
     ''' <param name="lunghezza">Lunghezza (se non specificata già la specifica il tipo)</param>
     ''' <returns>parametro associato</returns>
     ''' <remarks>In caso di errore solleva una eccezione che va gestita</remarks>
-    Public Shared Function GP_I_O(ByVal nome As String, _
+    Public Shared Function GetPar_I_O(ByVal nome As String, _
                                   ByVal valore As Object, _
-                                  ByVal tipo As SqlClient.SqlDbType, _
+                                  ByVal tipo As SqlDbType, _
                                   Optional ByVal lunghezza As Integer = 0) As SqlClient.SqlParameter
-        GP_I_O = New SqlClient.SqlParameter
+        GetPar_I_O = New SqlClient.SqlParameter
         Try        '<=== TRY di function
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-            With GP_I_O
+            With GetPar_I_O
                 .ParameterName = nome
                 .Direction = ParameterDirection.InputOutput
                 ' valore is sent in, and after execution Value holds the procedure's output in its
@@ -753,7 +753,7 @@ Public NotInheritable Class DBG
             Throw ex
 
         End Try
-    End Function 'GP_I_O
+    End Function 'GetPar_I_O
 
 
     ''' <summary>
@@ -766,16 +766,16 @@ Public NotInheritable Class DBG
     ''' <param name="lunghezza">Il numero di bytes da allocare</param>
     ''' <returns>parametro associato (di tipo decimal per bypassare il mitico mancato funzionamento della routine originale)</returns>
     ''' <remarks>In caso di errore solleva una eccezione che va gestita</remarks>
-    Public Shared Function GPDecimal__IN(ByVal nome As String, _
+    Public Shared Function GetParDecimal__IN(ByVal nome As String, _
                                          ByVal valore As Decimal, _
-                                         ByVal precisione As Integer, _
-                                         ByVal scala As Integer, _
+                                         Optional ByVal precisione As Integer = 0, _
+                                         Optional ByVal scala As Integer = 0, _
                                          Optional ByVal lunghezza As Integer = 0) As SqlClient.SqlParameter
-        GPDecimal__IN = New SqlClient.SqlParameter
+        GetParDecimal__IN = New SqlClient.SqlParameter
         Try        '<=== TRY di function
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-            With GPDecimal__IN
+            With GetParDecimal__IN
                 .ParameterName = nome
                 .Direction = ParameterDirection.Input
                 .Value = valore
@@ -793,7 +793,7 @@ Public NotInheritable Class DBG
             Throw ex
 
         End Try
-    End Function 'GPDecimal__IN
+    End Function 'GetParDecimal__IN
 
     ''' <summary>
     ''' Funzione che restituisce un parametro "OUT" DI TIPO DECIMAL da passare a una procedura stored
@@ -805,16 +805,16 @@ Public NotInheritable Class DBG
     ''' <param name="lunghezza">Il numero di bytes da allocare</param>
     ''' <returns>parametro associato (di tipo decimal per bypassare il mitico mancato funzionamento della routine originale)</returns>
     ''' <remarks>In caso di errore solleva una eccezione che va gestita</remarks>
-    Public Shared Function GPDecimal_OUT(ByVal nome As String, _
+    Public Shared Function GetParDecimal_OUT(ByVal nome As String, _
                                          ByVal valore As Decimal, _
                                          ByVal precisione As Integer, _
                                          ByVal scala As Integer, _
                                          Optional ByVal lunghezza As Integer = 0) As SqlClient.SqlParameter
-        GPDecimal_OUT = New SqlClient.SqlParameter
+        GetParDecimal_OUT = New SqlClient.SqlParameter
         Try        '<=== TRY di function
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-            With GPDecimal_OUT
+            With GetParDecimal_OUT
                 .ParameterName = nome
                 .Direction = ParameterDirection.Output
                 ' After execution Value holds the procedure's output, typed by the precision and
@@ -833,7 +833,7 @@ Public NotInheritable Class DBG
             Throw ex
 
         End Try
-    End Function 'GPDecimal_OUT
+    End Function 'GetParDecimal_OUT
 
     'funzione unificata di chiusura delle connessioni effettuata *** SUL DATABASE CORRENTE ***
     ''' <summary>
@@ -1398,7 +1398,7 @@ Public NotInheritable Class DBG
             Dim trans As SqlTransaction = Nothing
 
             '(2) faccio le mie cose
-            esito = ExecSP(conn, trans, stringaProcedura, matriceParametri, righeInteressate)
+            esito = EseguiSPInTransazione(conn, trans, stringaProcedura, matriceParametri, righeInteressate)
 
         Catch ex As Exception
             esito = -10
@@ -1516,7 +1516,7 @@ Public NotInheritable Class DBG
             Dim trans As SqlTransaction = Nothing
 
             '(2) faccio le mie cose
-            esito = FillDTBySP(conn, trans, stringaProcedura, matriceParametri, tabellaToFill)
+            esito = FillDataTableBySPInTransazione(conn, trans, stringaProcedura, matriceParametri, tabellaToFill)
 
         Catch ex As Exception
             esito = -10
@@ -1535,5 +1535,72 @@ Public NotInheritable Class DBG
 #End Region
 
 #End Region
+
+    ''' <summary>
+    ''' Tipo della connessione chiesta a CNS (per ora tutte leggono la stessa stringa)
+    ''' </summary>
+    Public Enum CNS_TYPE As Integer
+        RETAIL = 0
+        GITA = 1
+    End Enum
+
+    ''' <summary>
+    ''' Connessione al server SQL aperta sulla stringa di connessione impostata dal chiamante
+    ''' </summary>
+    Public Class Conn
+        Private _connSQL As SqlClient.SqlConnection
+
+        Public Property ConnString As String
+
+        Public ReadOnly Property ConnSQL As SqlClient.SqlConnection
+            Get
+                Return _connSQL
+            End Get
+        End Property
+
+        Public Sub Open()
+            _connSQL = New SqlClient.SqlConnection(ConnString)
+            _connSQL.Open()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Apre la connessione se è chiusa, la chiude se è aperta
+    ''' </summary>
+    Public Shared Sub ToggleConn(ByRef connessione As SqlClient.SqlConnection)
+        If connessione.State = ConnectionState.Open Then
+            connessione.Close()
+        Else
+            connessione.Open()
+        End If
+    End Sub 'ToggleConn
+
+    ''' <summary>
+    ''' Mette un parametro "IN" nella prima posizione libera della matrice dei parametri
+    ''' </summary>
+    ''' <remarks>La matrice non viene allargata: senza posizioni libere solleva una eccezione</remarks>
+    Public Shared Sub AddPar_INArray(ByRef matriceParametri() As SqlClient.SqlParameter, _
+                                     ByVal nome As String, _
+                                     ByVal tipo As DbType, _
+                                     ByVal valore As Object)
+        Dim parametro As New SqlClient.SqlParameter
+        With parametro
+            .ParameterName = nome
+            .Direction = ParameterDirection.Input
+            .DbType = tipo
+            .Value = valore
+        End With
+        matriceParametri(Array.IndexOf(matriceParametri, Nothing)) = parametro
+    End Sub 'AddPar_INArray
+
+    ''' <summary>
+    ''' Come AddPar_INArray, con il valore passato come decimal
+    ''' </summary>
+    Public Shared Sub AddPar_INArray_Decimal(ByRef matriceParametri() As SqlClient.SqlParameter, _
+                                             ByVal nome As String, _
+                                             ByVal tipo As DbType, _
+                                             ByVal valore As Decimal)
+        AddPar_INArray(matriceParametri, nome, tipo, valore)
+    End Sub 'AddPar_INArray_Decimal
 
 End Class

@@ -1,0 +1,115 @@
+''' <summary>
+''' Ridimensiona una form e i suoi controlli: la form, disegnata per uno schermo di
+''' linkedFormBaseWidth x linkedFormBaseHeight, viene portata in proporzione allo schermo corrente;
+''' ad ogni Resize posizioni, dimensioni e caratteri dei controlli seguono la nuova dimensione.
+''' </summary>
+Public Class RidimensionamentoForm
+    Implements IDisposable
+
+    ' dimensioni di partenza della form (quelle per cui è stata disegnata)
+    Public _N_initWidth As Decimal
+    Public _N_initHeight As Decimal
+
+    ' correttivo (in punti) sulla dimensione dei caratteri
+    Public ADJUSTFONTS As Decimal
+
+    Private _form As Control
+    Private _titleBarHeight As Decimal
+    Private _borderFrameWidth As Decimal
+    Private _borderFrameHeight As Decimal
+    Private _borderline As Boolean
+
+    ' posizione, dimensione e carattere iniziali di ciascun controllo contenuto
+    Private _iniziali As New Dictionary(Of Control, KeyValuePair(Of Rectangle, Single))
+
+    Public Sub New(ByVal ref_formparam As Control, _
+                   ByVal linkedFormBaseWidth As Decimal, _
+                   ByVal linkedFormBaseHeight As Decimal, _
+                   ByVal titleBarHeight As Decimal, _
+                   ByVal borderFrameWidth As Decimal, _
+                   ByVal borderFrameHeight As Decimal, _
+                   ByVal offsetFonts As Decimal, _
+                   ByVal borderline As Boolean, _
+                   ByVal formMinWidth As Decimal, _
+                   ByVal formMinHeight As Decimal)
+        _form = ref_formparam
+        _titleBarHeight = titleBarHeight
+        _borderFrameWidth = borderFrameWidth
+        _borderFrameHeight = borderFrameHeight
+        _borderline = borderline
+        ADJUSTFONTS = offsetFonts
+        _N_initWidth = formMinWidth
+        _N_initHeight = formMinHeight
+
+        MemorizzaControlli(_form)
+
+        ' la form segue il rapporto tra lo schermo corrente e quello per cui è stata disegnata
+        Dim schermo As Rectangle = Screen.PrimaryScreen.Bounds
+        _form.Size = New Size(CInt(_N_initWidth * schermo.Width / linkedFormBaseWidth), _
+                              CInt(_N_initHeight * schermo.Height / linkedFormBaseHeight))
+
+        AddHandler _form.Resize, AddressOf form_Resize
+        SCALAFORM()
+    End Sub
+
+    ''' <summary>
+    ''' Fattori di scala (larghezza, altezza) dell'area interna della form rispetto a quella iniziale
+    ''' </summary>
+    Public ReadOnly Property Scaler As SizeF
+        Get
+            Dim larghezzaIniziale As Decimal = _N_initWidth - 2 * _borderFrameWidth
+            Dim altezzaIniziale As Decimal = _N_initHeight - _titleBarHeight - 2 * _borderFrameHeight
+            If larghezzaIniziale <= 0 OrElse altezzaIniziale <= 0 Then Return New SizeF(1, 1)
+            Return New SizeF(CSng((_form.Width - 2 * _borderFrameWidth) / larghezzaIniziale), _
+                             CSng((_form.Height - _titleBarHeight - 2 * _borderFrameHeight) / altezzaIniziale))
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Riporta tutti i controlli memorizzati alla scala corrente della form
+    ''' </summary>
+    Public Sub SCALAFORM()
+        Dim scala As SizeF = Scaler
+        If scala.Width <= 0 OrElse scala.Height <= 0 Then Exit Sub
+
+        _form.SuspendLayout()
+        For Each elemento As KeyValuePair(Of Control, KeyValuePair(Of Rectangle, Single)) In _iniziali
+            Dim controllo As Control = elemento.Key
+            Dim iniziale As Rectangle = elemento.Value.Key
+            Dim nuovo As New Rectangle(CInt(iniziale.X * scala.Width), CInt(iniziale.Y * scala.Height), _
+                                       CInt(iniziale.Width * scala.Width), CInt(iniziale.Height * scala.Height))
+
+            ' antisbordo: il controllo non esce dall'area del suo contenitore
+            If _borderline AndAlso Not IsNothing(controllo.Parent) Then
+                If nuovo.Right > controllo.Parent.ClientSize.Width Then nuovo.Width = Math.Max(0, controllo.Parent.ClientSize.Width - nuovo.X)
+                If nuovo.Bottom > controllo.Parent.ClientSize.Height Then nuovo.Height = Math.Max(0, controllo.Parent.ClientSize.Height - nuovo.Y)
+            End If
+
+            controllo.Bounds = nuovo
+            Dim dimensioneCarattere As Single = CSng(elemento.Value.Value * Math.Min(scala.Width, scala.Height) + ADJUSTFONTS)
+            If dimensioneCarattere >= 1 Then
+                controllo.Font = New Font(controllo.Font.FontFamily, dimensioneCarattere, controllo.Font.Style)
+            End If
+        Next
+        _form.ResumeLayout()
+    End Sub
+
+    Private Sub MemorizzaControlli(ByVal contenitore As Control)
+        For Each controllo As Control In contenitore.Controls
+            _iniziali(controllo) = New KeyValuePair(Of Rectangle, Single)(controllo.Bounds, controllo.Font.Size)
+            MemorizzaControlli(controllo)
+        Next
+    End Sub
+
+    Private Sub form_Resize(ByVal sender As Object, ByVal e As EventArgs)
+        If TypeOf _form Is Form AndAlso CType(_form, Form).WindowState = FormWindowState.Minimized Then Exit Sub
+        SCALAFORM()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not IsNothing(_form) Then RemoveHandler _form.Resize, AddressOf form_Resize
+        _iniziali.Clear()
+        _form = Nothing
+    End Sub
+
+End Class

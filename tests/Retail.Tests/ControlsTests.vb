@@ -1,0 +1,169 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The touch controls and the small dialogs of issue 7: each test drives the rule that the control
+''' itself decides.
+''' </summary>
+Public Class ControlsTests
+
+    Private Class CheckedProva
+        Inherits PictureBoxPlusChecked
+        Public Sub Clicca()
+            OnClick(EventArgs.Empty)
+        End Sub
+    End Class
+
+    Private Shared Sub Clicca(ByVal controllo As Control)
+        controllo.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {EventArgs.Empty})
+    End Sub
+
+#Region " Pulsanti immagine "
+    <Fact>
+    Public Sub PictureBoxPlus_DisabledShowsDisableImageAndFallsBackToNormal()
+        Dim normale As New Bitmap(2, 2), disabilitata As New Bitmap(2, 2)
+        Using pulsante As New PictureBoxPlus()
+            pulsante.BackgroundImage = normale
+            pulsante.DisableImage = disabilitata
+            pulsante.Enabled = False
+            Assert.Same(disabilitata, pulsante.ImmagineVisualizzata)
+            pulsante.DisableImage = Nothing
+            Assert.Same(normale, pulsante.ImmagineVisualizzata)
+            Assert.Same(normale, pulsante.BackgroundImage)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PictureBoxPlusChecked_ShiftModeOneTogglesOnClickAndZeroDoesNot()
+        Dim spento As New Bitmap(2, 2), acceso As New Bitmap(2, 2)
+        Using interruttore As New CheckedProva(), radio As New CheckedProva()
+            interruttore.A0_BackImage = spento
+            interruttore.A1_BackImageCHECKED = acceso
+            interruttore.SHIFTMODE = 1
+            Dim letto As Boolean = False
+            AddHandler interruttore.Click, Sub(s, e) letto = interruttore.Checked
+            interruttore.Clicca()
+            Assert.True(letto)
+            Assert.Same(acceso, interruttore.BackgroundImage)
+
+            radio.SHIFTMODE = 0
+            radio.Clicca()
+            Assert.False(radio.Checked)
+        End Using
+    End Sub
+#End Region
+
+#Region " Pannelli touch "
+    <Fact>
+    Public Sub PanelTouch_ClickReturnsTheButtonWithItsFont()
+        Using pannello As New PanelTouch()
+            pannello.Size = New Size(1200, 1000)
+            Dim pulsante As New PanelTouch2.PULSANTE
+            pulsante.posX = 2 : pulsante.posY = 3 : pulsante.forma = 0
+            pulsante.testo = "Caffè" : pulsante.codice = "1A0001" : pulsante.pathImmagine = ""
+            pulsante.FONT_Name = "Arial" : pulsante.FONT_Size = 18 : pulsante.FONT_Centrato = True
+            pannello.PULSANTI_ADD(pulsante)
+            Dim ricevuto As PanelTouch.PULSANTE = Nothing
+            AddHandler pannello.PULSANTE_CLICK, Sub(p) ricevuto = p
+            Clicca(pannello.Controls(0))
+            Assert.Equal("1A0001", ricevuto.codice)
+            Assert.Equal(18, ricevuto.FONT_Size)
+            Assert.True(ricevuto.FONT_Centrato)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MapTouch_StateRowsColourTablesAndSelectionReturnsThem()
+        Using mappa As New MapTouch()
+            mappa.Size = New Size(960, 560)
+            For Each nome As String In {"T1", "T2"}
+                Dim tavolo As New MapTouch.PULSANTE
+                tavolo.label2 = nome : tavolo.posX = IIf(nome = "T1", 1, 5) : tavolo.posY = 1
+                tavolo.tipoTavolo = TAVOLI.QUADRATO_1X1 : tavolo.numeroConto = 5000 + mappa.Controls.Count + 1
+                mappa.PULSANTI_ADD(tavolo)
+            Next
+            Dim stati As New DataTable()
+            For c As Integer = 0 To 5 : stati.Columns.Add("C" & c) : Next
+            stati.Rows.Add("T2", "Rossi", "12,50 €", "", "4", "3")
+            mappa.AGGIORNA_PROPRIETA(stati)
+
+            Dim t2 As MapTouch.MapComponent = mappa.Controls(1)
+            Assert.Equal(MapTouch.MapComponent.StatoTavolo.Rosso, t2.STATO_TAVOLO)
+            Assert.Equal(MapTouch.MapComponent.StatoTavolo.Verde, CType(mappa.Controls(0), MapTouch.MapComponent).STATO_TAVOLO)
+
+            Dim quanti As Integer = 0
+            Assert.False(mappa.GET_SELEZIONATO(quanti).selezionato)
+            Clicca(t2)
+            Dim scelto As MapTouch.PULSANTE = mappa.GET_SELEZIONATO(quanti)
+            Assert.Equal(1, quanti)
+            Assert.Equal(MapTouch.STATI_TAVOLO.RISTORATIVO_OCCUPATO_CONPRENOTAZIONE, scelto.statoTavolo)
+            Assert.Equal(4, scelto.postiOccupati)
+            Assert.Equal(5002L, scelto.numeroConto)
+
+            ' A 2x2 table at column 4 would cover T2 (columns 5-6); at column 3 it fits.
+            Assert.False(mappa.CONTROLLO_SPAZIO_LIBERO(4, 1, TAVOLI.QUADRATO_1X1))
+            Assert.True(mappa.CONTROLLO_SPAZIO_LIBERO(3, 1, TAVOLI.QUADRATO_1X1))
+            Assert.False(mappa.CONTROLLO_SPAZIO_LIBERO(MapTouch.XCELLE, 1, TAVOLI.QUADRATO_1X1))
+        End Using
+    End Sub
+#End Region
+
+#Region " Tastiere "
+    <Fact>
+    Public Sub Keypad_TypesDigitsOneCommaAndDeletes()
+        Dim testo As String = ""
+        For Each tasto As String In {",", "5", ",", "0", "<"}
+            testo = V005_CTRL_Keypad.ApplicaTasto(testo, tasto)
+        Next
+        Assert.Equal("0,5", testo)
+        Assert.Equal("", V005_CTRL_Keypad.ApplicaTasto("12", "C"))
+    End Sub
+
+    <Fact>
+    Public Sub Keyboard_SpecialKeysRaiseTheirCode()
+        Using tastiera As New V013_CTRL_Keyboard()
+            Dim tasti As New List(Of String)
+            AddHandler tastiera.KeyClick, Sub(s) tasti.Add(s)
+            AddHandler tastiera.SpecialKeyClick, Sub(k) tasti.Add(k.ToString())
+            For Each c As Control In tastiera.Controls
+                If c.Text = "Q" Or c.Text = "SPAZIO" Or c.Text = "INVIO" Then Clicca(c)
+            Next
+            Assert.Equal(New String() {"Q", " ", "ENTER"}, tasti.ToArray())
+        End Using
+    End Sub
+#End Region
+
+#Region " Finestre "
+    <Fact>
+    Public Sub SplashScreen_ListsOneModulePerLine()
+        Using splash As New A003_SplashScreen("Bar Centrale", "Standard", "Tabacchi" & vbCrLf & "Bar" & vbCrLf, True)
+            Assert.Equal(New String() {"Tabacchi", "Bar"}, splash.ModuliAttivi)
+            Assert.True(splash.ServiziScaduti)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VenditaLibera_NeedsArticleAndPositivePrice()
+        Dim prezzo As Decimal, quantita As Decimal
+        Assert.NotEqual("", A017_VenditaLibera.ControllaVendita("", "5", "1", prezzo, quantita))
+        Assert.NotEqual("", A017_VenditaLibera.ControllaVendita("1A0001", "0", "1", prezzo, quantita))
+        Assert.Equal("", A017_VenditaLibera.ControllaVendita("1A0001", "2,50", "", prezzo, quantita))
+        Assert.Equal(2.5D, prezzo)
+        Assert.Equal(1D, quantita)
+    End Sub
+
+    <Fact>
+    Public Sub SelezioneConto_TableButtonLoadsReceiptBillTwoAbove()
+        Using finestra As New B010_SelezioneConto(Nothing, Nothing, 0, 0)
+            Dim caricato As Integer = 0
+            AddHandler finestra.idContoCambiato, Sub(id) caricato = id
+            Clicca(finestra.Controls("_panConti").Controls(2))
+            Assert.Equal(5, caricato)
+            Assert.Equal(3, finestra.idContoCorrente)
+        End Using
+    End Sub
+#End Region
+
+End Class
