@@ -126,7 +126,7 @@ Partial Public Class A010_Principale
                     _panSinistro.Visible = True
                     SET___PBP(_pbp_S01, "D01", "D01_Banche.png", "D01_Banche_MHR.png", "D01_Banche_CLK.png", "D01_Banche_DIS.png", True)
                     SET___PBP(_pbp_S02, "D02", "D02_TipologiePag.png", "D02_TipologiePag_MHR.png", "D02_TipologiePag_CLK.png", "D02_TipologiePag_DIS.png", True)
-                    RESET_PBP(_pbp_S03, "D03")
+                    SET___PBP(_pbp_S03, "D03", "D03_Valute.png", "D03_Valute_MHR.png", "D03_Valute_CLK.png", "D03_Valute_DIS.png", True)
                     SET___PBP(_pbp_S04, "D04", "D04_Turni.png", "D04_Turni_MHR.png", "D04_Turni_CLK.png", "D04_Turni_DIS.png", True)
                     SET___PBP(_pbp_S05, "D05", "D05_Comuni.png", "D05_Comuni_MHR.png", "D05_Comuni_CLK.png", "D05_Comuni_DIS.png", True)
                     SET___PBP(_pbp_S06, "D06", "D06_Causali.png", "D06_Causali_MHR.png", "D06_Causali_CLK.png", "D06_Causali_DIS.png", True)

@@ -224,7 +224,7 @@ Partial Public Class A010_Principale
                 Case "D02"
                     OPEN_Pagamenti()
                 Case "D03"
-                ' D03 has no action, so a click on it does nothing.
+                    OPEN_Valute()
                 Case "D04"
                     OPEN_Turni()
                 Case "D05"

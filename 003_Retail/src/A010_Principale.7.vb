@@ -313,6 +313,29 @@ Partial Public Class A010_Principale
         End Try
     End Sub
 
+    Public Sub OPEN_Valute()
+        Try
+            If Not Operatore._permessi.TASTO_VALUTE Then Exit Sub
+
+            Cursor.Current = Cursors.WaitCursor
+
+            Me.SuspendLayout()
+
+            Me(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_03) = False
+
+            _formValute = New A062_Valute(Me, Me, 0, 0)
+
+            _formValute.Visible = True
+
+            Me.ResumeLayout()
+
+            Cursor.Current = Cursors.Default
+
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Public Sub OPEN_Turni()
         Try
             'controllo Versione

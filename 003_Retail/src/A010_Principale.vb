@@ -55,6 +55,7 @@ Partial Public Class A010_Principale
     Private WithEvents _formEdicolaSmartEdi As A058_EdicolaSmartEDI
     Private WithEvents _formBanche As A060_Banche
     Private WithEvents _formPagamenti As A061_Pagamenti
+    Private WithEvents _formValute As A062_Valute
     Private WithEvents _formTurni As A063_Turni
     Private WithEvents _formComuni As A064_Comuni
     Private WithEvents _formAnaCausali As A211_AnaCausali

@@ -32,7 +32,7 @@ Partial Public Class A010_Principale
     _formClienti.FormClosed, _formTipologieClienti.FormClosed, _formEmittentiBuoniPasto.FormClosed, _
     _formVettori.FormClosed, _formAnagraficaEdicola.FormClosed, _formEdicolaBundle.FormClosed, _formEdicolaDistribuzione.FormClosed, _
     _formEdicolaImportazioneRalretor.FormClosed, _formEdicolaSmartEdi.FormClosed, _formBanche.FormClosed, _
-    _formPagamenti.FormClosed, _formTurni.FormClosed, _formComuni.FormClosed, _formAnaCausali.FormClosed, _
+    _formPagamenti.FormClosed, _formValute.FormClosed, _formTurni.FormClosed, _formComuni.FormClosed, _formAnaCausali.FormClosed, _
     _formCassettiOpBackOffice.FormClosed, _formStampeAnagrafiche.FormClosed, _formStampeStatistiche.FormClosed, _
     _formStampeStatistiche2.FormClosed, _formDispositiviStampa.FormClosed, _
     _formImpostazioniTouch.FormClosed, _formImpronteBiometriche.FormClosed, _formStampaCards.FormClosed, _
@@ -134,6 +134,8 @@ Partial Public Class A010_Principale
           Me.STATI_PULSANTI_PANDIN(StatiPanDin.AnagraficheSecondarie, PulsantiPanDin.Pulsante_02) = True
           _formPagamenti = Nothing
         Case "A062_Valute"
+          Me.STATI_PULSANTI_PANDIN(StatiPanDin.AnagraficheSecondarie, PulsantiPanDin.Pulsante_03) = True
+          _formValute = Nothing
         Case "A063_Turni"
           Me.STATI_PULSANTI_PANDIN(StatiPanDin.AnagraficheSecondarie, PulsantiPanDin.Pulsante_04) = True
           _formTurni = Nothing

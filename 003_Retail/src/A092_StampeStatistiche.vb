@@ -405,6 +405,24 @@ Public Class A092_StampeStatistiche
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs the statistic of the checked option: sales, stock, or movements (one product, one
+    ''' reason or all reasons, which Movimenti tells apart). Attached in the constructor.
+    ''' </summary>
+    Private Sub _bnEsegui_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            If _rbVendite.Checked Then
+                Vendite()
+            ElseIf _rbGiacenze.Checked Then
+                Giacenze()
+            ElseIf _rbMovimenti.Checked OrElse _rbCausale.Checked OrElse _rbCausali.Checked Then
+                Movimenti()
+            End If
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
 #End Region
 
 #Region " Vendite "

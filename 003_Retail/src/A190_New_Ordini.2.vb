@@ -154,16 +154,16 @@ Partial Public Class A190_New_Ordini
             End If
 
             '****** RIDIMENSIONAMENTO FORM
-            Me._CLSrescaleForm = New RidimensionamentoForm(control:=Me, _
-                                                          width_form_default:=1024, _
-                                                          height_form_default:=768, _
-                                                          titolo_height:=Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + Me._offsetMDIY, _
-                                                          bordo_width:=Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + Me._offsetMDIX, _
-                                                          bordo_height:=Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, _
-                                                          offset_fonts:=Libreria_Impostazioni._VG_SCALING_offsetFonts, _
-                                                          antisbordo:=Libreria_Impostazioni._VG_SCALING_antisbordo, _
-                                                          width_form:=1018, _
-                                                          height_form:=652)
+            Me._CLSrescaleForm = New RidimensionamentoForm(Me, _
+                                                          1024, _
+                                                          768, _
+                                                          Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + Me._offsetMDIY, _
+                                                          Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + Me._offsetMDIX, _
+                                                          Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, _
+                                                          Libreria_Impostazioni._VG_SCALING_offsetFonts, _
+                                                          Libreria_Impostazioni._VG_SCALING_antisbordo, _
+                                                          1018, _
+                                                          652)
 
 
             CaricaImmagini()

@@ -62,7 +62,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
     ''' One table instance is kept for the life of the form because the grid stays bound to it.
     ''' </summary>
     Private _TabellaAliquote As New DataTable("ALIQUOTE")
-    Private dataConsegna As Date = Now.Date
+    Friend dataConsegna As Date = Now.Date
     Private _codCausale As String = String.Empty
     Private _nomePDF As String = String.Empty
 

@@ -418,7 +418,7 @@ Partial Public Class A207_ResoFornitore
 
                 OLD_FUNCTION.AddParameter(mycmd, "@codAzienda", ParameterDirection.Input, AppParameters.Azienda, SqlDbType.NChar, 16)
 
-                _out = OLD_FUNCTION.AddParameter(mycmd, "@nextId", ParameterDirection.Output, , SqlDbType.Int)
+                _out = OLD_FUNCTION.AddParameter(mycmd, "@nextId", ParameterDirection.Output, Nothing, SqlDbType.Int)
 
                 .ExecuteNonQuery()
             End With

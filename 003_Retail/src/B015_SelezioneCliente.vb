@@ -560,7 +560,7 @@ Public Class B015_SelezioneCliente
                                 ' returns.
                                 Me.Visible = False
                                 Dim formAnagraficaCliente As A041_Clienti = New A041_Clienti(Me, Nothing, Nothing, Nothing)
-                                Dim frmGuest As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CLIENTI", ValueCallerToReturned.Cliente, ModalityQuery.General)
+                                Dim frmGuest As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General)
                                 formAnagraficaCliente.Cliente = frmGuest.getfullclientebycode(tb.Rows(_rigaCliccata).Item("CODCLIENTE"))
                                 frmGuest = Nothing
                                 formAnagraficaCliente.ShowDialog(Me)
@@ -640,7 +640,8 @@ Public Class B015_SelezioneCliente
     Private Sub OpenAnaCliente(ByVal codcliente As String)
         Try
             Dim formAnagraficaCliente As A041_Clienti = New A041_Clienti(Me, Nothing, Nothing, Nothing)
-            Dim frmGuest As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CLIENTI", ValueCallerToReturned.Cliente, ModalityQuery.General)
+            Dim frmGuest As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General)
+
             formAnagraficaCliente.Cliente = frmGuest.getfullclientebycode(codcliente)
             frmGuest = Nothing
             formAnagraficaCliente.ShowDialog(Me)
@@ -658,7 +659,7 @@ Public Class B015_SelezioneCliente
             Select Case tipoChiamante
                 Case "Retail.A012_Scontrino"
                     CType(_chiamante, A012_Scontrino).ClienteCambiatoDaFormSelezione("")
-                    CType(_chiamante, A012_Scontrino).SetClienteGenerico()
+                    CType(_chiamante, A012_Scontrino).SetClienteGenerico(False)
                     CType(_chiamante, A012_Scontrino).REFOCUS(Nothing, Nothing)
                 Case "Retail.A183_MapTouch_Prenotazioni"
                     CType(_chiamante, A183_MapTouch_Prenotazioni).NOME_PRENOTAZIONE = "CLIENTE GENERICO"

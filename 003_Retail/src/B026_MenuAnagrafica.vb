@@ -522,7 +522,23 @@ Public Class B026_MenuAnagrafica
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Callback of the date selector (V025) opened by _lblGiornoData: the chosen date becomes the
+    ''' configured date, as the day arrows do.
+    ''' </summary>
+    Public Sub ImpostaDataDaRemoto(ByVal data As Date)
+        Try
+            _configurazioneDATA = data.Date
+            _PORTATA2 = Nothing
+            _PORTATA2 = New Entita_PORTATA("")
+            AGGIORNA_DATI_2()
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+        End Try
+    End Sub
+
     Private Sub _btnAggiungiArticolo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _btnAggiungiArticolo.Click
+
         Try
             _CODARTICOLOfromRicerca = ""
             '

@@ -364,6 +364,75 @@ Partial Public Class B064_DispositivoCustomCashKeeper
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Sets the low level of a denomination, as IMPOSTAZIONE_MASSIMO_Click sets the maximum. The
+    ''' value is kept between 0 and the denomination's maximum. Coins share one low level on the
+    ''' device, so a coin label sets it for every coin; notes have one per denomination.
+    ''' </summary>
+    Private Sub IMPOSTAZIONE_MINIMO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_MIN.Click, _lbl_00005_MIN.Click, _lbl_00010_MIN.Click, _lbl_00020_MIN.Click, _lbl_00002_MIN.Click, _lbl_00050_MIN.Click, _lbl_00100_MIN.Click, _lbl_00200_MIN.Click, _lbl_01000_MIN.Click, _lbl_02000_MIN.Click, _lbl_05000_MIN.Click, _lbl_00500_MIN.Click
+        Try
+            If _modalita = 0 Then Exit Sub
+
+            If Operatore._permessi.CASHKEEPER_CONFIGURAZIONI = False Then
+                Msg.Info("Permessi CashKeeper insufficenti.", True, 0)
+                Exit Sub
+            End If
+
+            If (Libreria_Impostazioni._ClassCashKeeper.State <> CKeeperLibV2._CKeeper_States.Ready) Then
+                Exit Sub
+            End If
+
+            Dim iName As String = CType(sender, System.Windows.Forms.Control).Name
+
+            ' "_lbl_00500_MIN" gives 500, and its maximum is read from "_lbl_00500_MAX".
+            Dim VALOREBancRACC As Integer = CType(Mid(iName, 6, 5), Integer)
+            Dim VALOREBancRACC_MAX As Integer = CType(_panINVENTARIO.Controls(Replace(iName, "MIN", "MAX", 1, -1, CompareMethod.Binary)).Text, Integer)
+
+            _bufferTastierino = 0
+            _bufferAnnulloTastierino = False
+
+            _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il valore del MINIMO...", CInt(_panINVENTARIO.Controls(iName).Text), False, False, False, 0, True)
+            _tastNum.ShowDialog()
+            _tastNum = Nothing
+
+            If (_bufferAnnulloTastierino = False) Then
+
+                Dim setvalore_MIN As Integer = _bufferTastierino
+
+                If setvalore_MIN > VALOREBancRACC_MAX Then
+                    setvalore_MIN = VALOREBancRACC_MAX
+                End If
+
+                If setvalore_MIN < 0 Then
+                    setvalore_MIN = 0
+                End If
+
+                Select Case VALOREBancRACC
+                    Case 2 To 200
+
+                        Libreria_Impostazioni._ClassCashKeeper.CoinsLowLevel = setvalore_MIN
+
+                        AgglsbEventi("SET COIN LOW LEVEL TO " & setvalore_MIN.ToString)
+
+                        ControlloMinimiMassimiStato()
+                        ControlloAggiornamentoLivelli()
+
+                    Case 500 To 50000
+
+                        RES = Libreria_Impostazioni._ClassCashKeeper.SetLowLevelNotes(VALOREBancRACC.ToString, setvalore_MIN.ToString)
+
+                        AgglsbEventi("ESITO SET LOW LEVEL NOTE " & VALOREBancRACC.ToString & " TO " & setvalore_MIN.ToString & ": " & RES.ToString)
+
+                        ControlloMinimiMassimiStato()
+                        ControlloAggiornamentoLivelli()
+                End Select
+            End If
+
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub IMPOSTAZIONE_STATO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_STATO.Click, _lbl_00005_STATO.Click, _lbl_00010_STATO.Click, _lbl_00020_STATO.Click, _lbl_00002_STATO.Click, _lbl_00050_STATO.Click, _lbl_00100_STATO.Click, _lbl_00200_STATO.Click, _lbl_01000_STATO.Click, _lbl_02000_STATO.Click, _lbl_05000_STATO.Click, _lbl_00500_STATO.Click
         Try
             If _modalita = 0 Then Exit Sub

@@ -49,6 +49,17 @@ Public Module GestioneStringhe
     End Function
 
     ''' <summary>
+    ''' Vero se la stringa non è vuota ed è fatta di sole cifre (0-9).
+    ''' </summary>
+    Public Function SoloNumeri(ByVal stringa As String) As Boolean
+        If Len(stringa) = 0 Then Return False
+        For Each carattere As Char In stringa
+            If carattere < "0"c OrElse carattere > "9"c Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Spezza il testo in righe lunghe al massimo larghezza caratteri, andando a capo tra le parole
     ''' (una parola più lunga della colonna viene spezzata).
     ''' </summary>

@@ -1011,7 +1011,32 @@ Public Class Z034_SELRILIA_Stampe
     End Sub
 
 
+    ''' <summary>
+    ''' Callback from the time selector (V021). _ORA_RICHIESTA says which time the value replaces;
+    ''' the day of that date stays.
+    ''' </summary>
+    Public Sub RiceviOraDaRemoto(ByVal ore As Integer, ByVal minuti As Integer)
+
+        Try
+            Select Case _ORA_RICHIESTA
+                Case 0
+                    _dataInizioStampa = _dataInizioStampa.Date.AddHours(ore).AddMinutes(minuti)
+
+                Case 1
+                    _dataFineStampa = _dataFineStampa.Date.AddHours(ore).AddMinutes(minuti)
+
+            End Select
+            AGGIORNA_DATI()
+
+            _ORA_RICHIESTA = -1
+        Catch ex As Exception
+            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        End Try
+    End Sub
+
+
     Private Sub _lblORA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lblOraInizio.Click, _lblOraFine.Click
+
 
         Try
 

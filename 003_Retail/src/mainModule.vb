@@ -7,7 +7,7 @@ Module mainModule
     ''' <summary>
     ''' Start of the program. It runs two folders below the install root (Configs\, the dictionary,
     ''' the images and License\), as the relative paths ..\..\Configs and ..\..\License of the forms
-    ''' expect: settings, connection string and licence check, then the rest of the start in
+    ''' expect: settings (CaricaImpostazioni) and licence check, then the rest of the start in
     ''' AvvioApplicazione. Where the product is not activated the activation screen opens, and the
     ''' program goes on only if the check passes afterwards.
     ''' </summary>
@@ -15,21 +15,7 @@ Module mainModule
         Try
             Application.EnableVisualStyles()
 
-            ' radice di installazione: due cartelle sopra quella di lavoro, terminata dal separatore
-            _VG_startupPath = Application.StartupPath
-            _VG_mainRoot = IO.Path.GetFullPath(IO.Path.Combine(IO.Directory.GetCurrentDirectory(), "..", "..")) & IO.Path.DirectorySeparatorChar
-
-            ' impostazioni, dizionario e parametri dell'applicazione
-            InizializzaVariabiliGlobali(_VG_mainRoot & "Configs\Impostazioni.xml")
-            AppParameters.Initialize()
-
-            ' stringa di connessione al server SQL
-            Dim cns As New SqlClient.SqlConnectionStringBuilder()
-            cns.DataSource = AppParameters.Server
-            cns.InitialCatalog = AppParameters.Database
-            cns.UserID = AppParameters.Utente
-            cns.Password = AppParameters.Password
-            GestioneDB.CNS = cns.ConnectionString
+            CaricaImpostazioni()
 
             ' controllo della licenza: senza attivazione si apre la maschera di attivazione
             Dim rapporto As Guardian.Rapporto_Guardia = Guardian.PASSAGGIO_GUARDIA()
@@ -61,6 +47,28 @@ Module mainModule
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The install root (two folders above the working directory), the settings with the dictionary,
+    ''' AppParameters and the connection string. Any failure goes to the caller.
+    ''' </summary>
+    Public Sub CaricaImpostazioni()
+        ' radice di installazione: due cartelle sopra quella di lavoro, terminata dal separatore
+        _VG_startupPath = Application.StartupPath
+        _VG_mainRoot = IO.Path.GetFullPath(IO.Path.Combine(IO.Directory.GetCurrentDirectory(), "..", "..")) & IO.Path.DirectorySeparatorChar
+
+        ' impostazioni, dizionario e parametri dell'applicazione
+        InizializzaVariabiliGlobali(_VG_mainRoot & "Configs\Impostazioni.xml")
+        AppParameters.Initialize()
+
+        ' stringa di connessione al server SQL
+        Dim cns As New SqlClient.SqlConnectionStringBuilder()
+        cns.DataSource = AppParameters.Server
+        cns.InitialCatalog = AppParameters.Database
+        cns.UserID = AppParameters.Utente
+        cns.Password = AppParameters.Password
+        GestioneDB.CNS = cns.ConnectionString
     End Sub
 
     ''' <summary>

@@ -279,12 +279,17 @@ namespace EldeRa
             this._isVirginCard = e.IsVirginCard;
             this._isPscValidated = e.IsPscValidated;
             // Content and descriptor are taken only when the card was validated as a card of this
-            // plant. Otherwise they keep whatever the previous removal left, which is null, and
-            // every field getter below returns its default.
+            // plant. Otherwise they are null, also when the card is read again after Stop and
+            // Start with no removal between, and every field getter below returns its default.
             if (e.Validation == NormeNo.ZenderixCardAdvancedManager.ValidationTypes.PlantCard)
             {
                 this._cardContent = e.CardContent;
                 this._smartCardDescriptor = e.Descriptor;
+            }
+            else
+            {
+                this._cardContent = null;
+                this._smartCardDescriptor = null;
             }
 
             // Copio i dati della smart card nell'oggetto SmartCardAdvancedInsertedEventArgs

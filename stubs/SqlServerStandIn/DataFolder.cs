@@ -17,6 +17,8 @@ namespace SqlServerStandIn
         public readonly List<string> Names = new List<string>();
         public readonly List<TdsType> Types = new List<TdsType>();
         public readonly List<object[]> Rows = new List<object[]>();
+        /// <summary>Columns marked "key" or "identity" after their type ("ID:int identity key").</summary>
+        public readonly List<bool> Keys = new List<bool>(), Identities = new List<bool>();
     }
 
     /// <summary>What one data file says a call answers.</summary>
@@ -122,7 +124,11 @@ namespace SqlServerStandIn
                 string s = c.Value<string>();
                 int colon = s.LastIndexOf(':');
                 rs.Names.Add(colon < 0 ? s : s.Substring(0, colon));
-                specs.Add(colon < 0 ? null : s.Substring(colon + 1));
+                string spec = colon < 0 ? null : s.Substring(colon + 1);
+                rs.Keys.Add(spec != null && Regex.IsMatch(spec, @"\bkey\b", RegexOptions.IgnoreCase));
+                rs.Identities.Add(spec != null && Regex.IsMatch(spec, @"\bidentity\b", RegexOptions.IgnoreCase));
+                if (spec != null) spec = Regex.Replace(spec, @"\s+(key|identity)\b", "", RegexOptions.IgnoreCase).Trim();
+                specs.Add(string.IsNullOrEmpty(spec) ? null : spec);
             }
             foreach (JArray row in (JArray)set["rows"] ?? new JArray())
             {

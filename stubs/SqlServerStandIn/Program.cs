@@ -43,6 +43,7 @@ using System.IO;
 using System.Net;
 using System.Net.Sockets;
 using System.Text;
+using System.Text.RegularExpressions;
 using System.Threading;
 using Newtonsoft.Json.Linq;
 
@@ -79,7 +80,8 @@ namespace SqlServerStandIn
         private const byte PktBatch = 0x01, PktRpc = 0x03, PktReply = 0x04, PktAttention = 0x06,
             PktTransaction = 0x0E, PktLogin7 = 0x10, PktPrelogin = 0x12;
         private const byte TokColMetadata = 0x81, TokRow = 0xD1, TokReturnStatus = 0x79, TokReturnValue = 0xAC,
-            TokError = 0xAA, TokLoginAck = 0xAD, TokEnvChange = 0xE3, TokDone = 0xFD, TokDoneProc = 0xFE, TokDoneInProc = 0xFF;
+            TokError = 0xAA, TokLoginAck = 0xAD, TokEnvChange = 0xE3, TokDone = 0xFD, TokDoneProc = 0xFE, TokDoneInProc = 0xFF,
+            TokTabName = 0xA4, TokColInfo = 0xA5;
         private const int DoneMore = 0x01, DoneError = 0x02, DoneCount = 0x10, DoneAttn = 0x20;
         private const int PacketSize = 4096;
         private static readonly string[] ProcIds = { "", "sp_cursor", "sp_cursoropen", "sp_cursorprepare", "sp_cursorexecute",
@@ -306,7 +308,7 @@ namespace SqlServerStandIn
             {
                 reply = file == null ? new Reply() : DataFolder.Load(file);
                 error = reply.Error;
-                if (error == null) WriteReply(body, reply, ps, rpc);
+                if (error == null) WriteReply(body, reply, ps, rpc, text, key);
             }
             catch (Exception ex) { error = "SqlServerStandIn: " + Path.GetFileName(file) + ": " + ex.Message; }
             if (error != null) entry.Add("error", error);
@@ -323,25 +325,38 @@ namespace SqlServerStandIn
             WriteDone(w, rpc ? TokDoneProc : TokDone, more, 0, 0);
         }
 
-        private static void WriteReply(Wr w, Reply reply, List<Param> ps, bool rpc)
+        private static void WriteReply(Wr w, Reply reply, List<Param> ps, bool rpc, string text, string key)
         {
             byte done = rpc ? TokDoneInProc : TokDone;
+            // A schema query (what SqlCommandBuilder sends: SET FMTONLY ON, SET NO_BROWSETABLE ON)
+            // gets no rows, and in browse mode the table name and key columns (TABNAME, COLINFO).
+            bool fmtOnly = text != null && Regex.IsMatch(text, @"\bFMTONLY\s+ON\b", RegexOptions.IgnoreCase);
+            bool browse = text != null && Regex.IsMatch(text, @"\bNO_BROWSETABLE\s+ON\b", RegexOptions.IgnoreCase);
+            string table = key.Substring(key.IndexOf('.') + 1);
             foreach (var set in reply.Results)
             {
                 if (set.Names.Count == 0) continue;
                 w.Byte(TokColMetadata); w.U16(set.Names.Count);
                 for (int i = 0; i < set.Names.Count; i++)
                 {
-                    w.I32(0); w.U16(0x0009); // user type; flags: nullable, updatable unknown
+                    w.I32(0); w.U16(0x0009 | (set.Identities[i] ? 0x0010 : 0)); // user type; flags: nullable, updatable unknown, identity
                     set.Types[i].WriteInfo(w);
                     w.BVarChar(set.Names[i]);
                 }
-                foreach (var row in set.Rows)
+                if (browse)
+                {
+                    w.Byte(TokTabName); w.U16(1 + 2 + 2 * table.Length); w.Byte(1); w.UsVarChar(table);
+                    w.Byte(TokColInfo); w.U16(3 * set.Names.Count);
+                    for (int i = 0; i < set.Names.Count; i++) { w.Byte(i + 1); w.Byte(1); w.Byte(set.Keys[i] ? 0x08 : 0); }
+                }
+                if (fmtOnly) { WriteDone(w, done, DoneMore, 0xC1, 0); continue; }
+                var rows = set.Rows.FindAll(row => Fits(set, row, text, ps));
+                foreach (var row in rows)
                 {
                     w.Byte(TokRow);
                     for (int i = 0; i < row.Length; i++) set.Types[i].WriteValue(w, row[i]);
                 }
-                WriteDone(w, done, DoneMore | DoneCount, 0xC1, set.Rows.Count);
+                WriteDone(w, done, DoneMore | DoneCount, 0xC1, rows.Count);
             }
             if (reply.RowsAffected.HasValue) WriteDone(w, done, DoneMore | DoneCount, 0xC5, reply.RowsAffected.Value);
             if (!rpc) return;
@@ -354,6 +369,25 @@ namespace SqlServerStandIn
                 t.WriteInfo(w);
                 t.WriteValue(w, reply.OutputValue(p.Name));
             }
+        }
+
+        private static readonly Regex Equality = new Regex(@"\[?(\w+)\]?\s*=\s*(@\w+)");
+
+        /// <summary>
+        /// Parameterised text keeps only the rows that fit its "column = @param" conditions on the
+        /// columns the file gives ("WHERE SystemSettingEntry = @SystemSettingEntry").
+        /// </summary>
+        private static bool Fits(ResultSet set, object[] row, string text, List<Param> ps)
+        {
+            if (text == null) return true;
+            foreach (Match m in Equality.Matches(text))
+            {
+                int column = set.Names.FindIndex(n => string.Equals(n, m.Groups[1].Value, StringComparison.OrdinalIgnoreCase));
+                Param p = ps.Find(x => string.Equals(x.Name, m.Groups[2].Value, StringComparison.OrdinalIgnoreCase));
+                if (column >= 0 && p != null && !string.Equals(Convert.ToString(row[column], CultureInfo.InvariantCulture),
+                    Convert.ToString(p.Value, CultureInfo.InvariantCulture), StringComparison.OrdinalIgnoreCase)) return false;
+            }
+            return true;
         }
 
         private void Transaction(byte[] msg, Wr w)

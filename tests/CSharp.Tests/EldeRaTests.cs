@@ -32,7 +32,6 @@ namespace CSharp.Tests
 		/// schema query (browse mode: TABNAME and COLINFO); the SQL Server stand-in does not send
 		/// them yet. null runs the tests that write.
 		/// </summary>
-		private const string NeedsBrowseMode = null;
 
 		private const string PlantCode = "1234567";
 		private const string PlantFinal = "0001";
@@ -170,6 +169,11 @@ namespace CSharp.Tests
 		/// <summary>A blank card made into a card of the customer with code C007, read back.</summary>
 		private SmartCardAdvancedInsertedEventArgs CreateCard(MoneyCardManager m, bool vip, double amount)
 		{
+			if (StandInReader.Card != null)
+			{
+				StandInReader.Remove();
+				Next<SmartCardRemovedEventArgs>();
+			}
 			InsertBlankCard();
 			Assert.Equal(ValidationTypes.BlankCardInserted, Next<SmartCardAdvancedInsertedEventArgs>().Validation);
 			int cardID = vip
@@ -209,7 +213,7 @@ namespace CSharp.Tests
 			Assert.Throws<NoCardInsertedException>(() => m.ClearCard());
 		}
 
-		[Fact(Skip = NeedsBrowseMode)]
+		[Fact]
 		public void CreateFidelityAndVipCards_ReadBackAsThoseCardsOfTheCustomer()
 		{
 			BrowseModeData();
@@ -240,7 +244,7 @@ namespace CSharp.Tests
 			Assert.Equal("42", (string)Calls("UPDATE.SystemSettings").First()["params"][0]["value"]);
 		}
 
-		[Fact(Skip = NeedsBrowseMode)]
+		[Fact]
 		public void UpdateVipCard_WritesTheNewBalance_AsPagacartaDoes()
 		{
 			BrowseModeData();
@@ -258,7 +262,7 @@ namespace CSharp.Tests
 			Assert.Equal(-35.5m, (decimal)paid["Amount"]);
 		}
 
-		[Fact(Skip = NeedsBrowseMode)]
+		[Fact]
 		public void ClearCard_LeavesABlankCardWithTheCallaniaCode()
 		{
 			BrowseModeData();
@@ -272,7 +276,7 @@ namespace CSharp.Tests
 			Assert.Equal(CardType.None, e.CardType);
 		}
 
-		[Fact(Skip = NeedsBrowseMode)]
+		[Fact]
 		public void RefundCard_RecordsTheBalanceAndClearsTheCard()
 		{
 			BrowseModeData();
@@ -287,7 +291,7 @@ namespace CSharp.Tests
 			Assert.Equal(ValidationTypes.BlankCardInserted, Restart(m).Validation);
 		}
 
-		[Fact(Skip = NeedsBrowseMode)]
+		[Fact]
 		public void RefundCard_OfAVipCardWithABalance_IsRefused()
 		{
 			BrowseModeData();
@@ -325,7 +329,7 @@ namespace CSharp.Tests
 			Assert.Equal(42, (int)Calls("SELECT.AmountsMovements").Single()["params"][0]["value"]);
 		}
 
-		[Fact(Skip = NeedsBrowseMode)]
+		[Fact]
 		public void MasterAndMovements_UpdateThroughSqlClient_TakeTheNewIdentity()
 		{
 			BrowseModeData();

@@ -1,0 +1,180 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The start (mainModule): a copy of the install root 003_Retail/install in a temp folder, the
+''' program's working folder two below it, and stubs/SqlServerStandIn answering from its data folder.
+''' </summary>
+Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly _radiceRepo As String
+    Private ReadOnly _radice As String
+    Private ReadOnly _cartellaLavoro As String
+    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
+    Private _server As Process
+
+    Public Sub New()
+        _radiceRepo = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(StartTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
+        _radice = Path.Combine(Path.GetTempPath(), "RetailStart-" & Guid.NewGuid().ToString("N"))
+        CopiaCartella(Path.Combine(_radiceRepo, "003_Retail", "install"), _radice)
+        _cartellaLavoro = Path.Combine(_radice, "bin", "Retail")
+        Directory.CreateDirectory(_cartellaLavoro)
+        Directory.SetCurrentDirectory(_cartellaLavoro)
+        Guardian.PASSAGGIO_GUARDIA()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.SetCurrentDirectory(_cartellaIniziale)
+        If _server IsNot Nothing Then
+            If Not _server.HasExited Then _server.Kill()
+            _server.Dispose()
+        End If
+        Directory.Delete(_radice, True)
+    End Sub
+
+    Private Shared Sub CopiaCartella(ByVal origine As String, ByVal destinazione As String)
+        Directory.CreateDirectory(destinazione)
+        For Each f As String In Directory.GetFiles(origine)
+            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
+        Next
+        For Each d As String In Directory.GetDirectories(origine)
+            If Path.GetFileName(d) <> "bin" Then CopiaCartella(d, Path.Combine(destinazione, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Starts the stand-in on a free port with the data folder of stubs/ and points serverdb at it.
+    ''' </summary>
+    Private Sub AvviaServer()
+        Dim exe As String = Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
+        Dim dati As String = Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "data")
+        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & dati & """ """ & Path.Combine(_radice, "journal.jsonl") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _server.StandardOutput.ReadLine()
+        Assert.Contains("listening", riga)
+        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
+        xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action on a thread of its own with a message loop, handing every open form to the
+    ''' driver each 200 ms (modal windows included), and fails after 60 s.
+    ''' </summary>
+    Private Shared Sub EseguiConInterfaccia(ByVal azione As Action, ByVal pilota As Action(Of Form))
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
+                                    AddHandler timer.Tick, Sub()
+                                                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                   If f.Visible Then pilota(f)
+                                                               Next
+                                                           End Sub
+                                    timer.Start()
+                                    Try
+                                        azione()
+                                    Catch ex As Exception
+                                        errore = ex
+                                    End Try
+                                End Using
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the windows did not close")
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+    End Sub
+
+    <Fact>
+    Public Sub AvvioOltreIlControllo_GiungeAllaFinestraPrincipale()
+        AvviaServer()
+        mainModule.CaricaImpostazioni()
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+
+        Dim finestre As New List(Of String)
+        Dim messaggi As New List(Of String)
+        Dim operatori As New List(Of String)
+        Dim loginFatto As Boolean = False, chiusuraChiesta As Boolean = False
+        EseguiConInterfaccia(
+            Sub() mainModule.AvvioApplicazione(False),
+            Sub(f As Form)
+                If Not finestre.Contains(f.GetType().Name) Then finestre.Add(f.GetType().Name)
+                If TypeOf f Is A005_LogForm AndAlso Not loginFatto Then
+                    loginFatto = True
+                    Dim login As A005_LogForm = CType(f, A005_LogForm)
+                    operatori.AddRange(login._lstNomeUtente.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
+                    login._lstNomeUtente.SelectedIndex = 0
+                    login._txtPassword.Text = "1234"
+                    login._btnEntra.PerformClick()
+                ElseIf TypeOf f Is V030_CommonMessageViewer Then
+                    ' the only question expected is the main window's "close the program?"
+                    messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
+                    f.DialogResult = DialogResult.OK
+                ElseIf TypeOf f Is A010_Principale AndAlso Not chiusuraChiesta Then
+                    chiusuraChiesta = True
+                    f.Close()
+                End If
+            End Sub)
+
+        Assert.Equal({"A003_SplashScreen", "A005_LogForm", "A010_Principale", "V030_CommonMessageViewer"}, finestre.ToArray())
+        Assert.Equal({"AMMINISTRATORE"}, operatori.ToArray())
+        Assert.Equal({"Chiudere l'applicazione?"}, messaggi.ToArray())
+        Assert.Equal("OP001", Operatore._codice.Trim())
+        Dim journal As String = File.ReadAllText(Path.Combine(_radice, "journal.jsonl"))
+        Assert.Contains("""SP_LOGIN_UTENTE""", journal)
+        Assert.Contains("""1234""", journal)
+    End Sub
+
+    <Fact>
+    Public Sub ControlloLicenza_SenzaAttivazione_RifiutaEdA002RifiutaUnaChiaveDigitata()
+        mainModule.CaricaImpostazioni()
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._Mod_BAR = True
+        Assert.Equal(Guardian.Rapporto_Guardia.CONTATORE_NON_VALIDO, Guardian.PASSAGGIO_GUARDIA())
+        Assert.Equal(Guardian.Versioni.Nessuna_Versione, Guardian._Versione)
+        Assert.False(Guardian._Mod_BAR)
+
+        Dim messaggi As New List(Of String)
+        EseguiConInterfaccia(
+            Sub()
+                Using a002 As New A002_Attivazione(Nothing, Nothing, 0, 0)
+                    a002.Show()
+                    a002._bnCreazioneChiaveRichiesta.PerformClick()
+                    Assert.Equal(8, a002._txtRA.Text.Length)
+                    a002._bnAttivazioneTelefonica.PerformClick()
+                    For Each casella As TextBox In {a002._txtKA, a002._txtKB, a002._txtKC, a002._txtKD, a002._txtKE, a002._txtKF}
+                        casella.Text = "ABCDE12345"
+                    Next
+                    a002._txtKG.Text = "ABCD"
+                    a002._bnConferma.PerformClick()
+                    a002.Close()
+                End Using
+            End Sub,
+            Sub(f As Form)
+                If TypeOf f Is V030_CommonMessageViewer Then
+                    messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
+                    f.DialogResult = DialogResult.OK
+                End If
+            End Sub)
+
+        Assert.Equal({Localizzazione._DG("00090534") & vbCrLf & Localizzazione._DG("00090535")}, messaggi.ToArray())
+        Assert.Equal("Codice di sblocco non valido", Localizzazione._DG("00090534"))
+        Assert.Empty(Directory.GetFiles(_radice, "*.kat", SearchOption.AllDirectories))
+        Assert.Equal(Guardian.Rapporto_Guardia.CONTATORE_NON_VALIDO, Guardian.PASSAGGIO_GUARDIA())
+    End Sub
+
+    <Fact>
+    Public Sub Impostazioni_ChiaveMancante_IlLettoreLaNomina()
+        Dim file As String = Path.Combine(_radice, "Configs", "Impostazioni.xml")
+        Dim testo As String = IO.File.ReadAllText(file)
+        IO.File.WriteAllText(file, testo.Replace("<LOGOUT_AUTOMATICO>0</LOGOUT_AUTOMATICO>", ""))
+
+        Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() mainModule.CaricaImpostazioni())
+        Assert.StartsWith("Chiave XML mancante o errata" & vbCrLf & vbCrLf & "<LOGOUT_AUTOMATICO>" & vbCrLf & vbCrLf, ex.Message)
+        Assert.False(_VG_inizializzazioneAvvenuta)
+    End Sub
+
+End Class
