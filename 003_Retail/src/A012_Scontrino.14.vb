@@ -290,6 +290,14 @@ Partial Public Class A012_Scontrino
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Values of CTRLREMOTO_GLORYCashEVO's modalita: 0 opens the device for a sale (B060 shows only
+    ''' the payment), any other value for its management.
+    ''' </summary>
+    Public NotInheritable Class CTRLREMOTO_GLORYCashEVO_OperationTypeClass
+        Public Const VendSale As Integer = 0
+    End Class
+
     Public Sub CTRLREMOTO_GLORYCashEVO(ByVal modalita As Integer, ByVal importoPagamentoErogazione As Decimal)
         Try
 

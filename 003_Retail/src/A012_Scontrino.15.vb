@@ -258,7 +258,7 @@ Partial Public Class A012_Scontrino
                                 ' SafePay_DEPOSITO gives cents, e.g. 1250 becomes 12.50. A
                                 ' negative amount ends the closing with no document. Less than the
                                 ' total marks the document as ready to leave.
-                                Dim _importoInputSodEnet As Decimal = SafePay_DEPOSITO() / 100
+                                Dim _importoInputSodEnet As Decimal = DISPOSITIVO_SafePay.SafePay_DEPOSITO() / 100
                                 If _importoInputSodEnet < 0 Then Exit Sub
 
                                 If _importoInputSodEnet < TOTCONTO Then

@@ -129,7 +129,7 @@ Partial Public Class A012_Scontrino
                 End If
 
                 Coda = REG_getCodaComanda(PROGRESSIVO, PROGRESSIVOSTORICO, False, 0, "")
-                _Comanda(tabella_ordinata, DESCRIZIONE_CONTO_CUCINA, Coda)
+                Plancia._Comanda(tabella_ordinata, DESCRIZIONE_CONTO_CUCINA, Coda)
             End If
 
             tabella_ordinata.Dispose()
@@ -216,7 +216,7 @@ Partial Public Class A012_Scontrino
             'PRENDO I REGISTRATORI DELLA POSTAZIONE (CON RULLO MAGGIORE DI 55MM) e li stampo
             'STAMPARE SU PORTA NON ECF DOVREBBE ARRIVARE SE E' SU QUELLA PORTA CHE CAPITA ANCHE UNA CATEGORIA CON RULLO PIU PICCOLO
             'PASSO LA TABELLA DI CONFIGURAZIONE REGISTRATORI e CONTENUTO
-            _StampaLibera(DS.Tables("TabellaRegistratori"), tabella_da_stampare)
+            Plancia._StampaLibera(DS.Tables("TabellaRegistratori"), tabella_da_stampare)
             '---------------------------------------------------------------------------------------------
 
         Catch ex As Exception
@@ -258,6 +258,16 @@ Partial Public Class A012_Scontrino
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' The counters of a register that SP_REGISTRATORI_GET_INC_PROGRESSIVO advances (its @modalita):
+    ''' order number, ticket (cover) number and secondary-info (prospetto) number.
+    ''' </summary>
+    Private Enum Prg
+        CliComandePrimaria
+        CliComandeSecondaria
+        CliInfoSec
+    End Enum
 
     Private Sub RitornaProgressivoRegistratore(ByVal mode As Integer, ByRef CS As Long, ByRef CG As Long)
         Dim ConnSa As SqlClient.SqlConnection = Nothing
@@ -417,9 +427,9 @@ Partial Public Class A012_Scontrino
             'EMULO LA PRESSIONE DI UN UN TASTO PER SVUOTARE IL DISPLAY CLIENTE
             'OPPURE RIPRISTINARE LO STATO PRECEDENTE
             If soloDisplaySecondari Then
-                _Comando(DS.Tables("TabellaRegistratori"), 16, Display1, Display2)
+                Plancia._Comando(DS.Tables("TabellaRegistratori"), 16, Display1, Display2)
             Else
-                _Comando(DS.Tables("TabellaRegistratori"), 8, Display1, Display2)
+                Plancia._Comando(DS.Tables("TabellaRegistratori"), 8, Display1, Display2)
             End If
             DS.Tables("TabellaRegistratori").Dispose()
             '-------------------------------------------------------------------------------------------------------
@@ -462,7 +472,7 @@ Partial Public Class A012_Scontrino
             '-------------------------------------------------------------------------------------------------------
             Dim ricevuta_incompleta As Integer = 0
             ' The drawer opens only when the fiscal printer check returns 0 or less.
-            ricevuta_incompleta = _Controllo(DS.Tables("TabellaRegistratori"), False)
+            ricevuta_incompleta = Plancia._Controllo(DS.Tables("TabellaRegistratori"), False)
 
             If ricevuta_incompleta > 0 Then
                 ' Codes 4 to 10, and codes above 13, show no message and still keep the drawer
@@ -476,7 +486,7 @@ Partial Public Class A012_Scontrino
                 End Select
 
             Else
-                _Comando(DS.Tables("TabellaRegistratori"), 1, "", "")
+                Plancia._Comando(DS.Tables("TabellaRegistratori"), 1, "", "")
             End If
 
 
@@ -548,16 +558,16 @@ Partial Public Class A012_Scontrino
             ' slip waits for the printer to recover. Any non-zero result repeats the check, but
             ' only positive codes show a message.
             Do
-                ricevuta_incompleta = _Controllo(DS.Tables("TabellaRegistratoreDefault"), True)
+                ricevuta_incompleta = Plancia._Controllo(DS.Tables("TabellaRegistratoreDefault"), True)
                 If ricevuta_incompleta > 0 Then
-                    Errore = _DecodeERR(ricevuta_incompleta)
+                    Errore = Plancia._DecodeERR(ricevuta_incompleta)
                     Msg.Err(Errore, True, 0)
                 End If
             Loop While ricevuta_incompleta
 
             ' Only the station's default printer receives the slip, unlike the kitchen message,
             ' which goes to the printers configured for the category.
-            _StampaLibera(DS.Tables("TabellaRegistratoreDefault"), DS.Tables("TabellaStringhe"))
+            Plancia._StampaLibera(DS.Tables("TabellaRegistratoreDefault"), DS.Tables("TabellaStringhe"))
 
             DS.Tables("TabellaRegistratoreDefault").Dispose()
             DS.Tables("TabellaStringhe").Dispose()

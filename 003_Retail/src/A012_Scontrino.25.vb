@@ -324,6 +324,13 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
     ''' <summary>
     ''' Writes a stock movement for a sale line. A blank article code writes nothing.
     ''' </summary>
+    ''' <summary>
+    ''' Module a stock movement comes from (@tipooperazione of SP_REV_GIACENZE_PRODOTTI_STORICO_INSERT): the sale.
+    ''' </summary>
+    Private Enum RETAILModuloDiProvenienza
+        IDMODULO_A005_VENDITA = 5
+    End Enum
+
     Private Sub AggiornaGiacenzaArticolo(ByVal codiceProdotto As String, ByVal variazione As Decimal, ByVal idRigaContiscontrino As Long)
 
         If codiceProdotto.Trim = "" Then Exit Sub

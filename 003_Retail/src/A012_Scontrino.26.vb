@@ -372,7 +372,7 @@ Partial Public Class A012_Scontrino
         Try
 
             'Controllo che la macchina sia libera
-            If (SafePay_Check() <> 0) Then
+            If (DISPOSITIVO_SafePay.SafePay_Check() <> 0) Then
                 'errore nella assegnazione della safepay libera
                 If Not NO_MSG Then
                     Msg.Info("Macchina non pronta.")
@@ -384,11 +384,11 @@ Partial Public Class A012_Scontrino
             End If
 
             'Totale in Euro
-            Dim totale As Decimal = SafePay_TOTALE() / 100
+            Dim totale As Decimal = DISPOSITIVO_SafePay.SafePay_TOTALE() / 100
             If totale < 0 Then Exit Try
 
             'Deposito in Euro
-            Dim deposito As Decimal = SafePay_DEPOSITO() / 100
+            Dim deposito As Decimal = DISPOSITIVO_SafePay.SafePay_DEPOSITO() / 100
             If deposito < 0 Then Exit Try
 
             'CheckDeposito
@@ -434,7 +434,7 @@ Partial Public Class A012_Scontrino
                 Do  'FIXED al posto dell'incremental
                     ' A True result means the deposit failed. Only the interactive mode offers a
                     ' retry; with NO_MSG the first failure ends with -20.
-                    If SafePay_SP_GetDepositFIXED() Then
+                    If DISPOSITIVO_SafePay.SafePay_SP_GetDepositFIXED(2) Then
 
                         If Not NO_MSG Then
                             If Msg.Question("Deposito non riuscito. Riprovare?") Then
@@ -455,11 +455,11 @@ Partial Public Class A012_Scontrino
             Else
                 ' With nothing inserted there is nothing to collect, so the deposit session is
                 ' only closed.
-                SafePay_SP_EndDepositEND()
+                DISPOSITIVO_SafePay.SafePay_SP_EndDepositEND()
             End If
             ' This runs on every path that reaches this point, so a new deposit session is open
             ' for the next sale.
-            SafePay_SP_BeginDepositSTART()
+            DISPOSITIVO_SafePay.SafePay_SP_BeginDepositSTART()
 
             'Emissione del resto (se rimanente)
             Dim r As Integer = resto * 100
@@ -469,7 +469,7 @@ Partial Public Class A012_Scontrino
                 Do  'TOTALE PRIMA DEL RESTO EMESSO
                     ' This is kept in cents and not divided by 100, because it is compared with r
                     ' in cents after the payout.
-                    totPREResto = SafePay_TOTALE()
+                    totPREResto = DISPOSITIVO_SafePay.SafePay_TOTALE()
                     If totPREResto >= 0 Then
                         Exit Do 'XOK
                     Else
@@ -498,7 +498,7 @@ Partial Public Class A012_Scontrino
                     ' A True result means the payout failed. If _VG_SafePay_disableRestoresRest is
                     ' set, no retry is offered, the failure is reported once and the result is
                     ' -23.
-                    If SafePay_EMETTI(r) Then
+                    If DISPOSITIVO_SafePay.SafePay_EMETTI(r) Then
                         If Not _VG_SafePay_disableRestoresRest Then
                             If Not NO_MSG Then
 
@@ -552,7 +552,7 @@ Partial Public Class A012_Scontrino
                 While Not msgTimeoutAvanzatoScattato
 
                     Try
-                        _totPOSTResto = SafePay_TOTALE()
+                        _totPOSTResto = DISPOSITIVO_SafePay.SafePay_TOTALE()
                         If _totPOSTResto >= 0 Then
                             If r = totPREResto - _totPOSTResto Then
                                 msgTimeoutAvanzatoScattato = True : Exit While
@@ -576,7 +576,7 @@ Partial Public Class A012_Scontrino
                     ' actually paid out before the timeout.
                     Do  'TOTALE POST EMISSIONE PARZIALE
 
-                        _totPOSTResto = SafePay_TOTALE()
+                        _totPOSTResto = DISPOSITIVO_SafePay.SafePay_TOTALE()
                         If _totPOSTResto >= 0 Then
                             Exit Do 'XOK
                         Else
@@ -665,10 +665,10 @@ RicalsCODE:
             ' level 3 is set.
             If _VG_SafePay_state Then
                 If _VG_SafePay_diagnostic = 3 Then
-                    Dim totale As Decimal = SafePay_TOTALE() / 100
+                    Dim totale As Decimal = DISPOSITIVO_SafePay.SafePay_TOTALE() / 100
                     ' A negative reading means the read failed, and the display is left unchanged.
                     If totale < 0 Then Exit Sub
-                    Dim deposito As Decimal = SafePay_DEPOSITO() / 100
+                    Dim deposito As Decimal = DISPOSITIVO_SafePay.SafePay_DEPOSITO() / 100
                     If deposito < 0 Then Exit Sub
                     'costruzione della stringa da visualizzare all'interno della label
                     Dim stringa As String

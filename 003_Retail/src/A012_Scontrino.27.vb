@@ -24,11 +24,11 @@ Partial Public Class A012_Scontrino
                     Case 3
                         ' The device reports amounts in hundredths, so a reading of 1250 is shown
                         ' as 12.50. A negative reading skips this tick and changes nothing.
-                        Dim totale As Decimal = SafePay_TOTALE() / 100
+                        Dim totale As Decimal = DISPOSITIVO_SafePay.SafePay_TOTALE() / 100
                         If totale < 0 Then
                             Return
                         End If
-                        Dim deposito As Decimal = SafePay_DEPOSITO() / 100
+                        Dim deposito As Decimal = DISPOSITIVO_SafePay.SafePay_DEPOSITO() / 100
                         If deposito < 0 Then
                             Return
                         End If

@@ -74,6 +74,9 @@ Partial Public Class A012_Scontrino
 
 #End Region
 
+    ''' <summary>The result of a motor move (MOVE_MOTOR) that dispensed the item.</summary>
+    Private Const FUNZIONE_OK As Integer = 0
+
     Public Function PROCEDURA_EROGAZIONE_VENDITA_PRODOTTO(ByVal codProdotto As String, Optional ByVal QT As Integer = 1) As Integer
         Dim res As Integer = FUNZIONE_OK
         Dim Time_Start As Date
@@ -261,7 +264,7 @@ Partial Public Class A012_Scontrino
                 End While
                 ' Lets the form process pending messages between units, so a long multi-unit sale
                 ' does not freeze the till.
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
             Next i
 
         Catch ex As Exception

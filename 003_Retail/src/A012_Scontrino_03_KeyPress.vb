@@ -627,7 +627,7 @@ Partial Public Class A012_Scontrino
                         Dim linea As String = ""
                         ' The bookshop service answers for a barcode that is not in the catalogue.
                         ' An empty answer means the item is unknown.
-                        LetturaCodiceArticolo(CInt(Me.Handle), _txtCodArticolo.Text.Trim, linea, _VG_errMode = 700)
+                        I_Lybro.LetturaCodiceArticolo(CInt(Me.Handle), _txtCodArticolo.Text.Trim, linea, _VG_errMode = 700)
                         If linea.Trim = "" Then
                             Msg.Info(_DG("88880537"), False, 0)
                             _txtCodArticolo.ResetText()

@@ -31,6 +31,14 @@ Public Class A015_Touch_GestionePulsante
 
     Private _pulsante2 As PanelTouch2.PULSANTE
     Private _MODE As Byte = 0
+
+    ''' <summary>
+    ''' Values of MODE: TASTO is the key of the tobacco panel (A019, PanelTouch2 and its motors);
+    ''' 0, the default, is the button of the touch panel (A013).
+    ''' </summary>
+    Public Enum TIPO_FINESTRA As Byte
+        TASTO = 1
+    End Enum
     ' inserimento nuovo prodotto da anagrafica
     Private frmInsertProdottoanagrafica As A196_New_Ordini_Insert_Anagrafica_Prodotto = Nothing
     Private _RICERCA_numeroRisultati As Long = 0

@@ -207,21 +207,21 @@ Partial Public Class A023_Operatori
 
             ' If the station is already attached, nothing is switched. Otherwise one switch is
             ' attempted.
-            If INFOSEC_GetAttachState(AppParameters.Postazione) Then
+            If DBG_COMMON.INFOSEC_GetAttachState(AppParameters.Postazione) Then
                 attivazioneNonNecessaria = True
             Else
-                If INFOSEC_SwitchAttachDetach(AppParameters.Postazione) Then
+                If DBG_COMMON.INFOSEC_SwitchAttachDetach(AppParameters.Postazione) Then
                     attivazioneEffettuata = True
                 End If
             End If
             ' The state is checked again because the switch call may not have attached the
             ' station. In that case no data is loaded and no report is shown, with no message.
-            If INFOSEC_GetAttachState(AppParameters.Postazione) Then
+            If DBG_COMMON.INFOSEC_GetAttachState(AppParameters.Postazione) Then
                 setdati.Tables.Add(GetDatiForPassaggi(di, CStr(df), attivazioneNonNecessaria, attivazioneEffettuata))
                 ' The station is switched back only when this method attached it, so an attachment
                 ' that already existed is left in place.
                 If attivazioneEffettuata Then
-                    INFOSEC_SwitchAttachDetach(AppParameters.Postazione)
+                    DBG_COMMON.INFOSEC_SwitchAttachDetach(AppParameters.Postazione)
                 End If
 
                 ' The hidden mode is reset after each report, so it applies to one report only. It

@@ -301,7 +301,7 @@ Partial Public Class A030_ArticoliAnagrafica
     Private Sub _bnMarca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnMarca.Click
         Try
 
-            Dim _codMarca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", ValueCallerToReturned.Marca, ModalityQuery.ArticoloForm, "")
+            Dim _codMarca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _Enumerazioni.ValueCallerToReturned.Marca, _Enumerazioni.ModalityQuery.ArticoloForm, "")
             _codMarca.ShowDialog(Me)
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -336,7 +336,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
                                     AddParameter(cmdTemp, "@KCLI", ParameterDirection.Input, Radice.ToUpper(), SqlDbType.NChar, 3)
                                     AddParameter(cmdTemp, "@KAZI", ParameterDirection.Input, Azienda.ToUpper(), SqlDbType.NChar, 3)
-                                    AddParameter(cmdTemp, "@CODPOSTAZIONE", ParameterDirection.Input, Postazione, SqlDbType.NChar, 10)
+                                    AddParameter(cmdTemp, "@CODPOSTAZIONE", ParameterDirection.Input, AppParameters.Postazione, SqlDbType.NChar, 10)
                                     AddParameter(cmdTemp, "@code", ParameterDirection.Input, _artArticolo.Codice, SqlDbType.NChar, 16)
 
                                     .ExecuteNonQuery()

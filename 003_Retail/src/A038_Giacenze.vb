@@ -372,7 +372,7 @@ Public Class A038_Giacenze
             'INPUT PARAMETERS
             AddParameter(mycmd, "@codarticolo", ParameterDirection.Input, Me._codArticolo, SqlDbType.NChar, 16)
             ' 0 in General mode, where no temporary package id is set.
-            AddParameter(mycmd, "@codeIdTempConf", ParameterDirection.Input, Me._codeIdTempConf)
+            AddParameter(mycmd, "@codeIdTempConf", ParameterDirection.Input, Me._codeIdTempConf, SqlDbType.Int)
 
 
             Me._da = New SqlDataAdapter(mycmd)
@@ -499,7 +499,7 @@ Public Class A038_Giacenze
                 Or Me._modOpen = _Enumerazioni.ModalityGiacenze.ArticoloFormInsert Then
                     .CommandText = "SP_SELECTQTAINCONF_FROMCODARTICOLO_MODEFORMARTICOLI"
                     ' Only the article-form modes filter by the temporary package id.
-                    AddParameter(mycmd, "@codId", ParameterDirection.Input, Me._codeIdTempConf)
+                    AddParameter(mycmd, "@codId", ParameterDirection.Input, Me._codeIdTempConf, SqlDbType.Int)
                 ElseIf Me._modOpen = _Enumerazioni.ModalityGiacenze.General Then
                     .CommandText = "SP_SELECTQTAINCONF_FROMCODARTICOLO"
                 End If

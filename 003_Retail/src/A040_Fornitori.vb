@@ -712,7 +712,7 @@ Public Class A040_Fornitori
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE" ' importatissima!!! in quanto usata come label per la gestione del dbcliccl
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -728,7 +728,7 @@ Public Class A040_Fornitori
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA" ' importatissima!!! in quanto usata come label per la gestione del dbcliccl
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -945,7 +945,7 @@ Public Class A040_Fornitori
                         ' lookup. The bank name is filled only when the field is still blank, or
                         ' when the user presses Enter to force a new lookup. This way typing in
                         ' the IBAN never overwrites a bank name edited by hand.
-                        _txtBanca.Text = ARCHIVIO_BANCHE_AGENZIE_GetDescrizione_ByABICAB(Mid(_txtIBan.Text.Trim, 6, 10))
+                        _txtBanca.Text = DBG_COMMON.ARCHIVIO_BANCHE_AGENZIE_GetDescrizione_ByABICAB(Mid(_txtIBan.Text.Trim, 6, 10))
                         Return
                     End If
             End Select

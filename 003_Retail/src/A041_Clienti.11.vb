@@ -12,7 +12,7 @@ Partial Public Class A041_Clienti
     ''' <returns>Testo con errore riscontrato, stringa vuota altrimenti</returns>
     Private Function ADE_isOK() As String
         Try
-            Dim _Nazione_Italia As Boolean = (Me._artCliente.NAZIONE.A_CODICE < 2)
+            Dim _Nazione_Italia As Boolean = (Me._artCliente(Me._NEWADD_cbeNazione.A_CODICE) < 2)
             ' determino quali sono i campi necessari obbligatori da controllare e/o modificare, per Denominazione o Cognome e Nome:
             If Me._NEWADD_txtCodDestinatario.Text.Trim.Length < 7 Then
                 ' With a recipient code shorter than 7 characters after trimming (including

@@ -114,6 +114,10 @@ Partial Public Class A041_Clienti
     ''' </summary>
     Friend WithEvents _frmRicerca As X010_RicercaGeneralizzata
     Private _ricercaMODE As Integer
+    ''' <summary>Entità cercate con X010 da questa scheda (il codice entità di X010).</summary>
+    Private Enum RicercaModeType
+        PROMOZIONI = 200
+    End Enum
 
 #End Region
 

@@ -1552,7 +1552,7 @@ Public Class A043_EmittentiBuoniPasto
                 'Name: il nome usato per riferirsi alla colonna tramite codice
                 .Name = "CODICE"
                 'Width: la larghezza della colonna
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 'Formato stringa (come nel ToString del .Net Framework)
@@ -1578,7 +1578,7 @@ Public Class A043_EmittentiBuoniPasto
                 'Name: il nome usato per riferirsi alla colonna tramite codice
                 .Name = "IDRIGA"
                 'Width: la larghezza della colonna
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 'Formato stringa (come nel ToString del .Net Framework)
@@ -1798,7 +1798,7 @@ Public Class A043_EmittentiBuoniPasto
                         ' Mid is 1-based, so characters 6 to 15 are taken. For
                         ' "IT00X1234567890..." the lookup receives "1234567890", which is why at
                         ' least 15 characters are needed.
-                        _txtBanca.Text = ARCHIVIO_BANCHE_AGENZIE_GetDescrizione_ByABICAB(Mid(_txtIBan.Text.Trim, 6, 10))
+                        _txtBanca.Text = DBG_COMMON.ARCHIVIO_BANCHE_AGENZIE_GetDescrizione_ByABICAB(Mid(_txtIBan.Text.Trim, 6, 10))
                     End If
 
             End Select

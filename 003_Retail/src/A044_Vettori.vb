@@ -453,7 +453,7 @@ Public Class A044_Vettori
 
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
-            Dim _ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VETTORI", ValueCallerToReturned.Vettore, ModalityQuery.General, "")
+            Dim _ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VETTORI", _Enumerazioni.ValueCallerToReturned.Vettore, _Enumerazioni.ModalityQuery.General, "")
 
             _ricerca.ShowDialog(Me)
         Catch ex As Exception

@@ -596,6 +596,14 @@ Public Class A048_Promozioni
         End Try
     End Sub
 
+    ''' <summary>
+    ''' La validità di una promozione va a giorni interi: della data scelta sul calendario resta
+    ''' il solo giorno (come il Now.Date di una promozione nuova).
+    ''' </summary>
+    Private Function RoundData(ByVal data As DateTime) As DateTime
+        Return data.Date
+    End Function
+
     Private Sub _lblDataDal_Click(sender As Object, e As System.EventArgs) Handles _lblDataDal.Click
         Try
             'azzeramento buffer data

@@ -29,6 +29,15 @@ Partial Public Class A052_EdicolaDistribuzione
 
     'tastierino numerico per buoni
 
+    'esito delle operazioni sulla resa (ogni altro valore è un errore)
+    Private Const ESITO_OK As Integer = 0
+
+    'colonne lette da SP_SELECT_CLIENTI_FORSCONTRINO
+    Private NotInheritable Class CLIENTI
+        Public Const Codice As String = "CODICE"
+        Public Const Denominazione As String = "DENOMINAZIONE"
+    End Class
+
     'struttura per identificare il cliente
     Private Structure ClienteInt
         'Variabili

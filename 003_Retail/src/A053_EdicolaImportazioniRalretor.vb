@@ -378,7 +378,7 @@ Public Class A053_EdicolaImportazioniRalretor
 
         Try
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-            Dim retVAL As Integer = 0
+            Dim retVAL As SqlClient.SqlParameter = Nothing
             Dim filtro As Integer = 0
 
             ' verifico se occorre applicare uno dei filtri sullo stato
@@ -515,7 +515,7 @@ Public Class A053_EdicolaImportazioniRalretor
                 Dim _parTotaleTestate As SqlClient.SqlParameter = Nothing
                 Dim _parTotaleCopie As SqlClient.SqlParameter = Nothing
                 Dim _parTotaleVendite As SqlClient.SqlParameter = Nothing
-                Dim retVAL As Integer
+                Dim retVAL As SqlClient.SqlParameter
 
                 retVAL = OLD_FUNCTION.AddParameter(cmd, "@check", ParameterDirection.Input, filtro, SqlDbType.Int, 0)
                 retVAL = OLD_FUNCTION.AddParameter(cmd, "@data", ParameterDirection.Input, Me._dtp_data_import.Value, SqlDbType.SmallDateTime, 0)

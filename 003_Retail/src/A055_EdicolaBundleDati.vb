@@ -549,6 +549,55 @@ Public Class A055_EdicolaBundleDati
 
     End Function
 
+    ''' <summary>
+    ''' Loads the stored bundle of _codBoundle into the fields that AggiornaForm paints: weekdays,
+    ''' end date, span in days, and mode 1 when permanent (otherwise 3, until the stored date).
+    ''' A code with no stored row leaves the defaults.
+    ''' </summary>
+    Private Sub GetBoundleByCode()
+
+        Dim conn As SqlClient.SqlConnection = Nothing
+        Dim sqlCommand As SqlClient.SqlCommand = Nothing
+
+        Try
+
+            conn = New SqlClient.SqlConnection
+            conn.ConnectionString = CNS(0)
+            conn.Open()
+            sqlCommand = conn.CreateCommand()
+
+            With sqlCommand
+                .CommandText = "SP_SELECT_BOUNDED_BY_CODE"
+                .CommandType = CommandType.StoredProcedure
+                AddParameter(sqlCommand, "@code", ParameterDirection.Input, _codBoundle, SqlDbType.NChar, 16)
+            End With
+
+            Dim rdr As SqlClient.SqlDataReader = sqlCommand.ExecuteReader()
+            With rdr
+                If .Read() Then
+                    Dim dataInizio As Date = New Date(CInt(.Item("YYINIZIO").ToString), CInt(.Item("MMINIZIO").ToString), CInt(.Item("GGINIZIO").ToString))
+                    Me._dataFine = New Date(CInt(.Item("YYFINE").ToString), CInt(.Item("MMFINE").ToString), CInt(.Item("GGFINE").ToString))
+                    Me._numGiorni = CInt(DateDiff(DateInterval.Day, dataInizio, Me._dataFine))
+                    Me._lunSel = Boolean.Parse(.Item("LUN").ToString)
+                    Me._marSel = Boolean.Parse(.Item("MAR").ToString)
+                    Me._merSel = Boolean.Parse(.Item("MER").ToString)
+                    Me._gioSel = Boolean.Parse(.Item("GIO").ToString)
+                    Me._venSel = Boolean.Parse(.Item("VEN").ToString)
+                    Me._sabSel = Boolean.Parse(.Item("SAB").ToString)
+                    Me._domSel = Boolean.Parse(.Item("DOM").ToString)
+                    Me._modalitaFine = IIf(Boolean.Parse(.Item("PERPETUA").ToString), 1, 3)
+                End If
+                .Close()
+            End With
+
+        Catch ex As Exception
+            Throw ex
+        Finally
+            KillConn(conn)
+        End Try
+
+    End Sub
+
     Private Sub _bnInserisce_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnInserisce.Click
         Try
             ' Closing after the save still runs the unsaved-changes check, which queries the

@@ -599,6 +599,35 @@ Public Class A058_EdicolaSmartEDI
         Return False
     End Function
 
+    ''' <summary>
+    ''' Importazione bolle, speculare a _bn_export_Click: un passaggio per ogni riga di settaggi.
+    ''' Codici a video: 1 attesa, 10 settaggi errati, 2 bolle importate, 8 nessuna bolla, 6 errore
+    ''' di comunicazione.
+    ''' </summary>
+    Private Sub _bn_import_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            GESTIONE_INFO_A_VIDEO(1)
+            Me.Refresh()
+            Dim bolleSN As Boolean = False
+            For Each row As DataRow In read.Rows
+                If Not settingsOK(row) Then
+                    GESTIONE_INFO_A_VIDEO(10)
+                    Me.Refresh()
+                    Return
+                End If
+                DwlBolle(bolleSN)
+            Next
+            If bolleSN Then
+                GESTIONE_INFO_A_VIDEO(2)
+            Else
+                GESTIONE_INFO_A_VIDEO(8)
+            End If
+        Catch ex As Exception
+            GESTIONE_INFO_A_VIDEO(6)
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub _bn_export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bn_export.Click
         Try
             GESTIONE_INFO_A_VIDEO(3)

@@ -415,7 +415,7 @@ Public Class A061_Pagamenti
     Private Sub btnRicercaPagamenti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
 
-            Dim frmRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", ValueCallerToReturned.TipologiePagamenti, ModalityQuery.General, "")
+            Dim frmRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", _Enumerazioni.ValueCallerToReturned.TipologiePagamenti, _Enumerazioni.ModalityQuery.General, "")
 
             frmRicerca.ShowDialog(Me)
 

@@ -257,7 +257,7 @@ Public Class A063_Turni
                 .HeaderText = ""
                 .DataPropertyName = "CODTURNO"
                 .Name = "CODTURNO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .CellTemplate.Style.Format = ""
                 .ReadOnly = True
                 .ValueType = GetType(System.String)
@@ -657,7 +657,7 @@ Public Class A063_Turni
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

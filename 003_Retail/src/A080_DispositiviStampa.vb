@@ -1,4 +1,3 @@
-Imports Retail.InUseListDictionary(Of String, Retail.TabPageDisableMode)
 Imports Retail.DataSource.Sconto.ScontoDataSource
 Imports MultiDriver
 Imports System.Runtime.InteropServices

@@ -569,7 +569,7 @@ Public Class A083_ImpronteBiometriche
                 Exit Sub
             End If
 
-            Dim Reporter As New ReportViewer(Report.STATISTICA_VENDITE_FIDELITY)
+            Dim Reporter As New ReportViewer(_Enumerazioni.Report.STATISTICA_VENDITE_FIDELITY)
 
             Reporter.Azienda = ""
             Reporter.DataInizioVendita = New Date(1990, 1, 1, 0, 0, 0)
@@ -616,7 +616,7 @@ Public Class A083_ImpronteBiometriche
             End If
 
 
-            Dim Reporter As New ReportViewer(Report.STATISTICA_MOVIMENTI_FIDELITY)
+            Dim Reporter As New ReportViewer(_Enumerazioni.Report.STATISTICA_MOVIMENTI_FIDELITY)
 
             Reporter.Azienda = ""
             Reporter.DataInizioVendita = New Date(1990, 1, 1, 0, 0, 0)

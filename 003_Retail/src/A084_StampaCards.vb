@@ -200,7 +200,7 @@ Partial Public Class A084_StampaCards
     Private Sub _bnRicercaDalCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicercaDalCliente.Click
         Try
             _dalClientePress = True
-            Dim fRG As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", ValueCallerToReturned.Cliente, ModalityQuery.StampaFidelity, "")
+            Dim fRG As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.StampaFidelity, "")
             fRG.ShowDialog(Me)
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -210,7 +210,7 @@ Partial Public Class A084_StampaCards
     Private Sub _bnRicercaAlCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicercaAlCliente.Click
         Try
             _dalClientePress = False
-            Dim fRG As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", ValueCallerToReturned.Cliente, ModalityQuery.StampaFidelity, "")
+            Dim fRG As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.StampaFidelity, "")
             fRG.ShowDialog(Me)
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -220,7 +220,7 @@ Partial Public Class A084_StampaCards
     Private Sub _bnEsegui_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnEsegui.Click
         Try
 
-            Dim fRV As New ReportViewer(Report.STAMPAFIDELITYCARDS)
+            Dim fRV As New ReportViewer(_Enumerazioni.Report.STAMPAFIDELITYCARDS)
 
             ' SelectedIndex is passed on as the card type, so the order of the combo items must
             ' match the TipoFidelity values. When no item is selected the index is -1, which fails

@@ -349,7 +349,7 @@ Partial Public Class A130_Documentistica
                     ' For PLAYA type 2 the commitment code is inserted in the same transaction, so
                     ' its failure rolls back the document too.
                     If _PLAYAdocType = 2 Then
-                        InsertCodImpegnoPlaya(cmd, trans, errCode)
+                        InsertCodImpegnoIxnedor(cmd, trans, errCode)
                         If errCode <> 0 Then
                             Throw New Exception("Errore nell'inserimento del codice Impegno Playa nel documento")
                         End If

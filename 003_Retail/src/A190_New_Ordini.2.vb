@@ -13,7 +13,7 @@ Partial Public Class A190_New_Ordini
 
     Private _chiudi As Boolean = False
 
-    Private _codOrdine As String = ""
+    Friend _codOrdine As String = ""
     Private _codFornitore As String = ""
     Private _numeroOrdine As Long = 0
 

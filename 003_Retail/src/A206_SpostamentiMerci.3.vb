@@ -175,6 +175,13 @@ Partial Public Class A206_SpostamentiMerci
         Return KeyAscii
     End Function
 
+    ''' <summary>
+    ''' Apre il documento di spostamento corrente (_nDocumento) caricandone le righe.
+    ''' </summary>
+    Private Sub generaDocumento()
+        riempiGrigliaRighe()
+    End Sub
+
     Private Sub riempiGrigliaRighe()
         Dim cn As New SqlClient.SqlConnection
         Try

@@ -641,7 +641,6 @@ Public Class B015_SelezioneCliente
         Try
             Dim formAnagraficaCliente As A041_Clienti = New A041_Clienti(Me, Nothing, Nothing, Nothing)
             Dim frmGuest As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General)
-
             formAnagraficaCliente.Cliente = frmGuest.getfullclientebycode(codcliente)
             frmGuest = Nothing
             formAnagraficaCliente.ShowDialog(Me)

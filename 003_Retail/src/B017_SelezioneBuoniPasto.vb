@@ -1132,7 +1132,7 @@ Public Class B017_SelezioneBuoniPasto
 
             ' The on-screen keyboard edits _txtDescrizione, and that text becomes both the name
             ' and the short name of the new issuer.
-            tastoNascosto = New V014_CommonKeyboard(_chiamante, , , , _txtDescrizione.Text, , _txtDescrizione)
+            tastoNascosto = New V014_CommonKeyboard(_chiamante, Nothing, 0, 0, _txtDescrizione.Text, "", _txtDescrizione)
             tastoNascosto.ShowDialog()
             tastoNascosto.Dispose()
             tastoNascosto = Nothing

@@ -26,6 +26,27 @@ Public Class B020_SelezioneVariante
     Private _da As SqlDataAdapter
     Private _conn As SqlConnection
 
+    ''' <summary>The tables whose field lengths size the procedure parameters here.</summary>
+    Private Enum Tabelle
+        Varianti
+        Prodotti
+    End Enum
+
+    ''' <summary>
+    ''' Length of a text field of the variants or products table, as the other screens size the
+    ''' same parameters (codes and operator 16, variant name 200). Any other field gives 0, which
+    ''' lets the parameter take the length of its value.
+    ''' </summary>
+    Private Function GetLunghezzaCampo(ByVal tabella As Tabelle, ByVal campo As String) As Integer
+        Select Case campo.ToUpper
+            Case "CODVARIANTE", "CODPRODOTTO", "UTENTE"
+                Return 16
+            Case "DENOMINAZIONE"
+                Return IIf(tabella = Tabelle.Varianti, 200, 0)
+        End Select
+        Return 0
+    End Function
+
 
     Private _codiceProdotto As String = ""
     Private _descrizioneProdotto As String = ""

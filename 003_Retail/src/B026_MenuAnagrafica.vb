@@ -538,7 +538,6 @@ Public Class B026_MenuAnagrafica
     End Sub
 
     Private Sub _btnAggiungiArticolo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _btnAggiungiArticolo.Click
-
         Try
             _CODARTICOLOfromRicerca = ""
             '

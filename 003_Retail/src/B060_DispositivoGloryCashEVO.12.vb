@@ -195,7 +195,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
         End Try
     End Sub
 
-    Public Shared Sub STAMPA_MATRICE(titolo As String, mode As Integer, body As String)
+    Public Shared Sub STAMPA_MATRICE(titolo As String, Optional mode As Integer = 0, Optional body As String = "")
         Try
             ' CRLF becomes "§" before the split, so a "§" already in the body also starts a new
             ' line. A lone LF does not.

@@ -31,6 +31,30 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
 #Region " Declares and Declarations "
 
+    ' Stati di statoController usati dai comandi di carico e archiviazione; i valori sono quelli
+    ' della macchina a stati di _tmrCONTROLLER (11 = attesa comandi, 400-470 = carico da cassetto)
+    Private Enum StatusEnum As Integer
+        IDLE = 11
+        CARICO_DA_ENTRATA = 80
+        CARICO_DA_CASSETTO = 400
+        STARTREPLEALLCHECK = 450
+        CARICO_DA_CASSETTO_IN_CORSO = 470
+        COLLECTALLDENOMINATOR = 600
+    End Enum
+
+    ' Id delle voci di TraceApp
+    Private Enum LogCategorie As Integer
+        APPLICATION = 1
+    End Enum
+
+    Private NotInheritable Class Costanti
+        ' Stampa inventario: ammessa solo in attesa comandi; 200 rilegge l'inventario, poi 202 lo stampa
+        Public Enum StatusCS As Integer
+            StatusCassetteSospeso = 11
+            StatusConsegnaBanconote = 200
+        End Enum
+    End Class
+
 #End Region
 
 #Region " Thread delegates declaration "

@@ -98,7 +98,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
             Catch ex As Exception
                 ' Exceptions are only logged here, because this runs on the UI thread through
                 ' Invoke and a throw would reach the device callback that asked for the update.
-                MetodiBase.TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "SetWarningLabel - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
+                TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "SetWarningLabel - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
             End Try
         End If
     End Sub
@@ -142,7 +142,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 _destinazioneStartCashinOperationCompletedDIVERSA = False
             End If
         Catch ex As Exception
-            MetodiBase.TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "StartCashinOperationCompleted - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
+            TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "StartCashinOperationCompleted - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
         End Try
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 End If
             End If
         Catch ex As Exception
-            MetodiBase.TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "CashinCancelOperationCompleted - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
+            TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "CashinCancelOperationCompleted - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
         End Try
     End Sub
 
@@ -200,7 +200,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
             statoController = 1020
             _destinazioneStartCashinOperationCompletedDIVERSA = False
         Catch ex As Exception
-            MetodiBase.TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "EndCashinOperationCompleted - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
+            TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "EndCashinOperationCompleted - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
         End Try
     End Sub
 
@@ -343,7 +343,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
                         STAMPA_MATRICE("PRELIEVO EFFETTUATO IL:", 0, tx)
                     End If
                 Else
-                    MetodiBase.TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "OPERAZIONE DI CASH OUT FALLITA")
+                    TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "OPERAZIONE DI CASH OUT FALLITA")
                     ' On a device failure the handler exits early, so the inventory refresh is not
                     ' requested and the state stays at 1050.
                     statoController = 1050
@@ -357,7 +357,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
             '------------------------------------------------------
 
         Catch ex As Exception
-            MetodiBase.TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "CashOut - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
+            TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "CashOut - General Error " & ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
         End Try
     End Sub
 

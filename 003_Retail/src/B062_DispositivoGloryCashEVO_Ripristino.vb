@@ -31,6 +31,16 @@ Public Class B062_DispositivoGloryCashEVO_Ripristino
 
     Private _offsetMDIX As Decimal = 0
     Private _offsetMDIY As Decimal = 0
+
+    ' Id della voce di traccia scritta al reset
+    Private Enum StatoDispositivo As Integer
+        DISPOSITIVO_ERRORE_RILEVATO = 2
+    End Enum
+
+    ' Stato di partenza della macchina a stati di B060 (rilegge lo stato del dispositivo)
+    Private Enum StatoCarico As Integer
+        RESET = 0
+    End Enum
 #End Region
 
 #Region " new "

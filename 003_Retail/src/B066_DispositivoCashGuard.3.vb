@@ -98,6 +98,20 @@ Partial Public Class B066_DispositivoCashGuard
 
 #Region " METODI GRAFICA "
 
+    ' Mostra l'importo dello scontrino (centesimi) e azzera il pagato: il timer confronta le due label
+    ' e, in modalita 0, passa l'incasso appena il versato copre il totale.
+    Private Sub INIZIALIZZA()
+        Try
+            _lblTOTALESCONTRINO.Text = GestioneMatematica.stdFRM(_importoPagamentoErogazione / 100)
+            AmmontarePagato = 0
+            _txtTransactId.Text = _ClassCashGuard_IDtransazione
+
+            REFRESH_MODALITA_OPERATIVA_DINAMICA()
+        Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub REFRESH_MODALITA_OPERATIVA_DINAMICA()
         Try
             If _modalita = 0 Then

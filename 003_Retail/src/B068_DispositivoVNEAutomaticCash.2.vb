@@ -10,6 +10,11 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
     Private _offsetMDIY As Decimal = 0
     ''' <summary> modalita </summary>
     Private _modalita As Integer = 0
+    ''' <summary> valori di _modalita: 0 transazione aperta dallo scontrino, 1 gestione dal menu </summary>
+    Private Enum ModalitaLavoro As Integer
+        daScontrino = 0
+        daGestione = 1
+    End Enum
     ''' <summary>
     ''' Identifica l'operazione in cui ci si trova attualmente.
     ''' </summary>

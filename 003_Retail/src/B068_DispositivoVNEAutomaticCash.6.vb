@@ -209,7 +209,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
             If deposito <> _deposito Then
                 ' _chiamante must be an A012_Scontrino, or the cast throws and the exception goes
                 ' to the caller.
-                DirectCast(_chiamante, A012_Scontrino).DB_EVENTI_SQL_INSERT_WithoutCA(Libreria.Eventi.Aggiornamento_deposito, "Deposito aggiornato", , deposito)
+                DirectCast(_chiamante, A012_Scontrino).DB_EVENTI_SQL_INSERT_WithoutCA(590, "Deposito aggiornato", "", deposito)
                 _deposito = deposito
             End If
         Catch ex As Exception

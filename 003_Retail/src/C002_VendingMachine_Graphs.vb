@@ -251,6 +251,16 @@ Public Class C002_VendingMachine_Graphs
         End Try
     End Sub
     Private _tipo As Byte = 0
+    ' Tipi di distributore (@tipo): gli stessi numeri delle schede di C001_VendingMachine_Anagrafica
+    Private NotInheritable Class vending_machine_enum
+        Public Enum _type As Byte
+            ll = 1
+            evx = 2
+            AM = 3
+            tecnod = 4
+            automatika = 5
+        End Enum
+    End Class
     Dim _cmdStocks As String = String.Empty
     Dim _listaMacchine() As String = Nothing
     Private _da As Integer = 0

@@ -305,4 +305,24 @@ Public NotInheritable Class DBG_COMMON
     End Function
 #End Region
 
+#Region "IMPOSTAZIONI"
+    ''' <summary>
+    ''' The settings read by name through GetImpostazione_TipoIntero.
+    ''' </summary>
+    Public Enum DBG_IMPOSTAZIONI
+        IMPR_GESTIONEDEL_CREDITO
+    End Enum
+
+    ''' <summary>
+    ''' Reads an integer setting from Configs\Impostazioni.xml, the element named as the enum member.
+    ''' An absent, empty or non-numeric value gives predefinito.
+    ''' </summary>
+    Public Shared Function GetImpostazione_TipoIntero(impostazione As DBG_IMPOSTAZIONI, predefinito As Integer) As Integer
+        Dim valore As String = GestioneXml.GetValoreXML(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml", "//" & impostazione.ToString & "/text()")
+        Dim risultato As Integer
+        If Integer.TryParse(Trim(valore), risultato) Then Return risultato
+        Return predefinito
+    End Function
+#End Region
+
 End Class

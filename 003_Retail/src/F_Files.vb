@@ -12,6 +12,11 @@ Public NotInheritable Class F_Files
         Return Encoding.GetEncoding(codePage)
     End Function
 
+    ' i percorsi del programma usano "\": dove il separatore è un altro, lo si mette al suo posto
+    Private Shared Function Locale(ByVal percorso As String) As String
+        Return Replace(percorso, "\", Path.DirectorySeparatorChar)
+    End Function
+
     ''' <summary>
     ''' Restituisce il nome del file (con estensione) contenuto nel percorso
     ''' </summary>
@@ -32,28 +37,28 @@ Public NotInheritable Class F_Files
     ''' Scrive il testo in un file nuovo (se il file esiste viene sovrascritto)
     ''' </summary>
     Public Shared Sub ScriviNuovo(ByVal percorso As String, ByVal testo As String, Optional ByVal codePage As Integer = 0)
-        File.WriteAllText(percorso, testo, Codifica(codePage))
+        File.WriteAllText(Locale(percorso), testo, Codifica(codePage))
     End Sub
 
     ''' <summary>
     ''' Legge tutto il testo del file
     ''' </summary>
     Public Shared Function Leggi(ByVal percorso As String, Optional ByVal codePage As Integer = 0) As String
-        Return File.ReadAllText(percorso, Codifica(codePage))
+        Return File.ReadAllText(Locale(percorso), Codifica(codePage))
     End Function
 
     ''' <summary>
     ''' Legge il file restituendo una riga per elemento
     ''' </summary>
     Public Shared Function LeggiMatrice(ByVal percorso As String, Optional ByVal codePage As Integer = 0) As String()
-        Return File.ReadAllLines(percorso, Codifica(codePage))
+        Return File.ReadAllLines(Locale(percorso), Codifica(codePage))
     End Function
 
     ''' <summary>
     ''' Elimina il file se esiste
     ''' </summary>
     Public Shared Sub Elimina(ByVal percorso As String)
-        If File.Exists(percorso) Then File.Delete(percorso)
+        If File.Exists(Locale(percorso)) Then File.Delete(Locale(percorso))
     End Sub
 
 End Class

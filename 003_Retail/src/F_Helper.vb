@@ -6,15 +6,8 @@ Public NotInheritable Class F_Helper
     ''' <summary>
     ''' Mostra il contenuto di una tabella in una finestra con una griglia (chiusa la finestra si prosegue)
     ''' </summary>
-    Public Shared Sub ViewDT(ByVal tabella As DataTable)
-        Using finestra As New Form
-            Dim griglia As New DataGridView
-            griglia.Dock = DockStyle.Fill
-            griglia.ReadOnly = True
-            griglia.DataSource = tabella
-            finestra.Text = IIf(IsNothing(tabella), "", tabella.TableName)
-            finestra.Size = New Size(800, 600)
-            finestra.Controls.Add(griglia)
+    Public Shared Sub ViewDT(ByVal tabella As DataTable, Optional ByVal titolo As String = "")
+        Using finestra As New V032_CommonTableViewer(tabella, If(titolo = "" AndAlso tabella IsNot Nothing, tabella.TableName, titolo))
             finestra.ShowDialog()
         End Using
     End Sub

@@ -807,8 +807,8 @@ Public NotInheritable Class GestioneDB
     ''' <remarks>In caso di errore solleva una eccezione che va gestita</remarks>
     Public Shared Function GetParDecimal_OUT(ByVal nome As String, _
                                          ByVal valore As Decimal, _
-                                         ByVal precisione As Integer, _
-                                         ByVal scala As Integer, _
+                                         Optional ByVal precisione As Integer = 18, _
+                                         Optional ByVal scala As Integer = 4, _
                                          Optional ByVal lunghezza As Integer = 0) As SqlClient.SqlParameter
         GetParDecimal_OUT = New SqlClient.SqlParameter
         Try        '<=== TRY di function

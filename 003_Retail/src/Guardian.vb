@@ -50,7 +50,8 @@ Public NotInheritable Class Guardian
     Public Shared Function PASSAGGIO_GUARDIA() As Rapporto_Guardia
         Try
             Dim chiave As String = ""
-            If IO.File.Exists(PERCORSOATTIVAZIONE) Then chiave = IO.File.ReadAllText(PERCORSOATTIVAZIONE).Trim()
+            Dim percorso As String = PERCORSOATTIVAZIONE.Replace("\"c, IO.Path.DirectorySeparatorChar)
+            If IO.File.Exists(percorso) Then chiave = IO.File.ReadAllText(percorso).Trim()
             If Not ChiaveValida(chiave) Then
                 _Versione = Versioni.Nessuna_Versione
                 _HandycapProgramma = True

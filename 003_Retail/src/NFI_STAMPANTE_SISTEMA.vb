@@ -1356,6 +1356,54 @@ Public Class NFI_STAMPANTE_SISTEMA
             End Try
         End Sub
 
+        Public Sub ANTEPRIMA_STAMPA(pagina As Integer, sender As Object, grafica As Graphics, anteprima As Boolean)
+            'disegna il foglio virtuale sulla superficie indicata (stampante o anteprima a video)
+            'il cursore scende di un oggetto alla volta, salvo gli oggetti che ne disattivano l'avanzamento
+            Dim cursore As New Point(0, 0)
+            Try
+                If anteprima Then grafica.Clear(_sfondoFoglio)
+                If IsNothing(_matGraphicsObj) Then Exit Sub
+                '
+                For Each oggetto As oggettoGrafico In _matGraphicsObj
+                    If Not oggetto.attivo Then Continue For
+                    If oggetto.impostaCursore Then cursore = oggetto.posizioneCursore
+                    '
+                    Dim larghezza As Single = oggetto.larghezzaFoglio
+                    If larghezza <= 0 Then larghezza = grafica.VisibleClipBounds.Width
+                    Dim altezza As Single = 0
+                    '
+                    Select Case oggetto.tipoOggetto
+                        Case TipiOggetto.TESTO
+                            Dim font As Font = IIf(IsNothing(oggetto.fontTesto), _defaultFont, oggetto.fontTesto)
+                            Dim pennello As Brush = IIf(IsNothing(oggetto.pennelloTesto), Brushes.Black, oggetto.pennelloTesto)
+                            Using formato As New StringFormat
+                                formato.Alignment = oggetto.allineamentoTesto
+                                Dim area As RectangleF
+                                If oggetto.rettangoloTesto.Width > 0 And oggetto.rettangoloTesto.Height > 0 Then
+                                    'il rettangolo e relativo alla posizione del cursore
+                                    area = New RectangleF(cursore.X + oggetto.rettangoloTesto.X, cursore.Y + oggetto.rettangoloTesto.Y, oggetto.rettangoloTesto.Width, oggetto.rettangoloTesto.Height)
+                                Else
+                                    'una riga vuota occupa comunque l'altezza del font
+                                    Dim misura As SizeF = grafica.MeasureString(IIf(oggetto.stringaTesto = "", " ", oggetto.stringaTesto), font, CInt(Math.Max(1, larghezza - cursore.X)), formato)
+                                    area = New RectangleF(cursore.X, cursore.Y, Math.Max(1, larghezza - cursore.X), misura.Height)
+                                End If
+                                grafica.DrawString(oggetto.stringaTesto, font, pennello, area, formato)
+                                altezza = area.Bottom - cursore.Y
+                            End Using
+                        Case TipiOggetto.LINEA_SEPARATRICE
+                            Dim penna As Pen = IIf(IsNothing(oggetto.pennaGrafica), Pens.Black, oggetto.pennaGrafica)
+                            Dim y As Single = cursore.Y + penna.Width + 2
+                            grafica.DrawLine(penna, 0, y, larghezza, y)
+                            altezza = penna.Width + 4
+                    End Select
+                    '
+                    If Not oggetto.disattivaAvanzamento Then cursore.Y += CInt(Math.Ceiling(altezza))
+                Next
+            Catch ex As Exception
+                Throw ex
+            End Try
+        End Sub
+
         Private Sub _docToPrint_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles _docToPrint.PrintPage
             'renderizzazione su stampante di windows
             Try

@@ -239,6 +239,16 @@ Partial Public Class ReportViewer
 
         End Set
     End Property
+    ''' <summary>
+    ''' The customer filter of the fidelity statistics, as filtroCliente takes it: 0 for every
+    ''' client, 1 Residui, 2 Ricariche, 3 Passaggi (the values ReportViewer.2 and .5 test).
+    ''' </summary>
+    Public Enum FiltroClienteFid
+        TUTTI = 0
+        RESIDUI = 1
+        RICARICHE = 2
+        PASSAGGI = 3
+    End Enum
     Public WriteOnly Property filtroCliente() As Integer
         Set(ByVal value As Integer)
             _filtri_cliente = value

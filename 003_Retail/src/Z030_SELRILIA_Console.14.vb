@@ -28,6 +28,28 @@ Partial Public Class Z030_SELRILIA_Console
         ModeEDITOR
     End Enum
 
+    ' Tipi di oggetto della mappa (ID_OBJ_TYPE): 1-4 come in GET_DESC_OBJ_MAP, gli ornamenti
+    ' hanno le texture fisse 101 e 102 di DECODER_OBJ_STATE_TYPE_TO_TEXTURE
+    Private Enum EGE_SpriteType As Short
+        OMBRELLONE = 1
+        TENDA = 2
+        CABINA = 3
+        PARCHEGGIO = 4
+        CAS_ORNAMENTO = 101
+        CAS_ORNAMENTO_2 = 102
+    End Enum
+
+    ' Texture degli ombrelloni (tipo 1, base 30) restituite da DECODER_OBJ_STATE_TYPE_TO_TEXTURE:
+    ' l'ordine e quello di _TEXTURE_LIST (OmbVer, OmbBlu, OmbRos, OmbGia, OmbGri, OmbAra)
+    Private Enum GOBackColor As Short
+        VERDE = 30
+        BLU = 31
+        ROSSO = 32
+        GIALLO = 33
+        GRIGIO = 34
+        CIANO = 35
+    End Enum
+
 
     Private Sub _btn_SELRILIA_Preconto_N_Click(sender As Object, e As EventArgs) Handles _btn_SELRILIA_Preconto_N.Click
         Try

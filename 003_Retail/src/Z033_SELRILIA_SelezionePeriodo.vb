@@ -1126,6 +1126,33 @@ Partial Public Class Z033_SELRILIA_SelezionePeriodo
 #End Region
 
 
+    ''' <summary>
+    ''' Imposta il periodo a un numero di giorni a partire da _dataDAL (estremi inclusi) e lo comunica
+    ''' al chiamante con la fine esclusiva, come la selezione sulla griglia. Un numero minore di 1 non cambia nulla.
+    ''' </summary>
+    Private Sub ImpostaPerGiorni(ByVal giorni As Integer)
+        Dim ciclo As Integer
+        Try
+            If giorni < 1 Then Exit Sub
+
+            ' *** Annullo la selezione precedente
+            For ciclo = 0 To 365
+                _MATRICE_Periodo(ciclo) = 0
+            Next
+
+            _dataAL = _dataDAL.AddDays(giorni - 1)
+
+            ' *** Ricalcola matrice, etichetta e griglia
+            INIZIALIZZA()
+
+            CType(_chiamante, Z030_SELRILIA_Console).SELRILIA_DATA_DAL(False) = _dataDAL
+            CType(_chiamante, Z030_SELRILIA_Console).SELRILIA_DATA_AL(False) = _dataAL.AddDays(1)
+
+        Catch ex As Exception
+            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
+    End Sub
+
     Private Sub _btnDomani_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _btnDomani.Click
         ' ***
         Try

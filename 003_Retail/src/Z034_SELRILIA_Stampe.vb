@@ -1037,7 +1037,6 @@ Public Class Z034_SELRILIA_Stampe
 
     Private Sub _lblORA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lblOraInizio.Click, _lblOraFine.Click
 
-
         Try
 
             Select Case DirectCast(sender, Control).Name

@@ -20,6 +20,37 @@ Partial Public Class Z130_EXCELSIOR_Console
         ModeEDITOR
     End Enum
 
+    ' Tipo dell'oggetto in pianta (ID_OBJ_TYPE); bloccato e lo slot vuoto, visibile solo in editor
+    Private Enum EXCELSIOR_OBJ_TYPE As Short
+        bloccato = 0
+        TypeCAMERA = 1
+        TypeATTREZZATURA = 2
+        TypeMEETING_ROOM = 3
+        TypeCONFERENCE_ROOM = 4
+        TypeOPERATORE = 5
+    End Enum
+
+    ' Classe di colore calcolata da DECODER_OBJ_STATE_TYPE_TO_TEXTURE (0 = libero)
+    Private Enum EXCELSIOR_OBJ_STATE_TEXTURE As Short
+        libero = 0
+        prenotato = 1
+        scaduto = 2
+        utilizzato = 3
+        indisponibile = 4
+        NonDisponibile = 5
+    End Enum
+
+    ' Nuovo tipo di camera passato a Z5_EXCELSIOR_MAP_CHANGE_OBJECT dai pulsanti _btnStanzaTipo1-5
+    ' (categorie di prezzo CA1-CA5); Camera_N (Nessuna) rende lo slot bloccato
+    Private Enum eMAPPEid As Short
+        Camera_N = EXCELSIOR_OBJ_TYPE.bloccato
+        Camera_0 = 1
+        Camera_1 = 2
+        Camera_2 = 3
+        Camera_3 = 4
+        Camera_4 = 5
+    End Enum
+
 #End Region
 
 #Region "       Planning Generale"

@@ -173,4 +173,12 @@ Partial Public NotInheritable Class _Enumerazioni
         DaSaldare
     End Enum
 
+    ''' <summary>
+    ''' Tipo operazione sui movimenti di giacenza (@tipooperazione). GiacRetti: rettifica manuale
+    ''' della giacenza (A038), lo stesso codice 20 che A037 usa per impostare la giacenza base.
+    ''' </summary>
+    Public Enum TOperaz
+        GiacRetti = 20
+    End Enum
+
 End Class

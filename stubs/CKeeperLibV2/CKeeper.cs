@@ -2,13 +2,20 @@
 // It keeps a cash machine in memory: coins and notes by denomination (in cents) in the recycler
 // and in the cash box, maximum levels and accepted/refused denominations, so that the program's
 // device screen (B064) can run its commands. Lists are comma-separated, in the order asked.
+// Each command it receives is appended to the file named by CKEEPERLIBV2_LOG, when that is set.
 using System;
+using System.IO;
 using System.Collections.Generic;
 using System.Linq;
 
 namespace CKeeperLibV2
 {
-    public enum _CKeeper_States { NotConnected = 0, Ready = 1, Busy = 2, Fault = 3 }
+    // The codes B064 reads from State and from StateChange: 0 off, 1 waiting, 2 receiving cash, 3 paying,
+    // 4 moving to the cash box, 5 emptying the cash box, 6 fault, 7 validating.
+    public enum _CKeeper_States { NotConnected = 0, Ready = 1, Busy = 2, Paying = 3, Transferring = 4, EmptyingCashBox = 5, Fault = 6, Validating = 7 }
+
+    public delegate void StateChangeHandler(byte currentState, byte oldState);
+    public delegate void RemoveNoteHandler(bool notePresent);
 
     public enum LC_CashBox { Coins = 0, Notes = 1, Both = 2 }
 
@@ -17,6 +24,11 @@ namespace CKeeperLibV2
     public interface CKeeper
     {
         _CKeeper_States State { get; }
+        event StateChangeHandler StateChange;
+        event RemoveNoteHandler RemoveNote;
+        bool Connect(string hostIP, int port, int securitySeed);
+        bool Disconnect();
+        bool SetLowLevelNotes(string denomination, string lowLevel);
         int CoinsLowLevel { get; set; }
         bool GetCurrentLevel(string denominations, ref string quantities);
         bool GetCashBoxLevel(ref string info, ref string values, ref string quantities);
@@ -29,10 +41,10 @@ namespace CKeeperLibV2
         bool Pay(int amount, bool wait);
         bool PaySpecific(string denominations, string quantities, bool wait);
         bool Totalize(int amount, bool wait);
-        bool TargetValue(int amount, int timeout);
+        bool TargetValue(ref int amount, int timeout);
         bool ValueIN(ref int deposited, int timeout);
         bool EmptyDevice(LC_CashBox what);
-        bool EmptyDeviceSpecific(string denominations, ref string remaining);
+        bool EmptyDeviceSpecific(string denominations, string remaining);
         bool EmptyCashBox(LC_CashBox what);
         bool Reset();
         bool Disable(bool disable);
@@ -45,14 +57,46 @@ namespace CKeeperLibV2
         private readonly Dictionary<int, int> _recycler = Denominations.ToDictionary(d => d, d => 0);
         private readonly Dictionary<int, int> _cashBox = Denominations.ToDictionary(d => d, d => 0);
         private readonly Dictionary<int, int> _maxLevel = Denominations.ToDictionary(d => d, d => d < 500 ? 100 : 50);
-        private readonly Dictionary<int, bool> _inhibited = Denominations.ToDictionary(d => d, d => false);
+        private readonly Dictionary<int, int> _lowLevel = Denominations.ToDictionary(d => d, d => 2);
+        // 0 accepts and pays out, 1 only accepts, 2 is off
+        private readonly Dictionary<int, int> _inhibit = Denominations.ToDictionary(d => d, d => 0);
         private int _brokenCents;
         private int _target;
         private int _deposited;
         private bool _disabled;
 
-        public _CKeeper_States State { get; private set; } = _CKeeper_States.Ready;
+        public _CKeeper_States State { get; private set; } = _CKeeper_States.NotConnected;
         public int CoinsLowLevel { get; set; } = 5;
+        public event StateChangeHandler StateChange;
+        public event RemoveNoteHandler RemoveNote;
+
+        private static void Log(string command)
+        {
+            string path = Environment.GetEnvironmentVariable("CKEEPERLIBV2_LOG");
+            if (!string.IsNullOrEmpty(path)) File.AppendAllText(path, DateTime.Now.ToString("s") + " " + command + Environment.NewLine);
+        }
+
+        private void SetState(_CKeeper_States state)
+        {
+            var old = State;
+            State = state;
+            if (old != state && StateChange != null) StateChange((byte)state, (byte)old);
+        }
+
+        public bool Connect(string hostIP, int port, int securitySeed)
+        {
+            Log("Connect " + hostIP + ":" + port);
+            if (string.IsNullOrEmpty(hostIP) || port <= 0) return false;
+            SetState(_CKeeper_States.Ready);
+            return true;
+        }
+
+        public bool Disconnect()
+        {
+            Log("Disconnect");
+            SetState(_CKeeper_States.NotConnected);
+            return true;
+        }
 
         private static IEnumerable<int> Parse(string list)
         {
@@ -91,7 +135,16 @@ namespace CKeeperLibV2
         {
             var d = Parse(denominations).ToList();
             if (!Known(d)) return false;
-            quantities = string.Join(",", d.Select(x => _recycler[x] <= CoinsLowLevel ? 1 : 0));
+            quantities = string.Join(",", d.Select(x => _lowLevel[x]));
+            return true;
+        }
+
+        public bool SetLowLevelNotes(string denomination, string lowLevel)
+        {
+            Log("SetLowLevelNotes " + denomination + " " + lowLevel);
+            int d = int.Parse(denomination), low = int.Parse(lowLevel);
+            if (!_lowLevel.ContainsKey(d) || !IsNote(d) || low < 0) return false;
+            _lowLevel[d] = low;
             return true;
         }
 
@@ -106,6 +159,7 @@ namespace CKeeperLibV2
         public bool SetMaxLevel(string denomination, string maxLevel)
         {
             int d = int.Parse(denomination), max = int.Parse(maxLevel);
+            Log("SetMaxLevel " + denomination + " " + maxLevel);
             if (!_maxLevel.ContainsKey(d) || max < 0) return false;
             _maxLevel[d] = max;
             return true;
@@ -115,36 +169,42 @@ namespace CKeeperLibV2
         {
             var d = Parse(denominations).ToList();
             if (!Known(d)) return false;
-            states = string.Join(",", d.Select(x => _inhibited[x] ? 1 : 0));
+            states = string.Join(",", d.Select(x => _inhibit[x]));
             return true;
         }
 
         public bool SetInhibitState(string countryCode, string denomination, string state)
         {
-            int d = int.Parse(denomination);
-            if (!_inhibited.ContainsKey(d)) return false;
-            _inhibited[d] = state.Trim() == "1";
+            int d = int.Parse(denomination), code = int.Parse(state.Trim());
+            Log("SetInhibitState " + denomination + " " + state);
+            if (!_inhibit.ContainsKey(d) || code < 0 || code > 2) return false;
+            _inhibit[d] = code;
             return true;
         }
 
         /// <summary>Pays out the amount (cents) from the recycler, largest pieces first; false if it cannot be made.</summary>
         public bool Pay(int amount, bool wait)
         {
+            Log("Pay " + amount);
             if (State != _CKeeper_States.Ready || amount < 0) return false;
             var plan = new Dictionary<int, int>();
             int rest = amount;
             foreach (var d in Denominations.Reverse())
             {
+                if (_inhibit[d] != 0) continue;
                 int n = Math.Min(rest / d, _recycler[d]);
                 if (n > 0) { plan[d] = n; rest -= n * d; }
             }
             if (rest != 0) return false;
             foreach (var p in plan) _recycler[p.Key] -= p.Value;
+            // notes are presented at the outlet and taken at once
+            if (plan.Keys.Any(IsNote) && RemoveNote != null) { RemoveNote(true); RemoveNote(false); }
             return true;
         }
 
         public bool PaySpecific(string denominations, string quantities, bool wait)
         {
+            Log("PaySpecific " + denominations + " " + quantities);
             var d = Parse(denominations).ToList();
             var q = Parse(quantities).ToList();
             if (!Known(d) || d.Count != q.Count) return false;
@@ -156,11 +216,14 @@ namespace CKeeperLibV2
         /// <summary>Accepts a cash-in of the amount (cents): notes and coins go to the recycler up to the maximum level, then to the cash box.</summary>
         public bool Totalize(int amount, bool wait)
         {
+            Log("Totalize " + amount);
             if (State != _CKeeper_States.Ready || _disabled || amount < 0) return false;
+            _target = amount;
+            _deposited = 0;
             int rest = amount;
             foreach (var d in Denominations.Reverse())
             {
-                if (_inhibited[d]) continue;
+                if (_inhibit[d] == 2) continue;
                 int n = rest / d;
                 for (int i = 0; i < n; i++)
                 {
@@ -173,39 +236,43 @@ namespace CKeeperLibV2
             return true;
         }
 
-        public bool TargetValue(int amount, int timeout)
+        /// <summary>Reads the amount (cents) of the current cash-in.</summary>
+        public bool TargetValue(ref int amount, int timeout)
         {
-            if (State != _CKeeper_States.Ready || amount < 0) return false;
-            _target = amount;
-            _deposited = 0;
-            return true;
+            amount = _target;
+            return State != _CKeeper_States.NotConnected;
         }
 
         public bool ValueIN(ref int deposited, int timeout)
         {
             deposited = _deposited;
-            return State == _CKeeper_States.Ready;
+            return State != _CKeeper_States.NotConnected;
         }
 
         public bool EmptyDevice(LC_CashBox what)
         {
+            Log("EmptyDevice " + what);
             if (State != _CKeeper_States.Ready) return false;
             foreach (var d in Denominations)
                 if (what == LC_CashBox.Both || (what == LC_CashBox.Notes) == IsNote(d)) { _cashBox[d] += _recycler[d]; _recycler[d] = 0; }
             return true;
         }
 
-        public bool EmptyDeviceSpecific(string denominations, ref string remaining)
+        /// <summary>Moves pieces to the cash box so that each denomination keeps the count given in remaining.</summary>
+        public bool EmptyDeviceSpecific(string denominations, string remaining)
         {
+            Log("EmptyDeviceSpecific " + denominations + " " + remaining);
             var d = Parse(denominations).ToList();
-            if (!Known(d)) return false;
-            foreach (var x in d) { _cashBox[x] += _recycler[x]; _recycler[x] = 0; }
-            remaining = string.Join(",", d.Select(x => _recycler[x]));
+            var r = Parse(remaining).ToList();
+            if (!Known(d) || d.Count != r.Count) return false;
+            for (int i = 0; i < d.Count; i++) if (r[i] < 0 || r[i] > _recycler[d[i]]) return false;
+            for (int i = 0; i < d.Count; i++) { _cashBox[d[i]] += _recycler[d[i]] - r[i]; _recycler[d[i]] = r[i]; }
             return true;
         }
 
         public bool EmptyCashBox(LC_CashBox what)
         {
+            Log("EmptyCashBox " + what);
             foreach (var d in Denominations)
                 if (what == LC_CashBox.Both || (what == LC_CashBox.Notes) == IsNote(d)) _cashBox[d] = 0;
             return true;
@@ -213,13 +280,15 @@ namespace CKeeperLibV2
 
         public bool Reset()
         {
+            Log("Reset");
             _target = 0; _deposited = 0; _disabled = false;
-            State = _CKeeper_States.Ready;
+            SetState(_CKeeper_States.Ready);
             return true;
         }
 
         public bool Disable(bool disable)
         {
+            Log("Disable " + disable);
             _disabled = disable;
             return true;
         }

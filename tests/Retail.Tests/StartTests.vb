@@ -1,3 +1,6 @@
+' Compiled once mainModule, A005_LogForm and A010_Principale are in the Retail build (see FILES-OUT in
+' Retail.vbproj): then drop this #If and its #End If.
+#If START_TESTS Then
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Threading
@@ -178,3 +181,4 @@ Public Class StartTests
     End Sub
 
 End Class
+#End If
