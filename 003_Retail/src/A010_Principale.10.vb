@@ -145,7 +145,7 @@ Partial Public Class A010_Principale
                         Exit Sub
                     End If
                     Me.SuspendLayout()
-                    Using formDispositivoCashKeeper As cls.B066_DispositivoCashGuard = New cls.B066_DispositivoCashGuard(Me, Nothing, 0, 0, 1, 0)
+                    Using formDispositivoCashKeeper As Retail.B066_DispositivoCashGuard = New Retail.B066_DispositivoCashGuard(Me, Nothing, 0, 0, 1, 0)
                         formDispositivoCashKeeper.ShowDialog(Me)
                     End Using
                     Me.ResumeLayout()
@@ -163,7 +163,7 @@ Partial Public Class A010_Principale
                         Exit Sub
                     End If
                     Me.SuspendLayout()
-                    Using formDispositivoCashKeeper As cls.B068_DispositivoVNEAutomaticCash = New cls.B068_DispositivoVNEAutomaticCash(Me, Nothing, 0, 0, 1, 0)
+                    Using formDispositivoCashKeeper As Retail.B068_DispositivoVNEAutomaticCash = New Retail.B068_DispositivoVNEAutomaticCash(Me, Nothing, 0, 0, 1, 0)
                         formDispositivoCashKeeper.ShowDialog(Me)
                     End Using
                     Me.ResumeLayout()

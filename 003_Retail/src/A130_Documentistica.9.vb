@@ -214,7 +214,7 @@ Partial Public Class A130_Documentistica
             ' The file name is DDT_<cleaned name>_<number>_<ddMMyyyy>.pdf, where day 3 and month 5
             ' give "0305" before the year. It uses _clienteCorrente, not the cliente argument, so
             ' the same customer, number and date write to the same path.
-            _PathPdf = AppParameters.Path & "\Reports\Effettivi\DDT_EMESSI\" & "DDT_" & ReplaceCaratteriNonValidi(_clienteCorrente.denominazione.Trim) & "_" & _DatiGeneraliDoc.Numero() & "_" & Format(_DatiGeneraliDoc.Data.Day, "00") & Format(_DatiGeneraliDoc.Data.Month, "00") & _DatiGeneraliDoc.Data.Year.ToString + ".pdf"
+            _PathPdf = AppParameters.Path & "\Reports\Effettivi\DDT_EMESSI\" & "DDT_" & ReplaceCaratteriNonValidi(_clienteCorrente.denominazione.Trim) & "_" & _DatiGeneraliDoc.Numero & "_" & Format(_DatiGeneraliDoc.Data.Day, "00") & Format(_DatiGeneraliDoc.Data.Month, "00") & _DatiGeneraliDoc.Data.Year.ToString + ".pdf"
 
             ''--------------------------------------------------------
 
@@ -427,7 +427,7 @@ Partial Public Class A130_Documentistica
             Dim NomeFileMod = "BCK_" & Format(DatePart(DateInterval.Day, Now), "00") & "_" & Format(DatePart(DateInterval.Month, Now), "00") & "_" & Format(DatePart(DateInterval.Year, Now), "0000") & "_" & Format(DatePart(DateInterval.Hour, Now), "00") & Format(DatePart(DateInterval.Minute, Now), "00") & Format(DatePart(DateInterval.Second, Now), "00") & "_"
             ' The BCK_dd_MM_yyyy_HHmmss_ prefix built from the clock gives each run its own file,
             ' unless two runs fall in the same second.
-            _PathPdf = AppParameters.Path & "\Reports\Effettivi\RICEVUTE_FISCALI\" & NomeFileMod & ReplaceCaratteriNonValidi(_clienteCorrente.denominazione.Trim) & "_" & _DatiGeneraliDoc.Numero() & "_" & Format(_DatiGeneraliDoc.Data.Day, "00") & Format(_DatiGeneraliDoc.Data.Month, "00") & _DatiGeneraliDoc.Data.Year.ToString + ".pdf"
+            _PathPdf = AppParameters.Path & "\Reports\Effettivi\RICEVUTE_FISCALI\" & NomeFileMod & ReplaceCaratteriNonValidi(_clienteCorrente.denominazione.Trim) & "_" & _DatiGeneraliDoc.Numero & "_" & Format(_DatiGeneraliDoc.Data.Day, "00") & Format(_DatiGeneraliDoc.Data.Month, "00") & _DatiGeneraliDoc.Data.Year.ToString + ".pdf"
             ''--------------------------------------------------------
 
             '' creo il dataset per  il report 

@@ -176,9 +176,11 @@ Partial Public Class A206_SpostamentiMerci
     End Function
 
     ''' <summary>
-    ''' Apre il documento di spostamento corrente (_nDocumento) caricandone le righe.
+    ''' Apre il documento di spostamento corrente (_nDocumento) con la data di oggi, che le righe
+    ''' inserite e la stampa riportano (@DATADOC), e ne carica le righe.
     ''' </summary>
     Private Sub generaDocumento()
+        _dataDocumento = Now
         riempiGrigliaRighe()
     End Sub
 

@@ -6,6 +6,7 @@ Imports System.Text
 ''' l'altro (INVIA, INVIA_SPECIFICO_IXVEREN) oppure una connessione per ogni invio (INVIA_Indipendente).
 ''' </summary>
 Public Class Cls_SocketTCPClient
+    Implements IDisposable
 
     Private _timeOutSecondi As Integer
     Private _client As TcpClient
@@ -91,5 +92,11 @@ Public Class Cls_SocketTCPClient
         If ricevuti < lunghezza Then ReDim Preserve risposta(ricevuti - 1)
         Return risposta
     End Function
+
+    ' chiude la connessione che resta aperta tra un invio e l'altro
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not IsNothing(_client) Then _client.Close()
+        _client = Nothing
+    End Sub
 
 End Class

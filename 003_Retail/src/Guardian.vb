@@ -42,6 +42,7 @@ Public NotInheritable Class Guardian
     Public Shared _Mod_CashHandling As Boolean = False
     Public Shared _Mod_CloudServices As Boolean = False
     Public Shared _Mod_InterfVending As Boolean = False
+    Public Shared _Mod_LABELSYSTEM As Boolean = False
 
     ''' <summary>
     ''' Reads the activation on record. With none, or one that cannot be verified, the state is
@@ -58,7 +59,7 @@ Public NotInheritable Class Guardian
                 _TempoResiduo = -1
                 _Mod_TABACCHI = False : _Mod_BAR = False : _Mod_EDICOLA = False : _Mod_RISTORANTE = False
                 _Mod_BEAUTY = False : _Mod_PLAYA = False : _Mod_MULTIAZIENDA = False : _Mod_SHOP = False
-                _Mod_CashHandling = False : _Mod_CloudServices = False : _Mod_InterfVending = False
+                _Mod_CashHandling = False : _Mod_CloudServices = False : _Mod_InterfVending = False : _Mod_LABELSYSTEM = False
                 Return Rapporto_Guardia.CONTATORE_NON_VALIDO
             End If
             Return Rapporto_Guardia.RAPPORTO_OK

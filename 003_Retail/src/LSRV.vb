@@ -72,6 +72,15 @@ Public Class LSRV
     Private _stato As Byte = 0
 
     ''' <summary>
+    ''' Valori di _stato_ letti dai chiamanti: EPARSER e la mancata comunicazione con il web service
+    ''' del distributore (master non raggiungibile).
+    ''' </summary>
+    Public Enum STT As Byte
+        OK = 0
+        EPARSER = 2
+    End Enum
+
+    ''' <summary>
     ''' 0 reads live stock from the machine. Any other value reads stored sales from the database.
     ''' </summary>
     Private _action As Byte = 0

@@ -418,6 +418,7 @@ Public Module Libreria_Impostazioni
     Public _VG_FATTURAZIONE_BUONI_PASTO_FREE As String = "NO"
     Public _VG_TOUCH_CREA_ANA_PRODOTTI As String = "NO"
     Public _VG_NEW_ORDINI_TOPN_RICERCA As Integer = 1000000
+    Public _VG_FONT_ROW_RICERCA_NEW_ORDINI As New Drawing.Font("Tahoma", 10) 'righe evidenziate nelle ricerche articoli (A207 usa lo stesso carattere)
     Public _VG_GLORYCash_FldDb As String = String.Empty
     Public _VG_PROMOZIONI_State As Boolean = False
     Public _VG_TASTO_OMAGGIO_State As Boolean = False

@@ -1436,6 +1436,43 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
     ''' above 0 every texel turns opaque white, so the whole bounding box picks. Texels are taken as
     ''' 4 bytes in B, G, R, A order with no row padding.
     ''' </summary>
+    ''' <summary>
+    ''' Carica la texture da file con la sua copia bianca (maschera di selezione) e la dimensione
+    ''' originale dell'immagine. La copia bianca e una seconda texture, perche la conversione
+    ''' lavora sul posto.
+    ''' </summary>
+    Private Function GetTextureSizeFromFile(ByVal percorsoFile As String) As TEXTURESIZE
+        Dim risultato As New TEXTURESIZE
+        Try
+            Using immagine As New Bitmap(percorsoFile)
+                risultato.initialSize = immagine.Size
+                risultato.texture = Direct3D.Texture.FromBitmap(_DEVICE, immagine, 0, Pool.Managed)
+                risultato.whiteTexture = Texture2DToWhiteTexture2D(Direct3D.Texture.FromBitmap(_DEVICE, immagine, 0, Pool.Managed), _FAST_SELECTION)
+            End Using
+        Catch ex As Exception
+            Throw ex
+        End Try
+        Return risultato
+    End Function
+
+    ''' <summary>
+    ''' Restituisce l'indice in _MIEISPRITES dello sprite sotto il punto (pixel del controllo), -1 se
+    ''' sotto c'e lo sfondo o il dispositivo non e pronto. Il passaggio di identificazione di RENDER
+    ''' viene eseguito subito, senza attendere il timer.
+    ''' </summary>
+    Public Function IDENTIFICA_SpritePlus(ByVal x As Integer, ByVal y As Integer) As Integer
+        Try
+            _POSIZIONE_IDENTIFICAZIONE_SPRITE = New Point(x, y)
+            _BUFFER_ID_SPRITE_IDENTIFICATO = -1
+            _TRIGGER_IDENTIFICA_SPRITE = True
+            RENDER()
+            _TRIGGER_IDENTIFICA_SPRITE = False
+        Catch ex As Exception
+            Throw ex
+        End Try
+        Return _BUFFER_ID_SPRITE_IDENTIFICATO
+    End Function
+
     Private Function Texture2DToWhiteTexture2D(ByVal TEXT2D As Direct3D.Texture, Optional ByVal FASTSELECTION As Integer = 0) As Direct3D.Texture
         Dim RETVAL As Direct3D.Texture = TEXT2D
         Try

@@ -267,7 +267,7 @@ Partial Public Class Z030_SELRILIA_Console
             ' Only when vaiAlConto is True does the view leave this console for the sale panel.
             If vaiAlConto Then
                 GOODBYE_FROM_SELRILIA()
-                CType(Me.Parent, A010_Principale).ImpostaPannelloDinamico(VENDITA)
+                CType(Me.Parent, A010_Principale).ImpostaPannelloDinamico(A010_Principale.StatiPanDin.VENDITA)
             End If
         Catch ex As Exception
             ' Errors are shown, not rethrown. The return value is still IDC, so a failure after

@@ -325,7 +325,7 @@ Partial Public Class Z030_SELRILIA_Console
                 ' An empty ID means the booking was not found. The dates are left unchanged, but
                 ' the object reload below still runs.
                 If _ImpegniQueen.ID <> "" Then
-                    DAL(True) = _ImpegniQueen("DAL")
+                    SELRILIA_DATA_DAL(True) = _ImpegniQueen("DAL")
                     SELRILIA_DATA_AL(True) = _ImpegniQueen("AL")
                 End If
                 _ImpegniOggettiQueen = Nothing

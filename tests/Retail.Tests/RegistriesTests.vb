@@ -1,0 +1,285 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The registry screens (jobs 9-14): each test opens the screen as the main window opens it
+''' (chiamante, no MDI container, no offsets), does its main action, and reads what reached
+''' stubs/SqlServerStandIn, started on a data folder of the test's own.
+''' </summary>
+Public Class RegistriesTests
+    Implements IDisposable
+
+    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailRegistri-" & Guid.NewGuid().ToString("N"))
+    Private _server As Process
+
+    Public Sub New()
+        Directory.CreateDirectory(_dati)
+        ' behind the licence check: the test sets the state that the activation would set
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+        AppParameters._radiceCodiceEntita = "RAD"
+        AppParameters._radiceAzienda = "001"
+        Operatore._codice = "OP001"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _server IsNot Nothing Then
+            If Not _server.HasExited Then _server.Kill()
+            _server.Dispose()
+        End If
+        Directory.Delete(_dati, True)
+    End Sub
+
+    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
+    Private Sub AvviaServer(ParamArray risposte As String())
+        For i As Integer = 0 To risposte.Length - 1 Step 2
+            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
+        Next
+        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(RegistriesTests).Assembly.CodeBase).LocalPath)
+        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
+            cartella = Path.GetDirectoryName(cartella)
+        Loop
+        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
+        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _server.StandardOutput.ReadLine()
+        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
+    End Sub
+
+    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
+    Private Function Chiamate(ByVal procedura As String) As String()
+        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on a UI thread of its own; every 200 ms each message box is read and
+    ''' confirmed and each report viewer closed. Returns the texts of the message boxes (a report
+    ''' viewer as "NuovaReportViewer").
+    ''' </summary>
+    Private Shared Function Esegui(ByVal azione As Action) As List(Of String)
+        Dim messaggi As New List(Of String)
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
+                                    AddHandler timer.Tick, Sub()
+                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
+                                                                   messaggi.Add(f._lblMessaggio.Text)
+                                                                   f.DialogResult = DialogResult.OK
+                                                               Next
+                                                               For Each f As NuovaReportViewer In Application.OpenForms.OfType(Of NuovaReportViewer)().ToList()
+                                                                   messaggi.Add("NuovaReportViewer")
+                                                                   f.Close()
+                                                               Next
+                                                           End Sub
+                                    timer.Start()
+                                    Try
+                                        azione()
+                                    Catch ex As Exception
+                                        errore = ex
+                                    End Try
+                                End Using
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the screen did not return")
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+        Return messaggi
+    End Function
+
+    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
+    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
+        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
+    End Sub
+
+    ''' <summary>
+    ''' Job 13, causals (A211): a new drawer causal is searched by its prefix, then saved in upper
+    ''' case; emptying the box and saving again is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Causali_NuovaCausaleCassetto_CercataESalvataInMaiuscolo()
+        AvviaServer()
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a211 As New A211_AnaCausali(Nothing, Nothing, 0, 0)
+                    a211.Show()
+                    a211._rbCassetto.Checked = True
+                    a211._txtDenominazione.Text = "prelievo"
+                    Evento(a211._txtDenominazione, "OnKeyUp", New KeyEventArgs(Keys.O))
+                    Assert.True(a211._bnInserisce.Enabled)
+                    a211._bnInserisce.PerformClick()
+                    Assert.Equal("", a211._txtDenominazione.Text)
+
+                    a211._txtDenominazione.Text = "x"
+                    Evento(a211._txtDenominazione, "OnKeyUp", New KeyEventArgs(Keys.X))
+                    a211._txtDenominazione.Text = ""
+                    Evento(a211._txtDenominazione, "OnKeyUp", New KeyEventArgs(Keys.Back))
+                    a211._bnInserisce.PerformClick()
+                    a211._bnEsci.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"Campi Mancanti."}, messaggi.ToArray())
+        Assert.Contains("""value"":""prelievo""", Chiamate("SP_CAUSALI_SELECT_BYPREFISSO")(0))
+        Dim inserimento As String = Chiamate("SP_CAUSALI_INSERT").Single()
+        Assert.Contains("""value"":""PRELIEVO""", inserimento)
+        Assert.Contains("""name"":""@tipo"",""type"":""tinyint"",""out"":false,""value"":1", inserimento)
+    End Sub
+
+    ''' <summary>
+    ''' Job 11, sectors (A021): the list comes from SP_SETTORI_SELECT; a new sector passes the
+    ''' duplicate check and is saved under the station's keys; an empty name is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Settori_NuovoSettore_ControllatoESalvato()
+        Guardian._Mod_BAR = True
+        AvviaServer("SP_SETTORI_SELECT", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""S01"",""BEVANDE""]]}]}",
+                    "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""ID"",""ALIQUOTA""],""rows"":[[1,""22""]]}]}",
+                    "SP_SETTORI_CHECK_FOR_DUPLICATE", "{""output"":{""@giapresente"":false}}")
+        Dim settori As String() = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a021 As New A021_SettoriGruppiCategorie(Nothing, Nothing, 0, 0)
+                    a021.Show()
+                    settori = a021._lstSettori.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray()
+                    a021._btnInserisciSettore.PerformClick()
+                    a021._txtDenominazioneSettore.Text = " alimentari "
+                    a021._btnInserisciSettore.PerformClick()
+                    a021._btnChiudi.PerformClick()
+                End Using
+            End Sub)
+        Guardian._Mod_BAR = False
+        Assert.Equal({"BEVANDE"}, settori)
+        Assert.Equal({Localizzazione._DG("00570511")}, messaggi.ToArray())
+        Assert.Contains("""value"":""alimentari""", Chiamate("SP_SETTORI_CHECK_FOR_DUPLICATE").Single())
+        Dim inserimento As String = Chiamate("SP_SETTORI_INSERT").Single()
+        Assert.Contains("""name"":""@key"",""type"":""nchar(3)"",""out"":false,""value"":""RAD""", inserimento)
+        Assert.Contains("""value"":""alimentari""", inserimento)
+    End Sub
+
+    ''' <summary>
+    ''' Job 12, customer types (A042): a type added under the selected one is saved with its full
+    ''' path in upper case; a path already in the tree is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub TipologieClienti_FiglioDelNodoScelto_SalvatoConIlPercorso()
+        AvviaServer("SP_SELECT_TIPOLOGIECLIENTI_BYCODAZIENDA", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""T1"",""PRIVATI""],[""T2"",""PRIVATI\\VIP""]]}]}")
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a042 As New A042_TipologieClienti(Nothing, Nothing, 0, 0)
+                    a042.Show()
+                    a042._tvcTC.SelectedNode = a042._tvcTC.Nodes(0)
+                    a042._txtNomeNodo.Text = "vip"
+                    a042._bnInserisce.PerformClick()
+                    a042._tvcTC.SelectedNode = a042._tvcTC.Nodes(0)
+                    a042._txtNomeNodo.Text = "soci"
+                    a042._bnInserisce.PerformClick()
+                    a042._bnAnnulla.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({Localizzazione._DG("00660503")}, messaggi.ToArray())
+        Dim inserimento As String = Chiamate("SP_INSERT_TIPOLOGIECLIENTI").Single()
+        Assert.Contains("""value"":""PRIVATI\\SOCI""", inserimento)
+        Assert.Equal(2, Chiamate("SP_SELECT_TIPOLOGIECLIENTI_BYCODAZIENDA").Length)
+    End Sub
+
+    ''' <summary>
+    ''' Job 14, newsstand bundles (A051): the bundle picked in the list is deleted by its code and
+    ''' the list reloaded; a delete that touches no row is reported.
+    ''' </summary>
+    <Fact>
+    Public Sub EdicolaBundle_EliminaIlBundleScelto()
+        AvviaServer("SP_SELECT_BOUNDED", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE"",""INIZIO"",""FINE"",""PERPETUO"",""LUN"",""MAR"",""MER"",""GIO"",""VEN"",""SAB"",""DOM""]," &
+                    """rows"":[[""B1"",""QUOTIDIANO+INSERTO"",""2024-01-01 00:00:00"",""2024-12-31 00:00:00"",false,true,true,true,true,true,true,true]," &
+                    "[""B2"",""SETTIMANALE+DVD"",""2024-01-01 00:00:00"",""2024-12-31 00:00:00"",true,false,false,false,false,false,true,true]]}]}",
+                    "SP_DELETE_BOUNDED", "{""rowsAffected"":1}")
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a051 As New A051_EdicolaBundle(Nothing, Nothing, 0, 0)
+                    a051.Show()
+                    a051._gridBoundle.CurrentRowIndex = 1
+                    Assert.True(a051._bnElimina.Enabled)
+                    a051._bnElimina.PerformClick()
+                    Assert.False(a051._bnElimina.Enabled)
+                    File.WriteAllText(Path.Combine(_dati, "SP_DELETE_BOUNDED.json"), "{""rowsAffected"":0}")
+                    a051._gridBoundle.CurrentRowIndex = 0
+                    a051._gridBoundle.CurrentRowIndex = 1
+                    a051._bnElimina.PerformClick()
+                    a051._bnAnnulla.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({Localizzazione._DG("88880505")}, messaggi.ToArray())
+        Dim eliminazioni As String() = Chiamate("SP_DELETE_BOUNDED")
+        Assert.Equal(2, eliminazioni.Length)
+        Assert.Contains("""name"":""@code"",""type"":""nchar(16)"",""out"":false,""value"":""B2""", eliminazioni(0))
+        Assert.Contains("""rollback""", File.ReadAllText(Path.Combine(_dati, "journal.jsonl")))
+    End Sub
+
+    ''' <summary>
+    ''' Job 10, goods movements (A206): the open document's rows load with the screen; a scanned
+    ''' barcode adds a row and the rows are reloaded; a barcode that is not unique is reported; the
+    ''' exit prints the movement.
+    ''' </summary>
+    <Fact>
+    Public Sub SpostamentiMerci_BarcodeLetto_AggiungeLaRiga()
+        AvviaServer("SP_STORICO_SPOSTAMENTI_INSERT_PRODOTTO_BY_BARCODE", "{""output"":{""@IDRIGA"":7}}",
+                    "SP_STORICO_SPOSTAMENTI_SELECT", "{""results"":[{""columns"":[""IDRIGA:bigint"",""DESCRIZIONE"",""SEGNO"",""QTA:decimal(18,4)"",""DATARIGA:datetime""]," &
+                    """rows"":[[7,""ACQUA NATURALE 1L"",""+"",1,""2024-05-31 18:30:00""]]}],""output"":{""@TOTDOCUMENTO"":0.45}}")
+        Dim righe As Integer = -1
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a206 As New A206_SpostamentiMerci(Nothing, Nothing, 0, 0)
+                    a206.Show()
+                    a206._txt_barcode.Text = " 8001234567890 "
+                    Evento(a206._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    righe = a206._dgv_righe.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+                    File.WriteAllText(Path.Combine(_dati, "SP_STORICO_SPOSTAMENTI_INSERT_PRODOTTO_BY_BARCODE.json"), "{""output"":{""@IDRIGA"":-2}}")
+                    a206._txt_barcode.Text = "123"
+                    Evento(a206._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    a206._bnEsci.PerformClick()
+                End Using
+            End Sub)
+        ' the exit prints the movement: no PDF folder here, so the report is only shown
+        Assert.Equal({"Barcode NON univoco!", "La cartella per il salvataggio Automatico del File PDF non Esiste, verrà comunque Visualizzato il Documento.", "NuovaReportViewer"}, messaggi.ToArray())
+        Assert.Equal(1, righe)
+        Assert.Equal(3, Chiamate("SP_STORICO_SPOSTAMENTI_SELECT").Length) ' open, after the new row, the print
+        Assert.Contains("""name"":""@EAN"",""type"":""nchar(20)"",""out"":false,""value"":""8001234567890""", Chiamate("SP_STORICO_SPOSTAMENTI_INSERT_PRODOTTO_BY_BARCODE")(0))
+    End Sub
+
+    ''' <summary>
+    ''' Job 9, article barcodes (A202): a barcode typed before a product is chosen is refused; the
+    ''' product found by its barcode gets a new default barcode.
+    ''' </summary>
+    <Fact>
+    Public Sub Barcodes_NuovoBarcodeDefaultAlProdottoTrovato()
+        AvviaServer("SP_NEW_BARCODES_SELECT_PRODOTTO_BY_EAN", "{""output"":{""@MSG"":"""",""@CODE"":""1A0000000042"",""@DESCRIZIONE"":""ACQUA NATURALE 1L"",""@CODEFORNITORE"":""F-77""}}",
+                    "SP_NEW_BARCODES_INSERT_BARCODES", "{""output"":{""@msg"":""""}}")
+        Dim descrizione As String = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a202 As New A202_New_Gestione_Barcodes(Nothing, Nothing, 0, 0)
+                    a202.Show()
+                    a202._txtEanSingolo.Text = "8"
+                    Evento(a202._txtEanSingolo, "OnKeyDown", New KeyEventArgs(Keys.D8))
+                    a202._txt_barcode.Text = "8001234567890"
+                    Evento(a202._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Return))
+                    descrizione = a202._txt_descrizione.Text
+                    a202._txtEanSingolo.Text = " 2000000000017 "
+                    Evento(a202._txtEanSingolo, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    a202._bn_esci.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"PRIMA, Selezionare il Prodotto desiderato", "Per il prodotto selezionato si vuole impostare come Default questo Barcode?"}, messaggi.ToArray())
+        Assert.Equal("ACQUA NATURALE 1L", descrizione)
+        Dim inserimento As String = Chiamate("SP_NEW_BARCODES_INSERT_BARCODES").Single()
+        Assert.Contains("""name"":""@codArticolo"",""type"":""nchar(16)"",""out"":false,""value"":""1A0000000042""", inserimento)
+        Assert.Contains("""name"":""@barcode"",""type"":""nchar(20)"",""out"":false,""value"":""2000000000017""", inserimento)
+        Assert.Contains("""name"":""@isConfezione"",""type"":""bit"",""out"":false,""value"":false", inserimento)
+        Assert.Contains("""name"":""@isDefault"",""type"":""bit"",""out"":false,""value"":true", inserimento)
+    End Sub
+
+End Class

@@ -1,0 +1,201 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The sales screens and their dialogs (jobs 4-8 and 25): each test opens the screen as its caller
+''' opens it (chiamante, no MDI container, no offsets), does its main action, and reads what the
+''' screen computed or what reached stubs/SqlServerStandIn, started on a data folder of the test's own.
+''' </summary>
+Public Class SalesTests
+    Implements IDisposable
+
+    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailVendite-" & Guid.NewGuid().ToString("N"))
+    Private _server As Process
+
+    Public Sub New()
+        Directory.CreateDirectory(_dati)
+        ' behind the licence check: the test sets the state that the activation would set
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+        AppParameters._radiceCodiceEntita = "RAD"
+        AppParameters._radiceAzienda = "001"
+        Operatore._codice = "OP001"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _server IsNot Nothing Then
+            If Not _server.HasExited Then _server.Kill()
+            _server.Dispose()
+        End If
+        Directory.Delete(_dati, True)
+    End Sub
+
+    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
+    Private Sub AvviaServer(ParamArray risposte As String())
+        For i As Integer = 0 To risposte.Length - 1 Step 2
+            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
+        Next
+        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(SalesTests).Assembly.CodeBase).LocalPath)
+        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
+            cartella = Path.GetDirectoryName(cartella)
+        Loop
+        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
+        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _server.StandardOutput.ReadLine()
+        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
+    End Sub
+
+    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
+    Private Function Chiamate(ByVal procedura As String) As String()
+        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on a UI thread of its own; every 200 ms each message box is read and
+    ''' confirmed. Returns the texts of the message boxes.
+    ''' </summary>
+    Private Shared Function Esegui(ByVal azione As Action) As List(Of String)
+        Dim messaggi As New List(Of String)
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
+                                    AddHandler timer.Tick, Sub()
+                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
+                                                                   messaggi.Add(f._lblMessaggio.Text)
+                                                                   f.DialogResult = DialogResult.OK
+                                                               Next
+                                                           End Sub
+                                    timer.Start()
+                                    Try
+                                        azione()
+                                    Catch ex As Exception
+                                        errore = ex
+                                    End Try
+                                End Using
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the screen did not return")
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+        Return messaggi
+    End Function
+
+    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
+    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
+        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
+    End Sub
+
+    ''' <summary>
+    ''' Job 25, the search dialog (X010) as the touch and menu screens open it for an article: the
+    ''' only match of the opening search is written into the box, searched again by its name, and
+    ''' Enter hands that row to the caller.
+    ''' </summary>
+    <Fact>
+    Public Sub Ricerca_UnicoRisultato_ConfermatoConInvio()
+        AvviaServer("SP_ARTICOLI_SELECT_FULL", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""A001"",""ACQUA NATURALE""]]}]}")
+        Dim scelto As DataRow = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using x010 As New X010_RicercaGeneralizzata(Nothing, Nothing, 0, 0, 100, 1)
+                    AddHandler x010.valoreConfermato, Sub(riga) scelto = riga
+                    x010.Show()
+                    Assert.Equal("ACQUA NATURALE", x010._txtRicerca.Text)
+                    Evento(x010._txtRicerca, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                End Using
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal("A001", scelto("CODICE"))
+        Dim ricerche As String() = Chiamate("SP_ARTICOLI_SELECT_FULL")
+        Assert.Contains("""name"":""@filtro"",""type"":""nvarchar(200)"",""out"":false,""value"":""""", ricerche(0))
+        Assert.Contains("""value"":""ACQUA NATURALE""", ricerche(1))
+        Assert.Contains("""name"":""@KAZI"",""type"":""nchar(3)"",""out"":false,""value"":""001""", ricerche(1))
+    End Sub
+
+    ''' <summary>
+    ''' Job 5, the change (B013): cash below the amount due is refused and the dialog stays open;
+    ''' enough cash writes the change into the receipt's box.
+    ''' </summary>
+    <Fact>
+    Public Sub Resto_ContanteInsufficienteRifiutato_PoiRestoScritto()
+        Dim resto As New TextBox With {.Visible = False}
+        Dim aperto As Boolean = False
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using b013 As New B013_ImpostazioneResto(Nothing, Nothing, 0, 0, resto, Nothing)
+                    b013.Show()
+                    b013.Importo = 12.3D
+                    b013._btnADD_10E.PerformClick()
+                    b013.Close()
+                    aperto = b013.Visible
+                    b013._btnADD_10E.PerformClick()
+                    b013.Close()
+                End Using
+            End Sub)
+        Assert.True(aperto)
+        Assert.Equal({Localizzazione._DG("88880601")}, messaggi.ToArray())
+        Assert.Equal(7.7D, Decimal.Parse(resto.Text))
+        Assert.True(resto.Visible)
+    End Sub
+
+    ''' <summary>
+    ''' Job 4, a newsstand bundle's data (A055): the stored bundle is loaded into the dialog and
+    ''' saved back unchanged, with its weekdays, its end date and not permanent.
+    ''' </summary>
+    <Fact>
+    Public Sub Bundle_DatiCaricati_SalvatiComeLetti()
+        AvviaServer("SP_SELECT_BOUNDED_BY_CODE", "{""results"":[{""columns"":[""GGINIZIO"",""MMINIZIO"",""YYINIZIO"",""GGFINE"",""MMFINE"",""YYFINE"",""LUN"",""MAR"",""MER"",""GIO"",""VEN"",""SAB"",""DOM"",""PERPETUA""]," &
+                    """rows"":[[1,5,2024,11,5,2024,true,false,false,false,false,false,true,false]]}]}")
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a055 As New A055_EdicolaBundleDati(Nothing, Nothing, 0, 0, "B01")
+                    a055.Show()
+                    Assert.Equal("10", a055._txtGiorni.Text)
+                    a055._bnInserisce.PerformClick()
+                End Using
+            End Sub)
+        Assert.Empty(messaggi)
+        Dim salvataggio As String = Chiamate("SP_UPDATE_BOUNDED").Single()
+        Assert.Contains("""name"":""@ggfine"",""type"":""tinyint"",""out"":false,""value"":11", salvataggio)
+        Assert.Contains("""name"":""@yyfine"",""type"":""smallint"",""out"":false,""value"":2024", salvataggio)
+        Assert.Contains("""name"":""@lun"",""type"":""bit"",""out"":false,""value"":true", salvataggio)
+        Assert.Contains("""name"":""@mar"",""type"":""bit"",""out"":false,""value"":false", salvataggio)
+        Assert.Contains("""name"":""@dom"",""type"":""bit"",""out"":false,""value"":true", salvataggio)
+        Assert.Contains("""name"":""@perpetua"",""type"":""bit"",""out"":false,""value"":false", salvataggio)
+    End Sub
+
+    ''' <summary>
+    ''' Job 8, a touch group (A014) as the touch panel opens it for a new group: an empty name is
+    ''' refused (it opens named GRUPPO n); a named group is inserted with the ShopRelax bit set and the kitchen bit cleared in
+    ''' the settings it was given (6 becomes 5).
+    ''' </summary>
+    <Fact>
+    Public Sub GruppoTouch_NuovoGruppo_SalvatoConLeImpostazioni()
+        AvviaServer()
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a014 As New A014_Touch_GestioneGruppo(Nothing, Nothing, 0, 0, 3, "", False, 3, "", False, 6, 0)
+                    a014.Show()
+                    Assert.Equal("GRUPPO 3", a014._txtDescrizione.Text)
+                    a014._txtDescrizione.Text = " "
+                    a014._bnInserisce.PerformClick()
+                    a014._txtDescrizione.Text = "BEVANDE"
+                    a014._chkViewOnShopRelax.Checked = True
+                    a014._chkSoloConCucinaAperta.Checked = False
+                    a014._bnInserisce.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"La descrizione del gruppo deve essere valorizzata"}, messaggi.ToArray())
+        Dim inserimento As String = Chiamate("SP_TOUCH_G_INSERT_GRUPPO").Single()
+        Assert.Contains("""name"":""@NUMGRUPPO"",""type"":""tinyint"",""out"":false,""value"":3", inserimento)
+        Assert.Contains("""value"":""BEVANDE""", inserimento)
+        Assert.Contains("""name"":""@IMPOSTAZIONI"",""type"":""int"",""out"":false,""value"":5", inserimento)
+    End Sub
+
+End Class
