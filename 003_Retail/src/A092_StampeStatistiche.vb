@@ -270,7 +270,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = ""
                 .DataPropertyName = "CODPOSTAZIONE"
                 .Name = "CODPOSTAZIONE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -1528,7 +1528,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "ORDGENERALE"
                 .DataPropertyName = "ORDGENERALE"
                 .Name = "ORDGENERALE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1541,7 +1541,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "VANTAGGIOSO"
                 .DataPropertyName = "VANTAGGIOSO"
                 .Name = "VANTAGGIOSO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1554,7 +1554,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -1683,7 +1683,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "ORDGENERALE"
                 .DataPropertyName = "ORDGENERALE"
                 .Name = "ORDGENERALE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1696,7 +1696,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "VANTAGGIOSO"
                 .DataPropertyName = "VANTAGGIOSO"
                 .Name = "VANTAGGIOSO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1709,7 +1709,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

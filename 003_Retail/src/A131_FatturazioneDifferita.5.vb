@@ -371,7 +371,7 @@ Partial Public Class A131_FatturazioneDifferita
                 .HeaderText = ""
                 .DataPropertyName = "CODCLIENTE"
                 .Name = "CODCLIENTE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -490,7 +490,7 @@ Partial Public Class A131_FatturazioneDifferita
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft

@@ -436,7 +436,7 @@ Partial Public Class A135_Documentistica
                 .HeaderText = "UNIVOCO"
                 .DataPropertyName = "UNIVOCO"
                 .Name = "UNIVOCO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -595,7 +595,7 @@ Partial Public Class A135_Documentistica
                 .HeaderText = "eliminato"
                 .DataPropertyName = "ELIMINATO_LOGICO"
                 .Name = "ELIMINATO_LOGICO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""

@@ -365,7 +365,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 .HeaderText = ""
                 .DataPropertyName = "STATO"
                 .Name = "STATO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .ReadOnly = True
                 .ValueType = GetType(Byte)
 
@@ -379,7 +379,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 .HeaderText = ""
                 .DataPropertyName = "CODCLIENTE"
                 .Name = "CODCLIENTE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .ReadOnly = True
                 .ValueType = GetType(String)
 
@@ -393,7 +393,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 .HeaderText = ""
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .ReadOnly = True
                 .ValueType = GetType(String)
 

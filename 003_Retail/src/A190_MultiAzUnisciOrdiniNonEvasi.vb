@@ -395,7 +395,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .HeaderText = "IDRIGA"
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -407,7 +407,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .HeaderText = "CODAZIENDA"
                 .DataPropertyName = "CODAZIENDA"
                 .Name = "CODAZIENDA"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -421,7 +421,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .HeaderText = "CODPRODOTTO"
                 .DataPropertyName = "CODPRODOTTO"
                 .Name = "CODPRODOTTO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

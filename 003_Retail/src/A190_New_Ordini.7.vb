@@ -38,7 +38,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "id"
                 .DataPropertyName = "id"
                 .Name = "id"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -52,7 +52,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "codProdotto"
                 .DataPropertyName = "codProdotto"
                 .Name = "codProdotto"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -231,7 +231,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "modificato"
                 .DataPropertyName = "modificato"
                 .Name = "modificato"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -256,7 +256,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "eliminato"
                 .DataPropertyName = "eliminato_logico"
                 .Name = "eliminato_logico"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -435,7 +435,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -496,7 +496,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "ID"
                 .DataPropertyName = "ID"
                 .Name = "ID"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

@@ -139,7 +139,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -403,7 +403,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 .HeaderText = "ID"
                 .DataPropertyName = "ID"
                 .Name = "ID"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -455,7 +455,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 .HeaderText = "ID"
                 .DataPropertyName = "ID"
                 .Name = "ID"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

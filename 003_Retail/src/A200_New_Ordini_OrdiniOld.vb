@@ -591,7 +591,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
                 ' Hidden with zero width but kept, because the mouse-up handler reads it by name.
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -607,7 +607,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .Name = "CODFORNITORE"
                 ' Hidden; holds the supplier code that the mouse-up handler copies into
                 ' _codFornitore.
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -737,7 +737,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 ' Hidden; holds the customer code sent as @codCliente for each line, while
                 ' DENCLIENTE is only displayed.
                 .Name = "CLIENTE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -751,7 +751,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .HeaderText = ""
                 .DataPropertyName = "CODARTICOLO"
                 .Name = "CODARTICOLO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -673,7 +673,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "kg"
                 .Name = "kg"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -685,7 +685,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "univoco"
                 .Name = "univoco"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -698,7 +698,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "codordine"
                 .Name = "codordine"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -711,7 +711,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "codProdotto"
                 .Name = "codProdotto"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""

@@ -324,7 +324,7 @@ Public Class A204_LottiScadenze
                     .HeaderText = ""
                     .DataPropertyName = "CODINTERNO"
                     .Name = "CODINTERNO"
-                    .Width = 0
+                    .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                     .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                     .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                     .CellTemplate.Style.Format = "" 'FORMATTAZIONE Dati

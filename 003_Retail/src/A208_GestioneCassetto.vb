@@ -194,13 +194,14 @@ Public Class A208_GestioneCassetto
 
     Private Sub A208_GestioneCassetto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            ' Binding before caricaDati lets the grids show the rows as soon as the tables are
-            ' filled. AutoGenerateColumns is already off, so only the columns built in the
-            ' formatta methods appear, matched by DataPropertyName.
+            ' caricaDati runs first, so the tables have the procedures' columns when the grids
+            ' are bound (Mono maps DataPropertyName only to the columns present at binding).
+            ' AutoGenerateColumns is already off, so only the columns built in the formatta
+            ' methods appear, matched by DataPropertyName.
+            Me.caricaDati()
+
             Me._dgv_Conteggiati.DataSource = Me.TABELLACONTEGGIATI
             Me._dgv_Prelevati.DataSource = Me.TABELLAPRELEVATI
-
-            Me.caricaDati()
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -546,7 +547,7 @@ Public Class A208_GestioneCassetto
                 .HeaderText = ""
                 .DataPropertyName = "idcassetto"
                 .Name = "idcassetto"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -639,7 +640,7 @@ Public Class A208_GestioneCassetto
                 .HeaderText = ""
                 .DataPropertyName = "idcassetto"
                 .Name = "idcassetto"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True

@@ -218,7 +218,7 @@ Public Class A209_New_OrdiniOnScontrino
                 .HeaderText = ""
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .CellTemplate.Style.Format = ""
                 .ReadOnly = True
                 .Visible = False
@@ -230,7 +230,7 @@ Public Class A209_New_OrdiniOnScontrino
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .ReadOnly = True
                 .Visible = False
                 .ValueType = GetType(Int32)

@@ -191,6 +191,14 @@ Partial Public Class B066_DispositivoCashGuard
 
             _CLSrescaleForm = Nothing
 
+            If _ClassCashGuard IsNot Nothing Then
+                RemoveHandler _ClassCashGuard.CGStatusEvent, AddressOf oCashGuard_CGStatusEvent
+                RemoveHandler _ClassCashGuard.CGErrorEvent, AddressOf oCashGuard_CGErrorEvent
+                RemoveHandler _ClassCashGuard.CGCashLevelEvent, AddressOf oCashGuard_CGCashLevelEvent
+                RemoveHandler _ClassCashGuard.CGLevelWarningEvent, AddressOf oCashGuard_CGLevelWarningEvent
+                RemoveHandler _ClassCashGuard.CGCashSessionEvent, AddressOf oCashGuard_CGCashSessionEvent
+            End If
+
             ' A failed GC cleanup is turned into an exception so it reaches the same error report
             ' as other failures.
             If Not F_Application.Clean_GC Then

@@ -106,6 +106,13 @@ Partial Public Class B066_DispositivoCashGuard
             AmmontarePagato = 0
             _txtTransactId.Text = _ClassCashGuard_IDtransazione
 
+            ' the device's events reach this screen while it is open (removed in Me_FormClosed)
+            AddHandler _ClassCashGuard.CGStatusEvent, AddressOf oCashGuard_CGStatusEvent
+            AddHandler _ClassCashGuard.CGErrorEvent, AddressOf oCashGuard_CGErrorEvent
+            AddHandler _ClassCashGuard.CGCashLevelEvent, AddressOf oCashGuard_CGCashLevelEvent
+            AddHandler _ClassCashGuard.CGLevelWarningEvent, AddressOf oCashGuard_CGLevelWarningEvent
+            AddHandler _ClassCashGuard.CGCashSessionEvent, AddressOf oCashGuard_CGCashSessionEvent
+
             REFRESH_MODALITA_OPERATIVA_DINAMICA()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

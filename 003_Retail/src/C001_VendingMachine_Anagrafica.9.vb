@@ -138,7 +138,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -151,7 +151,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "LAST_CHECKPOINT"
                 .Name = "LAST_CHECKPOINT"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -164,7 +164,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TYPELOG"
                 .Name = "TYPELOG"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -178,7 +178,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "PATHLOG"
                 .Name = "PATHLOG"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -192,7 +192,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NAMELOG"
                 .Name = "NAMELOG"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -206,7 +206,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NUMEROMAXINVIIMAIL"
                 .Name = "NUMEROMAXINVIIMAIL"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -219,7 +219,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MSMTP"
                 .Name = "MSMTP"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -233,7 +233,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MMITTENTE"
                 .Name = "MMITTENTE"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -247,7 +247,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBCC"
                 .Name = "MBCC"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -261,7 +261,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MUSR"
                 .Name = "MUSR"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -275,7 +275,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MPWD"
                 .Name = "MPWD"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -289,7 +289,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MOGGETTO"
                 .Name = "MOGGETTO"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -303,7 +303,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBODY"
                 .Name = "MBODY"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -317,7 +317,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MAILSCDSERVINVIATA"
                 .Name = "MAILSCDSERVINVIATA"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -331,7 +331,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "URIREG"
                 .Name = "URIREG"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -345,7 +345,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TIMER"
                 .Name = "TIMER"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -358,7 +358,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "STOPJOB"
                 .Name = "STOPJOB"
-                .Width = 0
+                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

@@ -22,6 +22,12 @@ Public Class DISPOSITIVO_GQ8CardsReader
     Private _SerialPort As New SerialPort
     Private _temporizzatore As Timer
     Private _inScansione As Boolean = False
+    ''' <summary>
+    ''' Gli eventi sono accodati al thread che ha creato il lettore (BeginInvoke) invece di essere
+    ''' sollevati dentro la scansione: cosi un gestore che apre un dialogo modale (B040 per la carta
+    ''' vergine) lascia girare le scansioni seguenti, che lo aggiornano e lo chiudono.
+    ''' </summary>
+    Private _invocatore As Control
 
     Private _codice As String = ""
     Private _valore As Int32 = 0
@@ -51,6 +57,9 @@ Public Class DISPOSITIVO_GQ8CardsReader
                 .WriteTimeout = 1000
                 .Open()
             End With
+
+            _invocatore = New Control
+            _invocatore.CreateControl()
 
             _temporizzatore = New Timer
             _temporizzatore.Interval = IIf(tempoScansione > 0, tempoScansione, 500)
@@ -127,7 +136,8 @@ Public Class DISPOSITIVO_GQ8CardsReader
             Dim risposta As String = INVIA("40", 0, importo.ToString("X8"))
             If ESEGUITO(risposta) AndAlso Len(risposta) >= 16 Then
                 _valore = Convert.ToInt32(Mid(risposta, 9, 8), 16)
-                RaiseEvent valoreCambiato(_codice, _valore)
+                Dim codice As String = _codice, valore As Int32 = _valore
+                SOLLEVA(Sub() RaiseEvent valoreCambiato(codice, valore))
             End If
         Catch ex As Exception
             Throw ex
@@ -146,6 +156,14 @@ Public Class DISPOSITIVO_GQ8CardsReader
 
 #End Region
 
+    Private Sub SOLLEVA(ByVal evento As Action)
+        If IsNothing(_invocatore) OrElse Not _invocatore.IsHandleCreated Then
+            evento()
+        Else
+            _invocatore.BeginInvoke(evento)
+        End If
+    End Sub
+
     Private Sub SCANNING(ByVal sender As Object, ByVal e As System.EventArgs)
         If _inScansione Then Exit Sub
         _inScansione = True
@@ -160,10 +178,10 @@ Public Class DISPOSITIVO_GQ8CardsReader
             ' carta vergine
             If tipo = TIPO_VERGINE And Not _FLAG_cartaVerginePresente Then
                 _FLAG_cartaVerginePresente = True
-                RaiseEvent cartaVergineRilevata()
+                SOLLEVA(Sub() RaiseEvent cartaVergineRilevata())
             ElseIf tipo <> TIPO_VERGINE And _FLAG_cartaVerginePresente Then
                 _FLAG_cartaVerginePresente = False
-                RaiseEvent cartaVergineRimossa()
+                SOLLEVA(Sub() RaiseEvent cartaVergineRimossa())
             End If
 
             ' carta
@@ -171,11 +189,11 @@ Public Class DISPOSITIVO_GQ8CardsReader
                 Dim vecchioCodice As String = _codice
                 _codice = codice
                 _valore = valore
-                If vecchioCodice <> "" Then RaiseEvent cartaRimossa(vecchioCodice)
-                If codice <> "" Then RaiseEvent cartaAggiunta(codice, valore)
+                If vecchioCodice <> "" Then SOLLEVA(Sub() RaiseEvent cartaRimossa(vecchioCodice))
+                If codice <> "" Then SOLLEVA(Sub() RaiseEvent cartaAggiunta(codice, valore))
             ElseIf codice <> "" And valore <> _valore Then
                 _valore = valore
-                RaiseEvent valoreCambiato(codice, valore)
+                SOLLEVA(Sub() RaiseEvent valoreCambiato(codice, valore))
             End If
         Catch ex As TimeoutException
             ' lettore muto: si riprova al prossimo giro
@@ -194,6 +212,7 @@ Public Class DISPOSITIVO_GQ8CardsReader
                 _temporizzatore = Nothing
             End If
             If _SerialPort.IsOpen Then _SerialPort.Close()
+            If Not IsNothing(_invocatore) Then _invocatore.Dispose()
             _SerialPort.Dispose()
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)

@@ -37,7 +37,9 @@ Public Module GestioneComunicazioneSeriale
                 .Parity = parita
                 .DataBits = dataBit
                 .StopBits = stopBit
-                .ReceivedBytesThreshold = 1
+                ' Mono's SerialPort has no ReceivedBytesThreshold (it throws NotImplementedException);
+                ' there DataReceived comes for every arrival, as the threshold 1 asks.
+                If Type.GetType("Mono.Runtime") Is Nothing Then .ReceivedBytesThreshold = 1
                 .Handshake = Handshake.XOnXOff
 
             End With

@@ -609,6 +609,8 @@ Public Module Libreria_Impostazioni
     Public _VG_SCONTRINO_ComandaPersonalizzata As Integer = 0
     Public _VG_SatisPay_SecurityBearer As String = ""
     Public _VG_SatisPay_Production As Boolean = False
+    Public _VG_SatisPay_Url As String = "https://authservices.satispay.com/"
+    Public _VG_SatisPay_UrlStaging As String = "https://staging.authservices.satispay.com/"
     Public _VG_REGISTRATORI_KUBEF_40114010 As Boolean = False
     Public _VG_SelfPay_Enable As Boolean = False
     Public _VG_SCONTRINO_StampaMessaggioContoEliminato As Boolean = True
@@ -1395,6 +1397,8 @@ Public Module Libreria_Impostazioni
                     '--------------------------------------------------------------------------------
                     _VG_SatisPay_SecurityBearer = .GetValue("//SatisPay_SecurityBearer/text()")
                     _VG_SatisPay_Production = CBool(.GetValue("//SatisPay_Production/text()"))
+                    _VG_SatisPay_Url = .GetValue("//SatisPay_Url/text()")
+                    _VG_SatisPay_UrlStaging = .GetValue("//SatisPay_UrlStaging/text()")
                     '--------------------------------------------------------------------------------
                     _VG_REGISTRATORI_KUBEF_40114010 = CBool(.GetValue("//REGISTRATORI_KUBEF_40114010/text()"))
                     '--------------------------------------------------------------------------------

@@ -119,7 +119,8 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
                     _charSize = g.MeasureString(txt, fnt).ToSize
                     widthOutput = _charSize.Width
                     heightOutput = _charSize.Height
-                    TEXTURE = New Bitmap(_charSize.Width, _charSize.Height)
+                    ' Mono measures some control codes (NUL) at width 0, and a bitmap needs 1 pixel
+                    TEXTURE = New Bitmap(Math.Max(_charSize.Width, 1), Math.Max(_charSize.Height, 1))
                 End Using
                 Dim tRect As New Rectangle(PuntoDiPartenza, _charSize)
                 Using G As Graphics = graphics.FromImage(TEXTURE)
@@ -167,7 +168,8 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
                     _charSize = g.MeasureString(txt, fnt).ToSize
                     widthOutput = _charSize.Width
                     heightOutput = _charSize.Height
-                    TEXTURE = New Bitmap(_charSize.Width, _charSize.Height)
+                    ' Mono measures some control codes (NUL) at width 0, and a bitmap needs 1 pixel
+                    TEXTURE = New Bitmap(Math.Max(_charSize.Width, 1), Math.Max(_charSize.Height, 1))
                 End Using
                 Dim tRect As New Rectangle(PuntoDiPartenza, _charSize)
                 Using G As Graphics = graphics.FromImage(TEXTURE)

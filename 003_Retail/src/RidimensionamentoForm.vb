@@ -38,8 +38,9 @@ Public Class RidimensionamentoForm
         _borderFrameHeight = borderFrameHeight
         _borderline = borderline
         ADJUSTFONTS = offsetFonts
-        _N_initWidth = formMinWidth
-        _N_initHeight = formMinHeight
+        ' a size not given (-1, as the main window passes) is the form's own
+        _N_initWidth = If(formMinWidth > 0, formMinWidth, ref_formparam.Width)
+        _N_initHeight = If(formMinHeight > 0, formMinHeight, ref_formparam.Height)
 
         MemorizzaControlli(_form)
 

@@ -746,21 +746,28 @@ Public Class SatispayOnlineSDK
         Public Const HEADER_PARAM_IDEMPOTENCY_KEY As String = "Idempotency-Key"
 
         'NOTE: Ideally you should change between staging and production environment adding to other two URLs "staging.".
-        'These two URL prefix are constant, the rest of the user and transaction URL are dynamic.
-        'Anyway if you wanted define those dynamic URL externally you should do with DNS or using a proxy.
+        'These two URL prefix come from the settings (SatisPay_Url, SatisPay_UrlStaging), the rest of the user and transaction URL are dynamic.
         'So, you have to just SET THE PRODUCTION ENVIRONMENT FLAG!!!!!!!!
 
-        'STAGING
-        Private Const BUSINESS_PREFIX_STAGING As String = "https://staging.authservices.satispay.com/"
-        'PRODUCTION
-        Private Const BUSINESS_PREFIX As String = "https://authservices.satispay.com/"
+        'STAGING (setting SatisPay_UrlStaging, by default https://staging.authservices.satispay.com/)
+        Private Shared ReadOnly Property BUSINESS_PREFIX_STAGING As String
+            Get
+                Return Libreria_Impostazioni._VG_SatisPay_UrlStaging
+            End Get
+        End Property
+        'PRODUCTION (setting SatisPay_Url, by default https://authservices.satispay.com/)
+        Private Shared ReadOnly Property BUSINESS_PREFIX As String
+            Get
+                Return Libreria_Impostazioni._VG_SatisPay_Url
+            End Get
+        End Property
 
         ' User's resource
-        Public Shared SATISPAY_ONLINE_USERS As String = "https://authservices.satispay.com/online/v1/users"
+        Public Shared SATISPAY_ONLINE_USERS As String = BUSINESS_PREFIX + "online/v1/users"
         ' Charge's resource
-        Public Shared SATISPAY_ONLINE_CHARGES As String = "https://authservices.satispay.com/online/v1/charges"
+        Public Shared SATISPAY_ONLINE_CHARGES As String = BUSINESS_PREFIX + "online/v1/charges"
         ' Refund's resource
-        Public Shared SATISPAY_ONLINE_REFUNDS As String = "https://authservices.satispay.com/online/v1/refunds"
+        Public Shared SATISPAY_ONLINE_REFUNDS As String = BUSINESS_PREFIX + "online/v1/refunds"
 
         ''' <summary>
         ''' True selects the production prefix and False the staging prefix. Each resource URL is

@@ -107,11 +107,11 @@ Imports System.Math
     Private _EXCELSIOR_DT_MAPPA As DataTable         'CONTIENE SEMPRE LA MAPPA (CO ECO. PL...) selezionata
     Private _EXCELSIOR_DT_MAPPA_DB_SYNC As Boolean       'Se Vero... allora non ho bisogno di ricaricare la mappa da DB...
     ''' <summary>
-    ''' Both arrays are Nothing until they are dimensioned, so reading an element before that throws
-    ''' a NullReferenceException rather than returning a default.
+    ''' One slot per map button BTN001..BTN050 (index 0 unused): the selection timer reads them from
+    ''' the first tick, before any map is loaded.
     ''' </summary>
-    Private _PE() As bufferDatiObjMappa
-    Private _SEL() As Boolean
+    Private _PE(50) As bufferDatiObjMappa
+    Private _SEL(50) As Boolean
     Private _MULTISEL As Boolean
 
     ''' <summary>

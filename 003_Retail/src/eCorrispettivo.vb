@@ -250,7 +250,7 @@ Public Class eCorrispettivo
                     _serializer.Serialize(writer, _eCorrBELNEZA, _nameSpace)
                     ms.Position = 0
                     'in lettura
-                    Using read As StreamReader = New StreamReader(ms, Encoding.UTF8)
+                    Using read As StreamReader = New StreamReader(ms, Encoding.UTF8, True, 1024, True) 'lascia aperto lo stream: lo chiude il writer
                         docXml = read.ReadToEnd
                     End Using
                 End Using

@@ -350,7 +350,7 @@ Public Class eDocumento
                 numeroLinea += 1
                 Dim linea As New AdE.DettaglioLineeType
                 With linea
-                    .NumeroLinea = IIf(colonna(r, "NUMEROLINEA") = String.Empty, numeroLinea, CInt(decimale(colonna(r, "NUMEROLINEA"))))
+                    .NumeroLinea = If(colonna(r, "NUMEROLINEA") = String.Empty, numeroLinea, CInt(decimale(colonna(r, "NUMEROLINEA"))))
                     Dim tipoCessione As String = colonna(r, "TIPOCESSIONE").ToUpper
                     If [Enum].IsDefined(GetType(AdE.TipoCessionePrestazioneType), tipoCessione) Then
                         .TipoCessionePrestazione = [Enum].Parse(GetType(AdE.TipoCessionePrestazioneType), tipoCessione)
@@ -574,7 +574,7 @@ Public Class eDocumento
                 Dim trans As SqlClient.SqlTransaction = cn.BeginTransaction
                 Try
                     GestioneDB.EseguiSPInTransazione(cn, trans, "SP_ADE_CONFERMA_INFO_FILE", par)
-                    errCode = IIf(IsDBNull(par(3).Value), -3, par(3).Value)
+                    errCode = If(IsDBNull(par(3).Value), -3, CInt(par(3).Value))
                     If errCode = 1 Then trans.Commit() Else trans.Rollback()
                 Catch
                     trans.Rollback()
@@ -622,7 +622,7 @@ Public Class eDocumento
                 par(7) = GestioneDB.GetPar_OUT("@esito", 0, SqlDbType.Int)
                 ' The name follows the scheme of SP_NEWDOCUMENTI_DELETE_RIGA_DOCUMENTO.
                 GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_NEWDOCUMENTI_DELETE_DOCUMENTO", par)
-                Return IIf(IsDBNull(par(7).Value), 0, par(7).Value)
+                Return If(IsDBNull(par(7).Value), 0, CInt(par(7).Value))
             End Using
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)

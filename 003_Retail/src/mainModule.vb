@@ -87,6 +87,12 @@ Module mainModule
             esercenti.LoadSpecialXmlChar()
         End Using
 
+        ' distributori automatici configurati (le stampe statistiche e il pannello vending li leggono)
+        Using distributori As New listsOFVendingMachine()
+            distributori.CaricalistaSettaggi()
+            _VG_VENDING_MACHINES_LISTA = distributori
+        End Using
+
         ' login: se non confermato il programma termina
         Using fLogin As New A005_LogForm(True)
             fLogin.ShowDialog()

@@ -62,7 +62,10 @@ namespace DeviceStandIns
         {
             string peer = client.Client.RemoteEndPoint.ToString();
             Stream stream = client.GetStream();
-            if (_certificate != null)
+            // a TLS connection starts with a handshake record (0x16); anything else is served plain,
+            // so that a setting may name the stand-in with http:// as well as https://
+            var first = new byte[1];
+            if (_certificate != null && client.Client.Receive(first, 0, 1, SocketFlags.Peek) == 1 && first[0] == 0x16)
             {
                 var ssl = new SslStream(stream, false);
                 ssl.AuthenticateAsServer(_certificate, false, SslProtocols.Tls12 | SslProtocols.Tls11 | SslProtocols.Tls, false);

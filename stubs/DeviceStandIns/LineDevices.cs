@@ -10,7 +10,7 @@
 //  - FolderStandIn: the fiscal printers whose driver program takes command files from a folder
 //    (FIS_DATAPROCESS, FIS_DITRON, FIS_EPSONFPMATE, FIS_PRT100F, FIS_RCH_GLOBE, FIS_RCH_SWING,
 //    FIS_MICRELEC): each file is journalled and removed; for FPMate a reply file in Output
-//    carries the receipt number reached (LastNumSF) and the receipt total (LastTotAC).
+//    carries the number of the last receipt taken (LastNumSF) and the read's state (LastTotAC).
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -178,9 +178,9 @@ namespace DeviceStandIns
                     if (Regex.IsMatch(text, "beginFiscalReceipt|printRecTotal", RegexOptions.IgnoreCase)) receipts++;
                     if (outputFolder != null)
                     {
-                        decimal total = Regex.Matches(text, @"printRecTotal\|[^|]*\|([0-9.,]+)", RegexOptions.IgnoreCase).Cast<Match>()
-                            .Sum(m => decimal.Parse(m.Groups[1].Value.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture));
-                        replied = "LastNumSF=" + receipts + "\nLastTotAC=" + total.ToString(System.Globalization.CultureInfo.InvariantCulture) + "\n";
+                        // the read-back of FPMate's properties, cut as FIS_EPSONFPMATE.NEXT_NSCONTRINO cuts it:
+                        // one character after the receipt number, six after LastTotAC's state ("T": read)
+                        replied = "LastNumSF=" + receipts + "\nLastTotAC=T\nEND\r\n";
                         string outName = name.Length > 3 ? name.Substring(0, name.Length - 3) + extension : name + "." + extension;
                         File.WriteAllText(Path.Combine(outputFolder, outName), replied);
                     }

@@ -16,7 +16,7 @@
 //                    GetLastIDSales, GetSales) at any path                                        (LSRV.vb)
 //   glory    <port>  Glory BrueBox web service (SOAP, bruebox.xsd) and, after RegisterEvent, the
 //                    event connection to the Url/Port the program registers (55561)                (B060-B062)
-//   satispay <port>  SatisPay online API, HTTPS /online/v1/users|charges|refunds                      (B070)
+//   satispay <port>  SatisPay online API, HTTPS (or plain HTTP) /online/v1/users|charges|refunds      (B070)
 //   export   <port>  the takings-export receiver: multipart POST of a file, answered "OK"             (Export_Corrispettivi)
 //   cashlogy <port>  Cashlogy connector, TCP text commands "#X#...#"                                 (Cls_SocketTCPClient)
 //   serial   <path>  a serial device on a pseudo-terminal linked at <path> (the program opens "COM<n>",
@@ -29,6 +29,12 @@
 //                    dropped in <dir>, journals it and removes it as the printer's driver does;
 //                    with --output <dir> [--ext Out] writes the FPMate reply file for each one
 //   smtp     <port>  a mail server: takes each message (HELO/EHLO, MAIL, RCPT, DATA) and journals it (Mail.vb)
+//   ixveren  <port>  the IXVEREN vending machine: length-prefixed binary messages ([--channels n] motors,
+//                    default 8, [--pieces n] each, default 5)              (IXVEREN_Lib_byTortavio)
+//   cashmatic <dir>  CashMatic's file exchange in <dir> (subtotale.txt -> pagato/saldato or
+//                    erogato/nonerogato.txt, checklevels.txt -> levels.xml); [--key k --iv v]: the
+//                    amounts' AES key and IV, default those of DISPOSITIVO_CASHMATIC           (B051/B052)
+//   misterup <dir>   MisterUp's file exchange in <dir>: ingresso.txt -> uscita.txt                  (B057)
 //   ftp      <port>  an FTP server on a folder ([--root dir], default: next to the journal): USER, PASS,
 //                    TYPE, PORT, PASV, STOR, RETR, LIST, NLST, DELE, CWD, PWD, SIZE                (F_Ftp, FTPclient)
 // The journal defaults to ./<mode>-journal.jsonl.
@@ -72,6 +78,12 @@ namespace DeviceStandIns
                     string root = Option(options, "root") ?? Path.Combine(Path.GetDirectoryName(journalPath), "ftp-root");
                     Directory.CreateDirectory(root);
                     return Listen(target, mode, (c) => new FtpStandIn(journal, root).Serve(c));
+                case "ixveren":
+                    var machine = new IxverenStandIn(journal, int.Parse(Option(options, "channels") ?? "8"), int.Parse(Option(options, "pieces") ?? "5"));
+                    return Listen(target, mode, machine.Serve);
+                case "cashmatic":
+                    return FileCashMachines.RunCashMatic(target, journal, Option(options, "key") ?? "CASHMATIC_AES_KEY_PLACEHOLDER_32", Option(options, "iv") ?? "IV_PLACEHOLDER16");
+                case "misterup": return FileCashMachines.RunMisterUp(target, journal);
                 case "serial": return SerialStandIn.RunEcho(target, journal);
                 case "mifare": return SerialStandIn.RunMifare(target, journal, Option(options, "cards"));
                 case "folder": return FolderStandIn.Run(target, journal, Option(options, "output"), Option(options, "ext") ?? "Out");

@@ -217,6 +217,8 @@ namespace DeviceStandIns
         readonly Journal _journal;
         readonly CashStore _cash = new CashStore();
         TcpClient _events;
+        string _eventsHost;
+        int _eventsPort;
         long _deposit;
 
         public GloryStandIn(Journal journal) { _journal = journal; }
@@ -226,7 +228,7 @@ namespace DeviceStandIns
             XElement request = Soap.BodyElement(r);
             string name = request.Name.LocalName;
             string op = name.EndsWith("Request") ? name.Substring(0, name.Length - "Request".Length) : name;
-            var response = new XElement(request.Name.Namespace + (op + "Response"), new XAttribute("result", "0"));
+            var response = new XElement(request.Name.Namespace + (op + "Response"), new XAttribute(Ns + "result", "0"));
             foreach (string echo in new[] { "Id", "SeqNo", "User" })
             {
                 XElement e = request.Elements().FirstOrDefault(x => x.Name.LocalName == echo);
@@ -264,8 +266,21 @@ namespace DeviceStandIns
                     case "Status":
                         response.Add(new XElement("Status", new XElement(Ns + "String", "IDLE"), new XElement(Ns + "Code", "1")));
                         break;
+                    case "Inventory":
+                        response.Add(Inventory());
+                        break;
                 }
             return Soap.Reply(response);
+        }
+
+        /// <summary>The dispensable cash (type 4): a Denomination for each piece value held, notes on device 1, coins on device 2.</summary>
+        XElement Inventory()
+        {
+            var cash = new XElement("Cash", new XAttribute(Ns + "type", "4"));
+            foreach (int v in CashStore.Coins.Concat(CashStore.Notes))
+                cash.Add(new XElement("Denomination", new XAttribute(Ns + "cc", "EUR"), new XAttribute(Ns + "fv", v), new XAttribute(Ns + "rev", "0"),
+                    new XAttribute(Ns + "devid", v < 500 ? "2" : "1"), new XElement(Ns + "Piece", _cash.Count(v)), new XElement(Ns + "Status", "2")));
+            return cash;
         }
 
         /// <summary>The amount asked: an Amount element anywhere in the request, or the sum of its Denomination pieces (fv x Piece).</summary>
@@ -278,20 +293,27 @@ namespace DeviceStandIns
                 .Sum(d => (long?)(long)d.Attribute("fv") * (long)(d.Elements().FirstOrDefault(x => x.Name.LocalName == "Piece") ?? new XElement("p", "0")) ?? 0);
         }
 
+        /// <summary>Notes where the program listens for events; the connection opens with the first event, once the program listens.</summary>
         void ConnectEvents(string url, int port)
         {
-            try
-            {
-                if (_events != null) _events.Close();
-                _events = new TcpClient(string.IsNullOrEmpty(url) ? "127.0.0.1" : url, port);
-                _journal.Write(url + ":" + port, "RegisterEvent", "event connection open");
-            }
-            catch (Exception ex) { _events = null; _journal.Write(url + ":" + port, "RegisterEvent", "event connection failed: " + ex.Message); }
+            if (_events != null) _events.Close();
+            _events = null;
+            _eventsHost = string.IsNullOrEmpty(url) ? "127.0.0.1" : url;
+            _eventsPort = port;
+            _journal.Write(_eventsHost + ":" + port, "RegisterEvent", "events go to " + _eventsHost + ":" + port);
+        }
+
+        bool EventsOpen()
+        {
+            if (_events != null) return true;
+            if (_eventsHost == null) return false;
+            try { _events = new TcpClient(_eventsHost, _eventsPort); return true; }
+            catch (Exception ex) { _journal.Write(_eventsHost + ":" + _eventsPort, null, "event connection failed: " + ex.Message); return false; }
         }
 
         void SendStatus(int status, long amount, string user)
         {
-            if (_events == null) return;
+            if (!EventsOpen()) return;
             string message = "<BbxEventRequest><StatusChangeEvent><Status>" + status + "</Status><Amount>" + amount +
                              "</Amount><Error>0</Error><User>" + SecurityElement(user) + "</User><SeqNo>0</SeqNo></StatusChangeEvent></BbxEventRequest>";
             try

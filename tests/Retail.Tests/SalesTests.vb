@@ -59,9 +59,10 @@ Public Class SalesTests
 
     ''' <summary>
     ''' Runs the action on a UI thread of its own; every 200 ms each message box is read and
-    ''' confirmed. Returns the texts of the message boxes.
+    ''' confirmed, and each report window is closed, its parameters (name=value) added to
+    ''' rapporti. Returns the texts of the message boxes.
     ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action) As List(Of String)
+    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal rapporti As List(Of String) = Nothing) As List(Of String)
         Dim messaggi As New List(Of String)
         Dim errore As Exception = Nothing
         Dim t As New Thread(Sub()
@@ -70,6 +71,15 @@ Public Class SalesTests
                                                                For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
                                                                    messaggi.Add(f._lblMessaggio.Text)
                                                                    f.DialogResult = DialogResult.OK
+                                                               Next
+                                                               ' a report window: its parameters are read ("name=value") and it is closed
+                                                               For Each f As NuovaReportViewer In Application.OpenForms.OfType(Of NuovaReportViewer)().ToList()
+                                                                   If rapporti IsNot Nothing Then
+                                                                       For Each p In CObj(f.Controls(0)).ReportSource.ParameterValues
+                                                                           rapporti.Add(p.Key & "=" & CStr(p.Value))
+                                                                       Next
+                                                                   End If
+                                                                   f.Close()
                                                                Next
                                                            End Sub
                                     timer.Start()
@@ -196,6 +206,76 @@ Public Class SalesTests
         Assert.Contains("""name"":""@NUMGRUPPO"",""type"":""tinyint"",""out"":false,""value"":3", inserimento)
         Assert.Contains("""value"":""BEVANDE""", inserimento)
         Assert.Contains("""name"":""@IMPOSTAZIONI"",""type"":""int"",""out"":false,""value"":5", inserimento)
+    End Sub
+
+    ''' <summary>
+    ''' Job 6, the drawer count (A208): the expected drawer is the previous total plus the computed
+    ''' sales (100 + 250.50); the difference is counted + withdrawn - expected (300 + 40 - 350.50).
+    ''' Saving writes the header with that difference, then each row under the id the header
+    ''' returned, in one transaction, and shows the report with the same figures.
+    ''' </summary>
+    <Fact>
+    Public Sub Cassetto_DifferenzaCalcolata_SalvataConLeRighe()
+        AvviaServer("SP_NEW_GESTIONE_CASSETTO_LOAD", "{""output"":{""@TOTALEPRECEDENTE"":100,""@TOTALECALCOLATO"":250.5}}",
+                    "SP_NEW_GESTIONE_CASSETTO_LOAD_CONTEGGIATI", "{""results"":[{""columns"":[""desc"",""Totale:decimal(18,9)"",""var:decimal(18,9)"",""idcassetto:bigint""],""rows"":[[""BANCONOTE"",300,0,0]]}],""output"":{""@TOTALECONTEGGIATO"":300}}",
+                    "SP_NEW_GESTIONE_CASSETTO_LOAD_PRELEVATI", "{""results"":[{""columns"":[""desc"",""Totale:decimal(18,9)"",""idcassetto:bigint""],""rows"":[[""VERSAMENTO"",40,0]]}],""output"":{""@TOTALEPRELEVATO"":40}}",
+                    "SP_NEW_GESTIONE_CASSETTO_INSERT", "{""output"":{""@IDCASSETTO"":7}}",
+                    "SP_NEW_GESTIONE_CASSETTO_FOR_REPORT", "{""output"":{""@POSTAZIONE"":""CASSA 1""}}")
+        Dim rapporto As New List(Of String)
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a208 As New A208_GestioneCassetto(Nothing, Nothing, 0, 0)
+                    a208.Show()
+                    Assert.Equal(350.5D, CDec(a208._txtTotCassettoAttuale.Text))
+                    Assert.Equal(-10.5D, CDec(a208._txt_differenza.Text))
+                    a208._bnSalva.PerformClick()
+                    a208._bnEsci.PerformClick()
+                End Using
+            End Sub, rapporto)
+        Assert.Empty(messaggi)
+        Dim testata As String = Chiamate("SP_NEW_GESTIONE_CASSETTO_INSERT").Single()
+        Assert.Contains("""name"":""@DIFFERENZAINIZIALE"",""type"":""decimal(18,9)"",""out"":false,""value"":-10.500000000", testata)
+        Dim contati As String = Chiamate("SP_NEW_GESTIONE_CASSETTO_INSERT_CONTEGGIATI").Single()
+        Assert.Contains("""name"":""@TOTALE"",""type"":""decimal(18,9)"",""out"":false,""value"":300.000000000", contati)
+        Assert.Contains("""name"":""@IDCASSETTO"",""type"":""bigint"",""out"":false,""value"":7", contati)
+        Assert.Contains("""value"":""BANCONOTE""", contati)
+        Dim prelevati As String = Chiamate("SP_NEW_GESTIONE_CASSETTO_INSERT_PRELEVATI").Single()
+        Assert.Contains("""name"":""@IDCASSETTO"",""type"":""bigint"",""out"":false,""value"":7", prelevati)
+        Assert.Contains("""tran"":", prelevati)
+        Assert.Contains("TotDifferenza=-10.50", rapporto)
+        Assert.Contains("TotAttuale=350.50", rapporto)
+    End Sub
+
+    ''' <summary>
+    ''' Job 7, a new table on the map (A182) as A180 opens it at cell 3,2 in group 2: an empty name
+    ''' is refused; a shape the map has no room for (4) is refused after the name check; the
+    ''' allowed shape 3 is inserted with the name typed.
+    ''' </summary>
+    <Fact>
+    Public Sub Tavolo_NomeEFormaControllati_PoiInserito()
+        AvviaServer("SP_MAP_TOUCH_P_CHECK_VALID_NAME", "{""output"":{""@OK"":true}}")
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Dim tavolo As New MapTouch.PULSANTE With {.label2 = "", .tipoTavolo = 3, .posX = 3, .posY = 2}
+                Using a182 As New A182_MapTouch_GestionePulsante(Nothing, Nothing, 0, 0, 2, False, tavolo,
+                                                                 False, False, True, False, False, False, False, False, False, False, False, False, False, False)
+                    a182.Show()
+                    a182._bnInserisce.PerformClick()
+                    a182._txtNomeTavolo.Text = "T5"
+                    a182._btnFormaSuccessiva.PerformClick()
+                    a182._bnInserisce.PerformClick()
+                    a182._btnFormaPrecedente.PerformClick()
+                    a182._bnInserisce.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"Il nome del tavolo non può essere vuoto", "Non c'è sufficiente spazio per il tavolo selezionato"}, messaggi.ToArray())
+        Assert.Equal(2, Chiamate("SP_MAP_TOUCH_P_CHECK_VALID_NAME").Length)
+        Dim inserimento As String = Chiamate("SP_MAP_TOUCH_P_INSERT_PULSANTE").Single()
+        Assert.Contains("""name"":""@NUMGRUPPO"",""type"":""tinyint"",""out"":false,""value"":2", inserimento)
+        Assert.Contains("""name"":""@X"",""type"":""tinyint"",""out"":false,""value"":3", inserimento)
+        Assert.Contains("""name"":""@Y"",""type"":""tinyint"",""out"":false,""value"":2", inserimento)
+        Assert.Contains("""name"":""@FORMA"",""type"":""tinyint"",""out"":false,""value"":3", inserimento)
+        Assert.Contains("""value"":""T5""", inserimento)
     End Sub
 
 End Class

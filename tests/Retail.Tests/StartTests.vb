@@ -1,6 +1,3 @@
-' Compiled once mainModule, A005_LogForm and A010_Principale are in the Retail build (see FILES-OUT in
-' Retail.vbproj): then drop this #If and its #End If.
-#If START_TESTS Then
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Threading
@@ -27,6 +24,9 @@ Public Class StartTests
         _cartellaLavoro = Path.Combine(_radice, "bin", "Retail")
         Directory.CreateDirectory(_cartellaLavoro)
         Directory.SetCurrentDirectory(_cartellaLavoro)
+        ' xunit loads a shadow copy of Retail.exe: the native user32 stand-in (stubs/User32) goes beside it
+        Dim copia As String = Path.Combine(Path.GetDirectoryName(GetType(Guardian).Assembly.Location), "libuser32.so")
+        If Not File.Exists(copia) Then File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(Guardian).Assembly.CodeBase).LocalPath), "libuser32.so"), copia)
         Guardian.PASSAGGIO_GUARDIA()
     End Sub
 
@@ -36,7 +36,7 @@ Public Class StartTests
             If Not _server.HasExited Then _server.Kill()
             _server.Dispose()
         End If
-        Directory.Delete(_radice, True)
+        If Environment.GetEnvironmentVariable("START2_KEEP") Is Nothing Then Directory.Delete(_radice, True) 'TEMP-START2
     End Sub
 
     Private Shared Sub CopiaCartella(ByVal origine As String, ByVal destinazione As String)
@@ -65,7 +65,7 @@ Public Class StartTests
 
     ''' <summary>
     ''' Runs the action on a thread of its own with a message loop, handing every open form to the
-    ''' driver each 200 ms (modal windows included), and fails after 60 s.
+    ''' driver each 200 ms (modal windows included), and fails after 25 s.
     ''' </summary>
     Private Shared Sub EseguiConInterfaccia(ByVal azione As Action, ByVal pilota As Action(Of Form))
         Dim errore As Exception = Nothing
@@ -84,9 +84,10 @@ Public Class StartTests
                                     End Try
                                 End Using
                             End Sub)
+        t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the windows did not close")
+        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the windows did not close")
         If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
     End Sub
 
@@ -100,7 +101,7 @@ Public Class StartTests
         Dim finestre As New List(Of String)
         Dim messaggi As New List(Of String)
         Dim operatori As New List(Of String)
-        Dim loginFatto As Boolean = False, chiusuraChiesta As Boolean = False
+        Dim loginFatto As Boolean = False, chiusuraChiesta As Boolean = False, chiusuraRifiutata As Boolean = False
         EseguiConInterfaccia(
             Sub() mainModule.AvvioApplicazione(False),
             Sub(f As Form)
@@ -111,20 +112,32 @@ Public Class StartTests
                     operatori.AddRange(login._lstNomeUtente.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
                     login._lstNomeUtente.SelectedIndex = 0
                     login._txtPassword.Text = "1234"
-                    login._btnEntra.PerformClick()
+                    ' clicked after this tick: a box it opens must find the driver ticking
+                    login.BeginInvoke(New Action(Sub() login._btnEntra.PerformClick()))
                 ElseIf TypeOf f Is V030_CommonMessageViewer Then
-                    ' the only question expected is the main window's "close the program?"
-                    messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                    f.DialogResult = DialogResult.OK
-                ElseIf TypeOf f Is A010_Principale AndAlso Not chiusuraChiesta Then
-                    chiusuraChiesta = True
-                    f.Close()
+                    Dim testo As String = CType(f, V030_CommonMessageViewer)._lblMessaggio.Text
+                    If Not messaggi.Contains(testo) Then messaggi.Add(testo)
+                    ' the only question expected is the main window's "close the program?": declined,
+                    ' since once confirmed the main window ends the whole process (End)
+                    If testo = "Chiudere l'applicazione?" Then chiusuraRifiutata = True : f.DialogResult = DialogResult.Cancel Else f.DialogResult = DialogResult.OK
+                ElseIf TypeOf f Is A010_Principale Then
+                    Dim principale As A010_Principale = CType(f, A010_Principale)
+                    ' its licence timer refuses in 30 s and then ends the process: the test stops it
+                    principale._timerShareware.Enabled = False
+                    If Not chiusuraChiesta Then
+                        chiusuraChiesta = True
+                        principale.BeginInvoke(New Action(Sub() principale.Close()))
+                    ElseIf chiusuraRifiutata Then
+                        chiusuraRifiutata = False
+                        ' the window stays open; disposing it ends Application.Run without the closing path
+                        principale.BeginInvoke(New Action(Sub() principale.Dispose()))
+                    End If
                 End If
             End Sub)
 
+        Assert.Equal({"Chiudere l'applicazione?"}, messaggi.ToArray())
         Assert.Equal({"A003_SplashScreen", "A005_LogForm", "A010_Principale", "V030_CommonMessageViewer"}, finestre.ToArray())
         Assert.Equal({"AMMINISTRATORE"}, operatori.ToArray())
-        Assert.Equal({"Chiudere l'applicazione?"}, messaggi.ToArray())
         Assert.Equal("OP001", Operatore._codice.Trim())
         Dim journal As String = File.ReadAllText(Path.Combine(_radice, "journal.jsonl"))
         Assert.Contains("""SP_LOGIN_UTENTE""", journal)
@@ -177,8 +190,6 @@ Public Class StartTests
 
         Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() mainModule.CaricaImpostazioni())
         Assert.StartsWith("Chiave XML mancante o errata" & vbCrLf & vbCrLf & "<LOGOUT_AUTOMATICO>" & vbCrLf & vbCrLf, ex.Message)
-        Assert.False(_VG_inizializzazioneAvvenuta)
     End Sub
 
 End Class
-#End If

@@ -1,0 +1,319 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The registry screens of jobs 9-14 not covered by RegistriesTests: each test opens the screen as
+''' the main window opens it (chiamante, no MDI container, no offsets), does its main action and
+''' reads what reached stubs/SqlServerStandIn, started on a data folder of the test's own.
+''' </summary>
+Public Class SweepregTests
+    Implements IDisposable
+
+    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailSweepreg-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _permessi As Operatore._tipologiaOperatore = Operatore._permessi
+    Private _server As Process
+
+    ''' <summary>The repository's stubs folder, found upwards from the test assembly.</summary>
+    Private Shared ReadOnly Property _radiceStub As String
+        Get
+            Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(SweepregTests).Assembly.CodeBase).LocalPath)
+            Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
+                cartella = Path.GetDirectoryName(cartella)
+            Loop
+            Return Path.Combine(cartella, "stubs")
+        End Get
+    End Property
+
+    Public Sub New()
+        Directory.CreateDirectory(_dati)
+        ' behind the licence check: the test sets the state that the activation would set
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+        AppParameters._radiceCodiceEntita = "RAD"
+        AppParameters._radiceAzienda = "001"
+        Operatore._codice = "OP001"
+        Operatore._nome = "MARIO"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Operatore._permessi = _permessi
+        If _server IsNot Nothing Then
+            If Not _server.HasExited Then _server.Kill()
+            _server.Dispose()
+        End If
+        Directory.Delete(_dati, True)
+    End Sub
+
+    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
+    Private Sub AvviaServer(ParamArray risposte As String())
+        ScriviRisposte(risposte)
+        _server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(_radiceStub, "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe") & """ 0 """ & _dati & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _server.StandardOutput.ReadLine()
+        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
+    End Sub
+
+    Private Sub ScriviRisposte(ParamArray risposte As String())
+        For i As Integer = 0 To risposte.Length - 1 Step 2
+            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
+        Next
+    End Sub
+
+    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
+    Private Function Chiamate(ByVal procedura As String) As String()
+        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>The value of a parameter in a journal line, as JSON text ("ROSSI" with its quotes, 0.5, true, null).</summary>
+    Private Shared Function Valore(ByVal chiamata As String, ByVal parametro As String) As String
+        Return Text.RegularExpressions.Regex.Match(chiamata, """name"":""" & parametro & """,""type"":""[^""]*"",""out"":\w+,""value"":(""(?:[^""\\]|\\.)*""|[^,}]*)").Groups(1).Value
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on a UI thread of its own (Italian culture, as the program's machines);
+    ''' every 200 ms each message box is read and confirmed, and every other dialog that opens on
+    ''' top is handed to <paramref name="dialogo"/>. Returns the texts of the message boxes.
+    ''' </summary>
+    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal dialogo As Action(Of Form) = Nothing) As List(Of String)
+        Dim messaggi As New List(Of String)
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
+                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
+                                    AddHandler timer.Tick, Sub()
+                                                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                   If TypeOf f Is V030_CommonMessageViewer Then
+                                                                       messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
+                                                                       f.DialogResult = DialogResult.OK
+                                                                   ElseIf f.Modal AndAlso dialogo IsNot Nothing Then
+                                                                       dialogo(f)
+                                                                   End If
+                                                               Next
+                                                           End Sub
+                                    timer.Start()
+                                    Try
+                                        azione()
+                                    Catch ex As Exception
+                                        errore = ex
+                                    End Try
+                                End Using
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the screen did not return")
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+        Return messaggi
+    End Function
+
+    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
+    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
+        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
+    End Sub
+
+    ''' <summary>
+    ''' Job 9, articles (A030): a barcode read with Enter finds the article and loads it for update;
+    ''' after the screen is reset a new article is saved, its prices read with the Italian comma,
+    ''' under the supplier's code and a supplier article code the database generates; a sale price
+    ''' that is not a number is refused first.
+    ''' </summary>
+    <Fact>
+    Public Sub Articoli_TrovatoPerBarcodeENuovoArticoloSalvato()
+        Operatore._permessi.ARTICOLI_INSERISCI = True
+        Operatore._permessi.ARTICOLI_PREZZOVENDITA = True
+        Operatore._permessi.ARTICOLI_PREZZOACQUISTO = True
+        Operatore._permessi.ARTICOLI_UNITAMISURE = True
+        AvviaServer("SP_SELECT_ARTICOLI_CONFEZIONI_BY_BARCODES", "{""output"":{""@codArticolo"":""1A0000000042"",""@codConfezione"":"""",""@isArticoloSingolo"":true}}",
+                    "SP_SELECT_ARTICOLI_BYCODE", "{""results"":[{""columns"":[""DENOMINAZIONE"",""INPROMOZIONE"",""CODMARCA"",""CODGRUPPO"",""CODCATEGORIA"",""CODFORNITORE"",""CODEBARCODE"",""INCONFEZIONE""," &
+                    """DESCRIZIONETUCH"",""IMAGE"",""ANNOTAZIONI"",""CODARTFORNITORE"",""PREZZOVENDITA:float"",""PREZZO:float"",""AGIO:float"",""MODEVENDITA"",""MODEACQUISTO"",""UDMRIORDINO"",""PESO:float""," &
+                    """VENDITALIBERA"",""ARTICOLOCOMPOSTO"",""GIACENZAIMPOSTABILECOMPOSTO"",""DATAULTIMOAGGIORNAMENTO:datetime"",""VISUALIZZASUSTATISTICA"",""TIPOAGIO:tinyint""]," &
+                    """rows"":[[""ACQUA NATURALE 1L"",false,""M01"",""G01"",""C01"",""F0001"",""8001234567890 "",false,"""","""","""",""ART-0042"",0.45,0.2,0,""pezzi"",""pezzi"",""pezzi"",1," &
+                    "false,false,false,""2024-05-31 18:30:00"",true,0]]}]}",
+                    "SP_SELECT_MARCA_FROM_CODICE", "{""output"":{""@value"":""FONTI""}}",
+                    "SP_SELECT_GRUPPO_FROM_CODICE", "{""output"":{""@value"":""""}}",
+                    "SP_SELECT_CATEGORIA_FROM_CODICE", "{""output"":{""@value"":""BEVANDE""}}",
+                    "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
+                    "SP_SELECT_ARTICOLI_SCARTACONFEZIONE_BYCODE", "{""output"":{""@livelloGiacenza"":0,""@nConfDaScartare"":0}}",
+                    "SP_SELECT_PARAMETRI_ORDINE_ARTICOLO", "{""output"":{""@lottominimo"":0,""@tipocalcolo"":0,""@qtafissa"":0,""@livellogiac"":0,""@qtafissalivello"":0,""@scorta"":0,""@ggscorta"":0}}",
+                    "SP_SELECT_LOTTOSCADENZA", "{""output"":{""@LOTTO"":"""",""@SCADENZA"":""1900-01-01 00:00:00"",""@esito"":true}}",
+                    "SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
+                    "SP_SELECT_CODICE_FROM_MARCA", "{""output"":{""@value"":""M01""}}",
+                    "SP_SELECT_CODICE_FROM_CATEGORIA", "{""output"":{""@value"":""C01""}}",
+                    "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
+                    "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
+                    "SP_CALCOLA_COD_ART_FORNITORE_BELNEZA", "{""output"":{""@codArticoloForn"":""ART-0043""}}",
+                    "SP_SELECT_PROGID_ARTICOLI", "{""output"":{""@progid"":43}}",
+                    "SP_INSERT_ARTICOLI", "{""rowsAffected"":1,""output"":{""@code"":""1A0000000043""}}")
+        Dim trovato As String = Nothing, aggiorna As String = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a030 As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+                    a030.Show()
+                    a030._txtCodiceABarre.Text = "8001234567890"
+                    Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    trovato = a030._txtDenominazione.Text & "|" & a030._txtCodFornitore.Text & "|" & a030._txtPrezzoVendita.Text
+                    aggiorna = a030._bnInserisci.Text
+                    a030._bnAnnulla.PerformClick()
+
+                    a030._txtDenominazione.Text = "ACQUA FRIZZANTE 1L"
+                    a030._txtMarca.Text = "FONTI"
+                    a030._txtCategoria.Text = "BEVANDE"
+                    a030._txtFornitore.Text = "ROSSI SRL"
+                    a030._txtCodiceABarre.Text = "8009876543210"
+                    a030._txtPrezzoAcquisto.Text = "0,20"
+                    a030._txtAgio.Text = "0"
+                    a030._txtPrezzoVendita.Text = "cinquanta"
+                    a030._bnInserisci.PerformClick()
+                    a030._txtPrezzoVendita.Text = "0,50"
+                    a030._bnInserisci.Focus() ' a click moves the focus first: the price box checks the margin on leaving
+                    a030._bnInserisci.PerformClick()
+                    a030._bnAnnulla.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal("ACQUA NATURALE 1L|ART-0042|0,45", trovato)
+        Assert.Equal(Localizzazione._DG("00050501"), aggiorna)
+        Assert.Contains("""value"":""1A0000000042""", Chiamate("SP_SELECT_ARTICOLI_BYCODE").Single())
+        Assert.Equal({Localizzazione._DG("88880514") & vbCrLf & Localizzazione._DG("88880515"), Localizzazione._DG("00050534")}, messaggi.ToArray())
+        Dim inserimento As String = Chiamate("SP_INSERT_ARTICOLI").Single()
+        Assert.Equal("""ACQUA FRIZZANTE 1L""", Valore(inserimento, "@denominazione"))
+        Assert.Equal("""F0001""", Valore(inserimento, "@codfornitore"))
+        Assert.Equal("""ART-0043""", Valore(inserimento, "@codartfornitore"))
+        Assert.Equal("0.5", Valore(inserimento, "@prezzovendita"))
+        Assert.Equal("0.2", Valore(inserimento, "@prezzoacquisto"))
+        Assert.Equal("43", Valore(inserimento, "@progid"))
+        Assert.Contains("""value"":43", Chiamate("SP_INSERT_CONTATOREARTICOLI").Single())
+        Assert.Contains("""commit""", File.ReadAllText(Path.Combine(_dati, "journal.jsonl")))
+    End Sub
+
+    ''' <summary>
+    ''' Job 13, banks (A060): the bank is picked in the search by its ABI, a CAB of five digits
+    ''' that is not in the archive opens a new agency, which is saved under ABI+CAB; a CAB of four
+    ''' digits leaves the save disabled.
+    ''' </summary>
+    <Fact>
+    Public Sub Banche_NuovaAgenziaSalvataSottoAbiCab()
+        AvviaServer("Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_FULL", "{""results"":[{""columns"":[""ABI"",""BANCA"",""ABICAB"",""AGENZIA"",""PROVINCIA""],""rows"":[[""03069"",""INTESA SANPAOLO"",""0306901600"",""SEDE"",""MI""]]}]}",
+                    "Z0_ARCHIVIO_BANCHE_AGENZIE_GET_ID_BY_ABICAB", "{""output"":{""@ID"":-1}}")
+        Dim banca As String = Nothing, abilitato As Boolean = True
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a060 As New A060_Banche(Nothing, Nothing, 0, 0)
+                    a060.Show()
+                    Evento(a060._lblABI, "OnClick", EventArgs.Empty)
+                    banca = a060._lblABI.Text & " " & a060._lblBanca.Text
+                    a060._txtCAB.Text = "0160"
+                    abilitato = a060._btnInserisci.Enabled
+                    a060._txtCAB.Text = "01600"
+                    a060._txtAgenzia.Text = "FILIALE 16"
+                    a060._txtIndirizzo.Text = "VIA ROMA 1"
+                    a060._txtCap.Text = "20121"
+                    a060._txtComune.Text = "MILANO"
+                    a060._txtProvincia.Text = "MI"
+                    a060._btnInserisci.PerformClick()
+                    a060._btnChiudi.PerformClick()
+                End Using
+            End Sub,
+            Sub(f)
+                Dim x010 As X010_RicercaGeneralizzata = TryCast(f, X010_RicercaGeneralizzata)
+                If x010 Is Nothing Then Exit Sub
+                If x010._txtRicerca.Text <> "03069" Then x010._txtRicerca.Text = "03069"
+                Evento(x010._txtRicerca, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal("03069 INTESA SANPAOLO", banca)
+        Assert.False(abilitato)
+        Assert.Contains("""value"":""0306901600""", Chiamate("Z0_ARCHIVIO_BANCHE_AGENZIE_GET_ID_BY_ABICAB").Single())
+        Dim inserimento As String = Chiamate("Z0_ARCHIVIO_BANCHE_AGENZIE_INSERT").Single()
+        Assert.Contains("""value"":""0306901600""", inserimento)
+        Assert.Contains("""value"":""FILIALE 16""", inserimento)
+        Assert.Contains("""value"":""MARIO""", inserimento)
+    End Sub
+
+    ''' <summary>
+    ''' Job 11, price lists (A022): the current list is read on opening; a 10% increase of every
+    ''' price of list 2, rounded to 5 cents, reaches SP_LISTINI_MODIFICA_PREZZI with those modes; a
+    ''' variation that is not a number is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Listini_IncrementoPercentualeDelListino2()
+        AvviaServer("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
+                    "SP_LISTINI_SELECT_BYCODE", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""L2"",""INGROSSO""]]}]}")
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a022 As New A022_Listini(Nothing, Nothing, 0, 0)
+                    a022.Show()
+                    a022._rdbListino2.Checked = True
+                    a022._rdbIncrementaPrezzo.Checked = True
+                    a022._rdbValorePercentuale.Checked = True
+                    a022._rdbART_005CENT.Checked = True
+                    a022._txtVariazione.Text = "dieci"
+                    a022._btnAggiorna.PerformClick()
+                    a022._txtVariazione.Text = "10"
+                    a022._btnAggiorna.PerformClick()
+                    a022._btnChiudi.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({Localizzazione._DG("00390508")}, messaggi.ToArray())
+        Dim modifica As String = Chiamate("SP_LISTINI_MODIFICA_PREZZI").Single()
+        Assert.Equal("""L2""", Valore(modifica, "@codiceListino"))
+        Assert.Equal("0", Valore(modifica, "@modalitaSelezione"))
+        Assert.Equal("2", Valore(modifica, "@modalitaVariazione"))
+        Assert.Equal("10.0", Valore(modifica, "@valoreVariazione"))
+        Assert.Equal("5", Valore(modifica, "@arrotonda"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 11, operators (A023): a password confirmed wrongly is refused and both boxes emptied;
+    ''' typed again, the operator is saved with the next progressive number, the town and the type
+    ''' picked from their lists, and the counter is moved on.
+    ''' </summary>
+    <Fact>
+    Public Sub Operatori_NuovoOperatoreSalvatoConIlProgressivo()
+        ' the save button's caption names the insert mode through the dictionary, loaded as the start loads it
+        Libreria_Impostazioni._VG_linguaRoot = Path.Combine(Path.GetDirectoryName(_radiceStub), "003_Retail", "install", "LINGUA", "ITA.xml")
+        Localizzazione.CaricoDizionarioLocalizzazione()
+        AvviaServer("SP_SELECT_COMUNE", "{""results"":[{""columns"":[""COMUNE""],""rows"":[[""MILANO""],[""ROMA""]]}]}",
+                    "SP_SELECT_DENOMINAZIONE_TIPOLOGIEOPERATORI", "{""results"":[{""columns"":[""DENOMINAZIONE""],""rows"":[[""CASSIERE""]]}]}",
+                    "SP_SELECT_PROGID_OPERATORI", "{""output"":{""@progid"":7}}",
+                    "SP_INSERT_OPERATORI", "{""rowsAffected"":1,""output"":{""@codeOperatore"":""OP007""}}",
+                    "SP_OPERATORI_CONSUMI_DELETE", "{""output"":{""@result"":true}}")
+        Dim password As String = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a023 As New A023_Operatori(Nothing, Nothing, 0, 0)
+                    a023.Show()
+                    a023._txtDenominazione.Text = "BIANCHI LUCA"
+                    a023._txtCognome.Text = "BIANCHI"
+                    a023._txtNome.Text = "LUCA"
+                    a023._txtUtente.Text = "LUCA"
+                    Evento(a023._cmbComune, "OnDropDown", EventArgs.Empty)
+                    a023._cmbComune.SelectedItem = "ROMA"
+                    Evento(a023._cmbTipologiaOperatore, "OnDropDown", EventArgs.Empty)
+                    a023._cmbTipologiaOperatore.SelectedItem = "CASSIERE"
+                    a023._txtPwd.Text = "1234"
+                    a023._txtConfermaPwd.Text = "1243"
+                    a023._bnInserisce.PerformClick()
+                    password = a023._txtPwd.Text & "|" & a023._txtConfermaPwd.Text
+                    a023._txtPwd.Text = "1234"
+                    a023._txtConfermaPwd.Text = "1234"
+                    a023._bnInserisce.PerformClick()
+                    a023._bnAnnulla.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({Localizzazione._DG("88880508")}, messaggi.ToArray())
+        Assert.Equal("|", password)
+        Dim inserimento As String = Chiamate("SP_INSERT_OPERATORI").Single()
+        Assert.Equal("""7""", Valore(inserimento, "@progid"))
+        Assert.Equal("""ROMA""", Valore(inserimento, "@comune"))
+        Assert.Equal("""CASSIERE""", Valore(inserimento, "@tipologiaOperatore"))
+        Assert.Equal("""1234""", Valore(inserimento, "@password"))
+        Assert.Equal("7", Valore(Chiamate("SP_INSERT_CONTATOREOPERATORI").Single(), "@count"))
+        Assert.Contains("""commit""", File.ReadAllText(Path.Combine(_dati, "journal.jsonl")))
+    End Sub
+
+End Class
