@@ -23,5 +23,5 @@ trap 'kill "$server" 2>/dev/null || true' EXIT
 for _ in $(seq 100); do grep -q listening "$log" && break; kill -0 "$server" || { cat "$log"; exit 1; }; sleep 0.1; done
 
 cd "$root/bin/Retail"
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=it_IT.UTF-8
 if [ -n "${DISPLAY:-}" ]; then mono Retail.exe; else xvfb-run -a -s "-screen 0 1024x768x24" mono Retail.exe; fi

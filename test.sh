@@ -1,19 +1,27 @@
 #!/usr/bin/env bash
 # Builds every part (the solution: the five parts, stubs/ and tests/) and runs all the tests under Mono.
+# The Retail tests drive the program's own windows and globals, so each test class runs in a process of its own.
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build Retail.slnx -nologo -v:q
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-results="$(mktemp -d)/results.xml"
+results="$(mktemp -d)"
 # the serial stand-ins are pseudo-terminals: libserialsignals answers their signal lines for Mono's SerialPort
-LD_PRELOAD="$PWD/stubs/DeviceStandIns/bin/Debug/libserialsignals.so" xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" \
-  tests/CSharp.Tests/bin/Debug/CSharp.Tests.dll tests/Retail.Tests/bin/Debug/Retail.Tests.dll -parallel none -xml "$results"
-# a run that the program ended before the runner wrote its results has not passed
+export LD_PRELOAD="$PWD/stubs/DeviceStandIns/bin/Debug/libserialsignals.so"
+run() { timeout 600 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$@" -parallel none -noshadow || true; }
+run tests/CSharp.Tests/bin/Debug/CSharp.Tests.dll -xml "$results/CSharp.xml"
+for class in $(sed -n 's/^Public Class \([A-Za-z0-9_]*Tests\)\b.*/\1/p' tests/Retail.Tests/*.vb | sort -u); do
+  run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml"
+  # a class whose run the program ended before the runner wrote its results has not passed
+  [ -s "$results/$class.xml" ] || echo "<assemblies><assembly errors=\"1\" name=\"$class: the run ended early\"/></assemblies>" > "$results/$class.xml"
+done
 python3 - "$results" <<'PY'
-import sys, xml.etree.ElementTree as ET
-a = ET.parse(sys.argv[1]).getroot().findall('assembly')
+import sys, glob, xml.etree.ElementTree as ET
+a = [x for f in glob.glob(sys.argv[1] + '/*.xml') for x in ET.parse(f).getroot().findall('assembly')]
 n = lambda k: sum(int(x.get(k, 0)) for x in a)
+for x in a:
+    if int(x.get('failed', 0)) + int(x.get('errors', 0)): print('FAILED in', x.get('name'))
 print(f"{n('passed')} passed, {n('failed') + n('errors')} failed, {n('skipped')} skipped")
-sys.exit(1 if n('failed') + n('errors') or len(a) < 2 else 0)
+sys.exit(1 if n('failed') + n('errors') or not a else 0)
 PY

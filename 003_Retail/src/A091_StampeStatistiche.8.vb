@@ -867,7 +867,7 @@ Partial Public Class A091_StampeStatistiche
 
     End Function
 
-    Private Sub _bnEsegui_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _bnEsegui_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnEsegui.Click
         Try
             ' Runs first, while _cmbTipoArchivio still holds the user's choice. The reset to P
             ' happens only after the report has been generated.

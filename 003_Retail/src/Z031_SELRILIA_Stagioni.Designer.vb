@@ -253,7 +253,6 @@ Partial Class Z031_SELRILIA_Stagioni
         Me._dgvStagioni.RowHeadersDefaultCellStyle = DataGridViewCellStyle4
         Me._dgvStagioni.RowHeadersVisible = False
         Me._dgvStagioni.ScrollBars = System.Windows.Forms.ScrollBars.None
-        Me._dgvStagioni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me._dgvStagioni.Size = New System.Drawing.Size(844, 281)
         Me._dgvStagioni.TabIndex = 10
         '
@@ -583,6 +582,7 @@ Partial Class Z031_SELRILIA_Stagioni
         Me.MaximizeBox = False
         Me.Name = "Z031_SELRILIA_Stagioni"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me._dgvStagioni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         CType(Me._dgvStagioni, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

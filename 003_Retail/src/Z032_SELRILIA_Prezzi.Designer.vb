@@ -213,7 +213,6 @@ Partial Class Z032_SELRILIA_Prezzi
         Me._dgvPrezzi.RowHeadersVisible = False
         Me._dgvPrezzi.RowTemplate.Height = 70
         Me._dgvPrezzi.ScrollBars = System.Windows.Forms.ScrollBars.None
-        Me._dgvPrezzi.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me._dgvPrezzi.Size = New System.Drawing.Size(675, 339)
         Me._dgvPrezzi.TabIndex = 12
         '
@@ -472,6 +471,7 @@ Partial Class Z032_SELRILIA_Prezzi
         Me.MaximizeBox = False
         Me.Name = NOMEFORM
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me._dgvPrezzi.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         CType(Me._dgvPrezzi, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -176,7 +176,6 @@ Partial Class Z033_SELRILIA_SelezionePeriodo
         Me._dgvStagioni.RowHeadersVisible = False
         Me._dgvStagioni.RowTemplate.Height = 40
         Me._dgvStagioni.ScrollBars = System.Windows.Forms.ScrollBars.None
-        Me._dgvStagioni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me._dgvStagioni.Size = New System.Drawing.Size(918, 475)
         Me._dgvStagioni.TabIndex = 3
         '
@@ -1008,6 +1007,7 @@ Partial Class Z033_SELRILIA_SelezionePeriodo
         Me.MaximizeBox = False
         Me.Name = "Z033_SELRILIA_SelezionePeriodo"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me._dgvStagioni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         CType(Me._dgvStagioni, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

@@ -127,7 +127,8 @@ Partial Public Class Z130_EXCELSIOR_Console
             End If
 
             ' Reloaded on every call, not only the first, so the map reflects the current range
-            ' and mode.
+            ' and mode; the map and plannings read the state of each object as of today.
+            _EXCELSIOR_DATA_TODAY = Date.Today
             Call MAPPA_DB_LOAD(_EXCELSIOR_ACTUAL_MAP)
 
             Me.Focus()

@@ -59,8 +59,10 @@ Public Class B040DispositivoAzzurraTests
         Using lettore As New DISPOSITIVO_GQ8CardsReader(PORTA, 20, True)
             ' the card is seen before the reader is handed to the main window, whose handlers
             ' would type its code
+            Dim vista As Boolean = False
+            AddHandler lettore.cartaAggiunta, Sub(c, v) vista = True
             Dim fine As Date = Date.Now.AddSeconds(5)
-            Do While lettore.CODICE = "" AndAlso Date.Now < fine
+            Do While Not vista AndAlso Date.Now < fine
                 Application.DoEvents()
                 Threading.Thread.Sleep(10)
             Loop

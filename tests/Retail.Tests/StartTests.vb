@@ -36,7 +36,7 @@ Public Class StartTests
             If Not _server.HasExited Then _server.Kill()
             _server.Dispose()
         End If
-        If Environment.GetEnvironmentVariable("START2_KEEP") Is Nothing Then Directory.Delete(_radice, True) 'TEMP-START2
+        Directory.Delete(_radice, True)
     End Sub
 
     Private Shared Sub CopiaCartella(ByVal origine As String, ByVal destinazione As String)
@@ -127,9 +127,9 @@ Public Class StartTests
                     If Not chiusuraChiesta Then
                         chiusuraChiesta = True
                         principale.BeginInvoke(New Action(Sub() principale.Close()))
-                    ElseIf chiusuraRifiutata Then
+                    ElseIf chiusuraRifiutata AndAlso Not Application.OpenForms.OfType(Of V030_CommonMessageViewer)().Any(Function(v) v.Visible) Then
                         chiusuraRifiutata = False
-                        ' the window stays open; disposing it ends Application.Run without the closing path
+                        ' the window stayed open; disposing it ends Application.Run without the closing path
                         principale.BeginInvoke(New Action(Sub() principale.Dispose()))
                     End If
                 End If

@@ -1,0 +1,389 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports System.Threading
+Imports System.Windows.Forms
+Imports AzzurraReader
+Imports Retail
+
+''' <summary>
+''' The events issue 10 joined, run from their screens as the user does (click, type, choose),
+''' against stubs/SqlServerStandIn on a data folder of the test's own, the CKeeperLibV2 stand-in
+''' and the Azzurra reader stand-in. A131's free-number list is in SweepdocTests.
+''' </summary>
+Public Class EventsTests
+    Implements IDisposable
+
+    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailEventi-" & Guid.NewGuid().ToString("N"))
+    Private _server As Process
+    Private ReadOnly _culturaDiPrima As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        Directory.CreateDirectory(_dati)
+        ' behind the licence check: the test sets the state that the activation would set
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+        AppParameters._radiceCodiceEntita = "RAD"
+        AppParameters._radiceAzienda = "001"
+        Operatore._codice = "OP001"
+        ' the culture the program is written for (its keypad writes the decimal comma)
+        Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Operatore._permessi = New Operatore._tipologiaOperatore
+        Thread.CurrentThread.CurrentCulture = _culturaDiPrima
+        If _server IsNot Nothing Then
+            If Not _server.HasExited Then _server.Kill()
+            _server.Dispose()
+        End If
+        Directory.Delete(_dati, True)
+    End Sub
+
+    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
+    Private Sub AvviaServer(ParamArray risposte As String())
+        ScriviRisposte(risposte)
+        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(EventsTests).Assembly.CodeBase).LocalPath)
+        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
+            cartella = Path.GetDirectoryName(cartella)
+        Loop
+        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
+        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _server.StandardOutput.ReadLine()
+        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
+    End Sub
+
+    ''' <summary>Writes (or rewrites: the stand-in reads them at every call) the answers, key then JSON.</summary>
+    Private Sub ScriviRisposte(ParamArray risposte As String())
+        For i As Integer = 0 To risposte.Length - 1 Step 2
+            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
+        Next
+    End Sub
+
+    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
+    Private Function Chiamate(ByVal procedura As String) As String()
+        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on a UI thread of its own; every 100 ms each message box is read and
+    ''' confirmed, each keypad gets the next entry of 'tastierino' typed and confirmed, and the
+    ''' other open dialogs are handed to 'altre'. Returns the messages' texts.
+    ''' </summary>
+    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal altre As Action(Of Form) = Nothing) As List(Of String)
+        Dim messaggi As New List(Of String)
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Using timer As New Windows.Forms.Timer With {.Interval = 100}
+                                    AddHandler timer.Tick, Sub()
+                                                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                   If TypeOf f Is V030_CommonMessageViewer Then
+                                                                       messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
+                                                                       f.DialogResult = DialogResult.OK
+                                                                   ElseIf TypeOf f Is V006_CommonKeypad Then
+                                                                       Dim k As V006_CommonKeypad = CType(f, V006_CommonKeypad)
+                                                                       For Each c As Char In tastierino.Dequeue()
+                                                                           CType(k.Controls.Find("_btn" & c, True)(0), Button).PerformClick()
+                                                                       Next
+                                                                       k._btnInvio.PerformClick()
+                                                                   ElseIf altre IsNot Nothing AndAlso f.Visible Then
+                                                                       altre(f)
+                                                                   End If
+                                                               Next
+                                                           End Sub
+                                    timer.Start()
+                                    Try
+                                        azione()
+                                    Catch ex As Exception
+                                        errore = ex
+                                    End Try
+                                End Using
+                            End Sub)
+        t.CurrentCulture = Thread.CurrentThread.CurrentCulture
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the screen did not return: " & String.Join(" | ", messaggi))
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread: " & String.Join(" | ", messaggi), errore)
+        Return messaggi
+    End Function
+
+    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
+        Directory.CreateDirectory(destinazione)
+        For Each f As String In Directory.GetFiles(origine)
+            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
+        Next
+        For Each d As String In Directory.GetDirectories(origine)
+            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    ''' <summary>A click on a control that has no PerformClick (a label), as the mouse raises it.</summary>
+    Private Shared Sub Clic(ByVal controllo As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' A062 in the running program (issue 10 item 6), started behind the licence check as
+    ''' A010AzzurraTests starts it: ANAGRAFICHE, its secondary registries (A10) and D03 open the
+    ''' currencies screen and grey D03; an exchange rate that is no number is refused, a good one is
+    ''' saved with the next progressive id; closing the screen gives D03 back.
+    ''' </summary>
+    <Fact>
+    Public Sub Valute_DalPulsanteD03_SalvataLaValuta()
+        Dim radiceRepo As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(EventsTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
+        Dim radice As String = Path.Combine(_dati, "radice")
+        Copia(Path.Combine(radiceRepo, "003_Retail", "install"), radice)
+        Copia(Path.Combine(radiceRepo, "stubs", "SqlServerStandIn", "data"), Path.Combine(radice, "dati"))
+        Dim dati As String = Path.Combine(radice, "dati")
+        File.WriteAllText(Path.Combine(dati, "SP_SELECT_PROGID_VALUTE.json"), "{""output"":{""@progid"":4}}")
+        File.WriteAllText(Path.Combine(dati, "SP_INSERT_DIVISE.json"), "{""rowsAffected"":1}")
+        _server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe") & """ 0 """ & dati & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _server.StandardOutput.ReadLine()
+        Dim cartellaDiPrima As String = Directory.GetCurrentDirectory()
+        Directory.CreateDirectory(Path.Combine(radice, "bin", "Retail"))
+        Directory.SetCurrentDirectory(Path.Combine(radice, "bin", "Retail"))
+        Dim messaggi As New List(Of String)
+        Dim passo As Integer = 0
+        Dim d03Spento As Boolean, d03Riacceso As Boolean
+        Dim errore As Exception = Nothing
+        Try
+            Dim xml As New SostitutoHandlerXml(Path.Combine(radice, "Configs", "Impostazioni.xml"))
+            xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+            mainModule.CaricaImpostazioni()
+            Guardian._Versione = Guardian.Versioni.Enterprise
+            Guardian._TempoResiduo = 365
+            Dim t As New Thread(
+                Sub()
+                    Using timer As New Windows.Forms.Timer With {.Interval = 200}
+                        AddHandler timer.Tick,
+                            Sub()
+                                Dim aperte As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+                                Dim messaggio As Boolean = False
+                                For Each f As Form In aperte
+                                    If TypeOf f Is A005_LogForm Then
+                                        Dim login As A005_LogForm = CType(f, A005_LogForm)
+                                        login._lstNomeUtente.SelectedIndex = 0
+                                        login._txtPassword.Text = "1234"
+                                        login._btnEntra.PerformClick()
+                                    ElseIf TypeOf f Is V030_CommonMessageViewer Then
+                                        messaggio = True
+                                        Dim testo As String = CType(f, V030_CommonMessageViewer)._lblMessaggio.Text
+                                        ' those of the main window's start are not this job's
+                                        If passo > 0 Then messaggi.Add(testo)
+                                        ' the licence check's refusal ends the process once answered: it stays open
+                                        If Not testo.StartsWith(Localizzazione._DG("00400571")) Then f.DialogResult = DialogResult.OK
+                                    End If
+                                Next
+                                Dim principale As A010_Principale = aperte.OfType(Of A010_Principale)().FirstOrDefault()
+                                Dim valute As A062_Valute = Application.OpenForms.OfType(Of A062_Valute)().FirstOrDefault()
+                                If principale Is Nothing OrElse messaggio Then Exit Sub
+                                Select Case passo
+                                    Case 0
+                                        Clic(principale._pbp_X01)
+                                        Clic(principale._pbp_S10)
+                                        Clic(principale._pbp_S03)
+                                        passo = 1
+                                    Case 1
+                                        d03Spento = Not principale(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, A010_Principale.PulsantiPanDin.Pulsante_03)
+                                        valute._txtDivisa.Text = "DOLLARO USA"
+                                        valute._txtCambio.Text = "uno"
+                                        ' clicked after this tick, so that the next one answers the message it opens
+                                        valute.BeginInvoke(New Action(Sub() valute._bnInserisce.PerformClick()))
+                                        passo = 2
+                                    Case 2
+                                        valute._txtDivisa.Text = "DOLLARO USA"
+                                        valute._txtCambio.Text = "1,08"
+                                        valute._txtDivDiRiferimento.Text = "EURO"
+                                        valute.BeginInvoke(New Action(Sub() valute._bnInserisce.PerformClick()))
+                                        passo = 3
+                                    Case 3
+                                        valute.Close()
+                                        passo = 4
+                                    Case 4
+                                        d03Riacceso = principale(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, A010_Principale.PulsantiPanDin.Pulsante_03)
+                                        ' the main window's own close ends the process (End): the run stops its loop instead
+                                        Application.ExitThread()
+                                End Select
+                            End Sub
+                        timer.Start()
+                        Try
+                            mainModule.AvvioApplicazione(False)
+                        Catch ex As Exception
+                            errore = ex
+                        End Try
+                    End Using
+                End Sub)
+            t.IsBackground = True
+            t.CurrentCulture = Thread.CurrentThread.CurrentCulture
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the windows did not close; step " & passo & "; messages: " & String.Join(" | ", messaggi))
+        Finally
+            Directory.SetCurrentDirectory(cartellaDiPrima)
+        End Try
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+
+        Assert.True(d03Spento, "D03 greyed while A062 is open")
+        Assert.True(d03Riacceso, "D03 back once A062 closed")
+        ' (the main window's keyboard timer shows its own box under Mono: user32's GetAsyncKeyState, not this job's)
+        Assert.Equal({Localizzazione._DG("00700506")}, messaggi.Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToArray())
+        Using lettore As New StreamReader(New FileStream(Path.Combine(dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Dim righe As String() = lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Dim inserita As String = righe.Single(Function(l) l.Contains("""name"":""SP_INSERT_DIVISE"""))
+            Assert.Contains("""name"":""@progid"",""type"":""nchar(8)"",""out"":false,""value"":""4", inserita)
+            Assert.Contains("""name"":""@divisa"",""type"":""nvarchar(11)"",""out"":false,""value"":""DOLLARO USA""", inserita)
+            Assert.Contains("""name"":""@cambio"",""type"":""float"",""out"":false,""value"":1.08", inserita)
+            Assert.Contains("""name"":""@count"",""type"":""int"",""out"":false,""value"":4", righe.Single(Function(l) l.Contains("""name"":""SP_INSERT_CONTATOREDIVISE""")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A187 (issue 10 item 2), a received order's lines: typing a new fulfilled quantity into a
+    ''' QTAEVASA cell saves it for the row's IDRIGA and marks the row UPDATED; a save the database
+    ''' refuses (@esito false) puts the old quantity back and leaves the row unmarked. The
+    ''' 'partial lines' filter reloads the order with @tipo 1.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniRicevuti_QuantitaEvasa_SalvataORipristinata()
+        AvviaServer("SP_MULTIAZ_SELECT_ORDINI_FOR_PERIFERICO", "{""results"":[{""columns"":[""IDRIGA:bigint"",""CODICE"",""DENOMINAZIONE"",""CODUNITA"",""QTARICHIESTA:decimal(18,9)""," &
+                    """QTAEVASA:decimal(18,9)"",""QTADAEVADERE:decimal(18,9)"",""GIACENZA:decimal(18,9)"",""UPDATED:bit""],""rows"":[" &
+                    "[101,""A001"",""ACQUA"",""PZ"",10,6,4,50,false],[102,""A002"",""PANE"",""PZ"",5,0,5,20,false]]}]}",
+                    "SP_MULTIAZ_UPDATE_ORDINI_RICEVUTI_DA_CENTRALE", "{""output"":{""@esito"":true}}")
+        Dim dopo As New List(Of Object)
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a187 As New A187_MultiAzOrdiniRicevuti(Nothing, Nothing, 0, 0)
+                    ' what choosing the order sets
+                    GetType(A187_MultiAzOrdiniRicevuti).GetField("_codiceOrdine", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(a187, "ORD1")
+                    a187._dgv_lista.Handle.ToString()
+                    a187._rb_parzialirighe.Checked = True
+                    Assert.Equal(2, a187._dgv_lista.Rows.Count)
+
+                    For Each modifica In {New With {.riga = 0, .testo = "7,5"}, New With {.riga = 1, .testo = "3"}}
+                        If modifica.riga = 1 Then ScriviRisposte("SP_MULTIAZ_UPDATE_ORDINI_RICEVUTI_DA_CENTRALE", "{""output"":{""@esito"":false}}")
+                        a187._dgv_lista.CurrentCell = a187._dgv_lista.Item("QTAEVASA", modifica.riga)
+                        Assert.True(a187._dgv_lista.BeginEdit(True))
+                        a187._dgv_lista.EditingControl.Text = modifica.testo
+                        a187._dgv_lista.EndEdit()
+                        dopo.Add(a187._dgv_lista.Item("QTAEVASA", modifica.riga).Value)
+                        dopo.Add(a187._dgv_lista.Item("UPDATED", modifica.riga).Value)
+                    Next
+                End Using
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Contains("""name"":""@tipo"",""type"":""int"",""out"":false,""value"":1", Chiamate("SP_MULTIAZ_SELECT_ORDINI_FOR_PERIFERICO").Last())
+        Dim salvate As String() = Chiamate("SP_MULTIAZ_UPDATE_ORDINI_RICEVUTI_DA_CENTRALE")
+        Assert.Equal(2, salvate.Length)
+        Assert.Contains("""name"":""@idriga"",""type"":""bigint"",""out"":false,""value"":101", salvate(0))
+        Assert.Contains("""name"":""@qtaEvasa"",""type"":""decimal(18,9)"",""out"":false,""value"":7.5", salvate(0))
+        Assert.Contains("""name"":""@idriga"",""type"":""bigint"",""out"":false,""value"":102", salvate(1))
+        Assert.Equal(New Object() {7.5D, True, 0D, False}, dopo.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' B064 from the main window's button (mode 1), issue 10 item 4: a note's low level typed above
+    ''' its maximum (50 on the stand-in) is set at the maximum; a coin's low level sets the one
+    ''' level all coins share. Each shows on the labels and in the event list.
+    ''' </summary>
+    <Fact>
+    Public Sub CashKeeper_LivelloMinimo_NonOltreIlMassimo()
+        Dim registro As String = Path.Combine(_dati, "ckeeper.log")
+        Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", registro)
+        _VG_CashKeeper_HostIP = "127.0.0.1"
+        _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
+        Operatore._permessi.CASHKEEPER_CONFIGURAZIONI = True
+        Dim minimi As New List(Of String)
+        Dim eventi As String() = Nothing
+        Try
+            Assert.True(B064_DispositivoCustomCashKeeper.STARTUP_DEVICE())
+            Dim messaggi = Esegui(Sub()
+                                      Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
+                                          form.Show()
+                                          Clic(form._lbl_02000_MIN)
+                                          Clic(form._lbl_00050_MIN)
+                                          minimi.AddRange({form._lbl_02000_MAX.Text, form._lbl_02000_MIN.Text, form._lbl_00002_MIN.Text, form._lbl_00200_MIN.Text})
+                                          eventi = form._lsbTEST.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
+                                          form.Close()
+                                      End Using
+                                  End Sub, New Queue(Of String)({"75", "3"}))
+            Assert.Empty(messaggi)
+        Finally
+            B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
+            _ClassCashKeeper = Nothing
+            Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Nothing)
+        End Try
+        Assert.Equal({"50", "50", "3", "3"}, minimi.ToArray())
+        Assert.Contains("ESITO SET LOW LEVEL NOTE 2000 TO 50: True", eventi)
+        Assert.Contains("SET COIN LOW LEVEL TO 3", eventi)
+        Assert.Contains("SetLowLevelNotes 2000 50", File.ReadAllLines(registro).Select(Function(r) r.Substring(r.IndexOf(" "c) + 1)))
+    End Sub
+
+    ''' <summary>
+    ''' B040 on a card of the Azzurra reader stand-in (see AzzurraReaderTests for LD_PRELOAD), issue
+    ''' 10 item 3: an area valid 1/3/2025-31/12/2025; a start chosen in 2026 carries the end along,
+    ''' an end chosen back in 2025 pulls the start with it, so the start never follows the end. The
+    ''' area written holds the dates chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub Azzurra_DateDellArea_DalMaiDopoAl()
+        Const PORTA As Integer = 87
+        Dim cartellaDiPrima As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = _dati
+        StandInAzzurraReader.CardFile = Nothing
+        StandInAzzurraReader.Start("COM" & PORTA)
+        Dim carta As New StandInAzzurraCard(False)
+        ' sub-areas 9 and 1, 8; from 1/3/2025 to 31/12/2025; 300 accesses, 10 a day; checksum
+        carta.Areas(2) = Enumerable.Range(0, 14).Select(Function(i) Convert.ToByte("018100022542801BB743012C0AAC".Substring(i * 2, 2), 16)).ToArray()
+        StandInAzzurraReader.Insert(carta)
+        Dim date_ As New List(Of String)
+        Dim anni As New Queue(Of String)({"_btnAnno3", "_btnAnno1"})
+        Try
+            Dim messaggi = Esegui(
+                Sub()
+                    Dim principale As A010_Principale = CType(FormatterServices.GetUninitializedObject(GetType(A010_Principale)), A010_Principale)
+                    GC.SuppressFinalize(principale)
+                    Using lettore As New DISPOSITIVO_GQ8CardsReader(PORTA, 20, True)
+                        Dim vista As Boolean = False
+                        AddHandler lettore.cartaAggiunta, Sub(c, v) vista = True
+                        Dim fine As Date = Date.Now.AddSeconds(5)
+                        Do While Not vista AndAlso Date.Now < fine
+                            Application.DoEvents()
+                            Thread.Sleep(10)
+                        Loop
+                        principale._AZZURRA_Device = lettore
+                        Using dialogo As New B040_DispositivoAzzurra(principale, Nothing, 0D, 0D)
+                            dialogo.Show()
+                            dialogo._rdbAREA_2.Checked = True
+                            Clic(dialogo._lblValidaDal)
+                            date_.AddRange({dialogo._lblValidaDal.Text, dialogo._lblFinoAl.Text})
+                            Clic(dialogo._lblFinoAl)
+                            date_.AddRange({dialogo._lblValidaDal.Text, dialogo._lblFinoAl.Text})
+                            dialogo._btnScriviArea.PerformClick()
+                        End Using
+                    End Using
+                End Sub,
+                altre:=Sub(f)
+                           ' the date selector: the year button, then confirm
+                           If TypeOf f Is V025_CommonDataSelector Then
+                               Dim selettore As V025_CommonDataSelector = CType(f, V025_CommonDataSelector)
+                               CType(selettore.Controls.Find(anni.Dequeue(), True)(0), Button).PerformClick()
+                               selettore._bnConferma.PerformClick()
+                           End If
+                       End Sub)
+            Assert.Equal({"Scrittura eseguita correttamente."}, messaggi.ToArray())
+        Finally
+            StandInAzzurraReader.Remove()
+            Environment.CurrentDirectory = cartellaDiPrima
+        End Try
+        Dim marzo2025 As String = F_Data.GetDataStandard(#3/1/2025#, 2), marzo2026 As String = F_Data.GetDataStandard(#3/1/2026#, 2)
+        Assert.Equal({marzo2026, marzo2026, marzo2025, marzo2025}, date_.ToArray())
+        ' the sub-areas, then 1/3/2025 as the card held it, twice
+        Assert.Equal("0181" & "00022542" & "00022542", String.Concat(carta.Area(2).Take(10).Select(Function(b) b.ToString("X2"))))
+    End Sub
+
+End Class

@@ -1,0 +1,345 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The cash machines, payment terminals and card readers (jobs 20 and 21) through their own
+''' screens and driver classes, each against its stand-in in stubs/ started with a journal and a
+''' data folder of the test's own. The screens are opened as their callers open them.
+''' </summary>
+Public Class SweepdevTests
+    Implements IDisposable
+
+    Private ReadOnly _cartella As String = Path.Combine(Path.GetTempPath(), "RetailSweepdev-" & Guid.NewGuid().ToString("N"))
+    Private _standIn As Process
+    Private ReadOnly _culturaDiPrima As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+    Private ReadOnly _culturaDiPrimaPredefinita As Globalization.CultureInfo = Globalization.CultureInfo.DefaultThreadCurrentCulture
+
+    Public Sub New()
+        Directory.CreateDirectory(_cartella)
+        ' behind the licence check: the test sets the state that the activation would set
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+        Operatore._codice = "OP001"
+        ' the culture the program is written for (its keypad writes the decimal comma), on every thread
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
+        Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Operatore._permessi = New Operatore._tipologiaOperatore
+        Thread.CurrentThread.CurrentCulture = _culturaDiPrima
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = _culturaDiPrimaPredefinita
+        If _standIn IsNot Nothing Then
+            If Not _standIn.HasExited Then _standIn.Kill()
+            _standIn.Dispose()
+        End If
+        Directory.Delete(_cartella, True)
+    End Sub
+
+    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a port, path or folder; returns the line it prints once ready.</summary>
+    Private Function AvviaSu(ByVal modo As String, ByVal bersaglio As String, Optional ByVal opzioni As String = "") As String
+        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(SweepdevTests).Assembly.CodeBase).LocalPath)
+        Do Until File.Exists(Path.Combine(cartella, "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe"))
+            cartella = Path.GetDirectoryName(cartella)
+        Loop
+        Dim exe As String = Path.Combine(cartella, "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe")
+        _standIn = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & bersaglio & """ """ & Giornale() & """ " & opzioni) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Return _standIn.StandardOutput.ReadLine()
+    End Function
+
+    ''' <summary>Starts the stand-in on a free port and returns the port.</summary>
+    Private Function Avvia(ByVal modo As String) As Integer
+        Dim riga As String = AvviaSu(modo, "0")
+        Return CInt(riga.Substring(riga.LastIndexOf(":"c) + 1))
+    End Function
+
+    Private Function Giornale() As String
+        Return Path.Combine(_cartella, "journal.jsonl")
+    End Function
+
+    Private Function RigheGiornale() As String()
+        If Not File.Exists(Giornale()) Then Return New String() {}
+        Using lettore As New StreamReader(New FileStream(Giornale(), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        End Using
+    End Function
+
+    ''' <summary>What the stand-in received, one string a request: the body of an HTTP request, else all it journaled.</summary>
+    Private Function Ricevuti() As String()
+        Return RigheGiornale().Select(Function(r)
+                                          Dim ricevuto = Newtonsoft.Json.Linq.JObject.Parse(r)("received")
+                                          If ricevuto.Type = Newtonsoft.Json.Linq.JTokenType.Object AndAlso ricevuto("body") IsNot Nothing Then Return CStr(ricevuto("body"))
+                                          Return ricevuto.ToString()
+                                      End Function).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on a UI thread of its own; every 100 ms each message box is read and
+    ''' answered (OK, or for a question the answer given); on each keypad the digits given are typed
+    ''' and confirmed. Returns the texts of the message boxes.
+    ''' </summary>
+    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal risposta As DialogResult = DialogResult.OK, Optional ByVal tastierino As String = "") As List(Of String)
+        Dim messaggi As New List(Of String)
+        Dim errore As Exception = Nothing
+        Dim fatto As New ManualResetEventSlim(False)
+        FiloDellInterfaccia().Add(Sub()
+                                      Using timer As New Windows.Forms.Timer With {.Interval = 100}
+                                          AddHandler timer.Tick, Sub()
+                                                                     For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
+                                                                         messaggi.Add(f._lblMessaggio.Text)
+                                                                         f.DialogResult = risposta
+                                                                     Next
+                                                                     For Each k As V006_CommonKeypad In Application.OpenForms.OfType(Of V006_CommonKeypad)().Where(Function(f) tastierino <> "" AndAlso f.Visible AndAlso Not f.IsDisposed).ToList()
+                                                                         For Each c As Char In tastierino
+                                                                             CType(k.Controls.Find(If(c = "."c, "_btnPunto", "_btn" & c), True)(0), Button).PerformClick()
+                                                                         Next
+                                                                         k._btnInvio.PerformClick()
+                                                                     Next
+                                                                 End Sub
+                                          timer.Start()
+                                          Try
+                                              azione()
+                                          Catch ex As Exception
+                                              errore = ex
+                                          End Try
+                                      End Using
+                                      fatto.Set()
+                                  End Sub)
+        Assert.True(fatto.Wait(TimeSpan.FromSeconds(25)), "the screen did not return")
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+        Return messaggi
+    End Function
+
+    Private Shared _azioniInterfaccia As Concurrent.BlockingCollection(Of Action)
+
+    ''' <summary>
+    ''' The one UI thread of these tests, as the program has one: Mono's WinForms timers and posted
+    ''' callbacks keep to the first UI thread, so every screen here runs on it, one action at a time.
+    ''' </summary>
+    Private Shared Function FiloDellInterfaccia() As Concurrent.BlockingCollection(Of Action)
+        If _azioniInterfaccia Is Nothing Then
+            _azioniInterfaccia = New Concurrent.BlockingCollection(Of Action)
+            Dim coda = _azioniInterfaccia
+            Dim t As New Thread(Sub()
+                                    For Each azione In coda.GetConsumingEnumerable()
+                                        azione()
+                                    Next
+                                End Sub)
+            t.IsBackground = True
+            t.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+        End If
+        Return _azioniInterfaccia
+    End Function
+
+    ''' <summary>Pumps the UI thread's messages until the condition holds or the seconds pass.</summary>
+    Private Shared Sub Attendi(ByVal condizione As Func(Of Boolean), Optional ByVal secondi As Integer = 10)
+        Dim fine As Date = Now.AddSeconds(secondi)
+        Do Until condizione() OrElse Now > fine
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' B065 from the main window's button (mode 1, no amount): the levels of the stand-in's pieces
+    ''' are shown; Incasso starts the collection, whose end is imported.
+    ''' </summary>
+    <Fact>
+    Public Sub CashDro_DalPannelloLivelliEIncasso()
+        _VG_CashDro_IpAddress = "127.0.0.1:" & Avvia("cashdro")
+        _VG_CashDro_UID = "admin"
+        _VG_CashDro_PWD = "segreta"
+        Dim totale As String = "", righe As String() = Nothing
+        Dim messaggi = Esegui(Sub()
+                                  Using form As New B065_DispositivoCashDro(Nothing, Nothing, 0D, 0D, 1, 0)
+                                      form.Show()
+                                      totale = form._lblTotale.Text
+                                      form._btnIncasso.PerformClick()
+                                      Attendi(Function() RigheGiornale().Any(Function(r) r.Contains("setOperationImported")))
+                                      form.Close()
+                                  End Using
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal(Format(1894D, "#,##0.00"), totale)
+        righe = RigheGiornale()
+        Assert.Contains(righe, Function(r) r.Contains("operation=startOperation") AndAlso r.Contains("type=16") AndAlso r.Contains("posuser=OP001"))
+        Assert.Contains(righe, Function(r) r.Contains("operation=setOperationImported"))
+    End Sub
+
+    ''' <summary>
+    ''' B068 from the main window's button (mode 1): the login carries the operator's number, a
+    ''' withdrawal typed on the keypad is asked, followed until paid out and acknowledged; the
+    ''' machine's state fills the coin levels.
+    ''' </summary>
+    <Fact>
+    Public Sub VNE_DalPannelloPrelievoDaTastierino()
+        _VG_VNEAutomaticCash_URL = "http://127.0.0.1:" & Avvia("vne") & "/selfcashapi"
+        Operatore._codice = "RAD001OP00000042"
+        Operatore._permessi.CASHKEEPER_EMISSIONE = True
+        Operatore._permessi.CASHKEEPER_VEDICONTENUTO = True
+        Dim monete As String = "", erogato As String = ""
+        Dim messaggi = Esegui(Sub()
+                                  Using form As New B068_DispositivoVNEAutomaticCash(Nothing, Nothing, 0, 0, 1, 0)
+                                      form.Show()
+                                      form._btnCMD_10.PerformClick()
+                                      Attendi(Function() Ricevuti().Contains("{""tipo"":12}") AndAlso form._lblCoinSubTot.Text <> "")
+                                      monete = form._lblCoinSubTot.Text
+                                      form.Close()
+                                  End Using
+                              End Sub, tastierino:="12.5")
+        Assert.Empty(messaggi)
+        Dim ricevuto = Ricevuti()
+        Assert.Contains("{""tipo"":40,""opName"":42}", ricevuto)
+        Assert.Contains("{""tipo"":10,""importo"":1250,""taglio"":""all""}", ricevuto)
+        Assert.Contains("{""tipo"":41}", ricevuto)
+        ' 50 coins of each value (194,00) less the 2,00 and 0,50 coins of the 12,50 paid out with a 10,00 note
+        Assert.Equal(Format(191.5D, "0.00") & " €", monete)
+    End Sub
+
+    ''' <summary>
+    ''' B064 from the main window's button (mode 1) on the CKeeperLibV2 stand-in: 20,00 taken in lands
+    ''' as one 20 note in the recycler, 20,00 paid out takes it back; a second payout finds no cash.
+    ''' </summary>
+    <Fact>
+    Public Sub CashKeeper_DalPannelloIncassoEdEmissione()
+        Dim registro As String = Path.Combine(_cartella, "ckeeper.log")
+        Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", registro)
+        _VG_CashKeeper_HostIP = "127.0.0.1"
+        _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
+        Operatore._permessi.CASHKEEPER_EMISSIONE = True
+        Dim dopoIncasso As String = "", totaleBanconote As String = "", dopoEmissione As String = ""
+        Try
+            Assert.True(B064_DispositivoCustomCashKeeper.STARTUP_DEVICE())
+            Dim messaggi = Esegui(Sub()
+                                      Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
+                                          form.Show()
+                                          form._btnIncassa.PerformClick()
+                                          dopoIncasso = form._lbl_02000_VALORE.Text
+                                          totaleBanconote = form._lblTotBanconote.Text
+                                          form._btnEmetti.PerformClick()
+                                          dopoEmissione = form._lbl_02000_VALORE.Text
+                                          form._btnEmetti.PerformClick()
+                                          form.Close()
+                                      End Using
+                                  End Sub, tastierino:="20")
+            Assert.Equal({"Emissione non riuscita."}, messaggi.ToArray())
+        Finally
+            B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
+            _ClassCashKeeper = Nothing
+            Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Nothing)
+        End Try
+        Assert.Equal("1", dopoIncasso)
+        Assert.Equal(GestioneMatematica.stdFRM(20), totaleBanconote)
+        Assert.Equal("0", dopoEmissione)
+        Dim comandi = File.ReadAllLines(registro).Select(Function(r) r.Substring(r.IndexOf(" "c) + 1)).ToArray()
+        Assert.Equal({"Connect 127.0.0.1:8001", "Totalize 2000", "Pay 2000", "Pay 2000", "Disconnect"}, comandi)
+    End Sub
+
+    ''' <summary>
+    ''' B066 as the receipt opens it for a cash payment of 12,50 (mode 0) on the CashGuard stand-in:
+    ''' the customer puts in 10,00 and 5,00, the machine reports them, and once they cover the
+    ''' receipt the screen passes the amount due and closes the receipt's cash transaction.
+    ''' </summary>
+    <Fact>
+    Public Sub CashGuard_PagamentoDelloScontrino()
+        Dim cassetta As String = Path.Combine(_cartella, "cashguard-payin.txt")
+        Environment.SetEnvironmentVariable("CASHGUARD_PAYIN", cassetta)
+        Dim scontrino As A012_Scontrino = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(A012_Scontrino)), A012_Scontrino)
+        GC.SuppressFinalize(scontrino)
+        scontrino._trigger_TransazioneCashGuardAperta = True
+        Dim versato As String = "", cambio As String = "", livello As Integer, comandi As String = "", master As String = "", info As String = "", messaggio As String = ""
+        Try
+            Dim messaggi = Esegui(Sub()
+                                      Assert.True(B066_DispositivoCashGuard.STARTUP_DEVICE())
+                                      Using form As New B066_DispositivoCashGuard(scontrino, Nothing, 0, 0, 0, 1250)
+                                          AddHandler form.Shown, Sub() File.AppendAllText(cassetta, "1000" & vbLf & "500" & vbLf)
+                                          form.ShowDialog()
+                                          versato = form._lblDEPOSITO.Text
+                                          cambio = form._lblCAMBIO.Text
+                                      End Using
+                                      DirectCast(_ClassCashGuard, cgactivexapi._clsCashGuard).infoCG(livello, comandi, master, info, messaggio)
+                                  End Sub)
+            Assert.Empty(messaggi)
+        Finally
+            B066_DispositivoCashGuard.TERMINATE_DEVICE()
+            Environment.SetEnvironmentVariable("CASHGUARD_PAYIN", Nothing)
+        End Try
+        Assert.False(scontrino._trigger_TransazioneCashGuardAperta)
+        Assert.Equal(GestioneMatematica.stdFRM(15), versato)
+        Assert.Equal(GestioneMatematica.stdFRM(-2.5D), cambio)
+        ' the machine keeps the 12,50 due
+        Assert.Equal(1250, livello)
+    End Sub
+
+    ''' <summary>
+    ''' B060 as the main window opens it for the device's management (mode 1) on the Glory stand-in:
+    ''' the status, the inventory of the pieces held (shown by value and in total) and the event
+    ''' registration to this machine bring it to IDLE, ready for an operation.
+    ''' </summary>
+    <Fact>
+    Public Sub Glory_DalPannelloInventario()
+        _VG_GLORYCashEVO_WebServiceURL = "http://127.0.0.1:" & Avvia("glory") & "/axis2/services/BrueBoxService"
+        _VG_GLORYCashEVO_ApplicationMode = "127.0.0.1"
+        Operatore._permessi.GLORYCASHEVO_INVENTARIO = True
+        Dim scontrino As A012_Scontrino = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(A012_Scontrino)), A012_Scontrino)
+        GC.SuppressFinalize(scontrino)
+        Dim stato As Integer, guida As String = "", totale As String = "", monete As String = "", pezzi500 As String = ""
+        Dim messaggi = Esegui(Sub()
+                                  ' as the receipt keeps it: created once, hidden between operations, never closed
+                                  Dim form As New B060_DispositivoGloryCashEVO(scontrino, Nothing, 0D, 0D, 1, 0)
+                                  ' the web service's replies come back on this window's thread (Mono posts the
+                                  ' WinForms context to the first UI thread of the process, an earlier test's)
+                                  Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
+                                  SynchronizationContext.SetSynchronizationContext(New ContestoDellaFinestra(form))
+                                  form.Show()
+                                  Attendi(Function() form.statoController = 11 AndAlso form._guidance = "IDLE", 15)
+                                  stato = form.statoController
+                                  guida = form._guidance
+                                  totale = form._lblTotale.Text
+                                  monete = form._lblTotMonete.Text
+                                  pezzi500 = form._lblCount_00500.Text
+                                  form.Visible = False
+                                  ' the event listener lives as long as the program; here it is stopped while this
+                                  ' window's thread still answers its trace calls
+                                  Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), Thread)
+                                  ascolto.Abort()
+                                  Attendi(Function() Not ascolto.IsAlive, 5)
+                                  Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = True
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal(11, stato)
+        Assert.Equal("IDLE", guida)
+        ' the stand-in holds 50 coins of each value and 20 notes of 5, 10, 20 and 50
+        Assert.Equal(Format(1894D, "#,##0.00"), totale)
+        Assert.Equal(Format(194D, "#,##0.00"), monete)
+        Assert.Equal("20", pezzi500)
+        Dim ricevuto = Ricevuti()
+        Assert.Contains(ricevuto, Function(r) r.Contains("<InventoryRequest"))
+        Assert.Contains(ricevuto, Function(r) r.Contains("<RegisterEventRequest") AndAlso r.Contains("<Url>127.0.0.1</Url>") AndAlso r.Contains("<Port>55561</Port>"))
+    End Sub
+
+    ''' <summary>Posts to the thread of the window given, as the WinForms context does in a program with one UI thread.</summary>
+    Private NotInheritable Class ContestoDellaFinestra
+        Inherits SynchronizationContext
+        Private ReadOnly _finestra As Control
+        Public Sub New(ByVal finestra As Control)
+            _finestra = finestra
+        End Sub
+        Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
+            _finestra.BeginInvoke(d, state)
+        End Sub
+        Public Overrides Sub Send(ByVal d As SendOrPostCallback, ByVal state As Object)
+            _finestra.Invoke(d, state)
+        End Sub
+        Public Overrides Function CreateCopy() As SynchronizationContext
+            Return Me
+        End Function
+    End Class
+
+End Class

@@ -1,0 +1,323 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The sweep of the sales jobs (3, 4, 5) in the running program: the start behind the licence
+''' check (mainModule.AvvioApplicazione, as StartTests starts it) on a copy of the install root,
+''' the login through A005, then the main window's own receipt (A012_Scontrino1) and login button.
+''' stubs/SqlServerStandIn answers from a data folder of the test's own (the start data of
+''' stubs/SqlServerStandIn/data plus the answers each test writes); the fiscal printer is the
+''' EPSON FPMATE file driver, its command folder watched by stubs/DeviceStandIns in folder mode.
+''' </summary>
+Public Class SweepsalesTests
+    Implements IDisposable
+
+    Private ReadOnly _radiceRepo As String
+    Private ReadOnly _radice As String = Path.Combine(Path.GetTempPath(), "RetailSweepsales-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _dati As String
+    Private ReadOnly _comandi As String
+    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
+    Private ReadOnly _processi As New List(Of Process)
+    Private ReadOnly _messaggi As New List(Of String)
+
+    Public Sub New()
+        _radiceRepo = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(SweepsalesTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
+        Copia(Path.Combine(_radiceRepo, "003_Retail", "install"), _radice)
+        _dati = Path.Combine(_radice, "dati")
+        Copia(Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "data"), _dati)
+        _comandi = Path.Combine(_radice, "FPMate", "Comandi") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(_comandi)
+        Dim cartellaLavoro As String = Path.Combine(_radice, "bin", "Retail")
+        Directory.CreateDirectory(cartellaLavoro)
+        Directory.SetCurrentDirectory(cartellaLavoro)
+        ' the workstation's devices: the fiscal printer EPSON FPMATE on the command folder
+        Dati("SP_REGISTRATORI_MISCONF_POSTAZIONE", "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
+             """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}")
+        Dati("SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":false}}")
+        Dati("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}")
+        Dati("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}")
+        Dati("SP_NEW_TURNI_SELECT_PREDEFINITO", "{""output"":{""@codTurno"":""T1"",""@denominazione"":""PRANZO""}}")
+        Dati("SP_LEGGI_CONTO", Conto())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.SetCurrentDirectory(_cartellaIniziale)
+        For Each p As Process In _processi
+            If Not p.HasExited Then p.Kill()
+            p.Dispose()
+        Next
+        Directory.Delete(_radice, True)
+    End Sub
+
+    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
+        Directory.CreateDirectory(destinazione)
+        For Each f As String In Directory.GetFiles(origine)
+            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
+        Next
+        For Each d As String In Directory.GetDirectories(origine)
+            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    ''' <summary>Writes the stand-in's answer for a procedure (read again at every call).</summary>
+    Private Sub Dati(ByVal procedura As String, ByVal json As String)
+        File.WriteAllText(Path.Combine(_dati, procedura & ".json"), json)
+    End Sub
+
+    Private Function Avvia(ByVal exe As String, ByVal argomenti As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & argomenti) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        _processi.Add(p)
+        Return p.StandardOutput.ReadLine()
+    End Function
+
+    ''' <summary>
+    ''' Starts the stand-ins and the program behind the licence check. The login form is answered
+    ''' with the first name and the password, each message box is read and confirmed; once the
+    ''' main window shows (and no dialog is open) passo runs step by step (1, 2, ...) on a timer
+    ''' of its own until it returns False, and the program's message loop ends.
+    ''' </summary>
+    Private Sub Esegui(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal password As Func(Of String) = Nothing)
+        Dim riga As String = Avvia(Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"), "0 """ & _dati & """")
+        Avvia(Path.Combine(_radiceRepo, "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe"), "folder """ & _comandi & """ """ & Path.Combine(_radice, "fpmate.jsonl") & """ --output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out")
+        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
+        xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+        mainModule.CaricaImpostazioni()
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+        Guardian._HandycapProgramma = False
+
+        Dim n As Integer = 0, fatto As Boolean = False
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(
+            Sub()
+                ' two timers: Mono does not raise a timer's Tick again while its handler runs,
+                ' so the dialogs a step opens are answered by the other one
+                Using osservatore As New Windows.Forms.Timer With {.Interval = 150}, attore As New Windows.Forms.Timer With {.Interval = 300}
+                    AddHandler osservatore.Tick,
+                        Sub()
+                            For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToList()
+                                If TypeOf f Is V030_CommonMessageViewer Then
+                                    _messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
+                                    f.DialogResult = DialogResult.OK
+                                ElseIf TypeOf f Is A005_LogForm Then
+                                    Dim login As A005_LogForm = CType(f, A005_LogForm)
+                                    If Not login.Enabled Then Continue For
+                                    login._lstNomeUtente.SelectedIndex = 0
+                                    login._txtPassword.Text = If(password Is Nothing, "1234", password())
+                                    ' posted, so that a box the login shows is answered by this timer
+                                    login.BeginInvoke(New MethodInvoker(AddressOf login._btnEntra.PerformClick))
+                                End If
+                            Next
+                        End Sub
+                    AddHandler attore.Tick,
+                        Sub()
+                            Dim principale As A010_Principale = Application.OpenForms.OfType(Of A010_Principale)().FirstOrDefault()
+                            If fatto OrElse principale Is Nothing OrElse Not principale.Visible Then Exit Sub
+                            If Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Visible AndAlso x.Modal) Then Exit Sub
+                            Try
+                                n += 1
+                                fatto = Not passo(principale, n)
+                            Catch ex As Exception
+                                errore = ex
+                                fatto = True
+                            End Try
+                            If fatto Then attore.Stop() : Application.ExitThread()
+                        End Sub
+                    osservatore.Start()
+                    attore.Start()
+                    Try
+                        mainModule.AvvioApplicazione(False)
+                    Catch ex As Exception
+                        errore = ex
+                    End Try
+                End Using
+            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the program did not get through its steps")
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+    End Sub
+
+    ''' <summary>The stand-in's journal lines that call the procedure (or text key).</summary>
+    Private Function Chiamate(ByVal chiave As String) As String()
+        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""key"":""" & chiave & """")).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
+    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
+        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
+    End Sub
+
+    ''' <summary>Types a code into the receipt's article box and presses Enter.</summary>
+    Private Shared Sub Scansiona(ByVal scontrino As A012_Scontrino, ByVal codice As String)
+        scontrino._txtCodArticolo.Text = codice
+        Evento(scontrino._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+    End Sub
+
+    ''' <summary>The article SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE finds for the barcode read.</summary>
+    Private Shared Function Articolo(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
+        Return "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""]," &
+               """rows"":[[""" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false]]}]}"
+    End Function
+
+    ''' <summary>A row of the open bill as SP_LEGGI_CONTO returns it (the row the program wrote).</summary>
+    Private Shared Function Riga(ByVal id As Integer, ByVal codice As String, ByVal descrizione As String, ByVal quantita As String, ByVal prezzo As String) As String
+        Return "[" & id & ",""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null," & id & ",""L1"",false,0,null,null,null]"
+    End Function
+
+    Private Shared Function Conto(ParamArray righe As String()) As String
+        Return "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
+               """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[" & String.Join(",", righe) & "]}]," &
+               """output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}"
+    End Function
+
+    ''' <summary>
+    ''' The fiscal receipt's rows as SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO returns
+    ''' them: the device, the receipt's totals and payments, one article per row.
+    ''' </summary>
+    Private Function Scontrino(ByVal totale As String, ParamArray articoli As String()) As String
+        Dim righe = articoli.Select(Function(a) "[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2,0," & totale & ",0,0," & totale & ",0,true,"""",1," & a & ",10,0,false]")
+        Return "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""," &
+               """VARIAZIONESUTOT:decimal(18,2)"",""TOTALESCONTRINO:decimal(18,2)"",""PAGTICKET:decimal(18,2)"",""PAGCREDITO:decimal(18,2)"",""PAGCONTANTE:decimal(18,2)"",""RESTOTICKET:decimal(18,2)"",""SCONTRINOFINALE:bit"",""ANNULLORESO:nvarchar(50)"",""REPARTO:int""," &
+               """DESCRIZIONE:nvarchar(1000)"",""PREZZO:decimal(18,2)"",""QUANTITA:decimal(18,3)"",""PRZQTA:decimal(18,2)"",""IVA:decimal(18,2)"",""VALORESCOMAG:decimal(18,2)"",""NONFISCALE:bit""],""rows"":[" & String.Join(",", righe) & "]}],""output"":{""@ultimoScontrinoSet"":true}}"
+    End Function
+
+    ''' <summary>Waits up to ten seconds for the fiscal printer's stand-in to take a command file with the text.</summary>
+    Private Function Stampato(ByVal testo As String) As String
+        Dim giornale As String = Path.Combine(_radice, "fpmate.jsonl")
+        Dim fine As Date = Now.AddSeconds(10)
+        Do
+            If File.Exists(giornale) Then
+                Using lettore As New StreamReader(New FileStream(giornale, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                    Dim ricevuto As String = String.Concat(lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
+                    If ricevuto.Contains(testo) OrElse Now > fine Then Return ricevuto
+                End Using
+            ElseIf Now > fine Then
+                Return ""
+            End If
+            Thread.Sleep(100)
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' Jobs 4 and 5 on the main window's receipt: an unknown barcode is refused with its message;
+    ''' ACQUA (1.50) is read, then CAFFE (1.20) with quantity 2 typed on the keypad first. Each is
+    ''' written to the open bill with the price found and the quantity typed, and the bill's total
+    ''' is worked out from its rows (1.50 + 2 x 1.20 = 3.90). Closing the bill asks for a receipt
+    ''' number, stores the receipt under it with the default cash payment in one transaction,
+    ''' records the last sale with that total, and prints the receipt through Plancia on the EPSON
+    ''' FPMATE driver: its command file reaches the printer's stand-in.
+    ''' </summary>
+    <Fact>
+    Public Sub Scontrino_DueArticoliVenduti_ContoChiusoEStampato()
+        Dati("SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}")
+        Dati("SP_SELECT_IS_IVAESENTE_BY_BARCODE_BUONI_PASTO", "{""output"":{""@isEsente"":false}}")
+        Dati("SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}")
+        Dati("SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}")
+        Dati("SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
+        Dati("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.90", """1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,1.50,1,1.50", """1" & "CAFFE".PadLeft(25, "0"c) & """,1.20,2,2.40"))
+        Dim totale As Decimal, righe As Integer, avvisi As Integer
+        Esegui(Function(principale, n)
+                   Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
+                   Select Case n
+                       Case 1
+                           avvisi = _messaggi.Count
+                           Dati("SP_CHECK_BARCODE_EDICOLA", "{""output"":{""@rows"":0,""@isEdicola"":false,""@isVenditaAPeso"":false,""@pesoArticoloVenditaAPeso"":0,""@codArticoloVenditaAPeso"":""""}}")
+                           Scansiona(scontrino, "8009")
+                       Case 2
+                           Dati("SP_CHECK_BARCODE_EDICOLA", "{""output"":{""@rows"":1,""@isEdicola"":false,""@isVenditaAPeso"":false,""@pesoArticoloVenditaAPeso"":0,""@codArticoloVenditaAPeso"":""""}}")
+                           Dati("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A001", "ACQUA NATURALE", "1.50"))
+                           Dati("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}")
+                           Dati("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50")))
+                           Scansiona(scontrino, "8001")
+                       Case 3
+                           Dati("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A002", "CAFFE", "1.20"))
+                           Dati("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":2},""rowsAffected"":1}")
+                           Dati("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50"), Riga(2, "A002", "CAFFE", "2", "1.20")))
+                           scontrino._txtTastierinoOutput.Text = "2"
+                           Scansiona(scontrino, "8002")
+                           totale = scontrino.TOTCONTO
+                           righe = scontrino._gridDataNEW.Rows.Count
+                       Case 4
+                           Evento(scontrino._btnChiudiConto, "OnClick", EventArgs.Empty)
+                           Return False
+                   End Select
+                   Return True
+               End Function)
+
+        ' (the main window's keyboard timer calls the Win32 GetAsyncKeyState, which Mono lacks: its box is the start's, not the receipt's)
+        Assert.Equal({Localizzazione._DG("88880537")}, _messaggi.Skip(avvisi).Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToArray())
+        Assert.Equal(2, righe)
+        Assert.Equal(3.9D, totale)
+        Dim scritture As String() = Chiamate("SP_SCRIVI_CONTO")
+        Assert.Equal(2, scritture.Length)
+        Assert.Contains("""name"":""@codarticolo"",""type"":""nchar(16)"",""out"":false,""value"":""A001""", scritture(0))
+        Assert.Contains("""name"":""@prezzounitario"",""type"":""decimal(18,9)"",""out"":false,""value"":1.500000000", scritture(0))
+        Assert.Contains("""name"":""@prezzounitario"",""type"":""decimal(18,9)"",""out"":false,""value"":1.200000000", scritture(1))
+        Dim quantita As String = Chiamate("SP_UPDATE_QTA_RIGA").Single()
+        Assert.Contains("""name"":""@IDRiga"",""type"":""bigint"",""out"":false,""value"":2", quantita)
+        Assert.Contains("""value"":2.000000000", quantita)
+        Dim chiusura As String = Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single()
+        Assert.Contains("""value"":""RET0000000000042""", chiusura)
+        Assert.Contains("""name"":""@codPagamento"",""type"":""nchar(16)"",""out"":false,""value"":""CON""", chiusura)
+        Assert.Contains("""tran"":", chiusura)
+        Dim ultimaVendita As String = Chiamate("INSERT.ULTIMAVENDITA").Single()
+        Assert.Contains("""name"":""@totale"",""type"":""decimal(10,9)"",""out"":false,""value"":3.900000000", ultimaVendita)
+        Assert.Single(Chiamate("SP_ERASE_CONTO"))
+        Dim ricevuto As String = Stampato("printRecTotal")
+        Assert.Contains("printRecItem|1|ACQUA NATURALE|1.000|1.50|1|1", ricevuto)
+        Assert.Contains("printRecItem|1|CAFFE|2.000|1.20|1|1", ricevuto)
+        Assert.Contains("printRecTotal|1|Pagamento Contanti|3.90|", ricevuto)
+    End Sub
+
+    ''' <summary>
+    ''' Job 3, the operator change from the main window's login button: the operator is logged out
+    ''' (no code while the login form is open), a wrong password is refused by the database with its
+    ''' message and the form stays open; the right one logs the operator in again, with the name
+    ''' chosen and the password typed sent each time.
+    ''' </summary>
+    <Fact>
+    Public Sub Login_CambioOperatore_PasswordErrataRifiutata()
+        Dim tentativi As Integer = 0, codiceDuranteIlLogin As String = Nothing, avvisi As Integer
+        Dim password As Func(Of String) =
+            Function()
+                tentativi += 1
+                Select Case tentativi
+                    Case 2
+                        codiceDuranteIlLogin = Operatore._codice
+                        Return "0000"
+                    Case 3
+                        Dati("SP_LOGIN_UTENTE", "{""output"":{""@CODOPERATORE"":""OP002"",""@CODTIPOLOGIAOPERATORE"":""ADMIN"",""@CODAZIENDA"":""001"",""@LOGGATO"":true}}")
+                End Select
+                Return "1234"
+            End Function
+        Esegui(Function(principale, n)
+                   If n = 1 Then
+                       avvisi = _messaggi.Count
+                       Dati("SP_LOGIN_UTENTE", "{""output"":{""@LOGGATO"":false}}")
+                       principale._pbp_LOGIN_Click(Nothing, Nothing)
+                   End If
+                   Return n < 2
+               End Function, password)
+
+        Assert.Equal(3, tentativi)
+        Assert.Equal("", codiceDuranteIlLogin)
+        Assert.Equal({Localizzazione._DG("88880508")}, _messaggi.Skip(avvisi).Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToArray())
+        Assert.Equal("OP002", Operatore._codice.Trim())
+        Assert.True(Operatore._connesso)
+        Dim accessi As String() = Chiamate("SP_LOGIN_UTENTE")
+        Assert.Equal(3, accessi.Length)
+        Assert.Contains("""name"":""@PASSWORD"",""type"":""varchar(20)"",""out"":false,""value"":""0000""", accessi(1))
+        Assert.Contains("""name"":""@PASSWORD"",""type"":""varchar(20)"",""out"":false,""value"":""1234""", accessi(2))
+        Assert.All(accessi, Sub(a) Assert.Contains("""name"":""@UTENTE"",""type"":""varchar(100)"",""out"":false,""value"":""AMMINISTRATORE""", a))
+    End Sub
+
+End Class
