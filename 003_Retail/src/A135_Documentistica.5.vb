@@ -254,6 +254,8 @@ Partial Public Class A135_Documentistica
 
             Dim STrans As SqlClient.SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(CNS, STrans, "SP_NEWDOCUMENTI_SELECT_INTESTAZIONI_DOCUMENTI", pr, TABELLA)
+            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
+            _dgv_intestazioni.DataSource = Nothing : _dgv_intestazioni.DataSource = TABELLA
 
             Dim _cnt As DataGridViewColumn
 

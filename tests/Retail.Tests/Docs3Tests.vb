@@ -1,0 +1,217 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' Issue 11, job 16 (documents): A135 opened as A010's OPEN_ method builds it, its invoice's
+''' header saved, and what reached stubs/SqlServerStandIn read from its journal.
+''' </summary>
+Public Class Docs3Tests
+    Implements IDisposable
+
+    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailDocs3-" & Guid.NewGuid().ToString("N"))
+    Private _server As Process
+
+    Public Sub New()
+        Directory.CreateDirectory(_dati)
+        ' behind the licence check: the test sets the state that the activation would set
+        Guardian._Versione = Guardian.Versioni.Enterprise
+        Guardian._TempoResiduo = 365
+        AppParameters._radiceCodiceEntita = "RAD"
+        AppParameters._radiceAzienda = "001"
+        Operatore._codice = "OP001"
+        ' what the start loads: no vending machine configured
+        Libreria_Impostazioni._VG_VENDING_MACHINES_LISTA = New listsOFVendingMachine
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _server IsNot Nothing Then
+            If Not _server.HasExited Then _server.Kill()
+            _server.Dispose()
+        End If
+        Directory.Delete(_dati, True)
+    End Sub
+
+    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
+    Private Sub AvviaServer(ParamArray risposte As String())
+        For i As Integer = 0 To risposte.Length - 1 Step 2
+            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
+        Next
+        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(Docs3Tests).Assembly.CodeBase).LocalPath)
+        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
+            cartella = Path.GetDirectoryName(cartella)
+        Loop
+        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
+        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _server.StandardOutput.ReadLine()
+        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
+    End Sub
+
+    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
+    Private Function Chiamate(ByVal procedura As String) As String()
+        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on a UI thread of its own; every 200 ms each message box is read and
+    ''' confirmed, each report window closed and the other open windows handed to 'altre' (a
+    ''' dialog the action opened). Returns the messages' texts.
+    ''' </summary>
+    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal altre As Action(Of Form) = Nothing) As List(Of String)
+        Dim messaggi As New List(Of String)
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                ' Mono posts a BackgroundWorker's completion to the process's first UI thread, long gone
+                                ' when tests run in turn: this thread's own context takes it instead (each new control
+                                ' would put Mono's back unless AutoInstall is off; it is restored below)
+                                Dim ancora As New Control()
+                                ancora.CreateControl()
+                                WindowsFormsSynchronizationContext.AutoInstall = False
+                                SynchronizationContext.SetSynchronizationContext(New ContestoDelThread(ancora))
+                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
+                                    AddHandler timer.Tick, Sub()
+                                                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                   If TypeOf f Is V030_CommonMessageViewer Then
+                                                                       messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
+                                                                       f.DialogResult = DialogResult.OK
+                                                                   ElseIf TypeOf f Is NuovaReportViewer Then
+                                                                       f.Close()
+                                                                   ElseIf altre IsNot Nothing AndAlso f.Visible Then
+                                                                       altre(f)
+                                                                   End If
+                                                               Next
+                                                           End Sub
+                                    timer.Start()
+                                    Try
+                                        azione()
+                                    Catch ex As Exception
+                                        errore = ex
+                                    Finally
+                                        WindowsFormsSynchronizationContext.AutoInstall = True
+                                    End Try
+                                End Using
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the screen did not return: " & String.Join(" | ", messaggi))
+        If errore IsNot Nothing Then Throw New Exception("error on the UI thread: " & String.Join(" | ", messaggi), errore)
+        Return messaggi
+    End Function
+
+    ''' <summary>A UI thread's synchronization context: posts run on the thread of the given control.</summary>
+    Private NotInheritable Class ContestoDelThread
+        Inherits SynchronizationContext
+        Private ReadOnly _ancora As Control
+        Public Sub New(ByVal ancora As Control)
+            _ancora = ancora
+        End Sub
+        Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
+            _ancora.BeginInvoke(d, state)
+        End Sub
+        Public Overrides Sub Send(ByVal d As SendOrPostCallback, ByVal state As Object)
+            _ancora.Invoke(d, state)
+        End Sub
+        Public Overrides Function CreateCopy() As SynchronizationContext
+            Return Me
+        End Function
+    End Class
+
+    ''' <summary>Calls a private method of the screen, as its control's event does.</summary>
+    Private Shared Sub Chiama(ByVal schermo As Object, ByVal metodo As String, ParamArray argomenti As Object())
+        schermo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(schermo, argomenti)
+    End Sub
+
+    ''' <summary>One merchant, the default, as SP_ESERCENTE_CARICADATI gives it (listOfEsercenti reads every column).</summary>
+    Private Shared Function Esercente(ByVal codice As String) As String
+        Dim colonne As String() = ("ISDEFAULT CODICE_AZIENDA PERSONA_GIURIDICA DA_PAESE_ASSEGNANTE DA_CODICE DA_CFISCALE DA_DENOMINAZIONE DA_COGNOME DA_NOME DA_TITOLO DA_EORI_CODE DA_REGIME_FISCALE " &
+            "DA_IBAN DA_INDIRIZZO DA_COMUNE DA_PROV DA_NUMCIVICO DA_CAP DA_NAZIONE DA_TELEFONO DA_FAX DA_MAIL FE_CODICE FE_PAESE_ASSEGNANTE FE_SEZIONALE FE_SEZIONALE_TIPO FE_PATH_XML_FILE " &
+            "FE_DIVIDI_GG REA_ENABLED REA_UFFICIOCODE REA_NUMERO REA_CAPSOC REA_SOCIOUNICO REA_STATOLIQ SO_ENABLED SO_CAP SO_COMUNE SO_INDIRIZZO SO_NAZIONE SO_NUMCIVICO SO_PROV RF_ENABLED " &
+            "RF_PERSONA_GIURIDICA RF_CFISCALE RF_CODICE RF_COGNOME RF_DENOMINAZIONE RF_EORICODE RF_PAESE_ASSEGNANTE RF_NOME RF_TITOLO PEC_ENABLED PEC_BCC_ENABLED PEC_MAIL_ADE PEC_MAIL_ESERCENTE " &
+            "PEC_PORTA PEC_PWD PEC_SMTP PEC_USR PEC_INVIA_A_INTERMEDIARIO SE_ENABLED SE_PERSONA_GIURIDICA SE_CFISCALE SE_CODICE SE_COGNOME SE_DENOMINAZIONE SE_EORICODE SE_PAESE_ASSEGNANTE SE_NOME " &
+            "SE_TITOLO SEM_ENABLED SEM_TIPOSOGGETTO ELIMINATO CODE FE_MAIL FE_TELEFONO FE_TIPOCARTELLA HO_ENABLED HO_URL HO_USR HO_PWD HO_IV HO_AZIENDA NF_CODICE").Split(" "c)
+        Dim valori As New Dictionary(Of String, String) From {
+            {"ISDEFAULT", "true"}, {"PERSONA_GIURIDICA", "true"}, {"FE_SEZIONALE_TIPO", "true"}, {"RF_PERSONA_GIURIDICA", "true"}, {"SE_PERSONA_GIURIDICA", "true"}, {"PEC_PORTA", "0"},
+            {"REA_CAPSOC", "0"}, {"DA_REGIME_FISCALE", """RF01"""}, {"REA_SOCIOUNICO", """SU"""}, {"REA_STATOLIQ", """LN"""}, {"SEM_TIPOSOGGETTO", """CC"""}, {"FE_TIPOCARTELLA", """SA"""},
+            {"CODICE_AZIENDA", """001"""}, {"CODE", """" & codice & """"}, {"DA_DENOMINAZIONE", """BAR CENTRALE SRL"""}, {"DA_CODICE", """01234567890"""}, {"FE_SEZIONALE", """/A"""},
+            {"DA_PAESE_ASSEGNANTE", """IT"""}, {"DA_NAZIONE", """IT"""}}
+        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
+            If(c.Contains("ENABLED") OrElse c = "FE_DIVIDI_GG" OrElse c = "ELIMINATO" OrElse c = "PEC_INVIA_A_INTERMEDIARIO", "false", """"""))))
+        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
+    End Function
+
+    ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (A135 reads every column): an Italian company.</summary>
+    Private Shared Function Cliente(ByVal denominazione As String) As String
+        Dim colonne As String() = ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO CODICEPAGAMENTO VIA IBAN IBANDESC WEB " &
+            "SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE TIPOLOGIECLIENTI INORDINE NONINAUTOMATICO NOTE DATADINASCITA SESSOM PROFESSIONE VARIAZIONESUESENTI PERSONAFISICA " &
+            "SOGGETTONONOBBLIGATOFE PAESEASSEGNANTE NUMEROCIVICO NAZIONE CODICEDESTINATARIO CODICECONDIZIONEPAGAMENTO CODICEMODALITAPAGAMENTO SPECIFICASTABILEORGANIZZAZIONE " &
+            "STAORG_VIA STAORG_NUMEROCIVICO STAORG_NOMECOMUNE STAORG_CAP STAORG_PROVINCIA STAORG_NAZIONE SPECIFICARAPPRESENTANTEFISCALE RAPFIS_DENOMINAZIONE RAPFIS_COGNOME RAPFIS_NOME RAPFIS_IDCODICE RAPFIS_NAZIONE ASSOCIAZIONE").Split(" "c)
+        Dim valori As New Dictionary(Of String, String) From {
+            {"DENOMINAZIONE", """" & denominazione & """"}, {"NAZIONE", """IT"""}, {"PAESEASSEGNANTE", """IT"""}, {"DATADINASCITA", """2000-01-01"""},
+            {"CODICECONDIZIONEPAGAMENTO", """TP02"""}, {"CODICEMODALITAPAGAMENTO", """MP01"""}}
+        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
+            If({"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE"}.Contains(c), "false", """"""))))
+        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
+    End Function
+
+    ''' <summary>
+    ''' Job 16, documents (A135, H01): 'FATTURA' lists the invoices (type 2); the invoice's row
+    ''' clicked (its customer and totals loaded) and a new number typed in it, the header is saved
+    ''' with the row's code and date for the default merchant, and the row keeps the new number.
+    ''' </summary>
+    <Fact>
+    Public Sub Documentistica_Fattura_NumeroSalvato()
+        AvviaServer("SP_ESERCENTE_CARICADATI", Esercente("E01"),
+                    "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""],[27,""10%""]]}]}",
+                    "SP_NEWDOCUMENTI_SELECT_INTESTAZIONI_DOCUMENTI", "{""results"":[{""columns"":[""CODICE"",""PAGATO:bit"",""NUMERO:int"",""SEZIONALE"",""GG"",""MM"",""AA:int"",""CLIENTE"",""codiceCLI"",""TIPOSEZIONALE:bit""]," &
+                        """rows"":[[""DOC0000000000077"",false,7,""/A"",""05"",""02"",2024,""ROSSI MARIO"",""CLI001"",true]]}]}",
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI MARIO SRL"),
+                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MI""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                    "SP_FATTURA_NOTE_DI_CREDITO_RETURN", "{""output"":{""@numOUT"":""""}}",
+                    "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_STORICO", "{""output"":{""@importoTotaleDocumento"":""122.00"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoNettoDocumento"":""100.0000""," &
+                        """@variazioneMerceSuTotale"":""0.0000"",""@importoLordoDocumento"":""122.00"",""@importoPagamento"":""122.00""}}",
+                    "SP_NEWDOCUMENTI_SELECT_CORPO_DOCUMENTI", "{""output"":{""@CAUSALE"":"""",""@DENCAUSALE"":""""}}",
+                    "SP_NEWDOCUMENTI_UPDATE_INTESTAZIONE_DOCUMENTO", "{""output"":{""@esito"":true}}")
+        ' what the start loads (mainModule.AvvioApplicazione): the merchants
+        Using esercenti As New listOfEsercenti()
+            Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
+        End Using
+        Dim numero As Object = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a135 As New A135_Documentistica(Nothing, Nothing, 0, 0)
+                    a135.Visible = True
+                    a135._bn_fattura.PerformClick()
+                    Dim griglia As DataGridView = a135._dgv_intestazioni
+                    Assert.Equal(1, griglia.Rows.Count)
+                    ' the click on the invoice's row, then the new number typed in its cell
+                    Dim riquadro As Drawing.Rectangle = griglia.GetCellDisplayRectangle(griglia.Columns("NUMERO").Index, 0, False)
+                    Chiama(a135, "_dgv_intestazioni_MouseClick", griglia, New MouseEventArgs(MouseButtons.Left, 1, riquadro.X + 3, riquadro.Y + 3, 0))
+                    griglia.CurrentCell = griglia("NUMERO", 0)
+                    Chiama(a135, "CellbeginEditIntestazioni", griglia, New DataGridViewCellCancelEventArgs(griglia.CurrentCell.ColumnIndex, 0))
+                    griglia.CurrentCell.Value = 9
+                    Chiama(a135, "CellEndEditIntestazioni", griglia, New DataGridViewCellEventArgs(griglia.CurrentCell.ColumnIndex, 0))
+                    numero = griglia("NUMERO", 0).Value
+                    a135._bnEsci.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal("", String.Join(" | ", messaggi))
+        Assert.Contains("""name"":""@tipoDoc"",""type"":""tinyint"",""out"":false,""value"":2", Chiamate("SP_NEWDOCUMENTI_SELECT_INTESTAZIONI_DOCUMENTI").Last())
+        Dim salvataggio As String = Chiamate("SP_NEWDOCUMENTI_UPDATE_INTESTAZIONE_DOCUMENTO").Single()
+        Assert.Contains("""name"":""@codDoc"",""type"":""nchar(16)"",""out"":false,""value"":""DOC0000000000077", salvataggio)
+        Assert.Contains("""name"":""@tipoDoc"",""type"":""tinyint"",""out"":false,""value"":2", salvataggio)
+        Assert.Contains("""name"":""@numero"",""type"":""int"",""out"":false,""value"":9", salvataggio)
+        Assert.Contains("""name"":""@gg"",""type"":""int"",""out"":false,""value"":5", salvataggio)
+        Assert.Contains("""name"":""@aa"",""type"":""int"",""out"":false,""value"":2024", salvataggio)
+        Assert.Contains("""name"":""@codEsercente"",""type"":""nchar(16)"",""out"":false,""value"":""E01", salvataggio)
+        Assert.Equal(9, CInt(numero))
+    End Sub
+
+End Class
