@@ -127,23 +127,6 @@ Public Class Docs3Tests
         schermo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(schermo, argomenti)
     End Sub
 
-    ''' <summary>One merchant, the default, as SP_ESERCENTE_CARICADATI gives it (listOfEsercenti reads every column).</summary>
-    Private Shared Function Esercente(ByVal codice As String) As String
-        Dim colonne As String() = ("ISDEFAULT CODICE_AZIENDA PERSONA_GIURIDICA DA_PAESE_ASSEGNANTE DA_CODICE DA_CFISCALE DA_DENOMINAZIONE DA_COGNOME DA_NOME DA_TITOLO DA_EORI_CODE DA_REGIME_FISCALE " &
-            "DA_IBAN DA_INDIRIZZO DA_COMUNE DA_PROV DA_NUMCIVICO DA_CAP DA_NAZIONE DA_TELEFONO DA_FAX DA_MAIL FE_CODICE FE_PAESE_ASSEGNANTE FE_SEZIONALE FE_SEZIONALE_TIPO FE_PATH_XML_FILE " &
-            "FE_DIVIDI_GG REA_ENABLED REA_UFFICIOCODE REA_NUMERO REA_CAPSOC REA_SOCIOUNICO REA_STATOLIQ SO_ENABLED SO_CAP SO_COMUNE SO_INDIRIZZO SO_NAZIONE SO_NUMCIVICO SO_PROV RF_ENABLED " &
-            "RF_PERSONA_GIURIDICA RF_CFISCALE RF_CODICE RF_COGNOME RF_DENOMINAZIONE RF_EORICODE RF_PAESE_ASSEGNANTE RF_NOME RF_TITOLO PEC_ENABLED PEC_BCC_ENABLED PEC_MAIL_ADE PEC_MAIL_ESERCENTE " &
-            "PEC_PORTA PEC_PWD PEC_SMTP PEC_USR PEC_INVIA_A_INTERMEDIARIO SE_ENABLED SE_PERSONA_GIURIDICA SE_CFISCALE SE_CODICE SE_COGNOME SE_DENOMINAZIONE SE_EORICODE SE_PAESE_ASSEGNANTE SE_NOME " &
-            "SE_TITOLO SEM_ENABLED SEM_TIPOSOGGETTO ELIMINATO CODE FE_MAIL FE_TELEFONO FE_TIPOCARTELLA HO_ENABLED HO_URL HO_USR HO_PWD HO_IV HO_AZIENDA NF_CODICE").Split(" "c)
-        Dim valori As New Dictionary(Of String, String) From {
-            {"ISDEFAULT", "true"}, {"PERSONA_GIURIDICA", "true"}, {"FE_SEZIONALE_TIPO", "true"}, {"RF_PERSONA_GIURIDICA", "true"}, {"SE_PERSONA_GIURIDICA", "true"}, {"PEC_PORTA", "0"},
-            {"REA_CAPSOC", "0"}, {"DA_REGIME_FISCALE", """RF01"""}, {"REA_SOCIOUNICO", """SU"""}, {"REA_STATOLIQ", """LN"""}, {"SEM_TIPOSOGGETTO", """CC"""}, {"FE_TIPOCARTELLA", """SA"""},
-            {"CODICE_AZIENDA", """001"""}, {"CODE", """" & codice & """"}, {"DA_DENOMINAZIONE", """BAR CENTRALE SRL"""}, {"DA_CODICE", """01234567890"""}, {"FE_SEZIONALE", """/A"""},
-            {"DA_PAESE_ASSEGNANTE", """IT"""}, {"DA_NAZIONE", """IT"""}}
-        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
-            If(c.Contains("ENABLED") OrElse c = "FE_DIVIDI_GG" OrElse c = "ELIMINATO" OrElse c = "PEC_INVIA_A_INTERMEDIARIO", "false", """"""))))
-        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
-    End Function
 
     ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (A135 reads every column): an Italian company.</summary>
     Private Shared Function Cliente(ByVal denominazione As String) As String
@@ -166,7 +149,7 @@ Public Class Docs3Tests
     ''' </summary>
     <Fact>
     Public Sub Documentistica_Fattura_NumeroSalvato()
-        AvviaServer("SP_ESERCENTE_CARICADATI", Esercente("E01"),
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
                     "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""],[27,""10%""]]}]}",
                     "SP_NEWDOCUMENTI_SELECT_INTESTAZIONI_DOCUMENTI", "{""results"":[{""columns"":[""CODICE"",""PAGATO:bit"",""NUMERO:int"",""SEZIONALE"",""GG"",""MM"",""AA:int"",""CLIENTE"",""codiceCLI"",""TIPOSEZIONALE:bit""]," &
                         """rows"":[[""DOC0000000000077"",false,7,""/A"",""05"",""02"",2024,""ROSSI MARIO"",""CLI001"",true]]}]}",
