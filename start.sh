@@ -2,14 +2,14 @@
 # The program's start as installed. The install root is 003_Retail/install/ (Configs/Impostazioni.xml,
 # the dictionary LINGUA/ITA.xml, IMG/, License/); the program runs two folders below it, from
 # 003_Retail/install/bin/Retail/, where this script copies the build. First it starts the SQL Server
-# stand-in stubs/SqlServerStandIn on 127.0.0.1:14330 (serverdb in Impostazioni.xml) answering from its
-# data folder stubs/SqlServerStandIn/data/ (journal: journal.jsonl there), then the program under Mono
+# stand-in stubs/SqlServerStandIn on 127.0.0.1:14330 (serverdb in Impostazioni.xml) answering from the
+# data folder given as the first argument, else stubs/SqlServerStandIn/data/ (journal: journal.jsonl there), then the program under Mono
 # with MONO_IOMAP=all, in Xvfb unless DISPLAY names a display.
 set -euo pipefail
 cd "$(dirname "$0")"
 root=003_Retail/install
 port=14330
-data=stubs/SqlServerStandIn/data
+data=${1:-stubs/SqlServerStandIn/data}
 
 dotnet build 003_Retail/src/Retail.vbproj -nologo -v:q
 dotnet build stubs/SqlServerStandIn/SqlServerStandIn.csproj -nologo -v:q

@@ -12,7 +12,11 @@ export LD_PRELOAD="$PWD/stubs/DeviceStandIns/bin/Debug/libserialsignals.so"
 run() { timeout 600 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$@" -parallel none -noshadow || true; }
 run tests/CSharp.Tests/bin/Debug/CSharp.Tests.dll -xml "$results/CSharp.xml"
 for class in $(sed -n 's/^Public Class \([A-Za-z0-9_]*Tests\)\b.*/\1/p' tests/Retail.Tests/*.vb | sort -u); do
-  run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml"
+  run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml" 2>&1 | tee "$results/$class.log"
+  # xvfb-run -a can race another X server for a display number: such a run is made again once
+  if [ ! -s "$results/$class.xml" ] && grep -q "Could not open display" "$results/$class.log"; then
+    run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml"
+  fi
   # a class whose run the program ended before the runner wrote its results has not passed
   [ -s "$results/$class.xml" ] || echo "<assemblies><assembly errors=\"1\" name=\"$class: the run ended early\"/></assemblies>" > "$results/$class.xml"
 done

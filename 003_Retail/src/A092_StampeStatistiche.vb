@@ -199,8 +199,9 @@ Public Class A092_StampeStatistiche
 
         Try
 
-            _dgvListaAziende.DataSource = TABELLARIGHEAZIENDE
+            ' bound once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding)
             riempiGrigliaAziende()
+            _dgvListaAziende.DataSource = TABELLARIGHEAZIENDE
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -411,6 +412,9 @@ Public Class A092_StampeStatistiche
     ''' </summary>
     Private Sub _bnEsegui_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
+            ' the period chosen on the screen, day and hour, is the one every statistic's procedures receive
+            _dataInizio = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            _dataFine = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             If _rbVendite.Checked Then
                 Vendite()
             ElseIf _rbGiacenze.Checked Then

@@ -129,6 +129,8 @@ Public Class DISPOSITIVO_MifareForMe
 
     Private Sub SCANNING(ByVal sender As Object, e As System.EventArgs)
         Try
+            ' Mono's SerialPort never raises DataReceived: there each scan reads what has arrived.
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Me._SerialPort.IsOpen AndAlso Me._SerialPort.BytesToRead > 0 Then _SerialPort_DataReceived(Me._SerialPort, Nothing)
             ' Nothing stands for an empty queue. Each tick removes the oldest code first, so codes
             ' are raised in arrival order.
             If Not IsNothing(Me._matriceEventi) Then

@@ -15,6 +15,8 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
 
             _MyRnd = New Random
             _TEXTURE_FONDALE_PATH = ""
+            ' un flag di selezione per ogni indice di sprite che il colore di identificazione può dare (0-65535)
+            ReDim _SPRITES_SELEZIONATI(65535)
 
             ' etichetta principale: testo bianco bordato di nero; etichetta _Testo_4: testo nero su fondo giallo
             _BFClass = New BitmapFont(New Font("Arial", 9, FontStyle.Bold), 0, False, Color.Yellow, True, Color.Black, Color.White, True)

@@ -817,9 +817,10 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
                     DestroyTexture(_TEXTUREBOX(index).whiteTexture)
                 Next
             End If
-            ' _TEXTUREBOX must already hold at least as many slots as _TEXTURE_LIST. Slots are
-            ' filled by position, so id_obj_texture in ADD_SpritePlus indexes this list.
+            ' _TEXTUREBOX holds one slot per entry of _TEXTURE_LIST. Slots are filled by
+            ' position, so id_obj_texture in ADD_SpritePlus indexes this list.
             If Not IsNothing(_TEXTURE_LIST) Then
+                ReDim _TEXTUREBOX(UBound(_TEXTURE_LIST))
                 For index As Integer = 0 To UBound(_TEXTURE_LIST)
                     _TEXTUREBOX(index) = GetTextureSizeFromFile(_TEXTURE_LIST(index))
                 Next
@@ -1446,7 +1447,8 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
     Private Function GetTextureSizeFromFile(ByVal percorsoFile As String) As TEXTURESIZE
         Dim risultato As New TEXTURESIZE
         Try
-            Using immagine As New Bitmap(percorsoFile)
+            ' an image missing from the install is a blank placeholder
+            Using immagine As Bitmap = CType(F_Media.GetImg(percorsoFile), Bitmap)
                 risultato.initialSize = immagine.Size
                 risultato.texture = Direct3D.Texture.FromBitmap(_DEVICE, immagine, 0, Pool.Managed)
                 risultato.whiteTexture = Texture2DToWhiteTexture2D(Direct3D.Texture.FromBitmap(_DEVICE, immagine, 0, Pool.Managed), _FAST_SELECTION)

@@ -40,9 +40,10 @@ Partial Public Class Z030_SELRILIA_Console
 
                 ' SELRILIA_DATA_DAL(False) is the start of the range and
                 ' SELRILIA_DATA_AL(False) is the end. Together they cover one whole day, from today
-                ' at 00:00 to tomorrow at 00:00.
-                SELRILIA_DATA_DAL(False) = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
+                ' at 00:00 to tomorrow at 00:00. The end is set first: each setter refreshes the
+                ' labels, which show the day before the end.
                 Me.SELRILIA_DATA_AL(False) = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0).AddDays(1)
+                SELRILIA_DATA_DAL(False) = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
 
                 SELRILIA_ModalitySelector(Me._btn_SELRILIA_Normal, Nothing)
 
@@ -105,6 +106,8 @@ Partial Public Class Z030_SELRILIA_Console
             Me._PE.RENDERING_STATE = True
             Me._PE.Visible = True
 
+            ' the map and plannings read the state of each object as of today
+            _SELRILIA_DATA_TODAY = Date.Today
             MAPPA_DB_LOAD(_SELRILIA_ACTUAL_MAP)
 
             Me.Focus()

@@ -86,17 +86,21 @@ Partial Public Class Z030_SELRILIA_Console
     Private _SELRILIA_DATA_DAL As Date
     Private _SELRILIA_DATA_AL As Date
     Public _SELRILIA_DATA_TODAY As Date
-    Private _SELRILIA_IndiciSpritesFissi As Integer()
-    Private _MATRICE_Settori As Short()
+    ' the map's fixed sprites (header sprites 1-3, 11-13 and 30)
+    Private _SELRILIA_IndiciSpritesFissi(30) As Integer
+    ' the sector of each grid row (up to _CAS_Y rows)
+    Private _MATRICE_Settori(41 + 16) As Short
     Private _SELRILIA_VisualizzaSettori As Boolean
     Private _SELRILIA_VisualizzaTestiSecondari As Short
     Private _EGEInitialize As Boolean
-    Private _OFS_X As Integer
-    Private _OFS_Y As Integer
-    Private _CAS_X As Object
-    Private _CAS_Y As Object
-    Private _CAS_W As Integer
-    Private _CAS_H As Integer
+    ' the grid on the canvas (MAPPA_REINIT: 2040 x 1312, the extended map 896 x 512 more) in
+    ' cells of 32 x 32, the size of the _032 textures: 63 x 41 cells, 28 x 16 more when extended
+    Private _OFS_X As Integer = 12
+    Private _OFS_Y As Integer = 0
+    Private _CAS_X As Object = 63 + IIf(Libreria_Impostazioni._VG_SELRILIA_OPZIONI = 1, 28, 0)
+    Private _CAS_Y As Object = 41 + IIf(Libreria_Impostazioni._VG_SELRILIA_OPZIONI = 1, 16, 0)
+    Private _CAS_W As Integer = 32
+    Private _CAS_H As Integer = 32
     Public _SELRILIA_ACTUAL_MAP As Integer
     Private _SELRILIA_DT_MAPPA As DataTable
     Private _SELRILIA_DT_MAPPA_DB_SYNC As Boolean
@@ -127,9 +131,10 @@ Partial Public Class Z030_SELRILIA_Console
     Private _BUILDER_ObjToInsertIDOBJTYPE As Short
     Private _BUILDER_ObjToInsertIDOBJTEXTURE As Short
     Private _BUILDER_SectorToInsert As Byte
-    Private _ImpegniTableName As String
+    ' the bookings' tables (as SELEZIONE_SINCRONIZZATA_RESET names them)
+    Private _ImpegniTableName As String = "Z1_SELRILIA_IMPEGNI"
     Private _ImpegniQueen As Queen
-    Private _ImpegniOggettiTableName As String
+    Private _ImpegniOggettiTableName As String = "Z1_SELRILIA_IMPEGNI_OGGETTI"
     Private _ImpegniOggettiQueen As Queen()
     Private _informazioniImpegno As String
     Public _bufferCodiceCliente As String

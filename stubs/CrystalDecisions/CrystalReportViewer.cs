@@ -35,6 +35,9 @@ namespace CrystalDecisions.Windows.Forms
         /// <summary>The text now shown.</summary>
         public string ShownText { get { return _text.Text; } }
 
+        /// <summary>Shown again when it appears: the parameters and data set after ReportSource are in it too.</summary>
+        protected override void OnVisibleChanged(EventArgs e) { base.OnVisibleChanged(e); if (Visible) RefreshReport(); }
+
         public void RefreshReport()
         {
             if (_reportSource is ReportDocument doc) _text.Lines = doc.RenderLines().ToArray();

@@ -108,7 +108,7 @@ namespace DeviceStandIns
             }
         }
 
-        static HttpRequest Read(Stream s)
+        internal static HttpRequest Read(Stream s)
         {
             string first = ReadLine(s);
             while (first != null && first.Length == 0) first = ReadLine(s);

@@ -35,6 +35,9 @@
 //                    erogato/nonerogato.txt, checklevels.txt -> levels.xml); [--key k --iv v]: the
 //                    amounts' AES key and IV, default those of DISPOSITIVO_CASHMATIC           (B051/B052)
 //   misterup <dir>   MisterUp's file exchange in <dir>: ingresso.txt -> uscita.txt                  (B057)
+//   ipp      <port>  a CUPS print server with one printer ([--printer name], default LABEL01) for the
+//                    programs that print through System.Drawing.Printing (run them with
+//                    CUPS_SERVER=127.0.0.1:<port>): each job's document is kept as job-<id>.ps   (A300)
 //   ftp      <port>  an FTP server on a folder ([--root dir], default: next to the journal): USER, PASS,
 //                    TYPE, PORT, PASV, STOR, RETR, LIST, NLST, DELE, CWD, PWD, SIZE                (F_Ftp, FTPclient)
 // The journal defaults to ./<mode>-journal.jsonl.
@@ -87,6 +90,7 @@ namespace DeviceStandIns
                 case "serial": return SerialStandIn.RunEcho(target, journal);
                 case "mifare": return SerialStandIn.RunMifare(target, journal, Option(options, "cards"));
                 case "folder": return FolderStandIn.Run(target, journal, Option(options, "output"), Option(options, "ext") ?? "Out");
+                case "ipp": return Listen(target, mode, new IppStandIn(journal, Option(options, "printer") ?? "LABEL01").Serve);
                 default:
                     Console.Error.WriteLine("unknown mode " + mode);
                     return 2;

@@ -256,6 +256,8 @@ namespace DeviceStandIns
                         _deposit = amount;
                         SendStatus(4, amount, user);   // DEPOSIT COUNTING: the amount is in
                         SendStatus(1, amount, user);
+                        // the operation ends once the cash is counted: the events come before the reply
+                        System.Threading.Thread.Sleep(1000);
                         response.Add(new XElement(Ns + "Amount", amount.ToString()));
                         break;
                     case "Cashout":

@@ -131,7 +131,8 @@ namespace Microsoft.PointOfService.RCHGROUP.UPOS
             if (!IsOpen) Fail(ErrorCode.Closed, "Device not open");
             _writer.WriteLine(Convert.ToString(obj));
             string reply;
-            try { reply = _reader.ReadLine(); }
+            // the reply ends at its \r: reading on for a \n (ReadLine) would wait for a character that never comes
+            try { var line = new StringBuilder(); int c; while ((c = _reader.Read()) >= 0 && c != '\r') line.Append((char)c); reply = line.ToString(); }
             catch (Exception ex) when (ex is IOException || ex is TimeoutException)
             {
                 TimeOutEvent?.Invoke("No reply to " + obj);

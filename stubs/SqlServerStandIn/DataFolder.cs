@@ -98,6 +98,13 @@ namespace SqlServerStandIn
                 f => string.Equals(Path.GetFileNameWithoutExtension(f), key, StringComparison.OrdinalIgnoreCase));
         }
 
+        /// <summary>Whether a file answers the key for some input value (key@PARAM=value.json).</summary>
+        public bool HasVariants(string key)
+        {
+            return Directory.Exists(Folder) && Directory.GetFiles(Folder, "*.json").Any(
+                f => Path.GetFileNameWithoutExtension(f).StartsWith(key + "@", StringComparison.OrdinalIgnoreCase));
+        }
+
         public static Reply Load(string path)
         {
             JObject o;

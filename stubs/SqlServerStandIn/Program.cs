@@ -17,6 +17,8 @@
 //     FROM/INTO/UPDATE/DELETE/TABLE/JOIN, upper-case verb ("SELECT.ANACLIENTI",
 //     "DELETE.PRECONTIEMESSI_CONTI"), or the verb alone ("SELECT"). Leading SET options are skipped.
 //     Every journal line shows the key and whether a file answered.
+//   a call that passes an input parameter is answered first by <key>@<PARAM>=<value>.json, if there
+//     is one for any of its input values ("SP_X@DESCRITTIVO=ftpHost.json"), else by <key>.json.
 // A file (JSON; // comments allowed; every key optional):
 //   { "results": [ { "columns": ["ID:int", "NOME:nvarchar(50)", "PREZZO:decimal(10,2)", "NOTE"],
 //                    "rows": [ [1, "Rossi", 2.50, null] ] } ],   one object per result set
@@ -77,7 +79,7 @@ namespace SqlServerStandIn
     /// <summary>One client connection: reads TDS messages and answers each in turn.</summary>
     internal sealed class Session
     {
-        private const byte PktBatch = 0x01, PktRpc = 0x03, PktReply = 0x04, PktAttention = 0x06,
+        private const byte PktBatch = 0x01, PktRpc = 0x03, PktReply = 0x04, PktAttention = 0x06, PktBulkLoad = 0x07,
             PktTransaction = 0x0E, PktLogin7 = 0x10, PktPrelogin = 0x12;
         private const byte TokColMetadata = 0x81, TokRow = 0xD1, TokReturnStatus = 0x79, TokReturnValue = 0xAC,
             TokError = 0xAA, TokLoginAck = 0xAD, TokEnvChange = 0xE3, TokDone = 0xFD, TokDoneProc = 0xFE, TokDoneInProc = 0xFF,
@@ -95,6 +97,7 @@ namespace SqlServerStandIn
         private readonly DataFolder _data;
         private readonly Journal _journal;
         private long _transaction;
+        private string _bulkTable; // the table of the last "insert bulk" (SqlBulkCopy), whose rows come next
 
         public Session(TcpClient client, int id, DataFolder data, Journal journal)
         {
@@ -185,10 +188,13 @@ namespace SqlServerStandIn
                     {
                         var r = Headers(msg);
                         string text = Encoding.Unicode.GetString(msg, r.Pos, msg.Length - r.Pos);
+                        Match bulk = Regex.Match(text, @"^\s*insert\s+bulk\s+([\w\.\[\]""#]+)", RegexOptions.IgnoreCase);
+                        if (bulk.Success) _bulkTable = DataFolder.ProcKey(bulk.Groups[1].Value);
                         Call(w, "batch", null, DataFolder.BatchKey(text), text, new List<Param>(), 0, true);
                         break;
                     }
                 case PktRpc: Rpc(msg, w); break;
+                case PktBulkLoad: BulkLoad(msg, w); break;
                 case PktTransaction: Transaction(msg, w); break;
                 case PktAttention:
                     Log(new JObject { { "type", "attention" } });
@@ -296,7 +302,13 @@ namespace SqlServerStandIn
             var jps = new JArray();
             for (int i = first; i < ps.Count; i++)
                 jps.Add(new JObject { { "name", ps[i].Name }, { "type", ps[i].Type.Name }, { "out", ps[i].Out }, { "value", Journal.Value(ps[i].Value) } });
-            string file = _data.Find(key);
+            // a file for one of the call's input values, <key>@<PARAM>=<value>.json, answers before <key>.json
+            string file = null;
+            bool variants = _data.HasVariants(key);
+            for (int i = first; i < ps.Count && file == null && variants; i++)
+                if (!ps[i].Out && !string.IsNullOrEmpty(ps[i].Name))
+                    file = _data.Find(key + "@" + ps[i].Name.TrimStart('@') + "=" + Convert.ToString(ps[i].Value, CultureInfo.InvariantCulture));
+            if (file == null) file = _data.Find(key);
             entry.Add("file", file == null ? null : Path.GetFileName(file));
             if (text != null) entry.Add("text", text);
             if (rpc) entry.Add("params", jps);
@@ -333,8 +345,18 @@ namespace SqlServerStandIn
             bool fmtOnly = text != null && Regex.IsMatch(text, @"\bFMTONLY\s+ON\b", RegexOptions.IgnoreCase);
             bool browse = text != null && Regex.IsMatch(text, @"\bNO_BROWSETABLE\s+ON\b", RegexOptions.IgnoreCase);
             string table = key.Substring(key.IndexOf('.') + 1);
+            // only the statements between SET FMTONLY ON and OFF are asked for their columns alone: SqlBulkCopy
+            // sends "select @@trancount; SET FMTONLY ON select * from T SET FMTONLY OFF; exec ..sp_tablecollations_100 ..."
+            int from = 0, to = int.MaxValue, k = -1;
+            if (fmtOnly)
+            {
+                Match on = Regex.Match(text, @"\bFMTONLY\s+ON\b", RegexOptions.IgnoreCase), off = Regex.Match(text, @"\bFMTONLY\s+OFF\b", RegexOptions.IgnoreCase);
+                from = Regex.Matches(text.Substring(0, on.Index), @"\bselect\b", RegexOptions.IgnoreCase).Count;
+                if (off.Success && off.Index > on.Index) to = from + Regex.Matches(text.Substring(on.Index, off.Index - on.Index), @"\bselect\b", RegexOptions.IgnoreCase).Count;
+            }
             foreach (var set in reply.Results)
             {
+                k++;
                 if (set.Names.Count == 0) continue;
                 w.Byte(TokColMetadata); w.U16(set.Names.Count);
                 for (int i = 0; i < set.Names.Count; i++)
@@ -349,7 +371,7 @@ namespace SqlServerStandIn
                     w.Byte(TokColInfo); w.U16(3 * set.Names.Count);
                     for (int i = 0; i < set.Names.Count; i++) { w.Byte(i + 1); w.Byte(1); w.Byte(set.Keys[i] ? 0x08 : 0); }
                 }
-                if (fmtOnly) { WriteDone(w, done, DoneMore, 0xC1, 0); continue; }
+                if (fmtOnly && k >= from && k < to) { WriteDone(w, done, DoneMore, 0xC1, 0); continue; }
                 var rows = set.Rows.FindAll(row => Fits(set, row, text, ps));
                 foreach (var row in rows)
                 {
@@ -457,6 +479,49 @@ namespace SqlServerStandIn
         private static void WriteDone(Wr w, byte token, int status, int command, long count)
         {
             w.Byte(token); w.U16(status); w.U16(command); w.I64(count);
+        }
+
+        /// <summary>
+        /// The rows SqlBulkCopy sends after its "insert bulk T" (their columns, then the rows): journaled
+        /// as one entry of type bulk, key BULK.T, with the columns and rows; answered with their count.
+        /// </summary>
+        private void BulkLoad(byte[] msg, Wr w)
+        {
+            var r = new Rd(msg, 0);
+            var names = new JArray();
+            var types = new List<TdsType>();
+            var rows = new JArray();
+            while (r.More)
+            {
+                byte token = r.Byte();
+                if (token == TokColMetadata)
+                {
+                    int n = r.U16();
+                    for (int i = 0; i < n && n != 0xFFFF; i++)
+                    {
+                        r.I32(); r.U16(); // user type, flags
+                        var t = TdsType.Read(r);
+                        if (t.Type == TdsType.Text || t.Type == TdsType.NText || t.Type == TdsType.Image)
+                            for (int parts = r.Byte(); parts > 0; parts--) r.UsVarChar(); // the table's name
+                        types.Add(t);
+                        names.Add(r.BVarChar());
+                    }
+                }
+                else if (token == TokRow)
+                {
+                    var row = new JArray();
+                    foreach (var t in types) row.Add(Journal.Value(t.ReadValue(r)));
+                    rows.Add(row);
+                }
+                else break; // DONE
+            }
+            var entry = new JObject { { "type", "bulk" } };
+            if (_transaction != 0) entry.Add("tran", _transaction);
+            entry.Add("key", "BULK." + _bulkTable);
+            entry.Add("columns", names);
+            entry.Add("rows", rows);
+            Log(entry);
+            WriteDone(w, TokDone, DoneCount, 0xC1, rows.Count);
         }
 
         private void Log(JObject entry)

@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Retail
 
@@ -8,6 +7,7 @@ Imports Retail
 ''' itself decides.
 ''' </summary>
 Public Class ControlsTests
+    Inherits Banco
 
     Private Class CheckedProva
         Inherits PictureBoxPlusChecked
@@ -15,10 +15,6 @@ Public Class ControlsTests
             OnClick(EventArgs.Empty)
         End Sub
     End Class
-
-    Private Shared Sub Clicca(ByVal controllo As Control)
-        controllo.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {EventArgs.Empty})
-    End Sub
 
 #Region " Pulsanti immagine "
     <Fact>
@@ -67,7 +63,7 @@ Public Class ControlsTests
             pannello.PULSANTI_ADD(pulsante)
             Dim ricevuto As PanelTouch.PULSANTE = Nothing
             AddHandler pannello.PULSANTE_CLICK, Sub(p) ricevuto = p
-            Clicca(pannello.Controls(0))
+            Evento(pannello.Controls(0), "OnClick", EventArgs.Empty)
             Assert.Equal("1A0001", ricevuto.codice)
             Assert.Equal(18, ricevuto.FONT_Size)
             Assert.True(ricevuto.FONT_Centrato)
@@ -95,7 +91,7 @@ Public Class ControlsTests
 
             Dim quanti As Integer = 0
             Assert.False(mappa.GET_SELEZIONATO(quanti).selezionato)
-            Clicca(t2)
+            Evento(t2, "OnClick", EventArgs.Empty)
             Dim scelto As MapTouch.PULSANTE = mappa.GET_SELEZIONATO(quanti)
             Assert.Equal(1, quanti)
             Assert.Equal(MapTouch.STATI_TAVOLO.RISTORATIVO_OCCUPATO_CONPRENOTAZIONE, scelto.statoTavolo)
@@ -128,7 +124,7 @@ Public Class ControlsTests
             AddHandler tastiera.KeyClick, Sub(s) tasti.Add(s)
             AddHandler tastiera.SpecialKeyClick, Sub(k) tasti.Add(k.ToString())
             For Each c As Control In tastiera.Controls
-                If c.Text = "Q" Or c.Text = "SPAZIO" Or c.Text = "INVIO" Then Clicca(c)
+                If c.Text = "Q" Or c.Text = "SPAZIO" Or c.Text = "INVIO" Then Evento(c, "OnClick", EventArgs.Empty)
             Next
             Assert.Equal(New String() {"Q", " ", "ENTER"}, tasti.ToArray())
         End Using
@@ -159,7 +155,7 @@ Public Class ControlsTests
         Using finestra As New B010_SelezioneConto(Nothing, Nothing, 0, 0)
             Dim caricato As Integer = 0
             AddHandler finestra.idContoCambiato, Sub(id) caricato = id
-            Clicca(finestra.Controls("_panConti").Controls(2))
+            Evento(finestra.Controls("_panConti").Controls(2), "OnClick", EventArgs.Empty)
             Assert.Equal(5, caricato)
             Assert.Equal(3, finestra.idContoCorrente)
         End Using

@@ -7,33 +7,19 @@ Imports Retail
 ''' stubs/DeviceStandIns, started on a free port with a journal of the test's own.
 ''' </summary>
 Public Class DevicesTests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _cartella As String = Path.Combine(Path.GetTempPath(), "RetailDevices-" & Guid.NewGuid().ToString("N"))
     Private _standIn As Process
     Private _lineaSeriale As String
 
-    Public Sub New()
-        Directory.CreateDirectory(_cartella)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         If _standIn IsNot Nothing Then
             If Not _standIn.HasExited Then _standIn.Kill()
             _standIn.Dispose()
         End If
         If _lineaSeriale IsNot Nothing AndAlso File.Exists(_lineaSeriale) Then File.Delete(_lineaSeriale)
-        Directory.Delete(_cartella, True)
+        MyBase.Dispose()
     End Sub
-
-    ''' <summary>The repository's root folder (the one holding stubs/).</summary>
-    Private Shared Function Radice() As String
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(DevicesTests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Return cartella
-    End Function
 
     ''' <summary>Starts the stand-in in the mode given and returns its port.</summary>
     Private Function Avvia(ByVal modo As String) As Integer
@@ -43,7 +29,7 @@ Public Class DevicesTests
 
     ''' <summary>Starts the stand-in in the mode given on a port, path or folder; returns the line it prints once ready.</summary>
     Private Function AvviaSu(ByVal modo As String, ByVal bersaglio As String, Optional ByVal opzioni As String = "") As String
-        Dim exe As String = Path.Combine(Radice(), "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe")
+        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
         _standIn = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & bersaglio & """ """ & Giornale() & """ " & opzioni) With {
             .UseShellExecute = False, .RedirectStandardOutput = True})
         Return _standIn.StandardOutput.ReadLine()
@@ -65,7 +51,7 @@ Public Class DevicesTests
     End Function
 
     Private Function Giornale() As String
-        Return Path.Combine(_cartella, "journal.jsonl")
+        Return Path.Combine(_dati, "journal.jsonl")
     End Function
 
     Private Function RigheGiornale() As String()
@@ -139,8 +125,8 @@ Public Class DevicesTests
 
     <Fact>
     Public Sub EpsonFPMate_LoScontrinoArrivaEIlNumeroSiRilegge()
-        Dim comandi As String = Path.Combine(_cartella, "FPMate", "Comandi") & Path.DirectorySeparatorChar
-        Dim uscita As String = Path.Combine(_cartella, "FPMate", "Output")
+        Dim comandi As String = Path.Combine(_dati, "FPMate", "Comandi") & Path.DirectorySeparatorChar
+        Dim uscita As String = Path.Combine(_dati, "FPMate", "Output")
         AvviaSu("folder", comandi, "--output """ & uscita & """ --ext Out")
         Dim stampante As New FIS_EPSONFPMATE
         stampante.SET_CLASS(0, 3.5D, 0, 0, 5D, 0, True, "", False, 1, "0", 8, 1, 1, 0, comandi, 0, 20, 2, "", "", Nothing, 0, "", "CONTANTI", "1001", 3.5D)
@@ -167,10 +153,10 @@ Public Class DevicesTests
 
     <Fact>
     Public Sub Ftp_IlFileCaricatoCompareNellElencoRemoto()
-        Dim radiceFtp As String = Path.Combine(_cartella, "ftp")
+        Dim radiceFtp As String = Path.Combine(_dati, "ftp")
         Directory.CreateDirectory(radiceFtp)
         Dim porta As Integer = CInt(AvviaSu("ftp", "0", "--root """ & radiceFtp & """").Split(":"c).Last())
-        Dim locale As String = Path.Combine(_cartella, "aggiornamento.zip")
+        Dim locale As String = Path.Combine(_dati, "aggiornamento.zip")
         File.WriteAllText(locale, "versione 2")
         Dim indirizzo As String = "ftp://127.0.0.1:" & porta & "/"
         Assert.True(F_Ftp.UploadFTPFiles(indirizzo, "utente", "segreta", locale, "aggiornamento.zip", False))
@@ -181,7 +167,7 @@ Public Class DevicesTests
     <Fact>
     Public Sub Corrispettivi_IlFileArrivaAlRicevitore()
         Dim porta As Integer = Avvia("export")
-        Libreria_Impostazioni._VG_mainRoot = Path.Combine(Radice(), "003_Retail", "install") & Path.DirectorySeparatorChar
+        Libreria_Impostazioni._VG_mainRoot = Path.Combine(Radice("003_Retail/install"), "003_Retail", "install") & Path.DirectorySeparatorChar
         AppParameters.Initialize()
         Guardian._HandycapProgramma = False
         Try

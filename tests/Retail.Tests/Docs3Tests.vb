@@ -1,7 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -10,123 +6,12 @@ Imports Retail
 ''' header saved, and what reached stubs/SqlServerStandIn read from its journal.
 ''' </summary>
 Public Class Docs3Tests
-    Implements IDisposable
-
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailDocs3-" & Guid.NewGuid().ToString("N"))
-    Private _server As Process
+    Inherits Banco
 
     Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        AppParameters._radiceCodiceEntita = "RAD"
-        AppParameters._radiceAzienda = "001"
-        Operatore._codice = "OP001"
         ' what the start loads: no vending machine configured
         Libreria_Impostazioni._VG_VENDING_MACHINES_LISTA = New listsOFVendingMachine
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
-    Private Sub AvviaServer(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(Docs3Tests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own; every 200 ms each message box is read and
-    ''' confirmed, each report window closed and the other open windows handed to 'altre' (a
-    ''' dialog the action opened). Returns the messages' texts.
-    ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal altre As Action(Of Form) = Nothing) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                ' Mono posts a BackgroundWorker's completion to the process's first UI thread, long gone
-                                ' when tests run in turn: this thread's own context takes it instead (each new control
-                                ' would put Mono's back unless AutoInstall is off; it is restored below)
-                                Dim ancora As New Control()
-                                ancora.CreateControl()
-                                WindowsFormsSynchronizationContext.AutoInstall = False
-                                SynchronizationContext.SetSynchronizationContext(New ContestoDelThread(ancora))
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                                   If TypeOf f Is V030_CommonMessageViewer Then
-                                                                       messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                                                                       f.DialogResult = DialogResult.OK
-                                                                   ElseIf TypeOf f Is NuovaReportViewer Then
-                                                                       f.Close()
-                                                                   ElseIf altre IsNot Nothing AndAlso f.Visible Then
-                                                                       altre(f)
-                                                                   End If
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    Finally
-                                        WindowsFormsSynchronizationContext.AutoInstall = True
-                                    End Try
-                                End Using
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the screen did not return: " & String.Join(" | ", messaggi))
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread: " & String.Join(" | ", messaggi), errore)
-        Return messaggi
-    End Function
-
-    ''' <summary>A UI thread's synchronization context: posts run on the thread of the given control.</summary>
-    Private NotInheritable Class ContestoDelThread
-        Inherits SynchronizationContext
-        Private ReadOnly _ancora As Control
-        Public Sub New(ByVal ancora As Control)
-            _ancora = ancora
-        End Sub
-        Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
-            _ancora.BeginInvoke(d, state)
-        End Sub
-        Public Overrides Sub Send(ByVal d As SendOrPostCallback, ByVal state As Object)
-            _ancora.Invoke(d, state)
-        End Sub
-        Public Overrides Function CreateCopy() As SynchronizationContext
-            Return Me
-        End Function
-    End Class
-
-    ''' <summary>Calls a private method of the screen, as its control's event does.</summary>
-    Private Shared Sub Chiama(ByVal schermo As Object, ByVal metodo As String, ParamArray argomenti As Object())
-        schermo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(schermo, argomenti)
-    End Sub
-
 
     ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (A135 reads every column): an Italian company.</summary>
     Private Shared Function Cliente(ByVal denominazione As String) As String

@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Xml
 Imports Retail
@@ -9,47 +8,7 @@ Imports Retail
 ''' started on a data folder of the test's own.
 ''' </summary>
 Public Class DocumentsTests
-    Implements IDisposable
-
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailDocumenti-" & Guid.NewGuid().ToString("N"))
-    Private _server As Process
-
-    Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Operatore._codice = "OP001"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    Private Sub AvviaServer(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(DocumentsTests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
+    Inherits Banco
 
     ''' <summary>
     ''' An invoice as A130 builds it (merchant, customer, one line, one VAT summary) goes through

@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
@@ -13,112 +12,11 @@ Imports Retail
 ''' and the Azzurra reader stand-in. A131's free-number list is in SweepdocTests.
 ''' </summary>
 Public Class EventsTests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailEventi-" & Guid.NewGuid().ToString("N"))
-    Private _server As Process
-    Private ReadOnly _culturaDiPrima As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
-
-    Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        AppParameters._radiceCodiceEntita = "RAD"
-        AppParameters._radiceAzienda = "001"
-        Operatore._codice = "OP001"
-        ' the culture the program is written for (its keypad writes the decimal comma)
-        Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Operatore._permessi = New Operatore._tipologiaOperatore
-        Thread.CurrentThread.CurrentCulture = _culturaDiPrima
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
-    Private Sub AvviaServer(ParamArray risposte As String())
-        ScriviRisposte(risposte)
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(EventsTests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    ''' <summary>Writes (or rewrites: the stand-in reads them at every call) the answers, key then JSON.</summary>
-    Private Sub ScriviRisposte(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own; every 100 ms each message box is read and
-    ''' confirmed, each keypad gets the next entry of 'tastierino' typed and confirmed, and the
-    ''' other open dialogs are handed to 'altre'. Returns the messages' texts.
-    ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal altre As Action(Of Form) = Nothing) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Using timer As New Windows.Forms.Timer With {.Interval = 100}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                                   If TypeOf f Is V030_CommonMessageViewer Then
-                                                                       messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                                                                       f.DialogResult = DialogResult.OK
-                                                                   ElseIf TypeOf f Is V006_CommonKeypad Then
-                                                                       Dim k As V006_CommonKeypad = CType(f, V006_CommonKeypad)
-                                                                       For Each c As Char In tastierino.Dequeue()
-                                                                           CType(k.Controls.Find("_btn" & c, True)(0), Button).PerformClick()
-                                                                       Next
-                                                                       k._btnInvio.PerformClick()
-                                                                   ElseIf altre IsNot Nothing AndAlso f.Visible Then
-                                                                       altre(f)
-                                                                   End If
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.CurrentCulture = Thread.CurrentThread.CurrentCulture
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the screen did not return: " & String.Join(" | ", messaggi))
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread: " & String.Join(" | ", messaggi), errore)
-        Return messaggi
-    End Function
-
-    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
-        Directory.CreateDirectory(destinazione)
-        For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(origine)
-            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
-        Next
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>A click on a control that has no PerformClick (a label), as the mouse raises it.</summary>
@@ -134,26 +32,20 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub Valute_DalPulsanteD03_SalvataLaValuta()
-        Dim radiceRepo As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(EventsTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
-        Dim radice As String = Path.Combine(_dati, "radice")
-        Copia(Path.Combine(radiceRepo, "003_Retail", "install"), radice)
-        Copia(Path.Combine(radiceRepo, "stubs", "SqlServerStandIn", "data"), Path.Combine(radice, "dati"))
-        Dim dati As String = Path.Combine(radice, "dati")
-        File.WriteAllText(Path.Combine(dati, "SP_SELECT_PROGID_VALUTE.json"), "{""output"":{""@progid"":4}}")
-        File.WriteAllText(Path.Combine(dati, "SP_INSERT_DIVISE.json"), "{""rowsAffected"":1}")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe") & """ 0 """ & dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
+        Dim programma As String = Path.Combine(_dati, "radice")
+        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), programma)
+        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
+        AvviaServer("SP_SELECT_PROGID_VALUTE", "{""output"":{""@progid"":4}}", "SP_INSERT_DIVISE", "{""rowsAffected"":1}")
         Dim cartellaDiPrima As String = Directory.GetCurrentDirectory()
-        Directory.CreateDirectory(Path.Combine(radice, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(radice, "bin", "Retail"))
+        Directory.CreateDirectory(Path.Combine(programma, "bin", "Retail"))
+        Directory.SetCurrentDirectory(Path.Combine(programma, "bin", "Retail"))
         Dim messaggi As New List(Of String)
         Dim passo As Integer = 0
         Dim d03Spento As Boolean, d03Riacceso As Boolean
         Dim errore As Exception = Nothing
         Try
-            Dim xml As New SostitutoHandlerXml(Path.Combine(radice, "Configs", "Impostazioni.xml"))
-            xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+            Dim xml As New SostitutoHandlerXml(Path.Combine(programma, "Configs", "Impostazioni.xml"))
+            xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
             mainModule.CaricaImpostazioni()
             Guardian._Versione = Guardian.Versioni.Enterprise
             Guardian._TempoResiduo = 365
@@ -232,14 +124,11 @@ Public Class EventsTests
         Assert.True(d03Riacceso, "D03 back once A062 closed")
         ' (the main window's keyboard timer shows its own box under Mono: user32's GetAsyncKeyState, not this job's)
         Assert.Equal({Localizzazione._DG("00700506")}, messaggi.Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToArray())
-        Using lettore As New StreamReader(New FileStream(Path.Combine(dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Dim righe As String() = lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-            Dim inserita As String = righe.Single(Function(l) l.Contains("""name"":""SP_INSERT_DIVISE"""))
-            Assert.Contains("""name"":""@progid"",""type"":""nchar(8)"",""out"":false,""value"":""4", inserita)
-            Assert.Contains("""name"":""@divisa"",""type"":""nvarchar(11)"",""out"":false,""value"":""DOLLARO USA""", inserita)
-            Assert.Contains("""name"":""@cambio"",""type"":""float"",""out"":false,""value"":1.08", inserita)
-            Assert.Contains("""name"":""@count"",""type"":""int"",""out"":false,""value"":4", righe.Single(Function(l) l.Contains("""name"":""SP_INSERT_CONTATOREDIVISE""")))
-        End Using
+        Dim inserita As String = Chiamate("SP_INSERT_DIVISE").Single()
+        Assert.Contains("""name"":""@progid"",""type"":""nchar(8)"",""out"":false,""value"":""4", inserita)
+        Assert.Contains("""name"":""@divisa"",""type"":""nvarchar(11)"",""out"":false,""value"":""DOLLARO USA""", inserita)
+        Assert.Contains("""name"":""@cambio"",""type"":""float"",""out"":false,""value"":1.08", inserita)
+        Assert.Contains("""name"":""@count"",""type"":""int"",""out"":false,""value"":4", Chiamate("SP_INSERT_CONTATOREDIVISE").Single())
     End Sub
 
     ''' <summary>

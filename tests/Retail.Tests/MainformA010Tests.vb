@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Threading
 Imports System.Windows.Forms
@@ -12,19 +11,16 @@ Imports Retail
 ''' the working folder (needs LD_PRELOAD=libserialsignals.so, see AzzurraReaderTests).
 ''' </summary>
 Public Class A010AzzurraTests
-    Implements IDisposable
+    Inherits Banco
 
     Private Const PORTA As Integer = 89
-    Private ReadOnly _radiceRepo As String
-    Private ReadOnly _radice As String = Path.Combine(Path.GetTempPath(), "RetailA010Azzurra-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
     Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-    Private _server As Process
 
     Public Sub New()
-        _radiceRepo = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(A010AzzurraTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
-        Copia(Path.Combine(_radiceRepo, "003_Retail", "install"), _radice)
-        Copia(Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "data"), Path.Combine(_radice, "dati"))
-        File.WriteAllText(Path.Combine(_radice, "dati", "SP_GET_PHOTOEURO3_BY_POSTAZIONE.json"), "{ ""output"": { ""@porta"": " & PORTA & " } }")
+        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
+        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
+        ScriviRisposte("SP_GET_PHOTOEURO3_BY_POSTAZIONE", "{ ""output"": { ""@porta"": " & PORTA & " } }")
         Dim cartellaLavoro As String = Path.Combine(_radice, "bin", "Retail")
         Directory.CreateDirectory(cartellaLavoro)
         Directory.SetCurrentDirectory(cartellaLavoro)
@@ -33,25 +29,11 @@ Public Class A010AzzurraTests
         StandInAzzurraReader.Start("COM" & PORTA)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Directory.SetCurrentDirectory(_cartellaIniziale)
         StandInAzzurraReader.Remove()
         StandInAzzurraReader.JournalFile = Nothing
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_radice, True)
-    End Sub
-
-    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
-        Directory.CreateDirectory(destinazione)
-        For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(origine)
-            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
-        Next
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>
@@ -60,11 +42,9 @@ Public Class A010AzzurraTests
     ''' </summary>
     <Fact>
     Public Sub CartaVergine_AperturaDiB040_FormattazioneLaChiude()
-        _server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe") & """ 0 """ & Path.Combine(_radice, "dati") & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
+        AvviaServer()
         Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
         xml.SetValue("//AZZURRAREADER_ATTIVO", "True")
         xml.SetValue("//AZZURRAREADER_TIMESCAN", "50")
         ' the main window always builds the HID reader's timer with this interval, which must be > 0
@@ -129,7 +109,7 @@ Public Class A010AzzurraTests
         Assert.True(b040Chiuso)
         Assert.Contains("Procedere con la formattazione?", messaggi)
         Assert.False(carta.Blank)
-        Assert.Contains("""SP_GET_PHOTOEURO3_BY_POSTAZIONE""", File.ReadAllText(Path.Combine(_radice, "dati", "journal.jsonl")))
+        Assert.NotEmpty(Chiamate("SP_GET_PHOTOEURO3_BY_POSTAZIONE"))
         Assert.Contains("""received"":""5000""", File.ReadAllText(StandInAzzurraReader.JournalFile))
     End Sub
 

@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.IO
 Imports System.Runtime.Serialization
 Imports System.Windows.Forms
 Imports AzzurraReader
@@ -11,34 +10,21 @@ Imports Retail
 ''' main window's _AZZURRA_Device, so the main window is an uninitialised A010_Principale holding it.
 ''' </summary>
 Public Class B040DispositivoAzzurraTests
-    Implements IDisposable
+    Inherits Banco
 
     Private Const PORTA As Integer = 88
-    Private ReadOnly _cartella As String = Path.Combine(Path.GetTempPath(), "RetailB040-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _cartellaDiPrima As String = Environment.CurrentDirectory
-    Private ReadOnly _messaggi As New List(Of String)
-    Private ReadOnly _chiudiMessaggi As New Timer With {.Interval = 50}
 
     Public Sub New()
-        Directory.CreateDirectory(_cartella)
-        Environment.CurrentDirectory = _cartella
+        Environment.CurrentDirectory = _dati
         StandInAzzurraReader.CardFile = Nothing
         StandInAzzurraReader.Start("COM" & PORTA)
-        ' every message box is recorded and closed with OK
-        AddHandler _chiudiMessaggi.Tick, Sub()
-                                             For Each f As Form In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                 _messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                                                 f.DialogResult = DialogResult.OK
-                                             Next
-                                         End Sub
-        _chiudiMessaggi.Start()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _chiudiMessaggi.Dispose()
+    Public Overrides Sub Dispose()
         StandInAzzurraReader.Remove()
         Environment.CurrentDirectory = _cartellaDiPrima
-        Directory.Delete(_cartella, True)
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>
@@ -54,43 +40,47 @@ Public Class B040DispositivoAzzurraTests
         carta.Areas(22) = Hex("0000000007020000000000000000")
         StandInAzzurraReader.Insert(carta)
 
-        Dim principale As A010_Principale = CType(FormatterServices.GetUninitializedObject(GetType(A010_Principale)), A010_Principale)
-        GC.SuppressFinalize(principale)
-        Using lettore As New DISPOSITIVO_GQ8CardsReader(PORTA, 20, True)
-            ' the card is seen before the reader is handed to the main window, whose handlers
-            ' would type its code
-            Dim vista As Boolean = False
-            AddHandler lettore.cartaAggiunta, Sub(c, v) vista = True
-            Dim fine As Date = Date.Now.AddSeconds(5)
-            Do While Not vista AndAlso Date.Now < fine
-                Application.DoEvents()
-                Threading.Thread.Sleep(10)
-            Loop
-            principale._AZZURRA_Device = lettore
+        ' every message box is recorded and closed with OK
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Dim principale As A010_Principale = CType(FormatterServices.GetUninitializedObject(GetType(A010_Principale)), A010_Principale)
+                GC.SuppressFinalize(principale)
+                Using lettore As New DISPOSITIVO_GQ8CardsReader(PORTA, 20, True)
+                    ' the card is seen before the reader is handed to the main window, whose handlers
+                    ' would type its code
+                    Dim vista As Boolean = False
+                    AddHandler lettore.cartaAggiunta, Sub(c, v) vista = True
+                    Dim fine As Date = Date.Now.AddSeconds(5)
+                    Do While Not vista AndAlso Date.Now < fine
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(10)
+                    Loop
+                    principale._AZZURRA_Device = lettore
 
-            Using dialogo As New B040_DispositivoAzzurra(principale, Nothing, 0D, 0D)
-                dialogo.Show()
-                Assert.Equal(_VG_AZZURRAREADER_PREFISSO & "00" & carta.Code & _VG_AZZURRAREADER_CODA, dialogo._lblCodice.Text)
+                    Using dialogo As New B040_DispositivoAzzurra(principale, Nothing, 0D, 0D)
+                        dialogo.Show()
+                        Assert.Equal(_VG_AZZURRAREADER_PREFISSO & "00" & carta.Code & _VG_AZZURRAREADER_CODA, dialogo._lblCodice.Text)
 
-                dialogo._rdbAREA_2.Checked = True
-                Assert.Equal(Color.Red, dialogo._btnSub01.BackColor)
-                Assert.Equal(Color.Silver, dialogo._btnSub02.BackColor)
-                Assert.Equal(Color.Red, dialogo._btnSub08.BackColor)
-                Assert.Equal(Color.Red, dialogo._btnSub09.BackColor)
-                Assert.Equal(F_Data.GetDataStandard(#3/1/2025#, 2), dialogo._lblValidaDal.Text)
-                Assert.Equal(F_Data.GetDataStandard(#12/31/2025#, 2), dialogo._lblFinoAl.Text)
-                Assert.Equal("300", dialogo._lblAccessi.Text)
-                Assert.Equal("10", dialogo._lblAccessiGiornalieri.Text)
-                Assert.Equal("7", dialogo._lblAccessiATTUALI.Text)
-                Assert.Equal("2", dialogo._lblAccessiGiornalieriATTUALI.Text)
+                        dialogo._rdbAREA_2.Checked = True
+                        Assert.Equal(Color.Red, dialogo._btnSub01.BackColor)
+                        Assert.Equal(Color.Silver, dialogo._btnSub02.BackColor)
+                        Assert.Equal(Color.Red, dialogo._btnSub08.BackColor)
+                        Assert.Equal(Color.Red, dialogo._btnSub09.BackColor)
+                        Assert.Equal(F_Data.GetDataStandard(#3/1/2025#, 2), dialogo._lblValidaDal.Text)
+                        Assert.Equal(F_Data.GetDataStandard(#12/31/2025#, 2), dialogo._lblFinoAl.Text)
+                        Assert.Equal("300", dialogo._lblAccessi.Text)
+                        Assert.Equal("10", dialogo._lblAccessiGiornalieri.Text)
+                        Assert.Equal("7", dialogo._lblAccessiATTUALI.Text)
+                        Assert.Equal("2", dialogo._lblAccessiGiornalieriATTUALI.Text)
 
-                dialogo._btnSub02.PerformClick()
-                dialogo._lblAccessi.Text = "500"
-                dialogo._btnScriviArea.PerformClick()
-            End Using
-        End Using
+                        dialogo._btnSub02.PerformClick()
+                        dialogo._lblAccessi.Text = "500"
+                        dialogo._btnScriviArea.PerformClick()
+                    End Using
+                End Using
+            End Sub)
 
-        Assert.Equal({"Scrittura eseguita correttamente."}, _messaggi.ToArray())
+        Assert.Equal({"Scrittura eseguita correttamente."}, messaggi.ToArray())
         Assert.Equal(Hex("018300022542801BB74301F40A76"), carta.Area(2))
     End Sub
 

@@ -10,26 +10,24 @@ Imports Retail
 ''' LD_PRELOAD=libserialsignals.so (stubs/DeviceStandIns) for the port's signal lines.
 ''' </summary>
 Public Class AzzurraReaderTests
-    Implements IDisposable
+    Inherits Banco
 
     Private Const PORTA As Integer = 87
-    Private ReadOnly _cartella As String = Path.Combine(Path.GetTempPath(), "RetailAzzurra-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _cartellaDiPrima As String = Environment.CurrentDirectory
     Private ReadOnly _eventi As New List(Of String)
 
     Public Sub New()
-        Directory.CreateDirectory(_cartella)
-        Environment.CurrentDirectory = _cartella
+        Environment.CurrentDirectory = _dati
         StandInAzzurraReader.CardFile = Nothing
-        StandInAzzurraReader.JournalFile = Path.Combine(_cartella, "journal.jsonl")
+        StandInAzzurraReader.JournalFile = Path.Combine(_dati, "journal.jsonl")
         StandInAzzurraReader.Start("COM" & PORTA)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         StandInAzzurraReader.Remove()
         StandInAzzurraReader.JournalFile = Nothing
         Environment.CurrentDirectory = _cartellaDiPrima
-        Directory.Delete(_cartella, True)
+        MyBase.Dispose()
     End Sub
 
     Private Function Lettore() As DISPOSITIVO_GQ8CardsReader

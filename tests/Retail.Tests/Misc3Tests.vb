@@ -1,6 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -9,47 +6,7 @@ Imports Retail
 ''' window's OPEN_ method builds it, against stubs/SqlServerStandIn on a data folder of the test's own.
 ''' </summary>
 Public Class Misc3Tests
-    Implements IDisposable
-
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailMisc3-" & Guid.NewGuid().ToString("N"))
-    Private _server As Process
-
-    Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Operatore._codice = "OP001"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    Private Sub AvviaServer(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(Misc3Tests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
+    Inherits Banco
 
     ''' <summary>
     ''' With no sending service, opening the panel lists the documents of the last month with no
@@ -64,39 +21,21 @@ Public Class Misc3Tests
                     """ELIMINAZIONE_MANUALE:bit"",""DATA_ELIMINAZIONE:datetime"",""UNIVOCO""],""rows"":[" &
                     "["""",false,""15/A"",""2024-05-31 00:00:00"",24.40,""TD01"",""FPR12"",""ROSSI SPA"",""BAR CENTRALE SRL"",""IT01234567890_00042.xml"",""2024-05-31 18:30:00"",false,"""",null,false,false,null,""UNI0000000000001""]," &
                     "["""",false,""16/A"",""2024-06-01 00:00:00"",10.00,""TD01"",""FPR12"",""BIANCHI SRL"",""BAR CENTRALE SRL"",""IT01234567890_00043.xml"",""2024-06-01 09:00:00"",false,"""",null,false,false,null,""UNI0000000000002""]]}]}")
-        Dim messaggi As New List(Of String)
         Dim numeri As New List(Of String)
         Dim filtro As String = String.Empty
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                                   messaggi.Add(f._lblMessaggio.Text)
-                                                                   f.DialogResult = DialogResult.OK
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        Using a214 As New A214_AdE_Pannello(Nothing, Nothing, 0, 0, False)
-                                            a214.Show()
-                                            Application.DoEvents()
-                                            a214._cmbFiltri.SelectedIndex = 1
-                                            filtro = a214._cmbFiltri.Text
-                                            For Each r As DataGridViewRow In a214._dgv_righe.Rows
-                                                numeri.Add(CStr(r.Cells("NUMERO").Value))
-                                            Next
-                                            a214._bnEsci.PerformClick()
-                                        End Using
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the panel did not return: " & String.Join(" | ", messaggi))
-        Assert.Null(errore)
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a214 As New A214_AdE_Pannello(Nothing, Nothing, 0, 0, False)
+                    a214.Show()
+                    Application.DoEvents()
+                    a214._cmbFiltri.SelectedIndex = 1
+                    filtro = a214._cmbFiltri.Text
+                    For Each r As DataGridViewRow In a214._dgv_righe.Rows
+                        numeri.Add(CStr(r.Cells("NUMERO").Value))
+                    Next
+                    a214._bnEsci.PerformClick()
+                End Using
+            End Sub)
         Assert.Equal("", String.Join(" | ", messaggi))
         Assert.Equal("Fatture", filtro)
         Assert.Equal({"15/A", "16/A"}, numeri.ToArray())

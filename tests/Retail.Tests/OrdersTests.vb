@@ -1,8 +1,4 @@
-Imports System.Diagnostics
-Imports System.IO
 Imports System.Reflection
-Imports System.Threading
-Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
@@ -10,85 +6,7 @@ Imports Retail
 ''' folder of the test's own.
 ''' </summary>
 Public Class OrdersTests
-    Implements IDisposable
-
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailOrdini-" & Guid.NewGuid().ToString("N"))
-    Private _server As Process
-
-    Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        AppParameters._radiceCodiceEntita = "RAD"
-        AppParameters._radiceAzienda = "001"
-        Operatore._codice = "OP001"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
-    Private Sub AvviaServer(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(OrdersTests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """") OrElse l.Contains("""type"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>Runs the action on a UI thread of its own; every 200 ms each message box is read and confirmed and each report window closed; returns the messages' texts.</summary>
-    Private Shared Function Esegui(ByVal azione As Action) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                                   messaggi.Add(f._lblMessaggio.Text)
-                                                                   f.DialogResult = DialogResult.OK
-                                                               Next
-                                                               For Each f As NuovaReportViewer In Application.OpenForms.OfType(Of NuovaReportViewer)().ToList()
-                                                                   f.Close()
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the screen did not return")
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread: " & String.Join(" | ", messaggi), errore)
-        Return messaggi
-    End Function
-
-    Private Shared Sub Chiama(ByVal a187 As A187_MultiAzOrdiniRicevuti, ByVal metodo As String, ParamArray argomenti As Object())
-        GetType(A187_MultiAzOrdiniRicevuti).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(a187, argomenti)
-    End Sub
+    Inherits Banco
 
     ''' <summary>
     ''' Job 15, A187's DDT for a received order: with the order's lines in the grid, 'STAMPA DDT'
@@ -125,7 +43,7 @@ Public Class OrdersTests
                        Assert.Equal(3, a187._dgv_lista.Rows.Count)
                        Chiama(a187, "_bn_stampa_Evasi_Click", Nothing, EventArgs.Empty)
                    End Using
-               End Sub)
+               End Sub, secondi:=60)
         Dim ddt As String = Chiamate("SP_INSERT_DDT_EMESSI").Single()
         Assert.Contains("""name"":""@numero"",""type"":""int"",""out"":false,""value"":15", ddt)
         Assert.Contains("""name"":""@codCliente"",""type"":""nchar(16)"",""out"":false,""value"":""CL1", ddt)

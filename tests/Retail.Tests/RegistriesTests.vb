@@ -1,7 +1,4 @@
-Imports System.Diagnostics
 Imports System.IO
-Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -11,91 +8,7 @@ Imports Retail
 ''' stubs/SqlServerStandIn, started on a data folder of the test's own.
 ''' </summary>
 Public Class RegistriesTests
-    Implements IDisposable
-
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailRegistri-" & Guid.NewGuid().ToString("N"))
-    Private _server As Process
-
-    Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        AppParameters._radiceCodiceEntita = "RAD"
-        AppParameters._radiceAzienda = "001"
-        Operatore._codice = "OP001"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
-    Private Sub AvviaServer(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(RegistriesTests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own; every 200 ms each message box is read and
-    ''' confirmed and each report viewer closed. Returns the texts of the message boxes (a report
-    ''' viewer as "NuovaReportViewer").
-    ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                                   messaggi.Add(f._lblMessaggio.Text)
-                                                                   f.DialogResult = DialogResult.OK
-                                                               Next
-                                                               For Each f As NuovaReportViewer In Application.OpenForms.OfType(Of NuovaReportViewer)().ToList()
-                                                                   messaggi.Add("NuovaReportViewer")
-                                                                   f.Close()
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the screen did not return")
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-        Return messaggi
-    End Function
-
-    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
-    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
-        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
-    End Sub
+    Inherits Banco
 
     ''' <summary>
     ''' Job 13, causals (A211): a new drawer causal is searched by its prefix, then saved in upper
@@ -230,6 +143,7 @@ Public Class RegistriesTests
                     "SP_STORICO_SPOSTAMENTI_SELECT", "{""results"":[{""columns"":[""IDRIGA:bigint"",""DESCRIZIONE"",""SEGNO"",""QTA:decimal(18,4)"",""DATARIGA:datetime""]," &
                     """rows"":[[7,""ACQUA NATURALE 1L"",""+"",1,""2024-05-31 18:30:00""]]}],""output"":{""@TOTDOCUMENTO"":0.45}}")
         Dim righe As Integer = -1
+        Dim rapporti As New List(Of String)
         Dim messaggi As List(Of String) = Esegui(
             Sub()
                 Using a206 As New A206_SpostamentiMerci(Nothing, Nothing, 0, 0)
@@ -242,9 +156,10 @@ Public Class RegistriesTests
                     Evento(a206._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     a206._bnEsci.PerformClick()
                 End Using
-            End Sub)
+            End Sub, rapporti:=rapporti)
         ' the exit prints the movement: no PDF folder here, so the report is only shown
-        Assert.Equal({"Barcode NON univoco!", "La cartella per il salvataggio Automatico del File PDF non Esiste, verrà comunque Visualizzato il Documento.", "NuovaReportViewer"}, messaggi.ToArray())
+        Assert.Equal({"Barcode NON univoco!", "La cartella per il salvataggio Automatico del File PDF non Esiste, verrà comunque Visualizzato il Documento."}, messaggi.ToArray())
+        Assert.NotEmpty(rapporti) ' the report window was shown
         Assert.Equal(1, righe)
         Assert.Equal(3, Chiamate("SP_STORICO_SPOSTAMENTI_SELECT").Length) ' open, after the new row, the print
         Assert.Contains("""name"":""@EAN"",""type"":""nchar(20)"",""out"":false,""value"":""8001234567890""", Chiamate("SP_STORICO_SPOSTAMENTI_INSERT_PRODOTTO_BY_BARCODE")(0))

@@ -1,7 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -11,96 +7,7 @@ Imports Retail
 ''' screen computed or what reached stubs/SqlServerStandIn, started on a data folder of the test's own.
 ''' </summary>
 Public Class SalesTests
-    Implements IDisposable
-
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailVendite-" & Guid.NewGuid().ToString("N"))
-    Private _server As Process
-
-    Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        AppParameters._radiceCodiceEntita = "RAD"
-        AppParameters._radiceAzienda = "001"
-        Operatore._codice = "OP001"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
-    Private Sub AvviaServer(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(SalesTests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own; every 200 ms each message box is read and
-    ''' confirmed, and each report window is closed, its parameters (name=value) added to
-    ''' rapporti. Returns the texts of the message boxes.
-    ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal rapporti As List(Of String) = Nothing) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                                   messaggi.Add(f._lblMessaggio.Text)
-                                                                   f.DialogResult = DialogResult.OK
-                                                               Next
-                                                               ' a report window: its parameters are read ("name=value") and it is closed
-                                                               For Each f As NuovaReportViewer In Application.OpenForms.OfType(Of NuovaReportViewer)().ToList()
-                                                                   If rapporti IsNot Nothing Then
-                                                                       For Each p In CObj(f.Controls(0)).ReportSource.ParameterValues
-                                                                           rapporti.Add(p.Key & "=" & CStr(p.Value))
-                                                                       Next
-                                                                   End If
-                                                                   f.Close()
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the screen did not return")
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-        Return messaggi
-    End Function
-
-    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
-    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
-        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
-    End Sub
+    Inherits Banco
 
     ''' <summary>
     ''' Job 25, the search dialog (X010) as the touch and menu screens open it for an article: the
@@ -231,7 +138,7 @@ Public Class SalesTests
                     a208._bnSalva.PerformClick()
                     a208._bnEsci.PerformClick()
                 End Using
-            End Sub, rapporto)
+            End Sub, rapporti:=rapporto)
         Assert.Empty(messaggi)
         Dim testata As String = Chiamate("SP_NEW_GESTIONE_CASSETTO_INSERT").Single()
         Assert.Contains("""name"":""@DIFFERENZAINIZIALE"",""type"":""decimal(18,9)"",""out"":false,""value"":-10.500000000", testata)
@@ -242,8 +149,8 @@ Public Class SalesTests
         Dim prelevati As String = Chiamate("SP_NEW_GESTIONE_CASSETTO_INSERT_PRELEVATI").Single()
         Assert.Contains("""name"":""@IDCASSETTO"",""type"":""bigint"",""out"":false,""value"":7", prelevati)
         Assert.Contains("""tran"":", prelevati)
-        Assert.Contains("TotDifferenza=-10.50", rapporto)
-        Assert.Contains("TotAttuale=350.50", rapporto)
+        Assert.Contains("TotDifferenza=-10,50", rapporto)
+        Assert.Contains("TotAttuale=350,50", rapporto)
     End Sub
 
     ''' <summary>

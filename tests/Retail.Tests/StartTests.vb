@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Threading
 Imports System.Windows.Forms
@@ -9,58 +8,26 @@ Imports Retail
 ''' program's working folder two below it, and stubs/SqlServerStandIn answering from its data folder.
 ''' </summary>
 Public Class StartTests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _radiceRepo As String
-    Private ReadOnly _radice As String
+    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
     Private ReadOnly _cartellaLavoro As String
     Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-    Private _server As Process
 
     Public Sub New()
-        _radiceRepo = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(StartTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
-        _radice = Path.Combine(Path.GetTempPath(), "RetailStart-" & Guid.NewGuid().ToString("N"))
-        CopiaCartella(Path.Combine(_radiceRepo, "003_Retail", "install"), _radice)
+        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
         _cartellaLavoro = Path.Combine(_radice, "bin", "Retail")
         Directory.CreateDirectory(_cartellaLavoro)
         Directory.SetCurrentDirectory(_cartellaLavoro)
         ' xunit loads a shadow copy of Retail.exe: the native user32 stand-in (stubs/User32) goes beside it
-        Dim copia As String = Path.Combine(Path.GetDirectoryName(GetType(Guardian).Assembly.Location), "libuser32.so")
-        If Not File.Exists(copia) Then File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(Guardian).Assembly.CodeBase).LocalPath), "libuser32.so"), copia)
+        Dim user32 As String = Path.Combine(Path.GetDirectoryName(GetType(Guardian).Assembly.Location), "libuser32.so")
+        If Not File.Exists(user32) Then File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(Guardian).Assembly.CodeBase).LocalPath), "libuser32.so"), user32)
         Guardian.PASSAGGIO_GUARDIA()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Directory.SetCurrentDirectory(_cartellaIniziale)
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_radice, True)
-    End Sub
-
-    Private Shared Sub CopiaCartella(ByVal origine As String, ByVal destinazione As String)
-        Directory.CreateDirectory(destinazione)
-        For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(origine)
-            If Path.GetFileName(d) <> "bin" Then CopiaCartella(d, Path.Combine(destinazione, Path.GetFileName(d)))
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Starts the stand-in on a free port with the data folder of stubs/ and points serverdb at it.
-    ''' </summary>
-    Private Sub AvviaServer()
-        Dim exe As String = Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe")
-        Dim dati As String = Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "data")
-        _server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 0 """ & dati & """ """ & Path.Combine(_radice, "journal.jsonl") & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        Assert.Contains("listening", riga)
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>
@@ -93,7 +60,11 @@ Public Class StartTests
 
     <Fact>
     Public Sub AvvioOltreIlControllo_GiungeAllaFinestraPrincipale()
+        ' the stand-in answers from a copy of its data folder
+        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
         AvviaServer()
+        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
+        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
         mainModule.CaricaImpostazioni()
         Guardian._Versione = Guardian.Versioni.Enterprise
         Guardian._TempoResiduo = 365
@@ -139,7 +110,7 @@ Public Class StartTests
         Assert.Equal({"A003_SplashScreen", "A005_LogForm", "A010_Principale", "V030_CommonMessageViewer"}, finestre.ToArray())
         Assert.Equal({"AMMINISTRATORE"}, operatori.ToArray())
         Assert.Equal("OP001", Operatore._codice.Trim())
-        Dim journal As String = File.ReadAllText(Path.Combine(_radice, "journal.jsonl"))
+        Dim journal As String = File.ReadAllText(Path.Combine(_dati, "journal.jsonl"))
         Assert.Contains("""SP_LOGIN_UTENTE""", journal)
         Assert.Contains("""1234""", journal)
     End Sub
@@ -153,8 +124,7 @@ Public Class StartTests
         Assert.Equal(Guardian.Versioni.Nessuna_Versione, Guardian._Versione)
         Assert.False(Guardian._Mod_BAR)
 
-        Dim messaggi As New List(Of String)
-        EseguiConInterfaccia(
+        Dim messaggi As List(Of String) = Esegui(
             Sub()
                 Using a002 As New A002_Attivazione(Nothing, Nothing, 0, 0)
                     a002.Show()
@@ -168,12 +138,6 @@ Public Class StartTests
                     a002._bnConferma.PerformClick()
                     a002.Close()
                 End Using
-            End Sub,
-            Sub(f As Form)
-                If TypeOf f Is V030_CommonMessageViewer Then
-                    messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                    f.DialogResult = DialogResult.OK
-                End If
             End Sub)
 
         Assert.Equal({Localizzazione._DG("00090534") & vbCrLf & Localizzazione._DG("00090535")}, messaggi.ToArray())

@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.IO
@@ -12,50 +11,25 @@ Imports Retail
 ''' stubs/SqlServerStandIn answering from a data folder of the test's own (a copy of its data folder).
 ''' </summary>
 Public Class Sweep2Tests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(Path.GetTempPath(), "RetailSweep2-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _dati As String
+    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
     Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-    Private ReadOnly _radiceRepo As String
-    Private _server As Process
 
     Public Sub New()
-        _radiceRepo = Path.GetDirectoryName(New Uri(GetType(Sweep2Tests).Assembly.CodeBase).LocalPath)
-        Do Until Directory.Exists(Path.Combine(_radiceRepo, "003_Retail", "install"))
-            _radiceRepo = Path.GetDirectoryName(_radiceRepo)
-        Loop
-        Copia(Path.Combine(_radiceRepo, "003_Retail", "install"), _radice)
-        _dati = Path.Combine(_radice, "dati")
-        Copia(Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "data"), _dati)
+        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
+        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
         Directory.CreateDirectory(Path.Combine(_radice, "bin", "Retail"))
         Directory.SetCurrentDirectory(Path.Combine(_radice, "bin", "Retail"))
         ' xunit loads a shadow copy of Retail.exe: the native user32 stand-in (stubs/User32) goes beside it
         Dim user32 As String = Path.Combine(Path.GetDirectoryName(GetType(Guardian).Assembly.Location), "libuser32.so")
         If Not File.Exists(user32) Then File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(Guardian).Assembly.CodeBase).LocalPath), "libuser32.so"), user32)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Directory.SetCurrentDirectory(_cartellaIniziale)
         Environment.SetEnvironmentVariable("NEUROTEC_SCANNER_DIR", Nothing)
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_radice, True)
-    End Sub
-
-    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
-        Directory.CreateDirectory(destinazione)
-        For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(origine)
-            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
-        Next
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>
@@ -63,14 +37,9 @@ Public Class Sweep2Tests
     ''' together with the settings given (XPath, value) and reads the settings as the start does.
     ''' </summary>
     Private Sub Avvia(ByVal impostazioni As String(), ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-        _server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe") & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
+        AvviaServer(risposte)
         Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
         ' the main window always builds the HID reader's timer with this interval, which must be > 0
         xml.SetValue("//HIDCARDREADER_TIMESCAN", "500")
         For i As Integer = 0 To impostazioni.Length - 1 Step 2
@@ -79,18 +48,6 @@ Public Class Sweep2Tests
         mainModule.CaricaImpostazioni()
     End Sub
 
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>The value of a parameter in a journal line, as JSON text ("ROSSI" with its quotes, 12, true, null).</summary>
-    Private Shared Function Valore(ByVal chiamata As String, ByVal parametro As String) As String
-        Return System.Text.RegularExpressions.Regex.Match(chiamata, """name"":""" & parametro & """,""type"":""[^""]*"",""out"":\w+,""value"":(""(?:[^""\\]|\\.)*""|[^,}]*)").Groups(1).Value
-    End Function
-
     ''' <summary>
     ''' Starts the program past the licence check (splash, login as the first operator, main
     ''' window) on a UI thread of its own; every 200 ms each message box is read and answered by
@@ -98,7 +55,7 @@ Public Class Sweep2Tests
     ''' handed to <paramref name="pilota"/>, which returns True when the run is over. Returns the
     ''' texts of the message boxes.
     ''' </summary>
-    Private Shared Function Esegui(ByVal pilota As Func(Of A010_Principale, Boolean), Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing) As List(Of String)
+    Private Overloads Shared Function Esegui(ByVal pilota As Func(Of A010_Principale, Boolean), Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing) As List(Of String)
         Dim messaggi As New List(Of String)
         Dim errore As Exception = Nothing
         Dim t As New Thread(
@@ -145,38 +102,6 @@ Public Class Sweep2Tests
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the windows did not close; messages: " & String.Join(" | ", messaggi))
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-        Return messaggi
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own (Italian culture); every 200 ms each message box is
-    ''' read and confirmed. Returns the texts of the message boxes.
-    ''' </summary>
-    Private Shared Function EseguiSchermata(ByVal azione As Action) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                                   messaggi.Add(f._lblMessaggio.Text)
-                                                                   f.DialogResult = DialogResult.OK
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the screen did not return; messages: " & String.Join(" | ", messaggi))
         If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
         Return messaggi
     End Function
@@ -296,7 +221,7 @@ Public Class Sweep2Tests
               "SP_INSERT_CLIENTI", "{""rowsAffected"":1,""output"":{""@code"":""CL0000012""}}",
               "SP_CLIENTI_GESTIONE_COSTI_FATTURAZIONE", "{""output"":{""@esito"":true}}")
         Dim colori As New List(Of Color)
-        Dim messaggi As List(Of String) = EseguiSchermata(
+        Dim messaggi As List(Of String) = Esegui(
             Sub()
                 Dim a041 As New A041_Clienti(Nothing, Nothing, 0, 0)
                 a041.Show()

@@ -10,42 +10,29 @@ Imports Retail
 ''' data folder of the test's own. The screens are opened as their callers open them.
 ''' </summary>
 Public Class SweepdevTests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _cartella As String = Path.Combine(Path.GetTempPath(), "RetailSweepdev-" & Guid.NewGuid().ToString("N"))
     Private _standIn As Process
-    Private ReadOnly _culturaDiPrima As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
     Private ReadOnly _culturaDiPrimaPredefinita As Globalization.CultureInfo = Globalization.CultureInfo.DefaultThreadCurrentCulture
 
     Public Sub New()
-        Directory.CreateDirectory(_cartella)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Operatore._codice = "OP001"
-        ' the culture the program is written for (its keypad writes the decimal comma), on every thread
+        ' the culture the program is written for, on the threads it starts too
         Globalization.CultureInfo.DefaultThreadCurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
-        Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Operatore._permessi = New Operatore._tipologiaOperatore
-        Thread.CurrentThread.CurrentCulture = _culturaDiPrima
         Globalization.CultureInfo.DefaultThreadCurrentCulture = _culturaDiPrimaPredefinita
         If _standIn IsNot Nothing Then
             If Not _standIn.HasExited Then _standIn.Kill()
             _standIn.Dispose()
         End If
-        Directory.Delete(_cartella, True)
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>Starts stubs/DeviceStandIns in the mode given on a port, path or folder; returns the line it prints once ready.</summary>
     Private Function AvviaSu(ByVal modo As String, ByVal bersaglio As String, Optional ByVal opzioni As String = "") As String
-        Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(SweepdevTests).Assembly.CodeBase).LocalPath)
-        Do Until File.Exists(Path.Combine(cartella, "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe"))
-            cartella = Path.GetDirectoryName(cartella)
-        Loop
-        Dim exe As String = Path.Combine(cartella, "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe")
+        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
         _standIn = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & bersaglio & """ """ & Giornale() & """ " & opzioni) With {
             .UseShellExecute = False, .RedirectStandardOutput = True})
         Return _standIn.StandardOutput.ReadLine()
@@ -58,7 +45,7 @@ Public Class SweepdevTests
     End Function
 
     Private Function Giornale() As String
-        Return Path.Combine(_cartella, "journal.jsonl")
+        Return Path.Combine(_dati, "journal.jsonl")
     End Function
 
     Private Function RigheGiornale() As String()
@@ -75,66 +62,6 @@ Public Class SweepdevTests
                                           If ricevuto.Type = Newtonsoft.Json.Linq.JTokenType.Object AndAlso ricevuto("body") IsNot Nothing Then Return CStr(ricevuto("body"))
                                           Return ricevuto.ToString()
                                       End Function).ToArray()
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own; every 100 ms each message box is read and
-    ''' answered (OK, or for a question the answer given); on each keypad the digits given are typed
-    ''' and confirmed. Returns the texts of the message boxes.
-    ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal risposta As DialogResult = DialogResult.OK, Optional ByVal tastierino As String = "") As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim fatto As New ManualResetEventSlim(False)
-        FiloDellInterfaccia().Add(Sub()
-                                      Using timer As New Windows.Forms.Timer With {.Interval = 100}
-                                          AddHandler timer.Tick, Sub()
-                                                                     For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                                         messaggi.Add(f._lblMessaggio.Text)
-                                                                         f.DialogResult = risposta
-                                                                     Next
-                                                                     For Each k As V006_CommonKeypad In Application.OpenForms.OfType(Of V006_CommonKeypad)().Where(Function(f) tastierino <> "" AndAlso f.Visible AndAlso Not f.IsDisposed).ToList()
-                                                                         For Each c As Char In tastierino
-                                                                             CType(k.Controls.Find(If(c = "."c, "_btnPunto", "_btn" & c), True)(0), Button).PerformClick()
-                                                                         Next
-                                                                         k._btnInvio.PerformClick()
-                                                                     Next
-                                                                 End Sub
-                                          timer.Start()
-                                          Try
-                                              azione()
-                                          Catch ex As Exception
-                                              errore = ex
-                                          End Try
-                                      End Using
-                                      fatto.Set()
-                                  End Sub)
-        Assert.True(fatto.Wait(TimeSpan.FromSeconds(25)), "the screen did not return")
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-        Return messaggi
-    End Function
-
-    Private Shared _azioniInterfaccia As Concurrent.BlockingCollection(Of Action)
-
-    ''' <summary>
-    ''' The one UI thread of these tests, as the program has one: Mono's WinForms timers and posted
-    ''' callbacks keep to the first UI thread, so every screen here runs on it, one action at a time.
-    ''' </summary>
-    Private Shared Function FiloDellInterfaccia() As Concurrent.BlockingCollection(Of Action)
-        If _azioniInterfaccia Is Nothing Then
-            _azioniInterfaccia = New Concurrent.BlockingCollection(Of Action)
-            Dim coda = _azioniInterfaccia
-            Dim t As New Thread(Sub()
-                                    For Each azione In coda.GetConsumingEnumerable()
-                                        azione()
-                                    Next
-                                End Sub)
-            t.IsBackground = True
-            t.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
-            t.SetApartmentState(ApartmentState.STA)
-            t.Start()
-        End If
-        Return _azioniInterfaccia
     End Function
 
     ''' <summary>Pumps the UI thread's messages until the condition holds or the seconds pass.</summary>
@@ -192,7 +119,7 @@ Public Class SweepdevTests
                                       monete = form._lblCoinSubTot.Text
                                       form.Close()
                                   End Using
-                              End Sub, tastierino:="12.5")
+                              End Sub, New Queue(Of String)({"12.5"}))
         Assert.Empty(messaggi)
         Dim ricevuto = Ricevuti()
         Assert.Contains("{""tipo"":40,""opName"":42}", ricevuto)
@@ -208,7 +135,7 @@ Public Class SweepdevTests
     ''' </summary>
     <Fact>
     Public Sub CashKeeper_DalPannelloIncassoEdEmissione()
-        Dim registro As String = Path.Combine(_cartella, "ckeeper.log")
+        Dim registro As String = Path.Combine(_dati, "ckeeper.log")
         Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", registro)
         _VG_CashKeeper_HostIP = "127.0.0.1"
         _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
@@ -227,7 +154,7 @@ Public Class SweepdevTests
                                           form._btnEmetti.PerformClick()
                                           form.Close()
                                       End Using
-                                  End Sub, tastierino:="20")
+                                  End Sub, New Queue(Of String)({"20", "20", "20"}))
             Assert.Equal({"Emissione non riuscita."}, messaggi.ToArray())
         Finally
             B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
@@ -248,7 +175,7 @@ Public Class SweepdevTests
     ''' </summary>
     <Fact>
     Public Sub CashGuard_PagamentoDelloScontrino()
-        Dim cassetta As String = Path.Combine(_cartella, "cashguard-payin.txt")
+        Dim cassetta As String = Path.Combine(_dati, "cashguard-payin.txt")
         Environment.SetEnvironmentVariable("CASHGUARD_PAYIN", cassetta)
         Dim scontrino As A012_Scontrino = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(A012_Scontrino)), A012_Scontrino)
         GC.SuppressFinalize(scontrino)
@@ -293,10 +220,6 @@ Public Class SweepdevTests
         Dim messaggi = Esegui(Sub()
                                   ' as the receipt keeps it: created once, hidden between operations, never closed
                                   Dim form As New B060_DispositivoGloryCashEVO(scontrino, Nothing, 0D, 0D, 1, 0)
-                                  ' the web service's replies come back on this window's thread (Mono posts the
-                                  ' WinForms context to the first UI thread of the process, an earlier test's)
-                                  Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
-                                  SynchronizationContext.SetSynchronizationContext(New ContestoDellaFinestra(form))
                                   form.Show()
                                   Attendi(Function() form.statoController = 11 AndAlso form._guidance = "IDLE", 15)
                                   stato = form.statoController
@@ -310,7 +233,6 @@ Public Class SweepdevTests
                                   Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), Thread)
                                   ascolto.Abort()
                                   Attendi(Function() Not ascolto.IsAlive, 5)
-                                  Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = True
                               End Sub)
         Assert.Empty(messaggi)
         Assert.Equal(11, stato)
@@ -323,23 +245,5 @@ Public Class SweepdevTests
         Assert.Contains(ricevuto, Function(r) r.Contains("<InventoryRequest"))
         Assert.Contains(ricevuto, Function(r) r.Contains("<RegisterEventRequest") AndAlso r.Contains("<Url>127.0.0.1</Url>") AndAlso r.Contains("<Port>55561</Port>"))
     End Sub
-
-    ''' <summary>Posts to the thread of the window given, as the WinForms context does in a program with one UI thread.</summary>
-    Private NotInheritable Class ContestoDellaFinestra
-        Inherits SynchronizationContext
-        Private ReadOnly _finestra As Control
-        Public Sub New(ByVal finestra As Control)
-            _finestra = finestra
-        End Sub
-        Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
-            _finestra.BeginInvoke(d, state)
-        End Sub
-        Public Overrides Sub Send(ByVal d As SendOrPostCallback, ByVal state As Object)
-            _finestra.Invoke(d, state)
-        End Sub
-        Public Overrides Function CreateCopy() As SynchronizationContext
-            Return Me
-        End Function
-    End Class
 
 End Class

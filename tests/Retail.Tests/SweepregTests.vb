@@ -1,7 +1,4 @@
-Imports System.Diagnostics
 Imports System.IO
-Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -11,109 +8,17 @@ Imports Retail
 ''' reads what reached stubs/SqlServerStandIn, started on a data folder of the test's own.
 ''' </summary>
 Public Class SweepregTests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailSweepreg-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _permessi As Operatore._tipologiaOperatore = Operatore._permessi
-    Private _server As Process
-
-    ''' <summary>The repository's stubs folder, found upwards from the test assembly.</summary>
-    Private Shared ReadOnly Property _radiceStub As String
-        Get
-            Dim cartella As String = Path.GetDirectoryName(New Uri(GetType(SweepregTests).Assembly.CodeBase).LocalPath)
-            Do Until File.Exists(Path.Combine(cartella, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"))
-                cartella = Path.GetDirectoryName(cartella)
-            Loop
-            Return Path.Combine(cartella, "stubs")
-        End Get
-    End Property
 
     Public Sub New()
-        Directory.CreateDirectory(_dati)
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        AppParameters._radiceCodiceEntita = "RAD"
-        AppParameters._radiceAzienda = "001"
-        Operatore._codice = "OP001"
         Operatore._nome = "MARIO"
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Operatore._permessi = _permessi
-        If _server IsNot Nothing Then
-            If Not _server.HasExited Then _server.Kill()
-            _server.Dispose()
-        End If
-        Directory.Delete(_dati, True)
-    End Sub
-
-    ''' <summary>Writes the answers (key, JSON) and starts the stand-in on a free port.</summary>
-    Private Sub AvviaServer(ParamArray risposte As String())
-        ScriviRisposte(risposte)
-        _server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(_radiceStub, "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe") & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
-    End Sub
-
-    Private Sub ScriviRisposte(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>The value of a parameter in a journal line, as JSON text ("ROSSI" with its quotes, 0.5, true, null).</summary>
-    Private Shared Function Valore(ByVal chiamata As String, ByVal parametro As String) As String
-        Return Text.RegularExpressions.Regex.Match(chiamata, """name"":""" & parametro & """,""type"":""[^""]*"",""out"":\w+,""value"":(""(?:[^""\\]|\\.)*""|[^,}]*)").Groups(1).Value
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own (Italian culture, as the program's machines);
-    ''' every 200 ms each message box is read and confirmed, and every other dialog that opens on
-    ''' top is handed to <paramref name="dialogo"/>. Returns the texts of the message boxes.
-    ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action, Optional ByVal dialogo As Action(Of Form) = Nothing) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                                   If TypeOf f Is V030_CommonMessageViewer Then
-                                                                       messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                                                                       f.DialogResult = DialogResult.OK
-                                                                   ElseIf f.Modal AndAlso dialogo IsNot Nothing Then
-                                                                       dialogo(f)
-                                                                   End If
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the screen did not return")
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-        Return messaggi
-    End Function
-
-    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
-    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
-        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>
@@ -218,7 +123,7 @@ Public Class SweepregTests
                     a060._btnChiudi.PerformClick()
                 End Using
             End Sub,
-            Sub(f)
+            altre:=Sub(f)
                 Dim x010 As X010_RicercaGeneralizzata = TryCast(f, X010_RicercaGeneralizzata)
                 If x010 Is Nothing Then Exit Sub
                 If x010._txtRicerca.Text <> "03069" Then x010._txtRicerca.Text = "03069"
@@ -275,7 +180,7 @@ Public Class SweepregTests
     <Fact>
     Public Sub Operatori_NuovoOperatoreSalvatoConIlProgressivo()
         ' the save button's caption names the insert mode through the dictionary, loaded as the start loads it
-        Libreria_Impostazioni._VG_linguaRoot = Path.Combine(Path.GetDirectoryName(_radiceStub), "003_Retail", "install", "LINGUA", "ITA.xml")
+        Libreria_Impostazioni._VG_linguaRoot = Path.Combine(Radice("003_Retail/install/LINGUA/ITA.xml"), "003_Retail", "install", "LINGUA", "ITA.xml")
         Localizzazione.CaricoDizionarioLocalizzazione()
         AvviaServer("SP_SELECT_COMUNE", "{""results"":[{""columns"":[""COMUNE""],""rows"":[[""MILANO""],[""ROMA""]]}]}",
                     "SP_SELECT_DENOMINAZIONE_TIPOLOGIEOPERATORI", "{""results"":[{""columns"":[""DENOMINAZIONE""],""rows"":[[""CASSIERE""]]}]}",

@@ -1,6 +1,5 @@
 Imports System.Diagnostics
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
@@ -14,58 +13,39 @@ Imports Retail
 ''' EPSON FPMATE file driver, its command folder watched by stubs/DeviceStandIns in folder mode.
 ''' </summary>
 Public Class SweepsalesTests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _radiceRepo As String
-    Private ReadOnly _radice As String = Path.Combine(Path.GetTempPath(), "RetailSweepsales-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _dati As String
+    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
     Private ReadOnly _comandi As String
     Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
     Private ReadOnly _processi As New List(Of Process)
     Private ReadOnly _messaggi As New List(Of String)
 
     Public Sub New()
-        _radiceRepo = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(SweepsalesTests).Assembly.CodeBase).LocalPath), "..", "..", "..", ".."))
-        Copia(Path.Combine(_radiceRepo, "003_Retail", "install"), _radice)
-        _dati = Path.Combine(_radice, "dati")
-        Copia(Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "data"), _dati)
+        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
+        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
         _comandi = Path.Combine(_radice, "FPMate", "Comandi") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(_comandi)
         Dim cartellaLavoro As String = Path.Combine(_radice, "bin", "Retail")
         Directory.CreateDirectory(cartellaLavoro)
         Directory.SetCurrentDirectory(cartellaLavoro)
         ' the workstation's devices: the fiscal printer EPSON FPMATE on the command folder
-        Dati("SP_REGISTRATORI_MISCONF_POSTAZIONE", "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
-             """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}")
-        Dati("SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":false}}")
-        Dati("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}")
-        Dati("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}")
-        Dati("SP_NEW_TURNI_SELECT_PREDEFINITO", "{""output"":{""@codTurno"":""T1"",""@denominazione"":""PRANZO""}}")
-        Dati("SP_LEGGI_CONTO", Conto())
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE", "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
+                       """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}")
+        ScriviRisposte("SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":false}}")
+        ScriviRisposte("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}")
+        ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}")
+        ScriviRisposte("SP_NEW_TURNI_SELECT_PREDEFINITO", "{""output"":{""@codTurno"":""T1"",""@denominazione"":""PRANZO""}}")
+        ScriviRisposte("SP_LEGGI_CONTO", Conto())
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Directory.SetCurrentDirectory(_cartellaIniziale)
         For Each p As Process In _processi
             If Not p.HasExited Then p.Kill()
             p.Dispose()
         Next
-        Directory.Delete(_radice, True)
-    End Sub
-
-    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
-        Directory.CreateDirectory(destinazione)
-        For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(origine)
-            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
-        Next
-    End Sub
-
-    ''' <summary>Writes the stand-in's answer for a procedure (read again at every call).</summary>
-    Private Sub Dati(ByVal procedura As String, ByVal json As String)
-        File.WriteAllText(Path.Combine(_dati, procedura & ".json"), json)
+        MyBase.Dispose()
     End Sub
 
     Private Function Avvia(ByVal exe As String, ByVal argomenti As String) As String
@@ -81,11 +61,11 @@ Public Class SweepsalesTests
     ''' main window shows (and no dialog is open) passo runs step by step (1, 2, ...) on a timer
     ''' of its own until it returns False, and the program's message loop ends.
     ''' </summary>
-    Private Sub Esegui(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal password As Func(Of String) = Nothing)
-        Dim riga As String = Avvia(Path.Combine(_radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe"), "0 """ & _dati & """")
-        Avvia(Path.Combine(_radiceRepo, "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe"), "folder """ & _comandi & """ """ & Path.Combine(_radice, "fpmate.jsonl") & """ --output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out")
+    Private Overloads Sub Esegui(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal password As Func(Of String) = Nothing)
+        AvviaServer()
+        Avvia(Path.Combine(Radice("stubs/DeviceStandIns"), "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe"), "folder """ & _comandi & """ """ & Path.Combine(_radice, "fpmate.jsonl") & """ --output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out")
         Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", "127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1))
+        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
         mainModule.CaricaImpostazioni()
         Guardian._Versione = Guardian.Versioni.Enterprise
         Guardian._TempoResiduo = 365
@@ -142,18 +122,6 @@ Public Class SweepsalesTests
         t.Start()
         Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the program did not get through its steps")
         If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure (or text key).</summary>
-    Private Function Chiamate(ByVal chiave As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""key"":""" & chiave & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>Raises a protected On... event method of a control, as the user's input does.</summary>
-    Private Shared Sub Evento(ByVal controllo As Control, ByVal metodo As String, ByVal argomenti As EventArgs)
-        controllo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, New Object() {argomenti})
     End Sub
 
     ''' <summary>Types a code into the receipt's article box and presses Enter.</summary>
@@ -218,30 +186,30 @@ Public Class SweepsalesTests
     ''' </summary>
     <Fact>
     Public Sub Scontrino_DueArticoliVenduti_ContoChiusoEStampato()
-        Dati("SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}")
-        Dati("SP_SELECT_IS_IVAESENTE_BY_BARCODE_BUONI_PASTO", "{""output"":{""@isEsente"":false}}")
-        Dati("SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}")
-        Dati("SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}")
-        Dati("SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
-        Dati("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.90", """1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,1.50,1,1.50", """1" & "CAFFE".PadLeft(25, "0"c) & """,1.20,2,2.40"))
+        ScriviRisposte("SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}")
+        ScriviRisposte("SP_SELECT_IS_IVAESENTE_BY_BARCODE_BUONI_PASTO", "{""output"":{""@isEsente"":false}}")
+        ScriviRisposte("SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}")
+        ScriviRisposte("SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}")
+        ScriviRisposte("SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
+        ScriviRisposte("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.90", """1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,1.50,1,1.50", """1" & "CAFFE".PadLeft(25, "0"c) & """,1.20,2,2.40"))
         Dim totale As Decimal, righe As Integer, avvisi As Integer
         Esegui(Function(principale, n)
                    Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
                    Select Case n
                        Case 1
                            avvisi = _messaggi.Count
-                           Dati("SP_CHECK_BARCODE_EDICOLA", "{""output"":{""@rows"":0,""@isEdicola"":false,""@isVenditaAPeso"":false,""@pesoArticoloVenditaAPeso"":0,""@codArticoloVenditaAPeso"":""""}}")
+                           ScriviRisposte("SP_CHECK_BARCODE_EDICOLA", "{""output"":{""@rows"":0,""@isEdicola"":false,""@isVenditaAPeso"":false,""@pesoArticoloVenditaAPeso"":0,""@codArticoloVenditaAPeso"":""""}}")
                            Scansiona(scontrino, "8009")
                        Case 2
-                           Dati("SP_CHECK_BARCODE_EDICOLA", "{""output"":{""@rows"":1,""@isEdicola"":false,""@isVenditaAPeso"":false,""@pesoArticoloVenditaAPeso"":0,""@codArticoloVenditaAPeso"":""""}}")
-                           Dati("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A001", "ACQUA NATURALE", "1.50"))
-                           Dati("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}")
-                           Dati("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50")))
+                           ScriviRisposte("SP_CHECK_BARCODE_EDICOLA", "{""output"":{""@rows"":1,""@isEdicola"":false,""@isVenditaAPeso"":false,""@pesoArticoloVenditaAPeso"":0,""@codArticoloVenditaAPeso"":""""}}")
+                           ScriviRisposte("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A001", "ACQUA NATURALE", "1.50"))
+                           ScriviRisposte("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}")
+                           ScriviRisposte("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50")))
                            Scansiona(scontrino, "8001")
                        Case 3
-                           Dati("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A002", "CAFFE", "1.20"))
-                           Dati("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":2},""rowsAffected"":1}")
-                           Dati("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50"), Riga(2, "A002", "CAFFE", "2", "1.20")))
+                           ScriviRisposte("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A002", "CAFFE", "1.20"))
+                           ScriviRisposte("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":2},""rowsAffected"":1}")
+                           ScriviRisposte("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50"), Riga(2, "A002", "CAFFE", "2", "1.20")))
                            scontrino._txtTastierinoOutput.Text = "2"
                            Scansiona(scontrino, "8002")
                            totale = scontrino.TOTCONTO
@@ -273,9 +241,10 @@ Public Class SweepsalesTests
         Assert.Contains("""name"":""@totale"",""type"":""decimal(10,9)"",""out"":false,""value"":3.900000000", ultimaVendita)
         Assert.Single(Chiamate("SP_ERASE_CONTO"))
         Dim ricevuto As String = Stampato("printRecTotal")
-        Assert.Contains("printRecItem|1|ACQUA NATURALE|1.000|1.50|1|1", ricevuto)
-        Assert.Contains("printRecItem|1|CAFFE|2.000|1.20|1|1", ricevuto)
-        Assert.Contains("printRecTotal|1|Pagamento Contanti|3.90|", ricevuto)
+        ' the driver writes its numbers in the current culture: it-IT, the decimal comma
+        Assert.Contains("printRecItem|1|ACQUA NATURALE|1,000|1,50|1|1", ricevuto)
+        Assert.Contains("printRecItem|1|CAFFE|2,000|1,20|1|1", ricevuto)
+        Assert.Contains("printRecTotal|1|Pagamento Contanti|3,90|", ricevuto)
     End Sub
 
     ''' <summary>
@@ -295,14 +264,14 @@ Public Class SweepsalesTests
                         codiceDuranteIlLogin = Operatore._codice
                         Return "0000"
                     Case 3
-                        Dati("SP_LOGIN_UTENTE", "{""output"":{""@CODOPERATORE"":""OP002"",""@CODTIPOLOGIAOPERATORE"":""ADMIN"",""@CODAZIENDA"":""001"",""@LOGGATO"":true}}")
+                        ScriviRisposte("SP_LOGIN_UTENTE", "{""output"":{""@CODOPERATORE"":""OP002"",""@CODTIPOLOGIAOPERATORE"":""ADMIN"",""@CODAZIENDA"":""001"",""@LOGGATO"":true}}")
                 End Select
                 Return "1234"
             End Function
         Esegui(Function(principale, n)
                    If n = 1 Then
                        avvisi = _messaggi.Count
-                       Dati("SP_LOGIN_UTENTE", "{""output"":{""@LOGGATO"":false}}")
+                       ScriviRisposte("SP_LOGIN_UTENTE", "{""output"":{""@LOGGATO"":false}}")
                        principale._pbp_LOGIN_Click(Nothing, Nothing)
                    End If
                    Return n < 2

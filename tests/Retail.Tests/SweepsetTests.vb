@@ -1,7 +1,4 @@
-Imports System.Diagnostics
-Imports System.Globalization
 Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -11,109 +8,22 @@ Imports Retail
 ''' read by mainModule.CaricaImpostazioni) and stubs/SqlServerStandIn on a data folder of its own.
 ''' </summary>
 Public Class SweepsetTests
-    Implements IDisposable
+    Inherits Banco
 
-    Private ReadOnly _dati As String = Path.Combine(Path.GetTempPath(), "RetailSweepset-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-    Private _server As Process
 
     Public Sub New()
-        Dim radiceRepo As String = Path.GetDirectoryName(New Uri(GetType(SweepsetTests).Assembly.CodeBase).LocalPath)
-        Do Until Directory.Exists(Path.Combine(radiceRepo, "003_Retail", "install"))
-            radiceRepo = Path.GetDirectoryName(radiceRepo)
-        Loop
-        Copia(Path.Combine(radiceRepo, "003_Retail", "install"), Path.Combine(_dati, "radice"))
+        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), Path.Combine(_dati, "radice"))
         Directory.CreateDirectory(Path.Combine(_dati, "radice", "bin", "Retail"))
         Directory.SetCurrentDirectory(Path.Combine(_dati, "radice", "bin", "Retail"))
         mainModule.CaricaImpostazioni()
-        ' behind the licence check: the test sets the state that the activation would set
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Operatore._codice = "OP001"
-        _server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(radiceRepo, "stubs", "SqlServerStandIn", "bin", "Debug", "SqlServerStandIn.exe") & """ 0 """ & _dati & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _server.StandardOutput.ReadLine()
-        GestioneDB.CNS = "Data Source=127.0.0.1," & riga.Substring(riga.LastIndexOf(":"c) + 1) & ";Initial Catalog=RETAIL;User ID=sa;Password=x"
+        AvviaServer()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Directory.SetCurrentDirectory(_cartellaIniziale)
-        If Not _server.HasExited Then _server.Kill()
-        _server.Dispose()
-        Directory.Delete(_dati, True)
+        MyBase.Dispose()
     End Sub
-
-    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
-        Directory.CreateDirectory(destinazione)
-        For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(origine)
-            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
-        Next
-    End Sub
-
-    ''' <summary>Writes the stand-in's answers (key, JSON); it reads them at every call.</summary>
-    Private Sub Risposte(ParamArray risposte As String())
-        For i As Integer = 0 To risposte.Length - 1 Step 2
-            File.WriteAllText(Path.Combine(_dati, risposte(i) & ".json"), risposte(i + 1))
-        Next
-    End Sub
-
-    ''' <summary>The stand-in's journal lines that call the procedure.</summary>
-    Private Function Chiamate(ByVal procedura As String) As String()
-        Using lettore As New StreamReader(New FileStream(Path.Combine(_dati, "journal.jsonl"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Return lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("""name"":""" & procedura & """")).ToArray()
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Runs the action on a UI thread of its own with the shop's culture (it-IT); every 200 ms each
-    ''' message box is read and confirmed. Returns the texts of the message boxes.
-    ''' </summary>
-    Private Shared Function Esegui(ByVal azione As Action) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-                                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                                    AddHandler timer.Tick, Sub()
-                                                               For Each f As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                                                                   messaggi.Add(f._lblMessaggio.Text)
-                                                                   f.DialogResult = DialogResult.OK
-                                                               Next
-                                                           End Sub
-                                    timer.Start()
-                                    Try
-                                        azione()
-                                    Catch ex As Exception
-                                        errore = ex
-                                    End Try
-                                End Using
-                            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the screen did not return")
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-        Return messaggi
-    End Function
-
-    ''' <summary>One merchant as SP_ESERCENTE_CARICADATI gives it (listOfEsercenti reads every column).</summary>
-    Private Shared Function Esercente(ByVal codice As String, ByVal denominazione As String) As String
-        Dim colonne As String() = ("ISDEFAULT CODICE_AZIENDA PERSONA_GIURIDICA DA_PAESE_ASSEGNANTE DA_CODICE DA_CFISCALE DA_DENOMINAZIONE DA_COGNOME DA_NOME DA_TITOLO DA_EORI_CODE DA_REGIME_FISCALE " &
-            "DA_IBAN DA_INDIRIZZO DA_COMUNE DA_PROV DA_NUMCIVICO DA_CAP DA_NAZIONE DA_TELEFONO DA_FAX DA_MAIL FE_CODICE FE_PAESE_ASSEGNANTE FE_SEZIONALE FE_SEZIONALE_TIPO FE_PATH_XML_FILE " &
-            "FE_DIVIDI_GG REA_ENABLED REA_UFFICIOCODE REA_NUMERO REA_CAPSOC REA_SOCIOUNICO REA_STATOLIQ SO_ENABLED SO_CAP SO_COMUNE SO_INDIRIZZO SO_NAZIONE SO_NUMCIVICO SO_PROV RF_ENABLED " &
-            "RF_PERSONA_GIURIDICA RF_CFISCALE RF_CODICE RF_COGNOME RF_DENOMINAZIONE RF_EORICODE RF_PAESE_ASSEGNANTE RF_NOME RF_TITOLO PEC_ENABLED PEC_BCC_ENABLED PEC_MAIL_ADE PEC_MAIL_ESERCENTE " &
-            "PEC_PORTA PEC_PWD PEC_SMTP PEC_USR PEC_INVIA_A_INTERMEDIARIO SE_ENABLED SE_PERSONA_GIURIDICA SE_CFISCALE SE_CODICE SE_COGNOME SE_DENOMINAZIONE SE_EORICODE SE_PAESE_ASSEGNANTE SE_NOME " &
-            "SE_TITOLO SEM_ENABLED SEM_TIPOSOGGETTO ELIMINATO CODE FE_MAIL FE_TELEFONO FE_TIPOCARTELLA HO_ENABLED HO_URL HO_USR HO_PWD HO_IV HO_AZIENDA NF_CODICE").Split(" "c)
-        Dim valori As New Dictionary(Of String, String) From {
-            {"ISDEFAULT", "true"}, {"PERSONA_GIURIDICA", "true"}, {"FE_SEZIONALE_TIPO", "true"}, {"RF_PERSONA_GIURIDICA", "true"}, {"SE_PERSONA_GIURIDICA", "true"}, {"PEC_PORTA", "0"},
-            {"DA_REGIME_FISCALE", """RF01"""}, {"REA_SOCIOUNICO", """SU"""}, {"REA_STATOLIQ", """LN"""}, {"SEM_TIPOSOGGETTO", """CC"""}, {"FE_TIPOCARTELLA", """SA"""},
-            {"CODICE_AZIENDA", """001"""}, {"CODE", """" & codice & """"}, {"DA_DENOMINAZIONE", """" & denominazione & """"}, {"DA_PAESE_ASSEGNANTE", """IT"""}, {"DA_NAZIONE", """IT"""}}
-        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
-            If(c.Contains("ENABLED") OrElse c = "FE_DIVIDI_GG" OrElse c = "ELIMINATO" OrElse c = "PEC_INVIA_A_INTERMEDIARIO", "false", """"""))))
-        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
-    End Function
 
     ''' <summary>
     ''' Job 19, settings (A140, G07): the screen reads Impostazioni.xml and the current skin,
@@ -127,13 +37,13 @@ Public Class SweepsetTests
         Using b As New Drawing.Bitmap(4, 4)
             b.Save(anteprima)
         End Using
-        Risposte("SP_ESERCENTE_CARICADATI", Esercente("E01", "BAR CENTRALE SRL"),
-                 "SP_SELECT_SKIN_ATTUALE", "{""output"":{""@descrizione"":""GREEN"",""@path"":" & Newtonsoft.Json.JsonConvert.ToString(anteprima) & "}}",
-                 "SP_SELECT_LINGUA_ATTUALE", "{""output"":{""@descrizione"":""ITALIANO""}}",
-                 "SP_SELECT_DOCUMENTO_ATTUALE", "{""output"":{""@descrizione"":""SCONTRINO""}}",
-                 "SP_SELECT_ORDINI_FAST", "{""results"":[{""columns"":[""ID:int"",""DENOMINAZIONE""],""rows"":[[1,""ORDINE BAR""]]}]}",
-                 "SP_UPDATE_LINGUA_ATTUALE", "{""output"":{""@path"":""LINGUA/ITA.xml""}}",
-                 "SP_SELECT_COD_DOCUMENTO_FROM_DESCRIZIONE", "{""output"":{""@coddocumento"":""1""}}")
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                       "SP_SELECT_SKIN_ATTUALE", "{""output"":{""@descrizione"":""GREEN"",""@path"":" & Newtonsoft.Json.JsonConvert.ToString(anteprima) & "}}",
+                       "SP_SELECT_LINGUA_ATTUALE", "{""output"":{""@descrizione"":""ITALIANO""}}",
+                       "SP_SELECT_DOCUMENTO_ATTUALE", "{""output"":{""@descrizione"":""SCONTRINO""}}",
+                       "SP_SELECT_ORDINI_FAST", "{""results"":[{""columns"":[""ID:int"",""DENOMINAZIONE""],""rows"":[[1,""ORDINE BAR""]]}]}",
+                       "SP_UPDATE_LINGUA_ATTUALE", "{""output"":{""@path"":""LINGUA/ITA.xml""}}",
+                       "SP_SELECT_COD_DOCUMENTO_FROM_DESCRIZIONE", "{""output"":{""@coddocumento"":""1""}}")
         ' as the start loads the merchants before the main window
         Using esercenti As New listOfEsercenti
             Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
@@ -168,7 +78,7 @@ Public Class SweepsetTests
     <Fact>
     Public Sub Distributori_AggiuntoUnLaserVideo_AvvioSenzaSettaggiRifiutato()
         Guardian._Mod_InterfVending = True
-        Risposte("SP_VENDING_MACHINES_SETTINGS_INSERT_RIGA", "{""output"":{""@esito"":true}}")
+        ScriviRisposte("SP_VENDING_MACHINES_SETTINGS_INSERT_RIGA", "{""output"":{""@esito"":true}}")
         Dim righe As New List(Of Integer)
         Dim messaggi As List(Of String) = Esegui(
             Sub()
@@ -176,8 +86,8 @@ Public Class SweepsetTests
                     c001.Show()
                     righe.Add(c001._dgvLSRV.Rows.Count)
                     ' the row the procedure adds, as the settings list gives it back
-                    Risposte("SP_LSRV_SELECT_SETTINGS", "{""results"":[{""columns"":[""IDRIGA:int"",""COD_POSTAZIONE"",""COD_CLIENTE"",""COD_OPERATORE"",""URL_REFERENCE"",""GATE_REFERENCE"",""IDTOUCH:int""]," &
-                             """rows"":[[7,"""","""","""","""","""",1]]}]}")
+                    ScriviRisposte("SP_LSRV_SELECT_SETTINGS", "{""results"":[{""columns"":[""IDRIGA:int"",""COD_POSTAZIONE"",""COD_CLIENTE"",""COD_OPERATORE"",""URL_REFERENCE"",""GATE_REFERENCE"",""IDTOUCH:int""]," &
+                                   """rows"":[[7,"""","""","""","""","""",1]]}]}")
                     c001.AddMachine.PerformClick()
                     righe.Add(c001._dgvLSRV.Rows.Count)
                     c001._bnAvvia.PerformClick()

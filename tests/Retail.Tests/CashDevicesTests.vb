@@ -1,0 +1,430 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' The cash machines, card readers, fiscal printers and displays of issue 12 that the other device
+''' tests leave out, each from its own screen or driver class against its stand-in in
+''' stubs/DeviceStandIns (started on a folder, port or pseudo-terminal of the test's own).
+''' </summary>
+Public Class CashDevicesTests
+    Inherits Banco
+
+    Private _dispositivo As Process
+    Private _lineaSeriale As String
+
+    Public Overrides Sub Dispose()
+        If _dispositivo IsNot Nothing Then
+            If Not _dispositivo.HasExited Then _dispositivo.Kill()
+            _dispositivo.Dispose()
+        End If
+        If _lineaSeriale IsNot Nothing AndAlso File.Exists(_lineaSeriale) Then File.Delete(_lineaSeriale)
+        MyBase.Dispose()
+    End Sub
+
+    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a port, path or folder; returns the line it prints once ready.</summary>
+    Private Function AvviaDispositivo(ByVal modo As String, ByVal bersaglio As String, Optional ByVal opzioni As String = "") As String
+        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
+        _dispositivo = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & bersaglio & """ """ & Giornale() & """ " & opzioni) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Return _dispositivo.StandardOutput.ReadLine()
+    End Function
+
+    Private Function Giornale() As String
+        Return Path.Combine(_dati, "device-journal.jsonl")
+    End Function
+
+    ''' <summary>The stand-in's journal lines, waiting up to ten seconds for one that holds the text.</summary>
+    Private Function RigheDispositivo(Optional ByVal attesa As String = Nothing) As String()
+        Dim fine As Date = Now.AddSeconds(10)
+        Dim righe As String() = New String() {}
+        Do
+            If File.Exists(Giornale()) Then
+                Using lettore As New StreamReader(New FileStream(Giornale(), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                    righe = lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                End Using
+            End If
+            If attesa Is Nothing OrElse righe.Any(Function(r) r.Contains(attesa)) Then Return righe
+            Threading.Thread.Sleep(100)
+        Loop While Now < fine
+        Return righe
+    End Function
+
+    ''' <summary>A receipt as the bill's close keeps it while a cash machine works: only its device triggers are read.</summary>
+    Private Shared Function Scontrino() As A012_Scontrino
+        Dim s As A012_Scontrino = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(A012_Scontrino)), A012_Scontrino)
+        GC.SuppressFinalize(s)
+        Return s
+    End Function
+
+    ''' <summary>
+    ''' CashMatic as the bill's close drives it for 12,50 in cash: the amount written encoded to
+    ''' subtotale.txt, B051 waits for the machine's pagato.txt and hands the amount to the receipt;
+    ''' B052, the main window's drawer screen, then shows the machine's levels with the pieces taken.
+    ''' A payout larger than the cash held is paid in part and the rest reported.
+    ''' </summary>
+    <Fact>
+    Public Sub CashMatic_PagamentoDelloScontrinoELivelli()
+        Dim cartella As String = Path.Combine(_dati, "Cashmatic") & Path.DirectorySeparatorChar
+        AvviaDispositivo("cashmatic", cartella)
+        _VG_CASHMATIC_path = cartella
+        Dim s As A012_Scontrino = Scontrino()
+        s._trigger_TransazioneCASHMATICAperta = True
+        Dim pagato As String = "", banconote10 As String = "", totale As String = ""
+        Dim messaggi = Esegui(Sub()
+                                  File.WriteAllText(_VG_CASHMATIC_path & "subtotale.txt", DISPOSITIVO_CASHMATIC.Encode("000001250"))
+                                  Using form As New B051_DispositivoCashMatic(s, Nothing, 0, 0, True, "1250")
+                                      form.ShowDialog()
+                                      pagato = form._lblTotalePagatoErogato.Text
+                                  End Using
+                                  Using form As New B052_DispositivoCashMaticCassetto(Nothing, Nothing, 0D, 0D)
+                                      AddHandler form.Shown, Sub()
+                                                                 Dim prima As String = form._lbl_10E.Text
+                                                                 Attendi(Function() form._lbl_10E.Text <> prima)
+                                                                 banconote10 = form._lbl_10E.Text
+                                                                 totale = form._lblTotale.Text
+                                                                 form.Close()
+                                                             End Sub
+                                      form.ShowDialog()
+                                  End Using
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.False(s._trigger_TransazioneCASHMATICAperta)
+        ' the mistake: a payout of 2000,00, more than the machine holds, is paid in part and the rest reported
+        s._trigger_TransazioneCASHMATICAperta = True
+        Dim avvisi = Esegui(Sub()
+                                File.WriteAllText(_VG_CASHMATIC_path & "subtotale.txt", DISPOSITIVO_CASHMATIC.Encode("-000200000"))
+                                Using form As New B051_DispositivoCashMatic(s, Nothing, 0, 0, False, "200000")
+                                    form.ShowDialog()
+                                End Using
+                            End Sub)
+        Assert.Equal({"Importo non erogato per " & Format(93.5D, "0.00") & " €"}, avvisi.ToArray())
+        Assert.False(s._trigger_TransazioneCASHMATICAperta)
+        Assert.Equal(12.5D, s._trigger_TransazioneCASHMATICContanteDepositato)
+        Assert.Equal(Format(12.5D, "0.00"), pagato)
+        ' 20 notes of 10 to start with, and one more for the 12,50 taken
+        Assert.Equal("x21", banconote10)
+        Assert.Equal(Format(1906.5D, "0.00"), totale)
+        Assert.Contains(RigheDispositivo("pagato 1250"), Function(r) r.Contains("""received"":""000001250""") AndAlso r.Contains("pagato 1250"))
+    End Sub
+
+    ''' <summary>
+    ''' MisterUp as the bill's close opens it for 12,50 in cash: B057 writes I12.50 to ingresso.txt,
+    ''' reads the machine's uscita.txt, logs the deposit as an event and hands the amount taken to the
+    ''' receipt. A payment of 1000,00 or more is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub MisterUp_PagamentoDelloScontrino()
+        Dim cartella As String = Path.Combine(_dati, "MisterUp") & Path.DirectorySeparatorChar
+        _VG_mainRoot = _dati & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Path.Combine(_dati, "Configs"))
+        _VG_MISTERUP_port = cartella
+        AvviaServer()
+        AvviaDispositivo("misterup", cartella)
+        Dim s As A012_Scontrino = Scontrino()
+        s._trigger_TransazioneMISTERUPAperta = True
+        Dim pagato As String = ""
+        Dim messaggi = Esegui(Sub()
+                                  Using form As New B057_DispositivoMisterUp(s, Nothing, 0, 0, 1250)
+                                      form.ShowDialog()
+                                      pagato = form._lblTotalePagatoErogato.Text
+                                  End Using
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.False(s._trigger_TransazioneMISTERUPAperta)
+        Assert.Equal(12.5D, s._trigger_TransazioneMISTERUPContanteDepositato)
+        Assert.Equal("012,50", pagato)
+        Assert.Contains(RigheDispositivo("I12.50"), Function(r) r.Contains("""received"":""I12.50\r\n"""))
+        ' the amount taken is logged as the receipt's event 590
+        Assert.Contains(Chiamate("SP_EVENTI_SQL_INSERT"), Function(r) r.Contains("Deposito aggiornato"))
+
+        ' the mistake: more than the five digits of the machine's amount field (999,99) is refused
+        messaggi = Esegui(Sub()
+                              Using form As New B057_DispositivoMisterUp(s, Nothing, 0, 0, 100000)
+                                  If Not form.IsDisposed Then form.ShowDialog()
+                              End Using
+                          End Sub)
+        Assert.Contains(messaggi, Function(m) m.Contains("Pagamento superiore a 999.99€ non consentito."))
+    End Sub
+
+    ''' <summary>
+    ''' The Mifare reader on its serial line (the stand-in's pseudo-terminal at COM44) as the main
+    ''' window keeps it (A010_Principale's MifareForMeClass): a card held to it comes out of
+    ''' DISPOSITIVO_MifareForMe's scan as its 12-character code, the frame's start and end taken off.
+    ''' </summary>
+    <Fact>
+    Public Sub Mifare_LaCartaAvvicinataArrivaAllaScansione()
+        _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM44")
+        Dim carte As String = Path.Combine(_dati, "carte.txt")
+        AvviaDispositivo("mifare", _lineaSeriale, "--cards """ & carte & """")
+        Dim lette As New List(Of String)
+        Dim messaggi = Esegui(Sub()
+                                  Dim lettore As New DISPOSITIVO_MifareForMe(100, 44)
+                                  AddHandler lettore.cartaAggiunta, Sub(codice) lette.Add(codice)
+                                  ' one card held to the reader, then another
+                                  File.WriteAllText(carte, "AB1234567890" & vbLf)
+                                  Attendi(Function() lette.Count = 1)
+                                  File.AppendAllText(carte, "000000000042" & vbLf)
+                                  Attendi(Function() lette.Count = 2)
+                                  lettore.DISCONNETTI()
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal({"AB1234567890", "000000000042"}, lette.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' The CALLANIA money card as the main window keeps it (_CALLANIA_Device, started with the
+    ''' PELRALIN provider and database) on the stand-in card reader: the installation's codes are read
+    ''' from the settings, a blank card is announced, loaded with 20,00 for customer C007 and, read
+    ''' again, announced as that customer's fidelity card with its balance. Paying with a fidelity card
+    ''' is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Callania_CartaVergineCaricataERiletta()
+        AvviaServer("SELECT.SYSTEMSETTINGS", "{""results"":[{""columns"":[""SystemSettingEntry:nvarchar(50) key"",""SystemSettingValue:nvarchar(255)""],""rows"":[[""PlantCode"",""1234567""],[""PlantFinal"",""0001""],[""CardsCounter"",""41""]]}]}",
+                    "SELECT.CUSTOMERS", "{""results"":[{""columns"":[""CustomerID:int identity key"",""CustomerCode:nvarchar(20)"",""Surname:nvarchar(50)"",""FirstName:nvarchar(50)"",""Enabled:bit""],""rows"":[[7,""C007"",""Rossi"",""Anna"",true]]}]}",
+                    "SELECT.CARDS", "{""results"":[{""columns"":[""CardID:int key"",""CardTypology:int"",""Enabled:bit"",""Blacklisted:bit"",""ExpireDate:datetime"",""CustomerID:int"",""UserID:int"",""PreloadedAmount:decimal(18,2)"",""MaxMontlyAmount:decimal(18,2)"",""MaxAmountAvailable:decimal(18,2)"",""Amount:decimal(18,2)"",""Caution:decimal(18,2)"",""TableNumber:nvarchar(20)"",""PlantFinal:nvarchar(4) key""]}]}",
+                    "SELECT.AMOUNTSMOVEMENTS", "{""results"":[{""columns"":[""AmountsMovementID:int identity key"",""MovementDate:datetime"",""DispenserCode:smallint"",""PlantFinal:nvarchar(4)"",""TapPosition:smallint"",""CardID:int"",""CardTypology:int"",""CardPlantFinal:nvarchar(4)"",""Amount:decimal(18,2)"",""Volume:int"",""Reason:int"",""WineID:int"",""Note:nvarchar(255)"",""BottleTransactionID:int"",""Cost:decimal(18,2)""]}]}",
+                    "SELECT", "{""results"":[{""columns"":[""ID:numeric(38,0)""],""rows"":[[501]]}]}")
+        NormeNo.StandInReader.Remove()
+        Dim eventi As New List(Of String), saldo As Double, tipo As EldeRa.CardType
+        Dim messaggi = Esegui(Sub()
+                                  Using carte As New DISPOSITIVO_CALLANIACardManager
+                                      AddHandler carte.CALLANIA_CartaVergineInserita, Sub() eventi.Add("vergine")
+                                      AddHandler carte.CALLANIA_CartaInserita, Sub(barcode) eventi.Add("carta " & barcode)
+                                      AddHandler carte.CALLANIA_CartaRimossa, Sub() eventi.Add("rimossa")
+                                      AddHandler carte.CALLANIA_Messaggio, Sub(m) eventi.Add("messaggio " & m)
+                                      AddHandler carte.CALLANIA_Errore, Sub(m) eventi.Add("errore " & m)
+                                      carte.Inizializza("System.Data.SqlClient", GestioneDB.CNS)
+                                      ' a blank card as they are handed out: access code 00 00 00
+                                      NormeNo.StandInReader.Insert(New NormeNo.StandInCard(NormeNo.StandInCardKind.SLE4442) With {.Code = New Byte(2) {}})
+                                      Attendi(Function() eventi.Contains("vergine"))
+                                      carte.SCRIVICARTAFIDELITY(20, "C007")
+                                      Attendi(Function() eventi.Any(Function(e) e.StartsWith("carta")))
+                                      saldo = carte.CartaSaldoAttuale
+                                      tipo = carte.CartaTipo
+                                      carte.PAGACARTA(0, 5)
+                                      NormeNo.StandInReader.Remove()
+                                      Attendi(Function() eventi.Contains("rimossa"))
+                                  End Using
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal({"vergine", "carta C007", "messaggio Non consentito.", "rimossa"}, eventi.ToArray())
+        Assert.Equal(20.0, saldo)
+        Assert.Equal(EldeRa.CardType.FidelityCard, tipo)
+        ' the card is recorded in PELRALIN's Cards table
+        Assert.Contains(File.ReadAllLines(Path.Combine(_dati, "journal.jsonl")), Function(r) r.IndexOf("""key"":""INSERT.Cards""", StringComparison.OrdinalIgnoreCase) >= 0)
+    End Sub
+
+    ''' <summary>
+    ''' Glory as the bill's close opens it for a sale of 12,50 (CTRLREMOTO_GLORYCashEVO, mode 0): after
+    ''' the status and the event registration (the program listens on 55561) the screen starts the
+    ''' cash-in, sends the sale's total and asks the change operation; the machine's events report
+    ''' the 12,50 put in, and once the change completes the receipt gets the cash taken and its
+    ''' cash transaction is closed.
+    ''' </summary>
+    <Fact>
+    Public Sub Glory_VenditaDelloScontrino()
+        Dim riga As String = AvviaDispositivo("glory", "0")
+        _VG_GLORYCashEVO_WebServiceURL = "http://127.0.0.1:" & riga.Substring(riga.LastIndexOf(":"c) + 1) & "/axis2/services/BrueBoxService"
+        _VG_GLORYCashEVO_ApplicationMode = "127.0.0.1"
+        _VG_GLORYCashEVO_PrinterName = ""
+        Dim s As A012_Scontrino = Scontrino()
+        Dim campo = Function(nome As String) GetType(A012_Scontrino).GetField(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ' the bill of 12,50 being closed: account 1
+        campo("_TOTCONTO").SetValue(s, 12.5D)
+        campo("___idCA").SetValue(s, 1L)
+        Dim conti As Array = Array.CreateInstance(campo("_matriceConti").FieldType.GetElementType(), 2)
+        campo("_matriceConti").SetValue(s, conti)
+        s._trigger_TransazioneGLORYCASHEVOAperta = True
+        Dim stato As Integer, deposito As String = ""
+        Dim messaggi = Esegui(Sub()
+                                  Dim form As New B060_DispositivoGloryCashEVO(s, Nothing, 0D, 0D, A012_Scontrino.CTRLREMOTO_GLORYCashEVO_OperationTypeClass.VendSale, 1250)
+                                  ' the web service's replies come back on this window's thread
+                                  Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
+                                  Threading.SynchronizationContext.SetSynchronizationContext(New ContestoDellaFinestra(form))
+                                  form.Show()
+                                  Attendi(Function() Not s._trigger_TransazioneGLORYCASHEVOAperta AndAlso Not form.Visible, 20)
+                                  stato = form.statoController
+                                  deposito = form._lblDEPOSITO.Text
+                                  Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), Threading.Thread)
+                                  ascolto.Abort()
+                                  Attendi(Function() Not ascolto.IsAlive, 5)
+                                  Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = True
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.False(s._trigger_TransazioneGLORYCASHEVOAperta)
+        ' the sale done, the screen goes back to management (mode 1) at IDLE
+        Assert.Equal(11, stato)
+        Assert.Equal(Format(12.5D, "#,##0.00"), deposito)
+        Dim conto As Object = conti.GetValue(1)
+        Assert.Equal(12.5D, CDec(conto.GetType().GetField("contanteConto").GetValue(conto)))
+        Assert.Equal(0D, CDec(conto.GetType().GetField("restoConto").GetValue(conto)))
+        Dim righe = RigheDispositivo("<ChangeRequest")
+        Assert.Contains(righe, Function(r) r.Contains("<StartCashinRequest"))
+        Assert.Contains(righe, Function(r) r.Contains("<RefreshSalesTotalRequest") AndAlso r.Contains("<Amount>1250</Amount>"))
+        Assert.Contains(righe, Function(r) r.Contains("<ChangeRequest") AndAlso r.Contains("<Amount>1250</Amount>"))
+        Assert.Contains(righe, Function(r) r.Contains("<Status>4</Status><Amount>1250</Amount>"))
+    End Sub
+
+    ''' <summary>
+    ''' The workstation's device rows as the bill's close hands them to Plancia: one printer (its
+    ''' model, port and folder), two articles (1,50 water, 2 x 1,20 coffee) paid 5,00 in cash.
+    ''' </summary>
+    Private Shared Function Stampante(ByVal misuratore As String, ByVal porta As Integer, ByVal percorso As String) As DataTable
+        Dim tabella As New DataTable()
+        For Each colonna As String In {"PORTA", "MISURATORE", "BAUD", "PARITA", "DATO", "STOP", "FLUSSO", "PERCORSO", "RULLO", "DISPLAYSIZE", "DISPLAYRIGHE",
+                                       "VARIAZIONESUTOT", "TOTALESCONTRINO", "PAGTICKET", "PAGCREDITO", "PAGCONTANTE", "RESTOTICKET", "SCONTRINOFINALE", "ANNULLORESO",
+                                       "REPARTO", "DESCRIZIONE", "PREZZO", "QUANTITA", "PRZQTA", "IVA", "VALORESCOMAG"}
+            tabella.Columns.Add(colonna)
+        Next
+        tabella.Rows.Add(porta, misuratore, 9600, "0", 8, 1, 0, percorso, 0, 20, 2, 0, 3.9D, 0, 0, 5D, 0, True, "", 1, "ART001".PadRight(21) & "ACQUA NATURALE", 1.5D, 1, 1.5D, 10, 0)
+        tabella.Rows.Add(porta, misuratore, 9600, "0", 8, 1, 0, percorso, 0, 20, 2, 0, 3.9D, 0, 0, 5D, 0, True, "", 2, "ART002".PadRight(21) & "CAFFE", 1.2D, 2, 2.4D, 10, 0)
+        Return tabella
+    End Function
+
+    ''' <summary>Through Plancia as the program prints: the receipt, the invoice to ROSSI SRL and the fiscal close (Z report).</summary>
+    Private Shared Sub ScontrinoFatturaChiusura(ByVal tabella As DataTable)
+        Plancia._Scontrino(tabella, "", "", Nothing, "", 0, "", "", 0, "CONTANTI", "CON", 3.9D, "", "", Now, "")
+        Dim parlante As New DataTable()
+        parlante.Columns.Add("RIGA")
+        Plancia._Fattura(tabella, parlante, "01234567890", "", "ROSSI SRL", "VIA ROMA 1", "00100 ROMA", 7, "")
+        ' the fiscal close goes to each device row: the printer's own
+        Dim dispositivi As DataTable = tabella.Clone()
+        dispositivi.ImportRow(tabella.Rows(0))
+        Plancia._Comando(dispositivi, 2)
+    End Sub
+
+    ''' <summary>
+    ''' The fiscal printers fed with command files in a folder (the folder stand-in takes each file as
+    ''' the printer's driver does): the receipt, the invoice and the fiscal close printed through
+    ''' Plancia each reach the printer as its own commands. (DATAPROCESS's driver writes no command
+    ''' for the Z report, an empty line only: its close is not looked for.)
+    ''' </summary>
+    <Theory>
+    <InlineData("RCH SWING", "", "=R1/$150/*1/(ACQUA NATURALE)", "=""/(ROSSI SRL", "=C3")>
+    <InlineData("RCH GLOBE", "", "=R2/$120/*2/(CAFFE)", "=""/(PI 01234567890", "=C3")>
+    <InlineData("DITRON ZIP", "", "VEND REP=2,QTY=2,PREZZO=1.20,DES='CAFFE'", "NOFIS RIGA='ROSSI SRL", "AZZGIO")>
+    <InlineData("OLIVETTI PRT 100F", "", "1021;1;1;2;;;CAFFE;1,20;2", "112;ROSSI SRL", "1080;10")>
+    <InlineData("MICRELEC EDIPOS", "§E", "3/S/CAFFE//2.000/1.20/2/10/", "7/1/1/ROSSI SRL", "x/7///")>
+    <InlineData("DATAPROCESS", "", "1,20 X 2,00", "ROSSI SRL", "")>
+    Public Sub StampanteACartella_ScontrinoFatturaEChiusura(ByVal misuratore As String, ByVal modello As String, ByVal scontrino As String, ByVal fattura As String, ByVal chiusura As String)
+        Dim cartella As String = Path.Combine(_dati, "Stampante") & Path.DirectorySeparatorChar
+        AvviaDispositivo("folder", cartella)
+        ScontrinoFatturaChiusura(Stampante(misuratore, 5, cartella & modello))
+        Dim fine As Date = Now.AddSeconds(10)
+        Dim presi As String() = New String() {}
+        Do
+            presi = RigheDispositivo().Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))).ToArray()
+            If {scontrino, fattura, chiusura}.All(Function(atteso) presi.Any(Function(d) d.Contains(atteso))) Then Exit Do
+            Threading.Thread.Sleep(100)
+        Loop While Now < fine
+        Assert.Contains(presi, Function(d) d.Contains(scontrino))
+        Assert.Contains(presi, Function(d) d.Contains(fattura))
+        Assert.Contains(presi, Function(d) d.Contains(chiusura))
+    End Sub
+
+    ''' <summary>
+    ''' The XON/XOFF fiscal printers on a serial line (the stand-in's pseudo-terminal at COM45, which
+    ''' echoes as they do): the receipt, the invoice and the fiscal close printed through Plancia
+    ''' reach the line as the printer's commands.
+    ''' </summary>
+    <Fact>
+    Public Sub XonXoff_ScontrinoFatturaEChiusura()
+        _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM45")
+        AvviaDispositivo("serial", _lineaSeriale)
+        ScontrinoFatturaChiusura(Stampante("XONXOFF", 45, ""))
+        Dim ricevuto As String = String.Concat(RigheDispositivo("Kz1F").Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
+        ' the receipt: description, price in cents and department of each article, then the cash paid
+        Assert.Contains("Kc""ACQUA NATURALE""150H1R""CAFFE""240H2R""1,20 X 2""@500H1T", ricevuto)
+        ' the invoice: a non-fiscal document (j ... J) of free lines
+        Assert.Contains("j""--------------------------------""@", ricevuto)
+        Assert.Contains("""ROSSI SRL                       ""@", ricevuto)
+        Assert.Contains("""TOT.   DOC.         3,90        ""@", ricevuto)
+        ' the Z report
+        Assert.EndsWith("JKcKz1F", ricevuto)
+    End Sub
+
+    ''' <summary>
+    ''' The RCH POS customer display on its serial line (COM46): the two lines of a message sent
+    ''' through Plancia's display command reach it.
+    ''' </summary>
+    <Fact>
+    Public Sub DisplayRchPos_MessaggioDaPlancia()
+        _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM46")
+        AvviaDispositivo("serial", _lineaSeriale)
+        Dim display As DataTable = Stampante("DISPLAY RCH POS", 46, "")
+        display.Rows.RemoveAt(1)
+        Plancia._Comando(display, 8, "TOTALE", "3,90")
+        Dim ricevuto As String = ""
+        Dim righe As Char(,) = New Char(2, 20) {}
+        Dim fine As Date = Now.AddSeconds(10)
+        Do
+            ricevuto = String.Concat(RigheDispositivo().Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
+            ' each character is written at its place: US "$" column row character
+            For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(ricevuto, ChrW(31) & "\$([\x01-\x14])([\x01\x02])(.)", Text.RegularExpressions.RegexOptions.Singleline)
+                righe(AscW(m.Groups(2).Value), AscW(m.Groups(1).Value)) = m.Groups(3).Value(0)
+            Next
+            If righe(2, 20) <> ChrW(0) Then Exit Do
+            Threading.Thread.Sleep(100)
+        Loop While Now < fine
+        Dim riga = Function(r As Integer) New String(Enumerable.Range(1, 20).Select(Function(c) righe(r, c)).ToArray())
+        Assert.StartsWith(ChrW(27) & "@", ricevuto)
+        Assert.Equal("TOTALE".PadRight(20), riga(1))
+        Assert.Equal("3,90".PadRight(20), riga(2))
+    End Sub
+
+    ''' <summary>
+    ''' The OPOS fiscal printer (the OPOS control's stand-in, journaling to OPOS_JOURNAL): the receipt,
+    ''' the invoice and the fiscal close printed through Plancia reach the printer as its calls.
+    ''' </summary>
+    <Fact>
+    Public Sub Opos_ScontrinoFatturaEChiusura()
+        Dim giornale As String = Path.Combine(_dati, "opos.txt")
+        ' the device's profile, as the OPOS setup writes it: the driver sets its port and speed there
+        Dim profilo As String = "SOFTWARE\OLEforRetail\ServiceOPOS\FiscalPrinter\Prova" & Guid.NewGuid().ToString("N")
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey(profilo).Close()
+        Environment.SetEnvironmentVariable("OPOS_JOURNAL", giornale)
+        Try
+            ScontrinoFatturaChiusura(Stampante("OPOS FISCAL PRINTER", 7, profilo))
+            Assert.Equal("COM7", Microsoft.Win32.Registry.LocalMachine.OpenSubKey(profilo).GetValue("Port"))
+        Finally
+            Environment.SetEnvironmentVariable("OPOS_JOURNAL", Nothing)
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(profilo)
+        End Try
+        Dim righe As String() = File.ReadAllLines(giornale)
+        Assert.Equal({"FISCAL RECEIPT", "ACQUA NATURALE  1.50  REP 1", "CAFFE X 2,00  2.40  REP 2", "TOTAL 3.90  PAYMENT 0 5.00", "CHANGE 1.10", "END FISCAL RECEIPT"}, righe.Take(6).ToArray())
+        Assert.Contains("NON FISCAL", righe)
+        Assert.Contains("ROSSI SRL".PadRight(30), righe)
+        Assert.Contains("TOTALE DOC.         3,90".PadRight(30), righe)
+        Assert.Equal("Z REPORT", righe.Last())
+    End Sub
+
+    ''' <summary>Posts to the thread of the window given, as the WinForms context does in a program with one UI thread.</summary>
+    Private NotInheritable Class ContestoDellaFinestra
+        Inherits Threading.SynchronizationContext
+        Private ReadOnly _finestra As Control
+        Public Sub New(ByVal finestra As Control)
+            _finestra = finestra
+        End Sub
+        Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
+            _finestra.BeginInvoke(d, state)
+        End Sub
+        Public Overrides Sub Send(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
+            _finestra.Invoke(d, state)
+        End Sub
+        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
+            Return Me
+        End Function
+    End Class
+
+    ''' <summary>Pumps the UI thread's messages until the condition holds or the seconds pass.</summary>
+    Private Shared Sub Attendi(ByVal condizione As Func(Of Boolean), Optional ByVal secondi As Integer = 10)
+        Dim fine As Date = Now.AddSeconds(secondi)
+        Do Until condizione() OrElse Now > fine
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+End Class

@@ -1,0 +1,240 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' Issue 11, jobs 5/16 (A130, the document made from the receipt), 17 (a document sent again to the
+''' tax agency's service from A214) and 19 (A213, the merchants), each opened by its route as the
+''' program opens it, against stubs/SqlServerStandIn on a data folder of the test's own.
+''' </summary>
+Public Class Docs4Tests
+    Inherits Banco
+
+    ''' <summary>Puts back the settings of the electronic documents these tests change.</summary>
+    Public Overrides Sub Dispose()
+        Libreria_Impostazioni._VG_ADE_serviceEnabled = False
+        Libreria_Impostazioni._VG_ADE_serviceType = 0
+        Libreria_Impostazioni._VG_ADE_generaFisicamenteFileXML = True
+        Libreria_Impostazioni._VG_ADE_generaFisicamenteFilePDF = True
+        MyBase.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Job 19, merchants (A213, X03 then G08): the merchant chosen in the list fills the screen; with
+    ''' its name emptied the save is refused with the missing field named, and with a new address it
+    ''' is saved under its own code, as the default, with the address typed.
+    ''' </summary>
+    <Fact>
+    Public Sub Esercenti_ModificaSalvataDelloStessoCodice()
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                    "SP_ESERCENTE_SALVADATI", "{""output"":{""@RESULT"":1,""@DEFAULT_FORZATO"":false}}")
+        ' what the start loads (mainModule.AvvioApplicazione): the merchants and the fields' patterns
+        Using esercenti As New listOfEsercenti()
+            Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
+            esercenti.LoadDizionarioREGEX()
+        End Using
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a213 As New A213_Esercente(Nothing, Nothing, 0, 0, False)
+                    a213.Visible = True
+                    Application.DoEvents()
+                    a213._cmbListaEsercenti.SelectedIndex = 1
+                    a213.DA_txtIndirizzo.Text = "VIA ROMA"
+                    a213.DA_txtComune.Text = "MILANO"
+                    a213.DA_txtProv.Text = "MI"
+                    a213.DA_txtCap.Text = "20100"
+                    a213.FE_txtIdPaese.Text = "IT"
+                    a213.FE_txtCodice.Text = "01234567890"
+                    a213.FE_pathDocumento.Text = _dati
+                    a213._txtCodiceGenNomeFileXml.Text = "A01"
+                    Dim nome As String = a213.DA_txtDenominazione.Text
+                    a213.DA_txtDenominazione.Text = ""
+                    a213._bnSalva.PerformClick()
+                    a213.DA_txtDenominazione.Text = nome
+                    a213._bnSalva.PerformClick()
+                    a213._bnEsci.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"Campi Obbligatori mancanti o non Corretti: " & vbNewLine & "Area Dati Anagrafici: Denominazione Mancante o errata",
+                      "Si desidera utilizzare questo Esercente come Default per la generazione dei Documenti per tutte le postazioni?"}, messaggi.ToArray())
+        Dim salvataggio As String = Chiamate("SP_ESERCENTE_SALVADATI").Single()
+        Assert.Contains("""name"":""@CODE"",""type"":""nchar(16)"",""out"":false,""value"":""E01", salvataggio)
+        Assert.Contains("""name"":""@DEFAULT"",""type"":""bit"",""out"":false,""value"":true", salvataggio)
+        Assert.Contains("""name"":""@DA_DENOMINAZIONE"",""type"":""nvarchar(80)"",""out"":false,""value"":""BAR CENTRALE SRL""", salvataggio)
+        Assert.Contains("""name"":""@DA_INDIRIZZO"",""type"":""nvarchar(60)"",""out"":false,""value"":""VIA ROMA""", salvataggio)
+        Assert.Contains("""name"":""@DA_CAP"",""type"":""nchar(5)"",""out"":false,""value"":""20100""", salvataggio)
+    End Sub
+
+    ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (every column read): an Italian company.</summary>
+    Private Shared Function Cliente(ByVal denominazione As String, ByVal piva As String) As String
+        Dim colonne As String() = ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO CODICEPAGAMENTO VIA IBAN IBANDESC WEB " &
+            "SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE TIPOLOGIECLIENTI INORDINE NONINAUTOMATICO NOTE DATADINASCITA SESSOM PROFESSIONE VARIAZIONESUESENTI PERSONAFISICA " &
+            "SOGGETTONONOBBLIGATOFE PAESEASSEGNANTE NUMEROCIVICO NAZIONE CODICEDESTINATARIO CODICECONDIZIONEPAGAMENTO CODICEMODALITAPAGAMENTO SPECIFICASTABILEORGANIZZAZIONE " &
+            "STAORG_VIA STAORG_NUMEROCIVICO STAORG_NOMECOMUNE STAORG_CAP STAORG_PROVINCIA STAORG_NAZIONE SPECIFICARAPPRESENTANTEFISCALE RAPFIS_DENOMINAZIONE RAPFIS_COGNOME RAPFIS_NOME RAPFIS_IDCODICE RAPFIS_NAZIONE ASSOCIAZIONE").Split(" "c)
+        Dim valori As New Dictionary(Of String, String) From {
+            {"DENOMINAZIONE", """" & denominazione & """"}, {"PIVA", """" & piva & """"}, {"VIA", """VIA MILANO"""}, {"NUMEROCIVICO", """5"""}, {"CODICECOMUNE", """F205"""},
+            {"NAZIONE", """IT"""}, {"PAESEASSEGNANTE", """IT"""}, {"CODICEDESTINATARIO", """ABC1234"""}, {"DATADINASCITA", """2000-01-01"""},
+            {"CODICECONDIZIONEPAGAMENTO", """TP02"""}, {"CODICEMODALITAPAGAMENTO", """MP01"""}}
+        Dim bit As String() = {"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE", "INORDINE", "NONINAUTOMATICO"}
+        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c), If(bit.Contains(c), "false", """"""))))
+        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
+    End Function
+
+    ''' <summary>
+    ''' Job 17, the tax agency's panel (A214, X04 then H10) with the sending service in its hosting
+    ''' mode: the program does not reach the agency itself, the service sends what the database
+    ''' marks. A document's row clicked and regenerated "for sending again" is rebuilt from its
+    ''' stored XML with the customer's present data, written back on its row with the sends
+    ''' cleared for the hosting service, and written to the folder chosen. With no row clicked
+    ''' the program asks for one first.
+    ''' </summary>
+    <Fact>
+    Public Sub AdEPannello_Hosting_DocumentoPreparatoPerIlReinvio()
+        Dim vecchio As String = "<?xml version=""1.0""?><p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><CessionarioCommittente><DatiAnagrafici><Anagrafica><Denominazione>ROSSI SPA</Denominazione></Anagrafica></DatiAnagrafici></CessionarioCommittente></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Divisa>EUR</Divisa><Data>2024-05-31</Data><Numero>15/A</Numero>" &
+            "<ImportoTotaleDocumento>24.40</ImportoTotaleDocumento></DatiGeneraliDocumento></DatiGenerali></FatturaElettronicaBody></p:FatturaElettronica>"
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                    "SP_ADE_STORICO_SELECT", "{""results"":[{""columns"":[""ESITO"",""BLOCCATO:bit"",""NUMERO"",""DATA_DOCUMENTO:datetime"",""TOTALE:decimal(10,2)"",""TIPO_DOCUMENTO""," &
+                    """TRASMISSIONE"",""CLIENTE"",""ESERCENTE"",""NOMEFILE"",""DATA_CREAZIONE:datetime"",""INVIATO:bit"",""TIPO_INVIO"",""DATA_INVIO:datetime"",""INVIATO_BCC:bit""," &
+                    """ELIMINAZIONE_MANUALE:bit"",""DATA_ELIMINAZIONE:datetime"",""UNIVOCO""],""rows"":[" &
+                    "[""SCARTATO"",false,""15/A"",""2024-05-31 00:00:00"",24.40,""TD01"",""FPR12"",""ROSSI SPA"",""BAR CENTRALE SRL"",""IT01234567890_00042.xml"",""2024-05-31 18:30:00"",true,""HO"",""2024-05-31 19:00:00"",false,false,null,""UNI0000000000001""]]}]}",
+                    "SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO", "{""results"":[{""columns"":[""CODCLIENTE"",""CODESERCENTE"",""PROGRESSIVO_INVIO"",""DOC_XML"",""UNIVOCO"",""NOMEFILE"",""ELIMINAZIONE_MANUALE:bit""],""rows"":[" &
+                    "[""CLI001"",""E01             "",""00042"",""" & vecchio.Replace("""", "\""") & """,""UNI0000000000001"",""IT01234567890_00042.xml"",false]]}]}",
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
+                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}")
+        ' what the start loads: the merchants and the settings of the sending service (hosting)
+        Using esercenti As New listOfEsercenti()
+            Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
+            esercenti.LoadDizionarioREGEX()
+        End Using
+        Libreria_Impostazioni._VG_ADE_serviceEnabled = True
+        Libreria_Impostazioni._VG_ADE_serviceType = Libreria_Impostazioni.enumServiceTypeADE.Service_Hosting
+        Libreria_Impostazioni._VG_ADE_generaFisicamenteFileXML = True
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a214 As New A214_AdE_Pannello(Nothing, Nothing, 0, 0, False)
+                    a214.Show()
+                    ' the panel clears the selection once, 100 ms after it opens: the user clicks after that
+                    Dim aperto As Date = Now.AddMilliseconds(500)
+                    Do While Now < aperto
+                        Application.DoEvents()
+                    Loop
+                    a214.FE_pathDocumento.Text = _dati
+                    a214._bnGeneraXML.PerformClick()
+                    Dim griglia As DataGridView = a214._dgv_righe
+                    griglia.CurrentCell = griglia("NUMERO", 0)
+                    Chiama(a214, "_dgv_righe_CellMouseUp", griglia, New DataGridViewCellMouseEventArgs(griglia.Columns("NUMERO").Index, 0, 3, 3, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+                    a214._bnGeneraXML.PerformClick()
+                    a214._bnEsci.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"Selezionare un documento da Rigenerare", "Si desidera Rigenerare di nuovo il File XML per il documento?",
+                      "Preparare il documento per il reinvio con il Servizio BELNEZACloud?",
+                      "Verrà rigenerato il documento selezionato, sovrascrivendo eventuali file XML già presenti,CONTINUARE?", "File Rigenerato con successo"}, messaggi.ToArray())
+        Assert.Contains("""value"":""UNI0000000000001", Chiamate("SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO").Single())
+        Dim salvato As String = Chiamate("SP_ADE_UPDATE_INFO_FILE_BY_UNIVOCO").Single()
+        Assert.Contains("""name"":""@azzeraInvii"",""type"":""bit"",""out"":false,""value"":true", salvato)
+        Assert.Contains("""name"":""@serviceType"",""type"":""tinyint"",""out"":false,""value"":2", salvato)
+        Assert.Contains("""name"":""@nomeFile"",""type"":""nvarchar(100)"",""out"":false,""value"":""IT01234567890_00042.xml""", salvato)
+        Dim xml As String = File.ReadAllText(Path.Combine(_dati, "IT01234567890_00042.xml"))
+        Assert.Contains("<Denominazione>ROSSI E FIGLI SPA</Denominazione>", xml)
+        Assert.Contains("<IdCodice>09876543210</IdCodice>", xml)
+        Assert.Contains("<ProgressivoInvio>00042</ProgressivoInvio>", xml)
+        Assert.Contains("<Numero>15/A</Numero>", xml)
+        Assert.Contains("ROSSI E FIGLI SPA", salvato)
+    End Sub
+
+    ''' <summary>
+    ''' Jobs 5 and 16, the document made from the receipt: A130 built as the bill's close builds it
+    ''' (A012_Scontrino.GENERA_DOCUMENTO, for a bill with a customer): the invoice chosen, its
+    ''' number already in use is refused; once free, the invoice is registered in one
+    ''' transaction with its payment for the bill's account, its electronic file saved, confirmed
+    ''' and written to the merchant's folder, and the screen hands back to the receipt the
+    ''' document made (its code, and the bill's payment code for the customer's cash payment).
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentoDalConto_FatturaElettronicaRegistrata()
+        Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
+        Dim colonne As List(Of String) = esercente("results")(0)("columns").Select(Function(c) CStr(c)).ToList()
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("FE_PATH_XML_FILE")) = _dati & Path.DirectorySeparatorChar
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_INDIRIZZO")) = "VIA ROMA"
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_COMUNE")) = "ROMA"
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_CAP")) = "00100"
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_PROV")) = "RM"
+        AvviaServer("SP_ESERCENTE_CARICADATI", esercente.ToString(),
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
+                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                    "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""],[27,""10%""]]}]}",
+                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                    "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
+                    "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_CONTO", "{""results"":[{""columns"":[""ALIQUOTAIVA"",""NATURA_IVA"",""IMPONIBILEIMPORTO"",""IMPOSTA"",""ARROTONDAMENTO"",""ESIGIBILITA"",""RIF_NORMATIVO""]," &
+                        """rows"":[[""22.00"","""",""20.00"",""4.40"",""0.00"",""I"",""""]]}],""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}",
+                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO", "{""results"":[{""columns"":[""NUMEROLINEA"",""DESCRIZIONE"",""QUANTITA"",""PREZZOUNITARIO"",""VALSCMAG"",""PREZZOTOTALE"",""ALIQIVA"",""NATURA_IVA""]," &
+                        """rows"":[[""1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"",""""]]}]}",
+                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":false}}",
+                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
+                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}",
+                    "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
+                    "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
+                    "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
+                    "SP_ADE_RETURN_CODE_PAGAMENTO_BELNEZA", "{""output"":{""@result"":""CON""}}")
+        Libreria_Impostazioni._VG_ADE_generaFisicamenteFilePDF = False
+        Dim fatto As Boolean, codice As String = Nothing, pagamento As String = Nothing, tipo As _Enumerazioni.ValueDocumentType
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                ' as GENERA_DOCUMENTO builds it for the bill (account 1) of customer CLI001
+                Using a130 As New A130_Documentistica(Nothing, Nothing, 0D, 0D, True)
+                    a130.PLAYAdocType = 0
+                    a130.PLAYAcodImpegno = ""
+                    a130.CodCliente = "CLI001"
+                    a130.ContoAttivo = 1
+                    a130.TotaleScontatoPrecedente = 24.4D
+                    a130.VariazionePrecendente = 0D
+                    a130._NoContante_2015 = False
+                    a130._codOrdine_ = ""
+                    a130.ShowDialog()
+                    fatto = a130.IsMakeDocument
+                    ' what GENERA_DOCUMENTO reads back to close the bill with the document
+                    codice = a130.CodDocumento
+                    pagamento = a130.CodPagamento
+                    tipo = a130.DocType
+                End Using
+            End Sub,
+            altre:=Sub(f)
+                       Dim a130 As A130_Documentistica = TryCast(f, A130_Documentistica)
+                       If a130 Is Nothing OrElse a130._bnRegistra.Tag IsNot Nothing Then Exit Sub
+                       a130._bnRegistra.Tag = "premuto"
+                       ' posted: the boxes the clicks show are answered by the next ticks
+                       a130.BeginInvoke(New MethodInvoker(
+                           Sub()
+                               a130._rbFattura.PerformClick()
+                               a130._bnRegistra.PerformClick()
+                               ScriviRisposte("SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}")
+                               a130._bnRegistra.PerformClick()
+                           End Sub))
+                   End Sub)
+        Assert.Equal({"Numero Documento già Presente.", "Fattura Elettronica generata correttamente," & vbCrLf & "il file XML sarà inviato come pianificato."}, messaggi.ToArray())
+        Assert.True(fatto)
+        Assert.Equal("DOC0000000000088", codice)
+        Assert.Equal("CON", pagamento.Trim())
+        Assert.Contains("""name"":""@adeCode"",""type"":""nchar(4)"",""out"":false,""value"":""MP01""", Chiamate("SP_ADE_RETURN_CODE_PAGAMENTO_BELNEZA").Single())
+        Assert.Equal(_Enumerazioni.ValueDocumentType.Fattura, tipo)
+        Dim inserimento As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
+        Assert.Contains("""name"":""@numero"",""type"":""int"",""out"":false,""value"":8", inserimento)
+        Assert.Contains("""name"":""@progid"",""type"":""int"",""out"":false,""value"":88", inserimento)
+        Assert.Contains("""name"":""@codEsercente"",""type"":""nchar(16)"",""out"":false,""value"":""E01", inserimento)
+        Assert.Contains("""value"":""DOC0000000000088", Chiamate("SP_NEW_DOCUMENTI_INSERT_PAGAMENTO").Single())
+        Assert.Contains("""value"":""DOC0000000000088", Chiamate("SP_ADE_INSERT_INFO_FILE").Single())
+        Assert.Contains("""value"":""UNI0000000000009", Chiamate("SP_ADE_CONFERMA_INFO_FILE").Single())
+        Dim xml As String = File.ReadAllText(Path.Combine(_dati, "IT01234567890_00043.xml"))
+        Assert.Contains("<Denominazione>ROSSI E FIGLI SPA</Denominazione>", xml)
+        Assert.Contains("<Numero>/A8</Numero>", xml)
+        Assert.Contains("<ImportoTotaleDocumento>24.40</ImportoTotaleDocumento>", xml)
+    End Sub
+
+End Class

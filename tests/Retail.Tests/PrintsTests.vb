@@ -1,0 +1,223 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' Issue 11 jobs 18 (prints and statistics), 19 (the label system) and 22 (the vending chart):
+''' each screen built as the main window's OPEN_ method builds it, behind the licence check, with
+''' the settings of a copy of the install root and the SQL Server stand-in on the test's own data
+''' folder; the label printer is stubs/DeviceStandIns "ipp", the print service Mono prints to.
+''' </summary>
+Public Class PrintsTests
+    Inherits Banco
+
+    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
+    Private _stampante As Process
+
+    Public Sub New()
+        Operatore._permessi = New Operatore._tipologiaOperatore
+        Libreria_Impostazioni._VG_VENDING_MACHINES_LISTA = New listsOFVendingMachine
+    End Sub
+
+    Public Overrides Sub Dispose()
+        Directory.SetCurrentDirectory(_cartellaIniziale)
+        Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
+        If _stampante IsNot Nothing Then
+            If Not _stampante.HasExited Then _stampante.Kill()
+            _stampante.Dispose()
+        End If
+        MyBase.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Starts the stand-in and reads the settings as the start does, from a copy of the install
+    ''' root whose serverdb names the stand-in, with the settings given (XPath, value).
+    ''' </summary>
+    Private Sub Avvia(ByVal impostazioni As String(), ParamArray risposte As String())
+        AvviaServer(risposte)
+        Dim install As String = Path.Combine(Radice("003_Retail/install/Configs"), "003_Retail", "install")
+        Dim copia As String = Path.Combine(_dati, "radice")
+        For Each f As String In Directory.GetFiles(install, "*", SearchOption.AllDirectories)
+            Dim relativo As String = f.Substring(install.Length + 1)
+            If relativo.StartsWith("bin") Then Continue For
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(copia, relativo)))
+            File.Copy(f, Path.Combine(copia, relativo))
+        Next
+        Dim xml As New SostitutoHandlerXml(Path.Combine(copia, "Configs", "Impostazioni.xml"))
+        xml.SetValue("//serverdb/@nome", New SqlClient.SqlConnectionStringBuilder(GestioneDB.CNS).DataSource)
+        For i As Integer = 0 To impostazioni.Length - 1 Step 2
+            xml.SetValue(impostazioni(i), impostazioni(i + 1))
+        Next
+        Directory.CreateDirectory(Path.Combine(copia, "bin", "Retail"))
+        Directory.SetCurrentDirectory(Path.Combine(copia, "bin", "Retail"))
+        mainModule.CaricaImpostazioni()
+    End Sub
+
+    ''' <summary>Starts stubs/DeviceStandIns "ipp" (the print service, one printer LABEL01) and points libcups at it.</summary>
+    Private Sub AvviaStampante()
+        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
+        _stampante = Process.Start(New ProcessStartInfo("mono", """" & exe & """ ipp 0 """ & Path.Combine(_dati, "ipp", "journal.jsonl") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _stampante.StandardOutput.ReadLine()
+        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
+    End Sub
+
+    ''' <summary>
+    ''' Job 18, sales statistic (A091, X05 I02): movements with no product are refused; the sales
+    ''' of the period chosen run the procedure with its dates and the company of the box, and the
+    ''' report window loads the template named by pathReports, with the period, the owner and the
+    ''' company as parameters, the rows the stand-in gives, and its PDF copy.
+    ''' </summary>
+    <Fact>
+    Public Sub StatisticaVendite_PeriodoEAziendaAlReportConLeRigheDelloStandIn()
+        Avvia({}, "SP_SELECT_DENOMINAZIONE_AZIENDE", "{""results"":[{""columns"":[""DENOMINAZIONE""],""rows"":[[""BAR CENTRALE""]]}]}",
+              "SP_GET_CODAZIENDA_BY_DENOMINAZIONE", "{""output"":{""@codazienda"":""001""}}",
+              "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""QTA:int"",""TOTALE:decimal(10,2)""]," &
+              """rows"":[[""A1"",""CAFFE"",40,44.00],[""A2"",""CORNETTO"",12,14.40]]}]}")
+        Operatore._permessi.STATISTICHE_FILTRO_VENDITE = True
+        Operatore._permessi.STATISTICHE_FILTRO_MOVIMENTI = True
+        Dim rapporto As Object = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Dim a091 As New A091_StampeStatistiche(Nothing, Nothing, 0, 0)
+                a091.Show()
+                a091._rbMovimenti.Checked = True
+                a091._bnEsegui.PerformClick()
+                a091._rbVendite.Checked = True
+                a091._dtpDalladata.Value = New Date(2026, 3, 1)
+                a091._dtpAlladata.Value = New Date(2026, 3, 31)
+                a091._bnEsegui.PerformClick()
+                Dim viewer As ReportViewer = Application.OpenForms.OfType(Of ReportViewer)().Single()
+                rapporto = viewer.crptViewer.ReportSource
+                viewer.Close()
+                a091.Close()
+            End Sub)
+        Assert.Equal({Localizzazione._DG("88880591")}, messaggi.ToArray())
+        Dim chiamata As String = Chiamate("SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_ALL_LISTINI").Single()
+        Assert.Contains("""name"":""@codazienda"",""type"":""varchar(100)"",""out"":false,""value"":""001""", chiamata)
+        Assert.Contains("""name"":""@initdate"",""type"":""smalldatetime"",""out"":false,""value"":""2026-03-01 00:00:00.000""", chiamata)
+        Assert.Contains("""name"":""@enddate"",""type"":""smalldatetime"",""out"":false,""value"":""2026-03-31 23:59:00.000""", chiamata)
+        Assert.Equal("..\..\Reports\Templates\ReportTemplates\ListaArticoliConfezioniInData.rpt", rapporto.FileName)
+        Dim parametri As Dictionary(Of String, Object) = CType(rapporto.ParameterValues, IEnumerable(Of KeyValuePair(Of String, Object))).ToDictionary(Function(p) p.Key, Function(p) p.Value)
+        Assert.Equal(New Date(2026, 3, 1, 0, 0, 0), parametri("dataInizioVendita"))
+        Assert.Equal(New Date(2026, 3, 31, 23, 59, 0), parametri("dataFineVendita"))
+        Assert.Equal("Negozio di prova", parametri("nomeRagioneSociale"))
+        Assert.Equal("BAR CENTRALE", parametri("depositoAzienda"))
+        Dim righe As DataTable = CType(rapporto.DataSource, DataSet).Tables("SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE")
+        Assert.Equal({"CAFFE", "CORNETTO"}, righe.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("DESCRIZIONE"))).ToArray())
+        Assert.True(File.Exists(Path.Combine(_dati, "radice", "Reports", "Effettivi", "Reports", ".pdf")))
+    End Sub
+
+    ''' <summary>
+    ''' Job 18, price lists (A090, X05 I01): with no print chosen the screen refuses; the price
+    ''' lists go to the report window with the owner and the company the procedure hands back in
+    ''' its output parameter, read once the rows are loaded.
+    ''' </summary>
+    <Fact>
+    Public Sub Listini_AllaFinestraDiStampaConLAziendaDellaProcedura()
+        Avvia({}, "SP_REPORT_LISTINI", "{""results"":[{""columns"":[""CODICE"",""PREZZO:decimal(10,2)""],""rows"":[[""A1"",1.10]]}],""output"":{""@AZIENDA"":""BAR CENTRALE""}}")
+        Dim rapporti As New List(Of String)
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Dim a090 As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+                a090.Show()
+                a090._rbArticoli.Checked = False
+                a090._bnEsegui.PerformClick()
+                a090._rb_Listini.Checked = True
+                a090._bnEsegui.PerformClick()
+                a090.Close()
+            End Sub, rapporti:=rapporti)
+        Assert.Equal({Localizzazione._DG("00630503")}, messaggi.ToArray())
+        Assert.Equal({"nomeRagioneSociale=Negozio di prova", "Azienda=BAR CENTRALE"}, rapporti.ToArray())
+        Assert.Contains("""name"":""@CODPOSTAZIONE"",""type"":""nchar(16)"",""out"":false,""value"":""CASSA01""", Chiamate("SP_REPORT_LISTINI").Single())
+    End Sub
+
+    ''' <summary>
+    ''' Job 18, sales of every company (A092, X05 I03): the period chosen on the screen, day and hour,
+    ''' is the one the procedure gathers and the report window shows.
+    ''' </summary>
+    <Fact>
+    Public Sub StatisticaMultiazienda_IlPeriodoDelloSchermoAllaProceduraEAlReport()
+        Avvia({}, "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_MULTIAZ", "{""results"":[{""columns"":[""CODICE"",""QTA:int""],""rows"":[[""A1"",40]]}]}")
+        Operatore._permessi.STATISTICHE_FILTRO_VENDITE = True
+        Dim rapporti As New List(Of String)
+        Esegui(Sub()
+                   Dim a092 As New A092_StampeStatistiche(Nothing, Nothing, 0, 0)
+                   a092.Show()
+                   a092._rbVendite.Checked = True
+                   a092._dtpDalladata.Value = New Date(2026, 3, 1)
+                   a092._dtpAlladata.Value = New Date(2026, 3, 31)
+                   a092._txtBoxOraIn.Text = "08"
+                   a092._bnEsegui.PerformClick()
+                   a092.Close()
+               End Sub, rapporti:=rapporti)
+        Dim chiamata As String = Chiamate("SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_ALL_LISTINI").Single()
+        Assert.Contains("""name"":""@initdate"",""type"":""smalldatetime"",""out"":false,""value"":""2026-03-01 08:00:00.000""", chiamata)
+        Assert.Contains("""name"":""@enddate"",""type"":""smalldatetime"",""out"":false,""value"":""2026-03-31 23:59:00.000""", chiamata)
+        Assert.Equal({"dataInizioVendita=" & New Date(2026, 3, 1, 8, 0, 0).ToString(), "dataFineVendita=" & New Date(2026, 3, 31, 23, 59, 0).ToString(),
+                      "nomeRagioneSociale=Negozio di prova", "depositoAzienda="}, rapporti.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Job 22, vending chart (C002, X05 I04): the AM machine listed by the stand-in is chosen;
+    ''' with no stored sales the screen says so; with two columns sold their levels become the
+    ''' chart's columns, labelled by column number.
+    ''' </summary>
+    <Fact>
+    Public Sub GraficoVending_VenditeDelDistributoreAMSulGrafico()
+        Avvia({}, "SP_VENDING_MACHINES_LIST_MACHINES", "{""results"":[{""columns"":[""DENOMINAZIONE"",""URL"",""TIPO:tinyint"",""CODPOSTAZIONE""],""rows"":[[""AM BAR  "","""",3,""CASSA01""]]}]}")
+        Dim punti As New List(Of String)
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Dim c002 As New C002_VendingMachine_Graphs(Nothing, Nothing, 0, 0)
+                c002.Show()
+                Evento(c002._cmbListMachines, "OnDropDown", EventArgs.Empty)
+                c002._cmbListMachines.SelectedIndex = 0
+                c002._bnEseguiColonna.PerformClick()
+                ScriviRisposte("SP_AM_SELECT_STORED_SELLS", "{""results"":[{""columns"":[""COLONNA"",""QTA:int"",""CODPRODOTTO"",""EAN"",""MAXLEVEL:int""]," &
+                               """rows"":[[""2"",3,""COLA"",""801"",10],[""1"",7,""ACQUA"",""800"",10]]}]}")
+                c002._bnEseguiColonna.PerformClick()
+                For Each p In c002.Chart.Series("partePiena").Points
+                    punti.Add(p.AxisLabel & "=" & p.YValues(0))
+                Next
+                punti.Add("vuota=" & c002.Chart.Series("parteVuota").Points.Count)
+                c002._btnChiudi.PerformClick()
+            End Sub)
+        Assert.Equal({"Dati richiesti non Presenti"}, messaggi.ToArray())
+        Assert.Equal({"Col. n° 1=7", "Col. n° 2=3", "vuota=0"}, punti.ToArray())
+        Assert.All(Chiamate("SP_AM_SELECT_STORED_SELLS"), Sub(c) Assert.Contains("""name"":""@CODPOSTAZIONE"",""type"":""nchar(10)"",""out"":false,""value"":""CASSA01""", c))
+    End Sub
+    ''' <summary>
+    ''' Job 19, label system (A300, X03 G02): a paper the printer lacks is reported; with the
+    ''' settings' printer and label paper, a box drawn on the preview and three labels asked for, the
+    ''' print sends one job of three label-sized pages to the printer.
+    ''' </summary>
+    <Fact>
+    Public Sub Etichette_TreEtichetteInUnLavoroAllaStampanteDelleImpostazioni()
+        AvviaStampante()
+        Avvia({"//LabelSystem_PrinterName", "LABEL01", "//LabelSystem_PrinterFormat", "[PaperSize Etichetta 100x50 Kind=Custom Height=197 Width=393]"})
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Libreria_Impostazioni._VG_LabelSystem_PrinterFormat = "[PaperSize A5 Kind=A5 Height=827 Width=583]"
+                Using senzaCarta As New A300_LabelSystem(Nothing, Nothing, 0, 0)
+                End Using
+                Libreria_Impostazioni._VG_LabelSystem_PrinterFormat = "[PaperSize Etichetta 100x50 Kind=Custom Height=197 Width=393]"
+                Dim a300 As New A300_LabelSystem(Nothing, Nothing, 0, 0)
+                a300.Show()
+                Evento(a300._pictPreview, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0))
+                Evento(a300._pictPreview, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 160, 60, 0))
+                Evento(a300._pictPreview, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 160, 60, 0))
+                a300._nupEtichetteDaStampare.Value = 3
+                a300._btnStampa.PerformClick()
+                a300.Close()
+            End Sub)
+        Assert.Equal({"Formato carta non presente per questa stampante."}, messaggi.ToArray())
+        Dim lavori As String() = File.ReadAllLines(Path.Combine(_dati, "ipp", "journal.jsonl")).Where(Function(l) l.Contains("""operation"":""Create-Job""") OrElse l.Contains("""operation"":""Send-Document""")).ToArray()
+        Assert.Equal(2, lavori.Length)
+        Assert.Contains("""printer-uri"":""ipp://", lavori(0))
+        Assert.Contains("/printers/LABEL01""", lavori(0))
+        Assert.Contains("""PageSize"":""Custom.", lavori(0))
+        Assert.Contains("""pages"":3", lavori(1))
+    End Sub
+End Class
