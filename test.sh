@@ -9,14 +9,17 @@ runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tool
 results="$(mktemp -d)"
 # the serial stand-ins are pseudo-terminals: libserialsignals answers their signal lines for Mono's SerialPort
 export LD_PRELOAD="$PWD/stubs/DeviceStandIns/bin/Debug/libserialsignals.so"
-run() { timeout 600 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$@" -parallel none -noshadow || true; }
+# one X server for the whole run (its display number from -displayfd: no race with another server)
+Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$results/display" 2>/dev/null &
+xvfb=$!
+trap 'kill $xvfb' EXIT
+until [ -s "$results/display" ]; do sleep 0.1; done
+export DISPLAY=":$(cat "$results/display")"
+run() { timeout 600 mono "$runner" "$@" -parallel none -noshadow || true; }
 run tests/CSharp.Tests/bin/Debug/CSharp.Tests.dll -xml "$results/CSharp.xml"
-for class in $(sed -n 's/^Public Class \([A-Za-z0-9_]*Tests\)\b.*/\1/p' tests/Retail.Tests/*.vb | sort -u); do
-  run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml" 2>&1 | tee "$results/$class.log"
-  # xvfb-run -a can race another X server for a display number: such a run is made again once
-  if [ ! -s "$results/$class.xml" ] && grep -q "Could not open display" "$results/$class.log"; then
-    run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml"
-  fi
+out=$(sed -n 's/.*<Compile Remove="\([^"]*\)".*/\1/p' tests/Retail.Tests/Retail.Tests.vbproj)
+for class in $(cd tests/Retail.Tests && sed -n 's/^Public Class \([A-Za-z0-9_]*Tests\)\b.*/\1/p' $(ls *.vb | grep -vxF "$out") | sort -u); do
+  run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml"
   # a class whose run the program ended before the runner wrote its results has not passed
   [ -s "$results/$class.xml" ] || echo "<assemblies><assembly errors=\"1\" name=\"$class: the run ended early\"/></assemblies>" > "$results/$class.xml"
 done

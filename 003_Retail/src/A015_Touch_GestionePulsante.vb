@@ -936,8 +936,8 @@ Public Class A015_Touch_GestionePulsante
                     Case 0
                         ' CurrentRow is read only after SelectedRows.Count > 0. That check filters
                         ' out clicks on empty grid area, and clicks that follow a ClearSelection.
-                        _pulsante.pathImmagine = _dgvRicerca.CurrentRow.Cells(2).Value
-                        _txtTesto.Text = _dgvRicerca.CurrentRow.Cells(1).Value
+                        _pulsante.pathImmagine = _dgvRicerca.CurrentRow.Cells(3).Value
+                        _txtTesto.Text = _dgvRicerca.CurrentRow.Cells(2).Value
                         _txtCodiceAssociato.Text = _dgvRicerca.CurrentRow.Cells(0).Value
                     Case 1
                         _pulsante2.pathImmagine = _dgvRicerca.CurrentRow.Cells(2).Value

@@ -532,7 +532,7 @@ Public Class A045_AnagraficheVarianti
             ' selection clear it. Selecting the insert row after a reload therefore always empties
             ' the associated articles.
             If _dgvVarianti.SelectedRows.Count > 0 Then
-                Dim __codice As String = _dgvVarianti.SelectedRows(0).Cells("colCODICE").Value
+                Dim __codice As String = _dgvVarianti.SelectedRows(0).Cells("colCODICE").Value & ""
                 ' The hidden label holds the code of the selected variant, empty for the insert
                 ' row.
                 _lblCodiceDGW.Text = __codice

@@ -292,7 +292,7 @@ namespace DeviceStandIns
             long v;
             if (a != null && long.TryParse(a.Value, out v)) return v;
             return request.Descendants().Where(x => x.Name.LocalName == "Denomination")
-                .Sum(d => (long?)(long)d.Attribute("fv") * (long)(d.Elements().FirstOrDefault(x => x.Name.LocalName == "Piece") ?? new XElement("p", "0")) ?? 0);
+                .Sum(d => (long?)(long)d.Attributes().First(x => x.Name.LocalName == "fv") * (long)(d.Elements().FirstOrDefault(x => x.Name.LocalName == "Piece") ?? new XElement("p", "0")) ?? 0);
         }
 
         /// <summary>Notes where the program listens for events; the connection opens with the first event, once the program listens.</summary>

@@ -35,9 +35,12 @@
 // No file: an empty answer (no result set), NULL output parameters and return value 0.
 //
 // Journal: one JSON object per line: time, conn (connection number), type (login, batch, rpc,
-// begin, commit, rollback, save, attention), tran (the transaction it runs in, if any), and for
+// bulk, begin, commit, rollback, save, attention), tran (the transaction it runs in, if any), and for
 // calls name, key, file (null when none answered), text (batch or sp_executesql statement),
 // params [{name, type, out, value}] and error (what went wrong, if anything).
+// SqlBulkCopy: its first batch is answered by the file of SELECT.<table> (three result sets:
+// @@trancount, the table's columns, one collation row per column: colid, name, tds_collation,
+// collation_name); its rows are journaled as type bulk, key BULK.<table>, with columns and rows.
 using System;
 using System.Collections.Generic;
 using System.Globalization;

@@ -13,128 +13,17 @@ Imports Retail
 Public Class BillTests
     Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
     Private ReadOnly _comandi As String = Path.Combine(_dati, "radice", "FPMate", "Comandi") & Path.DirectorySeparatorChar
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-    Private _stampante As Process
-    Private ReadOnly _messaggi As New List(Of String)
 
     Public Sub New()
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
-        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
-        Directory.CreateDirectory(_comandi)
-        Directory.CreateDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(_radice, "bin", "Retail"))
-        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE", "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
-                       """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}",
-                       "SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
+        Installa()
+        Guardian._HandycapProgramma = False
+        Stampante()
+        ScriviRisposte("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
                        "SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}",
                        "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
                        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
                        "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
-    End Sub
-
-    Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
-        If _stampante IsNot Nothing Then
-            If Not _stampante.HasExited Then _stampante.Kill()
-            _stampante.Dispose()
-        End If
-        MyBase.Dispose()
-    End Sub
-
-    Private Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
-        Directory.CreateDirectory(destinazione)
-        For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
-        Next
-        For Each d As String In Directory.GetDirectories(origine)
-            If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Starts the stand-ins and the program behind the licence check, logs in, and once the main
-    ''' window shows with no modal dialog open runs passo step by step (1, 2, ...) until it returns
-    ''' False. Message boxes are read and confirmed, keypads get the next entry of tastierino, the
-    ''' other dialogs are handed, once each, to altre.
-    ''' </summary>
-    Private Sub Programma(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
-                          Optional ByVal tastierino As Queue(Of String) = Nothing)
-        AvviaServer()
-        _stampante = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe") & """ folder """ &
-                                   _comandi & """ """ & Path.Combine(_radice, "fpmate.jsonl") & """ --output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        _stampante.StandardOutput.ReadLine()
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        mainModule.CaricaImpostazioni()
-        Guardian._HandycapProgramma = False
-        Dim n As Integer = 0, fatto As Boolean = False, errore As Exception = Nothing, trattate As New HashSet(Of Form)
-        Dim t As New Thread(
-            Sub()
-                ' two timers: Mono does not raise a timer's Tick again while its handler runs
-                Using osservatore As New Windows.Forms.Timer With {.Interval = 150}, attore As New Windows.Forms.Timer With {.Interval = 300}
-                    AddHandler osservatore.Tick,
-                        Sub()
-                            For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToList()
-                                If TypeOf f Is V030_CommonMessageViewer Then
-                                    _messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                                    f.DialogResult = DialogResult.OK
-                                ElseIf TypeOf f Is A005_LogForm Then
-                                    Dim login As A005_LogForm = CType(f, A005_LogForm)
-                                    If Not login.Enabled Then Continue For
-                                    login._lstNomeUtente.SelectedIndex = 0
-                                    login._txtPassword.Text = "1234"
-                                    login.BeginInvoke(New MethodInvoker(AddressOf login._btnEntra.PerformClick))
-                                ElseIf TypeOf f Is V006_CommonKeypad AndAlso tastierino IsNot Nothing AndAlso tastierino.Count > 0 Then
-                                    Dim k As V006_CommonKeypad = CType(f, V006_CommonKeypad)
-                                    For Each c As Char In tastierino.Dequeue()
-                                        CType(k.Controls.Find("_btn" & c, True)(0), Button).PerformClick()
-                                    Next
-                                    k._btnInvio.PerformClick()
-                                ElseIf altre IsNot Nothing AndAlso f.Modal AndAlso trattate.Add(f) Then
-                                    ' posted, so that the dialogs it opens are answered by this timer
-                                    Dim dialogo As Form = f
-                                    f.BeginInvoke(New MethodInvoker(Sub()
-                                                                         Try
-                                                                             altre(dialogo)
-                                                                         Catch ex As Exception
-                                                                             errore = ex
-                                                                         End Try
-                                                                     End Sub))
-                                End If
-                            Next
-                        End Sub
-                    AddHandler attore.Tick,
-                        Sub()
-                            Dim principale As A010_Principale = Application.OpenForms.OfType(Of A010_Principale)().FirstOrDefault()
-                            If fatto OrElse principale Is Nothing OrElse Not principale.Visible Then Exit Sub
-                            If Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Visible AndAlso x.Modal) Then Exit Sub
-                            Try
-                                n += 1
-                                fatto = Not passo(principale, n)
-                            Catch ex As Exception
-                                errore = ex
-                                fatto = True
-                            End Try
-                            If fatto Then attore.Stop() : Application.ExitThread()
-                        End Sub
-                    osservatore.Start()
-                    attore.Start()
-                    Try
-                        mainModule.AvvioApplicazione(False)
-                    Catch ex As Exception
-                        errore = ex
-                    End Try
-                End Using
-            End Sub)
-        t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the program did not get through its steps: " & String.Join(" | ", _messaggi) & " " & If(errore Is Nothing, "", errore.ToString()))
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread: " & String.Join(" | ", _messaggi), errore)
-        ' (the main window's keyboard timer calls the Win32 GetAsyncKeyState, which Mono lacks: its box is the start's)
-        _messaggi.RemoveAll(Function(m) m.StartsWith("GetAsyncKeyState"))
     End Sub
 
     ''' <summary>The open bill as SP_LEGGI_CONTO returns it: rows of (code, description, quantity, price).</summary>

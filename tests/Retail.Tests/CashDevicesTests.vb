@@ -401,6 +401,74 @@ Public Class CashDevicesTests
         Assert.Equal("Z REPORT", righe.Last())
     End Sub
 
+    ''' <summary>
+    ''' The system printer (STAMPANTE DI SISTEMA, NFI_STAMPANTE_SISTEMA) named CASSA01 in the
+    ''' printer's folder setting, listed by the print service (stubs/DeviceStandIns "ipp", which
+    ''' libcups reaches through CUPS_SERVER): Plancia's check finds it; of the receipt, the invoice
+    ''' and the fiscal close only the invoice is drawn for it (this driver prints no fiscal
+    ''' document), as one job of one page; StampanteSistema, as the pre-bill print uses it, sends its
+    ''' lines as a second job. A printer the service doesn't list is reported by the check.
+    ''' </summary>
+    <Fact>
+    Public Sub StampanteDiSistema_FatturaAllaStampanteElencata()
+        Dim riga As String = AvviaDispositivo("ipp", "0", "--printer CASSA01")
+        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
+        _VG_Esercenti_LISTA = New List(Of Esercente) From {New Esercente With {._default = True, ._corrente = True, ._DA_denominazione = "BAR CENTRALE",
+            ._DA_indirizzo = "VIA ROMA", ._DA_numCivico = "1", ._DA_cap = "00100", ._DA_comune = "ROMA", ._DA_prov = "RM", ._DA_codice = "01234567890", ._DA_cFiscale = ""}}
+        Dim controllo As Integer, mancante As Integer
+        Try
+            Dim messaggi = Esegui(Sub()
+                                      Dim tabella As DataTable = Stampante("STAMPANTE DI SISTEMA", 1, "CASSA01")
+                                      controllo = Plancia._Controllo(tabella)
+                                      ScontrinoFatturaChiusura(tabella)
+                                      Call New StampanteSistema("CASSA01", "DejaVu Sans Mono", 8, Drawing.FontStyle.Regular, {"PRECONTO TAVOLO 4", "TOTALE 3,90"}).Stampa()
+                                      ' the mistake: a printer the print service doesn't list
+                                      mancante = Plancia._Controllo(Stampante("STAMPANTE DI SISTEMA", 1, "CASSA99"))
+                                  End Sub)
+            Assert.Empty(messaggi)
+        Finally
+            ' Mono keeps the list of printers it last read and reads it again only while empty: it is left empty, as the next print service found expects
+            Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
+            Esegui(Sub() Assert.Empty(Drawing.Printing.PrinterSettings.InstalledPrinters))
+            _VG_Esercenti_LISTA = Nothing
+        End Try
+        Assert.Equal(0, controllo)
+        Assert.Equal("Stampante di sistema non presente.", Plancia._DecodeERR(mancante))
+        Dim stampati As String() = RigheDispositivo("""pages"":").Where(Function(r) r.Contains("""document"":{")).ToArray()
+        Assert.Equal(2, stampati.Length)
+        Assert.All(stampati, Sub(r) Assert.Contains("/printers/CASSA01""", r))
+        Assert.All(stampati, Sub(r) Assert.Contains("""pages"":1", r))
+    End Sub
+
+    ''' <summary>
+    ''' The RCH printers driven through the POS service object (RCH MULTISERVIZIO, a GLOBE on the
+    ''' serial line COM47, the stand-in's pseudo-terminal, which answers each command by echoing
+    ''' it): the receipt, the invoice and the fiscal close printed through Plancia reach the line as
+    ''' the printer's commands, each ended by its carriage return and answered.
+    ''' </summary>
+    <Fact>
+    Public Sub RchMultiservizio_ScontrinoFatturaEChiusura()
+        _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM47")
+        AvviaDispositivo("serial", _lineaSeriale)
+        ScontrinoFatturaChiusura(Stampante("RCH MULTISERVIZIO", 47, "GLOBE"))
+        Dim chiusura As String = "=K" & vbCr & "=C3" & vbCr & "=C10" & vbCr & "=C1" & vbCr & "=K" & vbCr
+        Dim ricevuto As String = ""
+        Dim fine As Date = Now.AddSeconds(10)
+        Do
+            ricevuto = String.Concat(RigheDispositivo().Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
+            If ricevuto.EndsWith(chiusura) Then Exit Do
+            Threading.Thread.Sleep(100)
+        Loop While Now < fine
+        ' the receipt: each article with its department, price in cents and quantity, then the cash paid
+        Assert.Contains("=K" & vbCr & "=C1" & vbCr & "=R1/$150/*1/(ACQUA NATURALE)" & vbCr & "=R2/$120/*2/(CAFFE)" & vbCr & "=T1/$500" & vbCr, ricevuto)
+        ' the invoice: a non-fiscal document (=o ... =c) of free lines, each cut to the printer's 32 characters
+        Assert.Contains("=o" & vbCr & "=""/(" & New String("-"c, 32) & ")" & vbCr, ricevuto)
+        Assert.Contains("=""/(ROSSI SRL", ricevuto)
+        Assert.Contains("=c" & vbCr, ricevuto)
+        ' the Z report
+        Assert.EndsWith(chiusura, ricevuto)
+    End Sub
+
     ''' <summary>Posts to the thread of the window given, as the WinForms context does in a program with one UI thread.</summary>
     Private NotInheritable Class ContestoDellaFinestra
         Inherits Threading.SynchronizationContext

@@ -25,20 +25,35 @@ Public Class ConsolesTests
     Public Overrides Sub Dispose()
         Directory.SetCurrentDirectory(_cartellaIniziale)
         Guardian._Mod_PLAYA = False
-        Guardian._HandycapProgramma = True
+        Libreria_Impostazioni._VG_ADE_serviceEnabled = False
+        Libreria_Impostazioni._VG_ADE_serviceType = 0
         MyBase.Dispose()
     End Sub
 
     ''' <summary>
-    ''' Starts the program behind the licence check (PLAYA module on, EXCELSIOR off), logs in with
-    ''' the first name, opens the console with the main window's X02 button and then calls the
-    ''' console's handler named (the click of one of its buttons). The dialog it opens is handed
-    ''' once to 'dialogo'; the keypads get the entries of 'tastierino'. Returns the message boxes'
-    ''' texts (each confirmed with 'risposta').
+    ''' Runs the program (see Programma), opens the console with the main window's X02 button and
+    ''' then calls the console's handler named (the click of one of its buttons), once the fields
+    ''' of the dialog's table are given (colonne); the dialog it opens is handed to 'dialogo'.
     ''' </summary>
-    Private Function Console(ByVal gestore As String, ByVal dialogo As Action(Of Form), Optional ByVal tastierino As Queue(Of String) = Nothing,
-                             Optional ByVal risposta As DialogResult = DialogResult.OK, Optional ByVal colonne As String = Nothing,
-                             Optional ByVal rapporti As List(Of String) = Nothing) As List(Of String)
+    Private Function Console(Of T As Form)(ByVal gestore As String, ByVal dialogo As Action(Of T), Optional ByVal tastierino As Queue(Of String) = Nothing,
+                             Optional ByVal colonne As String = Nothing, Optional ByVal rapporti As List(Of String) = Nothing) As List(Of String)
+        Return Programma(Sub(principale)
+                             principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                             ' then the fields of the dialog's own table
+                             If colonne IsNot Nothing Then ScriviRisposte("SELECT.columns", colonne)
+                             Chiama(principale._panSELRILIAConsole, gestore, principale._panSELRILIAConsole, EventArgs.Empty)
+                         End Sub, dialogo, tastierino, rapporti)
+    End Function
+
+    ''' <summary>
+    ''' Starts the program behind the licence check (PLAYA module on, EXCELSIOR off), logs in with
+    ''' the first name and hands the main window to 'apri'; each window it opens is handed once to
+    ''' 'dialogo' (those of type T), the keypads get the entries of 'tastierino'. The run ends once
+    ''' both returned.
+    ''' Returns the message boxes' texts (each confirmed).
+    ''' </summary>
+    Private Function Programma(Of T As Form)(ByVal apri As Action(Of A010_Principale), ByVal dialogo As Action(Of T), Optional ByVal tastierino As Queue(Of String) = Nothing,
+                               Optional ByVal rapporti As List(Of String) = Nothing) As List(Of String)
         ' the bookings' fields, which the console reads as it opens (Queen reads a table's columns from sys.columns)
         AvviaServer("SELECT.columns", Campi("DAL", 61, "AL", 61, "STATO", 56, "PAGATO", 56, "ACCONTO", 56, "NOTE", 231, "CODSCONTRINO", 231, "CODCLIENTE", 231,
                                               "DENOMINAZIONE", 231, "IDPACCHETTO", 231, "IDCONVENZIONE", 231),
@@ -55,8 +70,8 @@ Public Class ConsolesTests
         Guardian._Versione = Guardian.Versioni.Enterprise
         Guardian._TempoResiduo = 365
         Guardian._Mod_PLAYA = True
-        Dim avviato As Boolean = False, fatto As Boolean = False, visti As New HashSet(Of Form)
-        Return Esegui(Sub() mainModule.AvvioApplicazione(False), tastierino, rapporti:=rapporti, risposta:=risposta,
+        Dim avviato As Boolean = False, fatto As Boolean = False, visti As New HashSet(Of Form), finiti As Integer = 0, errore As Exception = Nothing
+        Dim messaggi As List(Of String) = Esegui(Sub() mainModule.AvvioApplicazione(False), tastierino, rapporti:=rapporti,
                       altre:=Sub(f)
                                  If TypeOf f Is A005_LogForm Then
                                      Dim login As A005_LogForm = CType(f, A005_LogForm)
@@ -69,25 +84,26 @@ Public Class ConsolesTests
                                      If Not avviato Then
                                          avviato = True
                                          principale.BeginInvoke(New Action(Sub()
-                                                                               principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
-                                                                               ' then the fields of the dialog's own table
-                                                                               If colonne IsNot Nothing Then ScriviRisposte("SELECT.columns", colonne)
-                                                                               Chiama(principale._panSELRILIAConsole, gestore, principale._panSELRILIAConsole, EventArgs.Empty)
+                                                                               apri(principale)
                                                                                fatto = True
                                                                            End Sub))
                                      End If
-                                     If fatto Then Application.ExitThread()
-                                 ElseIf visti.Add(f) Then
+                                     If fatto AndAlso visti.Count > 0 AndAlso finiti = visti.Count Then Application.ExitThread()
+                                 ElseIf TypeOf f Is T AndAlso f.IsHandleCreated AndAlso Not Application.OpenForms.OfType(Of V030_CommonMessageViewer)().Any() AndAlso visti.Add(f) Then
+                                     ' (handed over once no message box is open: one its Load shows must be answered first)
                                      f.BeginInvoke(New Action(Sub()
-                                                                  If Environment.GetEnvironmentVariable("C2SHOT") IsNot Nothing Then 'C2TMP
-                                                                      Dim t0 As Date = Now.AddSeconds(1.5) 'C2TMP
-                                                                      Do While Now < t0 : Application.DoEvents() : Loop 'C2TMP
-                                                                      Diagnostics.Process.Start("import", "-window root /tmp/c2shots/" & Environment.GetEnvironmentVariable("C2SHOT") & ".png").WaitForExit() 'C2TMP
-                                                                  End If 'C2TMP
-                                                                  dialogo(f)
+                                                                  Try
+                                                                      dialogo(CType(f, T))
+                                                                  Catch ex As Exception
+                                                                      errore = ex
+                                                                  Finally
+                                                                      finiti += 1
+                                                                  End Try
                                                               End Sub))
                                  End If
                              End Sub)
+        If errore IsNot Nothing Then Throw New Exception("error in the window: " & String.Join(" | ", messaggi), errore)
+        Return messaggi
     End Function
 
     ''' <summary>The answer of sys.columns for a table: its fields (name, then type id: 61 datetime, 56 int, 106 decimal, 231 nvarchar).</summary>
@@ -118,7 +134,7 @@ Public Class ConsolesTests
     Public Sub Convenzioni_InseritaConLoScontoDigitato()
         ScriviRisposte("SELECT.Z1_SELRILIA_CONVENZIONI", Record("""DENOMINAZIONE"",""NOTE"",""TIPOVARIAZIONE:int"",""VARIAZIONE:decimal(10,2)""", """Residenti"",""Comune di Rimini"",1,15"))
         Dim schermo As String = Nothing
-        Dim messaggi As List(Of String) = Console("_btnConvenzioni_Click",
+        Dim messaggi As List(Of String) = Console(Of Z035_SELRILIA_Convenzioni)("_btnConvenzioni_Click",
                                                   Sub(f)
                                                       Dim z As Z035_SELRILIA_Convenzioni = CType(f, Z035_SELRILIA_Convenzioni)
                                                       z._btnInserisciAggiorna.PerformClick()
@@ -148,7 +164,7 @@ Public Class ConsolesTests
                                                               """PRZ_BASSA:decimal"",""PRZ_MEDIOBASSA:decimal"",""PRZ_MEDIA:decimal"",""PRZ_MEDIOALTA:decimal"",""PRZ_ALTA:decimal"",""GSM:int"",""VALORE:int""",
                                                               """Due settimane"","""",1,0,0,0,0,0,0,8,9,10,11,12,1,2"))
         Dim schermo As String = Nothing
-        Dim messaggi As List(Of String) = Console("_btnPack_Click",
+        Dim messaggi As List(Of String) = Console(Of Z036_SELRILIA_Pacchetti)("_btnPack_Click",
                                                   Sub(f)
                                                       Dim z As Z036_SELRILIA_Pacchetti = CType(f, Z036_SELRILIA_Pacchetti)
                                                       z._txtDenominazione.Text = "Due settimane"
@@ -177,7 +193,7 @@ Public Class ConsolesTests
     <Fact>
     Public Sub Periodo_SetteGiorniDaOggi()
         Dim giorni As String = Nothing, dal As Date, al As Date
-        Dim messaggi As List(Of String) = Console("_lbl_SELRILIA_DAL_Click",
+        Dim messaggi As List(Of String) = Console(Of Z033_SELRILIA_SelezionePeriodo)("_lbl_SELRILIA_DAL_Click",
                                                   Sub(f)
                                                       Dim z As Z033_SELRILIA_SelezionePeriodo = CType(f, Z033_SELRILIA_SelezionePeriodo)
                                                       Dim console As Z030_SELRILIA_Console = Application.OpenForms.OfType(Of A010_Principale)().Single()._panSELRILIAConsole
@@ -203,7 +219,7 @@ Public Class ConsolesTests
     Public Sub Stampe_VenditeDiOggi()
         ScriviRisposte("Z1_SELRILIA_RPT_VENDITE_SEMPLIFICATA", "{""results"":[{""columns"":[""DESCRIZIONE"",""QUANTITA:int"",""TOTALE:decimal(10,2)""],""rows"":[[""OMBRELLONE"",3,45.00]]}]}")
         Dim rapporti As New List(Of String)
-        Dim messaggi As List(Of String) = Console("_pbp_SelriliaStampe_Click",
+        Dim messaggi As List(Of String) = Console(Of Z034_SELRILIA_Stampe)("_pbp_SelriliaStampe_Click",
                                                   Sub(f)
                                                       Dim z As Z034_SELRILIA_Stampe = CType(f, Z034_SELRILIA_Stampe)
                                                       z._btnEsegui.PerformClick()
@@ -219,6 +235,219 @@ Public Class ConsolesTests
         Assert.Equal("""" & Date.Today.ToString("yyyy-MM-dd") & " 23:59:00.000""", Valore(vendite, "@enddate"))
         Assert.Contains("dataInizioVendita=" & Date.Today.ToString(), rapporti)
         Assert.Contains("dataFineVendita=" & Date.Today.AddDays(1).AddMinutes(-1).ToString(), rapporti)
+    End Sub
+
+    ''' <summary>
+    ''' What SqlBulkCopy asks of a table before it writes (the stand-in's SELECT.table): no open
+    ''' transaction, the table's columns (its own identity first, then those given, name:type) and
+    ''' their collations.
+    ''' </summary>
+    Private Shared Function Tabella(ParamArray colonne As String()) As String
+        Dim tutte As String() = {"ID:int identity"}.Concat(colonne).ToArray()
+        Return "{""results"":[{""columns"":[""N:int""],""rows"":[[0]]},{""columns"":[" & String.Join(",", tutte.Select(Function(c) """" & c & """")) & "],""rows"":[]}," &
+               "{""columns"":[""colid:int"",""name"",""tds_collation:varbinary(5)"",""collation_name""],""rows"":[" &
+               String.Join(",", tutte.Select(Function(c, i) "[" & (i + 1) & ",""" & c.Split(":"c)(0) & """,null,null]")) & "]}]}"
+    End Function
+
+    ''' <summary>The rows the stand-in's journal shows written to the table by SqlBulkCopy.</summary>
+    Private Function Scritte(ByVal tabella As String) As Newtonsoft.Json.Linq.JArray
+        Return CType(Newtonsoft.Json.Linq.JObject.Parse(Chiamate("BULK." & tabella).Single())("rows"), Newtonsoft.Json.Linq.JArray)
+    End Function
+
+    ''' <summary>
+    ''' Z031, the seasons (the console's STAGIONI button): the days saved load on the calendar; July
+    ''' and August dragged with ALTA chosen become high season (2); a drag let go on 30 February, a
+    ''' day that does not exist, changes nothing. Closing saves the year: the table is emptied and
+    ''' the 366 days written again (day of the year from 0, season).
+    ''' </summary>
+    <Fact>
+    Public Sub Stagioni_LugliAgostoInAltaStagione()
+        ScriviRisposte("Z1_SELRILIA_STAGIONI_SELECT", "{""results"":[{""columns"":[""IDGIORNOANNO:int"",""IDSTAGIONE:smallint""],""rows"":[[31,-2],[364,1]]}]}",
+                       "SELECT.Z1_SELRILIA_STAGIONI", Tabella("IDGIORNOANNO:int", "IDSTAGIONE:smallint"))
+        Dim messaggi As List(Of String) = Console(Of Z031_SELRILIA_Stagioni)("_btnStagioni_Click",
+                                                  Sub(f)
+                                                      Dim z As Z031_SELRILIA_Stagioni = CType(f, Z031_SELRILIA_Stagioni)
+                                                      Dim griglia As DataGridView = z._dgvStagioni
+                                                      Dim trascina = Sub(daColonna As Integer, daRiga As Integer, aColonna As Integer, aRiga As Integer)
+                                                                         Dim clic As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+                                                                         Chiama(z, "_dgvStagioni_CellMouseDown", griglia, New DataGridViewCellMouseEventArgs(daColonna, daRiga, 5, 5, clic))
+                                                                         Chiama(z, "_dgvStagioni_CellMouseEnter", griglia, New DataGridViewCellEventArgs(aColonna, aRiga))
+                                                                         Chiama(z, "_dgvStagioni_CellMouseUp", griglia, New DataGridViewCellMouseEventArgs(aColonna, aRiga, 5, 5, clic))
+                                                                     End Sub
+                                                      z._rdbAltaStagione.Checked = True
+                                                      ' from 1 July (column 1, row 6) to 31 August (column 31, row 7)
+                                                      trascina(1, 6, 31, 7)
+                                                      ' from 1 February to 30 February
+                                                      z._rdbMediaStagione.Checked = True
+                                                      trascina(1, 1, 30, 1)
+                                                      z._btnChiudi.PerformClick()
+                                                  End Sub)
+        Assert.Empty(messaggi)
+        Assert.Single(Chiamate("TRUNCATE.Z1_SELRILIA_STAGIONI"))
+        Dim giorni = Scritte("Z1_SELRILIA_STAGIONI")
+        Assert.Equal(366, giorni.Count)
+        Assert.Equal(Enumerable.Range(0, 366), giorni.Select(Function(g) CInt(g(0))))
+        Dim stagione = Function(giorno As Integer) CInt(giorni(giorno)(1))
+        Assert.Equal({0, 2, 2, 0}, {181, 182, 243, 244}.Select(stagione))
+        Assert.Equal({-2, 0, 1}, {31, 32, 364}.Select(stagione))
+        Assert.Equal(62 * 2 - 2 + 1, giorni.Sum(Function(g) CInt(g(1))))
+    End Sub
+
+    ''' <summary>
+    ''' Z032, the prices (the console's PREZZI button): for the umbrella, the wizard spreads a
+    ''' minimum of 10 and a maximum of 26 over sectors and seasons (a maximum of 6, under the
+    ''' minimum, is refused and asked again); closing empties the table and writes the 175 prices
+    ''' (object type, sector, season, price), the tent's price read at the start among them.
+    ''' </summary>
+    <Fact>
+    Public Sub Prezzi_ProceduraGuidataDaDieciAVentisei()
+        ScriviRisposte("Z1_SELRILIA_PREZZI_SELECT", "{""results"":[{""columns"":[""ID_OBJ_TYPE:int"",""IDSETTORE:int"",""IDSTAGIONE:int"",""PREZZO:decimal(10,2)""],""rows"":[[2,0,2,30.00]]}]}",
+                       "SELECT.Z1_SELRILIA_PREZZI", Tabella("ID_OBJ_TYPE:int", "IDSETTORE:int", "IDSTAGIONE:int", "PREZZO:decimal(10,2)"))
+        Dim schermo As String = Nothing
+        Dim messaggi As List(Of String) = Console(Of Z032_SELRILIA_Prezzi)("_btnPrezzi_Click",
+                                                  Sub(f)
+                                                      Dim z As Z032_SELRILIA_Prezzi = CType(f, Z032_SELRILIA_Prezzi)
+                                                      z._btnWizard.PerformClick()
+                                                      ' SETTORE 1 (column 5) in high season (row 4), SETTORE 3 in the middle one
+                                                      schermo = z._dgvPrezzi.Item(5, 4).Value & " " & z._dgvPrezzi.Item(3, 2).Value
+                                                      z._btnChiudi.PerformClick()
+                                                  End Sub, New Queue(Of String)({"10", "6", "26"}))
+        Assert.Equal({"Il prezzo massimo non può essere inferiore al prezo minimo."}, messaggi.ToArray())
+        Assert.Equal("26,00 € 18,00 €", schermo)
+        Assert.Single(Chiamate("TRUNCATE.Z1_SELRILIA_PREZZI"))
+        Dim prezzi = Scritte("Z1_SELRILIA_PREZZI")
+        Assert.Equal(175, prezzi.Count)
+        Dim prezzo = Function(tipo As Integer, settore As Integer, stagione As Integer) CDec(prezzi.Single(Function(p) CInt(p(0)) = tipo AndAlso CInt(p(1)) = settore AndAlso CInt(p(2)) = stagione)(3))
+        Assert.Equal({26D, 18D, 10D, 30D, 0D}, {prezzo(1, 0, 2), prezzo(1, 2, 0), prezzo(1, 4, -2), prezzo(2, 0, 2), prezzo(-503, 0, 2)})
+    End Sub
+
+    ''' <summary>
+    ''' Job 17, the takings file (A214_AdE_Corrispettivi, X04 then H11, the main window's
+    ''' OPEN_AdECorrispettivi): the preview reads the days with takings in the period shown (a month
+    ''' back to today) and each day's VAT totals; with no folder chosen the file is refused; with one,
+    ''' the file of the default merchant is written there with one body per day.
+    ''' </summary>
+    <Fact>
+    Public Sub Corrispettivi_FileDeiGiorniInAnteprima()
+        ' the default merchant, with its tax code
+        Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
+        esercente("results")(0)("rows")(0)(esercente("results")(0)("columns").Select(Function(c) CStr(c)).ToList().IndexOf("DA_CFISCALE")) = "01234567890"
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", esercente.ToString(),
+                       "SP_ADE_CORR_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""9""}}",
+                       "SP_DOCUMENTI_VENDITA_CORRISPETTIVI_LIST", "{""results"":[{""columns"":[""DATAINIZIO:datetime""],""rows"":[[""2026-05-01 00:00:00""],[""2026-05-02 00:00:00""]]}]}",
+                       "SP_DOCUMENTI_VENDITA_CORRISPETTIVI_DATI_RIEPILOGO_FROM_STORICO", "{""results"":[{""columns"":[""ImponibileImporto"",""Imposta"",""Aliquota"",""Natura""],""rows"":[[""100.00"",""22.00"",""22.00"",""""]]}]}")
+        Dim cartella As String = Path.Combine(_dati, "ade") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        Dim righe As Integer
+        Dim messaggi As List(Of String) = Programma(Of A214_AdE_Corrispettivi)(Sub(principale) principale.OPEN_AdECorrispettivi(),
+                                                    Sub(f)
+                                                        Dim a214 As A214_AdE_Corrispettivi = CType(f, A214_AdE_Corrispettivi)
+                                                        a214._bnAnteprima.PerformClick()
+                                                        righe = a214._dgv_righe.Rows.Count
+                                                        a214._bnGeneraXML.PerformClick()
+                                                        a214.FE_pathDocumento.Text = cartella
+                                                        a214._bnGeneraXML.PerformClick()
+                                                        a214._bnEsci.PerformClick()
+                                                    End Sub)
+        ' (the fifth and last says the folder could not be shown: the screen ends by opening it in
+        ' the desktop's file manager, which this machine has not)
+        Assert.Equal(5, messaggi.Count)
+        Assert.StartsWith("Questa funzionalità permette l'esportazione", messaggi(0))
+        Assert.StartsWith("Questo file dovrà essere caricato manualmente", messaggi(1))
+        Assert.Equal("Selezionare una cartella di salvataggio del file XML.", messaggi(2))
+        Assert.StartsWith("Saranno inclusi nel file di esportazione", messaggi(3))
+        Assert.Equal(2, righe)
+        Dim giorni As String = Chiamate("SP_DOCUMENTI_VENDITA_CORRISPETTIVI_LIST").Single()
+        Assert.Equal("""" & Date.Today.AddMonths(-1).ToString("yyyy-MM-dd") & " 00:00:00.000""", Valore(giorni, "@STARTDATE"))
+        Dim doc As New Xml.XmlDocument
+        doc.Load(Path.Combine(cartella, "IT01234567890_DF_00009.xml"))
+        Dim corpi As Xml.XmlNodeList = doc.SelectNodes("//*[local-name()='DatiFatturaBodyDTE']")
+        Assert.Equal({"2026-05-01", "2026-05-02"}, corpi.Cast(Of Xml.XmlNode)().Select(Function(c) c.SelectSingleNode(".//*[local-name()='Data']").InnerText))
+    End Sub
+
+    ''' <summary>
+    ''' Opens the tax agency's panel as the main window's H10 button does (OPEN_AdEPannello) and,
+    ''' once it has settled, hands it to 'azione' (the user's clicks on it).
+    ''' </summary>
+    Private Shared Sub Pannello(ByVal principale As A010_Principale, ByVal azione As Action(Of A214_AdE_Pannello))
+        principale.OPEN_AdEPannello()
+        ' the panel clears the selection once, 100 ms after it opens: the user clicks after that
+        Dim aperto As Date = Now.AddMilliseconds(500)
+        Do While Now < aperto
+            Application.DoEvents()
+        Loop
+        azione(Application.OpenForms.OfType(Of A214_AdE_Pannello)().Single())
+    End Sub
+
+    ''' <summary>Chooses the entry of a combo bound to a dictionary by its key's name.</summary>
+    Private Shared Sub Scegli(ByVal combo As ComboBox, ByVal chiave As String)
+        combo.SelectedIndex = Enumerable.Range(0, combo.Items.Count).First(Function(i) CObj(combo.Items(i)).Key.ToString() = chiave)
+    End Sub
+
+    ''' <summary>
+    ''' Job 17, the sending service's settings (A216, the panel's settings button): the hosting
+    ''' service with no timing is refused; with a send every 10 minutes the settings are saved
+    ''' (SP_ADE_INSERT_IMPOSTAZIONI_GENERALI: service on, hosting, 10 minutes, no fixed hour).
+    ''' </summary>
+    <Fact>
+    Public Sub ImpostazioniAdE_HostingOgniDieciMinuti()
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                       "SP_ADE_SELECT_IMPOSTAZIONI_GENERALI", "{""output"":{""@ADE_service_tipologia"":0,""@ADE_timingMinuti"":0,""@ADE_timingOraEsatta"":-1,""@ADE_HHritardoInvio"":0," &
+                       """@ADE_OutOfRangeHH"":0,""@esito"":1,""@ADE_risposteTramiteId"":false}}",
+                       "SP_ADE_INSERT_IMPOSTAZIONI_GENERALI", "{""output"":{""@esito"":1}}")
+        Dim messaggi As List(Of String) = Programma(Of A216_Ade_Impostazioni)(Sub(principale) Pannello(principale, Sub(a214) Chiama(a214, "_bnSettaggi_Click", Nothing, EventArgs.Empty)),
+                                                    Sub(a216)
+                                                        Scegli(a216._cmbTipoServizio, "HO")
+                                                        Scegli(a216._cmbTimingInvio, "NO")
+                                                        a216._bnSalva.PerformClick()
+                                                        Scegli(a216._cmbTimingInvio, "MM")
+                                                        a216._txtTiming.Text = "10"
+                                                        a216._bnSalva.PerformClick()
+                                                        a216._bnEsci.PerformClick()
+                                                    End Sub)
+        Assert.Equal({"Impostare il timing per il servizio", "Impostazioni Salvate con Successo!"}, messaggi.ToArray())
+        Dim salvate As String = Chiamate("SP_ADE_INSERT_IMPOSTAZIONI_GENERALI").Single()
+        Assert.Equal("true", Valore(salvate, "@ADE_serviceEnabled"))
+        Assert.Equal("2", Valore(salvate, "@ADE_service_tipologia"))
+        Assert.Equal("10", Valore(salvate, "@ADE_timingMinuti"))
+        Assert.Equal("-1", Valore(salvate, "@ADE_timingOraEsatta"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 17, the outcome of a send (A215, opened from the panel by a click on a document's
+    ''' outcome): without the hosting service the click only says so; with it, A215 reads the
+    ''' outcome of the document clicked (SP_ADE_STORICO_SELECT_ESITO_HS by its key) and shows the
+    ''' service's operation, its message and the hint.
+    ''' </summary>
+    <Fact>
+    Public Sub EsitoInvii_DalPannelloConIlServizioInHosting()
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                       "SP_ADE_LOAD_IMPOSTAZIONI_GENERALI", "{""output"":{""@ADE_service_tipologia"":2,""@esito"":1,""@ADE_postazioneAvvisiAbilitata"":false}}",
+                       "SP_ADE_STORICO_SELECT", "{""results"":[{""columns"":[""ESITO"",""BLOCCATO:bit"",""NUMERO"",""DATA_DOCUMENTO:datetime"",""TOTALE:decimal(10,2)"",""TIPO_DOCUMENTO""," &
+                       """TRASMISSIONE"",""CLIENTE"",""ESERCENTE"",""NOMEFILE"",""DATA_CREAZIONE:datetime"",""INVIATO:bit"",""TIPO_INVIO"",""DATA_INVIO:datetime"",""INVIATO_BCC:bit""," &
+                       """ELIMINAZIONE_MANUALE:bit"",""DATA_ELIMINAZIONE:datetime"",""UNIVOCO""],""rows"":[" &
+                       "[""SCARTATO"",false,""15/A"",""2026-05-31 00:00:00"",24.40,""TD01"",""FPR12"",""ROSSI SPA"",""BAR CENTRALE SRL"",""IT01234567890_00042.xml"",""2026-05-31 18:30:00"",true,""HO"",""2026-05-31 19:00:00"",false,false,null,""UNI0000000000001""]]}]}",
+                       "SP_ADE_STORICO_SELECT_ESITO_HS", "{""output"":{""@hsIdOperazione"":12345,""@hsIdOkFattura"":-1,""@hsMsg"":""00311: codice destinatario non valido"",""@suggerimento"":""Correggere il codice destinatario del cliente""}}")
+        Libreria_Impostazioni._VG_ADE_serviceEnabled = True
+        Dim esito As String = Nothing
+        Dim messaggi As List(Of String) = Programma(Of A215_AdE_Esito_Invii)(
+            Sub(principale) Pannello(principale, Sub(a214)
+                                                     Dim griglia As DataGridView = a214._dgv_righe
+                                                     Dim clic As New DataGridViewCellMouseEventArgs(griglia.Columns("ESITO").Index, 0, 3, 3, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                                                     griglia.CurrentCell = griglia("ESITO", 0)
+                                                     ' the sending service in its other mode first
+                                                     Libreria_Impostazioni._VG_ADE_serviceType = Libreria_Impostazioni.enumServiceTypeADE.Service_Exe
+                                                     Chiama(a214, "_dgv_righe_CellMouseUp", griglia, clic)
+                                                     Libreria_Impostazioni._VG_ADE_serviceType = Libreria_Impostazioni.enumServiceTypeADE.Service_Hosting
+                                                     Chiama(a214, "_dgv_righe_CellMouseUp", griglia, clic)
+                                                 End Sub),
+            Sub(a215)
+                esito = a215._txt_HS_IdOperazione.Text & " " & a215._txt_HS_MsgErr.Text & " / " & a215._lblSuggerimenti.Text
+                a215._bnEsci.PerformClick()
+            End Sub)
+        Assert.Equal({"Funzionalità abilitata solo con Servizio Cloud BELNEZA attivo in modalità Hosting"}, messaggi.ToArray())
+        Assert.Equal("12345 00311: codice destinatario non valido / Correggere il codice destinatario del cliente", esito)
+        Assert.Equal("""UNI0000000000001""", Valore(Chiamate("SP_ADE_STORICO_SELECT_ESITO_HS").Single(), "@univoco"))
     End Sub
 
 End Class

@@ -148,15 +148,16 @@ Public Class Docs4Tests
     End Sub
 
     ''' <summary>
-    ''' Jobs 5 and 16, the document made from the receipt: A130 built as the bill's close builds it
-    ''' (A012_Scontrino.GENERA_DOCUMENTO, for a bill with a customer): the invoice chosen, its
-    ''' number already in use is refused; once free, the invoice is registered in one
-    ''' transaction with its payment for the bill's account, its electronic file saved, confirmed
-    ''' and written to the merchant's folder, and the screen hands back to the receipt the
+    ''' Jobs 5 and 16, the document made from the receipt in the running program: the main window's
+    ''' receipt holds the bill of customer CLI001, and its close (A012_Scontrino.GENERA_DOCUMENTO)
+    ''' opens A130: the invoice chosen, its number already in use is refused; once free, the invoice
+    ''' is registered in one transaction with its payment for the bill's account, its electronic
+    ''' file saved, confirmed and written to the merchant's folder, and the bill closes with the
     ''' document made (its code, and the bill's payment code for the customer's cash payment).
     ''' </summary>
     <Fact>
     Public Sub DocumentoDalConto_FatturaElettronicaRegistrata()
+        Installa()
         Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
         Dim colonne As List(Of String) = esercente("results")(0)("columns").Select(Function(c) CStr(c)).ToList()
         esercente("results")(0)("rows")(0)(colonne.IndexOf("FE_PATH_XML_FILE")) = _dati & Path.DirectorySeparatorChar
@@ -164,7 +165,15 @@ Public Class Docs4Tests
         esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_COMUNE")) = "ROMA"
         esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_CAP")) = "00100"
         esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_PROV")) = "RM"
-        AvviaServer("SP_ESERCENTE_CARICADATI", esercente.ToString(),
+        ' the bill of customer CLI001: 2 x 12.20 of coffee beans
+        ScriviRisposte("SP_LEGGI_CONTO", "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
+                        """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[[1,""A001"",""10"",""1" & "CAFFE IN GRANI".PadLeft(34, "0"c) & """,false,2,12.20,0,false,null,null,null,1,""L1"",false,0,null,null,null]]}]," &
+                       """output"":{""@acconto"":0,""@codCliente"":""CLI001"",""@nomeAcconto"":""""}}",
+                       "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
+                       "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
+        Stampante()
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", esercente.ToString(),
+                    "SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}",
                     "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
                     "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
                     "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
@@ -183,47 +192,30 @@ Public Class Docs4Tests
                     "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
                     "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
                     "SP_ADE_RETURN_CODE_PAGAMENTO_BELNEZA", "{""output"":{""@result"":""CON""}}")
-        Libreria_Impostazioni._VG_ADE_generaFisicamenteFilePDF = False
-        Dim fatto As Boolean, codice As String = Nothing, pagamento As String = Nothing, tipo As _Enumerazioni.ValueDocumentType
-        Dim messaggi As List(Of String) = Esegui(
-            Sub()
-                ' as GENERA_DOCUMENTO builds it for the bill (account 1) of customer CLI001
-                Using a130 As New A130_Documentistica(Nothing, Nothing, 0D, 0D, True)
-                    a130.PLAYAdocType = 0
-                    a130.PLAYAcodImpegno = ""
-                    a130.CodCliente = "CLI001"
-                    a130.ContoAttivo = 1
-                    a130.TotaleScontatoPrecedente = 24.4D
-                    a130.VariazionePrecendente = 0D
-                    a130._NoContante_2015 = False
-                    a130._codOrdine_ = ""
-                    a130.ShowDialog()
-                    fatto = a130.IsMakeDocument
-                    ' what GENERA_DOCUMENTO reads back to close the bill with the document
-                    codice = a130.CodDocumento
-                    pagamento = a130.CodPagamento
-                    tipo = a130.DocType
-                End Using
-            End Sub,
-            altre:=Sub(f)
-                       Dim a130 As A130_Documentistica = TryCast(f, A130_Documentistica)
-                       If a130 Is Nothing OrElse a130._bnRegistra.Tag IsNot Nothing Then Exit Sub
-                       a130._bnRegistra.Tag = "premuto"
-                       ' posted: the boxes the clicks show are answered by the next ticks
-                       a130.BeginInvoke(New MethodInvoker(
-                           Sub()
-                               a130._rbFattura.PerformClick()
-                               a130._bnRegistra.PerformClick()
-                               ScriviRisposte("SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}")
-                               a130._bnRegistra.PerformClick()
-                           End Sub))
-                   End Sub)
-        Assert.Equal({"Numero Documento già Presente.", "Fattura Elettronica generata correttamente," & vbCrLf & "il file XML sarà inviato come pianificato."}, messaggi.ToArray())
-        Assert.True(fatto)
-        Assert.Equal("DOC0000000000088", codice)
-        Assert.Equal("CON", pagamento.Trim())
+        Dim avvisi As Integer
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                avvisi = _messaggi.Count
+                Libreria_Impostazioni._VG_ADE_generaFisicamenteFilePDF = False
+                principale.A012_Scontrino1.CaricaDatiContoAttivo(1)
+                principale.A012_Scontrino1._btnChiudiConto_Click(Nothing, Nothing)
+                Return False
+            End Function,
+            Sub(f)
+                Dim a130 As A130_Documentistica = TryCast(f, A130_Documentistica)
+                If a130 Is Nothing Then Exit Sub
+                a130._rbFattura.PerformClick()
+                a130._bnRegistra.PerformClick()
+                ScriviRisposte("SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}")
+                a130._bnRegistra.PerformClick()
+            End Sub)
+        Assert.Equal({"Numero Documento già Presente.", "Fattura Elettronica generata correttamente," & vbCrLf & "il file XML sarà inviato come pianificato."}, messaggi.Skip(avvisi).ToArray())
+        ' the bill closed with the document made, the customer's and the bill's payment
+        Dim chiusura As String = Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single()
+        Assert.Equal("DOC0000000000088", Valore(chiusura, "@codDocumento").Trim(""""c, " "c))
+        Assert.Equal("CON", Valore(chiusura, "@codPagamento").Trim(""""c, " "c))
+        Assert.Equal("CLI001", Valore(chiusura, "@codCliente").Trim(""""c, " "c))
         Assert.Contains("""name"":""@adeCode"",""type"":""nchar(4)"",""out"":false,""value"":""MP01""", Chiamate("SP_ADE_RETURN_CODE_PAGAMENTO_BELNEZA").Single())
-        Assert.Equal(_Enumerazioni.ValueDocumentType.Fattura, tipo)
         Dim inserimento As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
         Assert.Contains("""name"":""@numero"",""type"":""int"",""out"":false,""value"":8", inserimento)
         Assert.Contains("""name"":""@progid"",""type"":""int"",""out"":false,""value"":88", inserimento)

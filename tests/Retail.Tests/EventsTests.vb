@@ -32,98 +32,41 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub Valute_DalPulsanteD03_SalvataLaValuta()
-        Dim programma As String = Path.Combine(_dati, "radice")
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), programma)
-        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
-        AvviaServer("SP_SELECT_PROGID_VALUTE", "{""output"":{""@progid"":4}}", "SP_INSERT_DIVISE", "{""rowsAffected"":1}")
-        Dim cartellaDiPrima As String = Directory.GetCurrentDirectory()
-        Directory.CreateDirectory(Path.Combine(programma, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(programma, "bin", "Retail"))
-        Dim messaggi As New List(Of String)
-        Dim passo As Integer = 0
-        Dim d03Spento As Boolean, d03Riacceso As Boolean
-        Dim errore As Exception = Nothing
-        Try
-            Dim xml As New SostitutoHandlerXml(Path.Combine(programma, "Configs", "Impostazioni.xml"))
-            xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-            mainModule.CaricaImpostazioni()
-            Guardian._Versione = Guardian.Versioni.Enterprise
-            Guardian._TempoResiduo = 365
-            Dim t As New Thread(
-                Sub()
-                    Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                        AddHandler timer.Tick,
-                            Sub()
-                                Dim aperte As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
-                                Dim messaggio As Boolean = False
-                                For Each f As Form In aperte
-                                    If TypeOf f Is A005_LogForm Then
-                                        Dim login As A005_LogForm = CType(f, A005_LogForm)
-                                        login._lstNomeUtente.SelectedIndex = 0
-                                        login._txtPassword.Text = "1234"
-                                        login._btnEntra.PerformClick()
-                                    ElseIf TypeOf f Is V030_CommonMessageViewer Then
-                                        messaggio = True
-                                        Dim testo As String = CType(f, V030_CommonMessageViewer)._lblMessaggio.Text
-                                        ' those of the main window's start are not this job's
-                                        If passo > 0 Then messaggi.Add(testo)
-                                        ' the licence check's refusal ends the process once answered: it stays open
-                                        If Not testo.StartsWith(Localizzazione._DG("00400571")) Then f.DialogResult = DialogResult.OK
-                                    End If
-                                Next
-                                Dim principale As A010_Principale = aperte.OfType(Of A010_Principale)().FirstOrDefault()
-                                Dim valute As A062_Valute = Application.OpenForms.OfType(Of A062_Valute)().FirstOrDefault()
-                                If principale Is Nothing OrElse messaggio Then Exit Sub
-                                Select Case passo
-                                    Case 0
-                                        Clic(principale._pbp_X01)
-                                        Clic(principale._pbp_S10)
-                                        Clic(principale._pbp_S03)
-                                        passo = 1
-                                    Case 1
-                                        d03Spento = Not principale(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, A010_Principale.PulsantiPanDin.Pulsante_03)
-                                        valute._txtDivisa.Text = "DOLLARO USA"
-                                        valute._txtCambio.Text = "uno"
-                                        ' clicked after this tick, so that the next one answers the message it opens
-                                        valute.BeginInvoke(New Action(Sub() valute._bnInserisce.PerformClick()))
-                                        passo = 2
-                                    Case 2
-                                        valute._txtDivisa.Text = "DOLLARO USA"
-                                        valute._txtCambio.Text = "1,08"
-                                        valute._txtDivDiRiferimento.Text = "EURO"
-                                        valute.BeginInvoke(New Action(Sub() valute._bnInserisce.PerformClick()))
-                                        passo = 3
-                                    Case 3
-                                        valute.Close()
-                                        passo = 4
-                                    Case 4
-                                        d03Riacceso = principale(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, A010_Principale.PulsantiPanDin.Pulsante_03)
-                                        ' the main window's own close ends the process (End): the run stops its loop instead
-                                        Application.ExitThread()
-                                End Select
-                            End Sub
-                        timer.Start()
-                        Try
-                            mainModule.AvvioApplicazione(False)
-                        Catch ex As Exception
-                            errore = ex
-                        End Try
-                    End Using
-                End Sub)
-            t.IsBackground = True
-            t.CurrentCulture = Thread.CurrentThread.CurrentCulture
-            t.SetApartmentState(ApartmentState.STA)
-            t.Start()
-            Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the windows did not close; step " & passo & "; messages: " & String.Join(" | ", messaggi))
-        Finally
-            Directory.SetCurrentDirectory(cartellaDiPrima)
-        End Try
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
+        Installa()
+        ScriviRisposte("SP_SELECT_PROGID_VALUTE", "{""output"":{""@progid"":4}}", "SP_INSERT_DIVISE", "{""rowsAffected"":1}")
+        Dim d03Spento As Boolean, d03Riacceso As Boolean, avvisi As Integer
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, passo)
+                Dim valute As A062_Valute = Application.OpenForms.OfType(Of A062_Valute)().FirstOrDefault()
+                Select Case passo
+                    Case 1
+                        ' those of the main window's start are not this job's
+                        avvisi = _messaggi.Count
+                        Clic(principale._pbp_X01)
+                        Clic(principale._pbp_S10)
+                        Clic(principale._pbp_S03)
+                    Case 2
+                        d03Spento = Not principale(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, A010_Principale.PulsantiPanDin.Pulsante_03)
+                        valute._txtDivisa.Text = "DOLLARO USA"
+                        valute._txtCambio.Text = "uno"
+                        valute._bnInserisce.PerformClick()
+                    Case 3
+                        valute._txtDivisa.Text = "DOLLARO USA"
+                        valute._txtCambio.Text = "1,08"
+                        valute._txtDivDiRiferimento.Text = "EURO"
+                        valute._bnInserisce.PerformClick()
+                    Case 4
+                        valute.Close()
+                    Case 5
+                        d03Riacceso = principale(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, A010_Principale.PulsantiPanDin.Pulsante_03)
+                        Return False
+                End Select
+                Return True
+            End Function)
 
         Assert.True(d03Spento, "D03 greyed while A062 is open")
         Assert.True(d03Riacceso, "D03 back once A062 closed")
-        ' (the main window's keyboard timer shows its own box under Mono: user32's GetAsyncKeyState, not this job's)
-        Assert.Equal({Localizzazione._DG("00700506")}, messaggi.Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToArray())
+        Assert.Equal({Localizzazione._DG("00700506")}, messaggi.Skip(avvisi).ToArray())
         Dim inserita As String = Chiamate("SP_INSERT_DIVISE").Single()
         Assert.Contains("""name"":""@progid"",""type"":""nchar(8)"",""out"":false,""value"":""4", inserita)
         Assert.Contains("""name"":""@divisa"",""type"":""nvarchar(11)"",""out"":false,""value"":""DOLLARO USA""", inserita)

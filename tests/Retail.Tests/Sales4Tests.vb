@@ -12,84 +12,21 @@ Imports Retail
 Public Class Sales4Tests
     Inherits Banco
 
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-
-    Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
-        MyBase.Dispose()
-    End Sub
-
     ''' <summary>
-    ''' Starts the program on the stand-in (its start data plus the answers given); once the main
-    ''' window shows with no dialog open, passo runs step by step (1, 2, ...), posted to the main
-    ''' window so that the dialogs it opens are answered, until it returns False. Other windows go
-    ''' to altre. Returns the message boxes' texts from the first step on.
+    ''' Runs the program (Programma) on the stand-in's start data plus the answers given, with an
+    ''' article sold by its code: in no bundle, not a newspaper, not exempt, no packs to discard.
     ''' </summary>
-    Private Function Programma(ByVal risposte As String(), ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
-                               Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal impostazioni As String() = Nothing) As List(Of String)
-        Dim install As String = Path.Combine(Radice("003_Retail/install"), "003_Retail", "install")
-        Dim radiceProgramma As String = Path.Combine(_dati, "radice")
-        For Each d As String In Directory.GetDirectories(install).Where(Function(x) Path.GetFileName(x) <> "bin")
-            FileIO.FileSystem.CopyDirectory(d, Path.Combine(radiceProgramma, Path.GetFileName(d)))
-        Next
-        FileIO.FileSystem.CopyDirectory(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati, True)
-        ' an article sold by its code: in no bundle, not a newspaper, not exempt, no packs to discard
+    Private Overloads Function Programma(ByVal risposte As String(), ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
+                                         Optional ByVal impostazioni As String() = Nothing) As List(Of String)
+        Installa()
+        Guardian._HandycapProgramma = False
         ScriviRisposte("SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
                        "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
                        "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
                        "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}")
-        AvviaServer(risposte)
-        Directory.CreateDirectory(Path.Combine(radiceProgramma, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(radiceProgramma, "bin", "Retail"))
-        Dim xml As New SostitutoHandlerXml(Path.Combine(radiceProgramma, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        For i As Integer = 0 To If(impostazioni, {}).Length - 1 Step 2
-            xml.SetValue(impostazioni(i), impostazioni(i + 1))
-        Next
-        mainModule.CaricaImpostazioni()
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Guardian._HandycapProgramma = False
-
-        Dim n As Integer = 0, occupato As Boolean = False, fatto As Boolean = False, primo As Integer = -1
-        Dim errore As Exception = Nothing
-        Dim messaggi As List(Of String) = Esegui(
-            Sub() mainModule.AvvioApplicazione(False), tastierino,
-            Sub(f)
-                If TypeOf f Is A005_LogForm Then
-                    Dim login As A005_LogForm = CType(f, A005_LogForm)
-                    If Not login.Enabled Then Exit Sub
-                    login._lstNomeUtente.SelectedIndex = 0
-                    login._txtPassword.Text = "1234"
-                    login.BeginInvoke(New MethodInvoker(AddressOf login._btnEntra.PerformClick))
-                ElseIf TypeOf f Is A010_Principale Then
-                    If occupato OrElse fatto OrElse Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Visible AndAlso x.Modal) Then Exit Sub
-                    occupato = True
-                    f.BeginInvoke(New MethodInvoker(
-                        Sub()
-                            Try
-                                n += 1
-                                fatto = Not passo(CType(f, A010_Principale), n)
-                            Catch ex As Exception
-                                errore = ex
-                                fatto = True
-                            End Try
-                            occupato = False
-                            If fatto Then Application.ExitThread()
-                        End Sub))
-                ElseIf altre IsNot Nothing Then
-                    altre(f)
-                End If
-            End Sub)
-        If errore IsNot Nothing Then Throw New Exception("error in a step: " & String.Join(" | ", messaggi), errore)
-        ' (the main window's keyboard timer calls the Win32 GetAsyncKeyState, which Mono lacks: its box is the start's)
-        Return messaggi.Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToList()
+        ScriviRisposte(risposte)
+        Return Programma(passo, altre, impostazioni:=impostazioni)
     End Function
-
-    ''' <summary>Runs the action on the window's message loop, so the boxes it opens are answered.</summary>
-    Private Shared Sub Posta(ByVal finestra As Form, ByVal azione As Action)
-        finestra.BeginInvoke(New MethodInvoker(Sub() azione()))
-    End Sub
 
     ''' <summary>The touch panel's one button (SP_TOUCH_P_SELECT_PULSANTI), at the top left, selling the code.</summary>
     Private Shared Function Pulsante(ByVal codice As String) As String

@@ -14,19 +14,13 @@ Imports Retail
 Public Class ServicesTests
     Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
     Private ReadOnly _servizi As New List(Of Process)
 
     Public Sub New()
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
-        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
-        Directory.CreateDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(_radice, "bin", "Retail"))
+        Installa()
     End Sub
 
     Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
         For Each p As Process In _servizi
             If Not p.HasExited Then p.Kill()
             p.Dispose()
@@ -50,40 +44,11 @@ Public Class ServicesTests
     End Function
 
     ''' <summary>
-    ''' Starts the program behind the licence check with the settings given (XPath, value): the
-    ''' login takes the first name and its password; once the main window shows, it is handed to
-    ''' pilota at every tick until it returns True, and the program's message loop ends. Returns
-    ''' the texts of the message boxes (each confirmed).
+    ''' Runs the program (Programma) with the settings given (XPath, value); the main window is
+    ''' handed to pilota at every step until it returns True.
     ''' </summary>
-    Private Function Programma(ByVal impostazioni As String(), ByVal pilota As Func(Of A010_Principale, Boolean), Optional ByVal altre As Action(Of Form) = Nothing) As List(Of String)
-        AvviaServer()
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        ' the main window always builds the HID reader's timer with this interval, which must be > 0
-        xml.SetValue("//HIDCARDREADER_TIMESCAN", "500")
-        For i As Integer = 0 To impostazioni.Length - 1 Step 2
-            xml.SetValue(impostazioni(i), impostazioni(i + 1))
-        Next
-        mainModule.CaricaImpostazioni()
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Return Esegui(Sub() mainModule.AvvioApplicazione(False),
-                      altre:=Sub(f)
-                                 If TypeOf f Is A005_LogForm Then
-                                     Dim login As A005_LogForm = CType(f, A005_LogForm)
-                                     login._lstNomeUtente.SelectedIndex = 0
-                                     login._txtPassword.Text = "1234"
-                                     login._btnEntra.PerformClick()
-                                 ElseIf TypeOf f Is A010_Principale Then
-                                     Dim principale As A010_Principale = CType(f, A010_Principale)
-                                     ' its licence timer refuses in 30 s and then ends the process: the test stops it
-                                     principale._timerShareware.Enabled = False
-                                     ' the main window's own close ends the process (End): the run stops its loop instead
-                                     If pilota(principale) Then Application.ExitThread()
-                                 ElseIf altre IsNot Nothing Then
-                                     altre(f)
-                                 End If
-                             End Sub)
+    Private Overloads Function Programma(ByVal impostazioni As String(), ByVal pilota As Func(Of A010_Principale, Boolean), Optional ByVal altre As Action(Of Form) = Nothing) As List(Of String)
+        Return Programma(Function(principale, n) Not pilota(principale), altre, impostazioni:=impostazioni)
     End Function
 
     ''' <summary>
@@ -212,19 +177,6 @@ Public Class ServicesTests
     End Sub
 
     ''' <summary>
-    ''' The till's fiscal printer, EPSON FPMATE on a command folder that stubs/DeviceStandIns (folder
-    ''' mode) takes and answers, as the register functions (B014) check and drive it.
-    ''' </summary>
-    Private Sub Stampante()
-        Dim comandi As String = Path.Combine(_radice, "FPMate", "Comandi") & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(comandi)
-        Servizio("folder", """" & comandi & """", "--output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out")
-        Dim registratori As String = "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
-                                     """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}"
-        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE", registratori, "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", registratori)
-    End Sub
-
-    ''' <summary>
     ''' Job 24, the takings export: the main window's register key (an empty bill) opens the register
     ''' functions (B014); with EXP_CORRISPETTIVI on and a type 3 export row, the non-fiscal reading
     ''' (N.F.) sends the X report to the printer and then posts the takings file, named after the
@@ -233,7 +185,7 @@ Public Class ServicesTests
     <Fact>
     Public Sub Corrispettivi_LaLetturaNonFiscaleDiB014LiInviaAlRicevitore()
         Dim porta As Integer = Servizio("export")
-        Stampante()
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
         ScriviRisposte("SP_EXPORT_CORRISPETTIVI", "{""results"":[{""columns"":[""TIPO_EXP:tinyint"",""PERCORSO"",""PERCORSOBCK"",""NOMEFILE"",""CATEGORIA_TABACCHI"",""CATEGORIA_GRATTAVINCI"",""CODPOSTAZIONEABILITATA""]," &
                        """rows"":[[3,""127.0.0.1:" & porta & "/corrispettivi"","""","""","""","""",""""]]}]}")
         Guardian._HandycapProgramma = False
@@ -279,7 +231,7 @@ Public Class ServicesTests
     <Fact>
     Public Sub Mail_LaChiusuraFiscaleDiB014InviaIlRapporto()
         Servizio("smtp", "25")
-        Stampante()
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
         ScriviRisposte("SP_IMPOSTAZIONI_SELECT", "{""results"":[{""columns"":[""CHECK_CNF_SEMPLIFICATA:bit"",""CHECK_CNF_ORDINARIA:bit"",""CHECK_CF_SEMPLIFICATA:bit"",""CHECK_CF_ORDINARIA:bit"",""VENDITALIBERAREPARTI_BLOCCATA:bit""," &
                        """VISUALIZZA_ARTICOLI_DISPLAY:bit"",""VISUALIZZA_SUBTOTALE_DISPLAY:bit"",""TIPO_FILTRO_CF:tinyint"",""TIPO_FILTRO_CNF_CF:tinyint""],""rows"":[[false,false,true,false,false,false,false,0,0]]}]}",
                        "SP_REGISTRATORI_RAPPORTO_OPERATORE_PER_DATA_RED", "{""results"":[{""columns"":[""RIGA""],""rows"":[[""CONTANTI 12,50""],[""TOTALE 12,50""]]}]}",
@@ -326,7 +278,7 @@ Public Class ServicesTests
     ''' </summary>
     <Fact>
     Public Sub Vendite_LaChiusuraFiscaleDiB014LeSpostaNellaCartellaRemota()
-        Stampante()
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
         Dim cartelle As String() = {"esporta", "copie", "remota"}.Select(Function(c) Path.Combine(_dati, c) & Path.DirectorySeparatorChar).ToArray()
         For Each c As String In cartelle
             Directory.CreateDirectory(c)

@@ -13,97 +13,23 @@ Imports Retail
 Public Class Sweep2Tests
     Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-
     Public Sub New()
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
-        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
-        Directory.CreateDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(_radice, "bin", "Retail"))
-        ' xunit loads a shadow copy of Retail.exe: the native user32 stand-in (stubs/User32) goes beside it
-        Dim user32 As String = Path.Combine(Path.GetDirectoryName(GetType(Guardian).Assembly.Location), "libuser32.so")
-        If Not File.Exists(user32) Then File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(Guardian).Assembly.CodeBase).LocalPath), "libuser32.so"), user32)
+        Installa()
     End Sub
 
     Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
         Environment.SetEnvironmentVariable("NEUROTEC_SCANNER_DIR", Nothing)
         MyBase.Dispose()
     End Sub
 
     ''' <summary>
-    ''' Writes the answers (key, JSON), starts the stand-in on a free port, points serverdb at it
-    ''' together with the settings given (XPath, value) and reads the settings as the start does.
+    ''' Runs the program (Programma) with the settings given (XPath, value); the main window is
+    ''' handed to pilota at every step until it returns True, and each message box is answered by
+    ''' risposta (OK when it gives Nothing).
     ''' </summary>
-    Private Sub Avvia(ByVal impostazioni As String(), ParamArray risposte As String())
-        AvviaServer(risposte)
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        ' the main window always builds the HID reader's timer with this interval, which must be > 0
-        xml.SetValue("//HIDCARDREADER_TIMESCAN", "500")
-        For i As Integer = 0 To impostazioni.Length - 1 Step 2
-            xml.SetValue(impostazioni(i), impostazioni(i + 1))
-        Next
-        mainModule.CaricaImpostazioni()
-    End Sub
-
-    ''' <summary>
-    ''' Starts the program past the licence check (splash, login as the first operator, main
-    ''' window) on a UI thread of its own; every 200 ms each message box is read and answered by
-    ''' <paramref name="risposta"/> (OK when it gives Nothing), and the main window, once open, is
-    ''' handed to <paramref name="pilota"/>, which returns True when the run is over. Returns the
-    ''' texts of the message boxes.
-    ''' </summary>
-    Private Overloads Shared Function Esegui(ByVal pilota As Func(Of A010_Principale, Boolean), Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing) As List(Of String)
-        Dim messaggi As New List(Of String)
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(
-            Sub()
-                Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
-                Using timer As New Windows.Forms.Timer With {.Interval = 200}
-                    AddHandler timer.Tick,
-                        Sub()
-                            Dim aperte As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
-                            For Each f As Form In aperte
-                                If TypeOf f Is A005_LogForm Then
-                                    Dim login As A005_LogForm = CType(f, A005_LogForm)
-                                    login._lstNomeUtente.SelectedIndex = 0
-                                    login._txtPassword.Text = "1234"
-                                    login._btnEntra.PerformClick()
-                                ElseIf TypeOf f Is V030_CommonMessageViewer Then
-                                    Dim testo As String = CType(f, V030_CommonMessageViewer)._lblMessaggio.Text
-                                    messaggi.Add(testo)
-                                    ' the licence check's refusal ends the process once answered: it stays open
-                                    If Not testo.StartsWith(Localizzazione._DG("00400571")) Then
-                                        Dim r As DialogResult? = If(risposta Is Nothing, Nothing, risposta(testo))
-                                        f.DialogResult = If(r.HasValue, r.Value, DialogResult.OK)
-                                    End If
-                                    Exit Sub
-                                End If
-                            Next
-                            Dim principale As A010_Principale = aperte.OfType(Of A010_Principale)().FirstOrDefault()
-                            If principale IsNot Nothing Then
-                                ' its licence timer refuses in 30 s and then ends the process: the test stops it
-                                principale._timerShareware.Enabled = False
-                                ' the main window's own close ends the process (End): the run stops its loop instead
-                                If pilota(principale) Then Application.ExitThread()
-                            End If
-                        End Sub
-                    timer.Start()
-                    Try
-                        mainModule.AvvioApplicazione(False)
-                    Catch ex As Exception
-                        errore = ex
-                    End Try
-                End Using
-            End Sub)
-        t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the windows did not close; messages: " & String.Join(" | ", messaggi))
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
-        Return messaggi
+    Private Overloads Function Esegui(ByVal pilota As Func(Of A010_Principale, Boolean), Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing,
+                                      Optional ByVal impostazioni As String() = Nothing) As List(Of String)
+        Return Programma(Function(principale, n) Not pilota(principale), impostazioni:=impostazioni, risposta:=risposta)
     End Function
 
     ''' <summary>
@@ -138,8 +64,9 @@ Public Class Sweep2Tests
         Directory.CreateDirectory(scanner)
         Directory.CreateDirectory(archivio)
         Environment.SetEnvironmentVariable("NEUROTEC_SCANNER_DIR", scanner)
-        Avvia({"//neurotecAttivo", "True", "//neurotecDBPath", archivio, "//neurotecDBFile", "impronte.db"},
-              "SP_IMPRONTEBIOMETRICHE_ISIDPRESENT", "{""output"":{""@result"":false}}")
+        AvviaServer("SP_IMPRONTEBIOMETRICHE_ISIDPRESENT", "{""output"":{""@result"":false}}")
+        ' (the settings read load the program's texts, which the question below is)
+        Imposta("//neurotecAttivo", "True", "//neurotecDBPath", archivio, "//neurotecDBFile", "impronte.db")
         Dim vortice As Func(Of Double, Double, Func(Of Double, Double, Double)) = Function(cx, cy) Function(x, y) Math.Sqrt((x - cx) * (x - cx) + (y - cy) * (y - cy))
         Dim domanda As String = Localizzazione._DG("00400504")
         Dim fase As Integer = 0, risposte As Integer = 0
@@ -214,12 +141,13 @@ Public Class Sweep2Tests
     ''' </summary>
     <Fact>
     Public Sub Clienti_PartitaIvaValidaChiedeLaDenominazioneErrataSalvaUnPrivato()
-        Avvia({}, "SELECT.Z0_ARCHIVIO_NAZIONI", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE""],""rows"":[[""IT"",""ITALIA""],[""FR"",""FRANCIA""]]}]}",
+        AvviaServer("SELECT.Z0_ARCHIVIO_NAZIONI", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE""],""rows"":[[""IT"",""ITALIA""],[""FR"",""FRANCIA""]]}]}",
               "SP_SELECT_ARTICOLI_SINGOLI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""1A0000000007"",""SPESE INCASSO""]]}]}",
               "SP_SELECT_PROGID_CLIENTI", "{""output"":{""@progid"":12}}",
               "SP_INSERT_COMUNE_ON_FLY", "{""output"":{""@codice"":""F205""}}",
               "SP_INSERT_CLIENTI", "{""rowsAffected"":1,""output"":{""@code"":""CL0000012""}}",
               "SP_CLIENTI_GESTIONE_COSTI_FATTURAZIONE", "{""output"":{""@esito"":true}}")
+        Imposta()
         Dim colori As New List(Of Color)
         Dim messaggi As List(Of String) = Esegui(
             Sub()
@@ -260,8 +188,7 @@ Public Class Sweep2Tests
     ''' </summary>
     <Fact>
     Public Sub Excelsior_IlPulsanteX02MostraLaMappaDiOggi()
-        Avvia({"//EXCELSIOR_State", "True"},
-              "Z5_EXCELSIOR_MAP_SELECT_BY_DAL_AL", "{""results"":[{""columns"":[""ID_OBJ"",""ID_OBJ_TYPE:smallint"",""OBJ_STATE:smallint"",""TESTO_1"",""TESTO_2"",""TESTO_3"",""TESTO_4"",""IDIMPEGNO""]," &
+        ScriviRisposte("Z5_EXCELSIOR_MAP_SELECT_BY_DAL_AL", "{""results"":[{""columns"":[""ID_OBJ"",""ID_OBJ_TYPE:smallint"",""OBJ_STATE:smallint"",""TESTO_1"",""TESTO_2"",""TESTO_3"",""TESTO_4"",""IDIMPEGNO""]," &
               """rows"":[[""OBJ012"",1,0,""PIANO 1"",""CAMERA 12"","""","""",""""]]}]}")
         Guardian._Mod_PLAYA = True
         Dim camera As String = Nothing, colore As Color = Color.Empty
@@ -278,7 +205,7 @@ Public Class Sweep2Tests
                        camera = If(pulsante.Visible, pulsante.Text, "")
                        colore = pulsante.BackColor
                        Return True
-                   End Function)
+                   End Function, impostazioni:={"//EXCELSIOR_State", "True"})
         Finally
             Guardian._Mod_PLAYA = False
         End Try

@@ -15,113 +15,18 @@ Imports Retail
 Public Class SweepsalesTests
     Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
-    Private ReadOnly _comandi As String
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-    Private ReadOnly _processi As New List(Of Process)
-    Private ReadOnly _messaggi As New List(Of String)
+    Private ReadOnly _comandi As String = Path.Combine(_dati, "radice", "FPMate", "Comandi") & Path.DirectorySeparatorChar
 
     Public Sub New()
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
-        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
-        _comandi = Path.Combine(_radice, "FPMate", "Comandi") & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(_comandi)
-        Dim cartellaLavoro As String = Path.Combine(_radice, "bin", "Retail")
-        Directory.CreateDirectory(cartellaLavoro)
-        Directory.SetCurrentDirectory(cartellaLavoro)
+        Installa()
+        Guardian._HandycapProgramma = False
         ' the workstation's devices: the fiscal printer EPSON FPMATE on the command folder
-        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE", "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
-                       """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}")
+        Stampante()
         ScriviRisposte("SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":false}}")
         ScriviRisposte("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}")
         ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}")
         ScriviRisposte("SP_NEW_TURNI_SELECT_PREDEFINITO", "{""output"":{""@codTurno"":""T1"",""@denominazione"":""PRANZO""}}")
         ScriviRisposte("SP_LEGGI_CONTO", Conto())
-    End Sub
-
-    Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
-        For Each p As Process In _processi
-            If Not p.HasExited Then p.Kill()
-            p.Dispose()
-        Next
-        MyBase.Dispose()
-    End Sub
-
-    Private Function Avvia(ByVal exe As String, ByVal argomenti As String) As String
-        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & argomenti) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
-        _processi.Add(p)
-        Return p.StandardOutput.ReadLine()
-    End Function
-
-    ''' <summary>
-    ''' Starts the stand-ins and the program behind the licence check. The login form is answered
-    ''' with the first name and the password, each message box is read and confirmed; once the
-    ''' main window shows (and no dialog is open) passo runs step by step (1, 2, ...) on a timer
-    ''' of its own until it returns False, and the program's message loop ends.
-    ''' </summary>
-    Private Overloads Sub Esegui(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal password As Func(Of String) = Nothing)
-        AvviaServer()
-        Avvia(Path.Combine(Radice("stubs/DeviceStandIns"), "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe"), "folder """ & _comandi & """ """ & Path.Combine(_radice, "fpmate.jsonl") & """ --output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out")
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        mainModule.CaricaImpostazioni()
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Guardian._HandycapProgramma = False
-
-        Dim n As Integer = 0, fatto As Boolean = False
-        Dim errore As Exception = Nothing
-        Dim t As New Thread(
-            Sub()
-                ' two timers: Mono does not raise a timer's Tick again while its handler runs,
-                ' so the dialogs a step opens are answered by the other one
-                Using osservatore As New Windows.Forms.Timer With {.Interval = 150}, attore As New Windows.Forms.Timer With {.Interval = 300}
-                    AddHandler osservatore.Tick,
-                        Sub()
-                            For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToList()
-                                If TypeOf f Is V030_CommonMessageViewer Then
-                                    _messaggi.Add(CType(f, V030_CommonMessageViewer)._lblMessaggio.Text)
-                                    f.DialogResult = DialogResult.OK
-                                ElseIf TypeOf f Is A005_LogForm Then
-                                    Dim login As A005_LogForm = CType(f, A005_LogForm)
-                                    If Not login.Enabled Then Continue For
-                                    login._lstNomeUtente.SelectedIndex = 0
-                                    login._txtPassword.Text = If(password Is Nothing, "1234", password())
-                                    ' posted, so that a box the login shows is answered by this timer
-                                    login.BeginInvoke(New MethodInvoker(AddressOf login._btnEntra.PerformClick))
-                                End If
-                            Next
-                        End Sub
-                    AddHandler attore.Tick,
-                        Sub()
-                            Dim principale As A010_Principale = Application.OpenForms.OfType(Of A010_Principale)().FirstOrDefault()
-                            If fatto OrElse principale Is Nothing OrElse Not principale.Visible Then Exit Sub
-                            If Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Visible AndAlso x.Modal) Then Exit Sub
-                            Try
-                                n += 1
-                                fatto = Not passo(principale, n)
-                            Catch ex As Exception
-                                errore = ex
-                                fatto = True
-                            End Try
-                            If fatto Then attore.Stop() : Application.ExitThread()
-                        End Sub
-                    osservatore.Start()
-                    attore.Start()
-                    Try
-                        mainModule.AvvioApplicazione(False)
-                    Catch ex As Exception
-                        errore = ex
-                    End Try
-                End Using
-            End Sub)
-        t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the program did not get through its steps")
-        If errore IsNot Nothing Then Throw New Exception("error on the UI thread", errore)
     End Sub
 
     ''' <summary>Types a code into the receipt's article box and presses Enter.</summary>
@@ -193,7 +98,7 @@ Public Class SweepsalesTests
         ScriviRisposte("SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
         ScriviRisposte("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.90", """1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,1.50,1,1.50", """1" & "CAFFE".PadLeft(25, "0"c) & """,1.20,2,2.40"))
         Dim totale As Decimal, righe As Integer, avvisi As Integer
-        Esegui(Function(principale, n)
+        Programma(Function(principale, n)
                    Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
                    Select Case n
                        Case 1
@@ -268,14 +173,14 @@ Public Class SweepsalesTests
                 End Select
                 Return "1234"
             End Function
-        Esegui(Function(principale, n)
+        Programma(Function(principale, n)
                    If n = 1 Then
                        avvisi = _messaggi.Count
                        ScriviRisposte("SP_LOGIN_UTENTE", "{""output"":{""@LOGGATO"":false}}")
                        principale._pbp_LOGIN_Click(Nothing, Nothing)
                    End If
                    Return n < 2
-               End Function, password)
+               End Function, password:=password)
 
         Assert.Equal(3, tentativi)
         Assert.Equal("", codiceDuranteIlLogin)
