@@ -14,32 +14,19 @@ Imports Retail
 Public Class Sales5Tests
     Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
     Private ReadOnly _comandi As String = Path.Combine(_dati, "radice", "FPMate", "Comandi") & Path.DirectorySeparatorChar
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-    Private _stampante As Process
-
-    Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
-        If _stampante IsNot Nothing Then
-            If Not _stampante.HasExited Then _stampante.Kill()
-            _stampante.Dispose()
-        End If
-        MyBase.Dispose()
-    End Sub
 
     ''' <summary>
-    ''' Starts the stand-ins and the program behind the licence check, logs in, and once the main
-    ''' window shows with no modal dialog open runs passo step by step (1, 2, ...), posted to the
-    ''' main window, until it returns False. Other windows go to altre. Returns the message boxes' texts.
-    ''' (after Sales4Tests' Programma, with the FPMATE printer of BillTests)
+    ''' Runs the program (Banco.Programma) on the stand-in's start data plus the answers given, with the
+    ''' FPMATE printer (Banco.Stampante) and an article sold by its code: in no bundle, not a newspaper,
+    ''' not exempt, no packs to discard; every message box is answered with 'risposta'.
     ''' </summary>
-    Private Function Programma(ByVal risposte As String(), ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
-                               Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal impostazioni As String() = Nothing,
-                               Optional ByVal risposta As DialogResult = DialogResult.OK) As List(Of String)
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
-        FileIO.FileSystem.CopyDirectory(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati, True)
-        Directory.CreateDirectory(_comandi)
+    Private Overloads Function Programma(ByVal risposte As String(), ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
+                                         Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal impostazioni As String() = Nothing,
+                                         Optional ByVal risposta As DialogResult = DialogResult.OK) As List(Of String)
+        Installa()
+        Guardian._HandycapProgramma = False
+        Dim misuratore As String = Stampante()
         ScriviRisposte("SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
                        "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
                        "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
@@ -49,67 +36,9 @@ Public Class Sales5Tests
                        "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
                        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
                        "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}",
-                       "SP_REGISTRATORI_MISCONF_POSTAZIONE", Stampante(), "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
-        AvviaServer(risposte)
-        _stampante = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe") & """ folder """ &
-                                   _comandi & """ """ & Path.Combine(_radice, "fpmate.jsonl") & """ --output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        _stampante.StandardOutput.ReadLine()
-        Directory.CreateDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        For i As Integer = 0 To If(impostazioni, {}).Length - 1 Step 2
-            xml.SetValue(impostazioni(i), impostazioni(i + 1))
-        Next
-        mainModule.CaricaImpostazioni()
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
-        Guardian._HandycapProgramma = False
-
-        Dim n As Integer = 0, occupato As Boolean = False, fatto As Boolean = False
-        Dim errore As Exception = Nothing
-        Dim messaggi As List(Of String)
-        Try
-            messaggi = Esegui(
-                Sub() mainModule.AvvioApplicazione(False), tastierino,
-                Sub(f)
-                    If TypeOf f Is A005_LogForm Then
-                        Dim login As A005_LogForm = CType(f, A005_LogForm)
-                        If Not login.Enabled Then Exit Sub
-                        login._lstNomeUtente.SelectedIndex = 0
-                        login._txtPassword.Text = "1234"
-                        login.BeginInvoke(New MethodInvoker(AddressOf login._btnEntra.PerformClick))
-                    ElseIf TypeOf f Is A010_Principale Then
-                        If occupato OrElse fatto OrElse Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Visible AndAlso x.Modal) Then Exit Sub
-                        occupato = True
-                        f.BeginInvoke(New MethodInvoker(
-                            Sub()
-                                Try
-                                    n += 1
-                                    fatto = Not passo(CType(f, A010_Principale), n)
-                                Catch ex As Exception
-                                    errore = ex
-                                    fatto = True
-                                End Try
-                                occupato = False
-                                If fatto Then Application.ExitThread()
-                            End Sub))
-                    ElseIf altre IsNot Nothing Then
-                        altre(f)
-                    End If
-                End Sub, risposta:=risposta)
-        Finally
-            Guardian._HandycapProgramma = True
-        End Try
-        If errore IsNot Nothing Then Throw New Exception("error in a step: " & String.Join(" | ", messaggi), errore)
-        ' (the main window's keyboard timer calls the Win32 GetAsyncKeyState, which Mono lacks: its box is the start's)
-        Return messaggi.Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToList()
-    End Function
-
-    ''' <summary>The workstation's fiscal printer: EPSON FPMATE on the command folder.</summary>
-    Private Function Stampante() As String
-        Return "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
-               """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}"
+                       "SP_REGISTRATORI_MISCONF_POSTAZIONE", misuratore, "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", misuratore)
+        ScriviRisposte(risposte)
+        Return Programma(passo, altre, tastierino, impostazioni, risposta:=Function(testo) CType(risposta, DialogResult?))
     End Function
 
     ''' <summary>Waits up to ten seconds for the printer's stand-in to take the text; returns all it took.</summary>
@@ -125,11 +54,6 @@ Public Class Sales5Tests
         Loop
         Return ricevuto
     End Function
-
-    ''' <summary>Runs the action on the window's message loop, so the boxes it opens are answered.</summary>
-    Private Shared Sub Posta(ByVal finestra As Form, ByVal azione As Action)
-        finestra.BeginInvoke(New MethodInvoker(Sub() azione()))
-    End Sub
 
     ''' <summary>A result set of the stand-in: columns (name:type) and rows (JSON arrays' insides).</summary>
     Private Shared Function Tabella(ByVal colonne As String, ParamArray righe As String()) As String
