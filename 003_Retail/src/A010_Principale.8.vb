@@ -327,7 +327,7 @@ Partial Public Class A010_Principale
             Cursor.Current = Cursors.WaitCursor
             Me.SuspendLayout()
 
-            Me(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_03) = False
+            Me(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_07) = False
 
             _formCassettiOpBackOffice = New A212_CassettiOperatoriBackOffice(Me, Me, 0, 0)
             _formCassettiOpBackOffice.Visible = True

@@ -181,7 +181,7 @@ Partial Public Class A010_Principale
           Me.STATI_PULSANTI_PANDIN(StatiPanDin.Documenti, PulsantiPanDin.Pulsante_03) = True
           _formFatturaDifferita = Nothing
         Case "A212_CassettiOperatoriBackOffice"
-          Me.STATI_PULSANTI_PANDIN(StatiPanDin.Documenti, PulsantiPanDin.Pulsante_03) = True
+          Me.STATI_PULSANTI_PANDIN(StatiPanDin.Documenti, PulsantiPanDin.Pulsante_07) = True
           _formCassettiOpBackOffice = Nothing
         Case "A132_FatturazioneBuoniPasto"
           Me.STATI_PULSANTI_PANDIN(StatiPanDin.Documenti, PulsantiPanDin.Pulsante_05) = True

@@ -228,7 +228,7 @@ Partial Public Class A027_Confezioni
                 AddParameter(cmd, "@scontoven", ParameterDirection.Input, Double.Parse(_txtScontoVendita.Text), SqlDbType.Float)
                 AddParameter(cmd, "@maggiorazioneven", ParameterDirection.Input, Double.Parse(_txtMaggVendita.Text), SqlDbType.Float)
                 AddParameter(cmd, "@aliqscontoven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float)
-                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float)
+                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqMaggVendita.Text), SqlDbType.Float)
                 AddParameter(cmd, "@denominazionefornitore", ParameterDirection.Input, _txtFornitore.Text, SqlDbType.VarChar)
 
                 ' Only the two prices go through SPCV before parsing. The other numeric fields are
@@ -418,7 +418,7 @@ Partial Public Class A027_Confezioni
                 AddParameter(cmd, "@scontoven", ParameterDirection.Input, Double.Parse(_txtScontoVendita.Text), SqlDbType.Float)
                 AddParameter(cmd, "@maggiorazioneven", ParameterDirection.Input, Double.Parse(_txtMaggVendita.Text), SqlDbType.Float)
                 AddParameter(cmd, "@aliqscontoven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float)
-                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float)
+                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqMaggVendita.Text), SqlDbType.Float)
                 ' Insert takes the supplier name from _artSingolo, while UpdateConfezioni sends
                 ' the text of _txtFornitore.
                 AddParameter(cmd, "@denominazionefornitore", ParameterDirection.Input, _artSingolo.Fornitore, SqlDbType.VarChar)

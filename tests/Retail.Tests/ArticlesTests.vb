@@ -1,0 +1,354 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' Job 9, the articles' screens (A030's own buttons and the ARTICOLI panel's B02, B03, B05), run in
+''' the program behind the licence check as the user opens them, against stubs/SqlServerStandIn on a
+''' data folder of the test's own. A030's search and save are in SweepregTests, A202 in RegistriesTests.
+''' </summary>
+Public Class ArticlesTests
+    Inherits Banco
+
+    Public Overrides Sub Dispose()
+        Guardian._Mod_BAR = False
+        MyBase.Dispose()
+    End Sub
+
+    ''' <summary>Shows the ARTICOLI panel and clicks its button that carries the code, as the user does.</summary>
+    Private Shared Sub Apri(ByVal principale As A010_Principale, ByVal codice As String)
+        principale.ImpostaPannelloDinamico(A010_Principale.StatiPanDin.ARTICOLI)
+        Evento({principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07}.First(Function(p) p.CODE = codice), "OnClick", EventArgs.Empty)
+    End Sub
+
+    Private Shared Function Schermo(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+    End Function
+
+    ''' <summary>
+    ''' A030 (B01) in insert mode with its sub-screens: A030_Altro's media fields, refused while
+    ''' its lists are not chosen, then name the article and give its price (20 less 10%); A038
+    ''' sets the loose stock, A036 the order parameters (always reorder 12), A029 the packs to
+    ''' discard, A047 the CALLANIA parameters (white, 2019, 75 cl at the sale price), A027 a pack
+    ''' of 6. The article's save carries them all.
+    ''' </summary>
+    <Fact>
+    Public Sub Anagrafica_NuovoArticoloConLeSueSchermate()
+        Guardian._Mod_BAR = True
+        Installa()
+        ScriviRisposte("SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
+                       "SP_SELECT_CODICE_FROM_MARCA", "{""output"":{""@value"":""M01""}}",
+                       "SP_SELECT_CODICE_FROM_CATEGORIA", "{""output"":{""@value"":""C01""}}",
+                       "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
+                       "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
+                       "SP_SELECT_PROGID_ARTICOLI", "{""output"":{""@progid"":43}}",
+                       "SP_INSERT_ARTICOLI", "{""rowsAffected"":1,""output"":{""@code"":""1A0000000043""}}",
+                       "SP_SELECT_PROGID_CONFEZIONITEMPORANEE", "{""output"":{""@progid"":9}}",
+                       "SP_INSERT_CONFEZIONITEMPORANEE", "{""rowsAffected"":1,""output"":{""@pProgId"":9}}",
+                       "SP_ARTICOLI_MEDIA_SELECT_TIPO_CONDIZIONI", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE""],""rows"":[[""4A01"",""MINT""],[""5A01"",""NEAR MINT""],[""6A01"",""DISCHI""],[""7A01"",""JAZZ""]]}]}",
+                       "SP_ARTICOLI_MEDIA_INSERT", "{""output"":{""@MSG"":""""}}")
+        Dim avvisi As Integer, altri As Integer
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
+                Select Case n
+                    Case 1
+                        avvisi = _messaggi.Count
+                        Apri(principale, "B01")
+                    Case 2
+                        a030._txtDenominazione.Text = "DISCO"
+                        a030._txtMarca.Text = "FONTI"
+                        a030._txtCategoria.Text = "BEVANDE"
+                        a030._txtFornitore.Text = "ROSSI SRL"
+                        a030._txtCodFornitore.Text = "ART-0043"
+                        a030._txtCodiceABarre.Text = "8009876543210"
+                        a030._txtPrezzoAcquisto.Text = "9"
+                        a030._txtAgio.Text = "0"
+                        a030._txtPrezzoVendita.Text = "15"
+                        a030._bnAltro.PerformClick()
+                    Case 3
+                        a030._bnAltro.PerformClick()
+                    Case 4
+                        a030._bnQta.PerformClick()
+                    Case 5
+                        a030._bnParametriRiordino.PerformClick()
+                    Case 6
+                        a030._bnScartaConfezioni.PerformClick()
+                    Case 7
+                        a030._btnCALLANIA.PerformClick()
+                    Case 8
+                        a030._bnConfezione.PerformClick()
+                    Case 9
+                        a030._bnInserisci.Focus()
+                        a030._bnInserisci.PerformClick()
+                        Return False
+                End Select
+                Return True
+            End Function,
+            Sub(f)
+                If TypeOf f Is A030_ArticoliAnagrafica_Altro Then
+                    Dim altro As A030_ArticoliAnagrafica_Altro = CType(f, A030_ArticoliAnagrafica_Altro)
+                    altro._txtqtaformato.Text = "1"
+                    altro._txt_PrezzoLordo.Text = "20"
+                    altro._txtScontoPerc.Text = "10"
+                    altro._txtEtichetta.Text = "BLUE NOTE"
+                    altro._txt_titolo.Text = "BLUE TRAIN"
+                    altro._txtAutore.Text = "COLTRANE"
+                    altro._txt_locazione.Text = "SCAFFALE 3"
+                    altri += 1
+                    If altri = 2 Then
+                        For Each lista As ComboBox In {altro._cmbCondizioniDisco, altro._cmbCondizioniCopertina, altro._cmbReparto, altro._cmbCategoria}
+                            lista.SelectedIndex = 0
+                        Next
+                    End If
+                    altro._bnBack.PerformClick()
+                ElseIf TypeOf f Is A038_Giacenze Then
+                    Dim a038 As A038_Giacenze = CType(f, A038_Giacenze)
+                    a038._txtQtaSingolo.Text = "24"
+                    a038._bnImposta.PerformClick()
+                ElseIf TypeOf f Is A036_ParametriOrdineArticolo Then
+                    Dim a036 As A036_ParametriOrdineArticolo = CType(f, A036_ParametriOrdineArticolo)
+                    a036._rdbRiordinaSempre.Checked = True
+                    Evento(a036._lblValoreRiordinaSempre, "OnClick", EventArgs.Empty)
+                    a036._btnConferma.PerformClick()
+                ElseIf TypeOf f Is A029_ScartaConfezioniParametri Then
+                    Dim a029 As A029_ScartaConfezioniParametri = CType(f, A029_ScartaConfezioniParametri)
+                    a029._chkImpDefault.Checked = False
+                    a029._nudLivelloGiacenza.Value = 5
+                    a029._nudNumeroConfezioni.Value = 2
+                    a029._bnConferma.PerformClick()
+                ElseIf TypeOf f Is A047_ParametriArticoloCallania Then
+                    Dim a047 As A047_ParametriArticoloCallania = CType(f, A047_ParametriArticoloCallania)
+                    a047._txtAnno.Text = "2019"
+                    a047._rdbBIANCO.Checked = True
+                    Evento(a047._lblQta1, "OnClick", EventArgs.Empty)
+                    a047._btnConferma.PerformClick()
+                ElseIf TypeOf f Is A027_Confezioni Then
+                    Dim a027 As A027_Confezioni = CType(f, A027_Confezioni)
+                    a027._txtQtaInConfezione.Text = "6"
+                    a027._txtCodiceABarre.Text = "8009876543227"
+                    a027._txtAliqMaggVendita.Text = "5"
+                    a027._bnInserisce.PerformClick()
+                    a027.Close()
+                End If
+            End Sub,
+            tastierino:=New Queue(Of String)({"12", "75"}), impostazioni:={"//CALLANIA_State", "True", "//ARTICOLI_ALTRO_Attiva", "True"})
+        ' (the stock's confirmation: its dictionary keys are not in the install's ITA.xml)
+        Assert.Equal({"Dati Incompleti, eventuali Aggiunte/Modifiche non verrano salvate!", "W.M." & vbCrLf & "W.M."}, messaggi.Skip(avvisi).ToArray())
+        Dim confezione As String = Chiamate("SP_INSERT_CONFEZIONITEMPORANEE").Single()
+        Assert.Equal("6.0", Valore(confezione, "@qta"))
+        Assert.Equal("108.0", Valore(confezione, "@prezzovendita"))
+        Assert.Equal("""8009876543227""", Valore(confezione, "@codebarcode"))
+        Assert.Equal("5.0", Valore(confezione, "@aliqmaggiorazioneven"))
+        Dim articolo As String = Chiamate("SP_INSERT_ARTICOLI").Single()
+        Assert.Equal("""COLTRANE - BLUE TRAIN - JAZZ""", Valore(articolo, "@denominazione"))
+        Assert.Equal("18.0", Valore(articolo, "@prezzovendita"))
+        Assert.Equal("true", Valore(articolo, "@inconfezione"))
+        Assert.Equal("24.0", Valore(articolo, "@qtaSingoli"))
+        Assert.Equal("5.0", Valore(articolo, "@livelloGiacenza"))
+        Assert.Equal("2.0", Valore(articolo, "@nConfDaScartare"))
+        Assert.Equal("9", Valore(Chiamate("SP_LOAD_OR_CLEAR_CONFEZIONITEMPORANEE_BYCODID").Single(), "@codeIdTemporaneoSessione"))
+        Dim riordino As String = Chiamate("SP_INSERT_PARAMETRI_ORDINE_ARTICOLO").Single()
+        Assert.Equal("""1A0000000043""", Valore(riordino, "@codarticolo"))
+        Assert.Equal("2", Valore(riordino, "@tipocalcolo"))
+        Assert.Equal("12.0", Valore(riordino, "@qtafissa"))
+        Dim callania As String = Chiamate("CALLANIA_ARTICOLI_INSERT_UPDATE").Single()
+        Assert.Equal("""2019""", Valore(callania, "@ANNO"))
+        Assert.Equal("""2""", Valore(callania, "@TIPOLOGIA"))
+        Assert.Equal("75", Valore(callania, "@VOLUME1"))
+        Assert.Equal("18.0", Valore(callania, "@PREZZO1"))
+        Dim media As String = Chiamate("SP_ARTICOLI_MEDIA_INSERT").Single()
+        Assert.Equal("""1A0000000043""", Valore(media, "@CODPRODOTTO"))
+        Assert.Equal("""BLUE NOTE""", Valore(media, "@ETICHETTA"))
+        Assert.Equal("""7A01""", Valore(media, "@CODCATEGORIA"))
+        Assert.Equal(2, File.ReadAllText(Path.Combine(_dati, "journal.jsonl")).Split({"""type"":""commit"""}, StringSplitOptions.None).Length - 1)
+    End Sub
+
+    ''' <summary>
+    ''' A034 (B05): a brand with no name is refused; a named one is saved with the next progressive
+    ''' number and the counter moved on.
+    ''' </summary>
+    <Fact>
+    Public Sub Marche_NuovaMarcaSalvataColProgressivo()
+        Installa()
+        ScriviRisposte("SP_SELECT_PROGID_MARCHE", "{""output"":{""@progid"":12}}", "SP_INSERT_MARCHE", "{""rowsAffected"":1}")
+        Dim avvisi As Integer
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                Dim a034 As A034_Marche = Schermo(Of A034_Marche)()
+                Select Case n
+                    Case 1
+                        avvisi = _messaggi.Count
+                        Apri(principale, "B05")
+                    Case 2
+                        a034._bnInserisce.PerformClick()
+                    Case 3
+                        a034._txtDenominazione.Text = "FONTI DI VINADIO"
+                        a034._bnInserisce.PerformClick()
+                        Return False
+                End Select
+                Return True
+            End Function)
+        Assert.Equal({Localizzazione._DG("00420504") & Localizzazione._DG("00420505")}, messaggi.Skip(avvisi).ToArray())
+        Dim inserimento As String = Chiamate("SP_INSERT_MARCHE").Single()
+        Assert.Equal("""12""", Valore(inserimento, "@progid"))
+        Assert.Equal("""FONTI DI VINADIO""", Valore(inserimento, "@denominazione"))
+        Assert.Equal("12", Valore(Chiamate("SP_INSERT_CONTATOREMARCHE").Single(), "@count"))
+    End Sub
+
+    ''' <summary>
+    ''' A031 (B02): a barcode the database does not know shows its message; a known one loads the
+    ''' article, and a second supplier picked in the list is added with its code and price.
+    ''' </summary>
+    <Fact>
+    Public Sub Multifornitori_FornitoreAggiuntoAllArticoloTrovato()
+        Installa()
+        ScriviRisposte("SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", "{""output"":{""@MSG"":""Prodotto non trovato"",""@CODPRODOTTOBYEAN"":""""}}",
+                       "SP_NEW_MULTIFORNITORI_SELECT_FORNITORI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""F0002"",""BIANCHI SPA ""]]}]}",
+                       "SP_NEW_MULTIFORNITORI_INSERT_FORNITORE", "{""output"":{""@result"":0}}")
+        Dim avvisi As Integer, fornitori As String() = Nothing
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                Dim a031 As A031_Multifornitori = Schermo(Of A031_Multifornitori)()
+                Select Case n
+                    Case 1
+                        avvisi = _messaggi.Count
+                        Apri(principale, "B02")
+                    Case 2
+                        a031._txt_barcode.Text = "8000000000000"
+                        Evento(a031._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    Case 3
+                        ScriviRisposte("SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", "{""output"":{""@MSG"":"""",""@CODPRODOTTOBYEAN"":""1A0000000042""}}")
+                        a031._txt_barcode.Text = "8001234567890"
+                        Evento(a031._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                        Evento(a031._cmbFornitore, "OnDropDown", EventArgs.Empty)
+                        fornitori = a031._cmbFornitore.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()
+                        a031._cmbFornitore.SelectedIndex = 1
+                        a031._txtCodFornitore.Text = "B-42"
+                        a031._txtPrezzoAcquisto.Text = "0,18"
+                        a031._bnAdd.PerformClick()
+                        Return False
+                End Select
+                Return True
+            End Function)
+        Assert.Equal({"Prodotto non trovato"}, messaggi.Skip(avvisi).ToArray())
+        Assert.Equal({"", "BIANCHI SPA"}, fornitori)
+        Dim inserimento As String = Chiamate("SP_NEW_MULTIFORNITORI_INSERT_FORNITORE").Single()
+        Assert.Equal("""1A0000000042""", Valore(inserimento, "@codarticolo"))
+        Assert.Equal("""F0002""", Valore(inserimento, "@codFornitore"))
+        Assert.Equal("""B-42""", Valore(inserimento, "@codProdottoFornitore"))
+        Assert.Equal("0.18", Valore(inserimento, "@prezzo"))
+        ' the article's grid is loaded on opening, for the article found and after the supplier's add
+        Assert.Equal(3, Chiamate("SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI").Count(Function(c) c.Contains("""value"":""_dgvArticoli""")))
+    End Sub
+
+    ''' <summary>
+    ''' A032 (B03): the composite article and its component are picked in their searches (Z010);
+    ''' a quantity that is not a number is refused, then the component is saved with its
+    ''' quantity and waste and the composite reloaded.
+    ''' </summary>
+    <Fact>
+    Public Sub Composti_ComponenteAggiuntoAlComposto()
+        Guardian._Mod_BAR = True
+        Installa()
+        ScriviRisposte("SP_SELECT_ARTICOLI_COMPOSTI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""1A0000000050"",""SPRITZ""]]}]}",
+                       "SP_SELECT_ARTICOLI_COMPOSTI_BYCODE", "{""results"":[{""columns"":[""DESCRIZIONE""],""rows"":[[""SPRITZ""]]}]}",
+                       "SP_SELECT_ARTICOLI", "{""results"":[{""columns"":[""CODICE"",""CODFOR"",""DENOMINAZIONE"",""BARCODE""],""rows"":[[""1A0000000051"",""A-51"",""APEROL 1L"",""8001111111111""]]}]}",
+                       "SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODE", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""UNITA"",""ARTICOLOCOMPOSTO:bit"",""QUANTITAINUDMA:decimal(18,4)"",""SCARTOINUDMA:decimal(18,4)""]," &
+                           """rows"":[[""1A0000000051"",""APEROL 1L"",""litri"",false,0,0]]}]}",
+                       "SP_INSERT_ARTICOLI_COMPOSTI", "{""rowsAffected"":1}")
+        Dim avvisi As Integer, padre As String = Nothing, figlio As String = Nothing
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                Dim a032 As A032_ArticoliComposti = Schermo(Of A032_ArticoliComposti)()
+                Select Case n
+                    Case 1
+                        avvisi = _messaggi.Count
+                        Apri(principale, "B03")
+                    Case 2
+                        a032._bnRicerca.PerformClick()
+                    Case 3
+                        a032._bnRicercaArticoloFiglio.PerformClick()
+                    Case 4
+                        padre = a032._txtCodicePadre.Text & " " & a032._txtDenominazionePadre.Text
+                        figlio = a032._txtCodiceArticoloFiglio.Text & " " & a032._txtDenominazioneArticoloFiglio.Text
+                        a032._txtQuantitaArticoloFiglio.Text = "mezzo"
+                        a032._bnInserisciArticoloFiglio.PerformClick()
+                        a032._txtQuantitaArticoloFiglio.Text = "0,06"
+                        a032._txtScartoArticoloFiglio.Text = "0,01"
+                        a032._bnInserisciArticoloFiglio.PerformClick()
+                        Return False
+                End Select
+                Return True
+            End Function,
+            Sub(f)
+                If TypeOf f Is Z010_RicercaGeneralizzata Then
+                    Dim z010 As Z010_RicercaGeneralizzata = CType(f, Z010_RicercaGeneralizzata)
+                    z010._bnQuery.PerformClick()
+                    Dim cella As Drawing.Rectangle = z010._gridData.GetCellBounds(0, 1)
+                    Evento(z010._gridData, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
+                End If
+            End Sub)
+        Assert.Equal({Localizzazione._DG("00070516")}, messaggi.Skip(avvisi).ToArray())
+        Assert.Equal("1A0000000050 SPRITZ", padre)
+        Assert.Equal("1A0000000051 APEROL 1L", figlio)
+        Dim inserimento As String = Chiamate("SP_INSERT_ARTICOLI_COMPOSTI").Single()
+        Assert.Equal("""1A0000000050""", Valore(inserimento, "@codarticolocomposto"))
+        Assert.Equal("""1A0000000051""", Valore(inserimento, "@codarticolofiglio"))
+        Assert.Equal("0.06", Valore(inserimento, "@quantitainudma"))
+        Assert.Equal("0.01", Valore(inserimento, "@scartoinudma"))
+        Assert.Equal(2, Chiamate("SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO").Length)
+    End Sub
+
+    ''' <summary>
+    ''' A030 (B01) with an article found by its barcode: its suppliers' button opens A039, which
+    ''' lists the article's other suppliers.
+    ''' </summary>
+    <Fact>
+    Public Sub Anagrafica_FornitoriDellArticoloTrovato()
+        Guardian._Mod_BAR = True
+        Installa()
+        ScriviRisposte("SP_SELECT_ARTICOLI_CONFEZIONI_BY_BARCODES", "{""output"":{""@codArticolo"":""1A0000000042"",""@codConfezione"":"""",""@isArticoloSingolo"":true}}",
+                       "SP_SELECT_ARTICOLI_BYCODE", "{""results"":[{""columns"":[""DENOMINAZIONE"",""INPROMOZIONE"",""CODMARCA"",""CODGRUPPO"",""CODCATEGORIA"",""CODFORNITORE"",""CODEBARCODE"",""INCONFEZIONE""," &
+                       """DESCRIZIONETUCH"",""IMAGE"",""ANNOTAZIONI"",""CODARTFORNITORE"",""PREZZOVENDITA:float"",""PREZZO:float"",""AGIO:float"",""MODEVENDITA"",""MODEACQUISTO"",""UDMRIORDINO"",""PESO:float""," &
+                       """VENDITALIBERA"",""ARTICOLOCOMPOSTO"",""GIACENZAIMPOSTABILECOMPOSTO"",""DATAULTIMOAGGIORNAMENTO:datetime"",""VISUALIZZASUSTATISTICA"",""TIPOAGIO:tinyint""]," &
+                       """rows"":[[""ACQUA NATURALE 1L"",false,""M01"",""G01"",""C01"",""F0001"",""8001234567890"",true,"""","""","""",""ART-0042"",0.45,0.2,0,""pezzi"",""pezzi"",""pezzi"",1," &
+                       "false,false,false,""2024-05-31 18:30:00"",true,0]]}]}",
+                       "SP_SELECT_MARCA_FROM_CODICE", "{""output"":{""@value"":""FONTI""}}",
+                       "SP_SELECT_GRUPPO_FROM_CODICE", "{""output"":{""@value"":""""}}",
+                       "SP_SELECT_CATEGORIA_FROM_CODICE", "{""output"":{""@value"":""BEVANDE""}}",
+                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
+                       "SP_SELECT_ARTICOLI_SCARTACONFEZIONE_BYCODE", "{""output"":{""@livelloGiacenza"":0,""@nConfDaScartare"":0}}",
+                       "SP_SELECT_PARAMETRI_ORDINE_ARTICOLO", "{""output"":{""@lottominimo"":0,""@tipocalcolo"":0,""@qtafissa"":0,""@livellogiac"":0,""@qtafissalivello"":0,""@scorta"":0,""@ggscorta"":0}}",
+                       "SP_SELECT_LOTTOSCADENZA", "{""output"":{""@LOTTO"":"""",""@SCADENZA"":""1900-01-01 00:00:00"",""@esito"":true}}",
+                       "SP_SELECT_CONFEZIONI_BYCODEARTICOLO", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""QUANTITA:float"",""ISCONFEZIONETEMPORANEA:bit""],""rows"":[[""1B0000000007"",""CONF. ACQUA X6"",6,false]]}]}",
+                       "SP_SELECT_ARTICOLI_FORNITORI", "{""results"":[{""columns"":[""CODICE"",""CODFOR"",""DENOMINAZIONE""],""rows"":[[""F0002"",""B-42"",""BIANCHI SPA""]]}]}")
+        Dim avvisi As Integer, fornitori As Integer = -1
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
+                Select Case n
+                    Case 1
+                        avvisi = _messaggi.Count
+                        Apri(principale, "B01")
+                    Case 2
+                        a030._txtCodiceABarre.Text = "8001234567890"
+                        Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    Case 3
+                        a030._bnArtFornitore.PerformClick()
+                        Return False
+                End Select
+                Return True
+            End Function,
+            Sub(f)
+                If TypeOf f Is A039_ArticoliRicercaArticoliFornitori Then
+                    fornitori = CType(CType(f, A039_ArticoliRicercaArticoliFornitori)._gridDati.DataSource, DataTable).Rows.Count
+                    f.Close()
+                End If
+            End Sub)
+        Assert.Empty(messaggi.Skip(avvisi))
+        Assert.Equal(1, fornitori)
+        Assert.Equal("""1A0000000042""", Valore(Chiamate("SP_SELECT_ARTICOLI_FORNITORI").Single(), "@code"))
+    End Sub
+
+End Class
