@@ -10,8 +10,15 @@ Imports Retail
 Public Class ArticlesTests
     Inherits Banco
 
+    Private _stampante As Process
+
     Public Overrides Sub Dispose()
         Guardian._Mod_BAR = False
+        Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
+        If _stampante IsNot Nothing Then
+            If Not _stampante.HasExited Then _stampante.Kill()
+            _stampante.Dispose()
+        End If
         MyBase.Dispose()
     End Sub
 
@@ -300,14 +307,8 @@ Public Class ArticlesTests
         Assert.Equal(2, Chiamate("SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO").Length)
     End Sub
 
-    ''' <summary>
-    ''' A030 (B01) with an article found by its barcode: its suppliers' button opens A039, which
-    ''' lists the article's other suppliers.
-    ''' </summary>
-    <Fact>
-    Public Sub Anagrafica_FornitoriDellArticoloTrovato()
-        Guardian._Mod_BAR = True
-        Installa()
+    ''' <summary>The answers for A030 (B01) finding the packed article 1A0000000042 by its barcode 8001234567890.</summary>
+    Private Sub ArticoloTrovato()
         ScriviRisposte("SP_SELECT_ARTICOLI_CONFEZIONI_BY_BARCODES", "{""output"":{""@codArticolo"":""1A0000000042"",""@codConfezione"":"""",""@isArticoloSingolo"":true}}",
                        "SP_SELECT_ARTICOLI_BYCODE", "{""results"":[{""columns"":[""DENOMINAZIONE"",""INPROMOZIONE"",""CODMARCA"",""CODGRUPPO"",""CODCATEGORIA"",""CODFORNITORE"",""CODEBARCODE"",""INCONFEZIONE""," &
                        """DESCRIZIONETUCH"",""IMAGE"",""ANNOTAZIONI"",""CODARTFORNITORE"",""PREZZOVENDITA:float"",""PREZZO:float"",""AGIO:float"",""MODEVENDITA"",""MODEACQUISTO"",""UDMRIORDINO"",""PESO:float""," &
@@ -321,8 +322,19 @@ Public Class ArticlesTests
                        "SP_SELECT_ARTICOLI_SCARTACONFEZIONE_BYCODE", "{""output"":{""@livelloGiacenza"":0,""@nConfDaScartare"":0}}",
                        "SP_SELECT_PARAMETRI_ORDINE_ARTICOLO", "{""output"":{""@lottominimo"":0,""@tipocalcolo"":0,""@qtafissa"":0,""@livellogiac"":0,""@qtafissalivello"":0,""@scorta"":0,""@ggscorta"":0}}",
                        "SP_SELECT_LOTTOSCADENZA", "{""output"":{""@LOTTO"":"""",""@SCADENZA"":""1900-01-01 00:00:00"",""@esito"":true}}",
-                       "SP_SELECT_CONFEZIONI_BYCODEARTICOLO", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""QUANTITA:float"",""ISCONFEZIONETEMPORANEA:bit""],""rows"":[[""1B0000000007"",""CONF. ACQUA X6"",6,false]]}]}",
-                       "SP_SELECT_ARTICOLI_FORNITORI", "{""results"":[{""columns"":[""CODICE"",""CODFOR"",""DENOMINAZIONE""],""rows"":[[""F0002"",""B-42"",""BIANCHI SPA""]]}]}")
+                       "SP_SELECT_CONFEZIONI_BYCODEARTICOLO", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""QUANTITA:float"",""ISCONFEZIONETEMPORANEA:bit""],""rows"":[[""1B0000000007"",""CONF. ACQUA X6"",6,false]]}]}")
+    End Sub
+
+    ''' <summary>
+    ''' A030 (B01) with an article found by its barcode: its suppliers' button opens A039, which
+    ''' lists the article's other suppliers.
+    ''' </summary>
+    <Fact>
+    Public Sub Anagrafica_FornitoriDellArticoloTrovato()
+        Guardian._Mod_BAR = True
+        Installa()
+        ArticoloTrovato()
+        ScriviRisposte("SP_SELECT_ARTICOLI_FORNITORI", "{""results"":[{""columns"":[""CODICE"",""CODFOR"",""DENOMINAZIONE""],""rows"":[[""F0002"",""B-42"",""BIANCHI SPA""]]}]}")
         Dim avvisi As Integer, fornitori As Integer = -1
         Dim messaggi As List(Of String) = Programma(
             Function(principale, n)
@@ -349,6 +361,108 @@ Public Class ArticlesTests
         Assert.Empty(messaggi.Skip(avvisi))
         Assert.Equal(1, fornitori)
         Assert.Equal("""1A0000000042""", Valore(Chiamate("SP_SELECT_ARTICOLI_FORNITORI").Single(), "@code"))
+    End Sub
+
+    ''' <summary>
+    ''' A030 (B01) with the packed article found: its stock button opens A038, whose pack row,
+    ''' clicked, opens A028; the pack's new quantity, confirmed, is saved and the packs reloaded.
+    ''' </summary>
+    <Fact>
+    Public Sub Giacenze_QuantitaDellaConfezioneCambiata()
+        Guardian._Mod_BAR = True
+        Installa()
+        ArticoloTrovato()
+        ScriviRisposte("SP_SELECT_CONFEZIONI_QUANTITA", "{""results"":[{""columns"":[""CODICE"",""QUANTITA:float"",""DESCRIZIONE"",""ISCONFEZIONETEMPORANEA:bit""],""rows"":[[""1B0000000007"",6,""CONF. ACQUA X6"",false]]}]}",
+                       "SP_UPDATE_QUANTITACONFEZIONI", "{""rowsAffected"":1}")
+        Dim avvisi As Integer
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
+                Select Case n
+                    Case 1
+                        avvisi = _messaggi.Count
+                        Apri(principale, "B01")
+                    Case 2
+                        a030._txtCodiceABarre.Text = "8001234567890"
+                        Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    Case 3
+                        a030._bnQta.PerformClick()
+                        Return False
+                End Select
+                Return True
+            End Function,
+            Sub(f)
+                If TypeOf f Is A038_Giacenze Then
+                    Dim a038 As A038_Giacenze = CType(f, A038_Giacenze)
+                    ' (the grid is laid out, and its rows found under the mouse, once its page shows)
+                    a038._tabQuantita.SelectedTab = a038._pagConfezioni
+                    Dim cella As Drawing.Rectangle = a038._gridConfezioni.GetCellBounds(0, 1)
+                    Evento(a038._gridConfezioni, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
+                    a038._btnChiudi.PerformClick()
+                ElseIf TypeOf f Is A028_ConfezioniQuantita Then
+                    Dim a028 As A028_ConfezioniQuantita = CType(f, A028_ConfezioniQuantita)
+                    a028._txtQtaConfezione.Text = "4"
+                    a028._bnAggiorna.PerformClick()
+                End If
+            End Sub)
+        Assert.Equal({Localizzazione._DG("88880545") & vbCrLf & Localizzazione._DG("88880546")}, messaggi.Skip(avvisi).ToArray())
+        Dim aggiornamento As String = Chiamate("SP_UPDATE_QUANTITACONFEZIONI").Single()
+        Assert.Equal("""1B0000000007""", Valore(aggiornamento, "@codeconfezione"))
+        Assert.Equal("4.0", Valore(aggiornamento, "@qta"))
+        Assert.Equal("""OP001""", Valore(aggiornamento, "@codiceOperatore"))
+        Assert.Equal(2, Chiamate("SP_SELECT_CONFEZIONI_QUANTITA").Length)
+    End Sub
+
+    ''' <summary>
+    ''' A030 (B01): its barcode's print button opens A035, which refuses to print with no article;
+    ''' with the article found, the label carries the supplier's code, the name and the price (as
+    ''' the settings ask), and two copies go to the system printer (stubs/DeviceStandIns "ipp",
+    ''' reached through CUPS_SERVER) in one job.
+    ''' </summary>
+    <Fact>
+    Public Sub Anagrafica_EtichetteDellArticoloTrovato()
+        Guardian._Mod_BAR = True
+        Installa()
+        ArticoloTrovato()
+        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
+        _stampante = Process.Start(New ProcessStartInfo("mono", """" & exe & """ ipp 0 """ & Path.Combine(_dati, "ipp", "journal.jsonl") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _stampante.StandardOutput.ReadLine()
+        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
+        Dim avvisi As Integer, etichetta As String = Nothing
+        Dim messaggi As List(Of String) = Programma(
+            Function(principale, n)
+                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
+                Select Case n
+                    Case 1
+                        avvisi = _messaggi.Count
+                        Apri(principale, "B01")
+                    Case 2
+                        a030._bnStampaBarcode.PerformClick()
+                    Case 3
+                        a030._txtCodiceABarre.Text = "8001234567890"
+                        Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                    Case 4
+                        a030._bnStampaBarcode.PerformClick()
+                        Return False
+                End Select
+                Return True
+            End Function,
+            Sub(f)
+                If TypeOf f Is A035_StampaEtichette Then
+                    Dim a035 As A035_StampaEtichette = CType(f, A035_StampaEtichette)
+                    etichetta = a035._lblAnteprima.Text
+                    a035._nudCopie.Value = 2
+                    a035._btnStampa.PerformClick()
+                    If a035.Visible Then a035.Close()
+                End If
+            End Sub, impostazioni:={"//STAMPAETICHETTE_CodFornitore", "True", "//STAMPAETICHETTE_Prezzo", "True"})
+        Assert.Equal({"Nessun codice da stampare"}, messaggi.Skip(avvisi).ToArray())
+        Assert.Equal("ART-0042 ACQUA NATURALE 1L 0,45 €" & vbCrLf & "1A0000000042", etichetta)
+        Dim lavori As String() = File.ReadAllLines(Path.Combine(_dati, "ipp", "journal.jsonl")).Where(Function(l) l.Contains("""operation"":""Create-Job""") OrElse l.Contains("""operation"":""Send-Document""")).ToArray()
+        Assert.Equal(2, lavori.Length)
+        Assert.Contains("/printers/LABEL01""", lavori(0))
+        Assert.Contains("""pages"":2", lavori(1))
     End Sub
 
 End Class
