@@ -1,0 +1,222 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' Issue 12, the device jobs from the screens that use them in the running program (the start
+''' behind the licence check, the login, the main window): each device's stand-in in
+''' stubs/DeviceStandIns is started on a free port with a journal of the test's own, and the test
+''' asserts on what it received.
+''' </summary>
+Public Class DeviceScreensTests
+    Inherits Banco
+
+    Private ReadOnly _dispositivi As New List(Of Process)
+
+    Public Sub New()
+        Installa()
+        Guardian._HandycapProgramma = False
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
+        ScriviRisposte("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
+                       "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
+                       "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
+    End Sub
+
+    Public Overrides Sub Dispose()
+        Guardian._HandycapProgramma = True
+        Guardian._Mod_CloudServices = False
+        Guardian._Mod_InterfVending = False
+        For Each p As Process In _dispositivi
+            If Not p.HasExited Then p.Kill()
+            p.Dispose()
+        Next
+        MyBase.Dispose()
+    End Sub
+
+    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a free port, its journal (mode).jsonl; returns the port.</summary>
+    Private Function Dispositivo(ByVal modo As String) As Integer
+        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " 0 """ & Path.Combine(_dati, modo & ".jsonl") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        _dispositivi.Add(p)
+        Dim riga As String = p.StandardOutput.ReadLine()
+        Return CInt(riga.Substring(riga.LastIndexOf(":"c) + 1))
+    End Function
+
+    ''' <summary>What the stand-in of the mode received, one string a request: an HTTP request's method, path and body; else the text.</summary>
+    Private Function Ricevuti(ByVal modo As String) As String()
+        Dim giornale As String = Path.Combine(_dati, modo & ".jsonl")
+        If Not File.Exists(giornale) Then Return New String() {}
+        Return File.ReadAllLines(giornale).Select(Function(r)
+                                                      Dim ricevuto = Newtonsoft.Json.Linq.JObject.Parse(r)("received")
+                                                      If ricevuto.Type <> Newtonsoft.Json.Linq.JTokenType.Object Then Return CStr(ricevuto)
+                                                      Return CStr(ricevuto("method")) & " " & CStr(ricevuto("target")) & " " & CStr(ricevuto("body"))
+                                                  End Function).ToArray()
+    End Function
+
+    ''' <summary>The open bill as SP_LEGGI_CONTO returns it: one article, its quantity and price.</summary>
+    Private Shared Function Conto(ByVal codice As String, ByVal descrizione As String, ByVal quantita As String, ByVal prezzo As String) As String
+        Return "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
+               """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[" &
+               "[1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null]]}]," &
+               """output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}"
+    End Function
+
+    ''' <summary>The main window's receipt: the bill 1 loaded, then closed with its own button (payment: the default one).</summary>
+    Private Shared Function ChiudiIlConto(ByVal principale As A010_Principale, ByVal n As Integer) As Boolean
+        principale.A012_Scontrino1.CaricaDatiContoAttivo(1)
+        principale.A012_Scontrino1._btnChiudiConto_Click(Nothing, Nothing)
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' B070 from the bill's close: a bill of 12,50 paid with SatisPay (the default payment is the
+    ''' settings' SatisPay code) opens B070 for 1250 cents; the customer's number typed on its keypad
+    ''' and confirmed, the user and the charge are created on the SatisPay stand-in, the charge's
+    ''' state read until SUCCESS closes B070, and the receipt is stored with the SatisPay payment.
+    ''' </summary>
+    <Fact>
+    Public Sub SatisPay_PagamentoDallaChiusuraDelConto()
+        Dim porta As Integer = Dispositivo("satispay")
+        Guardian._Mod_CloudServices = True
+        ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""SAT""}}",
+                       "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""SATISPAY""}}",
+                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "5", "2.50"))
+        Dim importo As String = Nothing
+        Dim messaggi = Programma(AddressOf ChiudiIlConto,
+                                 Sub(f)
+                                     If TypeOf f Is B070_SatisPay Then
+                                         Dim b070 As B070_SatisPay = CType(f, B070_SatisPay)
+                                         importo = b070._lblTotaleDaPagareErogare.Text
+                                         For Each c As Char In "3331234567"
+                                             CType(b070.Controls.Find("_btn" & c, True)(0), Button).PerformClick()
+                                         Next
+                                         b070._btnConferma.PerformClick()
+                                     End If
+                                 End Sub,
+                                 impostazioni:={"//SatisPay_CodPagamento", "SAT", "//SatisPay_SecurityBearer", "chiave-di-prova",
+                                                "//SatisPay_Production", "False", "//SatisPay_UrlStaging", "http://127.0.0.1:" & porta & "/"})
+        Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
+        Assert.Equal(Format(12.5D, "0.00"), importo)
+        Dim richieste = Ricevuti("satispay")
+        Assert.Equal(3, richieste.Length)
+        Assert.StartsWith("POST /online/v1/users ", richieste(0))
+        Assert.Contains("""phone_number"": ""+393331234567""", richieste(0))
+        Assert.StartsWith("POST /online/v1/charges ", richieste(1))
+        Assert.Contains("""amount"": 1250", richieste(1))
+        Assert.StartsWith("GET /online/v1/charges/", richieste(2))
+        Assert.Equal("""SAT""", Valore(Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single(), "@codPagamento"))
+    End Sub
+
+    ''' <summary>
+    ''' Cashlogy from the bill's close: a bill of 12,50 paid in cash (the payment code's cash part is
+    ''' the settings' cash code) sends the connector the collection of 1250 cents with the
+    ''' operator's permissions; the amount the machine took in (notes and coins) becomes the bill's
+    ''' cash and the receipt is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub Cashlogy_IncassoDallaChiusuraDelConto()
+        Dim porta As Integer = Dispositivo("cashlogy")
+        ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""RAD001PG1001""}}",
+                       "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "5", "2.50"))
+        ' the main window starts the connector's program (here one that ends at once: the stand-in already listens) and initialises it
+        Dim messaggi = Programma(AddressOf ChiudiIlConto, impostazioni:={"//CASHLOGY_state", "True", "//CASHLOGY_serverPort", CStr(porta), "//CASHLOGY_ConnectorPath", "/bin/true"})
+        Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
+        Dim richieste = Ricevuti("cashlogy")
+        Assert.Equal("#I#", richieste.First())
+        Assert.Contains(richieste, Function(r) r.StartsWith("#C#1#1#1250#1#17000#1500#"))
+        Dim chiusura As String = Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single()
+        Assert.Equal("""RAD001PG1001""", Valore(chiusura, "@codPagamento"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 22, the vending machines from their screens: the machines listed (an LSRV on its web
+    ''' service, an Evx on its stock page) are read at the start; the vending chart (C002, X05 I04) shows
+    ''' each one's columns as the stand-ins hold them (level and room left); then a product's button
+    ''' on the tobacco touch panel (A019, the LSRV's touch group), with no motor of its own, has the
+    ''' LSRV drop one piece of the product's supplier code and sells it on the receipt.
+    ''' </summary>
+    <Fact>
+    Public Sub Vending_ColonneSulGraficoEPezzoVendutoDalTouch()
+        Dim lsrv As String = "http://127.0.0.1:" & Dispositivo("lsrv") & "/WsExportData.asmx", evx As String = "127.0.0.1:" & Dispositivo("evx") & "/stock"
+        Guardian._Mod_InterfVending = True
+        ScriviRisposte("SP_VENDING_MACHINES_LIST_MACHINES", "{""results"":[{""columns"":[""DENOMINAZIONE"",""CMD"",""TIPO:tinyint"",""CODPOSTAZIONE"",""IDTOUCH:int"",""COD_CLIENTE"",""COD_OPERATORE"",""IDRIGA:int""]," &
+                       """rows"":[[""LASER  "",""" & lsrv & """,1,""CASSA01"",1,"""","""",1],[""EVX"",""" & evx & """,2,""CASSA01"",0,"""","""",2]]}]}",
+                       "SP_TOUCH_G2_SELECT_GRUPPI", "{""results"":[{""columns"":[""GRUPPO:tinyint"",""NOME"",""PREDEFINITO:bit"",""COLORE"",""TABLET:bit""],""rows"":[[1,""SIGARETTE"",true,""--------"",false]]}]}",
+                       "SP_TOUCH_P2_SELECT_PULSANTI", "{""results"":[{""columns"":[""X:int"",""Y:int"",""FORMA:tinyint"",""TESTO:nvarchar(100)"",""IMMAGINE:nvarchar(255)"",""CODICE:nvarchar(100)""],""rows"":[[0,0,0,""ACQUA"","""",""A001""]]}]}",
+                       "SP_GET_CODE_ARTICOLOFORNITORE", "{""output"":{""@codartfor"":""ART001""}}",
+                       "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
+                       "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
+                       "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
+                       "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
+                       "SP_GET_ARTICOLO_FOR_SCONTRINO", "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""]," &
+                                                        """rows"":[[""A001"",""10"",""" & "ACQUA".PadLeft(25, "0"c) & """,false,1.50,0,false,false,false]]}]}",
+                       "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
+                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA", "1", "1.50"))
+        Dim colonne As New List(Of String)
+        Dim messaggi = Programma(Function(principale, n)
+                                     principale.ImpostaPannelloDinamico(A010_Principale.StatiPanDin.STAMPE)
+                                     Evento(principale._pbp_S04, "OnClick", EventArgs.Empty)
+                                     Dim c002 As C002_VendingMachine_Graphs = Application.OpenForms.OfType(Of C002_VendingMachine_Graphs)().Single()
+                                     Evento(c002._cmbListMachines, "OnDropDown", EventArgs.Empty)
+                                     For i As Integer = 0 To 1
+                                         c002._cmbListMachines.SelectedIndex = i
+                                         c002._bnEseguiColonna.PerformClick()
+                                         colonne.Add(String.Join(" ", c002.Chart.Series("partePiena").Points.Select(Function(p) p.AxisLabel & "=" & p.YValues(0) & "+" & c002.Chart.Series("parteVuota").Points(c002.Chart.Series("partePiena").Points.IndexOf(p)).YValues(0))))
+                                     Next
+                                     c002.Close()
+                                     Chiama(principale, "_pbp_T09_Click", principale, EventArgs.Empty)
+                                     principale.RIPETITORE_TOUCH_AGGIORNA()
+                                     Evento(principale.A019_TouchTabacchi1._CTRLTouch2.Controls.Cast(Of Control)().Single(Function(c) c.GetType().Name = "PictureTouch"), "OnClick", EventArgs.Empty)
+                                     Return False
+                                 End Function, impostazioni:={"//TOUCHTABACCHI_Attivo", "True"})
+        Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
+        ' the stand-ins' machine: column 11 holds 8 of 10, 12 holds 5, 13 is empty
+        Assert.Equal({"Col. n° 11=8+2 Col. n° 12=5+5 Col. n° 13=0+10", "Col. n° 11=8+2 Col. n° 12=5+5 Col. n° 13=0+10"}, colonne.ToArray())
+        Assert.Contains(Ricevuti("lsrv"), Function(r) r.Contains("<GetStock"))
+        Assert.Single(Ricevuti("evx"), Function(r) r.StartsWith("POST /stock "))
+        Assert.Contains(Ricevuti("lsrv"), Function(r) r.Contains("<InsertVendita") AndAlso r.Contains("<codFIT>ART001</codFIT>"))
+        Assert.Contains("""value"":""A001""", Chiamate("SP_SCRIVI_CONTO").Single())
+    End Sub
+
+    ''' <summary>
+    ''' Job 24, the sales export (ZalvonorExportVendite), from the fiscal close of the register
+    ''' functions (B014, the main window's register key) when the settings turn it on: the export base is
+    ''' made for the company, the sales rows are written as a V_ file (fields joined by |), its checkpoint
+    ''' saved with the last receipt exported, the file kept in the backup folder and moved to the remote
+    ''' folder the export's settings name (no HTTP: the receiver takes files from that folder).
+    ''' </summary>
+    <Fact>
+    Public Sub Zalvonor_LaChiusuraFiscaleEsportaLeVendite()
+        Dim cartelle = {"exp", "bck", "remoto"}.Select(Function(c) Directory.CreateDirectory(Path.Combine(_dati, c)).FullName).ToArray()
+        Dim campi As String() = {"AZIENDA", "C_F", "CODCLIENTE", "ANNO", "MESE", "GIORNO", "TIPODOC", "TIPONUMDOC", "NUMERO_SCONTRINO", "NUMERO_RIGA_SCONTRINO", "TIPONUMEROORDINE", "NUMEROORDINE", "NUMERO_RIGA_ORDINE", "ANNOORDINE", "MESEORDINE", "GGORDINE",
+                                 "RAG_SOC", "CV", "CM", "CC", "CS", "FLGFISC", "OP", "POS", "OPLAV", "CODCLIENTE_FAT", "CODICE_PRODOTTO", "UNITA", "QTA", "PREZZO_NETTO_VENDITA", "TIPOPREZZO", "TIPORIGA"}
+        Dim riga As String = "001|C|CLI1|2026|3|5|SC|1|42|1||||||||||||1|OP001|CASSA01|OP001||A001|PZ|2|1.50|N|V"
+        ScriviRisposte("ZALVONOR_SETTINGS_SP_GET", "{""results"":[{""columns"":[""VENDITE_PATH_EXP"",""VENDITE_PATH_BCK"",""VENDITE_PATH_REMOTO"",""mailSmtp"",""mailMittente"",""mailUsr"",""mailPwd"",""mailDestinatario"",""mailBcc""]," &
+                       """rows"":[[""" & String.Join(""",""", cartelle) & ""","""","""","""","""","""",""""]]}]}",
+                       "ZALVONOR_SP_EXPORT_BASE", "{""output"":{""@UNIVOCO_SC_FINE"":42}}",
+                       "ZALVONOR_SP_EXPORT_VENDITE", "{""results"":[{""columns"":[""" & String.Join(""",""", campi) & """],""rows"":[[""" & riga.Replace("|", """,""") & """]]}]}",
+                       "ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT", "{""output"":{""@ESITO"":true}}")
+        Dim messaggi = Programma(Function(principale, n)
+                                     principale.A012_Scontrino1.CTRLREMOTO_Registratore()
+                                     Return False
+                                 End Function,
+                                 Sub(f)
+                                     If TypeOf f Is B014_FunzioniDispositivi Then
+                                         CType(f, B014_FunzioniDispositivi)._bnChiusuraFiscale.PerformClick()
+                                         f.Close()
+                                     End If
+                                 End Sub, impostazioni:={"//ZALVONOR_MODE_Export_Sell_Enable", "True"})
+        Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
+        Assert.Equal("""001""", Valore(Chiamate("ZALVONOR_SP_EXPORT_BASE").Single(), "@KEYAZ"))
+        Assert.Equal("42", Valore(Chiamate("ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT").Single(), "@UNIVOCO"))
+        Dim esportato As String = Directory.GetFiles(cartelle(2)).Single()
+        Assert.Matches("V_001_\d{4}_\d\d_\d\d_\d{9}\.CSV$", esportato)
+        Assert.Equal({riga}, File.ReadAllLines(esportato))
+        Assert.Equal("Bck_" & Path.GetFileName(esportato), Path.GetFileName(Directory.GetFiles(cartelle(1)).Single()))
+        Assert.Empty(Directory.GetFiles(cartelle(0)))
+    End Sub
+
+End Class
