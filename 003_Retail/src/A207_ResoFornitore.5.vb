@@ -153,6 +153,8 @@ Partial Public Class A207_ResoFornitore
             pars(11) = GestioneDB.GetPar_OUT("@CAUSALE", String.Empty, SqlDbType.NChar, 16)
             pars(12) = GestioneDB.GetPar_OUT("@DENCAUSALE", String.Empty, SqlDbType.NVarChar, 4000)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_RESI_FORNITORE_SELECT_RIGHE", pars, TABELLAPRODOTTI)
+            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
+            Me._dgv_Prodotti.DataSource = Nothing : Me._dgv_Prodotti.DataSource = TABELLAPRODOTTI
 
             ' Number, supplier, date, notes and closed state come from the procedure only for a
             ' historic document; reason and total are always refreshed.

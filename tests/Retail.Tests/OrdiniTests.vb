@@ -1,0 +1,329 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Retail
+
+''' <summary>
+''' Jobs 15/16, the sub-screens of orders and documents, each opened from its opener as the user
+''' does (the main window's route, A190's or A135's buttons) in the program run behind the licence
+''' check, against stubs/SqlServerStandIn on a data folder of the test's own.
+''' </summary>
+Public Class OrdiniTests
+    Inherits Banco
+
+    Public Overrides Sub Dispose()
+        Guardian._Mod_BAR = False
+        Guardian._Mod_MULTIAZIENDA = False
+        MyBase.Dispose()
+    End Sub
+
+    ''' <summary>Clicks the button that carries the code on the main window's panel, as the user does.</summary>
+    Private Shared Sub Percorso(ByVal principale As A010_Principale, ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String)
+        principale.ImpostaPannelloDinamico(pannello)
+        Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07,
+                                          principale._pbp_S08, principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = codice)
+        Evento(pulsante, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>The open window of that type.</summary>
+    Private Shared Function Aperta(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().First()
+    End Function
+
+    ''' <summary>
+    ''' Job 15, return to the supplier (A207, X04 then H06): the supplier chosen opens a new return
+    ''' document, the barcode scanned adds its product, shown in the grid; 'Registra' with a number
+    ''' already used is refused, with a free one it prints the return's DDT for the supplier and
+    ''' registers the document with its number, supplier and notes.
+    ''' </summary>
+    <Fact>
+    Public Sub ResoFornitore_BarcodeERegistrazione()
+        AvviaServer("SP_SELECT_NEXT_ID_FOR_RESI_A_FORNITORE", "{""output"":{""@nextId"":4}}",
+                    "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""PANIFICIO""]]}]}",
+                    "SP_RESI_FORNITORE_INSERT_NEW_DOC", "{""output"":{""@MSG"":"""",""@CODDOCOUT"":""RES0000000000004""}}",
+                    "SP_RESI_FORNITORE_INSERT_PRODOTTO", "{""output"":{""@MSG"":"""",""@IDRIGA"":31}}",
+                    "SP_RESI_FORNITORE_SELECT_RIGHE", "{""results"":[{""columns"":[""CODPRODFORNITORE"",""DENOMINAZIONE"",""QTA:decimal(18,9)"",""UDMR"",""PRZ_ACQ:decimal(18,9)"",""IVA"",""IMPONIBILE:decimal(18,9)""," &
+                        """GIACENZA:decimal(18,9)"",""NOTE"",""ELIMINATO_LOGICO:bit"",""CODPRODOTTO"",""IDRIGA:bigint"",""MODIFICATO:bit""],""rows"":[[""B77"",""ACQUA 1L"",1,""PZ"",0.30,""22"",0.30,12,"""",false,""A001"",31,true]]}]," &
+                        """output"":{""@TOTALEDOCUMENTO"":0.37,""@NUM"":4,""@FORNITORE"":""PANIFICIO"",""@NOTE"":"""",""@CODFORNITORE"":""F002"",""@STATOSTORICO"":false,""@CAUSALE"":"""",""@DENCAUSALE"":""""}}",
+                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":false}}",
+                    "SP_SELECT_FULL_FORNITORE_FROM_CODICE", "{""results"":[{""columns"":[" & String.Join(",", "DENOMINAZIONE VIA CODICECOMUNE TELEFONO CODICEPAGAMENTO FAX NUMEROCELLULARE INDIRIZZOMAIL CODICEFISCALE PIVA NOMEBREVE COGNOME NOME IBAN IBANDESC WEB".Split(" "c).Select(Function(c) """" & c & """")) &
+                        "],""rows"":[[""PANIFICIO SRL"",""VIA ROMA 1"",""F205"","""","""","""","""","""","""",""01234567890"","""","""","""","""","""",""""]]}]}",
+                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MI""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""""}}",
+                    "SP_NEWRESIFORNITORE_CALCOLO_TOTALI", "{""results"":[{""columns"":[""DENOMINAZIONE"",""IMPONIBILE:decimal(18,9)"",""IVA:decimal(18,9)""],""rows"":[[""22%"",0.30,0.07]]}]," &
+                        """output"":{""@totaleImponibile"":0.30,""@totaleIva"":0.07,""@totaleMerce"":0.30,""@totaleVariazione"":0}}",
+                    "SP_RESI_FORNITORE_REGISTRA_DOCUMENTO", "{""output"":{""@MSG"":""""}}")
+        Dim rapporti As New List(Of String), riga As String = Nothing
+        Programma(Function(principale, n)
+                      Select Case n
+                          Case 1
+                              Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H06")
+                          Case 2
+                              Dim a207 As A207_ResoFornitore = Aperta(Of A207_ResoFornitore)()
+                              Evento(a207._cmbFornitore, "OnDropDown", EventArgs.Empty)
+                              a207._cmbFornitore.SelectedIndex = 2
+                              a207._txt_barcode.Text = "8001234567890"
+                              Evento(a207._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                              riga = CStr(a207._dgv_Prodotti.Rows(0).Cells("DENOMINAZIONE").Value)
+                              a207._txtNote.Text = "MERCE SCADUTA"
+                              a207._bnRegistra.PerformClick()
+                              ScriviRisposte("SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}")
+                              a207._bnRegistra.PerformClick()
+                              Return False
+                      End Select
+                      Return True
+                  End Function, rapporti:=rapporti)
+        Assert.Equal({"Documento di Reso generato ed aperto con successo.", "Numero Documento Reso a Fornitore già Presente.",
+                      "Registrare il Documento di Reso con la Data e Ora Visualizzate?"}, _messaggi.ToArray())
+        Dim documento As String = Chiamate("SP_RESI_FORNITORE_INSERT_NEW_DOC").Single()
+        Assert.Equal("""F002""", Valore(documento, "@CODFORNITORE"))
+        Assert.Equal("4", Valore(documento, "@NUMDOC"))
+        Assert.Equal("ACQUA 1L", riga)
+        Dim prodotto As String = Chiamate("SP_RESI_FORNITORE_INSERT_PRODOTTO").Single()
+        Assert.Equal("""RES0000000000004""", Valore(prodotto, "@CODDOC"))
+        Assert.Equal("true", Valore(prodotto, "@ISEAN"))
+        Assert.Equal("""8001234567890""", Valore(prodotto, "@EAN"))
+        Assert.Contains("IntestatarioR1=PANIFICIO SRL", rapporti)
+        Assert.Contains("NumeroDocumento=4", rapporti)
+        Assert.Contains("TotaleDocumento=0,3700", rapporti)
+        Dim registrato As String = Chiamate("SP_RESI_FORNITORE_REGISTRA_DOCUMENTO").Single()
+        Assert.Equal("""RES0000000000004""", Valore(registrato, "@CODDOC"))
+        Assert.Equal("4", Valore(registrato, "@NUMDOC"))
+        Assert.Equal("""F002""", Valore(registrato, "@CODFORNITORE"))
+        Assert.Equal("""MERCE SCADUTA""", Valore(registrato, "@NOTE"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 16, meal-voucher invoicing (A132, X04 then H05, BAR module): the issuer picked in the
+    ''' search (Z010) lists its vouchers; a row clicked opens A133, where 1 voucher excluded leaves
+    ''' 3 to invoice, saved on the receipt's vouchers. 'Registra' with an extra discount and no
+    ''' discount type is refused; without it, the invoice is previewed for the issuer and stored
+    ''' with its number, then each voucher row to invoice under the new invoice's code.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneBuoniPasto_EmittenteBuoniEFattura()
+        Dim buoni As String = "{""results"":[{""columns"":[""CODSCONTRINO"",""CODEMITTENTE"",""TAGLIO:float"",""QTAINIZIALE:float"",""QTADAFATTURARE:float"",""QTAESCLUSI:float""]," &
+                              """rows"":[[""SCO0000000000009"",""EM01"",7.0,4.0,4.0,0.0]]}]}"
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                    "SP_SELECT_EMITTENTIBUONIPASTO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE"",""NOMEBREVE""],""rows"":[[""EM01"",""EDENRED"",""EDENRED""]]}]}",
+                    "SP_SELECT_FULL_EMITTENTE_FROM_CODICE", "{""results"":[{""columns"":[" & String.Join(",", ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO " &
+                        "CODICEPAGAMENTO VIA IBAN IBANDESC WEB SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE").Split(" "c).Select(Function(c) """" & c & """")) &
+                        "],""rows"":[[""EDENRED ITALIA SRL"","""","""",""EDENRED"","""","""","""","""",""F205"",""01014660417"","""","""",""VIA GALLARATE"","""","""","""",""0"",""0"",""0"",""0""]]}]}",
+                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MI""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""""}}",
+                    "SP_SELECT_BUONIPASTO_FOR_FATTURAZIONE_BYCODEMETTITORE", buoni,
+                    "SP_CALCOLO_TOTALI_FOR_FATTURAZIONE_BUONIPASTO", "{""output"":{""@imponibileDieci"":19.09,""@ivaDieci"":1.91,""@totaleMerce"":21.0,""@varSuTotale"":0,""@totScontato"":21.0,""@totScorporato"":19.09}}",
+                    "SP_UPDATE_SCONTRINI_BUONIPASTO", "{""rowsAffected"":1}",
+                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":21}}",
+                    "SP_INSERT_FATTURE_EMESSE", "{""output"":{""@code"":""FAT0000000000021""},""rowsAffected"":1}",
+                    "SP_INSERT_SCONTRINI_BUONIPASTO_FATTUREEMESSE", "{""rowsAffected"":1}")
+        Guardian._Mod_BAR = True
+        Dim rapporto As New Dictionary(Of String, Object)
+        Programma(Function(principale, n)
+                      Select Case n
+                          Case 1
+                              Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H05")
+                          Case 2
+                              Dim a132 As A132_FatturazioneBuoniPasto = Aperta(Of A132_FatturazioneBuoniPasto)()
+                              a132._bnRicEmettitore.PerformClick()
+                              a132._bnQuery.PerformClick()
+                              Dim cella As Drawing.Rectangle = a132._gridBuoni.GetCellBounds(0, 0)
+                              Evento(a132._gridBuoni, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
+                              a132._txt_scAggiuntivo.Text = "5"
+                              a132._bnRegistra.PerformClick()
+                              a132._txt_scAggiuntivo.Text = "0"
+                              a132._bnRegistra.PerformClick()
+                              Return False
+                      End Select
+                      Return True
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is Z010_RicercaGeneralizzata Then
+                          Dim z010 As Z010_RicercaGeneralizzata = CType(f, Z010_RicercaGeneralizzata)
+                          z010._bnQuery.PerformClick()
+                          Dim cella As Drawing.Rectangle = z010._gridData.GetCellBounds(0, 0)
+                          Evento(z010._gridData, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
+                      ElseIf TypeOf f Is A133_FatturazioneBuoniPastoDati Then
+                          Dim a133 As A133_FatturazioneBuoniPastoDati = CType(f, A133_FatturazioneBuoniPastoDati)
+                          a133._txtBuoniEsclusi.Text = "1"
+                          Evento(a133._txtBuoniEsclusi, "OnKeyUp", New KeyEventArgs(Keys.D1))
+                          a133._bnConferma.PerformClick()
+                      ElseIf TypeOf f Is ReportViewer Then
+                          For Each p In CObj(CType(f, ReportViewer).crptViewer.ReportSource).ParameterValues
+                              rapporto(p.Key) = p.Value
+                          Next
+                          f.Close()
+                      End If
+                  End Sub)
+        Assert.Equal({"Selezionare il tipo di sconto Aggiuntivo.", Localizzazione._DG("00280508")}, _messaggi.ToArray())
+        Dim esclusi As String = Chiamate("SP_UPDATE_SCONTRINI_BUONIPASTO").Single()
+        Assert.Equal("""SCO0000000000009""", Valore(esclusi, "@codscontrino"))
+        Assert.Equal("1.0", Valore(esclusi, "@esclusi"))
+        Assert.Equal("3.0", Valore(esclusi, "@dafatturare"))
+        Assert.Equal("EDENRED ITALIA SRL", rapporto("DestinatarioR1"))
+        Assert.Equal("8", rapporto("NumeroFattura"))
+        Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
+        Assert.Equal("8", Valore(fattura, "@numero"))
+        Assert.Equal("""E01""", Valore(fattura, "@codEsercente"))
+        Dim buono As String = Chiamate("SP_INSERT_SCONTRINI_BUONIPASTO_FATTUREEMESSE").Single()
+        Assert.Equal("""FAT0000000000021""", Valore(buono, "@codefattura"))
+        Assert.Equal("""EM01""", Valore(buono, "@codeemittente"))
+        Assert.Equal("""SCO0000000000009""", Valore(buono, "@codescontrino"))
+        ' invoice and voucher rows in one transaction, which is committed
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Assert.Contains(transazione & ",", buono)
+        Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+    End Sub
+
+    ''' <summary>The answers A190 needs for a supplier's new order (as SweepdocTests' orders test gives them), with those given.</summary>
+    Private Sub AvviaOrdini(ParamArray altre As String())
+        AvviaServer({"SP_NEW_ORDINI_SELECT_FORNITORI", "{""results"":[{""columns"":[""CODFORNITORE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""PANIFICIO""]]}]}",
+                     "SP_NEW_ORDINI_SELECT_IMPOSTAZIONI_GENERALI", "{""output"":{""@categoria"":"""",""@percorsoLogista"":"""",""@Fornitore"":"""",""@Articolo"":"""",""@statoInvioNewProdotti"":""0""}}",
+                     "SP_NEW_ORDINI_SELECT_IMPO_VARIE_FOR_FORNITORE", "{""output"":{""@decimalacq"":2,""@decimalqta"":0,""@percorsoPDF"":"""",""@ggvendita"":30,""@tipoGgVendita"":false,""@gestioneFocusRicerca"":false," &
+                         """@tastoFocus"":0,""@rigaMultipla"":0,""@aumentoPerc"":0,""@onlyNumbers"":false,""@calcoloPrezzi"":0,""@calcoloPrezziPerc"":0,""@abilitaMultiFornitori"":false," &
+                         """@rigaMultiplaGestioneQTA"":0,""@disabilitaRicInsNewProdotti"":false,""@selezionaConfByEanSingolo"":false,""@Ordinamento"":0,""@OrdinamentoCrescente"":true}}",
+                     "SP_NEW_ORDINI_SELECT_TIPO_ORDINE", "{""results"":[{""columns"":[""ID:tinyint"",""TIPO""],""rows"":[[1,""ORDINE""]]}],""output"":{""@default"":1}}",
+                     "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE", "{""output"":{""@totaleOrdine"":0,""@totaleRighe"":0,""@totaleKG"":0,""@totaleOrdineVendita"":0,""@infoDoc"":""""}}",
+                     "SP_NEW_ORDINI_INSERT_ORDINE", "{""output"":{""@esito"":true,""@codeordine"":""ORD0000000000012"",""@numeroOrdine"":12}}",
+                     "SP_MULTIAZ_READ_SETTINGS", "{""output"":{""@esito"":false}}",
+                     "SP_NEW_ORDINI_CHECK_BUGS", "{""output"":{""@esito"":false}}"}.Concat(altre).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, an order's import/export (A199, from A190's IMPORT/EXPORT button, shown for a
+    ''' supplier set up for it): with no order chosen A190 asks for one first; on the new order the
+    ''' supplier's text export writes the order's lines, one a line, to the folder of its settings.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportExport_OrdineEsportatoInTesto()
+        Dim cartella As String = IO.Path.Combine(_dati, "export") & IO.Path.DirectorySeparatorChar
+        AvviaOrdini("SP_NEW_ORDINI_ABILITA_IMPORTEXPORT", "{""output"":{""@esito"":true}}",
+                    "SP_NEW_ORDINI_GET_DATI_FOR_EXPORT", "{""results"":[{""columns"":[""TIPOFILE:int"",""PERCORSO"",""NOME"",""WSTGS:bit""],""rows"":[[1,""" & cartella & """,""ORDINE"",false]]}]}",
+                    "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE_FOR_EXPORT", "{""results"":[{""columns"":[""CODORDINE"",""NUMEROORDINE"",""AZIENDA"",""DATACREAZIONE"",""DATASPEDIZIONE"",""CODPRODOTTO"",""QTADAEVADERE"",""QTARICHIESTA""," &
+                        """CODUNITA"",""UNIVOCO"",""CODCLIENTE"",""CODICE"",""UDM""],""rows"":[[""ORD0000000000012"",""12"",""001"",""15/12/2026"","""",""A001"",""6"",""6"",""PZ"",""U1"","""",""B77"",""PZ""]]}]," &
+                        """output"":{""@denFornitore"":""PANIFICIO""}}")
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
+                      Dim a190 As A190_New_Ordini = Aperta(Of A190_New_Ordini)()
+                      a190._dgv_fornitori.CurrentCell = a190._dgv_fornitori.Rows(1).Cells("CODFORNITORE")
+                      Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_fornitori, New DataGridViewCellMouseEventArgs(0, 1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                      a190._bn_ImportExport.PerformClick()
+                      a190._bn_nuovoOrdine.PerformClick()
+                      a190._bn_ImportExport.PerformClick()
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A199_New_Ordini_ImportExport Then CType(f, A199_New_Ordini_ImportExport)._bn_Export.PerformClick()
+                  End Sub)
+        Assert.Equal({"Selezionare prima l'Ordine nel riquadro a sinistra!", "Esportare L'ordine n° 12 ?", "Ordine Esportato con Successo in: " & cartella}, _messaggi.ToArray())
+        Dim file As String = IO.Directory.GetFiles(cartella).Single()
+        Assert.Matches("ORDINE_12_\d{8}-\d{6}_PANIFICIO\.txt$", file)
+        Assert.Equal({"ORD0000000000012;12;001;15/12/2026;;A001;6;6;PZ;U1;;B77;PZ;#"}, IO.File.ReadAllLines(file))
+        Assert.Equal("""F002""", Valore(Chiamate("SP_NEW_ORDINI_SELECT_RIGHE_ORDINE_FOR_EXPORT").Single(), "@codFornitore"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, received internal orders (A187, X04 then H04, multi-company module). Its merge
+    ''' button opens A188: the company picked lists its orders; one order ticked is refused, two
+    ''' ticked are merged after the confirmation (each staged, then merged, in one committed
+    ''' transaction). Its lots button (lots setting on) opens A204, which shows the lots expiring in
+    ''' its dates and prints the list with the shop's name.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniRicevuti_AccorpamentoELottiScadenze()
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"), "SP_SELECT_NEXT_ID_FOR_DDT", "{""output"":{""@nextId"":15}}",
+                    "SP_MULTIAZ_ACCORPA_CHECK_AZIENDE_FOR_PERIFERICO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""AZ2"",""FILIALE NORD""]]}]}",
+                    "SP_MULTIAZ_ACCORPA_SELECT_ORDINI_FOR_AZIENDA", "{""results"":[{""columns"":[""NUMEROORDINE:int"",""DATACREAZIONE"",""DATASPEDIZIONE"",""CODORDINE""]," &
+                        """rows"":[[5,""01/12/2026"",""02/12/2026"",""ORD0000000000005""],[6,""03/12/2026"",""04/12/2026"",""ORD0000000000006""]]}]}",
+                    "SP_MULTIAZ_ACCORPA_ORDINI", "{""results"":[{""columns"":[""CODPRODOTTO""],""rows"":[]}],""output"":{""@LASTCODORDINE"":""ORD0000000000006"",""@LASTNUMEROORDINE"":6," &
+                        """@LASTDATACREAZIONE"":""2026-12-03 00:00:00"",""@LASTDATASPEDIZIONE"":""2026-12-04 00:00:00"",""@CLIENTE"":""CL1"",""@AZIENDA"":""FILIALE NORD""}}",
+                    "SP_SELECT_LOTTOSCADENZA_LISTA", "{""results"":[{""columns"":[""CODINTERNO"",""DENOMINAZIONE"",""LOTTO"",""SCADENZA:datetime"",""QTA:decimal(18,3)""],""rows"":[[""1A001"",""LATTE"",""L24"",""2026-12-20 00:00:00"",4]]}]}")
+        Guardian._Mod_MULTIAZIENDA = True
+        Dim spunte As New Queue(Of Integer())({New Integer() {0}, New Integer() {0, 1}})
+        Dim rapporti As New List(Of String), lotti As Integer = -1
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H04")
+                      Dim a187 As A187_MultiAzOrdiniRicevuti = Aperta(Of A187_MultiAzOrdiniRicevuti)()
+                      a187._bn_accorpaOrdini.PerformClick()
+                      a187._bn_accorpaOrdini.PerformClick()
+                      a187._bn_lottiScadenze.PerformClick()
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A188_MultiAzAccorpaOrdiniRicevuti Then
+                          Dim a188 As A188_MultiAzAccorpaOrdiniRicevuti = CType(f, A188_MultiAzAccorpaOrdiniRicevuti)
+                          Evento(a188._cmb_ListaAziende, "OnDropDown", EventArgs.Empty)
+                          a188._cmb_ListaAziende.SelectedIndex = 0
+                          For Each i As Integer In spunte.Dequeue()
+                              a188.ListView1.Items(i).Checked = True
+                          Next
+                          a188._bnAccorpa.PerformClick()
+                      ElseIf TypeOf f Is A204_LottiScadenze Then
+                          Dim a204 As A204_LottiScadenze = CType(f, A204_LottiScadenze)
+                          lotti = a204._dgw_elenco.Rows.Cast(Of DataGridViewRow)().Count(Function(r) CStr(r.Cells("LOTTO").Value) = "L24")
+                          a204._bn_stampa_Elenco.PerformClick()
+                          a204._bn_Esci.PerformClick()
+                      End If
+                  End Sub, impostazioni:={"//NewFormMultiAzOrdiniInterni", "True", "//LOTTI_SCADENZE_Attiva", "True"}, rapporti:=rapporti)
+        Assert.Equal({"Selezionare almeno 2 Ordini!", "Si stanno per accorpare degli Ordini, operazione non reversibile!  CONTINUARE ?"}, _messaggi.ToArray())
+        Dim temporanei As String() = Chiamate("SP_MULTIAZ__ACCORPA_ORDINI_CREA_TABELLA_TEMP")
+        Assert.Equal({"""ORD0000000000005""", """ORD0000000000006"""}, temporanei.Select(Function(c) Valore(c, "@codordine")).ToArray())
+        Dim accorpamento As String = Chiamate("SP_MULTIAZ_ACCORPA_ORDINI").Single()
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(accorpamento, """tran"":(\d+)").Groups(1).Value
+        Assert.All(temporanei, Sub(c) Assert.Contains(transazione & ",", c))
+        Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+        Assert.Equal(1, lotti)
+        Assert.Equal(2, Chiamate("SP_SELECT_LOTTOSCADENZA_LISTA").Length)
+        Assert.Contains("nomeRagioneSociale=Negozio di prova", rapporti)
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, customers' orders on the receipt (A209, from the customer choice B015 of the main
+    ''' window's customer button, shown with the order mode on): the order clicked is read with its
+    ''' lines and, moved to the bill (an outside document asked for), each line is written on the
+    ''' receipt's bill and tied to its order line, the order kept on the receipt.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniSulloScontrino_OrdinePortatoSulConto()
+        AvviaServer("SP_NEW_ORDINI_ON_VENDITA_SELECT_TESTATE", "{""results"":[{""columns"":[""ANNO:int"",""TIPONUMERO"",""NUMERO:int"",""RAGSOC"",""CODORDINE"",""IDRIGA:int""],""rows"":[[2026,""OC"",3,""BAR SPORT"",""ORC0000000000003"",1]]}]}",
+                    "SP_NEW_ORDINI_ON_VENDITA_SELECT_CORPO", "{""results"":[{""columns"":[""codProdotto"",""descrizione"",""prezzoVen:decimal(18,9)"",""qtaEvasa:decimal(18,9)"",""udm:tinyint"",""udmStr"",""rigoVendita:decimal(18,9)"",""univocoRigaOrdine""]," &
+                        """rows"":[[""A001"",""ACQUA NATURALE"",0.50,6,1,""PZ"",3.00,""U0001""]]}]}",
+                    "ZALVONOR_SP_GET_ARTICOLO_FOR_SCONTRINO", "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)""," &
+                        """VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""],""rows"":[[""A001"",""10"",""00000000000000000000ACQUA NATURALE"",false,0.60,0,false,false,false]]}]}",
+                    "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
+                    "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
+                    "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
+                    "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
+                    "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
+                    "ZALVONOR_SP_ORDINI_ON_VENDITA_UPDATE_RIGA_BUFFER", "{""output"":{""@esito"":true}}")
+        Dim scontrino As A012_Scontrino = Nothing
+        Programma(Function(principale, n)
+                      scontrino = principale.A012_Scontrino1
+                      Chiama(principale, "_pbp_T08_Timer_ClickPlus", Nothing, Nothing, False)
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is B015_SelezioneCliente Then
+                          CType(f, B015_SelezioneCliente)._btnOrdinativiClienti.PerformClick()
+                      ElseIf TypeOf f Is A209_New_OrdiniOnScontrino Then
+                          Dim a209 As A209_New_OrdiniOnScontrino = CType(f, A209_New_OrdiniOnScontrino)
+                          a209._dgv_Testate.CurrentCell = a209._dgv_Testate.Rows(0).Cells("RAGSOC")
+                          Chiama(a209, "_dgv_testate_CellMouseUp", a209._dgv_Testate, New DataGridViewCellMouseEventArgs(3, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                          a209._bnToBill.PerformClick()
+                      End If
+                  End Sub, impostazioni:={"//ZALVONOR_MODE_Enable", "True"})
+        Assert.Equal({"Il cliente richiede Fattura o D.d.t. esterna a BELNEZARetail ?"}, _messaggi.ToArray())
+        Assert.Equal("""ORC0000000000003""", Valore(Chiamate("SP_NEW_ORDINI_ON_VENDITA_SELECT_CORPO").Single(), "@codiceOrdine"))
+        Dim riga As String = Chiamate("SP_SCRIVI_CONTO").Single()
+        Assert.Contains("""value"":""A001", riga)
+        Assert.Equal("ORC0000000000003", scontrino._buffer_ZALVONOR_MODE_OrdineInterno._codOrdine_)
+        ' the receipt's new row tied to the order's line, with the outside document asked for
+        Dim legame As String = Chiamate("ZALVONOR_SP_ORDINI_ON_VENDITA_UPDATE_RIGA_BUFFER").Single()
+        Assert.Equal("1", Valore(legame, "@idRigaConto"))
+        Assert.Equal("""U0001""", Valore(legame, "@univoco"))
+        Assert.Equal("true", Valore(legame, "@docCollegato"))
+    End Sub
+
+End Class
