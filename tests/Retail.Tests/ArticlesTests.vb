@@ -22,16 +22,6 @@ Public Class ArticlesTests
         MyBase.Dispose()
     End Sub
 
-    ''' <summary>Shows the ARTICOLI panel and clicks its button that carries the code, as the user does.</summary>
-    Private Shared Sub Apri(ByVal principale As A010_Principale, ByVal codice As String)
-        principale.ImpostaPannelloDinamico(A010_Principale.StatiPanDin.ARTICOLI)
-        Evento({principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07}.First(Function(p) p.CODE = codice), "OnClick", EventArgs.Empty)
-    End Sub
-
-    Private Shared Function Schermo(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
-    End Function
-
     ''' <summary>
     ''' A030 (B01) in insert mode with its sub-screens: A030_Altro's media fields, refused while
     ''' its lists are not chosen, then name the article and give its price (20 less 10%); A038
@@ -52,46 +42,32 @@ Public Class ArticlesTests
                        "SP_INSERT_ARTICOLI", "{""rowsAffected"":1,""output"":{""@code"":""1A0000000043""}}",
                        "SP_SELECT_PROGID_CONFEZIONITEMPORANEE", "{""output"":{""@progid"":9}}",
                        "SP_INSERT_CONFEZIONITEMPORANEE", "{""rowsAffected"":1,""output"":{""@pProgId"":9}}",
-                       "SP_ARTICOLI_MEDIA_SELECT_TIPO_CONDIZIONI", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE""],""rows"":[[""4A01"",""MINT""],[""5A01"",""NEAR MINT""],[""6A01"",""DISCHI""],[""7A01"",""JAZZ""]]}]}",
+                       "SP_ARTICOLI_MEDIA_SELECT_TIPO_CONDIZIONI", Tabella("CODICE|DESCRIZIONE", """4A01"",""MINT""", """5A01"",""NEAR MINT""", """6A01"",""DISCHI""", """7A01"",""JAZZ"""),
                        "SP_ARTICOLI_MEDIA_INSERT", "{""output"":{""@MSG"":""""}}")
-        Dim avvisi As Integer, altri As Integer
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
-                Select Case n
-                    Case 1
-                        avvisi = _messaggi.Count
-                        Apri(principale, "B01")
-                    Case 2
-                        a030._txtDenominazione.Text = "DISCO"
-                        a030._txtMarca.Text = "FONTI"
-                        a030._txtCategoria.Text = "BEVANDE"
-                        a030._txtFornitore.Text = "ROSSI SRL"
-                        a030._txtCodFornitore.Text = "ART-0043"
-                        a030._txtCodiceABarre.Text = "8009876543210"
-                        a030._txtPrezzoAcquisto.Text = "9"
-                        a030._txtAgio.Text = "0"
-                        a030._txtPrezzoVendita.Text = "15"
-                        a030._bnAltro.PerformClick()
-                    Case 3
-                        a030._bnAltro.PerformClick()
-                    Case 4
-                        a030._bnQta.PerformClick()
-                    Case 5
-                        a030._bnParametriRiordino.PerformClick()
-                    Case 6
-                        a030._bnScartaConfezioni.PerformClick()
-                    Case 7
-                        a030._btnCALLANIA.PerformClick()
-                    Case 8
-                        a030._bnConfezione.PerformClick()
-                    Case 9
-                        a030._bnInserisci.Focus()
-                        a030._bnInserisci.PerformClick()
-                        Return False
-                End Select
-                Return True
-            End Function,
+        Dim altri As Integer
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            Sub(a030)
+                a030._txtDenominazione.Text = "DISCO"
+                a030._txtMarca.Text = "FONTI"
+                a030._txtCategoria.Text = "BEVANDE"
+                a030._txtFornitore.Text = "ROSSI SRL"
+                a030._txtCodFornitore.Text = "ART-0043"
+                a030._txtCodiceABarre.Text = "8009876543210"
+                a030._txtPrezzoAcquisto.Text = "9"
+                a030._txtAgio.Text = "0"
+                a030._txtPrezzoVendita.Text = "15"
+                a030._bnAltro.PerformClick()
+            End Sub,
+            Sub(a030) a030._bnAltro.PerformClick(),
+            Sub(a030) a030._bnQta.PerformClick(),
+            Sub(a030) a030._bnParametriRiordino.PerformClick(),
+            Sub(a030) a030._bnScartaConfezioni.PerformClick(),
+            Sub(a030) a030._btnCALLANIA.PerformClick(),
+            Sub(a030) a030._bnConfezione.PerformClick(),
+            Sub(a030)
+                a030._bnInserisci.Focus()
+                a030._bnInserisci.PerformClick()
+            End Sub},
             Sub(f)
                 If TypeOf f Is A030_ArticoliAnagrafica_Altro Then
                     Dim altro As A030_ArticoliAnagrafica_Altro = CType(f, A030_ArticoliAnagrafica_Altro)
@@ -141,7 +117,7 @@ Public Class ArticlesTests
             End Sub,
             tastierino:=New Queue(Of String)({"12", "75"}), impostazioni:={"//CALLANIA_State", "True", "//ARTICOLI_ALTRO_Attiva", "True"})
         ' (the stock's confirmation: its dictionary keys are not in the install's ITA.xml)
-        Assert.Equal({"Dati Incompleti, eventuali Aggiunte/Modifiche non verrano salvate!", "W.M." & vbCrLf & "W.M."}, messaggi.Skip(avvisi).ToArray())
+        Assert.Equal({"Dati Incompleti, eventuali Aggiunte/Modifiche non verrano salvate!", "W.M." & vbCrLf & "W.M."}, messaggi)
         Dim confezione As String = Chiamate("SP_INSERT_CONFEZIONITEMPORANEE").Single()
         Assert.Equal("6.0", Valore(confezione, "@qta"))
         Assert.Equal("108.0", Valore(confezione, "@prezzovendita"))
@@ -179,24 +155,13 @@ Public Class ArticlesTests
     Public Sub Marche_NuovaMarcaSalvataColProgressivo()
         Installa()
         ScriviRisposte("SP_SELECT_PROGID_MARCHE", "{""output"":{""@progid"":12}}", "SP_INSERT_MARCHE", "{""rowsAffected"":1}")
-        Dim avvisi As Integer
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                Dim a034 As A034_Marche = Schermo(Of A034_Marche)()
-                Select Case n
-                    Case 1
-                        avvisi = _messaggi.Count
-                        Apri(principale, "B05")
-                    Case 2
-                        a034._bnInserisce.PerformClick()
-                    Case 3
-                        a034._txtDenominazione.Text = "FONTI DI VINADIO"
-                        a034._bnInserisce.PerformClick()
-                        Return False
-                End Select
-                Return True
-            End Function)
-        Assert.Equal({Localizzazione._DG("00420504") & Localizzazione._DG("00420505")}, messaggi.Skip(avvisi).ToArray())
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A034_Marche)(A010_Principale.StatiPanDin.ARTICOLI, "B05", {
+            Sub(a034) a034._bnInserisce.PerformClick(),
+            Sub(a034)
+                a034._txtDenominazione.Text = "FONTI DI VINADIO"
+                a034._bnInserisce.PerformClick()
+            End Sub})
+        Assert.Equal({Localizzazione._DG("00420504") & Localizzazione._DG("00420505")}, messaggi)
         Dim inserimento As String = Chiamate("SP_INSERT_MARCHE").Single()
         Assert.Equal("""12""", Valore(inserimento, "@progid"))
         Assert.Equal("""FONTI DI VINADIO""", Valore(inserimento, "@denominazione"))
@@ -211,34 +176,26 @@ Public Class ArticlesTests
     Public Sub Multifornitori_FornitoreAggiuntoAllArticoloTrovato()
         Installa()
         ScriviRisposte("SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", "{""output"":{""@MSG"":""Prodotto non trovato"",""@CODPRODOTTOBYEAN"":""""}}",
-                       "SP_NEW_MULTIFORNITORI_SELECT_FORNITORI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""F0002"",""BIANCHI SPA ""]]}]}",
+                       "SP_NEW_MULTIFORNITORI_SELECT_FORNITORI", Tabella("CODICE|DENOMINAZIONE", """F0002"",""BIANCHI SPA """),
                        "SP_NEW_MULTIFORNITORI_INSERT_FORNITORE", "{""output"":{""@result"":0}}")
-        Dim avvisi As Integer, fornitori As String() = Nothing
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                Dim a031 As A031_Multifornitori = Schermo(Of A031_Multifornitori)()
-                Select Case n
-                    Case 1
-                        avvisi = _messaggi.Count
-                        Apri(principale, "B02")
-                    Case 2
-                        a031._txt_barcode.Text = "8000000000000"
-                        Evento(a031._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                    Case 3
-                        ScriviRisposte("SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", "{""output"":{""@MSG"":"""",""@CODPRODOTTOBYEAN"":""1A0000000042""}}")
-                        a031._txt_barcode.Text = "8001234567890"
-                        Evento(a031._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                        Evento(a031._cmbFornitore, "OnDropDown", EventArgs.Empty)
-                        fornitori = a031._cmbFornitore.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()
-                        a031._cmbFornitore.SelectedIndex = 1
-                        a031._txtCodFornitore.Text = "B-42"
-                        a031._txtPrezzoAcquisto.Text = "0,18"
-                        a031._bnAdd.PerformClick()
-                        Return False
-                End Select
-                Return True
-            End Function)
-        Assert.Equal({"Prodotto non trovato"}, messaggi.Skip(avvisi).ToArray())
+        Dim fornitori As String() = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A031_Multifornitori)(A010_Principale.StatiPanDin.ARTICOLI, "B02", {
+            Sub(a031)
+                a031._txt_barcode.Text = "8000000000000"
+                Evento(a031._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            End Sub,
+            Sub(a031)
+                ScriviRisposte("SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", "{""output"":{""@MSG"":"""",""@CODPRODOTTOBYEAN"":""1A0000000042""}}")
+                a031._txt_barcode.Text = "8001234567890"
+                Evento(a031._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Evento(a031._cmbFornitore, "OnDropDown", EventArgs.Empty)
+                fornitori = a031._cmbFornitore.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()
+                a031._cmbFornitore.SelectedIndex = 1
+                a031._txtCodFornitore.Text = "B-42"
+                a031._txtPrezzoAcquisto.Text = "0,18"
+                a031._bnAdd.PerformClick()
+            End Sub})
+        Assert.Equal({"Prodotto non trovato"}, messaggi)
         Assert.Equal({"", "BIANCHI SPA"}, fornitori)
         Dim inserimento As String = Chiamate("SP_NEW_MULTIFORNITORI_INSERT_FORNITORE").Single()
         Assert.Equal("""1A0000000042""", Valore(inserimento, "@codarticolo"))
@@ -258,45 +215,27 @@ Public Class ArticlesTests
     Public Sub Composti_ComponenteAggiuntoAlComposto()
         Guardian._Mod_BAR = True
         Installa()
-        ScriviRisposte("SP_SELECT_ARTICOLI_COMPOSTI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""1A0000000050"",""SPRITZ""]]}]}",
-                       "SP_SELECT_ARTICOLI_COMPOSTI_BYCODE", "{""results"":[{""columns"":[""DESCRIZIONE""],""rows"":[[""SPRITZ""]]}]}",
-                       "SP_SELECT_ARTICOLI", "{""results"":[{""columns"":[""CODICE"",""CODFOR"",""DENOMINAZIONE"",""BARCODE""],""rows"":[[""1A0000000051"",""A-51"",""APEROL 1L"",""8001111111111""]]}]}",
-                       "SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODE", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""UNITA"",""ARTICOLOCOMPOSTO:bit"",""QUANTITAINUDMA:decimal(18,4)"",""SCARTOINUDMA:decimal(18,4)""]," &
-                           """rows"":[[""1A0000000051"",""APEROL 1L"",""litri"",false,0,0]]}]}",
+        ScriviRisposte("SP_SELECT_ARTICOLI_COMPOSTI", Tabella("CODICE|DENOMINAZIONE", """1A0000000050"",""SPRITZ"""),
+                       "SP_SELECT_ARTICOLI_COMPOSTI_BYCODE", Tabella("DESCRIZIONE", """SPRITZ"""),
+                       "SP_SELECT_ARTICOLI", Tabella("CODICE|CODFOR|DENOMINAZIONE|BARCODE", """1A0000000051"",""A-51"",""APEROL 1L"",""8001111111111"""),
+                       "SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODE", Tabella("CODICE|DESCRIZIONE|UNITA|ARTICOLOCOMPOSTO:bit|QUANTITAINUDMA:decimal(18,4)|SCARTOINUDMA:decimal(18,4)",
+                                                                           """1A0000000051"",""APEROL 1L"",""litri"",false,0,0"),
                        "SP_INSERT_ARTICOLI_COMPOSTI", "{""rowsAffected"":1}")
-        Dim avvisi As Integer, padre As String = Nothing, figlio As String = Nothing
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                Dim a032 As A032_ArticoliComposti = Schermo(Of A032_ArticoliComposti)()
-                Select Case n
-                    Case 1
-                        avvisi = _messaggi.Count
-                        Apri(principale, "B03")
-                    Case 2
-                        a032._bnRicerca.PerformClick()
-                    Case 3
-                        a032._bnRicercaArticoloFiglio.PerformClick()
-                    Case 4
-                        padre = a032._txtCodicePadre.Text & " " & a032._txtDenominazionePadre.Text
-                        figlio = a032._txtCodiceArticoloFiglio.Text & " " & a032._txtDenominazioneArticoloFiglio.Text
-                        a032._txtQuantitaArticoloFiglio.Text = "mezzo"
-                        a032._bnInserisciArticoloFiglio.PerformClick()
-                        a032._txtQuantitaArticoloFiglio.Text = "0,06"
-                        a032._txtScartoArticoloFiglio.Text = "0,01"
-                        a032._bnInserisciArticoloFiglio.PerformClick()
-                        Return False
-                End Select
-                Return True
-            End Function,
-            Sub(f)
-                If TypeOf f Is Z010_RicercaGeneralizzata Then
-                    Dim z010 As Z010_RicercaGeneralizzata = CType(f, Z010_RicercaGeneralizzata)
-                    z010._bnQuery.PerformClick()
-                    Dim cella As Drawing.Rectangle = z010._gridData.GetCellBounds(0, 1)
-                    Evento(z010._gridData, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
-                End If
-            End Sub)
-        Assert.Equal({Localizzazione._DG("00070516")}, messaggi.Skip(avvisi).ToArray())
+        Dim padre As String = Nothing, figlio As String = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A032_ArticoliComposti)(A010_Principale.StatiPanDin.ARTICOLI, "B03", {
+            Sub(a032) a032._bnRicerca.PerformClick(),
+            Sub(a032) a032._bnRicercaArticoloFiglio.PerformClick(),
+            Sub(a032)
+                padre = a032._txtCodicePadre.Text & " " & a032._txtDenominazionePadre.Text
+                figlio = a032._txtCodiceArticoloFiglio.Text & " " & a032._txtDenominazioneArticoloFiglio.Text
+                a032._txtQuantitaArticoloFiglio.Text = "mezzo"
+                a032._bnInserisciArticoloFiglio.PerformClick()
+                a032._txtQuantitaArticoloFiglio.Text = "0,06"
+                a032._txtScartoArticoloFiglio.Text = "0,01"
+                a032._bnInserisciArticoloFiglio.PerformClick()
+            End Sub},
+            SceltaDallaRicerca(1))
+        Assert.Equal({Localizzazione._DG("00070516")}, messaggi)
         Assert.Equal("1A0000000050 SPRITZ", padre)
         Assert.Equal("1A0000000051 APEROL 1L", figlio)
         Dim inserimento As String = Chiamate("SP_INSERT_ARTICOLI_COMPOSTI").Single()
@@ -307,22 +246,16 @@ Public Class ArticlesTests
         Assert.Equal(2, Chiamate("SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO").Length)
     End Sub
 
-    ''' <summary>The answers for A030 (B01) finding the packed article 1A0000000042 by its barcode 8001234567890.</summary>
+    ''' <summary>The answers for A030 (B01) finding the packed article 1A0000000042 by its barcode 8001234567890, with its pack.</summary>
     Private Sub ArticoloTrovato()
-        ScriviRisposte("SP_SELECT_ARTICOLI_CONFEZIONI_BY_BARCODES", "{""output"":{""@codArticolo"":""1A0000000042"",""@codConfezione"":"""",""@isArticoloSingolo"":true}}",
-                       "SP_SELECT_ARTICOLI_BYCODE", "{""results"":[{""columns"":[""DENOMINAZIONE"",""INPROMOZIONE"",""CODMARCA"",""CODGRUPPO"",""CODCATEGORIA"",""CODFORNITORE"",""CODEBARCODE"",""INCONFEZIONE""," &
-                       """DESCRIZIONETUCH"",""IMAGE"",""ANNOTAZIONI"",""CODARTFORNITORE"",""PREZZOVENDITA:float"",""PREZZO:float"",""AGIO:float"",""MODEVENDITA"",""MODEACQUISTO"",""UDMRIORDINO"",""PESO:float""," &
-                       """VENDITALIBERA"",""ARTICOLOCOMPOSTO"",""GIACENZAIMPOSTABILECOMPOSTO"",""DATAULTIMOAGGIORNAMENTO:datetime"",""VISUALIZZASUSTATISTICA"",""TIPOAGIO:tinyint""]," &
-                       """rows"":[[""ACQUA NATURALE 1L"",false,""M01"",""G01"",""C01"",""F0001"",""8001234567890"",true,"""","""","""",""ART-0042"",0.45,0.2,0,""pezzi"",""pezzi"",""pezzi"",1," &
-                       "false,false,false,""2024-05-31 18:30:00"",true,0]]}]}",
-                       "SP_SELECT_MARCA_FROM_CODICE", "{""output"":{""@value"":""FONTI""}}",
-                       "SP_SELECT_GRUPPO_FROM_CODICE", "{""output"":{""@value"":""""}}",
-                       "SP_SELECT_CATEGORIA_FROM_CODICE", "{""output"":{""@value"":""BEVANDE""}}",
-                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
-                       "SP_SELECT_ARTICOLI_SCARTACONFEZIONE_BYCODE", "{""output"":{""@livelloGiacenza"":0,""@nConfDaScartare"":0}}",
-                       "SP_SELECT_PARAMETRI_ORDINE_ARTICOLO", "{""output"":{""@lottominimo"":0,""@tipocalcolo"":0,""@qtafissa"":0,""@livellogiac"":0,""@qtafissalivello"":0,""@scorta"":0,""@ggscorta"":0}}",
-                       "SP_SELECT_LOTTOSCADENZA", "{""output"":{""@LOTTO"":"""",""@SCADENZA"":""1900-01-01 00:00:00"",""@esito"":true}}",
-                       "SP_SELECT_CONFEZIONI_BYCODEARTICOLO", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""QUANTITA:float"",""ISCONFEZIONETEMPORANEA:bit""],""rows"":[[""1B0000000007"",""CONF. ACQUA X6"",6,false]]}]}")
+        ScriviRisposte(ArticoloPerBarcode(True))
+        ScriviRisposte("SP_SELECT_CONFEZIONI_BYCODEARTICOLO", Tabella("CODICE|DESCRIZIONE|QUANTITA:float|ISCONFEZIONETEMPORANEA:bit", """1B0000000007"",""CONF. ACQUA X6"",6,false"))
+    End Sub
+
+    ''' <summary>A030's step that types the found article's barcode and confirms it with Enter.</summary>
+    Private Shared Sub CercaPerBarcode(ByVal a030 As A030_ArticoliAnagrafica)
+        a030._txtCodiceABarre.Text = "8001234567890"
+        Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
     End Sub
 
     ''' <summary>
@@ -334,31 +267,18 @@ Public Class ArticlesTests
         Guardian._Mod_BAR = True
         Installa()
         ArticoloTrovato()
-        ScriviRisposte("SP_SELECT_ARTICOLI_FORNITORI", "{""results"":[{""columns"":[""CODICE"",""CODFOR"",""DENOMINAZIONE""],""rows"":[[""F0002"",""B-42"",""BIANCHI SPA""]]}]}")
-        Dim avvisi As Integer, fornitori As Integer = -1
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
-                Select Case n
-                    Case 1
-                        avvisi = _messaggi.Count
-                        Apri(principale, "B01")
-                    Case 2
-                        a030._txtCodiceABarre.Text = "8001234567890"
-                        Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-                    Case 3
-                        a030._bnArtFornitore.PerformClick()
-                        Return False
-                End Select
-                Return True
-            End Function,
+        ScriviRisposte("SP_SELECT_ARTICOLI_FORNITORI", Tabella("CODICE|CODFOR|DENOMINAZIONE", """F0002"",""B-42"",""BIANCHI SPA"""))
+        Dim fornitori As Integer = -1
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            AddressOf CercaPerBarcode,
+            Sub(a030) a030._bnArtFornitore.PerformClick()},
             Sub(f)
                 If TypeOf f Is A039_ArticoliRicercaArticoliFornitori Then
                     fornitori = CType(CType(f, A039_ArticoliRicercaArticoliFornitori)._gridDati.DataSource, DataTable).Rows.Count
                     f.Close()
                 End If
             End Sub)
-        Assert.Empty(messaggi.Skip(avvisi))
+        Assert.Empty(messaggi)
         Assert.Equal(1, fornitori)
         Assert.Equal("""1A0000000042""", Valore(Chiamate("SP_SELECT_ARTICOLI_FORNITORI").Single(), "@code"))
     End Sub
@@ -372,32 +292,17 @@ Public Class ArticlesTests
         Guardian._Mod_BAR = True
         Installa()
         ArticoloTrovato()
-        ScriviRisposte("SP_SELECT_CONFEZIONI_QUANTITA", "{""results"":[{""columns"":[""CODICE"",""QUANTITA:float"",""DESCRIZIONE"",""ISCONFEZIONETEMPORANEA:bit""],""rows"":[[""1B0000000007"",6,""CONF. ACQUA X6"",false]]}]}",
+        ScriviRisposte("SP_SELECT_CONFEZIONI_QUANTITA", Tabella("CODICE|QUANTITA:float|DESCRIZIONE|ISCONFEZIONETEMPORANEA:bit", """1B0000000007"",6,""CONF. ACQUA X6"",false"),
                        "SP_UPDATE_QUANTITACONFEZIONI", "{""rowsAffected"":1}")
-        Dim avvisi As Integer
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
-                Select Case n
-                    Case 1
-                        avvisi = _messaggi.Count
-                        Apri(principale, "B01")
-                    Case 2
-                        a030._txtCodiceABarre.Text = "8001234567890"
-                        Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-                    Case 3
-                        a030._bnQta.PerformClick()
-                        Return False
-                End Select
-                Return True
-            End Function,
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            AddressOf CercaPerBarcode,
+            Sub(a030) a030._bnQta.PerformClick()},
             Sub(f)
                 If TypeOf f Is A038_Giacenze Then
                     Dim a038 As A038_Giacenze = CType(f, A038_Giacenze)
                     ' (the grid is laid out, and its rows found under the mouse, once its page shows)
                     a038._tabQuantita.SelectedTab = a038._pagConfezioni
-                    Dim cella As Drawing.Rectangle = a038._gridConfezioni.GetCellBounds(0, 1)
-                    Evento(a038._gridConfezioni, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
+                    ClicCella(a038._gridConfezioni, 0, 1)
                     a038._btnChiudi.PerformClick()
                 ElseIf TypeOf f Is A028_ConfezioniQuantita Then
                     Dim a028 As A028_ConfezioniQuantita = CType(f, A028_ConfezioniQuantita)
@@ -405,7 +310,7 @@ Public Class ArticlesTests
                     a028._bnAggiorna.PerformClick()
                 End If
             End Sub)
-        Assert.Equal({Localizzazione._DG("88880545") & vbCrLf & Localizzazione._DG("88880546")}, messaggi.Skip(avvisi).ToArray())
+        Assert.Equal({Localizzazione._DG("88880545") & vbCrLf & Localizzazione._DG("88880546")}, messaggi)
         Dim aggiornamento As String = Chiamate("SP_UPDATE_QUANTITACONFEZIONI").Single()
         Assert.Equal("""1B0000000007""", Valore(aggiornamento, "@codeconfezione"))
         Assert.Equal("4.0", Valore(aggiornamento, "@qta"))
@@ -424,30 +329,14 @@ Public Class ArticlesTests
         Guardian._Mod_BAR = True
         Installa()
         ArticoloTrovato()
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        _stampante = Process.Start(New ProcessStartInfo("mono", """" & exe & """ ipp 0 """ & Path.Combine(_dati, "ipp", "journal.jsonl") & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
+        _stampante = AvviaStandInDispositivo("ipp", Path.Combine(_dati, "ipp", "journal.jsonl"))
         Dim riga As String = _stampante.StandardOutput.ReadLine()
         Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
-        Dim avvisi As Integer, etichetta As String = Nothing
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                Dim a030 As A030_ArticoliAnagrafica = Schermo(Of A030_ArticoliAnagrafica)()
-                Select Case n
-                    Case 1
-                        avvisi = _messaggi.Count
-                        Apri(principale, "B01")
-                    Case 2
-                        a030._bnStampaBarcode.PerformClick()
-                    Case 3
-                        a030._txtCodiceABarre.Text = "8001234567890"
-                        Evento(a030._txtCodiceABarre, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-                    Case 4
-                        a030._bnStampaBarcode.PerformClick()
-                        Return False
-                End Select
-                Return True
-            End Function,
+        Dim etichetta As String = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            Sub(a030) a030._bnStampaBarcode.PerformClick(),
+            AddressOf CercaPerBarcode,
+            Sub(a030) a030._bnStampaBarcode.PerformClick()},
             Sub(f)
                 If TypeOf f Is A035_StampaEtichette Then
                     Dim a035 As A035_StampaEtichette = CType(f, A035_StampaEtichette)
@@ -457,7 +346,7 @@ Public Class ArticlesTests
                     If a035.Visible Then a035.Close()
                 End If
             End Sub, impostazioni:={"//STAMPAETICHETTE_CodFornitore", "True", "//STAMPAETICHETTE_Prezzo", "True"})
-        Assert.Equal({"Nessun codice da stampare"}, messaggi.Skip(avvisi).ToArray())
+        Assert.Equal({"Nessun codice da stampare"}, messaggi)
         Assert.Equal("ART-0042 ACQUA NATURALE 1L 0,45 €" & vbCrLf & "1A0000000042", etichetta)
         Dim lavori As String() = File.ReadAllLines(Path.Combine(_dati, "ipp", "journal.jsonl")).Where(Function(l) l.Contains("""operation"":""Create-Job""") OrElse l.Contains("""operation"":""Send-Document""")).ToArray()
         Assert.Equal(2, lavori.Length)

@@ -361,4 +361,114 @@ Public MustInherit Class Banco
     Protected Shared Function Chiama(ByVal schermo As Object, ByVal metodo As String, ParamArray argomenti As Object()) As Object
         Return schermo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(schermo, argomenti)
     End Function
+
+    ''' <summary>The open window of the type given (Nothing when none is open).</summary>
+    Protected Shared Function Schermo(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+    End Function
+
+    ''' <summary>Clicks the main window's route as the user does: the panel is set, then its button that carries the code.</summary>
+    Protected Shared Sub Percorso(ByVal principale As A010_Principale, ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String)
+        principale.ImpostaPannelloDinamico(pannello)
+        Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07,
+                                          principale._pbp_S08, principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = codice)
+        Evento(pulsante, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the program (Programma) on the screen its route opens: the first step clicks the route
+    ''' (Percorso), each next step runs the next action on the open screen of the type given, and the
+    ''' last action ends the run. Returns the message boxes' texts shown from the route's click on.
+    ''' </summary>
+    Protected Function ProgrammaSulPercorso(Of T As Form)(ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String, ByVal passi As Action(Of T)(),
+                                                          Optional ByVal altre As Action(Of Form) = Nothing, Optional ByVal tastierino As Queue(Of String) = Nothing,
+                                                          Optional ByVal impostazioni As String() = Nothing) As String()
+        Dim avvisi As Integer
+        Programma(Function(principale, n)
+                      If n = 1 Then
+                          avvisi = _messaggi.Count
+                          Percorso(principale, pannello, codice)
+                      Else
+                          passi(n - 2)(Schermo(Of T)())
+                      End If
+                      Return n <= passi.Length
+                  End Function, altre, tastierino, impostazioni)
+        Return _messaggi.Skip(avvisi).ToArray()
+    End Function
+
+    ''' <summary>Programma's steps for screens the main window opens and the test answers as they show: the first step runs 'apri', the run ends once 'fatto' gives True.</summary>
+    Protected Shared Function ApriEAttendi(ByVal apri As Action(Of A010_Principale), ByVal fatto As Func(Of Boolean)) As Func(Of A010_Principale, Integer, Boolean)
+        Return Function(principale, n)
+                   If n = 1 Then apri(principale)
+                   Return Not fatto()
+               End Function
+    End Function
+
+    ''' <summary>A click of the mouse's left button inside a cell of the grid (row, column), as the user picks its row.</summary>
+    Protected Shared Sub ClicCella(ByVal griglia As DataGrid, ByVal riga As Integer, ByVal colonna As Integer)
+        Dim cella As Drawing.Rectangle = griglia.GetCellBounds(riga, colonna)
+        Evento(griglia, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
+    End Sub
+
+    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a free port, with the journal given; its first line says where it listens.</summary>
+    Protected Shared Function AvviaStandInDispositivo(ByVal modo As String, ByVal giornale As String) As Process
+        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
+        Return Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " 0 """ & giornale & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    End Function
+
+    ''' <summary>Answers each generalized search (Z010) as the user does: runs its query and clicks its first row, in the column given.</summary>
+    Protected Shared Function SceltaDallaRicerca(ByVal colonna As Integer) As Action(Of Form)
+        Return Sub(f)
+                   If TypeOf f Is Z010_RicercaGeneralizzata Then
+                       Dim z010 As Z010_RicercaGeneralizzata = CType(f, Z010_RicercaGeneralizzata)
+                       z010._bnQuery.PerformClick()
+                       ClicCella(z010._gridData, 0, colonna)
+                   End If
+               End Sub
+    End Function
+
+    ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (the search Z010 and A135 read every column): an Italian company.</summary>
+    Protected Shared Function Cliente(ByVal denominazione As String) As String
+        Dim colonne As String() = ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO CODICEPAGAMENTO VIA IBAN IBANDESC WEB " &
+            "SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE TIPOLOGIECLIENTI INORDINE NONINAUTOMATICO NOTE DATADINASCITA SESSOM PROFESSIONE VARIAZIONESUESENTI PERSONAFISICA " &
+            "SOGGETTONONOBBLIGATOFE PAESEASSEGNANTE NUMEROCIVICO NAZIONE CODICEDESTINATARIO CODICECONDIZIONEPAGAMENTO CODICEMODALITAPAGAMENTO SPECIFICASTABILEORGANIZZAZIONE " &
+            "STAORG_VIA STAORG_NUMEROCIVICO STAORG_NOMECOMUNE STAORG_CAP STAORG_PROVINCIA STAORG_NAZIONE SPECIFICARAPPRESENTANTEFISCALE RAPFIS_DENOMINAZIONE RAPFIS_COGNOME RAPFIS_NOME RAPFIS_IDCODICE RAPFIS_NAZIONE ASSOCIAZIONE").Split(" "c)
+        Dim valori As New Dictionary(Of String, String) From {
+            {"DENOMINAZIONE", """" & denominazione & """"}, {"NAZIONE", """IT"""}, {"PAESEASSEGNANTE", """IT"""}, {"DATADINASCITA", """2000-01-01"""},
+            {"CODICECONDIZIONEPAGAMENTO", """TP02"""}, {"CODICEMODALITAPAGAMENTO", """MP01"""}}
+        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
+            If({"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE"}.Contains(c), "false", """"""))))
+        Return Tabella(String.Join("|", colonne), riga)
+    End Function
+
+    ''' <summary>A result set of the stand-in: columns (name:type, joined by |) and rows (JSON arrays' insides).</summary>
+    Protected Shared Function Tabella(ByVal colonne As String, ParamArray righe As String()) As String
+        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Split("|"c).Select(Function(c) """" & c & """")) & "],""rows"":[" & String.Join(",", righe.Select(Function(r) "[" & r & "]")) & "]}]}"
+    End Function
+
+    ''' <summary>
+    ''' The answers for the article 1A0000000042 read by its code (A030, A037): ACQUA NATURALE 1L,
+    ''' barcode 8001234567890, supplier's code ART-0042, sold at 0,45 (bought at 0,20) by the piece,
+    ''' packed or not as given, with the names of its brand (FONTI), category (BEVANDE) and supplier (ROSSI SRL).
+    ''' </summary>
+    Protected Shared Function ArticoloPerCodice(ByVal inConfezione As Boolean) As String()
+        Return {"SP_SELECT_ARTICOLI_BYCODE", Tabella("DENOMINAZIONE|INPROMOZIONE:bit|CODMARCA|CODGRUPPO|CODCATEGORIA|CODFORNITORE|CODEBARCODE|INCONFEZIONE:bit|DESCRIZIONETUCH|IMAGE|ANNOTAZIONI|CODARTFORNITORE|PREZZOVENDITA:float|PREZZO:float|AGIO:float|" &
+                                                     "MODEVENDITA|MODEACQUISTO|UDMRIORDINO|PESO:float|VENDITALIBERA:bit|ARTICOLOCOMPOSTO:bit|GIACENZAIMPOSTABILECOMPOSTO:bit|DATAULTIMOAGGIORNAMENTO:datetime|VISUALIZZASUSTATISTICA:bit|TIPOAGIO:tinyint",
+                                                     """ACQUA NATURALE 1L"",false,""M01"",""G01"",""C01"",""F0001"",""8001234567890""," & inConfezione.ToString().ToLower() & ","""","""","""",""ART-0042"",0.45,0.2,0,""pezzi"",""pezzi"",""pezzi"",1,false,false,false,""2024-05-31 18:30:00"",true,0"),
+                "SP_SELECT_MARCA_FROM_CODICE", "{""output"":{""@value"":""FONTI""}}", "SP_SELECT_GRUPPO_FROM_CODICE", "{""output"":{""@value"":""""}}",
+                "SP_SELECT_CATEGORIA_FROM_CODICE", "{""output"":{""@value"":""BEVANDE""}}", "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}"}
+    End Function
+
+    ''' <summary>
+    ''' The answers for A030 finding the article 1A0000000042 by its barcode 8001234567890 (the single
+    ''' piece's barcode): the article read by its code (ArticoloPerCodice), no packs to discard, no
+    ''' reorder parameters, no lot.
+    ''' </summary>
+    Protected Shared Function ArticoloPerBarcode(ByVal inConfezione As Boolean) As String()
+        Return ArticoloPerCodice(inConfezione).Concat({
+            "SP_SELECT_ARTICOLI_CONFEZIONI_BY_BARCODES", "{""output"":{""@codArticolo"":""1A0000000042"",""@codConfezione"":"""",""@isArticoloSingolo"":true}}",
+            "SP_SELECT_ARTICOLI_SCARTACONFEZIONE_BYCODE", "{""output"":{""@livelloGiacenza"":0,""@nConfDaScartare"":0}}",
+            "SP_SELECT_PARAMETRI_ORDINE_ARTICOLO", "{""output"":{""@lottominimo"":0,""@tipocalcolo"":0,""@qtafissa"":0,""@livellogiac"":0,""@qtafissalivello"":0,""@scorta"":0,""@ggscorta"":0}}",
+            "SP_SELECT_LOTTOSCADENZA", "{""output"":{""@LOTTO"":"""",""@SCADENZA"":""1900-01-01 00:00:00"",""@esito"":true}}"}).ToArray()
+    End Function
 End Class

@@ -36,9 +36,7 @@ Public Class DeviceScreensTests
 
     ''' <summary>Starts stubs/DeviceStandIns in the mode given on a free port, its journal (mode).jsonl; returns the port.</summary>
     Private Function Dispositivo(ByVal modo As String) As Integer
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " 0 """ & Path.Combine(_dati, modo & ".jsonl") & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p As Process = AvviaStandInDispositivo(modo, Path.Combine(_dati, modo & ".jsonl"))
         _dispositivi.Add(p)
         Dim riga As String = p.StandardOutput.ReadLine()
         Return CInt(riga.Substring(riga.LastIndexOf(":"c) + 1))
@@ -57,10 +55,10 @@ Public Class DeviceScreensTests
 
     ''' <summary>The open bill as SP_LEGGI_CONTO returns it: one article, its quantity and price.</summary>
     Private Shared Function Conto(ByVal codice As String, ByVal descrizione As String, ByVal quantita As String, ByVal prezzo As String) As String
-        Return "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
-               """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[" &
-               "[1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null]]}]," &
-               """output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}"
+        Return Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
+                       "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int",
+                       "1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null").Replace(
+                       "]}]}", "]}],""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}")
     End Function
 
     ''' <summary>The main window's receipt: the bill 1 loaded, then closed with its own button (payment: the default one).</summary>
@@ -142,23 +140,22 @@ Public Class DeviceScreensTests
     Public Sub Vending_ColonneSulGraficoEPezzoVendutoDalTouch()
         Dim lsrv As String = "http://127.0.0.1:" & Dispositivo("lsrv") & "/WsExportData.asmx", evx As String = "127.0.0.1:" & Dispositivo("evx") & "/stock"
         Guardian._Mod_InterfVending = True
-        ScriviRisposte("SP_VENDING_MACHINES_LIST_MACHINES", "{""results"":[{""columns"":[""DENOMINAZIONE"",""CMD"",""TIPO:tinyint"",""CODPOSTAZIONE"",""IDTOUCH:int"",""COD_CLIENTE"",""COD_OPERATORE"",""IDRIGA:int""]," &
-                       """rows"":[[""LASER  "",""" & lsrv & """,1,""CASSA01"",1,"""","""",1],[""EVX"",""" & evx & """,2,""CASSA01"",0,"""","""",2]]}]}",
-                       "SP_TOUCH_G2_SELECT_GRUPPI", "{""results"":[{""columns"":[""GRUPPO:tinyint"",""NOME"",""PREDEFINITO:bit"",""COLORE"",""TABLET:bit""],""rows"":[[1,""SIGARETTE"",true,""--------"",false]]}]}",
-                       "SP_TOUCH_P2_SELECT_PULSANTI", "{""results"":[{""columns"":[""X:int"",""Y:int"",""FORMA:tinyint"",""TESTO:nvarchar(100)"",""IMMAGINE:nvarchar(255)"",""CODICE:nvarchar(100)""],""rows"":[[0,0,0,""ACQUA"","""",""A001""]]}]}",
+        ScriviRisposte("SP_VENDING_MACHINES_LIST_MACHINES", Tabella("DENOMINAZIONE|CMD|TIPO:tinyint|CODPOSTAZIONE|IDTOUCH:int|COD_CLIENTE|COD_OPERATORE|IDRIGA:int",
+                                                                   """LASER  "",""" & lsrv & """,1,""CASSA01"",1,"""","""",1", """EVX"",""" & evx & """,2,""CASSA01"",0,"""","""",2"),
+                       "SP_TOUCH_G2_SELECT_GRUPPI", Tabella("GRUPPO:tinyint|NOME|PREDEFINITO:bit|COLORE|TABLET:bit", "1,""SIGARETTE"",true,""--------"",false"),
+                       "SP_TOUCH_P2_SELECT_PULSANTI", Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)", "0,0,0,""ACQUA"","""",""A001"""),
                        "SP_GET_CODE_ARTICOLOFORNITORE", "{""output"":{""@codartfor"":""ART001""}}",
                        "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
                        "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
                        "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
                        "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
-                       "SP_GET_ARTICOLO_FOR_SCONTRINO", "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""]," &
-                                                        """rows"":[[""A001"",""10"",""" & "ACQUA".PadLeft(25, "0"c) & """,false,1.50,0,false,false,false]]}]}",
+                       "SP_GET_ARTICOLO_FOR_SCONTRINO", Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
+                                                                """A001"",""10"",""" & "ACQUA".PadLeft(25, "0"c) & """,false,1.50,0,false,false,false"),
                        "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
                        "SP_LEGGI_CONTO", Conto("A001", "ACQUA", "1", "1.50"))
         Dim colonne As New List(Of String)
         Dim messaggi = Programma(Function(principale, n)
-                                     principale.ImpostaPannelloDinamico(A010_Principale.StatiPanDin.STAMPE)
-                                     Evento(principale._pbp_S04, "OnClick", EventArgs.Empty)
+                                     Percorso(principale, A010_Principale.StatiPanDin.STAMPE, "I04")
                                      Dim c002 As C002_VendingMachine_Graphs = Application.OpenForms.OfType(Of C002_VendingMachine_Graphs)().Single()
                                      Evento(c002._cmbListMachines, "OnDropDown", EventArgs.Empty)
                                      For i As Integer = 0 To 1
@@ -191,13 +188,13 @@ Public Class DeviceScreensTests
     <Fact>
     Public Sub Zalvonor_LaChiusuraFiscaleEsportaLeVendite()
         Dim cartelle = {"exp", "bck", "remoto"}.Select(Function(c) Directory.CreateDirectory(Path.Combine(_dati, c)).FullName).ToArray()
-        Dim campi As String() = {"AZIENDA", "C_F", "CODCLIENTE", "ANNO", "MESE", "GIORNO", "TIPODOC", "TIPONUMDOC", "NUMERO_SCONTRINO", "NUMERO_RIGA_SCONTRINO", "TIPONUMEROORDINE", "NUMEROORDINE", "NUMERO_RIGA_ORDINE", "ANNOORDINE", "MESEORDINE", "GGORDINE",
-                                 "RAG_SOC", "CV", "CM", "CC", "CS", "FLGFISC", "OP", "POS", "OPLAV", "CODCLIENTE_FAT", "CODICE_PRODOTTO", "UNITA", "QTA", "PREZZO_NETTO_VENDITA", "TIPOPREZZO", "TIPORIGA"}
+        Dim campi As String = "AZIENDA|C_F|CODCLIENTE|ANNO|MESE|GIORNO|TIPODOC|TIPONUMDOC|NUMERO_SCONTRINO|NUMERO_RIGA_SCONTRINO|TIPONUMEROORDINE|NUMEROORDINE|NUMERO_RIGA_ORDINE|ANNOORDINE|MESEORDINE|GGORDINE|" &
+                              "RAG_SOC|CV|CM|CC|CS|FLGFISC|OP|POS|OPLAV|CODCLIENTE_FAT|CODICE_PRODOTTO|UNITA|QTA|PREZZO_NETTO_VENDITA|TIPOPREZZO|TIPORIGA"
         Dim riga As String = "001|C|CLI1|2026|3|5|SC|1|42|1||||||||||||1|OP001|CASSA01|OP001||A001|PZ|2|1.50|N|V"
-        ScriviRisposte("ZALVONOR_SETTINGS_SP_GET", "{""results"":[{""columns"":[""VENDITE_PATH_EXP"",""VENDITE_PATH_BCK"",""VENDITE_PATH_REMOTO"",""mailSmtp"",""mailMittente"",""mailUsr"",""mailPwd"",""mailDestinatario"",""mailBcc""]," &
-                       """rows"":[[""" & String.Join(""",""", cartelle) & ""","""","""","""","""","""",""""]]}]}",
+        ScriviRisposte("ZALVONOR_SETTINGS_SP_GET", Tabella("VENDITE_PATH_EXP|VENDITE_PATH_BCK|VENDITE_PATH_REMOTO|mailSmtp|mailMittente|mailUsr|mailPwd|mailDestinatario|mailBcc",
+                                                           """" & String.Join(""",""", cartelle) & ""","""","""","""","""","""","""""),
                        "ZALVONOR_SP_EXPORT_BASE", "{""output"":{""@UNIVOCO_SC_FINE"":42}}",
-                       "ZALVONOR_SP_EXPORT_VENDITE", "{""results"":[{""columns"":[""" & String.Join(""",""", campi) & """],""rows"":[[""" & riga.Replace("|", """,""") & """]]}]}",
+                       "ZALVONOR_SP_EXPORT_VENDITE", Tabella(campi, """" & riga.Replace("|", """,""") & """"),
                        "ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT", "{""output"":{""@ESITO"":true}}")
         Dim messaggi = Programma(Function(principale, n)
                                      principale.A012_Scontrino1.CTRLREMOTO_Registratore()

@@ -13,20 +13,6 @@ Public Class Docs3Tests
         Libreria_Impostazioni._VG_VENDING_MACHINES_LISTA = New listsOFVendingMachine
     End Sub
 
-    ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (A135 reads every column): an Italian company.</summary>
-    Private Shared Function Cliente(ByVal denominazione As String) As String
-        Dim colonne As String() = ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO CODICEPAGAMENTO VIA IBAN IBANDESC WEB " &
-            "SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE TIPOLOGIECLIENTI INORDINE NONINAUTOMATICO NOTE DATADINASCITA SESSOM PROFESSIONE VARIAZIONESUESENTI PERSONAFISICA " &
-            "SOGGETTONONOBBLIGATOFE PAESEASSEGNANTE NUMEROCIVICO NAZIONE CODICEDESTINATARIO CODICECONDIZIONEPAGAMENTO CODICEMODALITAPAGAMENTO SPECIFICASTABILEORGANIZZAZIONE " &
-            "STAORG_VIA STAORG_NUMEROCIVICO STAORG_NOMECOMUNE STAORG_CAP STAORG_PROVINCIA STAORG_NAZIONE SPECIFICARAPPRESENTANTEFISCALE RAPFIS_DENOMINAZIONE RAPFIS_COGNOME RAPFIS_NOME RAPFIS_IDCODICE RAPFIS_NAZIONE ASSOCIAZIONE").Split(" "c)
-        Dim valori As New Dictionary(Of String, String) From {
-            {"DENOMINAZIONE", """" & denominazione & """"}, {"NAZIONE", """IT"""}, {"PAESEASSEGNANTE", """IT"""}, {"DATADINASCITA", """2000-01-01"""},
-            {"CODICECONDIZIONEPAGAMENTO", """TP02"""}, {"CODICEMODALITAPAGAMENTO", """MP01"""}}
-        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
-            If({"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE"}.Contains(c), "false", """"""))))
-        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
-    End Function
-
     ''' <summary>
     ''' Job 16, documents (A135, H01): 'FATTURA' lists the invoices (type 2); the invoice's row
     ''' clicked (its customer and totals loaded) and a new number typed in it, the header is saved

@@ -11,18 +11,9 @@ Imports Retail
 Public Class RegisterTests
     Inherits Banco
 
-    ''' <summary>A result set of the stand-in: columns (name:type) and rows (JSON arrays' insides).</summary>
-    Private Shared Function Tabella(ByVal colonne As String, ParamArray righe As String()) As String
-        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Split("|"c).Select(Function(c) """" & c & """")) & "],""rows"":[" & String.Join(",", righe.Select(Function(r) "[" & r & "]")) & "]}]}"
-    End Function
-
-    ''' <summary>Clicks the main window's route as the user does: the panel is set, then its button that carries the code.</summary>
-    Private Shared Sub Percorso(ByVal principale As A010_Principale, ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String)
-        principale.ImpostaPannelloDinamico(pannello)
-        Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07,
-                                          principale._pbp_S08, principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = codice)
-        Evento(pulsante, "OnClick", EventArgs.Empty)
-    End Sub
+    ''' <summary>The drawers' one note as SP_BANCONOTE_SELECT_ELENCO gives it: 50 €, its cut T050.</summary>
+    Private Shared ReadOnly Banconota50 As String = Tabella("SIMBOLO|CODICE|NOME|VALORE:decimal(18,2)|BANCONOTA:bit|PATH_IMG|UTILIZZABILE:bit|CODICE_TAGLIO|VALORE_IMPOSTABILE:bit",
+                                                           """€"",""B50"",""50"",50.00,true,"""",true,""T050"",false")
 
     ''' <summary>
     ''' Job 6, operator drawers (A212, route H07, then A210): the operator's postponed drawers are
@@ -34,19 +25,14 @@ Public Class RegisterTests
     Public Sub CassettiOperatori_CassettoPosticipatoContato()
         AvviaServer("SP_CASSETTI_OPERATORI_LISTOF_POSTICIPATI", Tabella("DENOMINAZIONE|POSTAZIONE|CODICEPOSTAZIONE|CODICECASSETTO",
                                                                         """CASSETTO 14/12 MARIO"",""Cassa 1"",""CASSA01"",""CAS0000000000007"""),
-                    "SP_BANCONOTE_SELECT_ELENCO@TIPO=True", Tabella("SIMBOLO|CODICE|NOME|VALORE:decimal(18,2)|BANCONOTA:bit|PATH_IMG|UTILIZZABILE:bit|CODICE_TAGLIO|VALORE_IMPOSTABILE:bit",
-                                                                    """€"",""B50"",""50"",50.00,true,"""",true,""T050"",false"),
+                    "SP_BANCONOTE_SELECT_ELENCO@TIPO=True", Banconota50,
                     "SP_CASSETTI_DISTINTA_SELECT", Tabella("TIPO|VALORE:decimal(18,2)|CODICE", """CARTE DI CREDITO"",0,""CAR"""),
                     "SP_CASSETTI_OPERATORI_CONTEGGIO_CASSETTO_POSTICIPATO", "{""output"":{""@ESITO"":true,""@CODICE_STATO"":""STA0000000000009""}}",
                     "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", "{""output"":{""@ESITO"":""""}}",
                     "SP_CASSETTI_DISTINTA_INSERT", "{""output"":{""@ESITO"":""""}}")
         Dim righe As Integer = -1, totale As String = Nothing, fatto As Boolean = False, pulsanti As Boolean() = Nothing
         Dim rapporti As New List(Of String)
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                If n = 1 Then Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H07")
-                Return Not fatto
-            End Function,
+        Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H07"), Function() fatto),
             Sub(f)
                 If TypeOf f Is A212_CassettiOperatoriBackOffice Then
                     Dim a212 As A212_CassettiOperatoriBackOffice = CType(f, A212_CassettiOperatoriBackOffice)
@@ -95,17 +81,12 @@ Public Class RegisterTests
     Private Shared ReadOnly Giacenze As String() = {
         "SP_SELECT_SITUAZIONEARTICOLI", Tabella("CODARTFORNITORE|DENOMINAZIONEARTICOLO|QUANTITATOTALESINGOLO:float|GIACENZASFUSO|QUANTITASINGOLIINCONFEZIONI:float|PREZZOACQUISTO:float|PREZZOVENDITA:float|FORNITORE|CATEGORIA|GRUPPO|CODARTICOLO|CODFORNITORE|GIACENZAGLOBALE:float|LIVELLO:float",
                                                 """ART-0042"",""ACQUA NATURALE 1L"",12,""0"",0,0.2,0.45,""ROSSI SRL"",""BEVANDE"","""",""1A0000000042"",""F0001"",12,0"),
-        "SP_SELECT_ARTICOLI_BYCODE", Tabella("DENOMINAZIONE|INPROMOZIONE:bit|CODMARCA|CODGRUPPO|CODCATEGORIA|CODFORNITORE|CODEBARCODE|INCONFEZIONE:bit|DESCRIZIONETUCH|IMAGE|ANNOTAZIONI|CODARTFORNITORE|PREZZOVENDITA:float|PREZZO:float|AGIO:float|" &
-                                             "MODEVENDITA|MODEACQUISTO|UDMRIORDINO|PESO:float|VENDITALIBERA:bit|ARTICOLOCOMPOSTO:bit|GIACENZAIMPOSTABILECOMPOSTO:bit|DATAULTIMOAGGIORNAMENTO:datetime|VISUALIZZASUSTATISTICA:bit|TIPOAGIO:tinyint",
-                                             """ACQUA NATURALE 1L"",false,""M01"",""G01"",""C01"",""F0001"",""8001234567890"",false,"""","""","""",""ART-0042"",0.45,0.2,0,""pezzi"",""pezzi"",""pezzi"",1,false,false,false,""2024-05-31 18:30:00"",true,0"),
-        "SP_SELECT_MARCA_FROM_CODICE", "{""output"":{""@value"":""FONTI""}}", "SP_SELECT_GRUPPO_FROM_CODICE", "{""output"":{""@value"":""""}}",
-        "SP_SELECT_CATEGORIA_FROM_CODICE", "{""output"":{""@value"":""BEVANDE""}}", "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
         "SP_SELECT_ARTICOLO_FOR_MULTILISTINO", Tabella("DENOMINAZIONE|PREZZOVENDITA:float|PRZL1:float|PRZL2:float|PRZL3:float|PRZL4:float|PRZL5:float", """ACQUA NATURALE 1L"",0.45,0.45,0.45,0.45,0.45,0.45").Replace("]}]}", "]}],""output"":{""@listinoDefault"":""L1""}}"),
         "SP_GETQUANTITAINGIACENZA_BYCODEARTICOLO", "{""output"":{""@qta"":12}}",
         "SP_GETQUANTITAINGIACENZA_BYCODPRD_INMODEACQUISTO", "{""output"":{""@qtaFinale"":12,""@modeAcquisto"":""pezzi""}}",
         "SP_REV_GIACENZE_PRODOTTI_GET_GIACENZE", "{""output"":{""@giacenza"":12,""@giacenzaSfuso"":0,""@giacenzaInConfezioni"":0}}",
         "SP_CONVERT_QTAINUDMA_IN_PEZZI", "{""output"":{""@giacenzaFinale"":0}}",
-        "SP_GET_TOTARTICOLI_INCONFEZIONI_BYCODEARTICOLO", "{""output"":{""@qta"":0}}"}
+        "SP_GET_TOTARTICOLI_INCONFEZIONI_BYCODEARTICOLO", "{""output"":{""@qta"":0}}"}.Concat(ArticoloPerCodice(False)).ToArray()
 
     ''' <summary>
     ''' Job 10, article situation (A020, route A01): the stock list loads with the screen; a
@@ -118,11 +99,7 @@ Public Class RegisterTests
                     "SP_SELECT_CODARTICOLO_BY_DENOMINAZIONE_E_FORN", "{""output"":{""@codArticolo"":""1A0000000042""}}")
         ScriviRisposte(Giacenze)
         Dim righe As Integer = -1, giacenza As String = Nothing, fatto As Boolean = False
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                If n = 1 Then Percorso(principale, A010_Principale.StatiPanDin.ANAGRAFICHE, "A01")
-                Return Not fatto
-            End Function,
+        Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) Percorso(principale, A010_Principale.StatiPanDin.ANAGRAFICHE, "A01"), Function() fatto),
             Sub(f)
                 If TypeOf f Is A020_SituazioneArticoli Then
                     Dim a020 As A020_SituazioneArticoli = CType(f, A020_SituazioneArticoli)
@@ -160,11 +137,7 @@ Public Class RegisterTests
         ScriviRisposte(Giacenze)
         Dim righe As Integer = -1, titolo As String = Nothing, situazione As Object = Nothing, fatto As Boolean = False
         Dim rapporti As New List(Of String)
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                If n = 1 Then Percorso(principale, A010_Principale.StatiPanDin.ANAGRAFICHE, "A01")
-                Return Not fatto
-            End Function,
+        Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) Percorso(principale, A010_Principale.StatiPanDin.ANAGRAFICHE, "A01"), Function() fatto),
             Sub(f)
                 If TypeOf f Is A020_SituazioneArticoli Then
                     Dim a020 As A020_SituazioneArticoli = CType(f, A020_SituazioneArticoli)
@@ -217,11 +190,7 @@ Public Class RegisterTests
                     "SP_PORTATE_CONFIGURAZIONI_SELECT", Tabella("KAZI|MODE:tinyint|NELGIORNO:tinyint|INDATA:datetime|IDPORTATA|CODARTICOLO|UTENTE|CREATEDON:datetime|LASTMODIFIED:datetime|ELIMINATO:bit",
                                                                 """001"",0,1,""2024-05-31 00:00:00"",""PO01"",""1A0000000008"",""OP001"",""2024-05-31 18:30:00"",""2024-05-31 18:30:00"",false"))
         Dim titolo As String = Nothing, articoli As String() = Nothing, fatto As Boolean = False
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                If n = 1 Then Chiama(principale, "_pbp_X09_ClickPlus", principale._pbp_X09, EventArgs.Empty, True)
-                Return Not fatto
-            End Function,
+        Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) Chiama(principale, "_pbp_X09_ClickPlus", principale._pbp_X09, EventArgs.Empty, True), Function() fatto),
             Sub(f)
                 If TypeOf f Is B026_MenuAnagrafica Then
                     Dim b026 As B026_MenuAnagrafica = CType(f, B026_MenuAnagrafica)
@@ -265,8 +234,7 @@ Public Class RegisterTests
         AvviaServer("SP_REGISTRATORI_MISCONF_POSTAZIONE", misuratore, "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", misuratore,
                     "SP_CASSETTI_OPERATORI_CHECK_STATO_POSTAZIONE", "{""output"":{""@CODICE_CASSETTO"":""""}}",
                     "SP_CASSETTI_OPERATORI_CHECK_STATO_OPERATORE", "{""output"":{""@ESITO"":0}}",
-                    "SP_BANCONOTE_SELECT_ELENCO@TIPO=True", Tabella("SIMBOLO|CODICE|NOME|VALORE:decimal(18,2)|BANCONOTA:bit|PATH_IMG|UTILIZZABILE:bit|CODICE_TAGLIO|VALORE_IMPOSTABILE:bit",
-                                                                    """€"",""B50"",""50"",50.00,true,"""",true,""T050"",false"),
+                    "SP_BANCONOTE_SELECT_ELENCO@TIPO=True", Banconota50,
                     "SP_CASSETTI_OPERATORI_INSERT_CASSETTO", "{""output"":{""@ESITO"":true,""@CODICE_CASSETTO"":""CAS0000000000008"",""@CODICE_STATO"":""STA0000000000010""}}",
                     "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", "{""output"":{""@ESITO"":""""}}",
                     "SP_CASSETTI_OPERATORI_REPORT", Tabella("RIGA", """CASSETTO OPERATORE 50,00"""),
@@ -274,11 +242,7 @@ Public Class RegisterTests
                     "SP_CASSETTI_OPERATORI_SELECT_CAUSALI", Tabella("DENOMINAZIONE|CODICE", """VERSAMENTO BANCA"",""CAU0000000000003"""),
                     "SP_CASSETTI_OPERATORI_UPDATE_CASSETTO", "{""output"":{""@ESITO"":true,""@CODICE_STATO"":""STA0000000000011""}}")
         Dim importi As New List(Of String), fatto As Boolean = False
-        Dim messaggi As List(Of String) = Programma(
-            Function(principale, n)
-                If n = 1 Then principale.A012_Scontrino1.CTRLREMOTO_Registratore()
-                Return Not fatto
-            End Function,
+        Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) principale.A012_Scontrino1.CTRLREMOTO_Registratore(), Function() fatto),
             Sub(f)
                 If TypeOf f Is B014_FunzioniDispositivi Then
                     Dim b014 As B014_FunzioniDispositivi = CType(f, B014_FunzioniDispositivi)
