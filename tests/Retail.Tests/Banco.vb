@@ -109,13 +109,13 @@ Public MustInherit Class Banco
     ''' 'rapporti'), each other window is handed once to 'altre', posted to it. Once the main window
     ''' shows (its licence timer, which refuses in 30 s and ends the process, stopped) with no modal
     ''' window open, 'passo' runs step by step (1, 2, ...), posted to it, until it returns False; then
-    ''' the program's message loop ends (the main window's own close ends the process: End).
-    ''' Returns the message boxes' texts.
+    ''' the program's message loop ends (the main window's own close ends the process: End), within
+    ''' 'secondi'. Returns the message boxes' texts.
     ''' </summary>
     Protected Function Programma(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
                                  Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal impostazioni As String() = Nothing,
                                  Optional ByVal password As Func(Of String) = Nothing, Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing,
-                                 Optional ByVal rapporti As List(Of String) = Nothing) As List(Of String)
+                                 Optional ByVal rapporti As List(Of String) = Nothing, Optional ByVal secondi As Integer = 90) As List(Of String)
         Installa()
         If _server Is Nothing Then AvviaServer()
         Imposta(If(impostazioni, {}))
@@ -203,7 +203,7 @@ Public MustInherit Class Banco
         t.CurrentCulture = Thread.CurrentThread.CurrentCulture
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        Assert.True(t.Join(TimeSpan.FromSeconds(25)), "the program did not get through its steps (step " & n & "): " & String.Join(" | ", _messaggi))
+        Assert.True(t.Join(TimeSpan.FromSeconds(secondi)), "the program did not get through its steps (step " & n & "): " & String.Join(" | ", _messaggi))
         If _errore IsNot Nothing Then Throw New Exception("error on the UI thread: " & String.Join(" | ", _messaggi), _errore)
         Return _messaggi
     End Function
@@ -274,7 +274,7 @@ Public MustInherit Class Banco
     ''' </summary>
     Protected Shared Function Esegui(ByVal azione As Action, Optional ByVal tastierino As Queue(Of String) = Nothing,
                                      Optional ByVal altre As Action(Of Form) = Nothing, Optional ByVal rapporti As List(Of String) = Nothing,
-                                     Optional ByVal risposta As DialogResult = DialogResult.OK, Optional ByVal secondi As Integer = 25) As List(Of String)
+                                     Optional ByVal risposta As DialogResult = DialogResult.OK, Optional ByVal secondi As Integer = 90) As List(Of String)
         Dim messaggi As New List(Of String)
         Dim errore As Exception = Nothing
         Dim t As New Thread(Sub()

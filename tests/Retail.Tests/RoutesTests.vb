@@ -1,20 +1,23 @@
+Imports System.Diagnostics
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
 ''' Issue 11: every screen of the main window's dynamic panel opens by its route, in the running
-''' program behind the licence check, against stubs/SqlServerStandIn on a data folder of the test's own.
+''' program behind the licence check (Banco.Programma), against stubs/SqlServerStandIn on a data folder of the test's own.
 ''' </summary>
 Public Class RoutesTests
     Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
+    Private _etichette As Process
 
     Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
+        Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
+        If _etichette IsNot Nothing Then
+            If Not _etichette.HasExited Then _etichette.Kill()
+            _etichette.Dispose()
+        End If
         For Each campo As String In {"_Mod_BAR", "_Mod_EDICOLA", "_Mod_MULTIAZIENDA", "_Mod_LABELSYSTEM", "_Mod_InterfVending"}
             GetType(Guardian).GetField(campo).SetValue(Nothing, False)
         Next
@@ -24,15 +27,39 @@ Public Class RoutesTests
     ''' <summary>
     ''' Each route (panel, button code, the screen it opens) is clicked on the main window as the
     ''' user does: the panel is set, the button that carries the code is clicked; the screen that
-    ''' opens is recorded with every message box shown meanwhile, then closed. Codes that switch the
+    ''' opens is recorded with every message box shown meanwhile, then closed after a second, by its
+    ''' own exit button where it refuses Close (as most do until their exit sets _chiudi; A140's is its
+    ''' save). No error box is expected; a screen left open fails the route. Codes that switch the
     ''' panel are checked by the panel they set. Left out: E05 (the DL restore asks a confirmation
     ''' and then writes to the database; with the setting off it only says it is disabled), F01 and
     ''' F02 (the program gives them no action).
     ''' </summary>
     <Fact>
     Public Sub OgniPercorso_ApreLaSuaSchermataSenzaErrori()
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
-        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
+        Installa()
+        Dim anteprima As String = Path.Combine(_dati, "black.png")
+        Using immagine As New Drawing.Bitmap(4, 4)
+            immagine.Save(anteprima)
+        End Using
+        ' the default merchant; A140's skin (its preview), language and document; A041's articles for the invoicing cost; A063's check of the shifts;
+        ' the orders' settings (A190); the next document numbers (A131, A187, A187_MultiAz_NoteCredito, A207)
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                       "SP_SELECT_SKIN_ATTUALE", "{""output"":{""@descrizione"":""BLACK"",""@path"":" & Newtonsoft.Json.JsonConvert.ToString(anteprima) & "}}",
+                       "SP_SELECT_LINGUA_ATTUALE", "{""output"":{""@descrizione"":""ITALIANO""}}",
+                       "SP_SELECT_DOCUMENTO_ATTUALE", "{""output"":{""@descrizione"":""SCONTRINO""}}",
+                       "SP_UPDATE_LINGUA_ATTUALE", "{""output"":{""@path"":""LINGUA/ITA.xml""}}",
+                       "SP_SELECT_COD_DOCUMENTO_FROM_DESCRIZIONE", "{""output"":{""@coddocumento"":""1""}}",
+                       "SP_SELECT_ARTICOLI_SINGOLI", "{""results"":[{""columns"":[""CODICE:nchar(16)"",""DENOMINAZIONE""],""rows"":[]}]}",
+                       "SP_NEW_TURNI_VALIDAZIONE_ORARI", "{""output"":{""@msg"":""""}}",
+                       "SP_NEW_ORDINI_SELECT_IMPOSTAZIONI_GENERALI", "{""output"":{""@categoria"":"""",""@percorsoLogista"":"""",""@Fornitore"":"""",""@Articolo"":"""",""@statoInvioNewProdotti"":""0""}}",
+                       "SP_NEW_ORDINI_SELECT_IMPO_VARIE_FOR_FORNITORE", "{""output"":{""@decimalacq"":2,""@decimalqta"":0,""@percorsoPDF"":"""",""@ggvendita"":30,""@tipoGgVendita"":false,""@gestioneFocusRicerca"":false," &
+                           """@tastoFocus"":0,""@rigaMultipla"":0,""@aumentoPerc"":0,""@onlyNumbers"":false,""@calcoloPrezzi"":0,""@calcoloPrezziPerc"":0,""@abilitaMultiFornitori"":false," &
+                           """@rigaMultiplaGestioneQTA"":0,""@disabilitaRicInsNewProdotti"":false,""@selezionaConfByEanSingolo"":false,""@Ordinamento"":0,""@OrdinamentoCrescente"":true}}",
+                       "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE", "{""output"":{""@totaleOrdine"":0,""@totaleRighe"":0,""@totaleKG"":0,""@totaleOrdineVendita"":0,""@infoDoc"":""""}}",
+                       "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                       "SP_SELECT_NEXT_ID_FOR_DDT", "{""output"":{""@nextId"":5}}",
+                       "SP_SELECT_NEXT_ID_FOR_NOTE_DI_CREDITO", "{""output"":{""@nextId"":3}}",
+                       "SP_SELECT_NEXT_ID_FOR_RESI_A_FORNITORE", "{""output"":{""@nextId"":2}}")
         ' one vending machine (I04 opens only with one), its type AM; no newsstand message waiting (the main window asks every 10 s)
         AvviaServer("SP_VENDING_MACHINES_LIST_MACHINES", "{""results"":[{""columns"":[""DENOMINAZIONE"",""URL"",""TIPO:tinyint"",""CODPOSTAZIONE""],""rows"":[[""AM BAR"","""",3,""CASSA01""]]}]}",
                     "SP_EVENTI_EDICOLA_SELECT", "{""output"":{""@MESSAGGIO"":""""}}",
@@ -47,19 +74,12 @@ Public Class RoutesTests
                         String.Join(",", {"ID", "DENOMINAZIONE", "NOTE", "CODENTITATIPO", "CODICE", "CODMARCA", "CODCATEGORIA", "CODPRODOTTO", "IDPROMOZIONE"}.Select(Function(k) "[""" & k & """,231]")) & "," &
                         String.Join(",", {"TIPO", "VALORE1", "VALORE2"}.Select(Function(k) "[""" & k & """,56]")) & "," & String.Join(",", {"ATTIVA", "SEMPRE", "RISERVATA"}.Select(Function(k) "[""" & k & """,104]")) & "," &
                         String.Join(",", {"DAL", "AL"}.Select(Function(k) "[""" & k & """,61]")) & "]}]}")
-        Directory.CreateDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        ' the settings that put on the screens of H04, H09 (new internal orders), A11, I03 and E06
-        xml.SetValue("//NewFormMultiAzOrdiniInterni", "True")
-        xml.SetValue("//PROMOZIONI_State", "True")
-        xml.SetValue("//_VG_REPORT_MULTIAZ_LIGHT", "SI")
-        xml.SetValue("//SMARTEDI_ENABLED_TYPE", "1")
-        mainModule.CaricaImpostazioni()
+        ' the label printer of A300 (G02): stubs/DeviceStandIns "ipp", the print service with its printer LABEL01
+        _etichette = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe") & """ ipp 0 """ &
+                                                        Path.Combine(_dati, "ipp.jsonl") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim riga As String = _etichette.StandardOutput.ReadLine()
+        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
         ' what the activation would grant (the modules the screens ask for; SHOP off: it refuses G06)
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
         Guardian._HandycapProgramma = False
         Guardian._Mod_BAR = True
         Guardian._Mod_EDICOLA = True
@@ -93,74 +113,62 @@ Public Class RoutesTests
             ({I, "I01", "A090_StampeAnagrafiche"}), ({I, "I02", "A091_StampeStatistiche"}), ({I, "I03", "A092_StampeStatistiche"}),
             ({I, "I04", "C002_VendingMachine_Graphs"})}
 
-        ' per route: what opened (screen or panel), and the boxes (E: for an error box)
-        Dim aperto(percorsi.Length - 1) As String
-        Dim scatole(percorsi.Length - 1) As List(Of String)
-        Dim viste As New HashSet(Of Form), primaVista As New Dictionary(Of Form, Date)
-        Dim passo As Integer = -1, cliccato As Boolean = True, inizio As Date
-        Dim fine As Boolean = False, entrato As Boolean = False
-        Dim messaggi As List(Of String) = Esegui(
-            Sub() mainModule.AvvioApplicazione(False), secondi:=420,
+        ' per route: what opened (its screens, or the panel it set) and the boxes shown ("E:" for an error box)
+        Dim aperto(percorsi.Length - 1) As String, scatole(percorsi.Length - 1) As List(Of String), rimasti As New List(Of Form)
+        Dim passo As Integer = -1
+        Programma(
+            Function(principale, n)
+                ' the next route once the screens of this one are closed
+                If Application.OpenForms.Cast(Of Form)().Any(Function(s) s.Visible AndAlso Not TypeOf s Is A010_Principale AndAlso Not rimasti.Contains(s)) Then Return True
+                If passo >= 0 AndAlso aperto(passo) Is Nothing Then aperto(passo) = principale._statoPannelloDinamico.ToString()
+                passo += 1
+                If passo = percorsi.Length Then Return False
+                scatole(passo) = New List(Of String)
+                Dim percorso As Object() = percorsi(passo)
+                principale.ImpostaPannelloDinamico(CType(percorso(0), A010_Principale.StatiPanDin))
+                Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07, principale._pbp_S08,
+                                                  principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = CStr(percorso(1)))
+                Evento(pulsante, "OnClick", EventArgs.Empty)
+                Return True
+            End Function,
             altre:=Sub(f)
-                       If TypeOf f Is A005_LogForm Then
-                           If entrato Then Exit Sub
-                           entrato = True
-                           Dim login As A005_LogForm = CType(f, A005_LogForm)
-                           login._lstNomeUtente.SelectedIndex = 0
-                           login._txtPassword.Text = "1234"
-                           login.BeginInvoke(New Action(Sub() login._btnEntra.PerformClick()))
-                       ElseIf TypeOf f Is A010_Principale Then
-                           Dim principale As A010_Principale = CType(f, A010_Principale)
-                           ' its licence timer refuses in 30 s and then ends the process: the test stops it
-                           principale._timerShareware.Enabled = False
-                           If fine Then Exit Sub
-                           ' the boxes open now go to the route being run
-                           For Each v As V030_CommonMessageViewer In Application.OpenForms.OfType(Of V030_CommonMessageViewer)().ToList()
-                           Next
-                           Dim schermi As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(s) s.Visible AndAlso Not TypeOf s Is V030_CommonMessageViewer AndAlso Not TypeOf s Is A010_Principale AndAlso Not TypeOf s Is A005_LogForm AndAlso Not TypeOf s Is A003_SplashScreen).ToList()
-                           For Each s As Form In schermi
-                               If Not primaVista.ContainsKey(s) Then
-                                   primaVista(s) = Now
-                                   If passo >= 0 AndAlso aperto(passo) Is Nothing Then aperto(passo) = s.GetType().Name
-                               ElseIf Now - primaVista(s) > TimeSpan.FromSeconds(1.5) AndAlso Not Application.OpenForms.OfType(Of V030_CommonMessageViewer)().Any() Then
-                                   primaVista(s) = Date.MaxValue
-                                   s.BeginInvoke(New Action(Sub() s.Close()))
-                               End If
-                           Next
-                           ' the next route once the click returned, its screens closed and no box is open
-                           If Not cliccato OrElse schermi.Count > 0 OrElse Application.OpenForms.OfType(Of V030_CommonMessageViewer)().Any() Then
-                               If Now - inizio < TimeSpan.FromSeconds(8) OrElse passo < 0 Then Exit Sub
-                           End If
-                           If passo >= 0 AndAlso aperto(passo) Is Nothing AndAlso CStr(percorsi(passo)(2)) = principale._statoPannelloDinamico.ToString() Then aperto(passo) = CStr(percorsi(passo)(2))
-                           passo += 1
-                           If passo = percorsi.Length Then
-                               fine = True
-                               ' the main window's own close ends the process (End): the run stops its loop instead
-                               Application.ExitThread()
-                               Exit Sub
-                           End If
-                           scatole(passo) = New List(Of String)
-                           cliccato = False
-                           inizio = Now
-                           Dim percorso As Object() = percorsi(passo)
-                           principale.BeginInvoke(New Action(Sub()
-                                                                 principale.ImpostaPannelloDinamico(CType(percorso(0), A010_Principale.StatiPanDin))
-                                                                 Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07, principale._pbp_S08,
-                                                                                                    principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = CStr(percorso(1)))
-                                                                 GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pulsante, {EventArgs.Empty})
-                                                                 cliccato = True
-                                                             End Sub))
-                       End If
-                   End Sub)
+                       ' a screen of the route: closed after a second, then (the screens that refuse Close) by its own exit button
+                       If passo < 0 Then Exit Sub
+                       aperto(passo) &= If(aperto(passo) Is Nothing, "", "+") & f.GetType().Name
+                       Dim volte As Integer = 0, t As New Timer With {.Interval = 1000}
+                       AddHandler t.Tick, Sub()
+                                              volte += 1
+                                              If f.IsDisposed OrElse Not f.Visible Then
+                                                  t.Dispose()
+                                              ElseIf volte = 1 Then
+                                                  f.Close()
+                                              ElseIf volte < 5 Then
+                                                  Dim esci As Control = {"_bnEsci", "_bn_esci", "_btnChiudi", "_bnAggiorna"}.SelectMany(Function(k) f.Controls.Find(k, True)).FirstOrDefault()
+                                                  If esci IsNot Nothing Then Evento(esci, "OnClick", EventArgs.Empty)
+                                              Else
+                                                  t.Dispose()
+                                                  rimasti.Add(f)
+                                                  aperto(passo) &= "(open)"
+                                              End If
+                                          End Sub
+                       t.Start()
+                   End Sub,
+            impostazioni:={"//LabelSystem_PrinterName", "LABEL01", "//NewFormMultiAzOrdiniInterni", "True", "//PROMOZIONI_State", "True", "//_VG_REPORT_MULTIAZ_LIGHT", "SI", "//SMARTEDI_ENABLED_TYPE", "1"},
+            risposta:=Function(testo)
+                          Dim scatola As V030_CommonMessageViewer = Application.OpenForms.OfType(Of V030_CommonMessageViewer)().First(Function(v) v._lblMessaggio.Text = testo)
+                          If passo >= 0 Then scatole(passo).Add(If(scatola._picError.Visible, "E:", "") & testo)
+                          ' (a screen that closes itself in its Load would bring the main window's question to end the program)
+                          Return If(testo = "Chiudere l'applicazione?", DialogResult.Cancel, CType(Nothing, DialogResult?))
+                      End Function, secondi:=240)
 
-        ' each route: the screen it opened and its error boxes (none expected)
+        ' each route: the screen it opened and its error boxes (none expected); all its boxes in the message
         Dim esito As New List(Of String), tutto As New List(Of String)
         For n As Integer = 0 To percorsi.Length - 1
-            Dim errori As IEnumerable(Of String) = If(scatole(n), New List(Of String)).Where(Function(m) m.StartsWith("E:"))
-            esito.Add(CStr(percorsi(n)(1)) & " " & If(aperto(n), "-") & String.Concat(errori.Select(Function(m) " [" & m & "]")))
-            tutto.Add(CStr(percorsi(n)(1)) & " " & If(aperto(n), "-") & " [" & String.Join(" | ", If(scatole(n), New List(Of String))) & "]")
+            Dim scatoleN As List(Of String) = If(scatole(n), New List(Of String))
+            esito.Add(CStr(percorsi(n)(1)) & " " & If(aperto(n), "-") & String.Concat(scatoleN.Where(Function(m) m.StartsWith("E:")).Select(Function(m) " [" & m & "]")))
+            tutto.Add(CStr(percorsi(n)(1)) & " " & If(aperto(n), "-") & String.Concat(scatoleN.Select(Function(m) " [" & m & "]")))
         Next
         Dim attesi As List(Of String) = percorsi.Select(Function(p) CStr(p(1)) & " " & CStr(p(2))).ToList()
-        Assert.True(attesi.SequenceEqual(esito), "routes:" & vbLf & String.Join(vbLf, tutto) & vbLf & "all boxes: " & String.Join(" | ", messaggi))
+        Assert.True(attesi.SequenceEqual(esito), "routes:" & vbLf & String.Join(vbLf, tutto))
     End Sub
 End Class
