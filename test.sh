@@ -9,13 +9,15 @@ runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tool
 results="$(mktemp -d)"
 # the serial stand-ins are pseudo-terminals: libserialsignals answers their signal lines for Mono's SerialPort
 export LD_PRELOAD="$PWD/stubs/DeviceStandIns/bin/Debug/libserialsignals.so"
-# one X server for the whole run (its display number from -displayfd: no race with another server)
-Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$results/display" 2>/dev/null &
+# one X server for the whole run (its display number from -displayfd: no race with another server; -noreset: it does not
+# reset when a class's process, its last client, ends, so the next class finds it ready)
+Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp -noreset 3>"$results/display" 2>/dev/null &
 xvfb=$!
 trap 'kill $xvfb' EXIT
 until [ -s "$results/display" ]; do sleep 0.1; done
 export DISPLAY=":$(cat "$results/display")"
-run() { timeout 600 mono "$runner" "$@" -parallel none -noshadow || true; }
+# -noappdomain: the runner unloads no test domain at the end (Mono can spin for good aborting a timer thread there)
+run() { timeout 600 mono "$runner" "$@" -parallel none -noshadow -noappdomain || true; }
 run tests/CSharp.Tests/bin/Debug/CSharp.Tests.dll -xml "$results/CSharp.xml"
 out=$(sed -n 's/.*<Compile Remove="\([^"]*\)".*/\1/p' tests/Retail.Tests/Retail.Tests.vbproj)
 for class in $(cd tests/Retail.Tests && sed -n 's/^Public Class \([A-Za-z0-9_]*Tests\)\b.*/\1/p' $(ls *.vb | grep -vxF "$out") | sort -u); do

@@ -89,12 +89,8 @@ Partial Public Class A041_Clienti
     Private _IDPromozione As String
     Private _DESCPromozione As String
 
-    ''' <summary>
-    ''' Both tables are Nothing until assigned. Reading Rows before that throws a
-    ''' NullReferenceException.
-    ''' </summary>
-    Private TABELLACOMUNI_ANA As DataTable
-    Private TABELLACOMUNI_STABILE As DataTable
+    Private TABELLACOMUNI_ANA As New DataTable
+    Private TABELLACOMUNI_STABILE As New DataTable
     Private _codComune As String
     Private _codComune_SEDE As String
     Private _codComune_STABILE As String

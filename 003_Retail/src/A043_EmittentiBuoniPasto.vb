@@ -470,7 +470,7 @@ Public Class A043_EmittentiBuoniPasto
                 If c.GetType.ToString.Equals("System.Windows.Forms.TabControl") Then
                     For Each pTab As Control In c.Controls
                         If pTab.GetType.ToString.Equals("System.Windows.Forms.TabPage") Then
-                            For Each g As Control In Me.Controls
+                            For Each g As Control In pTab.Controls
                                 If g.GetType.ToString.Equals("System.Windows.Forms.GroupBox") Then
                                     For Each i As Control In g.Controls
                                         If (i.GetType.ToString.Equals("System.Windows.Forms.TextBox")) Or _

@@ -583,7 +583,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
     End Sub
 
-    Private Sub _lsvDistribuzioniCliente_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _lsvDistribuzioniCliente_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lsvDistribuzioniCliente.SelectedIndexChanged
 
         Try
             'l'utente ha fatto una modifica ad una distribuzione, per prima cosa gli si carica una distribuzione solo in lettura nel caso voglia annullare 
@@ -629,7 +629,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
     End Sub
 
-    Private Sub _rdbEffettuaResa_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _rdbEffettuaResa_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _rdbEffettuaResa.CheckedChanged
 
         ' The Static flag survives between calls. Setting it makes exactly the next call return at
         ' once without checking, which is meant for the reset of _rdbEffettuaResa below. The flag

@@ -35,7 +35,7 @@ Partial Public Class A052_EdicolaDistribuzione
     ''' The row is edited in the mode set by AbilitazionePulsantiDinamica. Return is checked first,
     ''' then modify, then insert. If several rows are selected, the last one wins.
     ''' </summary>
-    Private Sub _lsvDistribuzione_Click( ByVal sender As Object,  ByVal e As System.EventArgs )
+    Private Sub _lsvDistribuzione_Click( ByVal sender As Object,  ByVal e As System.EventArgs ) Handles _lsvDistribuzione.Click
         Try
             Dim id As Integer = -1
             For Each riga As ListViewItem In _lsvDistribuzione.SelectedItems
@@ -110,7 +110,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End If
     End Sub
 
-    Private Sub _txtRicercaCliente_TextChanged( ByVal sender As Object,  ByVal e As EventArgs )
+    Private Sub _txtRicercaCliente_TextChanged( ByVal sender As Object,  ByVal e As EventArgs ) Handles _txtRicercaCliente.TextChanged
         Static ultimoFiltro As String = ""
         Dim clientePreSelezionato As ClienteInt
         Try
@@ -139,7 +139,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Try
     End Sub
 
-    Private Sub _lstRicercaCliente_SelectedIndexChanged( ByVal sender As Object,  ByVal e As EventArgs )
+    Private Sub _lstRicercaCliente_SelectedIndexChanged( ByVal sender As Object,  ByVal e As EventArgs ) Handles _lstRicercaCliente.SelectedIndexChanged
         Dim id As Integer
         Try
             id = _lstRicercaCliente.SelectedIndex
@@ -245,7 +245,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Try
     End Sub
 
-    Private Sub _txtRicercaProdotto_TextChanged( ByVal sender As Object,  ByVal e As EventArgs )
+    Private Sub _txtRicercaProdotto_TextChanged( ByVal sender As Object,  ByVal e As EventArgs ) Handles _txtRicercaProdotto.TextChanged
         Static ultimoFiltro As String = ""
         Dim prodottoPreSelezionato As ProdottoInt
         Try
@@ -293,7 +293,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Try
     End Sub
 
-    Private Sub _txtRicercaProdotto_KeyDown( ByVal sender As Object,  ByVal e As KeyEventArgs )
+    Private Sub _txtRicercaProdotto_KeyDown( ByVal sender As Object,  ByVal e As KeyEventArgs ) Handles _txtRicercaProdotto.KeyDown
         Try
             ' The Down arrow moves into the results and selects the first row.
             If e.KeyCode = Keys.Down Then
@@ -370,7 +370,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Try
     End Sub
 
-    Private Sub _vsbProdotti_ValueChanged( ByVal sender As Object,  ByVal e As EventArgs )
+    Private Sub _vsbProdotti_ValueChanged( ByVal sender As Object,  ByVal e As EventArgs ) Handles _vsbProdotti.ValueChanged
         Try
             _lblTEST.Text = _DG("00240515") & _vsbProdotti.Value & _DG("00240516") & _vsbProdotti.Minimum & _DG("00240517") & _vsbProdotti.Maximum
             ' Scrolling reloads the page that starts at the scroll value, using the current filter
@@ -389,7 +389,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Try
     End Sub
 
-    Private Sub _lsvProdotti_KeyDown( ByVal sender As Object,  ByVal e As KeyEventArgs )
+    Private Sub _lsvProdotti_KeyDown( ByVal sender As Object,  ByVal e As KeyEventArgs ) Handles _lsvProdotti.KeyDown
         Try
             ' This remembers the last selected row at the time of the key press, or -1 if none.
             _idKp = -1 : For Each riga As ListViewItem In _lsvProdotti.SelectedItems
@@ -400,7 +400,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Try
     End Sub
 
-    Private Sub _lsvProdotti_Click( ByVal sender As Object,  ByVal e As System.EventArgs )
+    Private Sub _lsvProdotti_Click( ByVal sender As Object,  ByVal e As System.EventArgs ) Handles _lsvProdotti.Click
         Try
             For Each riga As ListViewItem In _lsvProdotti.SelectedItems
                 _lblTEST.Text = riga.Index : Dim testo As String = ""

@@ -5,7 +5,7 @@ Partial Public Class A052_EdicolaDistribuzione
     Inherits System.Windows.Forms.Form
 
 #Region "Eventi "
-    Private Sub _lsvProdotti_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub _lsvProdotti_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _lsvProdotti.KeyUp
         Try
             Dim oItem As ListViewItem
             Dim testoRicerca As String
@@ -64,7 +64,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
     End Sub
-    Private Sub _lsvProdotti_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _lsvProdotti_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles _lsvProdotti.LostFocus
         Try
             'Azzera il riferimento di selezione corrente
             _idKp = -1
@@ -77,7 +77,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
     End Sub
-    Private Sub _btnInserisciDistribuzione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _btnInserisciDistribuzione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnInserisciDistribuzione.Click
         InserisciEvasione()
         ' Assigning clienteSelezionato to itself goes through the member again after the save, so
         ' whatever it does on a client change runs once more. Removing it as a no-op would skip
@@ -85,14 +85,14 @@ Partial Public Class A052_EdicolaDistribuzione
         clienteSelezionato = clienteSelezionato
     End Sub
 
-    Private Sub _btnModificaDistribuzione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _btnModificaDistribuzione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnModificaDistribuzione.Click
         AggiornaEvasione()
         ' This is the same self-assignment as after the insert. It makes the client handling run
         ' again once the rewrite is done.
         clienteSelezionato = clienteSelezionato
     End Sub
 
-    Private Sub _btnAggiungi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _btnAggiungi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnAggiungi.Click
         ' Products cannot be added while the return option is checked and enabled.
         If _rdbEffettuaResa.Checked And _rdbEffettuaResa.Enabled Then
             Msg.Info(_DG("00240518") & vbCrLf & _DG("00240519"))

@@ -184,7 +184,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
 #Region " EFFETTUA RESE "
 
-    Private Sub _btnEffettuaResa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _btnEffettuaResa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnEffettuaResa.Click
         Try
 
             ' Returns are written to the database first, then the unreturned copies are rung up on

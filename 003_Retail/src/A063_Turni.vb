@@ -499,7 +499,7 @@ Public Class A063_Turni
             ' nearest minute. For example, 08:30:45 is sent as 08:30:00 instead of rounding up to
             ' 08:31.
             parameters(4) = GestioneDB.GetPar__IN("@inizio", _dtp_OraInizio.Value.AddSeconds(0 - _dtp_OraInizio.Value.Second), SqlDbType.SmallDateTime)
-            parameters(5) = GestioneDB.GetPar__IN("@fine", _dtp_OraFine.Value.AddSeconds(0 - _dtp_OraInizio.Value.Second), SqlDbType.SmallDateTime)
+            parameters(5) = GestioneDB.GetPar__IN("@fine", _dtp_OraFine.Value.AddSeconds(0 - _dtp_OraFine.Value.Second), SqlDbType.SmallDateTime)
             ' New shifts never start as default, and they start with price list "L1". Both can be
             ' changed in the grid afterwards.
             parameters(6) = GestioneDB.GetPar__IN("@predefinito", False, SqlDbType.Bit)

@@ -84,10 +84,12 @@ Partial Public Class A190_New_Ordini
                 parApp(7) = GestioneDB.GetPar__IN("@Ordinamento", _ordinamento, SqlDbType.TinyInt)
                 parApp(8) = GestioneDB.GetPar__IN("@OrdinamentoCrescente", _ordinamentoCrescente, SqlDbType.Bit)
                 GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE", parApp, TABELLARIGHE)
+                ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
+                _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
 
                 'controllo se la riga era già modificata
                 For Each oRow In _dgv_righe.Rows
-                    If CBool(_dgv_righe("MODIFICATO", oRow.Index).Value) Then
+                    If CBool(_dgv_righe("modificato", oRow.Index).Value) Then
                         coloraRigheGriglia(_dgv_righe, Color.PaleGoldenrod, oRow.Index)
                     End If
                 Next

@@ -681,9 +681,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             Dim myCurrentRow As DataGridViewRow
 
             For Each myCurrentRow In _dgv_righe.Rows
-                ' "MODIFICATO" matches the column named "modificato" because column lookup by name
-                ' ignores case.
-                If CBool(_dgv_righe.Item("MODIFICATO", myCurrentRow.Index).Value) Then
+                If CBool(_dgv_righe.Item("modificato", myCurrentRow.Index).Value) Then
                     coloraRigheGriglia(_dgv_righe, Color.PaleGoldenrod, myCurrentRow.Index)
                 End If
             Next
@@ -1592,7 +1590,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             'Colora di giallo le righe con articoli controllati
             Dim myCurrentRow As DataGridViewRow
             For Each myCurrentRow In _dgv_righe.Rows
-                If CBool(_dgv_righe.Item("MODIFICATO", myCurrentRow.Index).Value) Then
+                If CBool(_dgv_righe.Item("modificato", myCurrentRow.Index).Value) Then
                     coloraRigheGriglia(_dgv_righe, Color.PaleGoldenrod, myCurrentRow.Index)
                 End If
 

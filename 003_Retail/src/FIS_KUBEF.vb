@@ -60,7 +60,7 @@ Public Class FIS_KUBEF
     Private Declare Function VbCEFOpen Lib "CeFdll.dll" (ByVal intCom As Integer, ByVal dwBaudRate As Integer, ByVal byParity As Byte,
 ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, ByRef lpdwSysError As Integer) As Integer
     Private Declare Function VbCEFWrite Lib "CeFdll.dll" (<MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(AnsiBStrMarshaler))> ByRef textcmd As String, ByRef lpdwSysError As Integer) As Integer
-    Private Declare Function VbCEFRead Lib "CeFdll.dll" (<MarshalAs(UnmanagedType.SafeArray)> ByRef RetData() As Byte, ByRef pdwByteRead As Integer, ByRef lpdwSysError As Integer) As Integer
+    Private Declare Function VbCEFRead Lib "CeFdll.dll" (<MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(SafeArrayMarshaler))> ByRef RetData() As Byte, ByRef pdwByteRead As Integer, ByRef lpdwSysError As Integer) As Integer
     Private Declare Function VbCEFGetVersion Lib "CeFdll.dll" (<MarshalAs(UnmanagedType.SafeArray)> ByRef RetData As Byte(), ByRef lpdwSysError As Integer) As Integer
     Private Declare Function VbCEFClose Lib "CeFdll.dll" (ByRef lpdwSysError As Integer) As Integer
 

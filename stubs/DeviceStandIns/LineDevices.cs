@@ -1,7 +1,8 @@
 // DeviceStandIns: the devices reached over a TCP line, a serial line or a drop folder:
 //  - CashlogyStandIn: the Cashlogy connector (A010/A012 through Cls_SocketTCPClient): commands
 //    "#X#field#...#", replies "#0#..." with the amounts the command names (#P# pays out the amount,
-//    #C# takes the amount in: "#0#<notes in>#<notes out>#<coins in>#<coins out>#");
+//    #C# takes the amount in: "#0#<notes in>#<notes out>#<coins in>#<coins out>#"; a collection of
+//    the amount given with --cancels is given up at the machine: "#WR:CANCEL#", nothing taken);
 //  - SerialStandIn: a serial device on a pseudo-terminal linked where the program opens its port
 //    ("COM<n>", a file in Mono's working folder). The echo form answers each byte with itself, as
 //    the customer displays (VIS_EPSON_DM_D110, VIS_RCH_POS) and the XON/XOFF fiscal printers
@@ -26,6 +27,8 @@ namespace DeviceStandIns
     public static class CashlogyStandIn
     {
         static readonly CashStore Cash = new CashStore();
+        /// <summary>The collection amount (cents) that the customer gives up at the machine (--cancels); -1: none.</summary>
+        public static long Cancels = -1;
 
         public static void Serve(TcpClient client, Journal journal)
         {
@@ -57,6 +60,7 @@ namespace DeviceStandIns
                         return "#0#" + Cash.PayOut(Field(f, 2)) + "#";
                     case "C": // take in <amount> (quantity, operation, amount, ...)
                         long amount = Field(f, 4);
+                        if (amount == Cancels) return "#WR:CANCEL#";
                         long notes = amount - amount % 500;
                         Cash.PayIn(amount);
                         return "#0#" + notes + "#0#" + (amount - notes) + "#0#";

@@ -17,8 +17,10 @@
 //   glory    <port>  Glory BrueBox web service (SOAP, bruebox.xsd) and, after RegisterEvent, the
 //                    event connection to the Url/Port the program registers (55561)                (B060-B062)
 //   satispay <port>  SatisPay online API, HTTPS (or plain HTTP) /online/v1/users|charges|refunds      (B070)
+//                    [--declining phone]: the user of that phone number declines every charge
 //   export   <port>  the takings-export receiver: multipart POST of a file, answered "OK"             (Export_Corrispettivi)
 //   cashlogy <port>  Cashlogy connector, TCP text commands "#X#...#"                                 (Cls_SocketTCPClient)
+//                    [--cancels cents]: a collection of that amount is given up at the machine
 //   serial   <path>  a serial device on a pseudo-terminal linked at <path> (the program opens "COM<n>",
 //                    which Mono opens as the file COM<n> in its working folder): echoes each byte
 //                    back, as the displays (VIS_*) and the XON/XOFF fiscal printers do
@@ -73,9 +75,11 @@ namespace DeviceStandIns
                 case "evx": return Http(new EvxStandIn(journal, Option(options, "columns")), target, mode, journal, false);
                 case "lsrv": return Http(new LsrvStandIn(journal), target, mode, journal, false);
                 case "glory": return Http(new GloryStandIn(journal), target, mode, journal, false);
-                case "satispay": return Http(new SatispayStandIn(journal), target, mode, journal, true);
+                case "satispay": return Http(new SatispayStandIn(journal, Option(options, "declining")), target, mode, journal, true);
                 case "export": return Http(new ExportStandIn(journal), target, mode, journal, false);
-                case "cashlogy": return Listen(target, mode, (c) => CashlogyStandIn.Serve(c, journal));
+                case "cashlogy":
+                    CashlogyStandIn.Cancels = long.Parse(Option(options, "cancels") ?? "-1");
+                    return Listen(target, mode, (c) => CashlogyStandIn.Serve(c, journal));
                 case "smtp": return Listen(target, mode, (c) => SmtpStandIn.Serve(c, journal));
                 case "ftp":
                     string root = Option(options, "root") ?? Path.Combine(Path.GetDirectoryName(journalPath), "ftp-root");
@@ -193,6 +197,17 @@ namespace DeviceStandIns
             lock (_lock)
                 foreach (int v in _pieces.Keys.Reverse().ToList())
                     while (cents >= v) { _pieces[v]++; cents -= v; }
+        }
+
+        /// <summary>Takes the pieces of the value asked, as many as are held; returns the amount taken.</summary>
+        public long Take(int value, int pieces)
+        {
+            lock (_lock)
+            {
+                int n = Math.Min(pieces, Count(value));
+                if (n > 0) _pieces[value] -= n;
+                return (long)n * value;
+            }
         }
 
         /// <summary>Pays out what the pieces held allow; returns the amount paid.</summary>

@@ -8,8 +8,10 @@
 //  - GloryStandIn: the Glory BrueBox web service (bruebox.xsd, SOAP 1.1, bare): every XxxRequest is
 //    answered by its XxxResponse with result="0", its Id/SeqNo/User echoed; RegisterEvent opens
 //    the event connection to the Url and Port given and sends StatusChangeEvent messages
-//    (NUL-terminated <BbxEventRequest>) for the cash-in, change and collect operations;
-//  - SatispayStandIn: the SatisPay online API (users, charges, refunds): every charge is paid at once;
+//    (NUL-terminated <BbxEventRequest>) for the cash-in, change and collect operations; a Cashout
+//    pays the pieces it lists (or its amount) from the cash held, which Inventory reports;
+//  - SatispayStandIn: the SatisPay online API (users, charges, refunds): every charge is paid at once,
+//    but that of the user whose phone number is given with --declining, who declines it (FAILURE);
 //  - ExportStandIn: the takings-export receiver (Export_Corrispettivi posts one file as
 //    multipart/form-data and wants "OK" in the reply).
 using System;
@@ -78,7 +80,9 @@ namespace DeviceStandIns
         readonly Dictionary<string, JObject> _charges = new Dictionary<string, JObject>();
         readonly Dictionary<string, JObject> _refunds = new Dictionary<string, JObject>();
 
-        public SatispayStandIn(Journal journal) { }
+        readonly string _declining;
+
+        public SatispayStandIn(Journal journal, string declining) { _declining = declining; }
 
         public HttpReply Handle(HttpRequest r, string peer)
         {
@@ -113,7 +117,11 @@ namespace DeviceStandIns
                 if (resource == "users") created["uuid"] = created["id"];
                 if (resource == "charges")
                 {
-                    created["status"] = "SUCCESS"; created["status_detail"] = ""; created["paid"] = true;
+                    JObject user;
+                    lock (_users) _users.TryGetValue((string)body["user_id"] ?? "", out user);
+                    if (user != null && _declining != null && (string)user["phone_number"] == _declining)
+                    { created["status"] = "FAILURE"; created["status_detail"] = "DECLINED_BY_PAYER"; created["paid"] = false; }
+                    else { created["status"] = "SUCCESS"; created["status_detail"] = ""; created["paid"] = true; }
                     created["user_short_name"] = "";
                     created["charge_date"] = DateTime.UtcNow.ToString("yyyy-MM-ddTHH:mm:ss.fffZ");
                     created["expire_date"] = DateTime.UtcNow.AddSeconds((int?)body["expire_in"] ?? 900).ToString("yyyy-MM-ddTHH:mm:ss.fffZ");
@@ -261,7 +269,10 @@ namespace DeviceStandIns
                         response.Add(new XElement(Ns + "Amount", amount.ToString()));
                         break;
                     case "Cashout":
-                        long paid = _cash.PayOut(Amount(request));
+                        // a cashout by pieces (Denomination fv, Piece) takes those pieces, where held
+                        var pieces = request.Descendants().Where(x => x.Name.LocalName == "Denomination").ToList();
+                        long paid = pieces.Count == 0 ? _cash.PayOut(Amount(request))
+                            : pieces.Sum(d => _cash.Take((int)d.Attributes().First(x => x.Name.LocalName == "fv"), (int?)d.Elements().FirstOrDefault(x => x.Name.LocalName == "Piece") ?? 0));
                         SendStatus(5, paid, user);   // DISPENSE
                         SendStatus(1, 0, user);
                         break;

@@ -410,10 +410,10 @@ Public MustInherit Class Banco
         Evento(griglia, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
     End Sub
 
-    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a free port, with the journal given; its first line says where it listens.</summary>
-    Protected Shared Function AvviaStandInDispositivo(ByVal modo As String, ByVal giornale As String) As Process
+    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a free port (or the one given), with the journal and the options given; its first line says where it listens.</summary>
+    Protected Shared Function AvviaStandInDispositivo(ByVal modo As String, ByVal giornale As String, Optional ByVal opzioni As String = "", Optional ByVal porta As String = "0") As Process
         Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        Return Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " 0 """ & giornale & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " " & porta & " """ & giornale & """ " & opzioni) With {.UseShellExecute = False, .RedirectStandardOutput = True})
     End Function
 
     ''' <summary>Answers each generalized search (Z010) as the user does: runs its query and clicks its first row, in the column given.</summary>

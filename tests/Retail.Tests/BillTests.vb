@@ -13,7 +13,7 @@ Imports Retail
 Public Class BillTests
     Inherits Banco
 
-    Private ReadOnly _comandi As String = Path.Combine(_dati, "radice", "FPMate", "Comandi") & Path.DirectorySeparatorChar
+    Private ReadOnly _comandi As String = Path.Combine(_radice, "FPMate", "Comandi") & Path.DirectorySeparatorChar
 
     Public Sub New()
         Installa()
@@ -73,7 +73,7 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub Pagamenti_SceltaObbligatoria_CartaSulloScontrino()
-        ScriviRisposte("SP_SELECT_TIPOLOGIEPAGAMENTI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CON"",""CONTANTI""],[""CAR"",""CARTA DI CREDITO""]]}]}",
+        ScriviRisposte("SP_SELECT_TIPOLOGIEPAGAMENTI", Tabella("CODICE|DENOMINAZIONE", """CON"",""CONTANTI""", """CAR"",""CARTA DI CREDITO"""),
                        "SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "2", "1.50"}),
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.00", "0", "0", "3.00", {"ACQUA NATURALE", "1.50", "2"}))
         Dim scelte As New Queue(Of String)({"Annulla", "CARTA DI CREDITO"})
@@ -121,18 +121,18 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub BuoniPasto_NuovoEmittenteETaglio_ScontrinoPagatoConBuono()
-        Dim buoni As String = "{{""results"":[{{""columns"":[""CODICE:int"",""EMITTENTE:nchar(16)"",""QTA:int"",""TAGLIO:decimal(18,2)""],""rows"":[{0}]}}]}}"
+        Dim buoni As String = "CODICE:int|EMITTENTE:nchar(16)|QTA:int|TAGLIO:decimal(18,2)"
         ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "1", "4.00"}, {"A002", "PANINO", "1", "6.00"}),
                        "SP_CHECK_FOR_ARTICOLI_ESENTI_ON_BUONIPASTO_OPEN", "{""output"":{""@fEsenti"":false,""@fOpen"":true}}",
-                       "SP_SELECT_EMITTENTIBUONIPASTO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE"",""NOMEBREVE""],""rows"":[[""EM01"",""EDENRED"",""EDENRED""]]}]}",
-                       "SP_SELECT_CONTISCONTRINO_BUONI", String.Format(buoni, ""),
+                       "SP_SELECT_EMITTENTIBUONIPASTO", Tabella("CODICE|DENOMINAZIONE|NOMEBREVE", """EM01"",""EDENRED"",""EDENRED"""),
+                       "SP_SELECT_CONTISCONTRINO_BUONI", Tabella(buoni),
                        "SP_SELECT_COMUNE_PRIMO_EMITTENTE", "{""output"":{""@comune"":""ROMA""}}",
                        "SP_SELECT_TIPOPAGAMENTO_PRIMO_EMITTENTE", "{""output"":{""@tipopagamento"":""BONIFICO""}}",
                        "SP_SELECT_PROGID_EMITTENTIBUONIPASTO", "{""output"":{""@progid"":3}}",
                        "SP_INSERT_EMITTENTIBUONIPASTO", "{""output"":{""@code"":""EM03""},""rowsAffected"":1}",
                        "SP_INSERT_EMITTENTI_TAGLIBUONIPASTO", "{""rowsAffected"":1}",
-                       "SP_SELECT_TAGLIBUONIPASTO_BY_EMITTENTE", "{""results"":[{""columns"":[""DENOMINAZIONE:decimal(18,2)""],""rows"":[[7]]}]}",
-                       "SP_SELECT_CONTISCONTRINO_BUONI_FOR_CHIUDICONTO", String.Format(buoni, "[1,""EM03"",1,7]"),
+                       "SP_SELECT_TAGLIBUONIPASTO_BY_EMITTENTE", Tabella("DENOMINAZIONE:decimal(18,2)", "7"),
+                       "SP_SELECT_CONTISCONTRINO_BUONI_FOR_CHIUDICONTO", Tabella(buoni, "1,""EM03"",1,7"),
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("10.00", "7.00", "0", "3.00", {"ACQUA NATURALE", "4.00", "1"}, {"PANINO", "6.00", "1"}))
         Dim tastiere As Integer = 0, totaleBuoni As String = Nothing, residuo As String = Nothing
         Programma(Function(principale, n)
@@ -161,7 +161,7 @@ Public Class BillTests
                           Dim b017 As B017_SelezioneBuoniPasto = CType(f, B017_SelezioneBuoniPasto)
                           Chiama(b017, "_bnNuovoEmittente_Click", Nothing, EventArgs.Empty)
                           Chiama(b017, "_bnNuovoEmittente_Click", Nothing, EventArgs.Empty)
-                          ScriviRisposte("SP_SELECT_CONTISCONTRINO_BUONI", String.Format(buoni, "[1,""EM03"",1,7]"))
+                          ScriviRisposte("SP_SELECT_CONTISCONTRINO_BUONI", Tabella(buoni, "1,""EM03"",1,7"))
                           Dim cella As Drawing.Rectangle = b017._gridTagli.GetCellDisplayRectangle(0, 0, False)
                           Evento(b017._gridTagli, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 5, cella.Y + 5, 0))
                           totaleBuoni = b017.Buoni
@@ -246,8 +246,8 @@ Public Class BillTests
                        "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
                        "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
                        "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
-                       "SP_GET_ARTICOLO_FOR_SCONTRINO", "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""]," &
-                                                                   """rows"":[[""PASTO"",""10"",""" & "PASTO".PadLeft(25, "0"c) & """,false,0,0,true,false,false]]}]}",
+                       "SP_GET_ARTICOLO_FOR_SCONTRINO", Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
+                                                                """PASTO"",""10"",""" & "PASTO".PadLeft(25, "0"c) & """,false,0,0,true,false,false"),
                        "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":9},""rowsAffected"":1}",
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.00", "0", "0", "3.00", {"PASTO", "3.00", "1"}))
         Dim diviso As String = Nothing
@@ -296,9 +296,7 @@ Public Class BillTests
     Public Sub Cliente_CercatoEScelto_ScontoSulConto()
         ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "2", "2.00"}, {"A003", "PANINO", "1", "6.00"}),
                        "SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO", "{""output"":{""@isScontoOk"":true}}",
-                       "SP_SELECT_CLIENTI_FORSCONTRINO_NEW", "{""results"":[{""columns"":[""CODCLIENTE"",""PIVA"",""DENOMINAZIONE"",""NOME BREVE"",""CFIS""],""rows"":[[""C001"",""01234567897"",""ROSSI MARIO"",""ROSSI"",""""]]}]}")
-        Dim cliente As String = """INORDINE:bit"",""NONINAUTOMATICO:bit"",""DENOMINAZIONE"",""COGNOME"",""NOME"",""VIA"",""CODICECOMUNE"",""TELEFONO"",""CODICEPAGAMENTO"",""FAX"",""NUMEROCELLULARE"",""INDIRIZZOMAIL"",""CODICEFISCALE"",""PIVA"",""NOMEBREVE"",""WEB""," &
-                                """SCONTO:decimal(18,2)"",""MAGGIORAZIONE:decimal(18,2)"",""ALIQSCONTO:decimal(18,2)"",""ALIQMAGGIORAZIONE:decimal(18,2)"",""TIPOLOGIECLIENTI"",""NOTE"",""DATADINASCITA"",""VARIAZIONESUESENTI:bit"""
+                       "SP_SELECT_CLIENTI_FORSCONTRINO_NEW", Tabella("CODCLIENTE|PIVA|DENOMINAZIONE|NOME BREVE|CFIS", """C001"",""01234567897"",""ROSSI MARIO"",""ROSSI"","""""))
         Dim aSchermo As String = Nothing, totale As Decimal
         Programma(Function(principale, n)
                       Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
@@ -309,7 +307,9 @@ Public Class BillTests
                           Case 2
                               ' (the bill as it reads once the customer is stored on it)
                               ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "2", "2.00"}, {"A003", "PANINO", "1", "6.00"}).Replace("""@codCliente"":""""", """@codCliente"":""C001"""))
-                              ScriviRisposte("SP_SELECT_FULL_CLIENTE_FROM_CODICE", "{""results"":[{""columns"":[" & cliente & "],""rows"":[[false,false,""ROSSI MARIO"",""ROSSI"",""MARIO"",""VIA ROMA 1"",""H501"","""",""CON"","""","""","""","""",""01234567897"",""ROSSI"","""",0,0,10,0,""PRIVATI"","""",null,false]]}]}")
+                              ScriviRisposte("SP_SELECT_FULL_CLIENTE_FROM_CODICE", Tabella("INORDINE:bit|NONINAUTOMATICO:bit|DENOMINAZIONE|COGNOME|NOME|VIA|CODICECOMUNE|TELEFONO|CODICEPAGAMENTO|FAX|NUMEROCELLULARE|INDIRIZZOMAIL|CODICEFISCALE|PIVA|NOMEBREVE|WEB|" &
+                                                                                           "SCONTO:decimal(18,2)|MAGGIORAZIONE:decimal(18,2)|ALIQSCONTO:decimal(18,2)|ALIQMAGGIORAZIONE:decimal(18,2)|TIPOLOGIECLIENTI|NOTE|DATADINASCITA|VARIAZIONESUESENTI:bit",
+                                                                                           "false,false,""ROSSI MARIO"",""ROSSI"",""MARIO"",""VIA ROMA 1"",""H501"","""",""CON"","""","""","""","""",""01234567897"",""ROSSI"","""",0,0,10,0,""PRIVATI"","""",null,false"))
                               Chiama(principale, "_pbp_T08_Timer_ClickPlus", Nothing, Nothing, False)
                           Case 3
                               aSchermo = scontrino._txtCodCliente.Text
@@ -387,8 +387,8 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub MappaTavoli_TavoloOccupato_ContoChiusoEStampato()
-        ScriviRisposte("SP_MAP_TOUCH_G_SELECT_GRUPPI", "{""results"":[{""columns"":[""ID:tinyint"",""DESCRIZIONE"",""PREDEFINITO:bit""],""rows"":[[1,""SALA"",true]]}]}",
-                       "SP_MAP_TOUCH_P_SELECT_PULSANTI", "{""results"":[{""columns"":[""X:tinyint"",""Y:tinyint"",""FORMA:tinyint"",""POSTI:tinyint"",""NUMEROCONTO:bigint"",""NOME""],""rows"":[[2,2,1,4,5001,""T1""]]}]}",
+        ScriviRisposte("SP_MAP_TOUCH_G_SELECT_GRUPPI", Tabella("ID:tinyint|DESCRIZIONE|PREDEFINITO:bit", "1,""SALA"",true"),
+                       "SP_MAP_TOUCH_P_SELECT_PULSANTI", Tabella("X:tinyint|Y:tinyint|FORMA:tinyint|POSTI:tinyint|NUMEROCONTO:bigint|NOME", "2,2,1,4,5001,""T1"""),
                        "SP_MAP_STATO_TAVOLI_CHECK_TAVOLO_LIBERO", "{""output"":{""@OK"":true}}",
                        "SP_MAP_TOUCH_P_GET_CONTO_BY_TAVOLO", "{""output"":{""@NUMEROCONTO"":5001}}",
                        "SP_LEGGI_CONTO", Conto({"A003", "PANINO", "2", "6.00"}),
@@ -436,8 +436,8 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub MappaTavoli_NuovaMappaEPrenotazione()
-        ScriviRisposte("SP_MAP_TOUCH_G_SELECT_GRUPPI", "{""results"":[{""columns"":[""ID:tinyint"",""DESCRIZIONE"",""PREDEFINITO:bit""],""rows"":[[1,""SALA"",true]]}]}",
-                       "SP_MAP_TOUCH_P_SELECT_PULSANTI", "{""results"":[{""columns"":[""X:tinyint"",""Y:tinyint"",""FORMA:tinyint"",""POSTI:tinyint"",""NUMEROCONTO:bigint"",""NOME""],""rows"":[[2,2,1,4,5001,""T1""]]}]}")
+        ScriviRisposte("SP_MAP_TOUCH_G_SELECT_GRUPPI", Tabella("ID:tinyint|DESCRIZIONE|PREDEFINITO:bit", "1,""SALA"",true"),
+                       "SP_MAP_TOUCH_P_SELECT_PULSANTI", Tabella("X:tinyint|Y:tinyint|FORMA:tinyint|POSTI:tinyint|NUMEROCONTO:bigint|NOME", "2,2,1,4,5001,""T1"""))
         Dim nomeProposto As String = Nothing, mappaVisualizzata As String = Nothing, domani As Date = Now.Date.AddDays(1), ora As String = Nothing
         Programma(Function(principale, n)
                       Dim mappa As A180_MapTouch = principale.A180_MapTouch1
@@ -465,7 +465,7 @@ Public Class BillTests
                           a181._txtDescrizione.Text = " "
                           a181._bnInserisce.PerformClick()
                           ' (the groups as the stand-in reads them once the new one is stored)
-                          ScriviRisposte("SP_MAP_TOUCH_G_SELECT_GRUPPI", "{""results"":[{""columns"":[""ID:tinyint"",""DESCRIZIONE"",""PREDEFINITO:bit""],""rows"":[[1,""SALA"",false],[2,""TERRAZZA"",true]]}]}")
+                          ScriviRisposte("SP_MAP_TOUCH_G_SELECT_GRUPPI", Tabella("ID:tinyint|DESCRIZIONE|PREDEFINITO:bit", "1,""SALA"",false", "2,""TERRAZZA"",true"))
                           a181._txtDescrizione.Text = "TERRAZZA"
                           a181._chkPredefinito.Checked = True
                           a181._bnInserisce.PerformClick()

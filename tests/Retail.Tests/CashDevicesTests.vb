@@ -269,10 +269,63 @@ Public Class CashDevicesTests
     End Sub
 
     ''' <summary>
+    ''' The detailed withdrawal from the running program: the main window's cash button opens B060
+    ''' for the machine's management; once IDLE its detailed withdrawal opens B061 with the pieces
+    ''' held, two 5 euro notes taken there and confirmed are paid out by the machine (Cashout), and
+    ''' B060 shows the levels read again.
+    ''' </summary>
+    <Fact>
+    Public Sub Glory_PrelievoDettagliatoDaB061()
+        Dim riga As String = AvviaDispositivo("glory", "0")
+        Dim b060 As B060_DispositivoGloryCashEVO = Nothing, disponibili As String = "", pezzi500 As String = ""
+        Dim messaggi = Programma(
+            Function(principale, n)
+                Chiama(principale, "_pbp_X12_ClickPlus", principale._pbp_X12, EventArgs.Empty, False)
+                Return False
+            End Function,
+            Sub(f)
+                If TypeOf f Is B060_DispositivoGloryCashEVO Then
+                    b060 = CType(f, B060_DispositivoGloryCashEVO)
+                    Dim passi As New Timer With {.Interval = 200}
+                    AddHandler passi.Tick, Sub()
+                                               If b060.statoController <> 11 OrElse b060._guidance <> "IDLE" OrElse b060._lblCount_00500.Text = "" Then Exit Sub
+                                               If disponibili = "" Then
+                                                   disponibili = b060._lblCount_00500.Text
+                                                   b060._btnPrelievoDettagliato.PerformClick()
+                                               ElseIf b060._lblCount_00500.Text <> disponibili Then
+                                                   passi.Dispose()
+                                                   pezzi500 = b060._lblCount_00500.Text
+                                                   ' the event listener lives as long as the program; here it is stopped while B060 still answers its trace calls
+                                                   Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(b060), Threading.Thread)
+                                                   ascolto.Abort()
+                                                   Attendi(Function() Not ascolto.IsAlive, 5)
+                                                   b060._btnAnnulla.PerformClick()
+                                               End If
+                                           End Sub
+                    passi.Start()
+                ElseIf TypeOf f Is B061_DispositivoGloryCashEVO_Cambio Then
+                    Dim b061 = CType(f, B061_DispositivoGloryCashEVO_Cambio)
+                    b061._bnP_00500.PerformClick()
+                    b061._bnP_00500.PerformClick()
+                    b061._btnCONFERMA.PerformClick()
+                End If
+            End Sub, impostazioni:={"//GLORYCashEVO_state", "True", "//GLORYCashEVO_PrinterName", "",
+                                    "//GLORYCashEVO_WebServiceURL", "http://127.0.0.1:" & riga.Substring(riga.LastIndexOf(":"c) + 1) & "/axis2/services/BrueBoxService"})
+        _VG_GLORYCashEVO_state = False
+        ' the withdrawal's slip is printed once the machine has paid: no printer is set
+        Assert.Equal({"Nessuna stampante impostata."}, messaggi)
+        Assert.Equal("20", disponibili)
+        Assert.Equal("18", pezzi500)
+        ' the machine is asked for those pieces only: value and pieces of each Denomination asked
+        Dim cashout As String = RigheDispositivo("<CashoutRequest").Single(Function(r) r.Contains("<CashoutRequest"))
+        Assert.Equal({"500 x 2"}, Text.RegularExpressions.Regex.Matches(cashout, "fv=\\""(\d+)\\""[^>]*><(?:\w+:)?Piece>([1-9]\d*)<").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value & " x " & m.Groups(2).Value).ToArray())
+    End Sub
+
+    ''' <summary>
     ''' The workstation's device rows as the bill's close hands them to Plancia: one printer (its
     ''' model, port and folder), two articles (1,50 water, 2 x 1,20 coffee) paid 5,00 in cash.
     ''' </summary>
-    Private Shared Function Stampante(ByVal misuratore As String, ByVal porta As Integer, ByVal percorso As String) As DataTable
+    Private Shared Function RigheDelDispositivo(ByVal misuratore As String, ByVal porta As Integer, ByVal percorso As String) As DataTable
         Dim tabella As New DataTable()
         For Each colonna As String In {"PORTA", "MISURATORE", "BAUD", "PARITA", "DATO", "STOP", "FLUSSO", "PERCORSO", "RULLO", "DISPLAYSIZE", "DISPLAYRIGHE",
                                        "VARIAZIONESUTOT", "TOTALESCONTRINO", "PAGTICKET", "PAGCREDITO", "PAGCONTANTE", "RESTOTICKET", "SCONTRINOFINALE", "ANNULLORESO",
@@ -312,7 +365,7 @@ Public Class CashDevicesTests
     Public Sub StampanteACartella_ScontrinoFatturaEChiusura(ByVal misuratore As String, ByVal modello As String, ByVal scontrino As String, ByVal fattura As String, ByVal chiusura As String)
         Dim cartella As String = Path.Combine(_dati, "Stampante") & Path.DirectorySeparatorChar
         AvviaDispositivo("folder", cartella)
-        ScontrinoFatturaChiusura(Stampante(misuratore, 5, cartella & modello))
+        ScontrinoFatturaChiusura(RigheDelDispositivo(misuratore, 5, cartella & modello))
         Dim fine As Date = Now.AddSeconds(10)
         Dim presi As String() = New String() {}
         Do
@@ -334,7 +387,7 @@ Public Class CashDevicesTests
     Public Sub XonXoff_ScontrinoFatturaEChiusura()
         _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM45")
         AvviaDispositivo("serial", _lineaSeriale)
-        ScontrinoFatturaChiusura(Stampante("XONXOFF", 45, ""))
+        ScontrinoFatturaChiusura(RigheDelDispositivo("XONXOFF", 45, ""))
         Dim ricevuto As String = String.Concat(RigheDispositivo("Kz1F").Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
         ' the receipt: description, price in cents and department of each article, then the cash paid
         Assert.Contains("Kc""ACQUA NATURALE""150H1R""CAFFE""240H2R""1,20 X 2""@500H1T", ricevuto)
@@ -354,7 +407,7 @@ Public Class CashDevicesTests
     Public Sub DisplayRchPos_MessaggioDaPlancia()
         _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM46")
         AvviaDispositivo("serial", _lineaSeriale)
-        Dim display As DataTable = Stampante("DISPLAY RCH POS", 46, "")
+        Dim display As DataTable = RigheDelDispositivo("DISPLAY RCH POS", 46, "")
         display.Rows.RemoveAt(1)
         Plancia._Comando(display, 8, "TOTALE", "3,90")
         Dim ricevuto As String = ""
@@ -387,7 +440,7 @@ Public Class CashDevicesTests
         Microsoft.Win32.Registry.LocalMachine.CreateSubKey(profilo).Close()
         Environment.SetEnvironmentVariable("OPOS_JOURNAL", giornale)
         Try
-            ScontrinoFatturaChiusura(Stampante("OPOS FISCAL PRINTER", 7, profilo))
+            ScontrinoFatturaChiusura(RigheDelDispositivo("OPOS FISCAL PRINTER", 7, profilo))
             Assert.Equal("COM7", Microsoft.Win32.Registry.LocalMachine.OpenSubKey(profilo).GetValue("Port"))
         Finally
             Environment.SetEnvironmentVariable("OPOS_JOURNAL", Nothing)
@@ -418,12 +471,12 @@ Public Class CashDevicesTests
         Dim controllo As Integer, mancante As Integer
         Try
             Dim messaggi = Esegui(Sub()
-                                      Dim tabella As DataTable = Stampante("STAMPANTE DI SISTEMA", 1, "CASSA01")
+                                      Dim tabella As DataTable = RigheDelDispositivo("STAMPANTE DI SISTEMA", 1, "CASSA01")
                                       controllo = Plancia._Controllo(tabella)
                                       ScontrinoFatturaChiusura(tabella)
                                       Call New StampanteSistema("CASSA01", "DejaVu Sans Mono", 8, Drawing.FontStyle.Regular, {"PRECONTO TAVOLO 4", "TOTALE 3,90"}).Stampa()
                                       ' the mistake: a printer the print service doesn't list
-                                      mancante = Plancia._Controllo(Stampante("STAMPANTE DI SISTEMA", 1, "CASSA99"))
+                                      mancante = Plancia._Controllo(RigheDelDispositivo("STAMPANTE DI SISTEMA", 1, "CASSA99"))
                                   End Sub)
             Assert.Empty(messaggi)
         Finally
@@ -450,7 +503,7 @@ Public Class CashDevicesTests
     Public Sub RchMultiservizio_ScontrinoFatturaEChiusura()
         _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM47")
         AvviaDispositivo("serial", _lineaSeriale)
-        ScontrinoFatturaChiusura(Stampante("RCH MULTISERVIZIO", 47, "GLOBE"))
+        ScontrinoFatturaChiusura(RigheDelDispositivo("RCH MULTISERVIZIO", 47, "GLOBE"))
         Dim chiusura As String = "=K" & vbCr & "=C3" & vbCr & "=C10" & vbCr & "=C1" & vbCr & "=K" & vbCr
         Dim ricevuto As String = ""
         Dim fine As Date = Now.AddSeconds(10)

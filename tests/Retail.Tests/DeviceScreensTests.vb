@@ -34,9 +34,9 @@ Public Class DeviceScreensTests
         MyBase.Dispose()
     End Sub
 
-    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a free port, its journal (mode).jsonl; returns the port.</summary>
-    Private Function Dispositivo(ByVal modo As String) As Integer
-        Dim p As Process = AvviaStandInDispositivo(modo, Path.Combine(_dati, modo & ".jsonl"))
+    ''' <summary>Starts stubs/DeviceStandIns in the mode given (with its options) on a free port (or the one given), its journal (mode).jsonl; returns the port.</summary>
+    Private Function Dispositivo(ByVal modo As String, Optional ByVal opzioni As String = "", Optional ByVal porta As String = "0") As Integer
+        Dim p As Process = AvviaStandInDispositivo(modo, Path.Combine(_dati, modo & ".jsonl"), opzioni, porta)
         _dispositivi.Add(p)
         Dim riga As String = p.StandardOutput.ReadLine()
         Return CInt(riga.Substring(riga.LastIndexOf(":"c) + 1))
@@ -70,24 +70,29 @@ Public Class DeviceScreensTests
 
     ''' <summary>
     ''' B070 from the bill's close: a bill of 12,50 paid with SatisPay (the default payment is the
-    ''' settings' SatisPay code) opens B070 for 1250 cents; the customer's number typed on its keypad
-    ''' and confirmed, the user and the charge are created on the SatisPay stand-in, the charge's
-    ''' state read until SUCCESS closes B070, and the receipt is stored with the SatisPay payment.
+    ''' settings' SatisPay code) is refused without the cloud-services module; with it, B070 opens for
+    ''' 1250 cents; the customer's number typed on its keypad and confirmed, the user and the charge
+    ''' are created on the SatisPay stand-in and the charge's state read: a charge the customer
+    ''' declines (FAILURE) closes B070 with its message and stores nothing; one read as SUCCESS
+    ''' closes B070 and the receipt is stored with the SatisPay payment.
     ''' </summary>
     <Fact>
     Public Sub SatisPay_PagamentoDallaChiusuraDelConto()
-        Dim porta As Integer = Dispositivo("satispay")
-        Guardian._Mod_CloudServices = True
+        Dim porta As Integer = Dispositivo("satispay", "--declining +393330000000")
         ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""SAT""}}",
                        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""SATISPAY""}}",
                        "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "5", "2.50"))
-        Dim importo As String = Nothing
-        Dim messaggi = Programma(AddressOf ChiudiIlConto,
+        Dim importo As String = Nothing, telefoni As New Queue(Of String)({"3330000000", "3331234567"})
+        Dim messaggi = Programma(Function(principale, n)
+                                     Guardian._Mod_CloudServices = n > 1
+                                     ChiudiIlConto(principale, n)
+                                     Return n < 3
+                                 End Function,
                                  Sub(f)
                                      If TypeOf f Is B070_SatisPay Then
                                          Dim b070 As B070_SatisPay = CType(f, B070_SatisPay)
                                          importo = b070._lblTotaleDaPagareErogare.Text
-                                         For Each c As Char In "3331234567"
+                                         For Each c As Char In telefoni.Dequeue()
                                              CType(b070.Controls.Find("_btn" & c, True)(0), Button).PerformClick()
                                          Next
                                          b070._btnConferma.PerformClick()
@@ -95,35 +100,44 @@ Public Class DeviceScreensTests
                                  End Sub,
                                  impostazioni:={"//SatisPay_CodPagamento", "SAT", "//SatisPay_SecurityBearer", "chiave-di-prova",
                                                 "//SatisPay_Production", "False", "//SatisPay_UrlStaging", "http://127.0.0.1:" & porta & "/"})
-        Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
+        Assert.Equal({"Servizio SatisPay non attivo, contattare assistenza.", "PAGAMENTO RIFIUTATO"}, messaggi.ToArray())
         Assert.Equal(Format(12.5D, "0.00"), importo)
         Dim richieste = Ricevuti("satispay")
-        Assert.Equal(3, richieste.Length)
-        Assert.StartsWith("POST /online/v1/users ", richieste(0))
-        Assert.Contains("""phone_number"": ""+393331234567""", richieste(0))
-        Assert.StartsWith("POST /online/v1/charges ", richieste(1))
-        Assert.Contains("""amount"": 1250", richieste(1))
+        Assert.Equal(6, richieste.Length)
+        Assert.Contains("""phone_number"": ""+393330000000""", richieste(0))
         Assert.StartsWith("GET /online/v1/charges/", richieste(2))
-        Assert.Equal("""SAT""", Valore(Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single(), "@codPagamento"))
+        Assert.StartsWith("POST /online/v1/users ", richieste(3))
+        Assert.Contains("""phone_number"": ""+393331234567""", richieste(3))
+        Assert.StartsWith("POST /online/v1/charges ", richieste(4))
+        Assert.Contains("""amount"": 1250", richieste(4))
+        Assert.StartsWith("GET /online/v1/charges/", richieste(5))
+        ' (the declined charge left the bill's payment as SatisPay's code, padded to the column's 16)
+        Assert.Equal("SAT", Valore(Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single(), "@codPagamento").Trim(""""c).TrimEnd())
     End Sub
 
     ''' <summary>
-    ''' Cashlogy from the bill's close: a bill of 12,50 paid in cash (the payment code's cash part is
-    ''' the settings' cash code) sends the connector the collection of 1250 cents with the
-    ''' operator's permissions; the amount the machine took in (notes and coins) becomes the bill's
-    ''' cash and the receipt is stored.
+    ''' Cashlogy from the bill's close: a bill paid in cash (the payment code's cash part is the
+    ''' settings' cash code) sends the connector the collection of its cents with the operator's
+    ''' permissions; one the customer gives up at the machine (9,90) leaves the bill open with the
+    ''' connector's code; for one of 12,50 the amount the machine took in (notes and coins) becomes
+    ''' the bill's cash and the receipt is stored.
     ''' </summary>
     <Fact>
     Public Sub Cashlogy_IncassoDallaChiusuraDelConto()
-        Dim porta As Integer = Dispositivo("cashlogy")
+        Dim porta As Integer = Dispositivo("cashlogy", "--cancels 990")
         ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""RAD001PG1001""}}",
                        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
-                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "5", "2.50"))
+                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "3", "3.30"))
         ' the main window starts the connector's program (here one that ends at once: the stand-in already listens) and initialises it
-        Dim messaggi = Programma(AddressOf ChiudiIlConto, impostazioni:={"//CASHLOGY_state", "True", "//CASHLOGY_serverPort", CStr(porta), "//CASHLOGY_ConnectorPath", "/bin/true"})
-        Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
+        Dim messaggi = Programma(Function(principale, n)
+                                     If n = 2 Then ScriviRisposte("SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "5", "2.50"))
+                                     ChiudiIlConto(principale, n)
+                                     Return n < 2
+                                 End Function, impostazioni:={"//CASHLOGY_state", "True", "//CASHLOGY_serverPort", CStr(porta), "//CASHLOGY_ConnectorPath", "/bin/true"})
+        Assert.Equal({"Transazione con CASHLOGY non riuscita. Codice: #WR:CANCEL#"}, messaggi.ToArray())
         Dim richieste = Ricevuti("cashlogy")
         Assert.Equal("#I#", richieste.First())
+        Assert.Contains(richieste, Function(r) r.StartsWith("#C#1#1#990#"))
         Assert.Contains(richieste, Function(r) r.StartsWith("#C#1#1#1250#1#17000#1500#"))
         Dim chiusura As String = Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single()
         Assert.Equal("""RAD001PG1001""", Valore(chiusura, "@codPagamento"))
@@ -183,22 +197,26 @@ Public Class DeviceScreensTests
     ''' functions (B014, the main window's register key) when the settings turn it on: the export base is
     ''' made for the company, the sales rows are written as a V_ file (fields joined by |), its checkpoint
     ''' saved with the last receipt exported, the file kept in the backup folder and moved to the remote
-    ''' folder the export's settings name (no HTTP: the receiver takes files from that folder).
+    ''' folder the export's settings name (no HTTP: the receiver takes files from that folder). A
+    ''' checkpoint the database refuses first fails the export: its message, the file deleted and
+    ''' the failure mailed to the settings' recipient (stubs/DeviceStandIns smtp mode, port 25).
     ''' </summary>
     <Fact>
     Public Sub Zalvonor_LaChiusuraFiscaleEsportaLeVendite()
+        Dispositivo("smtp", porta:="25")
         Dim cartelle = {"exp", "bck", "remoto"}.Select(Function(c) Directory.CreateDirectory(Path.Combine(_dati, c)).FullName).ToArray()
         Dim campi As String = "AZIENDA|C_F|CODCLIENTE|ANNO|MESE|GIORNO|TIPODOC|TIPONUMDOC|NUMERO_SCONTRINO|NUMERO_RIGA_SCONTRINO|TIPONUMEROORDINE|NUMEROORDINE|NUMERO_RIGA_ORDINE|ANNOORDINE|MESEORDINE|GGORDINE|" &
                               "RAG_SOC|CV|CM|CC|CS|FLGFISC|OP|POS|OPLAV|CODCLIENTE_FAT|CODICE_PRODOTTO|UNITA|QTA|PREZZO_NETTO_VENDITA|TIPOPREZZO|TIPORIGA"
         Dim riga As String = "001|C|CLI1|2026|3|5|SC|1|42|1||||||||||||1|OP001|CASSA01|OP001||A001|PZ|2|1.50|N|V"
         ScriviRisposte("ZALVONOR_SETTINGS_SP_GET", Tabella("VENDITE_PATH_EXP|VENDITE_PATH_BCK|VENDITE_PATH_REMOTO|mailSmtp|mailMittente|mailUsr|mailPwd|mailDestinatario|mailBcc",
-                                                           """" & String.Join(""",""", cartelle) & ""","""","""","""","""","""","""""),
+                                                           """" & String.Join(""",""", cartelle) & """,""127.0.0.1"",""cassa@negozio.it"",""cassa"",""segreta"",""sede@negozio.it"","""""),
                        "ZALVONOR_SP_EXPORT_BASE", "{""output"":{""@UNIVOCO_SC_FINE"":42}}",
                        "ZALVONOR_SP_EXPORT_VENDITE", Tabella(campi, """" & riga.Replace("|", """,""") & """"),
-                       "ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT", "{""output"":{""@ESITO"":true}}")
+                       "ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT", "{""output"":{""@ESITO"":false}}")
         Dim messaggi = Programma(Function(principale, n)
+                                     If n = 2 Then ScriviRisposte("ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT", "{""output"":{""@ESITO"":true}}")
                                      principale.A012_Scontrino1.CTRLREMOTO_Registratore()
-                                     Return False
+                                     Return n < 2
                                  End Function,
                                  Sub(f)
                                      If TypeOf f Is B014_FunzioniDispositivi Then
@@ -206,9 +224,12 @@ Public Class DeviceScreensTests
                                          f.Close()
                                      End If
                                  End Sub, impostazioni:={"//ZALVONOR_MODE_Export_Sell_Enable", "True"})
-        Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
-        Assert.Equal("""001""", Valore(Chiamate("ZALVONOR_SP_EXPORT_BASE").Single(), "@KEYAZ"))
-        Assert.Equal("42", Valore(Chiamate("ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT").Single(), "@UNIVOCO"))
+        Assert.Equal({"Errore nell'esportazione delle dati, contattare l'assistenza."}, messaggi.ToArray())
+        Dim posta As String = File.ReadAllText(Path.Combine(_dati, "smtp.jsonl"))
+        Assert.Contains("sede@negozio.it", posta)
+        Assert.Contains("Esportazione Vendite e Consumo composti dello shop 001 non riuscita.", posta)
+        Assert.Equal("""001""", Valore(Chiamate("ZALVONOR_SP_EXPORT_BASE").Last(), "@KEYAZ"))
+        Assert.Equal("42", Valore(Chiamate("ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT").Last(), "@UNIVOCO"))
         Dim esportato As String = Directory.GetFiles(cartelle(2)).Single()
         Assert.Matches("V_001_\d{4}_\d\d_\d\d_\d{9}\.CSV$", esportato)
         Assert.Equal({riga}, File.ReadAllLines(esportato))

@@ -77,7 +77,7 @@ Public Class Docs4Tests
             {"CODICECONDIZIONEPAGAMENTO", """TP02"""}, {"CODICEMODALITAPAGAMENTO", """MP01"""}}
         Dim bit As String() = {"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE", "INORDINE", "NONINAUTOMATICO"}
         Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c), If(bit.Contains(c), "false", """"""))))
-        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
+        Return Tabella(String.Join("|", colonne), riga)
     End Function
 
     ''' <summary>
@@ -95,12 +95,10 @@ Public Class Docs4Tests
             "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Divisa>EUR</Divisa><Data>2024-05-31</Data><Numero>15/A</Numero>" &
             "<ImportoTotaleDocumento>24.40</ImportoTotaleDocumento></DatiGeneraliDocumento></DatiGenerali></FatturaElettronicaBody></p:FatturaElettronica>"
         AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
-                    "SP_ADE_STORICO_SELECT", "{""results"":[{""columns"":[""ESITO"",""BLOCCATO:bit"",""NUMERO"",""DATA_DOCUMENTO:datetime"",""TOTALE:decimal(10,2)"",""TIPO_DOCUMENTO""," &
-                    """TRASMISSIONE"",""CLIENTE"",""ESERCENTE"",""NOMEFILE"",""DATA_CREAZIONE:datetime"",""INVIATO:bit"",""TIPO_INVIO"",""DATA_INVIO:datetime"",""INVIATO_BCC:bit""," &
-                    """ELIMINAZIONE_MANUALE:bit"",""DATA_ELIMINAZIONE:datetime"",""UNIVOCO""],""rows"":[" &
-                    "[""SCARTATO"",false,""15/A"",""2024-05-31 00:00:00"",24.40,""TD01"",""FPR12"",""ROSSI SPA"",""BAR CENTRALE SRL"",""IT01234567890_00042.xml"",""2024-05-31 18:30:00"",true,""HO"",""2024-05-31 19:00:00"",false,false,null,""UNI0000000000001""]]}]}",
-                    "SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO", "{""results"":[{""columns"":[""CODCLIENTE"",""CODESERCENTE"",""PROGRESSIVO_INVIO"",""DOC_XML"",""UNIVOCO"",""NOMEFILE"",""ELIMINAZIONE_MANUALE:bit""],""rows"":[" &
-                    "[""CLI001"",""E01             "",""00042"",""" & vecchio.Replace("""", "\""") & """,""UNI0000000000001"",""IT01234567890_00042.xml"",false]]}]}",
+                    "SP_ADE_STORICO_SELECT", Tabella("ESITO|BLOCCATO:bit|NUMERO|DATA_DOCUMENTO:datetime|TOTALE:decimal(10,2)|TIPO_DOCUMENTO|TRASMISSIONE|CLIENTE|ESERCENTE|NOMEFILE|DATA_CREAZIONE:datetime|INVIATO:bit|TIPO_INVIO|DATA_INVIO:datetime|INVIATO_BCC:bit|ELIMINAZIONE_MANUALE:bit|DATA_ELIMINAZIONE:datetime|UNIVOCO",
+                                                     """SCARTATO"",false,""15/A"",""2024-05-31 00:00:00"",24.40,""TD01"",""FPR12"",""ROSSI SPA"",""BAR CENTRALE SRL"",""IT01234567890_00042.xml"",""2024-05-31 18:30:00"",true,""HO"",""2024-05-31 19:00:00"",false,false,null,""UNI0000000000001"""),
+                    "SP_ADE_SELECT_INFO_FILE_BY_UNIVOCO", Tabella("CODCLIENTE|CODESERCENTE|PROGRESSIVO_INVIO|DOC_XML|UNIVOCO|NOMEFILE|ELIMINAZIONE_MANUALE:bit",
+                                                                  """CLI001"",""E01             "",""00042"",""" & vecchio.Replace("""", "\""") & """,""UNI0000000000001"",""IT01234567890_00042.xml"",false"),
                     "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
                     "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
                     "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
@@ -178,13 +176,12 @@ Public Class Docs4Tests
                     "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
                     "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
                     "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
-                    "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""],[27,""10%""]]}]}",
+                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%""", "27,""10%"""),
                     "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
                     "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
                     "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_CONTO", "{""results"":[{""columns"":[""ALIQUOTAIVA"",""NATURA_IVA"",""IMPONIBILEIMPORTO"",""IMPOSTA"",""ARROTONDAMENTO"",""ESIGIBILITA"",""RIF_NORMATIVO""]," &
                         """rows"":[[""22.00"","""",""20.00"",""4.40"",""0.00"",""I"",""""]]}],""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}",
-                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO", "{""results"":[{""columns"":[""NUMEROLINEA"",""DESCRIZIONE"",""QUANTITA"",""PREZZOUNITARIO"",""VALSCMAG"",""PREZZOTOTALE"",""ALIQIVA"",""NATURA_IVA""]," &
-                        """rows"":[[""1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"",""""]]}]}",
+                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA", """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""""),
                     "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":false}}",
                     "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
                     "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}",

@@ -19,11 +19,6 @@ Public Class EventsTests
         MyBase.Dispose()
     End Sub
 
-    ''' <summary>A click on a control that has no PerformClick (a label), as the mouse raises it.</summary>
-    Private Shared Sub Clic(ByVal controllo As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controllo, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>
     ''' A062 in the running program (issue 10 item 6), started behind the licence check as
     ''' A010AzzurraTests starts it: ANAGRAFICHE, its secondary registries (A10) and D03 open the
@@ -37,14 +32,12 @@ Public Class EventsTests
         Dim d03Spento As Boolean, d03Riacceso As Boolean, avvisi As Integer
         Dim messaggi As List(Of String) = Programma(
             Function(principale, passo)
-                Dim valute As A062_Valute = Application.OpenForms.OfType(Of A062_Valute)().FirstOrDefault()
+                Dim valute As A062_Valute = Schermo(Of A062_Valute)()
                 Select Case passo
                     Case 1
                         ' those of the main window's start are not this job's
                         avvisi = _messaggi.Count
-                        Clic(principale._pbp_X01)
-                        Clic(principale._pbp_S10)
-                        Clic(principale._pbp_S03)
+                        Percorso(principale, A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, "D03")
                     Case 2
                         d03Spento = Not principale(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, A010_Principale.PulsantiPanDin.Pulsante_03)
                         valute._txtDivisa.Text = "DOLLARO USA"
@@ -82,9 +75,8 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub OrdiniRicevuti_QuantitaEvasa_SalvataORipristinata()
-        AvviaServer("SP_MULTIAZ_SELECT_ORDINI_FOR_PERIFERICO", "{""results"":[{""columns"":[""IDRIGA:bigint"",""CODICE"",""DENOMINAZIONE"",""CODUNITA"",""QTARICHIESTA:decimal(18,9)""," &
-                    """QTAEVASA:decimal(18,9)"",""QTADAEVADERE:decimal(18,9)"",""GIACENZA:decimal(18,9)"",""UPDATED:bit""],""rows"":[" &
-                    "[101,""A001"",""ACQUA"",""PZ"",10,6,4,50,false],[102,""A002"",""PANE"",""PZ"",5,0,5,20,false]]}]}",
+        AvviaServer("SP_MULTIAZ_SELECT_ORDINI_FOR_PERIFERICO", Tabella("IDRIGA:bigint|CODICE|DENOMINAZIONE|CODUNITA|QTARICHIESTA:decimal(18,9)|QTAEVASA:decimal(18,9)|QTADAEVADERE:decimal(18,9)|GIACENZA:decimal(18,9)|UPDATED:bit",
+                                                               "101,""A001"",""ACQUA"",""PZ"",10,6,4,50,false", "102,""A002"",""PANE"",""PZ"",5,0,5,20,false"),
                     "SP_MULTIAZ_UPDATE_ORDINI_RICEVUTI_DA_CENTRALE", "{""output"":{""@esito"":true}}")
         Dim dopo As New List(Of Object)
         Dim messaggi As List(Of String) = Esegui(
@@ -136,8 +128,8 @@ Public Class EventsTests
             Dim messaggi = Esegui(Sub()
                                       Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
                                           form.Show()
-                                          Clic(form._lbl_02000_MIN)
-                                          Clic(form._lbl_00050_MIN)
+                                          Evento(form._lbl_02000_MIN, "OnClick", EventArgs.Empty)
+                                          Evento(form._lbl_00050_MIN, "OnClick", EventArgs.Empty)
                                           minimi.AddRange({form._lbl_02000_MAX.Text, form._lbl_02000_MIN.Text, form._lbl_00002_MIN.Text, form._lbl_00200_MIN.Text})
                                           eventi = form._lsbTEST.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
                                           form.Close()
@@ -191,9 +183,9 @@ Public Class EventsTests
                         Using dialogo As New B040_DispositivoAzzurra(principale, Nothing, 0D, 0D)
                             dialogo.Show()
                             dialogo._rdbAREA_2.Checked = True
-                            Clic(dialogo._lblValidaDal)
+                            Evento(dialogo._lblValidaDal, "OnClick", EventArgs.Empty)
                             date_.AddRange({dialogo._lblValidaDal.Text, dialogo._lblFinoAl.Text})
-                            Clic(dialogo._lblFinoAl)
+                            Evento(dialogo._lblFinoAl, "OnClick", EventArgs.Empty)
                             date_.AddRange({dialogo._lblValidaDal.Text, dialogo._lblFinoAl.Text})
                             dialogo._btnScriviArea.PerformClick()
                         End Using

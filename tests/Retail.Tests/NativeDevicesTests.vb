@@ -45,6 +45,39 @@ Public Class NativeDevicesTests
     End Sub
 
     ''' <summary>
+    ''' A withdrawal from the running program: with SafePay on (started by the login) the main
+    ''' window's cash button opens B041, whose withdrawal opens B042 with the safe's pieces; two
+    ''' 5 euro notes taken there are paid out by the safe as those pieces.
+    ''' </summary>
+    <Fact>
+    Public Sub SafePay_PrelievoDaB042()
+        Dim registro As String = LogDelloStandIn("CCC_STANDIN_LOG")
+        Dim scelti As String = ""
+        Dim messaggi = Programma(
+            Function(principale, n)
+                Chiama(principale, "_pbp_X12_ClickPlus", principale._pbp_X12, EventArgs.Empty, False)
+                Return False
+            End Function,
+            Sub(f)
+                If TypeOf f Is B041_DispositivoSafePay Then
+                    CType(f, B041_DispositivoSafePay)._btnPRELIEVOSafePay.PerformClick()
+                    f.Close()
+                ElseIf TypeOf f Is B042_DispositivoSafePayChange Then
+                    Dim b042 = CType(f, B042_DispositivoSafePayChange)
+                    b042._btnADD_5E.PerformClick()
+                    b042._btnADD_5E.PerformClick()
+                    scelti = b042._lbl_5E.Text
+                    b042._btnEmetti.PerformClick()
+                End If
+            End Sub, impostazioni:={"//SafePay_state", "True"})
+        Libreria_Impostazioni._VG_SafePay_state = False
+        Assert.Equal({"Emissione riuscita"}, messaggi)
+        Assert.Equal("x2", scelti)
+        ' a withdrawal (type 2) of the pieces chosen
+        Assert.Contains("CCC_Dispense type 2 mode 0 500:2 -> 0 1000 paid: ", File.ReadAllText(registro))
+    End Sub
+
+    ''' <summary>
     ''' A VeriFone card payment of 12.50 on the terminal at 127.0.0.1: the amount in cents and the
     ''' terminal id reach it, the approval comes back as "OK" and its ticket as lines.
     ''' </summary>
@@ -69,7 +102,8 @@ Public Class NativeDevicesTests
     ''' A receipt printed through Plancia, as the bill's close prints it, on a workstation whose
     ''' printer is a CUSTOM KUBE F on COM3: the link is opened with the port's settings, each
     ''' article and the cash payment are written as the printer's commands, then the end of the
-    ''' receipt, the cut and the drawer, and the link is closed.
+    ''' receipt, the cut and the drawer, and the link is closed; the next receipt's number is then
+    ''' read from the printer.
     ''' </summary>
     <Fact>
     Public Sub KubeF_ScontrinoStampatoDaPlancia()
@@ -94,6 +128,11 @@ Public Class NativeDevicesTests
         Dim fine As Integer = Array.IndexOf(righe, "VbCEFWrite 3011 -> 0")
         Assert.True(fine > 0)
         Assert.Equal("VbCEFClose -> 0", righe.Last())
+
+        ' the next receipt's number: the printer's count as it answers "1004" ("0" and four digits), plus one
+        Dim numero As String = Plancia._NProssimoScontrino(tabella)
+        Dim conto As String = Text.RegularExpressions.Regex.Match(File.ReadAllText(registro), "VbCEFRead -> 0 ""0(\d{4})"" \(5 bytes").Groups(1).Value
+        Assert.Equal((CInt(conto) + 1).ToString(), numero)
     End Sub
 
     ''' <summary>

@@ -326,4 +326,275 @@ Public Class OrdiniTests
         Assert.Equal("true", Valore(legame, "@docCollegato"))
     End Sub
 
+    ''' <summary>
+    ''' Job 15, operations on orders (A191, from A190's operations button): the deleted order
+    ''' clicked in its list is restored after the confirmation, by its code.
+    ''' </summary>
+    <Fact>
+    Public Sub OperazioniOrdini_RipristinoOrdineEliminato()
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_ORDINI_ELIMINATI", "{""results"":[{""columns"":[""CODORDINE"",""numero:bigint"",""data"",""fornitore""],""rows"":[[""ORD0000000000009"",9,""01/12/2026"",""PANIFICIO""]]}]}",
+                    "SP_NEW_ORDINI_RIPRISTINA_ORDINE_ELIMINATO", "{""output"":{""@msg"":""Ordine Ripristinato""}}")
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
+                      Aperta(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A191_New_Ordini_Operazioni Then
+                          Dim a191 As A191_New_Ordini_Operazioni = CType(f, A191_New_Ordini_Operazioni)
+                          a191.TabControl1.SelectedTab = a191.TabPage1
+                          a191._dgv_listaNumeri.CurrentCell = a191._dgv_listaNumeri.Rows(0).Cells("numero")
+                          Chiama(a191, "_dgv_listaNumeri_CellMouseClick", a191._dgv_listaNumeri, New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                          a191._bn_RipristinaOrdineEliminato.PerformClick()
+                          a191._bn_esci.PerformClick()
+                      End If
+                  End Sub)
+        Assert.Equal({"Ripristinare L'ordine n° 9 ?" & vbCrLf & "(Attenzione verranno ripristinate anche eventuali righe eliminate singolarmente in Precedenza.)", "Ordine Ripristinato"}, _messaggi.ToArray())
+        Assert.Equal("""ORD0000000000009""", Valore(Chiamate("SP_NEW_ORDINI_RIPRISTINA_ORDINE_ELIMINATO").Single(), "@codOrdine"))
+    End Sub
+
+    ''' <summary>The supplier's record and its town as SP_SELECT_FULL_FORNITORE_FROM_CODICE and its look-ups give them.</summary>
+    Private Shared ReadOnly Fornitore As String() = {
+        "SP_SELECT_FULL_FORNITORE_FROM_CODICE", "{""results"":[{""columns"":[" & String.Join(",", "DENOMINAZIONE VIA CODICECOMUNE TELEFONO CODICEPAGAMENTO FAX NUMEROCELLULARE INDIRIZZOMAIL CODICEFISCALE PIVA NOMEBREVE COGNOME NOME IBAN IBANDESC WEB".Split(" "c).Select(Function(c) """" & c & """")) &
+            "],""rows"":[[""PANIFICIO SRL"",""VIA ROMA 1"",""F205"","""","""","""","""","""","""",""01234567890"","""","""","""","""","""",""""]]}]}",
+        "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+        "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MI""}}",
+        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""""}}"}
+
+    ''' <summary>A190's new order for PANIFICIO with one line (A199's set-up), then the steps given on it.</summary>
+    Private Sub NuovoOrdine(ByVal azione As Action(Of A190_New_Ordini), ByVal altre As Action(Of Form), Optional ByVal rapporti As List(Of String) = Nothing,
+                            Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing, Optional ByVal impostazioni As String() = Nothing)
+        ScriviRisposte("SP_NEW_ORDINI_SELECT_RIGHE_ORDINE", "{""results"":[{""columns"":[""id:bigint"",""codProdotto"",""codProdottoFornitore"",""descrizione"",""qta:decimal(18,9)"",""prezzo:decimal(18,9)"",""automatico:bit"",""modificato:bit""]," &
+                           """rows"":[[7,""A001"",""B77"",""PANE 1KG"",6,1.50,false,false]]}],""output"":{""@totaleOrdine"":9,""@totaleRighe"":1,""@totaleKG"":0,""@totaleOrdineVendita"":0,""@infoDoc"":""""}}",
+                       "SP_NEW_ORDINI_ABILITA_IMPORTEXPORT", "{""output"":{""@esito"":false}}")
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
+                      Dim a190 As A190_New_Ordini = Aperta(Of A190_New_Ordini)()
+                      a190._dgv_fornitori.CurrentCell = a190._dgv_fornitori.Rows(1).Cells("CODFORNITORE")
+                      Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_fornitori, New DataGridViewCellMouseEventArgs(0, 1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                      a190._bn_nuovoOrdine.PerformClick()
+                      azione(a190)
+                      Return False
+                  End Function, altre, rapporti:=rapporti, risposta:=risposta, impostazioni:=impostazioni)
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, an order's info (A192, from A190's info button on the new order) shows its VAT
+    ''' totals and prints the supplier's order; its notes (A193, from A192's notes button) keep the
+    ''' supplier's document number and the notes typed, saved on the way out.
+    ''' </summary>
+    <Fact>
+    Public Sub InfoOrdine_StampaENote()
+        AvviaOrdini(Fornitore.Concat({
+                    "SP_NEW_ORDINI_SELECT_INFO_ORDINE", "{""results"":[{""columns"":[""DENOMINAZIONE"",""IMPONIBILE"",""IVA"",""LORDO""],""rows"":[[""IVA 4%"",""9,00"",""0,36"",""9,36""]]}]," &
+                        """output"":{""@totaleImponibiliNOscontati"":""9,00"",""@totaleRighe"":""1"",""@numeroPezzi"":""6"",""@numeroConf"":""0"",""@descrPagamento"":"""",""@totaleImponibiliScontati"":""9,00""," &
+                        """@totaleAliquote"":""0,36"",""@totaleLordiAcquistoScontati"":""9,36"",""@totaleLordiAcquistoScontatiArrot"":""9,36"",""@totaliVendita"":""0"",""@valoreSconto"":""0"",""@aliquotaSconto"":""0""}}",
+                    "SP_NEW_ORDINI_SELECT_INFO3_ORDINE", "{""output"":{""@totKg"":0,""@totConf"":0}}",
+                    "SP_NEW_ORDINI_SELECT_NOTE_ORDINE", "{""output"":{""@CAUSALE"":"""",""@DENCAUSALE"":""""}}",
+                    "SP_NEW_ORDINI_SEGNALA_VALORI_ZERO", "{""output"":{""@result"":false}}",
+                    "SP_NEW_ORDINI_GET_CORPO_FOR_REPORT", "{""results"":[{""columns"":[""CODPRODOTTO"",""DESCRIZIONE"",""QTA:decimal(18,9)""],""rows"":[[""B77"",""PANE 1KG"",6]]}]," &
+                        """output"":{""@destinazioneMerce"":"""",""@tipoPagamento"":"""",""@rifDoc"":"""",""@tipoDoc"":"""",""@dataDoc"":"""",""@note"":""CONSEGNA MATTINO"",""@totVendita"":""0""}}"}).ToArray())
+        Dim rapporti As New List(Of String), aliquota As String = Nothing
+        NuovoOrdine(Sub(a190) a190._bn_info.PerformClick(),
+                    Sub(f)
+                        If TypeOf f Is A192_New_Ordini_Info_Ordini Then
+                            Dim a192 As A192_New_Ordini_Info_Ordini = CType(f, A192_New_Ordini_Info_Ordini)
+                            aliquota = CStr(a192._dgv_Dettaglio.Rows(0).Cells("IVA").Value)
+                            a192._bn_Ordine_generico.PerformClick()
+                            a192._bn_Note.PerformClick()
+                            a192._bn_esci.PerformClick()
+                        ElseIf TypeOf f Is A193_New_Ordini_Note Then
+                            Dim a193 As A193_New_Ordini_Note = CType(f, A193_New_Ordini_Note)
+                            a193._txtnDdt.Text = "DDT 55"
+                            a193._cmb_tipoDoc.SelectedIndex = 1
+                            a193._txtNotes.Text = "CONSEGNA MATTINO"
+                            a193._bn_esci.PerformClick()
+                        End If
+                    End Sub, rapporti)
+        Assert.Empty(_messaggi)
+        Assert.Equal("0,36", aliquota)
+        Assert.Contains("IntestatarioR1=PANIFICIO SRL", rapporti)
+        Assert.Contains("NumeroDocumento=12", rapporti)
+        Assert.Contains("TotaleDocumento=9,36", rapporti)
+        Assert.Equal("""ORD0000000000012""", Valore(Chiamate("SP_NEW_ORDINI_GET_CORPO_FOR_REPORT").Single(), "@codOrdine"))
+        Dim note As String = Chiamate("SP_NEW_ORDINI_INSERT_NOTE_ORDINE").Single()
+        Assert.Equal("""ORD0000000000012""", Valore(note, "@codOrdine"))
+        Assert.Equal("""DDT 55""", Valore(note, "@nddt"))
+        Assert.Equal("1", Valore(note, "@tipoDoc"))
+        Assert.Equal("""CONSEGNA MATTINO""", Valore(note, "@note"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, a new product from the order (A196, from A190's barcode field when the barcode is
+    ''' not in the register and its creation is confirmed): 'Inserisci' with no category is
+    ''' refused; with the category, units, name and price picked it creates the product for the
+    ''' supplier with the barcode, and A190 adds it to the new order at that price.
+    ''' </summary>
+    <Fact>
+    Public Sub NuovoProdottoDaOrdine_CreatoEAggiunto()
+        AvviaOrdini("SP_NEW_ORDINI_INSERT_PRODOTTO_BY_BARCODE", "{""output"":{""@idriga"":-1,""@qtaGiaPresente"":0,""@prezzoVendita"":0,""@prezzo"":0,""@isPresent"":0,""@scontoAssoluto"":0,""@scontoPerc"":0}}",
+                    "SP_NEW_ORDINI_INSERT_PRODOTTO_ONFLY_RECUPERO_VALORI", "{""output"":{""@categoria"":"""",""@peso"":0,""@agio"":0,""@tabacchi"":false,""@codcategoria"":"""",""@TIPOAGIO"":0}}",
+                    "SP_NEW_ORDINI_SELECT_CATEGORIE", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CAT01"",""PANETTERIA""]]}]}",
+                    "SP_NEW_ORDINI_SELECT_UDM_FOR_RIGHE_ORDINE", "{""results"":[{""columns"":[""ID:tinyint"",""VALORE""],""rows"":[[1,""PZ""]]}]}",
+                    "SP_NEW_ORDINI_INSERT_PRODOTTO_ONFLY", "{""output"":{""@esito"":1,""@msg"":"""",""@codProdotto"":""A050"",""@codartfornitoreOUT"":""B90""}}",
+                    "SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE", "{""output"":{""@idriga"":8,""@prezzoVendita"":0,""@qtaGiaPresente"":0,""@isPresent"":0,""@scontoAssoluto"":0,""@scontoPerc"":0,""@prezzoAcq"":1.2}}")
+        NuovoOrdine(Sub(a190)
+                        a190._txt_barcode.Text = "8000000000011"
+                        Evento(a190._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    End Sub,
+                    Sub(f)
+                        If TypeOf f Is A196_New_Ordini_Insert_Anagrafica_Prodotto Then
+                            Dim a196 As A196_New_Ordini_Insert_Anagrafica_Prodotto = CType(f, A196_New_Ordini_Insert_Anagrafica_Prodotto)
+                            a196._bnInserisci.PerformClick()
+                            For Each combo As ComboBox In {a196._cmb_Categoria, a196._cmb_uma, a196._cmb_umr}
+                                Evento(combo, "OnDropDown", EventArgs.Empty)
+                                combo.SelectedIndex = 0
+                            Next
+                            a196._txt_descrizione.Text = "PANE INTEGRALE"
+                            a196._txt_przacq.Text = "1,20"
+                            a196._bnInserisci.PerformClick()
+                        End If
+                    End Sub)
+        Assert.Equal({"Prodotto NON presente nell'anagrafica, Crearlo ?", "Selezionare la Categoria!"}, _messaggi.ToArray())
+        Dim prodotto As String = Chiamate("SP_NEW_ORDINI_INSERT_PRODOTTO_ONFLY").Single()
+        Assert.Equal("""F002""", Valore(prodotto, "@codFornitore"))
+        Assert.Equal("""CAT01""", Valore(prodotto, "@CodCategoria"))
+        Assert.Equal("""8000000000011§""", Valore(prodotto, "@barcode"))
+        Assert.Equal("""PANE INTEGRALE""", Valore(prodotto, "@descrizione"))
+        Assert.Equal("1", Valore(prodotto, "@uma"))
+        Dim riga As String = Chiamate("SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE").Single()
+        Assert.Equal("""ORD0000000000012""", Valore(riga, "@codOrdine"))
+        Assert.Equal("""A050""", Valore(riga, "@codiceProdotto"))
+        Assert.Equal("1.200000000", Valore(riga, "@prezzo"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, a barcode tied to a product already in the register (A201_New_Ordini_AssociaBarcode,
+    ''' from A190's barcode field when the barcode is unknown, its creation declined and the
+    ''' association confirmed): the product found by its name and clicked gets the barcode, and A190
+    ''' adds it to the new order at its purchase price.
+    ''' </summary>
+    <Fact>
+    Public Sub AssociaBarcode_ProdottoEsistente()
+        AvviaOrdini("SP_NEW_ORDINI_INSERT_PRODOTTO_BY_BARCODE", "{""output"":{""@idriga"":-1,""@qtaGiaPresente"":0,""@prezzoVendita"":0,""@prezzo"":0,""@isPresent"":0,""@scontoAssoluto"":0,""@scontoPerc"":0}}",
+                    "SP_NEW_ORDINI_SELECT_PRODOTTO_BYPREFISSO", "{""results"":[{""columns"":[""CODICE"",""CODICEFORNITORE"",""NOMEFORNITORE"",""PREZZO:decimal(18,9)"",""DESCRIZIONE"",""GIACENZA"",""ORDGENERALE"",""VANTAGGIOSO:int""]," &
+                        """rows"":[[""A001"",""B77"",""PANIFICIO"",1.5,""PANE 1KG"",""4"",""0"",0]]}]}",
+                    "SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE", "{""output"":{""@idriga"":8,""@prezzoVendita"":0,""@qtaGiaPresente"":0,""@isPresent"":0,""@scontoAssoluto"":0,""@scontoPerc"":0,""@prezzoAcq"":1.5}}")
+        NuovoOrdine(Sub(a190)
+                        a190._txt_barcode.Text = "8000000000011"
+                        Evento(a190._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    End Sub,
+                    Sub(f)
+                        If TypeOf f Is A201_New_Ordini_AssociaBarcode Then
+                            Dim a201 As A201_New_Ordini_AssociaBarcode = CType(f, A201_New_Ordini_AssociaBarcode)
+                            a201._txt_descrizione.Text = "PANE"
+                            Evento(a201._txt_descrizione, "OnKeyUp", New KeyEventArgs(Keys.E))
+                            a201._dgv_ListaXDescrizione.CurrentCell = a201._dgv_ListaXDescrizione.Rows(0).Cells("DESCRIZIONE")
+                            Evento(a201._dgv_ListaXDescrizione, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(0, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                        End If
+                    End Sub, risposta:=Function(testo) If(testo.StartsWith("Prodotto NON presente"), DialogResult.Cancel, CType(Nothing, DialogResult?)))
+        Assert.Equal({"Prodotto NON presente nell'anagrafica, Crearlo ?", "Associare Barcode a Prodotto Esistente?"}, _messaggi.ToArray())
+        Assert.Equal("2", Valore(Chiamate("SP_NEW_ORDINI_SELECT_PRODOTTO_BYPREFISSO").Single(), "@modalita"))
+        Dim barcode As String = Chiamate("SP_INSERT_BARCODES").Single()
+        Assert.Equal("""A001""", Valore(barcode, "@codArticolo"))
+        Assert.Equal("""8000000000011""", Valore(barcode, "@barcode"))
+        Dim riga As String = Chiamate("SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE").Single()
+        Assert.Equal("""A001""", Valore(riga, "@codiceProdotto"))
+        Assert.Equal("""B77""", Valore(riga, "@codiceArtfornProdotto"))
+        Assert.Equal("1.500000000", Valore(riga, "@prezzo"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, the Easy check of an order's arrival (A198, from A190's Easy button, shown for an
+    ''' order on its way, clicked in A190's order list): its containers (A203, from A198's containers button) register the box typed with
+    ''' its quantities; the barcode then scanned in automatic mode adds 1 to its order line's
+    ''' arrived quantity and to the box, and the line is found again in the reloaded grid.
+    ''' </summary>
+    <Fact>
+    Public Sub ControlloEasy_ScatolaEBarcode()
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_TIPO_ORDINE@codOrdine=ORD0000000000011", "{""results"":[{""columns"":[""ID:tinyint"",""TIPO""],""rows"":[[2,""IN ARRIVO""]]}],""output"":{""@default"":2}}",
+                    "SP_NEW_ORDINI_SELECT_NUMERO_ORDINE_BY_FORNITORE", "{""results"":[{""columns"":[""CODORDINE"",""CODFORNITORE"",""NUMEROORDINE:int""],""rows"":[[""ORD0000000000011"",""F002"",11]]}]}",
+                    "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE_FOR_EASY_CONTROL", "{""results"":[{""columns"":[""id:bigint"",""codProdottoFornitore"",""descrizione"",""qtaRic:decimal(18,9)"",""qtaArr:decimal(18,9)"",""differenza:decimal(18,9)"",""modificato:bit""]," &
+                        """rows"":[[7,""B77"",""PANE 1KG"",6,1,-5,true]]}],""output"":{""@totaleOrdine"":9,""@totaleRighe"":1,""@denFornitore"":""PANIFICIO"",""@codClienteOUT"":"""",""@denCliente"":"""",""@totaleKG"":0,""@totaleOrdineVendita"":0}}",
+                    "SP_NEW_ORDINI_SELECT_CONTENITORE", "{""output"":{""@qtaArt"":10,""@qtaConf"":2,""@qtaArtSum"":10,""@qtaConfSum"":2}}",
+                    "SP_NEW_ORDINI_SELECT_SIT_CONTENITORE", "{""output"":{""@msg"":"""",""@qtaTOT"":0,""@qtaConfTOT"":0,""@tipo"":0}}",
+                    "SP_NEW_ORDINI_SELECT_PRODOTTO_FOR_EASY_CONTROL", "{""output"":{""@idResult"":7,""@qtainConf"":1}}",
+                    "SP_NEW_ORDINI_UPDATE_RIGA_ORDINE_FOR_EASY_CONTROL", "{""output"":{""@qtamodificataOUT"":1,""@msg"":"""",""@totaleOrdine"":9,""@totaleRighe"":1,""@conf"":0,""@kg"":0,""@totaleKG"":0,""@totaleOrdineVendita"":0}}",
+                    "SP_NEW_ORDINI_UPDATE_RIGA_ORDINE_GEST_CONTENITORI", "{""output"":{""@msg"":"""",""@qtamodificataOUT"":1,""@codProdotto"":""A001""}}")
+        Dim riga As Integer = -1
+        NuovoOrdine(Sub(a190)
+                        a190._dgv_numero.CurrentCell = a190._dgv_numero.Rows(0).Cells("NUMEROORDINE")
+                        Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_numero, New DataGridViewCellMouseEventArgs(a190._dgv_numero.CurrentCell.ColumnIndex, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                        a190._bn_easy_control.PerformClick()
+                    End Sub,
+                    Sub(f)
+                        If TypeOf f Is A198_New_Ordini_Controllo_Easy Then
+                            Dim a198 As A198_New_Ordini_Controllo_Easy = CType(f, A198_New_Ordini_Controllo_Easy)
+                            a198._bn_conteggioPassaggi.PerformClick()
+                            a198._txt_barcode.Text = "8000000000011"
+                            Evento(a198._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                            riga = a198._dgv_righe.CurrentCell.RowIndex
+                            a198._bnEsci.PerformClick()
+                        ElseIf TypeOf f Is A203_New_Ordini_Controllo_Easy_Scatole Then
+                            Dim a203 As A203_New_Ordini_Controllo_Easy_Scatole = CType(f, A203_New_Ordini_Controllo_Easy_Scatole)
+                            a203._txt_codicescatola.Text = "SC01"
+                            a203._txt_qtArt.Text = "10"
+                            a203._txt_qtaConf.Text = "2"
+                            a203._bnInserisci.PerformClick()
+                        End If
+                    End Sub)
+        Assert.Empty(_messaggi)
+        Dim scatola As String = Chiamate("SP_NEW_ORDINI_INSERT_ANAGRAFICA_CONTENITORI").Single()
+        Assert.Equal("""ORD0000000000011""", Valore(scatola, "@codOrdine"))
+        Assert.Equal("""SC01""", Valore(scatola, "@codContenitore"))
+        Assert.Equal("10.000000000", Valore(scatola, "@qtaContenitoreArt"))
+        Assert.Equal("""8000000000011""", Valore(Chiamate("SP_NEW_ORDINI_SELECT_PRODOTTO_FOR_EASY_CONTROL").Single(), "@barCode"))
+        Dim arrivo As String = Chiamate("SP_NEW_ORDINI_UPDATE_RIGA_ORDINE_FOR_EASY_CONTROL").Single()
+        Assert.Equal("7", Valore(arrivo, "@idRiga"))
+        Assert.Equal("1.000000000", Valore(arrivo, "@qtamodificata"))
+        Dim contenitore As String = Chiamate("SP_NEW_ORDINI_UPDATE_RIGA_ORDINE_GEST_CONTENITORI").Single()
+        Assert.Equal("""SC01""", Valore(contenitore, "@codContenitore"))
+        Assert.Equal("7", Valore(contenitore, "@idRiga"))
+        Assert.Equal(0, riga)
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, old orders (A200, from A190's old-orders button, shown with its setting on): the
+    ''' old order in preparation clicked is imported as a new order for its supplier, its lines
+    ''' staged and brought in, in one committed transaction.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniVecchi_Importazione()
+        AvviaOrdini("SP_NEW_ORDINI_ORDINI_OLD_SELECT_LISTA", "{""results"":[{""columns"":[""NUMEROORDINE:int"",""DENOMINAZIONEFORNITORE"",""DATA:datetime"",""CODORDINE"",""CODFORNITORE""]," &
+                        """rows"":[[5,""PANIFICIO"",""2026-12-01 10:30:00"",""OLD0000000000005"",""F002""]]}]}",
+                    "SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE", "{""results"":[{""columns"":[""CODFORNITORE"",""DENOMINAZIONE"",""QUANTITA:decimal(18,9)"",""UNITA"",""DENCLIENTE"",""CLIENTE"",""CODARTICOLO""]," &
+                        """rows"":[[""B77"",""PANE 1KG"",6,""PZ"","""","""",""A001""]]}]}")
+        NuovoOrdine(Sub(a190) a190._btn_ordini_old.PerformClick(),
+                    Sub(f)
+                        If TypeOf f Is A200_New_Ordini_OrdiniOld Then
+                            Dim a200 As A200_New_Ordini_OrdiniOld = CType(f, A200_New_Ordini_OrdiniOld)
+                            a200._bn_Compilazione.PerformClick()
+                            a200._dgv_Lista.CurrentCell = a200._dgv_Lista.Rows(0).Cells("NUMEROORDINE")
+                            Chiama(a200, "_dgv_Lista_CellMouseUp", a200._dgv_Lista, New DataGridViewCellMouseEventArgs(0, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                            a200._bn_importOrdine.PerformClick()
+                            a200._bnEsci.PerformClick()
+                        End If
+                    End Sub, impostazioni:={"//NEW_ORDINI_I_Ordini_Old_visible", "SI"})
+        Assert.Equal({"Importazione Ordine Effettuata!"}, _messaggi.ToArray())
+        Assert.Equal("""OLD0000000000005""", Valore(Chiamate("SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE").Last(), "@codOrdine"))
+        Dim ordine As String = Chiamate("SP_NEW_ORDINI_INSERT_ORDINE").Last()
+        Assert.Equal("""F002""", Valore(ordine, "@codFornitore"))
+        Assert.Equal("1", Valore(ordine, "@tipoOrdine"))
+        Dim riga As String = Chiamate("SP_NEW_ORDINI_POPOLA_TABELLA_FOR_IMPORT").Single()
+        Assert.Equal("""B77""", Valore(riga, "@codArtFornitore"))
+        Assert.Equal("6.000000000", Valore(riga, "@qta"))
+        Assert.Equal("""ORD0000000000012""", Valore(riga, "@codOrdine"))
+        Dim importazione As String = Chiamate("SP_NEW_ORDINI_IMPORT_INSERT_PRODOTTI_IN_ORDINE").Single()
+        Assert.Equal("""ORD0000000000012""", Valore(importazione, "@codOrdine"))
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(importazione, """tran"":(\d+)").Groups(1).Value
+        Assert.Contains(transazione & ",", ordine)
+        Assert.Contains(transazione & ",", riga)
+        Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+    End Sub
+
 End Class

@@ -12,7 +12,6 @@ Imports Retail
 Public Class PrintsTests
     Inherits Banco
 
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
     Private _stampante As Process
 
     Public Sub New()
@@ -21,7 +20,6 @@ Public Class PrintsTests
     End Sub
 
     Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
         Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
         If _stampante IsNot Nothing Then
             If Not _stampante.HasExited Then _stampante.Kill()
@@ -35,30 +33,14 @@ Public Class PrintsTests
     ''' root whose serverdb names the stand-in, with the settings given (XPath, value).
     ''' </summary>
     Private Sub Avvia(ByVal impostazioni As String(), ParamArray risposte As String())
+        Installa()
         AvviaServer(risposte)
-        Dim install As String = Path.Combine(Radice("003_Retail/install/Configs"), "003_Retail", "install")
-        Dim copia As String = Path.Combine(_dati, "radice")
-        For Each f As String In Directory.GetFiles(install, "*", SearchOption.AllDirectories)
-            Dim relativo As String = f.Substring(install.Length + 1)
-            If relativo.StartsWith("bin") Then Continue For
-            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(copia, relativo)))
-            File.Copy(f, Path.Combine(copia, relativo))
-        Next
-        Dim xml As New SostitutoHandlerXml(Path.Combine(copia, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", New SqlClient.SqlConnectionStringBuilder(GestioneDB.CNS).DataSource)
-        For i As Integer = 0 To impostazioni.Length - 1 Step 2
-            xml.SetValue(impostazioni(i), impostazioni(i + 1))
-        Next
-        Directory.CreateDirectory(Path.Combine(copia, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(copia, "bin", "Retail"))
-        mainModule.CaricaImpostazioni()
+        Imposta(impostazioni)
     End Sub
 
     ''' <summary>Starts stubs/DeviceStandIns "ipp" (the print service, one printer LABEL01) and points libcups at it.</summary>
     Private Sub AvviaStampante()
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        _stampante = Process.Start(New ProcessStartInfo("mono", """" & exe & """ ipp 0 """ & Path.Combine(_dati, "ipp", "journal.jsonl") & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
+        _stampante = AvviaStandInDispositivo("ipp", Path.Combine(_dati, "ipp", "journal.jsonl"))
         Dim riga As String = _stampante.StandardOutput.ReadLine()
         Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
     End Sub
@@ -71,10 +53,9 @@ Public Class PrintsTests
     ''' </summary>
     <Fact>
     Public Sub StatisticaVendite_PeriodoEAziendaAlReportConLeRigheDelloStandIn()
-        Avvia({}, "SP_SELECT_DENOMINAZIONE_AZIENDE", "{""results"":[{""columns"":[""DENOMINAZIONE""],""rows"":[[""BAR CENTRALE""]]}]}",
+        Avvia({}, "SP_SELECT_DENOMINAZIONE_AZIENDE", Tabella("DENOMINAZIONE", """BAR CENTRALE"""),
               "SP_GET_CODAZIENDA_BY_DENOMINAZIONE", "{""output"":{""@codazienda"":""001""}}",
-              "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""QTA:int"",""TOTALE:decimal(10,2)""]," &
-              """rows"":[[""A1"",""CAFFE"",40,44.00],[""A2"",""CORNETTO"",12,14.40]]}]}")
+              "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE", Tabella("CODICE|DESCRIZIONE|QTA:int|TOTALE:decimal(10,2)", """A1"",""CAFFE"",40,44.00", """A2"",""CORNETTO"",12,14.40"))
         Operatore._permessi.STATISTICHE_FILTRO_VENDITE = True
         Operatore._permessi.STATISTICHE_FILTRO_MOVIMENTI = True
         Dim rapporto As Object = Nothing
@@ -106,7 +87,7 @@ Public Class PrintsTests
         Assert.Equal("BAR CENTRALE", parametri("depositoAzienda"))
         Dim righe As DataTable = CType(rapporto.DataSource, DataSet).Tables("SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE")
         Assert.Equal({"CAFFE", "CORNETTO"}, righe.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("DESCRIZIONE"))).ToArray())
-        Assert.True(File.Exists(Path.Combine(_dati, "radice", "Reports", "Effettivi", "Reports", ".pdf")))
+        Assert.True(File.Exists(Path.Combine(_radice, "Reports", "Effettivi", "Reports", ".pdf")))
     End Sub
 
     ''' <summary>
@@ -139,7 +120,7 @@ Public Class PrintsTests
     ''' </summary>
     <Fact>
     Public Sub StatisticaMultiazienda_IlPeriodoDelloSchermoAllaProceduraEAlReport()
-        Avvia({}, "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_MULTIAZ", "{""results"":[{""columns"":[""CODICE"",""QTA:int""],""rows"":[[""A1"",40]]}]}")
+        Avvia({}, "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_MULTIAZ", Tabella("CODICE|QTA:int", """A1"",40"))
         Operatore._permessi.STATISTICHE_FILTRO_VENDITE = True
         Dim rapporti As New List(Of String)
         Esegui(Sub()
@@ -166,7 +147,7 @@ Public Class PrintsTests
     ''' </summary>
     <Fact>
     Public Sub GraficoVending_VenditeDelDistributoreAMSulGrafico()
-        Avvia({}, "SP_VENDING_MACHINES_LIST_MACHINES", "{""results"":[{""columns"":[""DENOMINAZIONE"",""URL"",""TIPO:tinyint"",""CODPOSTAZIONE""],""rows"":[[""AM BAR  "","""",3,""CASSA01""]]}]}")
+        Avvia({}, "SP_VENDING_MACHINES_LIST_MACHINES", Tabella("DENOMINAZIONE|URL|TIPO:tinyint|CODPOSTAZIONE", """AM BAR  "","""",3,""CASSA01"""))
         Dim punti As New List(Of String)
         Dim messaggi As List(Of String) = Esegui(
             Sub()
@@ -175,8 +156,7 @@ Public Class PrintsTests
                 Evento(c002._cmbListMachines, "OnDropDown", EventArgs.Empty)
                 c002._cmbListMachines.SelectedIndex = 0
                 c002._bnEseguiColonna.PerformClick()
-                ScriviRisposte("SP_AM_SELECT_STORED_SELLS", "{""results"":[{""columns"":[""COLONNA"",""QTA:int"",""CODPRODOTTO"",""EAN"",""MAXLEVEL:int""]," &
-                               """rows"":[[""2"",3,""COLA"",""801"",10],[""1"",7,""ACQUA"",""800"",10]]}]}")
+                ScriviRisposte("SP_AM_SELECT_STORED_SELLS", Tabella("COLONNA|QTA:int|CODPRODOTTO|EAN|MAXLEVEL:int", """2"",3,""COLA"",""801"",10", """1"",7,""ACQUA"",""800"",10"))
                 c002._bnEseguiColonna.PerformClick()
                 For Each p In c002.Chart.Series("partePiena").Points
                     punti.Add(p.AxisLabel & "=" & p.YValues(0))

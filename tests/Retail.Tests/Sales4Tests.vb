@@ -30,14 +30,14 @@ Public Class Sales4Tests
 
     ''' <summary>The touch panel's one button (SP_TOUCH_P_SELECT_PULSANTI), at the top left, selling the code.</summary>
     Private Shared Function Pulsante(ByVal codice As String) As String
-        Return "{""results"":[{""columns"":[""X:int"",""Y:int"",""FORMA:tinyint"",""TESTO:nvarchar(100)"",""IMMAGINE:nvarchar(255)"",""CODICE:nvarchar(100)"",""PREZZO:float"",""QUANTITA:float"",""FUTUREUSE:nvarchar(100)""]," &
-               """rows"":[[0,0,0,""" & codice & ""","""",""" & codice & """,0,0,""11""]]}]}"
+        Return Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)|PREZZO:float|QUANTITA:float|FUTUREUSE:nvarchar(100)",
+                       "0,0,0,""" & codice & ""","""",""" & codice & """,0,0,""11""")
     End Function
 
     ''' <summary>An article as SP_GET_ARTICOLO_FOR_SCONTRINO finds it for its code.</summary>
     Private Shared Function Articolo(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
-        Return "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""]," &
-               """rows"":[[""" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false]]}]}"
+        Return Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
+                       """" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false")
     End Function
 
     ''' <summary>The open bill as SP_LEGGI_CONTO returns it, one row (the row the program wrote).</summary>
@@ -115,7 +115,7 @@ Public Class Sales4Tests
         Dim a017 As A017_VenditaLibera = Nothing
         Dim visibile As Boolean
         Dim messaggi As List(Of String) = Programma({
-                "SP_SELECT_ARTICOLI", "{""results"":[{""columns"":[""CODICE:nchar(16)"",""Denominazione:nvarchar(100)""],""rows"":[[""R01"",""REPARTO ALIMENTARI""]]}]}",
+                "SP_SELECT_ARTICOLI", Tabella("CODICE:nchar(16)|Denominazione:nvarchar(100)", """R01"",""REPARTO ALIMENTARI"""),
                 "SP_GET_ARTICOLO_FOR_SCONTRINO", Articolo("R01", "REPARTO ALIMENTARI", "0"),
                 "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
                 "SP_LEGGI_CONTO", Conto("R01", "REPARTO ALIMENTARI", "0")},
@@ -136,18 +136,7 @@ Public Class Sales4Tests
                 End Select
                 Return True
             End Function,
-            Sub(f)
-                If TypeOf f Is Z010_RicercaGeneralizzata AndAlso f.Enabled Then
-                    Dim z010 As Z010_RicercaGeneralizzata = CType(f, Z010_RicercaGeneralizzata)
-                    z010.Enabled = False
-                    Posta(z010, Sub()
-                                    z010.Enabled = True
-                                    z010._bnQuery.PerformClick()
-                                    Dim cella As Drawing.Rectangle = z010._gridData.GetCellBounds(0, 0)
-                                    Evento(z010._gridData, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
-                                End Sub)
-                End If
-            End Sub)
+            SceltaDallaRicerca(0))
 
         Assert.True(visibile)
         Assert.Equal({"Prezzo non valido"}, messaggi.ToArray())
@@ -168,8 +157,7 @@ Public Class Sales4Tests
     Public Sub Tabacchi_SenzaMotoreConfermato_DueUnitaVendute()
         Dim visibile As Boolean, quantita As String = Nothing
         Dim messaggi As List(Of String) = Programma({
-                "SP_TOUCH_P2_SELECT_PULSANTI", "{""results"":[{""columns"":[""X:int"",""Y:int"",""FORMA:tinyint"",""TESTO:nvarchar(100)"",""IMMAGINE:nvarchar(255)"",""CODICE:nvarchar(100)""]," &
-                                           """rows"":[[0,0,0,""MARLBORO"","""",""T001""]]}]}",
+                "SP_TOUCH_P2_SELECT_PULSANTI", Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)", "0,0,0,""MARLBORO"","""",""T001"""),
                 "SP_GET_ARTICOLO_FOR_SCONTRINO", Articolo("T001", "MARLBORO ROSSE", "6.20"),
                 "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
                 "SP_LEGGI_CONTO", Conto("T001", "MARLBORO ROSSE", "6.20")},
@@ -208,8 +196,8 @@ Public Class Sales4Tests
                 "SP_SELECT_PROGID_BOUNDED", "{""output"":{""@progid"":7}}",
                 "SP_INSERT_BOUNDED", "{""output"":{""@codbounded"":""B07""},""rowsAffected"":1}",
                 "SP_INSERT_CONTATOREBOUNDED", "{""rowsAffected"":1}",
-                "SP_SELECT_BOUNDED_BY_CODE", "{""results"":[{""columns"":[""GGINIZIO"",""MMINIZIO"",""YYINIZIO"",""GGFINE"",""MMFINE"",""YYFINE"",""LUN"",""MAR"",""MER"",""GIO"",""VEN"",""SAB"",""DOM"",""PERPETUA""]," &
-                                             """rows"":[[" & oggi.Day & "," & oggi.Month & "," & oggi.Year & "," & oggi.AddDays(10).Day & "," & oggi.AddDays(10).Month & "," & oggi.AddDays(10).Year & ",true,false,false,false,false,false,false,false]]}]}",
+                "SP_SELECT_BOUNDED_BY_CODE", Tabella("GGINIZIO|MMINIZIO|YYINIZIO|GGFINE|MMFINE|YYFINE|LUN|MAR|MER|GIO|VEN|SAB|DOM|PERPETUA",
+                                                     oggi.Day & "," & oggi.Month & "," & oggi.Year & "," & oggi.AddDays(10).Day & "," & oggi.AddDays(10).Month & "," & oggi.AddDays(10).Year & ",true,false,false,false,false,false,false,false"),
                 "SP_TOUCH_P_SELECT_PULSANTI", Pulsante("A002")},
             Function(principale, n)
                 Select Case n
@@ -218,11 +206,11 @@ Public Class Sales4Tests
                         principale.A013_Touch1.Aggiorna()
                         Evento(principale.A013_Touch1._CTRLTouch.Controls.Cast(Of Control)().Single(Function(c) c.GetType().Name = "PictureTouch"), "OnClick", EventArgs.Empty)
                         ScriviRisposte("SP_TOUCH_P_SELECT_PULSANTI", Pulsante("Q001"),
-                                       "SP_SELECT_ARTICOLI_EDICOLA_BYCODEARTICOLO", "{""results"":[{""columns"":[""PREZZOVENDITA:decimal(18,2)"",""TITOLO"",""SOTTOTITOLO"",""UBICAZIONE"",""PERMANENZA:int"",""BARCODE"",""BARCODEUSCITA"",""CODICEINFORETE"",""IMMAGINE"",""IDFORMATO:int"",""CODICETESTATA"",""DATAPUBBLICAZIONE:datetime"",""GIACENZAINIZIALE:int"",""GIACENZAATTUALE:int"",""ANNOTAZIONI"",""CODICEARTICOLO""]," &
-                                                                                   """rows"":[[1.50,""CORRIERE"","""","""",1,""977"",""977"",""123"","""",1,""T1"",""2026-01-01 00:00:00"",10,10,"""",""Q001""]]}]}",
+                                       "SP_SELECT_ARTICOLI_EDICOLA_BYCODEARTICOLO", Tabella("PREZZOVENDITA:decimal(18,2)|TITOLO|SOTTOTITOLO|UBICAZIONE|PERMANENZA:int|BARCODE|BARCODEUSCITA|CODICEINFORETE|IMMAGINE|IDFORMATO:int|CODICETESTATA|DATAPUBBLICAZIONE:datetime|GIACENZAINIZIALE:int|GIACENZAATTUALE:int|ANNOTAZIONI|CODICEARTICOLO",
+                                                                                            "1.50,""CORRIERE"","""","""",1,""977"",""977"",""123"","""",1,""T1"",""2026-01-01 00:00:00"",10,10,"""",""Q001"""),
                                        "SP_CHECK_ARTICOLO_BOUNDED_ISPRESENT", "{""output"":{""@isPresent"":false}}",
                                        "SP_INSERT_ANAARTICOLI_BOUNDED", "{""rowsAffected"":1}",
-                                       "SP_SELECT_ANAARTICOLI_BOUNDED_BYCODE", "{""results"":[{""columns"":[""CODICE:nchar(16)"",""TITOLO:nvarchar(100)""],""rows"":[[""Q001"",""CORRIERE""]]}]}")
+                                       "SP_SELECT_ANAARTICOLI_BOUNDED_BYCODE", Tabella("CODICE:nchar(16)|TITOLO:nvarchar(100)", """Q001"",""CORRIERE"""))
                         principale.A013_Touch1.Aggiorna()
                         Evento(principale.A013_Touch1._CTRLTouch.Controls.Cast(Of Control)().Single(Function(c) c.GetType().Name = "PictureTouch"), "OnClick", EventArgs.Empty)
                     Case 2
@@ -272,9 +260,9 @@ Public Class Sales4Tests
                 "SP_LEGGI_CONTO", Conto("A002", "CAFFE", "10.00"),
                 "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", "{""output"":{""@esito"":0,""@totaleContoScontato"":9.00,""@scontoMaggiorazione"":1.00}}",
                 "SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO", "{""output"":{""@isScontoOk"":true}}",
-                "SP_SELECT_FULL_CLIENTE_FROM_CODICE", "{""results"":[{""columns"":[""INORDINE:bit"",""NONINAUTOMATICO:bit"",""DENOMINAZIONE"",""COGNOME"",""NOME"",""VIA"",""CODICECOMUNE"",""TELEFONO"",""CODICEPAGAMENTO"",""FAX"",""NUMEROCELLULARE"",""INDIRIZZOMAIL"",""CODICEFISCALE"",""PIVA"",""NOMEBREVE"",""WEB"",""SCONTO:decimal(18,2)"",""MAGGIORAZIONE:decimal(18,2)"",""ALIQSCONTO:decimal(18,2)"",""ALIQMAGGIORAZIONE:decimal(18,2)"",""TIPOLOGIECLIENTI"",""NOTE"",""DATADINASCITA:datetime"",""VARIAZIONESUESENTI:bit""]," &
-                                                      """rows"":[[false,false,""ROSSI MARIO"",""ROSSI"",""MARIO"","""","""","""",""CON"","""","""","""","""","""",""ROSSI"","""",0,0,0,0,""PRIVATI"","""",null,false]]}]}",
-                "SELECT.ANACLIENTI", "{""results"":[{""columns"":[""VARIAZIONESUESENTI:bit""],""rows"":[[false]]}]}"},
+                "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Tabella("INORDINE:bit|NONINAUTOMATICO:bit|DENOMINAZIONE|COGNOME|NOME|VIA|CODICECOMUNE|TELEFONO|CODICEPAGAMENTO|FAX|NUMEROCELLULARE|INDIRIZZOMAIL|CODICEFISCALE|PIVA|NOMEBREVE|WEB|SCONTO:decimal(18,2)|MAGGIORAZIONE:decimal(18,2)|ALIQSCONTO:decimal(18,2)|ALIQMAGGIORAZIONE:decimal(18,2)|TIPOLOGIECLIENTI|NOTE|DATADINASCITA:datetime|VARIAZIONESUESENTI:bit",
+                                                              "false,false,""ROSSI MARIO"",""ROSSI"",""MARIO"","""","""","""",""CON"","""","""","""","""","""",""ROSSI"","""",0,0,0,0,""PRIVATI"","""",null,false"),
+                "SELECT.ANACLIENTI", Tabella("VARIAZIONESUESENTI:bit", "false")},
             Function(principale, n)
                 Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
                 Select Case n
@@ -282,9 +270,8 @@ Public Class Sales4Tests
                         scontrino._txtCodArticolo.Text = "PAY000009"
                         Evento(scontrino._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
                     Case 2
-                        ScriviRisposte("SP_SELECT_DATI_FIDELITY_BYBARCODE", "{""results"":[{""columns"":[""IDTIPOLOGIA:int"",""IDUNITA:int"",""VALORECORRENTE:decimal(18,3)"",""CODICEFIDELITY:nvarchar(16)"",""DENOMINAZIONECLIENTE:nvarchar(100)"",""CODICECLIENTE:nvarchar(16)""," &
-                                       """DESCRIZIONETIPOLOGIA:nvarchar(50)"",""DESCRIZIONEUNITA:nvarchar(50)"",""FIDOMASSIMO:decimal(18,3)"",""STAMPATAGLIANDO:bit"",""PUNTI:int"",""EURO:int""]," &
-                                       """rows"":[[1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0]]}]}")
+                        ScriviRisposte("SP_SELECT_DATI_FIDELITY_BYBARCODE", Tabella("IDTIPOLOGIA:int|IDUNITA:int|VALORECORRENTE:decimal(18,3)|CODICEFIDELITY:nvarchar(16)|DENOMINAZIONECLIENTE:nvarchar(100)|CODICECLIENTE:nvarchar(16)|DESCRIZIONETIPOLOGIA:nvarchar(50)|DESCRIZIONEUNITA:nvarchar(50)|FIDOMASSIMO:decimal(18,3)|STAMPATAGLIANDO:bit|PUNTI:int|EURO:int",
+                                                                                    "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0"))
                         scontrino._txtCodArticolo.Text = "PAY000001"
                         Evento(scontrino._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
                         fidelity = scontrino.codiceFidelityPassata

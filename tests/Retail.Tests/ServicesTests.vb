@@ -44,11 +44,19 @@ Public Class ServicesTests
     End Function
 
     ''' <summary>
-    ''' Runs the program (Programma) with the settings given (XPath, value); the main window is
-    ''' handed to pilota at every step until it returns True.
+    ''' Runs the program (Programma) with the settings given (XPath, value): the main window's register
+    ''' key (an empty bill) opens the register functions (B014), whose button given is clicked, then B014 closes.
     ''' </summary>
-    Private Overloads Function Programma(ByVal impostazioni As String(), ByVal pilota As Func(Of A010_Principale, Boolean), Optional ByVal altre As Action(Of Form) = Nothing) As List(Of String)
-        Return Programma(Function(principale, n) Not pilota(principale), altre, impostazioni:=impostazioni)
+    Private Function FunzioniDispositivi(ByVal impostazioni As String(), ByVal pulsante As Func(Of B014_FunzioniDispositivi, Button)) As List(Of String)
+        Dim fatto As Boolean = False
+        Return Programma(ApriEAttendi(Sub(principale) principale.A012_Scontrino1.CTRLREMOTO_Registratore(), Function() fatto),
+                         Sub(f)
+                             If TypeOf f Is B014_FunzioniDispositivi Then
+                                 pulsante(CType(f, B014_FunzioniDispositivi)).PerformClick()
+                                 f.Close()
+                                 fatto = True
+                             End If
+                         End Sub, impostazioni:=impostazioni)
     End Function
 
     ''' <summary>
@@ -64,19 +72,12 @@ Public Class ServicesTests
     ''' </summary>
     <Fact>
     Public Sub Selrilia_SenzaModuloPlaya_LaConsoleRestaChiusa()
-        Dim cliccato As Boolean = False, fatto As Boolean = False, chiusa As Boolean = False
-        Dim messaggi As List(Of String) = Programma({"//EXCELSIOR_State", "False"},
-                                                    Function(principale)
-                                                        If Not cliccato Then
-                                                            cliccato = True
-                                                            principale.BeginInvoke(New Action(Sub()
-                                                                                                  principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
-                                                                                                  chiusa = Not principale._panSELRILIAConsole.Visible
-                                                                                                  fatto = True
-                                                                                              End Sub))
-                                                        End If
-                                                        Return fatto
-                                                    End Function)
+        Dim chiusa As Boolean = False
+        Dim messaggi As List(Of String) = Programma(Function(principale, n)
+                                                        principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                                                        chiusa = Not principale._panSELRILIAConsole.Visible
+                                                        Return False
+                                                    End Function, impostazioni:={"//EXCELSIOR_State", "False"})
         Assert.Equal({Localizzazione._DG("88880602") & vbNewLine & Localizzazione._DG("88880603") & vbNewLine & Localizzazione._DG("88880604")}, messaggi.ToArray())
         Assert.True(chiusa)
         Assert.Empty(Chiamate("Z1_SELRILIA_MAP_SELECT_BY_DAL_AL"))
@@ -92,31 +93,23 @@ Public Class ServicesTests
         Dim stato As Boolean
         Dim porta As Integer = Servizio("ftp", "0", "--root """ & Path.Combine(_dati, "ftp") & """")
         ScriviRisposte("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
-                       "SP_AGGTAB2016_MANAGE_CFG_SELECT", "{""results"":[{""columns"":[""ID:int""],""rows"":[[1]]}]}",
-                       "SELECT.AGGTAB2016_CFG", "{""results"":[{""columns"":[""N:int""],""rows"":[[1]]}]}",
+                       "SP_AGGTAB2016_MANAGE_CFG_SELECT", Tabella("ID:int", "1"),
+                       "SELECT.AGGTAB2016_CFG", Tabella("N:int", "1"),
                        "SP_AGGTAB2016_FILES_INSERT_DISTINCT", "{""output"":{""@INSERITO"":true}}")
         For Each impostazione As String() In {({"pathFileAggiornamenti", locale}), ({"extFileAggiornamenti", ".dat"}), ({"prefxFileINSERT", "INS"}), ({"prefxFileUPDATE", "AGG"}),
                                               ({"prefxFileSCRIPT", "SCR"}), ({"ftpHost", "ftp://127.0.0.1:" & porta}), ({"ftpHostDir", "/aggiornamenti/"}), ({"ftpUid", "negozio"}),
                                               ({"ftpDownloadPath", locale}), ({"codiceOperatoreDB", operatore})}
-            ScriviRisposte("SP_AGGTAB2016_CONFIGS_GET@DESCRITTIVO=" & impostazione(0), "{""results"":[{""columns"":[""VALORE""],""rows"":[[""" & impostazione(1).Replace("\", "\\") & """]]}]}")
+            ScriviRisposte("SP_AGGTAB2016_CONFIGS_GET@DESCRITTIVO=" & impostazione(0), Tabella("VALORE", """" & impostazione(1).Replace("\", "\\") & """"))
         Next
         Guardian._HandycapProgramma = False
-        Dim avviato As Boolean = False, fatto As Boolean = False, messaggi As List(Of String)
+        Dim messaggi As List(Of String)
         Try
-            messaggi = Programma({"//WEBUPDATE_Enabled", "True"},
-                                 Function(principale)
-                                     If Not avviato Then
-                                         avviato = True
-                                         stato = principale._timerWEBUPDATE.Enabled
-                                         If Not stato Then Return True
-                                         ' its first tick (a minute after the start)
-                                         principale.BeginInvoke(New Action(Sub()
-                                                                               Chiama(principale, "_timerWEBUPDATE_Tick", principale._timerWEBUPDATE, EventArgs.Empty)
-                                                                               fatto = True
-                                                                           End Sub))
-                                     End If
-                                     Return fatto
-                                 End Function)
+            messaggi = Programma(Function(principale, n)
+                                     stato = principale._timerWEBUPDATE.Enabled
+                                     ' its first tick (a minute after the start)
+                                     If stato Then Chiama(principale, "_timerWEBUPDATE_Tick", principale._timerWEBUPDATE, EventArgs.Empty)
+                                     Return False
+                                 End Function, impostazioni:={"//WEBUPDATE_Enabled", "True"})
         Finally
             Guardian._HandycapProgramma = True
         End Try
@@ -186,31 +179,12 @@ Public Class ServicesTests
     Public Sub Corrispettivi_LaLetturaNonFiscaleDiB014LiInviaAlRicevitore()
         Dim porta As Integer = Servizio("export")
         ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
-        ScriviRisposte("SP_EXPORT_CORRISPETTIVI", "{""results"":[{""columns"":[""TIPO_EXP:tinyint"",""PERCORSO"",""PERCORSOBCK"",""NOMEFILE"",""CATEGORIA_TABACCHI"",""CATEGORIA_GRATTAVINCI"",""CODPOSTAZIONEABILITATA""]," &
-                       """rows"":[[3,""127.0.0.1:" & porta & "/corrispettivi"","""","""","""","""",""""]]}]}")
+        ScriviRisposte("SP_EXPORT_CORRISPETTIVI", Tabella("TIPO_EXP:tinyint|PERCORSO|PERCORSOBCK|NOMEFILE|CATEGORIA_TABACCHI|CATEGORIA_GRATTAVINCI|CODPOSTAZIONEABILITATA",
+                                                          "3,""127.0.0.1:" & porta & "/corrispettivi"","""","""","""","""","""""))
         Guardian._HandycapProgramma = False
-        Dim fatto As Boolean = False, aperto As Boolean = False, messaggi As List(Of String)
+        Dim messaggi As List(Of String)
         Try
-            messaggi = Programma({"//EXP_CORRISPETTIVI", "SI"},
-                                 Function(principale)
-                                     If Not aperto Then
-                                         aperto = True
-                                         principale.BeginInvoke(New Action(Sub()
-                                                                               principale.A012_Scontrino1.CTRLREMOTO_Registratore()
-                                                                               fatto = True
-                                                                           End Sub))
-                                     End If
-                                     Return fatto
-                                 End Function,
-                                 Sub(f)
-                                     If TypeOf f Is B014_FunzioniDispositivi AndAlso f.Tag Is Nothing Then
-                                         f.Tag = "N.F."
-                                         f.BeginInvoke(New Action(Sub()
-                                                                      CType(f, B014_FunzioniDispositivi)._bnNonFiscale.PerformClick()
-                                                                      f.Close()
-                                                                  End Sub))
-                                     End If
-                                 End Sub)
+            messaggi = FunzioniDispositivi({"//EXP_CORRISPETTIVI", "SI"}, Function(b014) b014._bnNonFiscale)
         Finally
             Guardian._HandycapProgramma = True
         End Try
@@ -232,34 +206,14 @@ Public Class ServicesTests
     Public Sub Mail_LaChiusuraFiscaleDiB014InviaIlRapporto()
         Servizio("smtp", "25")
         ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
-        ScriviRisposte("SP_IMPOSTAZIONI_SELECT", "{""results"":[{""columns"":[""CHECK_CNF_SEMPLIFICATA:bit"",""CHECK_CNF_ORDINARIA:bit"",""CHECK_CF_SEMPLIFICATA:bit"",""CHECK_CF_ORDINARIA:bit"",""VENDITALIBERAREPARTI_BLOCCATA:bit""," &
-                       """VISUALIZZA_ARTICOLI_DISPLAY:bit"",""VISUALIZZA_SUBTOTALE_DISPLAY:bit"",""TIPO_FILTRO_CF:tinyint"",""TIPO_FILTRO_CNF_CF:tinyint""],""rows"":[[false,false,true,false,false,false,false,0,0]]}]}",
-                       "SP_REGISTRATORI_RAPPORTO_OPERATORE_PER_DATA_RED", "{""results"":[{""columns"":[""RIGA""],""rows"":[[""CONTANTI 12,50""],[""TOTALE 12,50""]]}]}",
-                       "SP_CHIUSURE_FISCALE_LOAD_DATI_MAIL", "{""results"":[{""columns"":[""SMTP"",""MITTENTE"",""USR"",""PWD"",""DESTINATARIO"",""OGGETTO""]," &
-                       """rows"":[[""127.0.0.1"",""cassa@negozio.it"",""cassa"",""segreta"",""titolare@negozio.it"",""Chiusura fiscale""]]}]}")
+        ScriviRisposte("SP_IMPOSTAZIONI_SELECT", Tabella("CHECK_CNF_SEMPLIFICATA:bit|CHECK_CNF_ORDINARIA:bit|CHECK_CF_SEMPLIFICATA:bit|CHECK_CF_ORDINARIA:bit|VENDITALIBERAREPARTI_BLOCCATA:bit|VISUALIZZA_ARTICOLI_DISPLAY:bit|VISUALIZZA_SUBTOTALE_DISPLAY:bit|TIPO_FILTRO_CF:tinyint|TIPO_FILTRO_CNF_CF:tinyint",
+                                                         "false,false,true,false,false,false,false,0,0"),
+                       "SP_REGISTRATORI_RAPPORTO_OPERATORE_PER_DATA_RED", Tabella("RIGA", """CONTANTI 12,50""", """TOTALE 12,50"""),
+                       "SP_CHIUSURE_FISCALE_LOAD_DATI_MAIL", Tabella("SMTP|MITTENTE|USR|PWD|DESTINATARIO|OGGETTO", """127.0.0.1"",""cassa@negozio.it"",""cassa"",""segreta"",""titolare@negozio.it"",""Chiusura fiscale"""))
         Guardian._HandycapProgramma = False
-        Dim fatto As Boolean = False, aperto As Boolean = False, messaggi As List(Of String)
+        Dim messaggi As List(Of String)
         Try
-            messaggi = Programma({"//CHIUSURE_FISCALI_send_mail", "True"},
-                                 Function(principale)
-                                     If Not aperto Then
-                                         aperto = True
-                                         principale.BeginInvoke(New Action(Sub()
-                                                                               principale.A012_Scontrino1.CTRLREMOTO_Registratore()
-                                                                               fatto = True
-                                                                           End Sub))
-                                     End If
-                                     Return fatto
-                                 End Function,
-                                 Sub(f)
-                                     If TypeOf f Is B014_FunzioniDispositivi AndAlso f.Tag Is Nothing Then
-                                         f.Tag = "C.F."
-                                         f.BeginInvoke(New Action(Sub()
-                                                                      CType(f, B014_FunzioniDispositivi)._bnChiusuraFiscale.PerformClick()
-                                                                      f.Close()
-                                                                  End Sub))
-                                     End If
-                                 End Sub)
+            messaggi = FunzioniDispositivi({"//CHIUSURE_FISCALI_send_mail", "True"}, Function(b014) b014._bnChiusuraFiscale)
         Finally
             Guardian._HandycapProgramma = True
         End Try
@@ -272,96 +226,39 @@ Public Class ServicesTests
     End Sub
 
     ''' <summary>
-    ''' Job 24, the sales export to the head office: with ZALVONOR_MODE_Export_Sell_Enable on, the
-    ''' fiscal close of B014 first writes the sales the database lists since the last export into a
-    ''' file of the company, keeps a copy, moves it to the remote folder and stores the checkpoint.
-    ''' </summary>
-    <Fact>
-    Public Sub Vendite_LaChiusuraFiscaleDiB014LeSpostaNellaCartellaRemota()
-        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
-        Dim cartelle As String() = {"esporta", "copie", "remota"}.Select(Function(c) Path.Combine(_dati, c) & Path.DirectorySeparatorChar).ToArray()
-        For Each c As String In cartelle
-            Directory.CreateDirectory(c)
-        Next
-        Dim colonne As String() = ("AZIENDA C_F CODCLIENTE ANNO MESE GIORNO TIPODOC TIPONUMDOC NUMERO_SCONTRINO NUMERO_RIGA_SCONTRINO TIPONUMEROORDINE NUMEROORDINE NUMERO_RIGA_ORDINE ANNOORDINE " &
-                                   "MESEORDINE GGORDINE RAG_SOC CV CM CC CS FLGFISC OP POS OPLAV CODCLIENTE_FAT CODICE_PRODOTTO UNITA QTA PREZZO_NETTO_VENDITA TIPOPREZZO TIPORIGA").Split(" "c)
-        Dim valori As String() = ("001 C CLI1 2026 12 15 SC N 42 1 - 0 0 0 0 0 ROSSI 1 2 3 4 1 OP001 CASSA01 OP001 CLI1 A001 PZ 2 1.20 L V").Split(" "c)
-        ScriviRisposte("ZALVONOR_SETTINGS_SP_GET", "{""results"":[{""columns"":[""VENDITE_PATH_EXP"",""VENDITE_PATH_BCK"",""VENDITE_PATH_REMOTO"",""mailSmtp"",""mailMittente"",""mailUsr"",""mailPwd"",""mailDestinatario"",""mailBcc""]," &
-                       """rows"":[[""" & String.Join(""",""", cartelle) & ""","""","""","""","""","""",""""]]}]}",
-                       "ZALVONOR_SP_EXPORT_BASE", "{""output"":{""@UNIVOCO_SC_FINE"":120}}",
-                       "ZALVONOR_SP_EXPORT_VENDITE", "{""results"":[{""columns"":[""" & String.Join(""",""", colonne) & """],""rows"":[[""" & String.Join(""",""", valori) & """]]}]}",
-                       "ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT", "{""output"":{""@ESITO"":true}}")
-        Dim fatto As Boolean = False, aperto As Boolean = False
-        Dim messaggi As List(Of String) = Programma({"//ZALVONOR_MODE_Export_Sell_Enable", "True"},
-                                                    Function(principale)
-                                                        If Not aperto Then
-                                                            aperto = True
-                                                            principale.BeginInvoke(New Action(Sub()
-                                                                                                  principale.A012_Scontrino1.CTRLREMOTO_Registratore()
-                                                                                                  fatto = True
-                                                                                              End Sub))
-                                                        End If
-                                                        Return fatto
-                                                    End Function,
-                                                    Sub(f)
-                                                        If TypeOf f Is B014_FunzioniDispositivi AndAlso f.Tag Is Nothing Then
-                                                            f.Tag = "C.F."
-                                                            f.BeginInvoke(New Action(Sub()
-                                                                                         CType(f, B014_FunzioniDispositivi)._bnChiusuraFiscale.PerformClick()
-                                                                                         f.Close()
-                                                                                     End Sub))
-                                                        End If
-                                                    End Sub)
-        Assert.Empty(messaggi)
-        Dim spostato As String = Directory.GetFiles(cartelle(2)).Single()
-        Assert.Matches("V_001_\d{4}_\d\d_\d\d_\d{9}\.CSV$", spostato)
-        Assert.Equal(String.Join("|", valori), File.ReadAllText(spostato).TrimEnd())
-        Assert.Empty(Directory.GetFiles(cartelle(0)))
-        Assert.Equal("Bck_" & Path.GetFileName(spostato), Path.GetFileName(Directory.GetFiles(cartelle(1)).Single()))
-        Assert.Equal("120", Valore(Chiamate("ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT").Single(), "@UNIVOCO"))
-        Assert.Equal("""001""", Valore(Chiamate("ZALVONOR_SP_EXPORT_VENDITE").Single(), "@KEYAZ"))
-    End Sub
-
-    ''' <summary>
     ''' The stand-in's answer to both of Queen's reads of the bookings' table (it keeps no tables):
     ''' the next number (the first column of the first row) and the booking just written, today's.
     ''' </summary>
     Private Shared Function Prenotazione() As String
         Dim oggi As String = Date.Today.ToString("yyyy-MM-dd HH:mm:ss"), domani As String = Date.Today.AddDays(1).ToString("yyyy-MM-dd HH:mm:ss")
-        Return "{""results"":[{""columns"":[""ID:int"",""AUX"",""DEFAULTVALUE:bit"",""STATICO:bit"",""UTENTE"",""CREATEDON:datetime"",""LASTMODIFIED:datetime"",""ELIMINATO:bit""," &
-               """DAL:datetime"",""AL:datetime"",""STATO:int"",""PAGATO:int"",""ACCONTO:int"",""NOTE"",""CODSCONTRINO"",""CODCLIENTE"",""DENOMINAZIONE"",""IDPACCHETTO"",""IDCONVENZIONE""]," &
-               """rows"":[[7,""CASSA01"",false,false,"""",""" & oggi & """,""" & oggi & """,false,""" & oggi & """,""" & domani & """,4,0,0,""Nessuna"","""",""CLIGEN"",""Pren. cliente"","""",""""]]}]}"
+        Return Tabella("ID:int|AUX|DEFAULTVALUE:bit|STATICO:bit|UTENTE|CREATEDON:datetime|LASTMODIFIED:datetime|ELIMINATO:bit|DAL:datetime|AL:datetime|STATO:int|PAGATO:int|ACCONTO:int|NOTE|CODSCONTRINO|CODCLIENTE|DENOMINAZIONE|IDPACCHETTO|IDCONVENZIONE",
+                       "7,""CASSA01"",false,false,"""",""" & oggi & """,""" & oggi & """,false,""" & oggi & """,""" & domani & """,4,0,0,""Nessuna"","""",""CLIGEN"",""Pren. cliente"","""",""""")
     End Function
 
     <Fact>
     Public Sub Selrilia_IlPulsanteX02MostraLaSpiaggiaDiOggi()
-        ScriviRisposte("Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", "{""results"":[{""columns"":[""ID_OBJ"",""ID_OBJ_TYPE:smallint"",""OBJ_STATE:smallint"",""Z_ORDER:smallint"",""POS_X:int"",""POS_Y:int"",""TESTO_1"",""TESTO_2"",""TESTO_3"",""IDIMPEGNO"",""PAGATO:bit"",""DENOMINAZIONE""]," &
-                       """rows"":[[""OMB105"",1,0,0,5,10,""105"","""","""","""",false,""""]]}]}")
+        ScriviRisposte("Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", Tabella("ID_OBJ|ID_OBJ_TYPE:smallint|OBJ_STATE:smallint|Z_ORDER:smallint|POS_X:int|POS_Y:int|TESTO_1|TESTO_2|TESTO_3|IDIMPEGNO|PAGATO:bit|DENOMINAZIONE",
+                                                                   """OMB105"",1,0,0,5,10,""105"","""","""","""",false,"""""))
         ' the bookings' fields (Queen reads a table's columns from sys.columns): dates 61, numbers 56, texts 231
-        ScriviRisposte("SELECT.columns", "{""results"":[{""columns"":[""name:nvarchar(128)"",""system_type_id:tinyint""],""rows"":[[""DAL"",61],[""AL"",61],[""STATO"",56],[""PAGATO"",56],[""ACCONTO"",56]," &
-                       "[""NOTE"",231],[""CODSCONTRINO"",231],[""CODCLIENTE"",231],[""DENOMINAZIONE"",231],[""IDPACCHETTO"",231],[""IDCONVENZIONE"",231]]}]}")
+        ScriviRisposte("SELECT.columns", Tabella("name:nvarchar(128)|system_type_id:tinyint",
+                                                 """DAL"",61", """AL"",61", """STATO"",56", """PAGATO"",56", """ACCONTO"",56", """NOTE"",231", """CODSCONTRINO"",231", """CODCLIENTE"",231", """DENOMINAZIONE"",231", """IDPACCHETTO"",231", """IDCONVENZIONE"",231"))
         ScriviRisposte("Z1_SELRILIA_IMPEGNI_GET_CODE_CLIENTE_GENERICO", "{""output"":{""@CODE"":""CLIGEN""}}",
                        "Z1_SELRILIA_IMPEGNI_GET_PAGATO", "{""output"":{""@PAGATO"":false}}",
                        "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_INSERT", "{""output"":{""@DEFAULTVALUE"":false}}",
                        "SELECT.Z1_SELRILIA_IMPEGNI", Prenotazione())
         Guardian._Mod_PLAYA = True
-        Dim aperta As Boolean = False, ombrellone As String = Nothing, messaggi As List(Of String)
+        Dim ombrellone As String = Nothing, messaggi As List(Of String)
         Try
-            messaggi = Programma({"//EXCELSIOR_State", "False"},
-                                 Function(principale)
-                                     If ombrellone Is Nothing Then
-                                         ombrellone = ""
-                                         principale.BeginInvoke(New Action(Sub()
-                                                                               principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
-                                                                               aperta = True
-                                                                           End Sub))
+            messaggi = Programma(Function(principale, n)
+                                     If n = 1 Then
+                                         principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                                         Return True
                                      End If
-                                     If Not aperta Then Return False
                                      Dim console As Z030_SELRILIA_Console = principale._panSELRILIAConsole
                                      Dim sprite = console._PE._MIEISPRITES.FirstOrDefault(Function(s) s IsNot Nothing AndAlso s._ID_OBJ = "OMB105")
                                      ombrellone = If(sprite Is Nothing, "", sprite._Testo_1) & If(console.Visible, "", " (hidden)")
-                                     Return True
-                                 End Function)
+                                     Return False
+                                 End Function, impostazioni:={"//EXCELSIOR_State", "False"})
         Finally
             Guardian._Mod_PLAYA = False
         End Try

@@ -30,17 +30,10 @@ Public Class SweepdevTests
         MyBase.Dispose()
     End Sub
 
-    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a port, path or folder; returns the line it prints once ready.</summary>
-    Private Function AvviaSu(ByVal modo As String, ByVal bersaglio As String, Optional ByVal opzioni As String = "") As String
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        _standIn = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & bersaglio & """ """ & Giornale() & """ " & opzioni) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Return _standIn.StandardOutput.ReadLine()
-    End Function
-
     ''' <summary>Starts the stand-in on a free port and returns the port.</summary>
     Private Function Avvia(ByVal modo As String) As Integer
-        Dim riga As String = AvviaSu(modo, "0")
+        _standIn = AvviaStandInDispositivo(modo, Giornale())
+        Dim riga As String = _standIn.StandardOutput.ReadLine()
         Return CInt(riga.Substring(riga.LastIndexOf(":"c) + 1))
     End Function
 

@@ -24,7 +24,7 @@ Public Class SweepdocTests
     ''' </summary>
     <Fact>
     Public Sub Ordini_NuovoOrdineDelFornitore_GenerazioneAutomatica()
-        AvviaServer("SP_NEW_ORDINI_SELECT_FORNITORI", "{""results"":[{""columns"":[""CODFORNITORE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""PANIFICIO""]]}]}",
+        AvviaServer("SP_NEW_ORDINI_SELECT_FORNITORI", Tabella("CODFORNITORE|DENOMINAZIONE", """F001"",""BEVANDE SRL""", """F002"",""PANIFICIO"""),
                     "SP_NEW_ORDINI_SELECT_IMPOSTAZIONI_GENERALI", "{""output"":{""@categoria"":"""",""@percorsoLogista"":"""",""@Fornitore"":"""",""@Articolo"":"""",""@statoInvioNewProdotti"":""0""}}",
                     "SP_NEW_ORDINI_SELECT_IMPO_VARIE_FOR_FORNITORE", "{""output"":{""@decimalacq"":2,""@decimalqta"":0,""@percorsoPDF"":"""",""@ggvendita"":30,""@tipoGgVendita"":false,""@gestioneFocusRicerca"":false," &
                         """@tastoFocus"":0,""@rigaMultipla"":0,""@aumentoPerc"":0,""@onlyNumbers"":false,""@calcoloPrezzi"":0,""@calcoloPrezziPerc"":0,""@abilitaMultiFornitori"":false," &
@@ -81,7 +81,7 @@ Public Class SweepdocTests
         Dim cartellaLogista As String = Path.Combine(_dati, "logista") & Path.DirectorySeparatorChar
         GetType(AppParameters).GetField("_percorsoLogista", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, cartellaLogista)
         GetType(AppParameters).GetField("_nomeFileLogista", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, "ORDINE")
-        AvviaServer("SP_SELECT_FORNITORI_ORDINI_FAST", "{""results"":[{""columns"":[""id:bigint"",""nomePulsante"",""immagine""],""rows"":[[5,""TABACCHI"",""""]]}]}",
+        AvviaServer("SP_SELECT_FORNITORI_ORDINI_FAST", Tabella("id:bigint|nomePulsante|immagine", "5,""TABACCHI"","""""),
                     "SP_MULTIAZ_READ_SETTINGS", "{""output"":{""@esito"":false}}",
                     "SP_SELECT_FORNITORE_ORDINI_FAST", "{""output"":{""@codfornitore"":""LOGISTA"",""@tiporiordino"":1,""@tipodocumentoStampa"":4,""@nomePulsante"":""TABACCHI""," &
                         """@ggFabbisogno"":7,""@ggStatistica"":30,""@ggArrivo"":2,""@castelletto"":0,""@reintegro"":false,""@tipoStatVendite"":false,""@aumentoPerc"":0," &
@@ -90,7 +90,7 @@ Public Class SweepdocTests
                     "SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":true}}",
                     "SP_NEW_ORDINI_CHECK_BUGS", "{""output"":{""@esito"":false}}",
                     "SP_NEW_ORDINI_SELECT_IMPOSTAZIONI_GENERALI", "{""output"":{""@categoria"":""TABACCHI"",""@percorsoLogista"":"""",""@Fornitore"":"""",""@Articolo"":"""",""@statoInvioNewProdotti"":""0""}}",
-                    "SP_NEW_ORDINI_GET_CORPO_FOR_LOGISTA", "{""results"":[{""columns"":[""CODICE"",""DESCRIZIONE"",""QTA:int""],""rows"":[[""1234"",""MARLBORO ROSSE"",10],[""5678"",""CAMEL BLU"",4]]}]}")
+                    "SP_NEW_ORDINI_GET_CORPO_FOR_LOGISTA", Tabella("CODICE|DESCRIZIONE|QTA:int", """1234"",""MARLBORO ROSSE"",10", """5678"",""CAMEL BLU"",4"))
         Dim cliccato As Boolean = False
         Dim messaggi As List(Of String) = Esegui(
             Sub()
@@ -139,7 +139,7 @@ Public Class SweepdocTests
             {"DA_PAESE_ASSEGNANTE", """IT"""}, {"DA_NAZIONE", """IT"""}}
         Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
             If(c.Contains("ENABLED") OrElse c = "FE_DIVIDI_GG" OrElse c = "ELIMINATO" OrElse c = "PEC_INVIA_A_INTERMEDIARIO", "false", """"""))))
-        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Select(Function(c) """" & c & """")) & "],""rows"":[[" & riga & "]]}]}"
+        Return Tabella(String.Join("|", colonne), riga)
     End Function
 
     ''' <summary>
@@ -153,9 +153,9 @@ Public Class SweepdocTests
     Public Sub FatturazioneDifferita_NumeriLiberi_ScelteDallaLista()
         AvviaServer("SP_ESERCENTE_CARICADATI", Esercente("E01"),
                     "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
-                    "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""],[27,""10%""]]}]}",
+                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%""", "27,""10%"""),
                     "SP_SELECT_NEXT_ID_FOR_ATTESTATIVENDITA_EMESSI", "{""output"":{""@nextId"":4}}",
-                    "SP_NEWDOCUMENTI_SELECT_HOLES", "{""results"":[{""columns"":[""NUMDOC"",""DATA""],""rows"":[[""3"",""05/02/2024""],[""5"",""09/02/2024""]]}]}")
+                    "SP_NEWDOCUMENTI_SELECT_HOLES", Tabella("NUMDOC|DATA", """3"",""05/02/2024""", """5"",""09/02/2024"""))
         Dim numeri As New List(Of String)
         Dim messaggi As List(Of String) = Esegui(
                Sub()

@@ -34,11 +34,8 @@ Public Class SweepregTests
         Operatore._permessi.ARTICOLI_PREZZOACQUISTO = True
         Operatore._permessi.ARTICOLI_UNITAMISURE = True
         AvviaServer("SP_SELECT_ARTICOLI_CONFEZIONI_BY_BARCODES", "{""output"":{""@codArticolo"":""1A0000000042"",""@codConfezione"":"""",""@isArticoloSingolo"":true}}",
-                    "SP_SELECT_ARTICOLI_BYCODE", "{""results"":[{""columns"":[""DENOMINAZIONE"",""INPROMOZIONE"",""CODMARCA"",""CODGRUPPO"",""CODCATEGORIA"",""CODFORNITORE"",""CODEBARCODE"",""INCONFEZIONE""," &
-                    """DESCRIZIONETUCH"",""IMAGE"",""ANNOTAZIONI"",""CODARTFORNITORE"",""PREZZOVENDITA:float"",""PREZZO:float"",""AGIO:float"",""MODEVENDITA"",""MODEACQUISTO"",""UDMRIORDINO"",""PESO:float""," &
-                    """VENDITALIBERA"",""ARTICOLOCOMPOSTO"",""GIACENZAIMPOSTABILECOMPOSTO"",""DATAULTIMOAGGIORNAMENTO:datetime"",""VISUALIZZASUSTATISTICA"",""TIPOAGIO:tinyint""]," &
-                    """rows"":[[""ACQUA NATURALE 1L"",false,""M01"",""G01"",""C01"",""F0001"",""8001234567890 "",false,"""","""","""",""ART-0042"",0.45,0.2,0,""pezzi"",""pezzi"",""pezzi"",1," &
-                    "false,false,false,""2024-05-31 18:30:00"",true,0]]}]}",
+                    "SP_SELECT_ARTICOLI_BYCODE", Tabella("DENOMINAZIONE|INPROMOZIONE|CODMARCA|CODGRUPPO|CODCATEGORIA|CODFORNITORE|CODEBARCODE|INCONFEZIONE|DESCRIZIONETUCH|IMAGE|ANNOTAZIONI|CODARTFORNITORE|PREZZOVENDITA:float|PREZZO:float|AGIO:float|MODEVENDITA|MODEACQUISTO|UDMRIORDINO|PESO:float|VENDITALIBERA|ARTICOLOCOMPOSTO|GIACENZAIMPOSTABILECOMPOSTO|DATAULTIMOAGGIORNAMENTO:datetime|VISUALIZZASUSTATISTICA|TIPOAGIO:tinyint",
+                                                         """ACQUA NATURALE 1L"",false,""M01"",""G01"",""C01"",""F0001"",""8001234567890 "",false,"""","""","""",""ART-0042"",0.45,0.2,0,""pezzi"",""pezzi"",""pezzi"",1,false,false,false,""2024-05-31 18:30:00"",true,0"),
                     "SP_SELECT_MARCA_FROM_CODICE", "{""output"":{""@value"":""FONTI""}}",
                     "SP_SELECT_GRUPPO_FROM_CODICE", "{""output"":{""@value"":""""}}",
                     "SP_SELECT_CATEGORIA_FROM_CODICE", "{""output"":{""@value"":""BEVANDE""}}",
@@ -92,7 +89,7 @@ Public Class SweepregTests
         Assert.Equal("0.2", Valore(inserimento, "@prezzoacquisto"))
         Assert.Equal("43", Valore(inserimento, "@progid"))
         Assert.Contains("""value"":43", Chiamate("SP_INSERT_CONTATOREARTICOLI").Single())
-        Assert.Contains("""commit""", File.ReadAllText(Path.Combine(_dati, "journal.jsonl")))
+        Assert.NotEmpty(Chiamate("commit"))
     End Sub
 
     ''' <summary>
@@ -102,7 +99,7 @@ Public Class SweepregTests
     ''' </summary>
     <Fact>
     Public Sub Banche_NuovaAgenziaSalvataSottoAbiCab()
-        AvviaServer("Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_FULL", "{""results"":[{""columns"":[""ABI"",""BANCA"",""ABICAB"",""AGENZIA"",""PROVINCIA""],""rows"":[[""03069"",""INTESA SANPAOLO"",""0306901600"",""SEDE"",""MI""]]}]}",
+        AvviaServer("Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_FULL", Tabella("ABI|BANCA|ABICAB|AGENZIA|PROVINCIA", """03069"",""INTESA SANPAOLO"",""0306901600"",""SEDE"",""MI"""),
                     "Z0_ARCHIVIO_BANCHE_AGENZIE_GET_ID_BY_ABICAB", "{""output"":{""@ID"":-1}}")
         Dim banca As String = Nothing, abilitato As Boolean = True
         Dim messaggi As List(Of String) = Esegui(
@@ -147,7 +144,7 @@ Public Class SweepregTests
     <Fact>
     Public Sub Listini_IncrementoPercentualeDelListino2()
         AvviaServer("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
-                    "SP_LISTINI_SELECT_BYCODE", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""L2"",""INGROSSO""]]}]}")
+                    "SP_LISTINI_SELECT_BYCODE", Tabella("CODICE|DENOMINAZIONE", """L2"",""INGROSSO"""))
         Dim messaggi As List(Of String) = Esegui(
             Sub()
                 Using a022 As New A022_Listini(Nothing, Nothing, 0, 0)
@@ -182,8 +179,8 @@ Public Class SweepregTests
         ' the save button's caption names the insert mode through the dictionary, loaded as the start loads it
         Libreria_Impostazioni._VG_linguaRoot = Path.Combine(Radice("003_Retail/install/LINGUA/ITA.xml"), "003_Retail", "install", "LINGUA", "ITA.xml")
         Localizzazione.CaricoDizionarioLocalizzazione()
-        AvviaServer("SP_SELECT_COMUNE", "{""results"":[{""columns"":[""COMUNE""],""rows"":[[""MILANO""],[""ROMA""]]}]}",
-                    "SP_SELECT_DENOMINAZIONE_TIPOLOGIEOPERATORI", "{""results"":[{""columns"":[""DENOMINAZIONE""],""rows"":[[""CASSIERE""]]}]}",
+        AvviaServer("SP_SELECT_COMUNE", Tabella("COMUNE", """MILANO""", """ROMA"""),
+                    "SP_SELECT_DENOMINAZIONE_TIPOLOGIEOPERATORI", Tabella("DENOMINAZIONE", """CASSIERE"""),
                     "SP_SELECT_PROGID_OPERATORI", "{""output"":{""@progid"":7}}",
                     "SP_INSERT_OPERATORI", "{""rowsAffected"":1,""output"":{""@codeOperatore"":""OP007""}}",
                     "SP_OPERATORI_CONSUMI_DELETE", "{""output"":{""@result"":true}}")
@@ -218,7 +215,7 @@ Public Class SweepregTests
         Assert.Equal("""CASSIERE""", Valore(inserimento, "@tipologiaOperatore"))
         Assert.Equal("""1234""", Valore(inserimento, "@password"))
         Assert.Equal("7", Valore(Chiamate("SP_INSERT_CONTATOREOPERATORI").Single(), "@count"))
-        Assert.Contains("""commit""", File.ReadAllText(Path.Combine(_dati, "journal.jsonl")))
+        Assert.NotEmpty(Chiamate("commit"))
     End Sub
 
 End Class

@@ -10,19 +10,10 @@ Imports Retail
 Public Class SweepsetTests
     Inherits Banco
 
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-
     Public Sub New()
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), Path.Combine(_dati, "radice"))
-        Directory.CreateDirectory(Path.Combine(_dati, "radice", "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(_dati, "radice", "bin", "Retail"))
+        Installa()
         mainModule.CaricaImpostazioni()
         AvviaServer()
-    End Sub
-
-    Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
-        MyBase.Dispose()
     End Sub
 
     ''' <summary>
@@ -41,7 +32,7 @@ Public Class SweepsetTests
                        "SP_SELECT_SKIN_ATTUALE", "{""output"":{""@descrizione"":""GREEN"",""@path"":" & Newtonsoft.Json.JsonConvert.ToString(anteprima) & "}}",
                        "SP_SELECT_LINGUA_ATTUALE", "{""output"":{""@descrizione"":""ITALIANO""}}",
                        "SP_SELECT_DOCUMENTO_ATTUALE", "{""output"":{""@descrizione"":""SCONTRINO""}}",
-                       "SP_SELECT_ORDINI_FAST", "{""results"":[{""columns"":[""ID:int"",""DENOMINAZIONE""],""rows"":[[1,""ORDINE BAR""]]}]}",
+                       "SP_SELECT_ORDINI_FAST", Tabella("ID:int|DENOMINAZIONE", "1,""ORDINE BAR"""),
                        "SP_UPDATE_LINGUA_ATTUALE", "{""output"":{""@path"":""LINGUA/ITA.xml""}}",
                        "SP_SELECT_COD_DOCUMENTO_FROM_DESCRIZIONE", "{""output"":{""@coddocumento"":""1""}}")
         ' as the start loads the merchants before the main window
@@ -64,7 +55,7 @@ Public Class SweepsetTests
             End Sub)
         Assert.Equal("Negozio di prova", ragioneSociale)
         Assert.Equal({"Shin non impostata", "Per Rendere effettive le Modifiche,  Chiudere e Riaprire il Programma."}, messaggi.ToArray())
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_dati, "radice", "Configs", "Impostazioni.xml"))
+        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
         Assert.Equal("Bar Centrale", xml.GetValue("//cliente/text()"))
         Assert.Equal("LINGUA/ITA.xml", xml.GetValue("//linguaRoot/text()"))
         Assert.Equal("1", xml.GetValue("//documentoDefault/text()"))
@@ -86,8 +77,7 @@ Public Class SweepsetTests
                     c001.Show()
                     righe.Add(c001._dgvLSRV.Rows.Count)
                     ' the row the procedure adds, as the settings list gives it back
-                    ScriviRisposte("SP_LSRV_SELECT_SETTINGS", "{""results"":[{""columns"":[""IDRIGA:int"",""COD_POSTAZIONE"",""COD_CLIENTE"",""COD_OPERATORE"",""URL_REFERENCE"",""GATE_REFERENCE"",""IDTOUCH:int""]," &
-                                   """rows"":[[7,"""","""","""","""","""",1]]}]}")
+                    ScriviRisposte("SP_LSRV_SELECT_SETTINGS", Tabella("IDRIGA:int|COD_POSTAZIONE|COD_CLIENTE|COD_OPERATORE|URL_REFERENCE|GATE_REFERENCE|IDTOUCH:int", "7,"""","""","""","""","""",1"))
                     c001.AddMachine.PerformClick()
                     righe.Add(c001._dgvLSRV.Rows.Count)
                     c001._bnAvvia.PerformClick()
