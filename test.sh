@@ -16,16 +16,26 @@ xvfb=$!
 trap 'kill $xvfb' EXIT
 until [ -s "$results/display" ]; do sleep 0.1; done
 export DISPLAY=":$(cat "$results/display")"
-# -noappdomain: the runner unloads no test domain at the end (Mono can spin for good aborting a timer thread there)
-run() { timeout 600 mono "$runner" "$@" -parallel none -noshadow -noappdomain || true; }
-run tests/CSharp.Tests/bin/Debug/CSharp.Tests.dll -xml "$results/CSharp.xml"
+# run <results.xml> <assembly> [options]: -noappdomain, as Mono can spin for good aborting a timer thread when the runner
+# unloads a test domain; the program's own threads may then keep the process alive, so it is ended once its results are written
+run() {
+  local xml=$1; shift
+  timeout 600 mono "$runner" "$@" -parallel none -noshadow -noappdomain -xml "$xml" &
+  local pid=$!
+  while kill -0 $pid 2>/dev/null; do
+    if [ -s "$xml" ]; then sleep 2; kill $pid 2>/dev/null || true; fi
+    sleep 0.5
+  done
+  wait $pid || true
+}
+run "$results/CSharp.xml" tests/CSharp.Tests/bin/Debug/CSharp.Tests.dll
 out=$(sed -n 's/.*<Compile Remove="\([^"]*\)".*/\1/p' tests/Retail.Tests/Retail.Tests.vbproj)
 for class in $(cd tests/Retail.Tests && sed -n 's/^Public Class \([A-Za-z0-9_]*Tests\)\b.*/\1/p' $(ls *.vb | grep -vxF "$out") | sort -u); do
-  run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml"
+  run "$results/$class.xml" tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class"
   # a class that failed or ended early on a loaded machine (a display refused, a device's reply late) runs once more; the log says so
   if ! grep -q ' failed="0" .* errors="0"' "$results/$class.xml" 2>/dev/null; then
-    echo "RERUN $class"
-    run tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class" -xml "$results/$class.xml"
+    echo "RERUN $class"; rm -f "$results/$class.xml"
+    run "$results/$class.xml" tests/Retail.Tests/bin/Debug/Retail.Tests.dll -class "Retail.Tests.$class"
   fi
   # a class whose run the program ended before the runner wrote its results has not passed
   [ -s "$results/$class.xml" ] || echo "<assemblies><assembly errors=\"1\" name=\"$class: the run ended early\"/></assemblies>" > "$results/$class.xml"
