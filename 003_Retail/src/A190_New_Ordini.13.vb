@@ -18,9 +18,7 @@ Partial Public Class A190_New_Ordini
                 Throw New Exception()
             Else
                 'chiudiamo la progressbar
-                _progressBarForm.Close()
-                _progressBarForm.Dispose()
-                _progressBarForm = Nothing
+                _progressBarForm.Hide()
 
                 If _spedisciOk Then
 
@@ -61,6 +59,10 @@ Partial Public Class A190_New_Ordini
                 riempiGrigliaNumeroOrdine()
                 riempiGrigliaRigheOrdine()
                 _bn_ImportExport.Visible = False
+                ' disposed once the sale's dialogs are over: its modal loop, still running, ends on the
+                ' quit that Mono posts at the disposal, which a dialog opened after would take instead
+                _progressBarForm.Dispose()
+                _progressBarForm = Nothing
             End If
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot))

@@ -400,6 +400,8 @@ Public Class A201_New_Ordini_ScaricoProdotti
             ' An empty code is what Load and the empty customer entry pass.
             pars(3) = GestioneDB.GetPar__IN("@codcliente", cliente, SqlDbType.NChar, 16)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SCARICHI_SELECT", pars, TABELLARIGHE)
+            ' bound again now that the table has its columns (Mono keeps the column-less binding)
+            _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
             ' Output totals are rounded to 9 decimals away from zero and shown without trailing
             ' zeros, e.g. 12.500000000 becomes "12.5" and 0 becomes "0".
             _txt_Peso.Text = Format(Math.Round(CDec(pars(1).Value), 9, MidpointRounding.AwayFromZero), "0.#########")
@@ -467,7 +469,8 @@ Public Class A201_New_Ordini_ScaricoProdotti
             ' Only CellbeginEdit sets this flag and Finally clears it, so an end-edit without a
             ' matching begin never calls the procedure.
             If _editRigaCorpoOrdine Then
-                If Not gestioneRiga(CStr(dgv.Item("UNIVOCO", dgv.CurrentCell.RowIndex).Value), CDec(dgv.Item("qtaVenduta", dgv.CurrentCell.RowIndex).Value)) Then
+                ' "univoco" as formattagrigliaRighe names it (Mono's column lookup by name is case-sensitive)
+                If Not gestioneRiga(CStr(dgv.Item("univoco", dgv.CurrentCell.RowIndex).Value), CDec(dgv.Item("qtaVenduta", dgv.CurrentCell.RowIndex).Value)) Then
                     Exit Sub
                 End If
                 dgv.ClearSelection()
@@ -981,7 +984,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
     Private Sub _bnScarico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnScarico.Click
         ' This is captured before the Try so the Finally can restore the global however the method
         ' ends.
-        Dim VG_SCONTRINO_RigaMultipla_Originale As Boolean = _VG_SCONTRINO_RigaMultipla
+        Dim VG_SCONTRINO_RigaMultipla_Originale As String = _VG_SCONTRINO_RigaMultipla
         Try
             ' Both the code from the list and the combo text must be non-empty; the empty first
             ' entry maps to an empty code.

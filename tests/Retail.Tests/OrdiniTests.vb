@@ -16,19 +16,6 @@ Public Class OrdiniTests
         MyBase.Dispose()
     End Sub
 
-    ''' <summary>Clicks the button that carries the code on the main window's panel, as the user does.</summary>
-    Private Shared Sub Percorso(ByVal principale As A010_Principale, ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String)
-        principale.ImpostaPannelloDinamico(pannello)
-        Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07,
-                                          principale._pbp_S08, principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = codice)
-        Evento(pulsante, "OnClick", EventArgs.Empty)
-    End Sub
-
-    ''' <summary>The open window of that type.</summary>
-    Private Shared Function Aperta(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().First()
-    End Function
-
     ''' <summary>
     ''' Job 15, return to the supplier (A207, X04 then H06): the supplier chosen opens a new return
     ''' document, the barcode scanned adds its product, shown in the grid; 'Registra' with a number
@@ -59,7 +46,7 @@ Public Class OrdiniTests
                           Case 1
                               Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H06")
                           Case 2
-                              Dim a207 As A207_ResoFornitore = Aperta(Of A207_ResoFornitore)()
+                              Dim a207 As A207_ResoFornitore = Schermo(Of A207_ResoFornitore)()
                               Evento(a207._cmbFornitore, "OnDropDown", EventArgs.Empty)
                               a207._cmbFornitore.SelectedIndex = 2
                               a207._txt_barcode.Text = "8001234567890"
@@ -126,7 +113,7 @@ Public Class OrdiniTests
                           Case 1
                               Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H05")
                           Case 2
-                              Dim a132 As A132_FatturazioneBuoniPasto = Aperta(Of A132_FatturazioneBuoniPasto)()
+                              Dim a132 As A132_FatturazioneBuoniPasto = Schermo(Of A132_FatturazioneBuoniPasto)()
                               a132._bnRicEmettitore.PerformClick()
                               a132._bnQuery.PerformClick()
                               Dim cella As Drawing.Rectangle = a132._gridBuoni.GetCellBounds(0, 0)
@@ -206,7 +193,7 @@ Public Class OrdiniTests
                         """output"":{""@denFornitore"":""PANIFICIO""}}")
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
-                      Dim a190 As A190_New_Ordini = Aperta(Of A190_New_Ordini)()
+                      Dim a190 As A190_New_Ordini = Schermo(Of A190_New_Ordini)()
                       a190._dgv_fornitori.CurrentCell = a190._dgv_fornitori.Rows(1).Cells("CODFORNITORE")
                       Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_fornitori, New DataGridViewCellMouseEventArgs(0, 1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                       a190._bn_ImportExport.PerformClick()
@@ -245,7 +232,7 @@ Public Class OrdiniTests
         Dim rapporti As New List(Of String), lotti As Integer = -1
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H04")
-                      Dim a187 As A187_MultiAzOrdiniRicevuti = Aperta(Of A187_MultiAzOrdiniRicevuti)()
+                      Dim a187 As A187_MultiAzOrdiniRicevuti = Schermo(Of A187_MultiAzOrdiniRicevuti)()
                       a187._bn_accorpaOrdini.PerformClick()
                       a187._bn_accorpaOrdini.PerformClick()
                       a187._bn_lottiScadenze.PerformClick()
@@ -336,7 +323,7 @@ Public Class OrdiniTests
                     "SP_NEW_ORDINI_RIPRISTINA_ORDINE_ELIMINATO", "{""output"":{""@msg"":""Ordine Ripristinato""}}")
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
-                      Aperta(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
+                      Schermo(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
                       Return False
                   End Function,
                   Sub(f)
@@ -369,7 +356,7 @@ Public Class OrdiniTests
                        "SP_NEW_ORDINI_ABILITA_IMPORTEXPORT", "{""output"":{""@esito"":false}}")
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
-                      Dim a190 As A190_New_Ordini = Aperta(Of A190_New_Ordini)()
+                      Dim a190 As A190_New_Ordini = Schermo(Of A190_New_Ordini)()
                       a190._dgv_fornitori.CurrentCell = a190._dgv_fornitori.Rows(1).Cells("CODFORNITORE")
                       Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_fornitori, New DataGridViewCellMouseEventArgs(0, 1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                       a190._bn_nuovoOrdine.PerformClick()
@@ -595,6 +582,91 @@ Public Class OrdiniTests
         Assert.Contains(transazione & ",", ordine)
         Assert.Contains(transazione & ",", riga)
         Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, an arrived order unloaded into a sale (A201_New_Ordini_ScaricoProdotti, from A190's
+    ''' receive button with "generate sale" ticked): the order is received, the customer of the
+    ''' order chosen loads its lines, all ticked take their arrived quantities, and the unload rings
+    ''' them up on the main window's receipt for that customer, prints it and closes each order line
+    ''' with the receipt's code.
+    ''' </summary>
+    <Fact>
+    Public Sub ScaricoInVendita_ScontrinoERigheChiuse()
+        Installa()
+        Guardian._HandycapProgramma = False
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_TIPO_ORDINE@codOrdine=ORD0000000000011", "{""results"":[{""columns"":[""ID:tinyint"",""TIPO""],""rows"":[[2,""IN ARRIVO""]]}],""output"":{""@default"":2}}",
+                    "SP_NEW_ORDINI_SELECT_NUMERO_ORDINE_BY_FORNITORE", "{""results"":[{""columns"":[""CODORDINE"",""CODFORNITORE"",""NUMEROORDINE:int""],""rows"":[[""ORD0000000000011"",""F002"",11]]}]}",
+                    "SP_NEW_ORDINI_ABILITA_IMPORTEXPORT", "{""output"":{""@esito"":false}}",
+                    "SP_NEW_ORDINI_CHECK_ORDINE_EVASO", "{""output"":{""@result"":false,""@dataEvasione"":""""}}",
+                    "SP_SELECT_CLIENTI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CLI001"",""BAR SPORT""]]}]}",
+                    "SP_NEW_ORDINI_CHECK_CLIENTE_IN_ORDINE", "{""output"":{""@result"":1}}",
+                    "SP_NEW_ORDINI_SCARICHI_SELECT", "{""results"":[{""columns"":[""codProdottoFornitore"",""descrizione"",""qtaArr:decimal(18,9)"",""qtaVenduta:decimal(18,9)"",""udm"",""prezzo:decimal(18,9)"",""giacenza"",""kg:decimal(18,9)"",""univoco"",""codordine"",""codProdotto""]," &
+                        """rows"":[[""B77"",""PANE 1KG"",6,0,""PZ"",1.50,""4"",0,""31"",""ORD0000000000011"",""A001""]]}],""output"":{""@totaleKG"":0,""@qta"":0}}",
+                    "SP_NEW_ORDINI_SCARICHI_GEST_RIGA", "{""output"":{""@totaleKG"":0,""@qta"":6,""@esito"":true}}",
+                    "SP_NEW_ORDINI_SCARICHI_SELECT_BY_ORDINE_RICEVUTO", "{""results"":[{""columns"":[""CODPRODOTTO"",""QUANTITA:decimal(18,9)"",""UNIVOCO:bigint""],""rows"":[[""A001"",6,31]]}]}",
+                    "SP_NEW_ORDINI_SCARICHI_CHIUDI_RIGA", "{""output"":{""@esito"":true}}",
+                    "SP_GET_ARTICOLO_FOR_SCONTRINO", "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)""," &
+                        """VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""],""rows"":[[""A001"",""10"",""00000000000000000000PANE 1KG"",false,1.50,0,false,false,false]]}]}",
+                    "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
+                    "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
+                    "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
+                    "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
+                    "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
+                    "SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
+                    "SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}",
+                    "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                    "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}",
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Tabella("INORDINE:bit|NONINAUTOMATICO:bit|DENOMINAZIONE|COGNOME|NOME|VIA|CODICECOMUNE|TELEFONO|CODICEPAGAMENTO|FAX|NUMEROCELLULARE|INDIRIZZOMAIL|CODICEFISCALE|PIVA|NOMEBREVE|WEB|" &
+                        "SCONTO:decimal(18,2)|MAGGIORAZIONE:decimal(18,2)|ALIQSCONTO:decimal(18,2)|ALIQMAGGIORAZIONE:decimal(18,2)|TIPOLOGIECLIENTI|NOTE|DATADINASCITA|VARIAZIONESUESENTI:bit",
+                        "false,false,""BAR SPORT"","""","""",""VIA ROMA 1"",""H501"","""",""CON"","""","""","""","""",""01234567897"",""BAR"","""",0,0,0,0,""BAR"","""",null,false"),
+                    "SP_LEGGI_CONTO@idConto=4997", Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
+                        "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int", "1,""A001"",""10"",""100000000000000000000PANE 1KG"",false,6,1.50,0,false,null,null,null,1,""L1"",false,0,null,null,null").TrimEnd("}"c) &
+                        ",""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}")
+        Dim comandi As String = IO.Path.Combine(_radice, "FPMate", "Comandi") & IO.Path.DirectorySeparatorChar
+        ScriviRisposte("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Tabella("PORTA:int|MISURATORE:nvarchar(50)|BAUD:int|PARITA:nvarchar(5)|DATO:int|STOP:int|FLUSSO:int|PERCORSO:nvarchar(200)|RULLO:int|DISPLAYSIZE:int|DISPLAYRIGHE:int|" &
+                       "VARIAZIONESUTOT:decimal(18,2)|TOTALESCONTRINO:decimal(18,2)|PAGTICKET:decimal(18,2)|PAGCREDITO:decimal(18,2)|PAGCONTANTE:decimal(18,2)|RESTOTICKET:decimal(18,2)|SCONTRINOFINALE:bit|ANNULLORESO:nvarchar(50)|REPARTO:int|" &
+                       "DESCRIZIONE:nvarchar(1000)|PREZZO:decimal(18,2)|QUANTITA:decimal(18,3)|PRZQTA:decimal(18,2)|IVA:decimal(18,2)|VALORESCOMAG:decimal(18,2)|NONFISCALE:bit",
+                       "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,"""",1,""100000000000000000000PANE 1KG"",1.50,6,9.00,10,0,false").TrimEnd("}"c) &
+                       ",""output"":{""@ultimoScontrinoSet"":true}}")
+        Stampante()
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
+                      Dim a190 As A190_New_Ordini = Schermo(Of A190_New_Ordini)()
+                      a190._dgv_fornitori.CurrentCell = a190._dgv_fornitori.Rows(1).Cells("CODFORNITORE")
+                      Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_fornitori, New DataGridViewCellMouseEventArgs(0, 1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                      a190._dgv_numero.CurrentCell = a190._dgv_numero.Rows(0).Cells("NUMEROORDINE")
+                      Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_numero, New DataGridViewCellMouseEventArgs(a190._dgv_numero.CurrentCell.ColumnIndex, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                      a190._chkGeneraVendita.Checked = True
+                      a190._bn_ricevi.PerformClick()
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A201_New_Ordini_ScaricoProdotti Then
+                          Dim a201 As A201_New_Ordini_ScaricoProdotti = CType(f, A201_New_Ordini_ScaricoProdotti)
+                          a201._cmb_cliente.SelectedIndex = 1
+                          a201._chkSelectALL.Checked = True
+                          a201._bnScarico.PerformClick()
+                      End If
+                  End Sub, impostazioni:={"//NEW_ORDINI_AbilitaVendita", "True"}, risposta:=Function(testo) If(testo.StartsWith("Si desidera generare"), DialogResult.Cancel, CType(Nothing, DialogResult?)))
+        Assert.Equal(2, _messaggi.Count)
+        Dim riga As String = Chiamate("SP_NEW_ORDINI_SCARICHI_GEST_RIGA").Single()
+        Assert.Equal("""31""", Valore(riga, "@univoco"))
+        Assert.Equal(6D, CDec(Val(Valore(riga, "@qtamodificata"))))
+        Assert.Equal("""A001""", Valore(Chiamate("SP_SCRIVI_CONTO").Single(), "@codarticolo"))
+        Assert.Contains(Chiamate("SP_INSERT_CLIENTE_IN_SCONTRINO"), Function(c) Valore(c, "@idconto") = "4997" AndAlso Valore(c, "@codcliente") = """CLI001""")
+        Assert.Equal("4997", Valore(Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single(), "@idConto"))
+        Dim chiusa As String = Chiamate("SP_NEW_ORDINI_SCARICHI_CHIUDI_RIGA").Single()
+        Assert.Equal("31", Valore(chiusa, "@univoco"))
+        Assert.Equal("""RET0000000000042""", Valore(chiusa, "@codiceScontrino"))
+        Dim giornale As String = IO.Path.Combine(_radice, "fpmate.jsonl"), ricevuto As String = ""
+        For i As Integer = 1 To 100
+            If IO.File.Exists(giornale) Then ricevuto = IO.File.ReadAllText(giornale)
+            If ricevuto.Contains("printRecTotal") Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Contains("printRecItem|1|PANE 1KG|6,000|1,50", ricevuto)
     End Sub
 
 End Class
