@@ -400,7 +400,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
             ' An empty code is what Load and the empty customer entry pass.
             pars(3) = GestioneDB.GetPar__IN("@codcliente", cliente, SqlDbType.NChar, 16)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SCARICHI_SELECT", pars, TABELLARIGHE)
-            ' bound again now that the table has its columns (Mono keeps the column-less binding)
+            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
             ' Output totals are rounded to 9 decimals away from zero and shown without trailing
             ' zeros, e.g. 12.500000000 becomes "12.5" and 0 becomes "0".

@@ -34,10 +34,7 @@ Public Class AnagraficheTests
             Function(principale, n)
                 If n = 1 Then
                     prima = _messaggi.Count
-                    principale.ImpostaPannelloDinamico(pannello)
-                    Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07,
-                                                      principale._pbp_S08, principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = codice)
-                    Evento(pulsante, "OnClick", EventArgs.Empty)
+                    Banco.Percorso(principale, pannello, codice)
                     Return True
                 End If
                 Dim schermo As T = Application.OpenForms.OfType(Of T)().Single()

@@ -125,10 +125,7 @@ Public Class RoutesTests
                 If passo = percorsi.Length Then Return False
                 scatole(passo) = New List(Of String)
                 Dim percorso As Object() = percorsi(passo)
-                principale.ImpostaPannelloDinamico(CType(percorso(0), A010_Principale.StatiPanDin))
-                Dim pulsante As PictureBoxPlus = {principale._pbp_S01, principale._pbp_S02, principale._pbp_S03, principale._pbp_S04, principale._pbp_S05, principale._pbp_S06, principale._pbp_S07, principale._pbp_S08,
-                                                  principale._pbp_S09, principale._pbp_S10, principale._pbp_S11, principale._pbp_S12, principale._pbp_S13, principale._pbp_S14}.First(Function(p) p.CODE = CStr(percorso(1)))
-                Evento(pulsante, "OnClick", EventArgs.Empty)
+                Banco.Percorso(principale, CType(percorso(0), A010_Principale.StatiPanDin), CStr(percorso(1)))
                 Return True
             End Function,
             altre:=Sub(f)
