@@ -1386,6 +1386,8 @@ Public Class NFI_STAMPANTE_SISTEMA
                                     'una riga vuota occupa comunque l'altezza del font
                                     Dim misura As SizeF = grafica.MeasureString(IIf(oggetto.stringaTesto = "", " ", oggetto.stringaTesto), font, CInt(Math.Max(1, larghezza - cursore.X)), formato)
                                     area = New RectangleF(cursore.X, cursore.Y, Math.Max(1, larghezza - cursore.X), misura.Height)
+                                    ' the area fits the text, so it needs no clip (Mono's printing keeps a wrapped text's clip, hiding the rest of the page)
+                                    formato.FormatFlags = StringFormatFlags.NoClip
                                 End If
                                 grafica.DrawString(oggetto.stringaTesto, font, pennello, area, formato)
                                 altezza = area.Bottom - cursore.Y

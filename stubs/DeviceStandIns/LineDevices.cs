@@ -10,7 +10,7 @@
 //    it sends each card code given as the reader's frame (STX, 12 characters, CR LF);
 //  - FolderStandIn: the fiscal printers whose driver program takes command files from a folder
 //    (FIS_DATAPROCESS, FIS_DITRON, FIS_EPSONFPMATE, FIS_PRT100F, FIS_RCH_GLOBE, FIS_RCH_SWING,
-//    FIS_MICRELEC): each file is journalled and removed; for FPMate a reply file in Output
+//    FIS_MICRELEC): each file is journalled and removed once its writer has closed it; for FPMate a reply file in Output
 //    carries the number of the last receipt taken (LastNumSF) and the read's state (LastTotAC).
 using System;
 using System.Collections.Generic;
@@ -157,6 +157,27 @@ namespace DeviceStandIns
 
     public static class FolderStandIn
     {
+        [DllImport("libc", SetLastError = true)] static extern IntPtr readlink(string path, byte[] buf, IntPtr size);
+
+        /// <summary>Whether a process has the file open (a link to it among the descriptors of /proc/&lt;pid&gt;/fd).</summary>
+        static bool OpenElsewhere(string file)
+        {
+            string full = Path.GetFullPath(file);
+            var buf = new byte[4096];
+            foreach (string pid in Directory.GetDirectories("/proc"))
+            {
+                if (!Path.GetFileName(pid).All(char.IsDigit)) continue;
+                string[] fds;
+                try { fds = Directory.GetFiles(Path.Combine(pid, "fd")); } catch (Exception) { continue; }
+                foreach (string fd in fds)
+                {
+                    long n = (long)readlink(fd, buf, (IntPtr)buf.Length);
+                    if (n > 0 && Encoding.UTF8.GetString(buf, 0, (int)n) == full) return true;
+                }
+            }
+            return false;
+        }
+
         public static int Run(string folder, Journal journal, string outputFolder, string extension)
         {
             Directory.CreateDirectory(folder);
@@ -171,8 +192,9 @@ namespace DeviceStandIns
                 {
                     long size = new FileInfo(file).Length;
                     long last;
-                    // taken once it has stopped growing and the driver has closed it
-                    if (!sizes.TryGetValue(file, out last) || last != size) { sizes[file] = size; continue; }
+                    // taken once it has stopped growing and the driver has closed it (no process holds it open:
+                    // Mono does not keep another process off a file that a writer holds, as FileShare.None does on Windows)
+                    if (!sizes.TryGetValue(file, out last) || last != size || OpenElsewhere(file)) { sizes[file] = size; continue; }
                     string text;
                     try { using (var s = new FileStream(file, FileMode.Open, FileAccess.Read, FileShare.None)) text = new StreamReader(s, Encoding.GetEncoding(28591)).ReadToEnd(); }
                     catch (IOException) { continue; }

@@ -16,6 +16,8 @@
 //                    GetLastIDSales, GetSales) at any path                                        (LSRV.vb)
 //   glory    <port>  Glory BrueBox web service (SOAP, bruebox.xsd) and, after RegisterEvent, the
 //                    event connection to the Url/Port the program registers (55561)                (B060-B062)
+//                    [--fault id]: the next change jams with that device error (its recovery page served
+//                    here); the machine stays in ERROR until a Reset
 //   satispay <port>  SatisPay online API, HTTPS (or plain HTTP) /online/v1/users|charges|refunds      (B070)
 //                    [--declining phone]: the user of that phone number declines every charge
 //   export   <port>  the takings-export receiver: multipart POST of a file, answered "OK"             (Export_Corrispettivi)
@@ -74,7 +76,7 @@ namespace DeviceStandIns
                 case "vne": return Http(new VneStandIn(journal), target, mode, journal, false);
                 case "evx": return Http(new EvxStandIn(journal, Option(options, "columns")), target, mode, journal, false);
                 case "lsrv": return Http(new LsrvStandIn(journal), target, mode, journal, false);
-                case "glory": return Http(new GloryStandIn(journal), target, mode, journal, false);
+                case "glory": return Http(new GloryStandIn(journal, Option(options, "fault")), target, mode, journal, false);
                 case "satispay": return Http(new SatispayStandIn(journal, Option(options, "declining")), target, mode, journal, true);
                 case "export": return Http(new ExportStandIn(journal), target, mode, journal, false);
                 case "cashlogy":

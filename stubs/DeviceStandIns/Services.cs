@@ -9,7 +9,10 @@
 //    answered by its XxxResponse with result="0", its Id/SeqNo/User echoed; RegisterEvent opens
 //    the event connection to the Url and Port given and sends StatusChangeEvent messages
 //    (NUL-terminated <BbxEventRequest>) for the cash-in, change and collect operations; a Cashout
-//    pays the pieces it lists (or its amount) from the cash held, which Inventory reports;
+//    pays the pieces it lists (or its amount) from the cash held, which Inventory reports; with
+//    --fault the next change's notes jam: the machine sends that error (GlyCashierEvent eventError,
+//    its id and the URL of its recovery page, which the stand-in serves on GET) and ERROR (13), answers
+//    that change with result 100, and refuses every operation (100) and reports ERROR until a Reset;
 //  - SatispayStandIn: the SatisPay online API (users, charges, refunds): every charge is paid at once,
 //    but that of the user whose phone number is given with --declining, who declines it (FAILURE);
 //  - ExportStandIn: the takings-export receiver (Export_Corrispettivi posts one file as
@@ -228,11 +231,16 @@ namespace DeviceStandIns
         string _eventsHost;
         int _eventsPort;
         long _deposit;
+        int _status = 1;   // IDLE, or ERROR (13) from the fault until a Reset
+        string _fault;     // the error id of --fault, until the change it stops
 
-        public GloryStandIn(Journal journal) { _journal = journal; }
+        public GloryStandIn(Journal journal, string fault) { _journal = journal; _fault = fault; }
 
         public HttpReply Handle(HttpRequest r, string peer)
         {
+            if (r.Method == "GET")   // the recovery page that the error's URL names
+                return new HttpReply("text/html; charset=utf-8", "<html><body><h3>RBW100 error " + SecurityElement(r.Param("id")) +
+                    "</h3><p>Open the notes unit, remove the jammed note, close the unit and reset the machine.</p></body></html>");
             XElement request = Soap.BodyElement(r);
             string name = request.Name.LocalName;
             string op = name.EndsWith("Request") ? name.Substring(0, name.Length - "Request".Length) : name;
@@ -244,6 +252,9 @@ namespace DeviceStandIns
             }
             string user = (string)request.Elements().FirstOrDefault(x => x.Name.LocalName == "User") ?? "";
             lock (_cash)
+            {
+                if (_status == 13 && op != "Reset" && op != "Status" && op != "RegisterEvent" && op != "Inventory")
+                    return Soap.Reply(new XElement(response.Name, new XAttribute(Ns + "result", "100"), response.Elements()));
                 switch (op)
                 {
                     case "RegisterEvent":
@@ -259,6 +270,18 @@ namespace DeviceStandIns
                         SendStatus(1, _deposit, user);   // IDLE
                         break;
                     case "Change":
+                        if (_fault != null)
+                        {
+                            // the notes jam while counting: nothing is counted, the machine stops in ERROR
+                            string help = "http://" + (r.Header("Host") ?? "127.0.0.1") + "/RBW100/iw_deviceerrorinfo.htm?id=" + _fault;
+                            Send("<GlyCashierEvent devid=\"1\" user=\"" + SecurityElement(user) + "\"><eventError><ErrorCode>" + SecurityElement(_fault) +
+                                 "</ErrorCode><RecoveryURL>" + SecurityElement(help) + "</RecoveryURL></eventError></GlyCashierEvent>");
+                            SendStatus(_status = 13, 0, user);
+                            _fault = null;
+                            response.SetAttributeValue(Ns + "result", "100");
+                            response.Add(new XElement(Ns + "Amount", "0"), new XElement("Cash", new XAttribute(Ns + "type", "1")), new XElement("Cash", new XAttribute(Ns + "type", "2")));
+                            break;
+                        }
                         long amount = Amount(request);
                         _cash.PayIn(amount);
                         _deposit = amount;
@@ -277,12 +300,17 @@ namespace DeviceStandIns
                         SendStatus(1, 0, user);
                         break;
                     case "Status":
-                        response.Add(new XElement("Status", new XElement(Ns + "String", "IDLE"), new XElement(Ns + "Code", "1")));
+                        response.Add(new XElement("Status", new XElement(Ns + "String", _status == 13 ? "ERROR" : "IDLE"), new XElement(Ns + "Code", _status)));
                         break;
                     case "Inventory":
                         response.Add(Inventory());
                         break;
+                    case "Reset":
+                        SendStatus(8, 0, user);   // RESET
+                        SendStatus(_status = 1, 0, user);
+                        break;
                 }
+            }
             return Soap.Reply(response);
         }
 
@@ -326,9 +354,14 @@ namespace DeviceStandIns
 
         void SendStatus(int status, long amount, string user)
         {
+            Send("<StatusChangeEvent><Status>" + status + "</Status><Amount>" + amount +
+                 "</Amount><Error>0</Error><User>" + SecurityElement(user) + "</User><SeqNo>0</SeqNo></StatusChangeEvent>");
+        }
+
+        void Send(string events)
+        {
             if (!EventsOpen()) return;
-            string message = "<BbxEventRequest><StatusChangeEvent><Status>" + status + "</Status><Amount>" + amount +
-                             "</Amount><Error>0</Error><User>" + SecurityElement(user) + "</User><SeqNo>0</SeqNo></StatusChangeEvent></BbxEventRequest>";
+            string message = "<BbxEventRequest>" + events + "</BbxEventRequest>";
             try
             {
                 byte[] b = Encoding.ASCII.GetBytes(message + "\0");

@@ -322,6 +322,62 @@ Public Class CashDevicesTests
     End Sub
 
     ''' <summary>
+    ''' B062, the recovery screen, from the running program: the main window's cash button opens B060;
+    ''' a deposit of 20,00 typed there jams at the machine (--fault 60), whose error event brings B062
+    ''' with the error's code (hex) and the URL of its recovery page (Mono's WebBrowser, which has no
+    ''' engine here, does not load it); B062 closed, B060's reset sends the machine its Reset, after
+    ''' which it is IDLE again.
+    ''' </summary>
+    <Fact>
+    Public Sub Glory_RipristinoDaB062()
+        Dim riga As String = AvviaDispositivo("glory", "0", "--fault 60")
+        Dim codice As String = Nothing, passo As Integer = 0
+        Dim messaggi = Programma(
+            Function(principale, n)
+                Chiama(principale, "_pbp_X12_ClickPlus", principale._pbp_X12, EventArgs.Empty, False)
+                Return False
+            End Function,
+            Sub(f)
+                If TypeOf f Is B060_DispositivoGloryCashEVO Then
+                    Dim b060 = CType(f, B060_DispositivoGloryCashEVO)
+                    Dim passi As New Timer With {.Interval = 200}
+                    AddHandler passi.Tick, Sub()
+                                               If b060.statoController <> 11 Then Exit Sub
+                                               If passo = 0 AndAlso b060._guidance = "IDLE" AndAlso b060._lblCount_00500.Text <> "" Then
+                                                   passo = 1
+                                                   b060._btnDeposito.PerformClick()
+                                               ElseIf passo = 1 AndAlso codice IsNot Nothing AndAlso b060._guidance = "ERROR" Then
+                                                   passo = 2
+                                                   b060._btnReset.PerformClick()
+                                               ElseIf passo = 2 AndAlso b060._guidance = "IDLE" Then
+                                                   passi.Dispose()
+                                                   Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(b060), Threading.Thread)
+                                                   ascolto.Abort()
+                                                   Attendi(Function() Not ascolto.IsAlive, 5)
+                                                   b060._btnAnnulla.PerformClick()
+                                               End If
+                                           End Sub
+                    passi.Start()
+                ElseIf TypeOf f Is B062_DispositivoGloryCashEVO_Ripristino Then
+                    Dim b062 = CType(f, B062_DispositivoGloryCashEVO_Ripristino)
+                    codice = b062._lblErrorCode.Text
+                    b062._btnAnnulla.PerformClick()
+                End If
+            End Sub, tastierino:=New Queue(Of String)({"20"}),
+            impostazioni:={"//GLORYCashEVO_state", "True", "//GLORYCashEVO_PrinterName", "",
+                           "//GLORYCashEVO_WebServiceURL", "http://127.0.0.1:" & riga.Substring(riga.LastIndexOf(":"c) + 1) & "/axis2/services/BrueBoxService"})
+        _VG_GLORYCashEVO_state = False
+        ' the error's slip (no printer set) and B060's reset question
+        Assert.Equal({"Nessuna stampante impostata.", "Procedere con il RESET del dispositivo?"}, messaggi)
+        ' error 60 shown as the program writes it
+        Assert.Equal("003C", codice)
+        Dim righe = RigheDispositivo("<ResetRequest")
+        Assert.Contains(righe, Function(r) r.Contains("<ChangeRequest") AndAlso r.Contains("<Amount>2000</Amount>"))
+        ' the machine is reset once its error has come
+        Assert.InRange(Array.FindIndex(righe, Function(r) r.Contains("<eventError>")), 0, Array.FindIndex(righe, Function(r) r.Contains("<ResetRequest")) - 1)
+    End Sub
+
+    ''' <summary>
     ''' The workstation's device rows as the bill's close hands them to Plancia: one printer (its
     ''' model, port and folder), two articles (1,50 water, 2 x 1,20 coffee) paid 5,00 in cash.
     ''' </summary>
@@ -337,143 +393,22 @@ Public Class CashDevicesTests
         Return tabella
     End Function
 
-    ''' <summary>Through Plancia as the program prints: the receipt, the invoice to ROSSI SRL and the fiscal close (Z report).</summary>
-    Private Shared Sub ScontrinoFatturaChiusura(ByVal tabella As DataTable)
-        Plancia._Scontrino(tabella, "", "", Nothing, "", 0, "", "", 0, "CONTANTI", "CON", 3.9D, "", "", Now, "")
-        Dim parlante As New DataTable()
-        parlante.Columns.Add("RIGA")
-        Plancia._Fattura(tabella, parlante, "01234567890", "", "ROSSI SRL", "VIA ROMA 1", "00100 ROMA", 7, "")
-        ' the fiscal close goes to each device row: the printer's own
-        Dim dispositivi As DataTable = tabella.Clone()
-        dispositivi.ImportRow(tabella.Rows(0))
-        Plancia._Comando(dispositivi, 2)
-    End Sub
-
-    ''' <summary>
-    ''' The fiscal printers fed with command files in a folder (the folder stand-in takes each file as
-    ''' the printer's driver does): the receipt, the invoice and the fiscal close printed through
-    ''' Plancia each reach the printer as its own commands. (DATAPROCESS's driver writes no command
-    ''' for the Z report, an empty line only: its close is not looked for.)
-    ''' </summary>
-    <Theory>
-    <InlineData("RCH SWING", "", "=R1/$150/*1/(ACQUA NATURALE)", "=""/(ROSSI SRL", "=C3")>
-    <InlineData("RCH GLOBE", "", "=R2/$120/*2/(CAFFE)", "=""/(PI 01234567890", "=C3")>
-    <InlineData("DITRON ZIP", "", "VEND REP=2,QTY=2,PREZZO=1.20,DES='CAFFE'", "NOFIS RIGA='ROSSI SRL", "AZZGIO")>
-    <InlineData("OLIVETTI PRT 100F", "", "1021;1;1;2;;;CAFFE;1,20;2", "112;ROSSI SRL", "1080;10")>
-    <InlineData("MICRELEC EDIPOS", "§E", "3/S/CAFFE//2.000/1.20/2/10/", "7/1/1/ROSSI SRL", "x/7///")>
-    <InlineData("DATAPROCESS", "", "1,20 X 2,00", "ROSSI SRL", "")>
-    Public Sub StampanteACartella_ScontrinoFatturaEChiusura(ByVal misuratore As String, ByVal modello As String, ByVal scontrino As String, ByVal fattura As String, ByVal chiusura As String)
-        Dim cartella As String = Path.Combine(_dati, "Stampante") & Path.DirectorySeparatorChar
-        AvviaDispositivo("folder", cartella)
-        ScontrinoFatturaChiusura(RigheDelDispositivo(misuratore, 5, cartella & modello))
-        Dim fine As Date = Now.AddSeconds(10)
-        Dim presi As String() = New String() {}
-        Do
-            presi = RigheDispositivo().Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))).ToArray()
-            If {scontrino, fattura, chiusura}.All(Function(atteso) presi.Any(Function(d) d.Contains(atteso))) Then Exit Do
-            Threading.Thread.Sleep(100)
-        Loop While Now < fine
-        Assert.Contains(presi, Function(d) d.Contains(scontrino))
-        Assert.Contains(presi, Function(d) d.Contains(fattura))
-        Assert.Contains(presi, Function(d) d.Contains(chiusura))
-    End Sub
-
-    ''' <summary>
-    ''' The XON/XOFF fiscal printers on a serial line (the stand-in's pseudo-terminal at COM45, which
-    ''' echoes as they do): the receipt, the invoice and the fiscal close printed through Plancia
-    ''' reach the line as the printer's commands.
-    ''' </summary>
-    <Fact>
-    Public Sub XonXoff_ScontrinoFatturaEChiusura()
-        _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM45")
-        AvviaDispositivo("serial", _lineaSeriale)
-        ScontrinoFatturaChiusura(RigheDelDispositivo("XONXOFF", 45, ""))
-        Dim ricevuto As String = String.Concat(RigheDispositivo("Kz1F").Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
-        ' the receipt: description, price in cents and department of each article, then the cash paid
-        Assert.Contains("Kc""ACQUA NATURALE""150H1R""CAFFE""240H2R""1,20 X 2""@500H1T", ricevuto)
-        ' the invoice: a non-fiscal document (j ... J) of free lines
-        Assert.Contains("j""--------------------------------""@", ricevuto)
-        Assert.Contains("""ROSSI SRL                       ""@", ricevuto)
-        Assert.Contains("""TOT.   DOC.         3,90        ""@", ricevuto)
-        ' the Z report
-        Assert.EndsWith("JKcKz1F", ricevuto)
-    End Sub
-
-    ''' <summary>
-    ''' The RCH POS customer display on its serial line (COM46): the two lines of a message sent
-    ''' through Plancia's display command reach it.
-    ''' </summary>
-    <Fact>
-    Public Sub DisplayRchPos_MessaggioDaPlancia()
-        _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM46")
-        AvviaDispositivo("serial", _lineaSeriale)
-        Dim display As DataTable = RigheDelDispositivo("DISPLAY RCH POS", 46, "")
-        display.Rows.RemoveAt(1)
-        Plancia._Comando(display, 8, "TOTALE", "3,90")
-        Dim ricevuto As String = ""
-        Dim righe As Char(,) = New Char(2, 20) {}
-        Dim fine As Date = Now.AddSeconds(10)
-        Do
-            ricevuto = String.Concat(RigheDispositivo().Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
-            ' each character is written at its place: US "$" column row character
-            For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(ricevuto, ChrW(31) & "\$([\x01-\x14])([\x01\x02])(.)", Text.RegularExpressions.RegexOptions.Singleline)
-                righe(AscW(m.Groups(2).Value), AscW(m.Groups(1).Value)) = m.Groups(3).Value(0)
-            Next
-            If righe(2, 20) <> ChrW(0) Then Exit Do
-            Threading.Thread.Sleep(100)
-        Loop While Now < fine
-        Dim riga = Function(r As Integer) New String(Enumerable.Range(1, 20).Select(Function(c) righe(r, c)).ToArray())
-        Assert.StartsWith(ChrW(27) & "@", ricevuto)
-        Assert.Equal("TOTALE".PadRight(20), riga(1))
-        Assert.Equal("3,90".PadRight(20), riga(2))
-    End Sub
-
-    ''' <summary>
-    ''' The OPOS fiscal printer (the OPOS control's stand-in, journaling to OPOS_JOURNAL): the receipt,
-    ''' the invoice and the fiscal close printed through Plancia reach the printer as its calls.
-    ''' </summary>
-    <Fact>
-    Public Sub Opos_ScontrinoFatturaEChiusura()
-        Dim giornale As String = Path.Combine(_dati, "opos.txt")
-        ' the device's profile, as the OPOS setup writes it: the driver sets its port and speed there
-        Dim profilo As String = "SOFTWARE\OLEforRetail\ServiceOPOS\FiscalPrinter\Prova" & Guid.NewGuid().ToString("N")
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey(profilo).Close()
-        Environment.SetEnvironmentVariable("OPOS_JOURNAL", giornale)
-        Try
-            ScontrinoFatturaChiusura(RigheDelDispositivo("OPOS FISCAL PRINTER", 7, profilo))
-            Assert.Equal("COM7", Microsoft.Win32.Registry.LocalMachine.OpenSubKey(profilo).GetValue("Port"))
-        Finally
-            Environment.SetEnvironmentVariable("OPOS_JOURNAL", Nothing)
-            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(profilo)
-        End Try
-        Dim righe As String() = File.ReadAllLines(giornale)
-        Assert.Equal({"FISCAL RECEIPT", "ACQUA NATURALE  1.50  REP 1", "CAFFE X 2,00  2.40  REP 2", "TOTAL 3.90  PAYMENT 0 5.00", "CHANGE 1.10", "END FISCAL RECEIPT"}, righe.Take(6).ToArray())
-        Assert.Contains("NON FISCAL", righe)
-        Assert.Contains("ROSSI SRL".PadRight(30), righe)
-        Assert.Contains("TOTALE DOC.         3,90".PadRight(30), righe)
-        Assert.Equal("Z REPORT", righe.Last())
-    End Sub
-
     ''' <summary>
     ''' The system printer (STAMPANTE DI SISTEMA, NFI_STAMPANTE_SISTEMA) named CASSA01 in the
     ''' printer's folder setting, listed by the print service (stubs/DeviceStandIns "ipp", which
-    ''' libcups reaches through CUPS_SERVER): Plancia's check finds it; of the receipt, the invoice
-    ''' and the fiscal close only the invoice is drawn for it (this driver prints no fiscal
-    ''' document), as one job of one page; StampanteSistema, as the pre-bill print uses it, sends its
-    ''' lines as a second job. A printer the service doesn't list is reported by the check.
+    ''' libcups reaches through CUPS_SERVER): Plancia's check finds it; StampanteSistema, as the
+    ''' pre-bill print uses it, sends its lines as one job of one page. A printer the service doesn't
+    ''' list is reported by the check. (The documents it prints from the bill's close: StampantiTests.)
     ''' </summary>
     <Fact>
-    Public Sub StampanteDiSistema_FatturaAllaStampanteElencata()
+    Public Sub StampanteDiSistema_PrecontoAllaStampanteElencata()
         Dim riga As String = AvviaDispositivo("ipp", "0", "--printer CASSA01")
         Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
-        _VG_Esercenti_LISTA = New List(Of Esercente) From {New Esercente With {._default = True, ._corrente = True, ._DA_denominazione = "BAR CENTRALE",
-            ._DA_indirizzo = "VIA ROMA", ._DA_numCivico = "1", ._DA_cap = "00100", ._DA_comune = "ROMA", ._DA_prov = "RM", ._DA_codice = "01234567890", ._DA_cFiscale = ""}}
         Dim controllo As Integer, mancante As Integer
         Try
             Dim messaggi = Esegui(Sub()
                                       Dim tabella As DataTable = RigheDelDispositivo("STAMPANTE DI SISTEMA", 1, "CASSA01")
                                       controllo = Plancia._Controllo(tabella)
-                                      ScontrinoFatturaChiusura(tabella)
                                       Call New StampanteSistema("CASSA01", "DejaVu Sans Mono", 8, Drawing.FontStyle.Regular, {"PRECONTO TAVOLO 4", "TOTALE 3,90"}).Stampa()
                                       ' the mistake: a printer the print service doesn't list
                                       mancante = Plancia._Controllo(RigheDelDispositivo("STAMPANTE DI SISTEMA", 1, "CASSA99"))
@@ -483,43 +418,13 @@ Public Class CashDevicesTests
             ' Mono keeps the list of printers it last read and reads it again only while empty: it is left empty, as the next print service found expects
             Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
             Esegui(Sub() Assert.Empty(Drawing.Printing.PrinterSettings.InstalledPrinters))
-            _VG_Esercenti_LISTA = Nothing
         End Try
         Assert.Equal(0, controllo)
         Assert.Equal("Stampante di sistema non presente.", Plancia._DecodeERR(mancante))
         Dim stampati As String() = RigheDispositivo("""pages"":").Where(Function(r) r.Contains("""document"":{")).ToArray()
-        Assert.Equal(2, stampati.Length)
-        Assert.All(stampati, Sub(r) Assert.Contains("/printers/CASSA01""", r))
-        Assert.All(stampati, Sub(r) Assert.Contains("""pages"":1", r))
-    End Sub
-
-    ''' <summary>
-    ''' The RCH printers driven through the POS service object (RCH MULTISERVIZIO, a GLOBE on the
-    ''' serial line COM47, the stand-in's pseudo-terminal, which answers each command by echoing
-    ''' it): the receipt, the invoice and the fiscal close printed through Plancia reach the line as
-    ''' the printer's commands, each ended by its carriage return and answered.
-    ''' </summary>
-    <Fact>
-    Public Sub RchMultiservizio_ScontrinoFatturaEChiusura()
-        _lineaSeriale = Path.Combine(Environment.CurrentDirectory, "COM47")
-        AvviaDispositivo("serial", _lineaSeriale)
-        ScontrinoFatturaChiusura(RigheDelDispositivo("RCH MULTISERVIZIO", 47, "GLOBE"))
-        Dim chiusura As String = "=K" & vbCr & "=C3" & vbCr & "=C10" & vbCr & "=C1" & vbCr & "=K" & vbCr
-        Dim ricevuto As String = ""
-        Dim fine As Date = Now.AddSeconds(10)
-        Do
-            ricevuto = String.Concat(RigheDispositivo().Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
-            If ricevuto.EndsWith(chiusura) Then Exit Do
-            Threading.Thread.Sleep(100)
-        Loop While Now < fine
-        ' the receipt: each article with its department, price in cents and quantity, then the cash paid
-        Assert.Contains("=K" & vbCr & "=C1" & vbCr & "=R1/$150/*1/(ACQUA NATURALE)" & vbCr & "=R2/$120/*2/(CAFFE)" & vbCr & "=T1/$500" & vbCr, ricevuto)
-        ' the invoice: a non-fiscal document (=o ... =c) of free lines, each cut to the printer's 32 characters
-        Assert.Contains("=o" & vbCr & "=""/(" & New String("-"c, 32) & ")" & vbCr, ricevuto)
-        Assert.Contains("=""/(ROSSI SRL", ricevuto)
-        Assert.Contains("=c" & vbCr, ricevuto)
-        ' the Z report
-        Assert.EndsWith(chiusura, ricevuto)
+        Assert.Single(stampati)
+        Assert.Contains("/printers/CASSA01""", stampati(0))
+        Assert.Contains("""pages"":1", stampati(0))
     End Sub
 
     ''' <summary>Posts to the thread of the window given, as the WinForms context does in a program with one UI thread.</summary>
