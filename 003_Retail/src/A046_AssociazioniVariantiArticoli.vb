@@ -207,7 +207,10 @@ Public Class A046_AssociazioniVariantiArticoli
                         ' stored procedure returns an article's rows next to each other. If the
                         ' same article appears in two separate runs, it is shown as two groups
                         ' with their own names and colours.
-                        _dgvARTICOLIVARIANTI.Rows.Add(pCODART, IIf(Not pCODART = pCODARTPREC, pARTICOLO, ""), IIf(Not pCODART = pCODARTPREC, pCODARTFOR, ""), pCODVARIANTE, "+", pDENVARIANTE, "<-", "->") ' one value per column: Mono refuses values beyond the eight
+                        ' the row made with its values, then added (Mono's Rows.Add(values) selects the new row before it sets them)
+                        Dim riga As New DataGridViewRow()
+                        riga.CreateCells(_dgvARTICOLIVARIANTI, pCODART, IIf(Not pCODART = pCODARTPREC, pARTICOLO, ""), IIf(Not pCODART = pCODARTPREC, pCODARTFOR, ""), pCODVARIANTE, "+", pDENVARIANTE, "<-", "->") ' one value per column: Mono refuses values beyond the eight
+                        _dgvARTICOLIVARIANTI.Rows.Add(riga)
 
                         ' The band colour flips when the article code changes, and this happens
                         ' before the row is styled. Because pBgColor starts as colA, the first

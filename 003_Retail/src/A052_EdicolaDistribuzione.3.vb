@@ -100,7 +100,7 @@ Partial Public Class A052_EdicolaDistribuzione
     End Sub
 
     ''RICERCA CLIENTE :
-    Private Sub VisualizzaNascondiListaRicercaCliente( ByVal sender As Object,  ByVal e As EventArgs )
+    Private Sub VisualizzaNascondiListaRicercaCliente( ByVal sender As Object,  ByVal e As EventArgs ) Handles _txtRicercaCliente.GotFocus, _txtRicercaCliente.LostFocus, _lstRicercaCliente.GotFocus, _lstRicercaCliente.LostFocus
         ' When focus leaves both controls, a partially typed filter is replaced by the selected
         ' customer's name.
         If _txtRicercaCliente.Focused = True Or _lstRicercaCliente.Focused = True Then
@@ -209,7 +209,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Set
     End Property
 
-    Private Sub VisualizzaNascondiListaRicercaProdotto( ByVal sender As Object,  ByVal e As EventArgs )
+    Private Sub VisualizzaNascondiListaRicercaProdotto( ByVal sender As Object,  ByVal e As EventArgs ) Handles _txtRicercaProdotto.GotFocus, _txtRicercaProdotto.LostFocus, _lsvProdotti.GotFocus, _lsvProdotti.LostFocus, _vsbProdotti.GotFocus, _vsbProdotti.LostFocus, _rdbBarcode.GotFocus, _rdbBarcode.LostFocus, _rdbTitolo.GotFocus, _rdbTitolo.LostFocus, _rdbSottotitolo.GotFocus, _rdbSottotitolo.LostFocus
         Try
             'nascondi/visualizza elenco
             If _txtRicercaProdotto.Focused = True Or _lsvProdotti.Focused = True Or _vsbProdotti.Focused Or _rdbBarcode.Focused Or _rdbTitolo.Focused Or _rdbSottotitolo.Focused Then
@@ -231,7 +231,7 @@ Partial Public Class A052_EdicolaDistribuzione
         End Try
     End Sub
 
-    Private Sub CambioModalitaRicerca( ByVal sender As Object,  ByVal e As EventArgs )
+    Private Sub CambioModalitaRicerca( ByVal sender As Object,  ByVal e As EventArgs ) Handles _rdbBarcode.CheckedChanged, _rdbTitolo.CheckedChanged, _rdbSottotitolo.CheckedChanged
         Try
             ' Clearing the text fires TextChanged, which reloads the list. If the text is already
             ' empty no event fires, so the list is loaded here.

@@ -609,6 +609,7 @@ Public Class A058_EdicolaSmartEDI
             GESTIONE_INFO_A_VIDEO(1)
             Me.Refresh()
             Dim bolleSN As Boolean = False
+            _OGGI = Now ' the last update the notes' rows are stored with (SmallDateTime: never the empty date)
             For Each row As DataRow In read.Rows
                 If Not settingsOK(row) Then
                     GESTIONE_INFO_A_VIDEO(10)

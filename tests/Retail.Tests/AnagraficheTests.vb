@@ -11,8 +11,15 @@ Imports Retail
 Public Class AnagraficheTests
     Inherits Banco
 
+    ''' <summary>The FTP server of SmartEDI's delivery notes (stubs/DeviceStandIns, ftp), once a test starts it.</summary>
+    Private _ftp As Process
+
     ''' <summary>The modules some screens need (BAR for C05, EDICOLA for E01-E06), taken back after each test.</summary>
     Public Overrides Sub Dispose()
+        If _ftp IsNot Nothing Then
+            If Not _ftp.HasExited Then _ftp.Kill()
+            _ftp.Dispose()
+        End If
         Guardian._Mod_BAR = False
         Guardian._Mod_EDICOLA = False
         MyBase.Dispose()
@@ -23,7 +30,7 @@ Public Class AnagraficheTests
     ''' and hands the screen of type T that opens, once 'pronto' (its first load, on a timer) holds,
     ''' to 'azione'; each keypad gets the next entry of 'tastierino'. Returns the boxes shown from then on.
     ''' </summary>
-    Private Function Percorso(Of T As Form)(ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String, ByVal azione As Action(Of T),
+    Private Overloads Function Percorso(Of T As Form)(ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String, ByVal azione As Action(Of T),
                                           ByVal risposte As String(), Optional ByVal altre As Action(Of Form) = Nothing,
                                           Optional ByVal impostazioni As String() = Nothing, Optional ByVal pronto As Func(Of T, Boolean) = Nothing,
                                           Optional ByVal tastierino As Queue(Of String) = Nothing) As String()
@@ -126,21 +133,22 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
-    ''' Job 11, variant links (A046, from A045's button): the variants of the first article are
-    ''' copied to the clipboard and pasted on the second, which gets the link (mode 0).
+    ''' Job 11, variant links (A046, from A045's button): the grid loads with no error box; the
+    ''' variants of the first article are copied to the clipboard and pasted on the second, which
+    ''' gets the link (mode 0).
     ''' </summary>
     <Fact>
     Public Sub AssociazioniVarianti_CopiaEIncollaSullArticolo()
         Dim appunti As Integer = -1
-        Percorso(Of A045_AnagraficheVarianti)(A010_Principale.StatiPanDin.ANAGRAFICHE, "A09",
+        Dim messaggi As String() = Percorso(Of A045_AnagraficheVarianti)(A010_Principale.StatiPanDin.ANAGRAFICHE, "A09",
             Sub(a045) a045._btnGestioneAssociazioni.PerformClick(),
             {"SP_VARIANTI_ARTICOLI_ASSOCIATI_ALL", "{""results"":[{""columns"":[""CODICEARTICOLO"",""ARTICOLO"",""CODARTFOR"",""CODICEVARIANTE"",""VARIANTE""]," &
                  """rows"":[[""A1"",""CAFFE"",""F1"",""V1"",""SENZA ZUCCHERO""],[""A2"",""TE"",""F2"","""",""""]]}]}"},
             altre:=Sub(f)
                        Dim a046 As A046_AssociazioniVariantiArticoli = TryCast(f, A046_AssociazioniVariantiArticoli)
                        If a046 Is Nothing Then Exit Sub
-                       ' once its first load (on a timer) is over: rows shown and no box of it open
-                       Quando(a046, Function() a046._dgvARTICOLIVARIANTI.Rows.Count > 0 AndAlso Not Application.OpenForms.OfType(Of V030_CommonMessageViewer)().Any(),
+                       ' once its first load (on a timer) has filled the grid
+                       Quando(a046, Function() a046._dgvARTICOLIVARIANTI.Rows.Count > 0,
                            Sub()
                                a046._dgvARTICOLIVARIANTI.Rows(0).Selected = True
                                a046._btnCopyOnClipboard.PerformClick()
@@ -150,6 +158,7 @@ Public Class AnagraficheTests
                                a046._btnChiudi.PerformClick()
                            End Sub)
                    End Sub)
+        Assert.Empty(messaggi)
         Assert.Equal(1, appunti)
         Dim associazione As String = Chiamate("SP_VARIANTI_ASSOCIAZIONE").Single()
         Assert.Equal("""V1""", Valore(associazione, "@codeVariante").Replace(" ", ""))
@@ -498,17 +507,20 @@ Public Class AnagraficheTests
 
     ''' <summary>
     ''' Job 14, newsstand distribution (A052, E03): a product found by its title cannot be added
-    ''' before a customer is chosen; with the customer picked from the list it is added with the
-    ''' quantity typed on the keypad, and the distribution, its delivery note shown, is saved
-    ''' under the code the procedure gives, in one transaction.
+    ''' before a customer is chosen; with the customer picked from the list (shown once its search
+    ''' box has the focus) it is added with the quantity typed on the keypad, and the distribution,
+    ''' its delivery note shown, is saved under the code the procedure gives, in one transaction.
     ''' </summary>
     <Fact>
     Public Sub DistribuzioneEdicola_NuovaDistribuzioneSalvata()
         Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
+        Dim lista As Boolean = False
         Dim messaggi As String() = Percorso(Of A052_EdicolaDistribuzione)(A010_Principale.StatiPanDin.EDICOLA, "E03",
             Sub(a052)
                 a052._txtRicercaProdotto.Text = "SPORT"
                 a052._btnAggiungi.PerformClick()
+                a052._txtRicercaCliente.Focus()
+                lista = a052._lstRicercaCliente.Visible
                 a052._lstRicercaCliente.SelectedIndex = 0
                 a052._btnAggiungi.PerformClick()
                 a052._btnInserisciDistribuzione.PerformClick()
@@ -523,6 +535,7 @@ Public Class AnagraficheTests
              "SP_RALRETOR_AUTOINCID_DISTRIBUZIONI_SATELLITI", "{""output"":{""@code"":""EV0001""}}"},
             tastierino:=New Queue(Of String)({"3"}))
         Assert.Equal({Localizzazione._DG("00240520"), Localizzazione._DG("00240527")}, messaggi) ' no customer; the confirmation after the note
+        Assert.True(lista)
         Dim riga As String = Chiamate("SP_RALRETOR_INSERT_DISTRIBUZIONI_SATELLITI").Single()
         Assert.Equal("""EV0001""", Valore(riga, "@CODEVASIONE").Trim())
         Assert.Equal("""C0007""", Valore(riga, "@CODCLIENTE").Trim())
@@ -584,6 +597,51 @@ Public Class AnagraficheTests
         Dim copia As String = Directory.GetFiles(Path.Combine(cartella, "bck"), "VEN_BCK_*_1234" & Today.ToString("yyyyMMdd") & ".txt").Single()
         Assert.Equal({"D011234000000000567977112000000102   20261215103000T1         00000000000000025000000011+"}, File.ReadAllLines(copia))
         Assert.Empty(Directory.GetFiles(Path.Combine(cartella, "vendite")))
+    End Sub
+
+    ''' <summary>
+    ''' Job 14, SmartEDI's delivery notes (A058, E06): the import lists the settings' FTP folder on
+    ''' stubs/DeviceStandIns (ftp), fetches the note of its PV, takes it off the server and stores
+    ''' its row, an issue not yet known, as a new article with its title and barcode, in one
+    ''' committed transaction.
+    ''' </summary>
+    <Fact>
+    Public Sub SmartEdi_BollaImportataDallFtp()
+        Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
+        Dim cartella As String = Path.Combine(_radice, "smartedi"), remota As String = Path.Combine(_dati, "ftp", "bolle")
+        Directory.CreateDirectory(remota)
+        ' one 316-character row: note date, DL, IDTN, EAN, issue, publication, type, title, subtitle, issue date, cover, VAT, prices (9+9 digits), quantity
+        File.WriteAllText(Path.Combine(remota, "123420261215.txt"), "20261215D01000000000567977112000000102   000000001234S" & "SPORT".PadRight(100) & "SETTIMANALE".PadRight(100) &
+                          "2026121500000042000000000014000000000000000020000000000000010 " & vbCrLf)
+        _ftp = AvviaStandInDispositivo("ftp", Path.Combine(_dati, "ftp.jsonl"), "--root """ & Path.Combine(_dati, "ftp") & """")
+        Dim porta As String = _ftp.StandardOutput.ReadLine().Split(":"c).Last()
+        Dim info As String = ""
+        Dim messaggi As String() = Percorso(Of A058_EdicolaSmartEDI)(A010_Principale.StatiPanDin.EDICOLA, "E06",
+            Sub(a058)
+                a058._bn_import.PerformClick()
+                info = a058._lblInfo.Text
+            End Sub,
+            {"SP_SMARTEDI_READSETTINGS", "{""results"":[{""columns"":[""TIPOFILE"",""PRODOTTIDIRECTORY"",""ART_KEYCLI"",""ART_KEYAZ"",""ART_UTENTE"",""ART_MARCA"",""ART_FORNITORE"",""ART_CATEGORIA"",""ART_GRUPPO"",""SCONTRINIDIRECTORY""," &
+                 """FTPHOST"",""FTPUID"",""FTPPWD"",""FTPFOLDER_BOLLE"",""FTPFOLDER_VENDITE"",""BCKFILES:bit"",""BCKDIRECTORY"",""DL"",""PV""]," &
+                 """rows"":[[""TXT"",""" & Path.Combine(cartella, "bolle") & """,""RET"",""001"",""OP001"",""M1"",""F1"",""C1"",""G1"",""" & Path.Combine(cartella, "vendite") & """," &
+                 """127.0.0.1:" & porta & """,""edi"",""segreta"",""bolle"",""vendite"",false,"""",""D01"",""1234""]]}],""output"":{""@msg"":""""}}",
+             "SP_CHECK_CODEINFORETE_IS_NOT_PRESENT_FOR_RALRETOR", "{""output"":{""@isNotPresent"":true}}",
+             "SP_SELECT_PROGID_ARTICOLI", "{""output"":{""@progid"":77}}",
+             "SP_INSERT_ARTICOLI_BY_RALRETOR", "{""output"":{""@code"":""RET0010000000077""}}"},
+            impostazioni:={"//SMARTEDI_ENABLED_TYPE", "2"})
+        Assert.Empty(messaggi)
+        Assert.Equal("BOLLE IMPORTATE CORRETTAMENTE", info)
+        Assert.Empty(Directory.GetFiles(remota))
+        Dim articolo As String = Chiamate("SP_INSERT_ARTICOLI_BY_RALRETOR").Single()
+        Assert.Equal("""SPORT""", Valore(articolo, "@denominazione"))
+        Assert.Equal("""D01|1234|567""", Valore(articolo, "@codartfornitore"))
+        Assert.Equal("1.4|2.0|10.0", Valore(articolo, "@prezzoacquisto") & "|" & Valore(articolo, "@prezzovendita") & "|" & Valore(articolo, "@qtaSingoli"))
+        Assert.StartsWith("""" & Today.ToString("yyyy-MM-dd"), Valore(articolo, "@dataultimoaggiornamento"))
+        Dim barcode As String = Chiamate("SP_INSERT_BARCODE_TESTATE").Single()
+        Assert.Equal("""9771120000001""", Valore(barcode, "@barcode"))
+        Assert.Equal("""+000010""", Valore(barcode, "@fornito"))
+        Assert.Equal("""RET0010000000077""", Valore(Chiamate("SP_INSERT_ANAARTICOLI_RALRETOR").Single(), "@codarticolo"))
+        Assert.Single(Chiamate("commit"))
     End Sub
 
 End Class

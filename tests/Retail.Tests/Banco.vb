@@ -106,7 +106,8 @@ Public MustInherit Class Banco
     ''' box is read into _messaggi and answered by 'risposta' (OK when it gives Nothing; the licence's
     ''' refusal, which ends the process once answered, is left open); each keypad gets the next entry
     ''' of 'tastierino', each report window is closed (its parameters, name=value, added to
-    ''' 'rapporti'), each other window is handed once to 'altre', posted to it. Once the main window
+    ''' 'rapporti'), each other window is handed once to 'altre', posted to it (with 'sbloccate', once
+    ''' no modal window blocks it: a box its Load shows answered first). Once the main window
     ''' shows (its licence timer, which refuses in 30 s and ends the process, stopped) with no modal
     ''' window open, 'passo' runs step by step (1, 2, ...), posted to it, until it returns False; then
     ''' the program's message loop ends (the main window's own close ends the process: End), within
@@ -115,7 +116,7 @@ Public MustInherit Class Banco
     Protected Function Programma(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
                                  Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal impostazioni As String() = Nothing,
                                  Optional ByVal password As Func(Of String) = Nothing, Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing,
-                                 Optional ByVal rapporti As List(Of String) = Nothing, Optional ByVal secondi As Integer = 90) As List(Of String)
+                                 Optional ByVal rapporti As List(Of String) = Nothing, Optional ByVal secondi As Integer = 90, Optional ByVal sbloccate As Boolean = False) As List(Of String)
         Installa()
         If _server Is Nothing Then AvviaServer()
         Imposta(If(impostazioni, {}))
@@ -161,7 +162,7 @@ Public MustInherit Class Banco
                                         Next
                                     End If
                                     f.Close()
-                                ElseIf altre IsNot Nothing AndAlso Not TypeOf f Is A010_Principale AndAlso visti.Add(f) Then
+                                ElseIf altre IsNot Nothing AndAlso Not TypeOf f Is A010_Principale AndAlso (Not sbloccate OrElse f.Enabled) AndAlso visti.Add(f) Then
                                     Dim finestra As Form = f
                                     Posta(f, Sub() altre(finestra))
                                 End If
@@ -382,7 +383,7 @@ Public MustInherit Class Banco
     ''' </summary>
     Protected Function ProgrammaSulPercorso(Of T As Form)(ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String, ByVal passi As Action(Of T)(),
                                                           Optional ByVal altre As Action(Of Form) = Nothing, Optional ByVal tastierino As Queue(Of String) = Nothing,
-                                                          Optional ByVal impostazioni As String() = Nothing) As String()
+                                                          Optional ByVal impostazioni As String() = Nothing, Optional ByVal rapporti As List(Of String) = Nothing) As String()
         Dim avvisi As Integer
         Programma(Function(principale, n)
                       If n = 1 Then
@@ -392,7 +393,7 @@ Public MustInherit Class Banco
                           passi(n - 2)(Schermo(Of T)())
                       End If
                       Return n <= passi.Length
-                  End Function, altre, tastierino, impostazioni)
+                  End Function, altre, tastierino, impostazioni, rapporti:=rapporti)
         Return _messaggi.Skip(avvisi).ToArray()
     End Function
 
@@ -427,8 +428,11 @@ Public MustInherit Class Banco
                End Sub
     End Function
 
-    ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (the search Z010 and A135 read every column): an Italian company.</summary>
-    Protected Shared Function Cliente(ByVal denominazione As String) As String
+    ''' <summary>
+    ''' The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (the search Z010 and A135 read every
+    ''' column): an Italian company; with a VAT number given, also its address in Milan and its recipient code.
+    ''' </summary>
+    Protected Shared Function Cliente(ByVal denominazione As String, Optional ByVal piva As String = Nothing) As String
         Dim colonne As String() = ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO CODICEPAGAMENTO VIA IBAN IBANDESC WEB " &
             "SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE TIPOLOGIECLIENTI INORDINE NONINAUTOMATICO NOTE DATADINASCITA SESSOM PROFESSIONE VARIAZIONESUESENTI PERSONAFISICA " &
             "SOGGETTONONOBBLIGATOFE PAESEASSEGNANTE NUMEROCIVICO NAZIONE CODICEDESTINATARIO CODICECONDIZIONEPAGAMENTO CODICEMODALITAPAGAMENTO SPECIFICASTABILEORGANIZZAZIONE " &
@@ -436,8 +440,12 @@ Public MustInherit Class Banco
         Dim valori As New Dictionary(Of String, String) From {
             {"DENOMINAZIONE", """" & denominazione & """"}, {"NAZIONE", """IT"""}, {"PAESEASSEGNANTE", """IT"""}, {"DATADINASCITA", """2000-01-01"""},
             {"CODICECONDIZIONEPAGAMENTO", """TP02"""}, {"CODICEMODALITAPAGAMENTO", """MP01"""}}
+        If piva IsNot Nothing Then
+            valori("PIVA") = """" & piva & """" : valori("VIA") = """VIA MILANO""" : valori("NUMEROCIVICO") = """5"""
+            valori("CODICECOMUNE") = """F205""" : valori("CODICEDESTINATARIO") = """ABC1234"""
+        End If
         Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c),
-            If({"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE"}.Contains(c), "false", """"""))))
+            If({"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE", "INORDINE", "NONINAUTOMATICO"}.Contains(c), "false", """"""))))
         Return Tabella(String.Join("|", colonne), riga)
     End Function
 

@@ -12,18 +12,11 @@ Imports Retail
 Public Class ConsolesTests
     Inherits Banco
 
-    Private ReadOnly _radice As String = Path.Combine(_dati, "radice")
-    Private ReadOnly _cartellaIniziale As String = Directory.GetCurrentDirectory()
-
     Public Sub New()
-        Copia(Path.Combine(Radice("003_Retail/install"), "003_Retail", "install"), _radice)
-        Copia(Path.Combine(Radice("stubs/SqlServerStandIn/data"), "stubs", "SqlServerStandIn", "data"), _dati)
-        Directory.CreateDirectory(Path.Combine(_radice, "bin", "Retail"))
-        Directory.SetCurrentDirectory(Path.Combine(_radice, "bin", "Retail"))
+        Installa()
     End Sub
 
     Public Overrides Sub Dispose()
-        Directory.SetCurrentDirectory(_cartellaIniziale)
         Guardian._Mod_PLAYA = False
         Libreria_Impostazioni._VG_ADE_serviceEnabled = False
         Libreria_Impostazioni._VG_ADE_serviceType = 0
@@ -46,83 +39,39 @@ Public Class ConsolesTests
     End Function
 
     ''' <summary>
-    ''' Starts the program behind the licence check (PLAYA module on, EXCELSIOR off), logs in with
-    ''' the first name and hands the main window to 'apri'; each window it opens is handed once to
-    ''' 'dialogo' (those of type T), the keypads get the entries of 'tastierino'. The run ends once
-    ''' both returned.
+    ''' Runs the program (Banco.Programma) with the PLAYA module on and EXCELSIOR off and hands the
+    ''' main window to 'apri'; each window of type T it opens is handed once to 'dialogo', the
+    ''' keypads get the entries of 'tastierino'. The run ends once both returned.
     ''' Returns the message boxes' texts (each confirmed).
     ''' </summary>
-    Private Function Programma(Of T As Form)(ByVal apri As Action(Of A010_Principale), ByVal dialogo As Action(Of T), Optional ByVal tastierino As Queue(Of String) = Nothing,
+    Private Overloads Function Programma(Of T As Form)(ByVal apri As Action(Of A010_Principale), ByVal dialogo As Action(Of T), Optional ByVal tastierino As Queue(Of String) = Nothing,
                                Optional ByVal rapporti As List(Of String) = Nothing) As List(Of String)
         ' the bookings' fields, which the console reads as it opens (Queen reads a table's columns from sys.columns)
         AvviaServer("SELECT.columns", Campi("DAL", 61, "AL", 61, "STATO", 56, "PAGATO", 56, "ACCONTO", 56, "NOTE", 231, "CODSCONTRINO", 231, "CODCLIENTE", 231,
                                               "DENOMINAZIONE", 231, "IDPACCHETTO", 231, "IDCONVENZIONE", 231),
-                    "SELECT.Z1_SELRILIA_IMPEGNI", Record("""DAL:datetime"",""AL:datetime"",""STATO:int"",""PAGATO:int"",""ACCONTO:int"",""NOTE"",""CODSCONTRINO"",""CODCLIENTE"",""DENOMINAZIONE"",""IDPACCHETTO"",""IDCONVENZIONE""",
+                    "SELECT.Z1_SELRILIA_IMPEGNI", Record("DAL:datetime|AL:datetime|STATO:int|PAGATO:int|ACCONTO:int|NOTE|CODSCONTRINO|CODCLIENTE|DENOMINAZIONE|IDPACCHETTO|IDCONVENZIONE",
                                                          """" & Date.Today.ToString("yyyy-MM-dd") & """,""" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & """,4,0,0,"""","""",""CLIGEN"","""","""","""""),
                     "Z1_SELRILIA_IMPEGNI_GET_CODE_CLIENTE_GENERICO", "{""output"":{""@CODE"":""CLIGEN""}}",
                     "Z1_SELRILIA_IMPEGNI_GET_PAGATO", "{""output"":{""@PAGATO"":false}}",
                     "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_INSERT", "{""output"":{""@DEFAULTVALUE"":false}}")
-        Dim xml As New SostitutoHandlerXml(Path.Combine(_radice, "Configs", "Impostazioni.xml"))
-        xml.SetValue("//serverdb/@nome", GestioneDB.CNS.Split(";"c)(0).Substring("Data Source=".Length))
-        xml.SetValue("//HIDCARDREADER_TIMESCAN", "500")
-        xml.SetValue("//EXCELSIOR_State", "False")
-        mainModule.CaricaImpostazioni()
-        Guardian._Versione = Guardian.Versioni.Enterprise
-        Guardian._TempoResiduo = 365
         Guardian._Mod_PLAYA = True
-        Dim avviato As Boolean = False, fatto As Boolean = False, visti As New HashSet(Of Form), finiti As Integer = 0, errore As Exception = Nothing
-        Dim messaggi As List(Of String) = Esegui(Sub() mainModule.AvvioApplicazione(False), tastierino, rapporti:=rapporti,
-                      altre:=Sub(f)
-                                 If TypeOf f Is A005_LogForm Then
-                                     Dim login As A005_LogForm = CType(f, A005_LogForm)
-                                     login._lstNomeUtente.SelectedIndex = 0
-                                     login._txtPassword.Text = "1234"
-                                     login._btnEntra.PerformClick()
-                                 ElseIf TypeOf f Is A010_Principale Then
-                                     Dim principale As A010_Principale = CType(f, A010_Principale)
-                                     principale._timerShareware.Enabled = False
-                                     If Not avviato Then
-                                         avviato = True
-                                         principale.BeginInvoke(New Action(Sub()
-                                                                               apri(principale)
-                                                                               fatto = True
-                                                                           End Sub))
-                                     End If
-                                     If fatto AndAlso visti.Count > 0 AndAlso finiti = visti.Count Then Application.ExitThread()
-                                 ElseIf TypeOf f Is T AndAlso f.IsHandleCreated AndAlso Not Application.OpenForms.OfType(Of V030_CommonMessageViewer)().Any() AndAlso visti.Add(f) Then
-                                     ' (handed over once no message box is open: one its Load shows must be answered first)
-                                     f.BeginInvoke(New Action(Sub()
-                                                                  Try
-                                                                      dialogo(CType(f, T))
-                                                                  Catch ex As Exception
-                                                                      errore = ex
-                                                                  Finally
-                                                                      finiti += 1
-                                                                  End Try
-                                                              End Sub))
-                                 End If
-                             End Sub)
-        If errore IsNot Nothing Then Throw New Exception("error in the window: " & String.Join(" | ", messaggi), errore)
-        Return messaggi
+        Dim finito As Boolean = False
+        Return MyBase.Programma(ApriEAttendi(apri, Function() finito), Sub(f) If TypeOf f Is T Then dialogo(CType(f, T)) : finito = True,
+                                tastierino, {"//HIDCARDREADER_TIMESCAN", "500", "//EXCELSIOR_State", "False"}, rapporti:=rapporti, sbloccate:=True)
     End Function
 
     ''' <summary>The answer of sys.columns for a table: its fields (name, then type id: 61 datetime, 56 int, 106 decimal, 231 nvarchar).</summary>
     Private Shared Function Campi(ParamArray coppie As Object()) As String
-        Dim righe As New List(Of String)
-        For i As Integer = 0 To coppie.Length - 1 Step 2
-            righe.Add("[""" & CStr(coppie(i)) & """," & CStr(coppie(i + 1)) & "]")
-        Next
-        Return "{""results"":[{""columns"":[""name:nvarchar(128)"",""system_type_id:tinyint""],""rows"":[" & String.Join(",", righe) & "]}]}"
+        Return Tabella("name:nvarchar(128)|system_type_id:tinyint", Enumerable.Range(0, coppie.Length \ 2).Select(Function(i) """" & CStr(coppie(2 * i)) & """," & CStr(coppie(2 * i + 1))).ToArray())
     End Function
 
     ''' <summary>
     ''' The stand-in's answer to both of Queen's reads of a table: the next number (the first
-    ''' column of the first row) and the record just written, with Queen's own fields and those given.
+    ''' column of the first row) and the record just written, with Queen's own fields and those given (name:type, joined by |).
     ''' </summary>
     Private Shared Function Record(ByVal campi As String, ByVal valori As String) As String
         Dim oggi As String = Date.Today.ToString("yyyy-MM-dd HH:mm:ss")
-        Return "{""results"":[{""columns"":[""ID:int"",""AUX"",""DEFAULTVALUE:bit"",""STATICO:bit"",""UTENTE"",""CREATEDON:datetime"",""LASTMODIFIED:datetime"",""ELIMINATO:bit""," & campi & "]," &
-               """rows"":[[3,""CASSA01"",false,false,"""",""" & oggi & """,""" & oggi & """,false," & valori & "]]}]}"
+        Return Tabella("ID:int|AUX|DEFAULTVALUE:bit|STATICO:bit|UTENTE|CREATEDON:datetime|LASTMODIFIED:datetime|ELIMINATO:bit|" & campi, "3,""CASSA01"",false,false,"""",""" & oggi & """,""" & oggi & """,false," & valori)
     End Function
 
     ''' <summary>
@@ -132,7 +81,7 @@ Public Class ConsolesTests
     ''' </summary>
     <Fact>
     Public Sub Convenzioni_InseritaConLoScontoDigitato()
-        ScriviRisposte("SELECT.Z1_SELRILIA_CONVENZIONI", Record("""DENOMINAZIONE"",""NOTE"",""TIPOVARIAZIONE:int"",""VARIAZIONE:decimal(10,2)""", """Residenti"",""Comune di Rimini"",1,15"))
+        ScriviRisposte("SELECT.Z1_SELRILIA_CONVENZIONI", Record("DENOMINAZIONE|NOTE|TIPOVARIAZIONE:int|VARIAZIONE:decimal(10,2)", """Residenti"",""Comune di Rimini"",1,15"))
         Dim schermo As String = Nothing
         Dim messaggi As List(Of String) = Console(Of Z035_SELRILIA_Convenzioni)("_btnConvenzioni_Click",
                                                   Sub(f)
@@ -160,8 +109,8 @@ Public Class ConsolesTests
     ''' </summary>
     <Fact>
     Public Sub Pacchetti_InseritoConOmbrelloneEPeriodo()
-        ScriviRisposte("SELECT.Z1_SELRILIA_PACCHETTI", Record("""DENOMINAZIONE"",""NOTE"",""N_OMB:int"",""N_TEN:int"",""N_CAB:int"",""N_PAR:int"",""N_GAM1:int"",""N_GAM2:int"",""N_GAM3:int""," &
-                                                              """PRZ_BASSA:decimal"",""PRZ_MEDIOBASSA:decimal"",""PRZ_MEDIA:decimal"",""PRZ_MEDIOALTA:decimal"",""PRZ_ALTA:decimal"",""GSM:int"",""VALORE:int""",
+        ScriviRisposte("SELECT.Z1_SELRILIA_PACCHETTI", Record("DENOMINAZIONE|NOTE|N_OMB:int|N_TEN:int|N_CAB:int|N_PAR:int|N_GAM1:int|N_GAM2:int|N_GAM3:int|" &
+                                                              "PRZ_BASSA:decimal|PRZ_MEDIOBASSA:decimal|PRZ_MEDIA:decimal|PRZ_MEDIOALTA:decimal|PRZ_ALTA:decimal|GSM:int|VALORE:int",
                                                               """Due settimane"","""",1,0,0,0,0,0,0,8,9,10,11,12,1,2"))
         Dim schermo As String = Nothing
         Dim messaggi As List(Of String) = Console(Of Z036_SELRILIA_Pacchetti)("_btnPack_Click",
@@ -224,7 +173,8 @@ Public Class ConsolesTests
                                                       Dim z As Z034_SELRILIA_Stampe = CType(f, Z034_SELRILIA_Stampe)
                                                       z._btnEsegui.PerformClick()
                                                       Dim limite As Date = Now.AddSeconds(10)
-                                                      Do While rapporti.Count = 0 AndAlso Now < limite
+                                                      ' (the viewer's modal loop, on a thread of its own, keeps the dialog off until it has ended)
+                                                      Do While (rapporti.Count = 0 OrElse Not z.Enabled) AndAlso Now < limite
                                                           Application.DoEvents()
                                                       Loop
                                                       z._btnChiudi.PerformClick()
@@ -242,7 +192,7 @@ Public Class ConsolesTests
     ''' transaction, the table's columns (its own identity first, then those given, name:type) and
     ''' their collations.
     ''' </summary>
-    Private Shared Function Tabella(ParamArray colonne As String()) As String
+    Private Shared Function Destinazione(ParamArray colonne As String()) As String
         Dim tutte As String() = {"ID:int identity"}.Concat(colonne).ToArray()
         Return "{""results"":[{""columns"":[""N:int""],""rows"":[[0]]},{""columns"":[" & String.Join(",", tutte.Select(Function(c) """" & c & """")) & "],""rows"":[]}," &
                "{""columns"":[""colid:int"",""name"",""tds_collation:varbinary(5)"",""collation_name""],""rows"":[" &
@@ -263,7 +213,7 @@ Public Class ConsolesTests
     <Fact>
     Public Sub Stagioni_LugliAgostoInAltaStagione()
         ScriviRisposte("Z1_SELRILIA_STAGIONI_SELECT", "{""results"":[{""columns"":[""IDGIORNOANNO:int"",""IDSTAGIONE:smallint""],""rows"":[[31,-2],[364,1]]}]}",
-                       "SELECT.Z1_SELRILIA_STAGIONI", Tabella("IDGIORNOANNO:int", "IDSTAGIONE:smallint"))
+                       "SELECT.Z1_SELRILIA_STAGIONI", Destinazione("IDGIORNOANNO:int", "IDSTAGIONE:smallint"))
         Dim messaggi As List(Of String) = Console(Of Z031_SELRILIA_Stagioni)("_btnStagioni_Click",
                                                   Sub(f)
                                                       Dim z As Z031_SELRILIA_Stagioni = CType(f, Z031_SELRILIA_Stagioni)
@@ -302,7 +252,7 @@ Public Class ConsolesTests
     <Fact>
     Public Sub Prezzi_ProceduraGuidataDaDieciAVentisei()
         ScriviRisposte("Z1_SELRILIA_PREZZI_SELECT", "{""results"":[{""columns"":[""ID_OBJ_TYPE:int"",""IDSETTORE:int"",""IDSTAGIONE:int"",""PREZZO:decimal(10,2)""],""rows"":[[2,0,2,30.00]]}]}",
-                       "SELECT.Z1_SELRILIA_PREZZI", Tabella("ID_OBJ_TYPE:int", "IDSETTORE:int", "IDSTAGIONE:int", "PREZZO:decimal(10,2)"))
+                       "SELECT.Z1_SELRILIA_PREZZI", Destinazione("ID_OBJ_TYPE:int", "IDSETTORE:int", "IDSTAGIONE:int", "PREZZO:decimal(10,2)"))
         Dim schermo As String = Nothing
         Dim messaggi As List(Of String) = Console(Of Z032_SELRILIA_Prezzi)("_btnPrezzi_Click",
                                                   Sub(f)

@@ -65,21 +65,6 @@ Public Class Docs4Tests
         Assert.Contains("""name"":""@DA_CAP"",""type"":""nchar(5)"",""out"":false,""value"":""20100""", salvataggio)
     End Sub
 
-    ''' <summary>The customer as SP_SELECT_FULL_CLIENTE_FROM_CODICE gives it (every column read): an Italian company.</summary>
-    Private Shared Function Cliente(ByVal denominazione As String, ByVal piva As String) As String
-        Dim colonne As String() = ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO CODICEPAGAMENTO VIA IBAN IBANDESC WEB " &
-            "SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE TIPOLOGIECLIENTI INORDINE NONINAUTOMATICO NOTE DATADINASCITA SESSOM PROFESSIONE VARIAZIONESUESENTI PERSONAFISICA " &
-            "SOGGETTONONOBBLIGATOFE PAESEASSEGNANTE NUMEROCIVICO NAZIONE CODICEDESTINATARIO CODICECONDIZIONEPAGAMENTO CODICEMODALITAPAGAMENTO SPECIFICASTABILEORGANIZZAZIONE " &
-            "STAORG_VIA STAORG_NUMEROCIVICO STAORG_NOMECOMUNE STAORG_CAP STAORG_PROVINCIA STAORG_NAZIONE SPECIFICARAPPRESENTANTEFISCALE RAPFIS_DENOMINAZIONE RAPFIS_COGNOME RAPFIS_NOME RAPFIS_IDCODICE RAPFIS_NAZIONE ASSOCIAZIONE").Split(" "c)
-        Dim valori As New Dictionary(Of String, String) From {
-            {"DENOMINAZIONE", """" & denominazione & """"}, {"PIVA", """" & piva & """"}, {"VIA", """VIA MILANO"""}, {"NUMEROCIVICO", """5"""}, {"CODICECOMUNE", """F205"""},
-            {"NAZIONE", """IT"""}, {"PAESEASSEGNANTE", """IT"""}, {"CODICEDESTINATARIO", """ABC1234"""}, {"DATADINASCITA", """2000-01-01"""},
-            {"CODICECONDIZIONEPAGAMENTO", """TP02"""}, {"CODICEMODALITAPAGAMENTO", """MP01"""}}
-        Dim bit As String() = {"SESSOM", "VARIAZIONESUESENTI", "PERSONAFISICA", "SOGGETTONONOBBLIGATOFE", "SPECIFICASTABILEORGANIZZAZIONE", "SPECIFICARAPPRESENTANTEFISCALE", "ASSOCIAZIONE", "INORDINE", "NONINAUTOMATICO"}
-        Dim riga As String = String.Join(",", colonne.Select(Function(c) If(valori.ContainsKey(c), valori(c), If(bit.Contains(c), "false", """"""))))
-        Return Tabella(String.Join("|", colonne), riga)
-    End Function
-
     ''' <summary>
     ''' Job 17, the tax agency's panel (A214, X04 then H10) with the sending service in its hosting
     ''' mode: the program does not reach the agency itself, the service sends what the database

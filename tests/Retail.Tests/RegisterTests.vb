@@ -30,21 +30,20 @@ Public Class RegisterTests
                     "SP_CASSETTI_OPERATORI_CONTEGGIO_CASSETTO_POSTICIPATO", "{""output"":{""@ESITO"":true,""@CODICE_STATO"":""STA0000000000009""}}",
                     "SP_CASSETTI_OPERATORI_INSERT_DETTAGLI", "{""output"":{""@ESITO"":""""}}",
                     "SP_CASSETTI_DISTINTA_INSERT", "{""output"":{""@ESITO"":""""}}")
-        Dim righe As Integer = -1, totale As String = Nothing, fatto As Boolean = False, pulsanti As Boolean() = Nothing
+        Dim righe As Integer = -1, totale As String = Nothing, pulsanti As Boolean() = Nothing
         Dim rapporti As New List(Of String)
-        Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H07"), Function() fatto),
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A212_CassettiOperatoriBackOffice)(A010_Principale.StatiPanDin.DOCUMENTI, "H07", {
+            Sub(a212)
+                righe = a212._dgv_righe.RowCount
+                ' while it is open, its own route's button (H07) is off and the others stay on
+                Dim principale As A010_Principale = Application.OpenForms.OfType(Of A010_Principale)().First()
+                pulsanti = {principale(A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.PulsantiPanDin.Pulsante_03), principale(A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.PulsantiPanDin.Pulsante_07)}
+                a212._dgv_righe.CurrentCell = a212._dgv_righe(0, 0)
+                Chiama(a212, "_dgv_righe_CellClick", a212._dgv_righe, New DataGridViewCellEventArgs(0, 0))
+                a212._bnEsci.PerformClick()
+            End Sub},
             Sub(f)
-                If TypeOf f Is A212_CassettiOperatoriBackOffice Then
-                    Dim a212 As A212_CassettiOperatoriBackOffice = CType(f, A212_CassettiOperatoriBackOffice)
-                    righe = a212._dgv_righe.RowCount
-                    ' while it is open, its own route's button (H07) is off and the others stay on
-                    Dim principale As A010_Principale = Application.OpenForms.OfType(Of A010_Principale)().First()
-                    pulsanti = {principale(A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.PulsantiPanDin.Pulsante_03), principale(A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.PulsantiPanDin.Pulsante_07)}
-                    a212._dgv_righe.CurrentCell = a212._dgv_righe(0, 0)
-                    Chiama(a212, "_dgv_righe_CellClick", a212._dgv_righe, New DataGridViewCellEventArgs(0, 0))
-                    a212._bnEsci.PerformClick()
-                    fatto = True
-                ElseIf TypeOf f Is A210_Gestione_CassettiOperatori Then
+                If TypeOf f Is A210_Gestione_CassettiOperatori Then
                     Dim a210 As A210_Gestione_CassettiOperatori = CType(f, A210_Gestione_CassettiOperatori)
                     a210._bnChiusuraNormale.PerformClick()
                     CType(a210._pnlBanconote.Controls(0), Button).PerformClick()

@@ -55,11 +55,6 @@ Public Class Sales5Tests
         Return ricevuto
     End Function
 
-    ''' <summary>A result set of the stand-in: columns (name:type) and rows (JSON arrays' insides).</summary>
-    Private Shared Function Tabella(ByVal colonne As String, ParamArray righe As String()) As String
-        Return "{""results"":[{""columns"":[" & String.Join(",", colonne.Split("|"c).Select(Function(c) """" & c & """")) & "],""rows"":[" & String.Join(",", righe.Select(Function(r) "[" & r & "]")) & "]}]"
-    End Function
-
     ''' <summary>
     ''' Job 4, A217: a click on the receipt's bill box opens the last sales, listing the station's
     ''' last 5 receipts; choosing "last 10" asks again with that range; a click on a receipt shows
@@ -70,9 +65,9 @@ Public Class Sales5Tests
         Dim righe As Integer = -1, dettagli As Integer = -1, pagamento As String = Nothing, prodotto As String = Nothing, chiesti As Integer = -1
         Dim messaggi As List(Of String) = Programma({
                 "SP_ULTIMAVENDITA_OTTIENI_ULTIME_VENDITE", Tabella("NUMEROR:nvarchar(10)|DATA:nvarchar(30)|TESTO:nvarchar(50)|CODSCONTRINO:nchar(16)|SECONDARIO:bit",
-                                                                  """1"",""15/12/2026 10:00"",""12,50"",""RET0000000000041"",false", """2"",""15/12/2026 10:05"",""3,00"",""RET0000000000042"",false") & "}",
+                                                                  """1"",""15/12/2026 10:00"",""12,50"",""RET0000000000041"",false", """2"",""15/12/2026 10:05"",""3,00"",""RET0000000000042"",false"),
                 "SP_ULTIMAVENDITA_OTTIENI_DETTAGLIO_SCONTRINO", Tabella("NUMEROR:nvarchar(10)|QTA:nvarchar(10)|RIGO:nvarchar(20)|PRODOTTO:nvarchar(100)",
-                                                                       """1"",""2"",""3,00"",""ACQUA NATURALE""") & ",""output"":{""@PAGAMENTO"":""CONTANTI""}}"},
+                                                                       """1"",""2"",""3,00"",""ACQUA NATURALE""").Replace("]}]}", "]}],""output"":{""@PAGAMENTO"":""CONTANTI""}}")},
             Function(principale, n)
                 Chiama(principale.A012_Scontrino1, "_txtConto_Click", principale.A012_Scontrino1, EventArgs.Empty)
                 Return False
@@ -110,13 +105,13 @@ Public Class Sales5Tests
     ''' <summary>The touch panel's one button (SP_TOUCH_P_SELECT_PULSANTI), at the top left, selling the code.</summary>
     Private Shared Function Pulsante(ByVal codice As String) As String
         Return Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)|PREZZO:float|QUANTITA:float|FUTUREUSE:nvarchar(100)",
-                       "0,0,0,""" & codice & ""","""",""" & codice & """,0,0,""11""") & "}"
+                       "0,0,0,""" & codice & ""","""",""" & codice & """,0,0,""11""")
     End Function
 
     ''' <summary>An article as SP_GET_ARTICOLO_FOR_SCONTRINO finds it for its code.</summary>
     Private Shared Function Articolo(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
         Return Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
-                       """" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false") & "}"
+                       """" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false")
     End Function
 
     ''' <summary>
@@ -134,9 +129,9 @@ Public Class Sales5Tests
                 "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":true}}",
                 "SP_SELECT_ANAARTICOLI_BOUNDED_BYCODEARTICOLO", Tabella("CODICEBOUNDLE:nchar(16)|TITOLO:nvarchar(100)|PERPETUA:bit|DATAFINE:datetime",
                                                                       """B01"",""CORRIERE"",false,""2026-12-31 00:00:00""", """B01"",""GAZZETTA"",false,""2026-12-31 00:00:00""",
-                                                                      """B02"",""CORRIERE"",true,""2026-12-31 00:00:00""") & "}",
+                                                                      """B02"",""CORRIERE"",true,""2026-12-31 00:00:00"""),
                 "SP_GET_IF_IS_NOT_EXPIRED", "{""output"":{""@isNotExpired"":true}}",
-                "SP_SELECT_ANAARTICOLI_BOUNDED_BYCODE", Tabella("CODICE:nchar(16)|TITOLO:nvarchar(100)", """Q001"",""CORRIERE""", """Q002"",""INSERTO""") & "}",
+                "SP_SELECT_ANAARTICOLI_BOUNDED_BYCODE", Tabella("CODICE:nchar(16)|TITOLO:nvarchar(100)", """Q001"",""CORRIERE""", """Q002"",""INSERTO"""),
                 "SP_GET_ARTICOLO_FOR_SCONTRINO", Articolo("Q001", "CORRIERE", "1.50"),
                 "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}"},
             Function(principale, n)
@@ -180,7 +175,7 @@ Public Class Sales5Tests
         Dim prospetto As String = Tabella("PORTA:int|MISURATORE:nvarchar(50)|BAUD:int|PARITA:nvarchar(5)|DATO:int|STOP:int|FLUSSO:int|PERCORSO:nvarchar(200)|RULLO:int|DISPLAYSIZE:int|DISPLAYRIGHE:int|" &
                                           "VARIAZIONESUTOT:decimal(18,2)|TOTALESCONTRINO:decimal(18,2)|PAGTICKET:decimal(18,2)|PAGCREDITO:decimal(18,2)|PAGCONTANTE:decimal(18,2)|RESTOTICKET:decimal(18,2)|SCONTRINOFINALE:bit|CODARTICOLO:nchar(16)|REPARTO:int|" &
                                           "DESCRIZIONE:nvarchar(1000)|PREZZO:decimal(18,2)|QUANTITA:decimal(18,3)|PRZQTA:decimal(18,2)|IVA:decimal(18,2)|VALORESCOMAG:decimal(18,2)",
-                                          "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,""A009"",1,""1" & "TAGLIATA".PadLeft(28, "0"c) & """,4.50,2,9.00,10,0") & "}"
+                                          "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,""A009"",1,""1" & "TAGLIATA".PadLeft(28, "0"c) & """,4.50,2,9.00,10,0")
         Dim aperto As Boolean, attivo As Integer, titolo As String = Nothing, righeViste As Integer = -1
         Dim interruttore As Reflection.FieldInfo = GetType(Plancia).GetField("DEBUG_ElaboraProspetto", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         interruttore.SetValue(Nothing, 1)
@@ -235,8 +230,8 @@ Public Class Sales5Tests
     Private Shared Function Conto(ByVal codice As String, ByVal descrizione As String, ByVal quantita As String, ByVal prezzo As String) As String
         Return Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
                        "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int",
-                       "1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null") &
-               ",""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}"
+                       "1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null").Replace(
+                       "]}]}", "]}],""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}")
     End Function
 
     ''' <summary>
@@ -252,8 +247,8 @@ Public Class Sales5Tests
         Dim scontrinoReso As String = Tabella("PORTA:int|MISURATORE:nvarchar(50)|BAUD:int|PARITA:nvarchar(5)|DATO:int|STOP:int|FLUSSO:int|PERCORSO:nvarchar(200)|RULLO:int|DISPLAYSIZE:int|DISPLAYRIGHE:int|" &
                                               "VARIAZIONESUTOT:decimal(18,2)|TOTALESCONTRINO:decimal(18,2)|PAGTICKET:decimal(18,2)|PAGCREDITO:decimal(18,2)|PAGCONTANTE:decimal(18,2)|RESTOTICKET:decimal(18,2)|SCONTRINOFINALE:bit|ANNULLORESO:nvarchar(50)|REPARTO:int|" &
                                               "DESCRIZIONE:nvarchar(1000)|PREZZO:decimal(18,2)|QUANTITA:decimal(18,3)|PRZQTA:decimal(18,2)|IVA:decimal(18,2)|VALORESCOMAG:decimal(18,2)|NONFISCALE:bit",
-                                              "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2,0,-1.50,0,0,-1.50,0,true,""reso"",1,""1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,1.50,-1,-1.50,10,0,false") &
-                                      ",""output"":{""@ultimoScontrinoSet"":true}}"
+                                              "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2,0,-1.50,0,0,-1.50,0,true,""reso"",1,""1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,1.50,-1,-1.50,10,0,false").Replace(
+                                      "]}]}", "]}],""output"":{""@ultimoScontrinoSet"":true}}")
         Dim fiscaleCon10 As Boolean = True, fiscaleCon11 As Boolean, aperto As Boolean
         Dim messaggi As List(Of String) = Programma({
                 "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "1", "1.50"),
@@ -355,10 +350,10 @@ Public Class Sales5Tests
     Public Sub Touch_LayoutCopiato_PulsanteInserito()
         Dim testo As String = Nothing, codice As String = Nothing, aperto As Boolean, gruppo As Integer
         Dim messaggi As List(Of String) = Programma({
-                "SP_SELECT_POSTAZIONI", Tabella("CODICE:nchar(10)|DENOMINAZIONE:nvarchar(50)", """CASSA01"",""CASSA BANCO""", """CASSA02"",""CASSA BAR""") & "}",
+                "SP_SELECT_POSTAZIONI", Tabella("CODICE:nchar(10)|DENOMINAZIONE:nvarchar(50)", """CASSA01"",""CASSA BANCO""", """CASSA02"",""CASSA BAR"""),
                 "SP_TOUCH_Z_DUPLICA", "{""output"":{""@postazioneIsEmpty"":0}}",
-                "SP_TOUCH_G_SELECT_GRUPPI", Tabella("ID:tinyint|DESCRIZIONE:nvarchar(50)|PREDEFINITO:bit|COLORE:nvarchar(8)|VIEWONTABLET:bit|IMPOSTAZIONI:int", "3,""BAR"",true,""--------"",false,0") & "}",
-                "SP_TOUCH_P_SELECT_PRODOTTI", Tabella("CODICE:nvarchar(16)|CODARTFOR:nvarchar(16)|DESCRIZIONE:nvarchar(100)|IMMAGINE:nvarchar(255)", """A002"",""F-77"",""CAFFE"",""caffe.png""") & "}"},
+                "SP_TOUCH_G_SELECT_GRUPPI", Tabella("ID:tinyint|DESCRIZIONE:nvarchar(50)|PREDEFINITO:bit|COLORE:nvarchar(8)|VIEWONTABLET:bit|IMPOSTAZIONI:int", "3,""BAR"",true,""--------"",false,0"),
+                "SP_TOUCH_P_SELECT_PRODOTTI", Tabella("CODICE:nvarchar(16)|CODARTFOR:nvarchar(16)|DESCRIZIONE:nvarchar(100)|IMMAGINE:nvarchar(255)", """A002"",""F-77"",""CAFFE"",""caffe.png""")},
             Function(principale, n)
                 Select Case n
                     Case 1
