@@ -11,15 +11,8 @@ Imports Retail
 Public Class AnagraficheTests
     Inherits Banco
 
-    ''' <summary>The FTP server of SmartEDI's delivery notes (stubs/DeviceStandIns, ftp), once a test starts it.</summary>
-    Private _ftp As Process
-
     ''' <summary>The modules some screens need (BAR for C05, EDICOLA for E01-E06), taken back after each test.</summary>
     Public Overrides Sub Dispose()
-        If _ftp IsNot Nothing Then
-            If Not _ftp.HasExited Then _ftp.Kill()
-            _ftp.Dispose()
-        End If
         Guardian._Mod_BAR = False
         Guardian._Mod_EDICOLA = False
         MyBase.Dispose()
@@ -613,8 +606,7 @@ Public Class AnagraficheTests
         ' one 316-character row: note date, DL, IDTN, EAN, issue, publication, type, title, subtitle, issue date, cover, VAT, prices (9+9 digits), quantity
         File.WriteAllText(Path.Combine(remota, "123420261215.txt"), "20261215D01000000000567977112000000102   000000001234S" & "SPORT".PadRight(100) & "SETTIMANALE".PadRight(100) &
                           "2026121500000042000000000014000000000000000020000000000000010 " & vbCrLf)
-        _ftp = AvviaStandInDispositivo("ftp", Path.Combine(_dati, "ftp.jsonl"), "--root """ & Path.Combine(_dati, "ftp") & """")
-        Dim porta As String = _ftp.StandardOutput.ReadLine().Split(":"c).Last()
+        Dim porta As String = AvviaStandInDispositivo("ftp", Path.Combine(_dati, "ftp.jsonl"), "--root """ & Path.Combine(_dati, "ftp") & """").Split(":"c).Last()
         Dim info As String = ""
         Dim messaggi As String() = Percorso(Of A058_EdicolaSmartEDI)(A010_Principale.StatiPanDin.EDICOLA, "E06",
             Sub(a058)

@@ -10,15 +10,8 @@ Imports Retail
 Public Class ArticlesTests
     Inherits Banco
 
-    Private _stampante As Process
-
     Public Overrides Sub Dispose()
         Guardian._Mod_BAR = False
-        Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
-        If _stampante IsNot Nothing Then
-            If Not _stampante.HasExited Then _stampante.Kill()
-            _stampante.Dispose()
-        End If
         MyBase.Dispose()
     End Sub
 
@@ -329,9 +322,7 @@ Public Class ArticlesTests
         Guardian._Mod_BAR = True
         Installa()
         ArticoloTrovato()
-        _stampante = AvviaStandInDispositivo("ipp", Path.Combine(_dati, "ipp", "journal.jsonl"))
-        Dim riga As String = _stampante.StandardOutput.ReadLine()
-        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
+        ServizioDiStampa(Path.Combine(_dati, "ipp", "journal.jsonl"))
         Dim etichetta As String = Nothing
         Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
             Sub(a030) a030._bnStampaBarcode.PerformClick(),

@@ -22,7 +22,7 @@ Public MustInherit Class Banco
     Protected _messaggi As New List(Of String)
     Private _cartellaDiPrima As String
     Private _errore As Exception
-    Private _stampante As Process
+    Private ReadOnly _dispositivi As New List(Of Process)
 
     Protected Sub New()
         Directory.CreateDirectory(_dati)
@@ -38,10 +38,11 @@ Public MustInherit Class Banco
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Thread.CurrentThread.CurrentCulture = _culturaDiPrima
         If _cartellaDiPrima IsNot Nothing Then Directory.SetCurrentDirectory(_cartellaDiPrima)
-        If _stampante IsNot Nothing Then
-            If Not _stampante.HasExited Then _stampante.Kill()
-            _stampante.Dispose()
-        End If
+        Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
+        For Each p As Process In _dispositivi
+            If Not p.HasExited Then p.Kill()
+            p.Dispose()
+        Next
         If _server IsNot Nothing Then
             If Not _server.HasExited Then _server.Kill()
             _server.Dispose()
@@ -217,14 +218,46 @@ Public MustInherit Class Banco
     Protected Function Stampante() As String
         Dim comandi As String = Path.Combine(_radice, "FPMate", "Comandi") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(comandi)
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        _stampante = Process.Start(New ProcessStartInfo("mono", """" & exe & """ folder """ & comandi & """ """ & Path.Combine(_radice, "fpmate.jsonl") & """ --output """ &
-                                                        Path.Combine(_radice, "FPMate", "Output") & """ --ext Out") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        _stampante.StandardOutput.ReadLine()
+        AvviaStandInDispositivo("folder", Path.Combine(_radice, "fpmate.jsonl"), "--output """ & Path.Combine(_radice, "FPMate", "Output") & """ --ext Out", comandi)
         Dim registratori As String = "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""]," &
                                      """rows"":[[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2]]}],""output"":{""@MINRULLO"":0}}"
         ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE", registratori)
         Return registratori
+    End Function
+
+    ''' <summary>Waits up to ten seconds for a device stand-in's journal (the printer's of Stampante unless given) to have taken the text (volte times); returns all it took.</summary>
+    Protected Function Stampato(ByVal testo As String, Optional ByVal volte As Integer = 1, Optional ByVal giornale As String = Nothing) As String
+        giornale = If(giornale, Path.Combine(_radice, "fpmate.jsonl"))
+        Dim ricevuto As String = "", fine As Date = Now.AddSeconds(10)
+        Do
+            If File.Exists(giornale) Then
+                Using lettore As New StreamReader(New FileStream(giornale, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                    ricevuto = String.Concat(lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
+                End Using
+            End If
+            If ricevuto.Split({testo}, StringSplitOptions.None).Length > volte OrElse Now > fine Then Return ricevuto
+            Thread.Sleep(100)
+        Loop
+    End Function
+
+    ''' <summary>The open bill as SP_LEGGI_CONTO returns it, of the customer given (none: ""): rows of (code, description, quantity, price).</summary>
+    Protected Shared Function Conto(ByVal cliente As String, ParamArray righe As String()()) As String
+        Return Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
+                       "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int",
+                       righe.Select(Function(r, i) String.Format("{0},""{1}"",""10"",""1{2}"",false,{3},{4},0,false,null,null,null,{0},""L1"",false,0,null,null,null", i + 1, r(0), r(1).PadLeft(20 + r(1).Length, "0"c), r(2), r(3))).ToArray()).Replace(
+                       "]}]}", "]}],""output"":{""@acconto"":0,""@codCliente"":""" & cliente & """,""@nomeAcconto"":""""}}")
+    End Function
+
+    ''' <summary>An article as SP_GET_ARTICOLO_FOR_SCONTRINO (and its _BY_BARCODE) finds it for the code read.</summary>
+    Protected Shared Function Articolo(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
+        Return Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
+                       """" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false")
+    End Function
+
+    ''' <summary>The touch panel's one button (SP_TOUCH_P_SELECT_PULSANTI), at the top left, selling the code.</summary>
+    Protected Shared Function PulsanteTouch(ByVal codice As String) As String
+        Return Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)|PREZZO:float|QUANTITA:float|FUTUREUSE:nvarchar(100)",
+                       "0,0,0,""" & codice & ""","""",""" & codice & """,0,0,""11""")
     End Function
 
     ''' <summary>Runs the action on the window's message loop, so that the boxes it opens are answered; its error ends Programma's run.</summary>
@@ -397,6 +430,15 @@ Public MustInherit Class Banco
         Return _messaggi.Skip(avvisi).ToArray()
     End Function
 
+    ''' <summary>Pumps the UI thread's messages until the condition holds or the seconds pass.</summary>
+    Protected Shared Sub Attendi(ByVal condizione As Func(Of Boolean), Optional ByVal secondi As Integer = 10)
+        Dim fine As Date = Now.AddSeconds(secondi)
+        Do Until condizione() OrElse Now > fine
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
     ''' <summary>Programma's steps for screens the main window opens and the test answers as they show: the first step runs 'apri', the run ends once 'fatto' gives True.</summary>
     Protected Shared Function ApriEAttendi(ByVal apri As Action(Of A010_Principale), ByVal fatto As Func(Of Boolean)) As Func(Of A010_Principale, Integer, Boolean)
         Return Function(principale, n)
@@ -411,11 +453,18 @@ Public MustInherit Class Banco
         Evento(griglia, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
     End Sub
 
-    ''' <summary>Starts stubs/DeviceStandIns in the mode given on a free port (or the one given), with the journal and the options given; its first line says where it listens.</summary>
-    Protected Shared Function AvviaStandInDispositivo(ByVal modo As String, ByVal giornale As String, Optional ByVal opzioni As String = "", Optional ByVal porta As String = "0") As Process
+    ''' <summary>Starts stubs/DeviceStandIns (ended by Dispose) in the mode given on a free port (or the port, path or folder given), with the journal and the options given; returns its first line, once ready, which says where it listens.</summary>
+    Protected Function AvviaStandInDispositivo(ByVal modo As String, ByVal giornale As String, Optional ByVal opzioni As String = "", Optional ByVal porta As String = "0") As String
         Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        Return Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " " & porta & " """ & giornale & """ " & opzioni) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        _dispositivi.Add(Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & porta & """ """ & giornale & """ " & opzioni) With {.UseShellExecute = False, .RedirectStandardOutput = True}))
+        Return _dispositivi.Last().StandardOutput.ReadLine()
     End Function
+
+    ''' <summary>Starts stubs/DeviceStandIns "ipp", the print service, with the journal and the options given, and points libcups at it (CUPS_SERVER, cleared by Dispose).</summary>
+    Protected Sub ServizioDiStampa(ByVal giornale As String, Optional ByVal opzioni As String = "")
+        Dim riga As String = AvviaStandInDispositivo("ipp", giornale, opzioni)
+        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
+    End Sub
 
     ''' <summary>Answers each generalized search (Z010) as the user does: runs its query and clicks its first row, in the column given.</summary>
     Protected Shared Function SceltaDallaRicerca(ByVal colonna As Integer) As Action(Of Form)

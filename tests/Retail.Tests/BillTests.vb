@@ -1,6 +1,5 @@
 Imports System.Diagnostics
 Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -26,15 +25,6 @@ Public Class BillTests
                        "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
     End Sub
 
-    ''' <summary>The open bill as SP_LEGGI_CONTO returns it: rows of (code, description, quantity, price).</summary>
-    Private Shared Function Conto(ParamArray righe As String()()) As String
-        Dim n As Integer = 0
-        Return "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
-               """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[" &
-               String.Join(",", righe.Select(Function(r) String.Format("[{0},""{1}"",""10"",""1{2}"",false,{3},{4},0,false,null,null,null,{0},""L1"",false,0,null,null,null]", Threading.Interlocked.Increment(n), r(0), r(1).PadLeft(20 + r(1).Length, "0"c), r(2), r(3)))) &
-               "]}],""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}"
-    End Function
-
     ''' <summary>
     ''' The fiscal receipt as SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO returns it: the
     ''' device, the totals (total, vouchers, credit, cash), one article (description, price, quantity) per row.
@@ -45,20 +35,6 @@ Public Class BillTests
                """DESCRIZIONE:nvarchar(1000)"",""PREZZO:decimal(18,2)"",""QUANTITA:decimal(18,3)"",""PRZQTA:decimal(18,2)"",""IVA:decimal(18,2)"",""VALORESCOMAG:decimal(18,2)"",""NONFISCALE:bit""],""rows"":[" &
                String.Join(",", articoli.Select(Function(a) "[1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & _comandi.Replace("\", "\\") & """,0,20,2,0," & totale & "," & buoni & "," & credito & "," & contante & ",0,true,"""",1,""1" &
                                                            a(0).PadLeft(20 + a(0).Length, "0"c) & """," & a(1) & "," & a(2) & "," & a(1) & ",10,0,false]")) & "]}],""output"":{""@ultimoScontrinoSet"":true}}"
-    End Function
-
-    ''' <summary>Waits up to ten seconds for the printer's stand-in to take the text (volte times); returns all it took.</summary>
-    Private Function Stampato(ByVal testo As String, Optional ByVal volte As Integer = 1) As String
-        Dim giornale As String = Path.Combine(_radice, "fpmate.jsonl"), ricevuto As String = ""
-        Dim fine As Date = Now.AddSeconds(10)
-        Do Until ricevuto.Split({testo}, StringSplitOptions.None).Length > volte OrElse Now > fine
-            Thread.Sleep(100)
-            If Not File.Exists(giornale) Then Continue Do
-            Using lettore As New StreamReader(New FileStream(giornale, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                ricevuto = String.Concat(lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
-            End Using
-        Loop
-        Return ricevuto
     End Function
 
     ''' <summary>The button of a dialog with the text shown.</summary>
@@ -74,7 +50,7 @@ Public Class BillTests
     <Fact>
     Public Sub Pagamenti_SceltaObbligatoria_CartaSulloScontrino()
         ScriviRisposte("SP_SELECT_TIPOLOGIEPAGAMENTI", Tabella("CODICE|DENOMINAZIONE", """CON"",""CONTANTI""", """CAR"",""CARTA DI CREDITO"""),
-                       "SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "2", "1.50"}),
+                       "SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "2", "1.50"}),
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.00", "0", "0", "3.00", {"ACQUA NATURALE", "1.50", "2"}))
         Dim scelte As New Queue(Of String)({"Annulla", "CARTA DI CREDITO"})
         Dim evidenziato As String = Nothing
@@ -122,7 +98,7 @@ Public Class BillTests
     <Fact>
     Public Sub BuoniPasto_NuovoEmittenteETaglio_ScontrinoPagatoConBuono()
         Dim buoni As String = "CODICE:int|EMITTENTE:nchar(16)|QTA:int|TAGLIO:decimal(18,2)"
-        ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "1", "4.00"}, {"A002", "PANINO", "1", "6.00"}),
+        ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "1", "4.00"}, {"A002", "PANINO", "1", "6.00"}),
                        "SP_CHECK_FOR_ARTICOLI_ESENTI_ON_BUONIPASTO_OPEN", "{""output"":{""@fEsenti"":false,""@fOpen"":true}}",
                        "SP_SELECT_EMITTENTIBUONIPASTO", Tabella("CODICE|DENOMINAZIONE|NOMEBREVE", """EM01"",""EDENRED"",""EDENRED"""),
                        "SP_SELECT_CONTISCONTRINO_BUONI", Tabella(buoni),
@@ -198,7 +174,7 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub SplitScontrino_RigaSpostata_ContoSeparatoChiusoEStampato()
-        ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "1", "1.50"}, {"A002", "CAFFE", "1", "1.20"}),
+        ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "1", "1.50"}, {"A002", "CAFFE", "1", "1.20"}),
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("1.20", "0", "0", "1.20", {"CAFFE", "1.20", "1"}))
         Dim righe As Integer, contoScontrino As Long
         Programma(Function(principale, n)
@@ -210,7 +186,7 @@ Public Class BillTests
                               Dim griglia As DataGridView = principale.A018_SplitScontrino1._gridDataNEW
                               righe = griglia.Rows.Count
                               ' (what the split bill holds once CAFFE is moved to it)
-                              ScriviRisposte("SP_LEGGI_CONTO", Conto({"A002", "CAFFE", "1", "1.20"}))
+                              ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "1", "1.20"}))
                               griglia.CurrentCell = griglia.Rows(1).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
                               Evento(griglia, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(griglia.CurrentCell.ColumnIndex, 1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                               contoScontrino = scontrino.idContoAttuale
@@ -241,7 +217,7 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub ContoSuddiviso_DivisoPerTre_TreScontriniDaTre()
-        ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "3", "1.00"}, {"A003", "PANINO", "1", "6.00"}),
+        ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "3", "1.00"}, {"A003", "PANINO", "1", "6.00"}),
                        "SP_CONTISCONTRINO_GET_OCCORRENZE_ARTICOLO", "{""output"":{""@IDRiga"":0,""@occorrenze"":0}}",
                        "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
                        "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
@@ -264,7 +240,7 @@ Public Class BillTests
                               diviso = principale.A025_ContoSuddiviso1._lblTotaleDiviso.Text
                           Case 3
                               ' (the split bill as it is once PASTO is sold on it)
-                              ScriviRisposte("SP_LEGGI_CONTO", Conto({"PASTO", "PASTO", "1", "3.00"}))
+                              ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"PASTO", "PASTO", "1", "3.00"}))
                               principale.A025_ContoSuddiviso1._btnEsegui.PerformClick()
                               Return False
                       End Select
@@ -294,7 +270,7 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub Cliente_CercatoEScelto_ScontoSulConto()
-        ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "2", "2.00"}, {"A003", "PANINO", "1", "6.00"}),
+        ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "2", "2.00"}, {"A003", "PANINO", "1", "6.00"}),
                        "SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO", "{""output"":{""@isScontoOk"":true}}",
                        "SP_SELECT_CLIENTI_FORSCONTRINO_NEW", Tabella("CODCLIENTE|PIVA|DENOMINAZIONE|NOME BREVE|CFIS", """C001"",""01234567897"",""ROSSI MARIO"",""ROSSI"","""""))
         Dim aSchermo As String = Nothing, totale As Decimal
@@ -306,7 +282,7 @@ Public Class BillTests
                               Chiama(principale, "_pbp_T08_Timer_ClickPlus", Nothing, Nothing, False)
                           Case 2
                               ' (the bill as it reads once the customer is stored on it)
-                              ScriviRisposte("SP_LEGGI_CONTO", Conto({"A001", "ACQUA NATURALE", "2", "2.00"}, {"A003", "PANINO", "1", "6.00"}).Replace("""@codCliente"":""""", """@codCliente"":""C001"""))
+                              ScriviRisposte("SP_LEGGI_CONTO", Conto("C001", {"A001", "ACQUA NATURALE", "2", "2.00"}, {"A003", "PANINO", "1", "6.00"}))
                               ScriviRisposte("SP_SELECT_FULL_CLIENTE_FROM_CODICE", Tabella("INORDINE:bit|NONINAUTOMATICO:bit|DENOMINAZIONE|COGNOME|NOME|VIA|CODICECOMUNE|TELEFONO|CODICEPAGAMENTO|FAX|NUMEROCELLULARE|INDIRIZZOMAIL|CODICEFISCALE|PIVA|NOMEBREVE|WEB|" &
                                                                                            "SCONTO:decimal(18,2)|MAGGIORAZIONE:decimal(18,2)|ALIQSCONTO:decimal(18,2)|ALIQMAGGIORAZIONE:decimal(18,2)|TIPOLOGIECLIENTI|NOTE|DATADINASCITA|VARIAZIONESUESENTI:bit",
                                                                                            "false,false,""ROSSI MARIO"",""ROSSI"",""MARIO"",""VIA ROMA 1"",""H501"","""",""CON"","""","""","""","""",""01234567897"",""ROSSI"","""",0,0,10,0,""PRIVATI"","""",null,false"))
@@ -343,7 +319,7 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub SelezioneConto_Tavolo3_Conto5ChiusoEStampato()
-        ScriviRisposte("SP_LEGGI_CONTO", Conto({"A002", "CAFFE", "2", "1.20"}),
+        ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "2", "1.20"}),
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("2.40", "0", "0", "2.40", {"CAFFE", "1.20", "2"}))
         Dim evidenziati As Integer = -1, preconto As Boolean = True, attivo As Long
         Programma(Function(principale, n)
@@ -391,7 +367,7 @@ Public Class BillTests
                        "SP_MAP_TOUCH_P_SELECT_PULSANTI", Tabella("X:tinyint|Y:tinyint|FORMA:tinyint|POSTI:tinyint|NUMEROCONTO:bigint|NOME", "2,2,1,4,5001,""T1"""),
                        "SP_MAP_STATO_TAVOLI_CHECK_TAVOLO_LIBERO", "{""output"":{""@OK"":true}}",
                        "SP_MAP_TOUCH_P_GET_CONTO_BY_TAVOLO", "{""output"":{""@NUMEROCONTO"":5001}}",
-                       "SP_LEGGI_CONTO", Conto({"A003", "PANINO", "2", "6.00"}),
+                       "SP_LEGGI_CONTO", Conto("", {"A003", "PANINO", "2", "6.00"}),
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("12.00", "0", "0", "12.00", {"PANINO", "6.00", "2"}))
         Dim tavoli As Integer, attivo As Long, mappaAperta As Boolean = True
         Programma(Function(principale, n)
@@ -506,7 +482,7 @@ Public Class BillTests
     <Fact>
     Public Sub Asporto_Prenotato_ContoChiusoEStampato()
         ScriviRisposte("SP_MAP_ASPORTO_INSERT", "{""output"":{""@NUMEROCONTO"":8001}}",
-                       "SP_LEGGI_CONTO", Conto({"A004", "PIZZA", "2", "7.50"}),
+                       "SP_LEGGI_CONTO", Conto("", {"A004", "PIZZA", "2", "7.50"}),
                        "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("15.00", "0", "0", "15.00", {"PIZZA", "7.50", "2"}))
         Dim attivo As Long, prima As Date = Now
         Programma(Function(principale, n)

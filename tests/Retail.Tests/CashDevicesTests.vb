@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Windows.Forms
 Imports Retail
@@ -11,24 +10,16 @@ Imports Retail
 Public Class CashDevicesTests
     Inherits Banco
 
-    Private _dispositivo As Process
     Private _lineaSeriale As String
 
     Public Overrides Sub Dispose()
-        If _dispositivo IsNot Nothing Then
-            If Not _dispositivo.HasExited Then _dispositivo.Kill()
-            _dispositivo.Dispose()
-        End If
         If _lineaSeriale IsNot Nothing AndAlso File.Exists(_lineaSeriale) Then File.Delete(_lineaSeriale)
         MyBase.Dispose()
     End Sub
 
     ''' <summary>Starts stubs/DeviceStandIns in the mode given on a port, path or folder; returns the line it prints once ready.</summary>
     Private Function AvviaDispositivo(ByVal modo As String, ByVal bersaglio As String, Optional ByVal opzioni As String = "") As String
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        _dispositivo = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & bersaglio & """ """ & Giornale() & """ " & opzioni) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Return _dispositivo.StandardOutput.ReadLine()
+        Return AvviaStandInDispositivo(modo, Giornale(), opzioni, bersaglio)
     End Function
 
     Private Function Giornale() As String
@@ -402,8 +393,7 @@ Public Class CashDevicesTests
     ''' </summary>
     <Fact>
     Public Sub StampanteDiSistema_PrecontoAllaStampanteElencata()
-        Dim riga As String = AvviaDispositivo("ipp", "0", "--printer CASSA01")
-        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
+        ServizioDiStampa(Giornale(), "--printer CASSA01")
         Dim controllo As Integer, mancante As Integer
         Try
             Dim messaggi = Esegui(Sub()
@@ -444,13 +434,4 @@ Public Class CashDevicesTests
             Return Me
         End Function
     End Class
-
-    ''' <summary>Pumps the UI thread's messages until the condition holds or the seconds pass.</summary>
-    Private Shared Sub Attendi(ByVal condizione As Func(Of Boolean), Optional ByVal secondi As Integer = 10)
-        Dim fine As Date = Now.AddSeconds(secondi)
-        Do Until condizione() OrElse Now > fine
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
 End Class

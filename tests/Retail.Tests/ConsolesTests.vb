@@ -172,11 +172,8 @@ Public Class ConsolesTests
                                                   Sub(f)
                                                       Dim z As Z034_SELRILIA_Stampe = CType(f, Z034_SELRILIA_Stampe)
                                                       z._btnEsegui.PerformClick()
-                                                      Dim limite As Date = Now.AddSeconds(10)
                                                       ' (the viewer's modal loop, on a thread of its own, keeps the dialog off until it has ended)
-                                                      Do While (rapporti.Count = 0 OrElse Not z.Enabled) AndAlso Now < limite
-                                                          Application.DoEvents()
-                                                      Loop
+                                                      Attendi(Function() rapporti.Count > 0 AndAlso z.Enabled)
                                                       z._btnChiudi.PerformClick()
                                                   End Sub, rapporti:=rapporti)
         Assert.Empty(messaggi)

@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Windows.Forms
 Imports Retail
@@ -11,8 +10,6 @@ Imports Retail
 ''' </summary>
 Public Class DeviceScreensTests
     Inherits Banco
-
-    Private ReadOnly _dispositivi As New List(Of Process)
 
     Public Sub New()
         Installa()
@@ -27,18 +24,12 @@ Public Class DeviceScreensTests
         Guardian._HandycapProgramma = True
         Guardian._Mod_CloudServices = False
         Guardian._Mod_InterfVending = False
-        For Each p As Process In _dispositivi
-            If Not p.HasExited Then p.Kill()
-            p.Dispose()
-        Next
         MyBase.Dispose()
     End Sub
 
     ''' <summary>Starts stubs/DeviceStandIns in the mode given (with its options) on a free port (or the one given), its journal (mode).jsonl; returns the port.</summary>
     Private Function Dispositivo(ByVal modo As String, Optional ByVal opzioni As String = "", Optional ByVal porta As String = "0") As Integer
-        Dim p As Process = AvviaStandInDispositivo(modo, Path.Combine(_dati, modo & ".jsonl"), opzioni, porta)
-        _dispositivi.Add(p)
-        Dim riga As String = p.StandardOutput.ReadLine()
+        Dim riga As String = AvviaStandInDispositivo(modo, Path.Combine(_dati, modo & ".jsonl"), opzioni, porta)
         Return CInt(riga.Substring(riga.LastIndexOf(":"c) + 1))
     End Function
 
@@ -51,14 +42,6 @@ Public Class DeviceScreensTests
                                                       If ricevuto.Type <> Newtonsoft.Json.Linq.JTokenType.Object Then Return CStr(ricevuto)
                                                       Return CStr(ricevuto("method")) & " " & CStr(ricevuto("target")) & " " & CStr(ricevuto("body"))
                                                   End Function).ToArray()
-    End Function
-
-    ''' <summary>The open bill as SP_LEGGI_CONTO returns it: one article, its quantity and price.</summary>
-    Private Shared Function Conto(ByVal codice As String, ByVal descrizione As String, ByVal quantita As String, ByVal prezzo As String) As String
-        Return Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
-                       "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int",
-                       "1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null").Replace(
-                       "]}]}", "]}],""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}")
     End Function
 
     ''' <summary>The main window's receipt: the bill 1 loaded, then closed with its own button (payment: the default one).</summary>
@@ -81,7 +64,7 @@ Public Class DeviceScreensTests
         Dim porta As Integer = Dispositivo("satispay", "--declining +393330000000")
         ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""SAT""}}",
                        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""SATISPAY""}}",
-                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "5", "2.50"))
+                       "SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "5", "2.50"}))
         Dim importo As String = Nothing, telefoni As New Queue(Of String)({"3330000000", "3331234567"})
         Dim messaggi = Programma(Function(principale, n)
                                      Guardian._Mod_CloudServices = n > 1
@@ -127,10 +110,10 @@ Public Class DeviceScreensTests
         Dim porta As Integer = Dispositivo("cashlogy", "--cancels 990")
         ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""RAD001PG1001""}}",
                        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
-                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "3", "3.30"))
+                       "SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "3", "3.30"}))
         ' the main window starts the connector's program (here one that ends at once: the stand-in already listens) and initialises it
         Dim messaggi = Programma(Function(principale, n)
-                                     If n = 2 Then ScriviRisposte("SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "5", "2.50"))
+                                     If n = 2 Then ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "5", "2.50"}))
                                      ChiudiIlConto(principale, n)
                                      Return n < 2
                                  End Function, impostazioni:={"//CASHLOGY_state", "True", "//CASHLOGY_serverPort", CStr(porta), "//CASHLOGY_ConnectorPath", "/bin/true"})
@@ -166,7 +149,7 @@ Public Class DeviceScreensTests
                        "SP_GET_ARTICOLO_FOR_SCONTRINO", Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
                                                                 """A001"",""10"",""" & "ACQUA".PadLeft(25, "0"c) & """,false,1.50,0,false,false,false"),
                        "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
-                       "SP_LEGGI_CONTO", Conto("A001", "ACQUA", "1", "1.50"))
+                       "SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA", "1", "1.50"}))
         Dim colonne As New List(Of String)
         Dim messaggi = Programma(Function(principale, n)
                                      Percorso(principale, A010_Principale.StatiPanDin.STAMPE, "I04")

@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports Retail
 
@@ -9,14 +8,9 @@ Imports Retail
 Public Class DevicesTests
     Inherits Banco
 
-    Private _standIn As Process
     Private _lineaSeriale As String
 
     Public Overrides Sub Dispose()
-        If _standIn IsNot Nothing Then
-            If Not _standIn.HasExited Then _standIn.Kill()
-            _standIn.Dispose()
-        End If
         If _lineaSeriale IsNot Nothing AndAlso File.Exists(_lineaSeriale) Then File.Delete(_lineaSeriale)
         MyBase.Dispose()
     End Sub
@@ -29,10 +23,7 @@ Public Class DevicesTests
 
     ''' <summary>Starts the stand-in in the mode given on a port, path or folder; returns the line it prints once ready.</summary>
     Private Function AvviaSu(ByVal modo As String, ByVal bersaglio As String, Optional ByVal opzioni As String = "") As String
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")
-        _standIn = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " """ & bersaglio & """ """ & Giornale() & """ " & opzioni) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Return _standIn.StandardOutput.ReadLine()
+        Return AvviaStandInDispositivo(modo, Giornale(), opzioni, bersaglio)
     End Function
 
     ''' <summary>Waits up to ten seconds for the journal to show what the condition looks for.</summary>

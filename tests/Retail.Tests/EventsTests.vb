@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
-Imports System.Threading
 Imports System.Windows.Forms
 Imports AzzurraReader
 Imports Retail
@@ -174,11 +173,7 @@ Public Class EventsTests
                     Using lettore As New DISPOSITIVO_GQ8CardsReader(PORTA, 20, True)
                         Dim vista As Boolean = False
                         AddHandler lettore.cartaAggiunta, Sub(c, v) vista = True
-                        Dim fine As Date = Date.Now.AddSeconds(5)
-                        Do While Not vista AndAlso Date.Now < fine
-                            Application.DoEvents()
-                            Thread.Sleep(10)
-                        Loop
+                        Attendi(Function() vista, 5)
                         principale._AZZURRA_Device = lettore
                         Using dialogo As New B040_DispositivoAzzurra(principale, Nothing, 0D, 0D)
                             dialogo.Show()

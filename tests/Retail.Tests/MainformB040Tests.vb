@@ -50,11 +50,7 @@ Public Class B040DispositivoAzzurraTests
                     ' would type its code
                     Dim vista As Boolean = False
                     AddHandler lettore.cartaAggiunta, Sub(c, v) vista = True
-                    Dim fine As Date = Date.Now.AddSeconds(5)
-                    Do While Not vista AndAlso Date.Now < fine
-                        Application.DoEvents()
-                        Threading.Thread.Sleep(10)
-                    Loop
+                    Attendi(Function() vista, 5)
                     principale._AZZURRA_Device = lettore
 
                     Using dialogo As New B040_DispositivoAzzurra(principale, Nothing, 0D, 0D)

@@ -41,12 +41,8 @@ Public Class AzzurraReaderTests
     End Function
 
     ''' <summary>Lets the scan timer run until the event is raised (at most 5 s).</summary>
-    Private Sub Attendi(ByVal evento As String)
-        Dim fine As Date = Date.Now.AddSeconds(5)
-        Do Until _eventi.Contains(evento) OrElse Date.Now > fine
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
+    Private Overloads Sub Attendi(ByVal evento As String)
+        Attendi(Function() _eventi.Contains(evento), 5)
         Assert.Contains(evento, _eventi)
     End Sub
 

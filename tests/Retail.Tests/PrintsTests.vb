@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Windows.Forms
 Imports Retail
@@ -12,20 +11,9 @@ Imports Retail
 Public Class PrintsTests
     Inherits Banco
 
-    Private _stampante As Process
-
     Public Sub New()
         Operatore._permessi = New Operatore._tipologiaOperatore
         Libreria_Impostazioni._VG_VENDING_MACHINES_LISTA = New listsOFVendingMachine
-    End Sub
-
-    Public Overrides Sub Dispose()
-        Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
-        If _stampante IsNot Nothing Then
-            If Not _stampante.HasExited Then _stampante.Kill()
-            _stampante.Dispose()
-        End If
-        MyBase.Dispose()
     End Sub
 
     ''' <summary>
@@ -36,13 +24,6 @@ Public Class PrintsTests
         Installa()
         AvviaServer(risposte)
         Imposta(impostazioni)
-    End Sub
-
-    ''' <summary>Starts stubs/DeviceStandIns "ipp" (the print service, one printer LABEL01) and points libcups at it.</summary>
-    Private Sub AvviaStampante()
-        _stampante = AvviaStandInDispositivo("ipp", Path.Combine(_dati, "ipp", "journal.jsonl"))
-        Dim riga As String = _stampante.StandardOutput.ReadLine()
-        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
     End Sub
 
     ''' <summary>
@@ -175,7 +156,7 @@ Public Class PrintsTests
     ''' </summary>
     <Fact>
     Public Sub Etichette_TreEtichetteInUnLavoroAllaStampanteDelleImpostazioni()
-        AvviaStampante()
+        ServizioDiStampa(Path.Combine(_dati, "ipp", "journal.jsonl"))
         Avvia({"//LabelSystem_PrinterName", "LABEL01", "//LabelSystem_PrinterFormat", "[PaperSize Etichetta 100x50 Kind=Custom Height=197 Width=393]"})
         Dim messaggi As List(Of String) = Esegui(
             Sub()

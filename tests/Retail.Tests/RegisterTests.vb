@@ -272,20 +272,7 @@ Public Class RegisterTests
         Assert.Equal("""CAU0000000000003""", Valore(prelievo, "@CODICE_CAUSALE"))
         Assert.Equal("2", Valore(prelievo, "@TIPO_STATO"))
         Assert.Equal({"""STA0000000000010""", """STA0000000000011"""}, Chiamate("SP_CASSETTI_OPERATORI_INSERT_DETTAGLI").Select(Function(l) Valore(l, "@CODICE_STATO")).ToArray())
-        Assert.Equal(2, Stampato("CASSETTO OPERATORE 50,00"))
+        Assert.Equal(3, Stampato("CASSETTO OPERATORE 50,00", 2).Split({"CASSETTO OPERATORE 50,00"}, StringSplitOptions.None).Length)
     End Sub
 
-    ''' <summary>Waits up to ten seconds for the fiscal printer's stand-in to take the text twice; returns how often it took it.</summary>
-    Private Function Stampato(ByVal testo As String) As Integer
-        Dim giornale As String = IO.Path.Combine(_radice, "fpmate.jsonl"), volte As Integer = 0
-        Dim fine As Date = Now.AddSeconds(10)
-        Do Until volte >= 2 OrElse Now > fine
-            Threading.Thread.Sleep(100)
-            If Not IO.File.Exists(giornale) Then Continue Do
-            Using lettore As New IO.StreamReader(New IO.FileStream(giornale, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite))
-                volte = lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Count(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received")).Contains(testo))
-            End Using
-        Loop
-        Return volte
-    End Function
 End Class

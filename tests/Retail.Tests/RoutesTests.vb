@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Windows.Forms
 Imports Retail
@@ -10,14 +9,7 @@ Imports Retail
 Public Class RoutesTests
     Inherits Banco
 
-    Private _etichette As Process
-
     Public Overrides Sub Dispose()
-        Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
-        If _etichette IsNot Nothing Then
-            If Not _etichette.HasExited Then _etichette.Kill()
-            _etichette.Dispose()
-        End If
         For Each campo As String In {"_Mod_BAR", "_Mod_EDICOLA", "_Mod_MULTIAZIENDA", "_Mod_LABELSYSTEM", "_Mod_InterfVending"}
             GetType(Guardian).GetField(campo).SetValue(Nothing, False)
         Next
@@ -75,10 +67,7 @@ Public Class RoutesTests
                         String.Join(",", {"TIPO", "VALORE1", "VALORE2"}.Select(Function(k) "[""" & k & """,56]")) & "," & String.Join(",", {"ATTIVA", "SEMPRE", "RISERVATA"}.Select(Function(k) "[""" & k & """,104]")) & "," &
                         String.Join(",", {"DAL", "AL"}.Select(Function(k) "[""" & k & """,61]")) & "]}]}")
         ' the label printer of A300 (G02): stubs/DeviceStandIns "ipp", the print service with its printer LABEL01
-        _etichette = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe") & """ ipp 0 """ &
-                                                        Path.Combine(_dati, "ipp.jsonl") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim riga As String = _etichette.StandardOutput.ReadLine()
-        Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
+        ServizioDiStampa(Path.Combine(_dati, "ipp.jsonl"))
         ' what the activation would grant (the modules the screens ask for; SHOP off: it refuses G06)
         Guardian._HandycapProgramma = False
         Guardian._Mod_BAR = True

@@ -28,26 +28,6 @@ Public Class Sales4Tests
         Return Programma(passo, altre, impostazioni:=impostazioni)
     End Function
 
-    ''' <summary>The touch panel's one button (SP_TOUCH_P_SELECT_PULSANTI), at the top left, selling the code.</summary>
-    Private Shared Function Pulsante(ByVal codice As String) As String
-        Return Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)|PREZZO:float|QUANTITA:float|FUTUREUSE:nvarchar(100)",
-                       "0,0,0,""" & codice & ""","""",""" & codice & """,0,0,""11""")
-    End Function
-
-    ''' <summary>An article as SP_GET_ARTICOLO_FOR_SCONTRINO finds it for its code.</summary>
-    Private Shared Function Articolo(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
-        Return Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
-                       """" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false")
-    End Function
-
-    ''' <summary>The open bill as SP_LEGGI_CONTO returns it, one row (the row the program wrote).</summary>
-    Private Shared Function Conto(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
-        Return "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
-               """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[" &
-               "[1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false,1," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null]]}]," &
-               """output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}"
-    End Function
-
     ''' <summary>
     ''' A013 and B020: a button of the main window's touch panel (A013_Touch1) sells its article on
     ''' the receipt (no bundle holds it, so its exact code is read and written to the bill at its
@@ -60,10 +40,10 @@ Public Class Sales4Tests
         Guardian._Mod_RISTORANTE = True
         Dim variante As String = Nothing
         Dim messaggi As List(Of String) = Programma({
-                "SP_TOUCH_P_SELECT_PULSANTI", Pulsante("A002"),
+                "SP_TOUCH_P_SELECT_PULSANTI", PulsanteTouch("A002"),
                 "SP_GET_ARTICOLO_FOR_SCONTRINO", Articolo("A002", "CAFFE", "2.00"),
                 "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
-                "SP_LEGGI_CONTO", Conto("A002", "CAFFE", "2.00"),
+                "SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "1", "2.00"}),
                 "SP_VARIANTI_SELECT_BY_CODPRODOTTO", "{""results"":[{""columns"":[""DENOMINAZIONE:nvarchar(50)"",""VARIAZIONE_POS:float"",""VARIAZIONE_NEG:float"",""CODVARIANTE:nchar(16)""],""rows"":[[""PANNA"",0.5,0,""V01""]]}],""output"":{""@LETTERS"":""P""}}",
                 "SP_VARIANTI_GET_VARIAZIONEPOS_BY_CODICE", "{""output"":{""@variazionePOS"":0.5}}",
                 "SP_VARIANTI_GET_DENOMINAZIONE_BY_CODICE", "{""output"":{""@denominazione"":""PANNA""}}",
@@ -118,7 +98,7 @@ Public Class Sales4Tests
                 "SP_SELECT_ARTICOLI", Tabella("CODICE:nchar(16)|Denominazione:nvarchar(100)", """R01"",""REPARTO ALIMENTARI"""),
                 "SP_GET_ARTICOLO_FOR_SCONTRINO", Articolo("R01", "REPARTO ALIMENTARI", "0"),
                 "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
-                "SP_LEGGI_CONTO", Conto("R01", "REPARTO ALIMENTARI", "0")},
+                "SP_LEGGI_CONTO", Conto("", {"R01", "REPARTO ALIMENTARI", "1", "0"})},
             Function(principale, n)
                 a017 = principale.A017_VenditaLibera1
                 Select Case n
@@ -160,7 +140,7 @@ Public Class Sales4Tests
                 "SP_TOUCH_P2_SELECT_PULSANTI", Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)", "0,0,0,""MARLBORO"","""",""T001"""),
                 "SP_GET_ARTICOLO_FOR_SCONTRINO", Articolo("T001", "MARLBORO ROSSE", "6.20"),
                 "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
-                "SP_LEGGI_CONTO", Conto("T001", "MARLBORO ROSSE", "6.20")},
+                "SP_LEGGI_CONTO", Conto("", {"T001", "MARLBORO ROSSE", "1", "6.20"})},
             Function(principale, n)
                 Dim a019 As A019_TouchTabacchi = principale.A019_TouchTabacchi1
                 Chiama(principale, "_pbp_T09_Click", principale, EventArgs.Empty)
@@ -198,14 +178,14 @@ Public Class Sales4Tests
                 "SP_INSERT_CONTATOREBOUNDED", "{""rowsAffected"":1}",
                 "SP_SELECT_BOUNDED_BY_CODE", Tabella("GGINIZIO|MMINIZIO|YYINIZIO|GGFINE|MMFINE|YYFINE|LUN|MAR|MER|GIO|VEN|SAB|DOM|PERPETUA",
                                                      oggi.Day & "," & oggi.Month & "," & oggi.Year & "," & oggi.AddDays(10).Day & "," & oggi.AddDays(10).Month & "," & oggi.AddDays(10).Year & ",true,false,false,false,false,false,false,false"),
-                "SP_TOUCH_P_SELECT_PULSANTI", Pulsante("A002")},
+                "SP_TOUCH_P_SELECT_PULSANTI", PulsanteTouch("A002")},
             Function(principale, n)
                 Select Case n
                     Case 1
                         Chiama(principale, "_pbp_T05_ClickPlus", principale, EventArgs.Empty, False)
                         principale.A013_Touch1.Aggiorna()
                         Evento(principale.A013_Touch1._CTRLTouch.Controls.Cast(Of Control)().Single(Function(c) c.GetType().Name = "PictureTouch"), "OnClick", EventArgs.Empty)
-                        ScriviRisposte("SP_TOUCH_P_SELECT_PULSANTI", Pulsante("Q001"),
+                        ScriviRisposte("SP_TOUCH_P_SELECT_PULSANTI", PulsanteTouch("Q001"),
                                        "SP_SELECT_ARTICOLI_EDICOLA_BYCODEARTICOLO", Tabella("PREZZOVENDITA:decimal(18,2)|TITOLO|SOTTOTITOLO|UBICAZIONE|PERMANENZA:int|BARCODE|BARCODEUSCITA|CODICEINFORETE|IMMAGINE|IDFORMATO:int|CODICETESTATA|DATAPUBBLICAZIONE:datetime|GIACENZAINIZIALE:int|GIACENZAATTUALE:int|ANNOTAZIONI|CODICEARTICOLO",
                                                                                             "1.50,""CORRIERE"","""","""",1,""977"",""977"",""123"","""",1,""T1"",""2026-01-01 00:00:00"",10,10,"""",""Q001"""),
                                        "SP_CHECK_ARTICOLO_BOUNDED_ISPRESENT", "{""output"":{""@isPresent"":false}}",
@@ -257,7 +237,7 @@ Public Class Sales4Tests
     Public Sub Fidelity_CartaSconosciutaRifiutata_PoiAddebitata()
         Dim nuovoValore As String = Nothing, cliente As String = Nothing, fidelity As String = Nothing
         Dim messaggi As List(Of String) = Programma({
-                "SP_LEGGI_CONTO", Conto("A002", "CAFFE", "10.00"),
+                "SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "1", "10.00"}),
                 "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", "{""output"":{""@esito"":0,""@totaleContoScontato"":9.00,""@scontoMaggiorazione"":1.00}}",
                 "SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO", "{""output"":{""@isScontoOk"":true}}",
                 "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Tabella("INORDINE:bit|NONINAUTOMATICO:bit|DENOMINAZIONE|COGNOME|NOME|VIA|CODICECOMUNE|TELEFONO|CODICEPAGAMENTO|FAX|NUMEROCELLULARE|INDIRIZZOMAIL|CODICEFISCALE|PIVA|NOMEBREVE|WEB|SCONTO:decimal(18,2)|MAGGIORAZIONE:decimal(18,2)|ALIQSCONTO:decimal(18,2)|ALIQMAGGIORAZIONE:decimal(18,2)|TIPOLOGIECLIENTI|NOTE|DATADINASCITA:datetime|VARIAZIONESUESENTI:bit",

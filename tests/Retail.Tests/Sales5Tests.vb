@@ -1,6 +1,5 @@
 Imports System.Diagnostics
 Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -39,20 +38,6 @@ Public Class Sales5Tests
                        "SP_REGISTRATORI_MISCONF_POSTAZIONE", misuratore, "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", misuratore)
         ScriviRisposte(risposte)
         Return Programma(passo, altre, tastierino, impostazioni, risposta:=Function(testo) CType(risposta, DialogResult?))
-    End Function
-
-    ''' <summary>Waits up to ten seconds for the printer's stand-in to take the text; returns all it took.</summary>
-    Private Function Stampato(ByVal testo As String) As String
-        Dim giornale As String = Path.Combine(_radice, "fpmate.jsonl"), ricevuto As String = ""
-        Dim fine As Date = Now.AddSeconds(10)
-        Do Until ricevuto.Contains(testo) OrElse Now > fine
-            Thread.Sleep(100)
-            If Not File.Exists(giornale) Then Continue Do
-            Using lettore As New StreamReader(New FileStream(giornale, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                ricevuto = String.Concat(lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
-            End Using
-        Loop
-        Return ricevuto
     End Function
 
     ''' <summary>
@@ -102,18 +87,6 @@ Public Class Sales5Tests
         Assert.Equal("""RET0000000000042""", Valore(Chiamate("SP_ULTIMAVENDITA_OTTIENI_DETTAGLIO_SCONTRINO").Last(), "@CODSCONTRINO"))
     End Sub
 
-    ''' <summary>The touch panel's one button (SP_TOUCH_P_SELECT_PULSANTI), at the top left, selling the code.</summary>
-    Private Shared Function Pulsante(ByVal codice As String) As String
-        Return Tabella("X:int|Y:int|FORMA:tinyint|TESTO:nvarchar(100)|IMMAGINE:nvarchar(255)|CODICE:nvarchar(100)|PREZZO:float|QUANTITA:float|FUTUREUSE:nvarchar(100)",
-                       "0,0,0,""" & codice & ""","""",""" & codice & """,0,0,""11""")
-    End Function
-
-    ''' <summary>An article as SP_GET_ARTICOLO_FOR_SCONTRINO finds it for its code.</summary>
-    Private Shared Function Articolo(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
-        Return Tabella("CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(200)|CONFEZIONE:bit|EURO:decimal(18,9)|VAR:decimal(18,9)|VENDITALIBERA:bit|ISRALRETOR:bit|RICHIEDIQUANTITA:bit",
-                       """" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false")
-    End Function
-
     ''' <summary>
     ''' Job 4, A056: a touch button's newspaper (Q001) that two bundles hold (B01, whose two rows
     ''' make one title, and B02) opens the bundle choice; a click below the rows chooses nothing and
@@ -125,7 +98,7 @@ Public Class Sales5Tests
         Guardian._Mod_EDICOLA = True
         Dim titoli As String() = Nothing, apertaDopoVuoto As Boolean
         Dim messaggi As List(Of String) = Programma({
-                "SP_TOUCH_P_SELECT_PULSANTI", Pulsante("Q001"),
+                "SP_TOUCH_P_SELECT_PULSANTI", PulsanteTouch("Q001"),
                 "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":true}}",
                 "SP_SELECT_ANAARTICOLI_BOUNDED_BYCODEARTICOLO", Tabella("CODICEBOUNDLE:nchar(16)|TITOLO:nvarchar(100)|PERPETUA:bit|DATAFINE:datetime",
                                                                       """B01"",""CORRIERE"",false,""2026-12-31 00:00:00""", """B01"",""GAZZETTA"",false,""2026-12-31 00:00:00""",
@@ -226,14 +199,6 @@ Public Class Sales5Tests
         Assert.Contains("Tav. 3", carta)
     End Sub
 
-    ''' <summary>The open bill as SP_LEGGI_CONTO returns it, one row (the row the program wrote).</summary>
-    Private Shared Function Conto(ByVal codice As String, ByVal descrizione As String, ByVal quantita As String, ByVal prezzo As String) As String
-        Return Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
-                       "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int",
-                       "1,""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null,1,""L1"",false,0,null,null,null").Replace(
-                       "]}]}", "]}],""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}")
-    End Function
-
     ''' <summary>
     ''' Job 6, A218: the main window's return key (T03) is refused to an operator without the
     ''' single-item return permission. With it, the RT receipt cancel opens; a serial of 10
@@ -251,7 +216,7 @@ Public Class Sales5Tests
                                       "]}]}", "]}],""output"":{""@ultimoScontrinoSet"":true}}")
         Dim fiscaleCon10 As Boolean = True, fiscaleCon11 As Boolean, aperto As Boolean
         Dim messaggi As List(Of String) = Programma({
-                "SP_LEGGI_CONTO", Conto("A001", "ACQUA NATURALE", "1", "1.50"),
+                "SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "1", "1.50"}),
                 "SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", scontrinoReso},
             Function(principale, n)
                 Select Case n

@@ -1,5 +1,4 @@
 Imports System.Data
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Windows.Forms
 Imports Retail
@@ -14,27 +13,13 @@ Imports Retail
 Public Class ServicesTests
     Inherits Banco
 
-    Private ReadOnly _servizi As New List(Of Process)
-
     Public Sub New()
         Installa()
     End Sub
 
-    Public Overrides Sub Dispose()
-        For Each p As Process In _servizi
-            If Not p.HasExited Then p.Kill()
-            p.Dispose()
-        Next
-        MyBase.Dispose()
-    End Sub
-
     ''' <summary>Starts stubs/DeviceStandIns in the mode given, its journal in the data folder, once ready; returns its port.</summary>
     Private Function Servizio(ByVal modo As String, Optional ByVal porta As String = "0", Optional ByVal opzioni As String = "") As Integer
-        Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs", "DeviceStandIns", "bin", "Debug", "DeviceStandIns.exe")
-        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & modo & " " & porta & " """ & Giornale(modo) & """ " & opzioni) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        _servizi.Add(p)
-        Dim riga As String = p.StandardOutput.ReadLine(), numero As Integer
+        Dim riga As String = AvviaStandInDispositivo(modo, Giornale(modo), opzioni, porta), numero As Integer
         Integer.TryParse(riga.Substring(riga.LastIndexOf(":"c) + 1), numero)
         Return numero
     End Function

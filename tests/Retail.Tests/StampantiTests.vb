@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports Newtonsoft.Json.Linq
 Imports Retail
@@ -13,8 +12,6 @@ Imports Retail
 ''' </summary>
 Public Class StampantiTests
     Inherits Banco
-
-    Private ReadOnly _dispositivi As New List(Of Process)
 
     ''' <summary>The one message box of the three jobs: the invoice's electronic file saved.</summary>
     Private Shared ReadOnly FatturaElettronica As String() = {"Fattura Elettronica generata correttamente," & vbCrLf & "il file XML sarà inviato come pianificato."}
@@ -39,7 +36,7 @@ Public Class StampantiTests
                        "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
                        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
                        "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}",
-                       "SP_LEGGI_CONTO", Conto(""),
+                       "SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "1", "1.50"}, {"A002", "CAFFE", "2", "1.20"}),
                        "SP_ESERCENTE_CARICADATI", esercente.ToString(),
                        "SP_SELECT_FULL_CLIENTE_FROM_CODICE", anagrafica.ToString(),
                        "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
@@ -63,21 +60,8 @@ Public Class StampantiTests
 
     Public Overrides Sub Dispose()
         Guardian._HandycapProgramma = True
-        For Each p As Process In _dispositivi
-            If Not p.HasExited Then p.Kill()
-            p.Dispose()
-        Next
         MyBase.Dispose()
     End Sub
-
-    ''' <summary>The open bill as SP_LEGGI_CONTO returns it, 1,50 of water and 2 x 1,20 of coffee (none once closed), of the customer given (none: "").</summary>
-    Private Shared Function Conto(ByVal cliente As String, Optional ByVal chiuso As Boolean = False) As String
-        Return Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA|DESCRIZIONE|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
-                       "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int",
-                       If(chiuso, New String() {}, {"1,""A001"",""10"",""1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,false,1,1.50,0,false,null,null,null,1,""L1"",false,0,null,null,null",
-                                                    "2,""A002"",""10"",""1" & "CAFFE".PadLeft(25, "0"c) & """,false,2,1.20,0,false,null,null,null,2,""L1"",false,0,null,null,null"})).Replace(
-                       "]}]}", "]}],""output"":{""@acconto"":0,""@codCliente"":""" & cliente & """,""@nomeAcconto"":""""}}")
-    End Function
 
     ''' <summary>The till's devices (model, port, folder each) as SP_REGISTRATORI_MISCONF_POSTAZIONE gives them.</summary>
     Private Shared Function Dispositivi(ParamArray righe As String()) As String
@@ -88,33 +72,10 @@ Public Class StampantiTests
         Return porta & ",""" & misuratore & """,9600,""0"",8,1,0,""" & percorso.Replace("\", "\\") & """,0,20,2"
     End Function
 
-    ''' <summary>Starts the device stand-in of the mode given (its journal in the data folder), once ready; returns its first line.</summary>
-    Private Function Avvia(ByVal modo As String, ByVal giornale As String, ByVal opzioni As String, ByVal porta As String) As String
-        Dim p As Process = AvviaStandInDispositivo(modo, Path.Combine(_dati, giornale), opzioni, """" & porta & """")
-        _dispositivi.Add(p)
-        Return p.StandardOutput.ReadLine()
-    End Function
-
     ''' <summary>The serial stand-in on the line COM&lt;porta&gt; of the program's working folder, its journal COM&lt;porta&gt;.jsonl.</summary>
     Private Sub Linea(ByVal porta As Integer)
-        Avvia("serial", "COM" & porta & ".jsonl", "", Path.Combine(_radice, "bin", "Retail", "COM" & porta))
+        AvviaStandInDispositivo("serial", Path.Combine(_dati, "COM" & porta & ".jsonl"), "", Path.Combine(_radice, "bin", "Retail", "COM" & porta))
     End Sub
-
-    ''' <summary>What the stand-in's journal took, all joined, waiting up to ten seconds until it holds each text.</summary>
-    Private Function Ricevuto(ByVal giornale As String, ParamArray attesi As String()) As String
-        Dim testo As String = "", fine As Date = Now.AddSeconds(10)
-        giornale = Path.Combine(_dati, giornale)
-        Do
-            If File.Exists(giornale) Then
-                Using lettore As New StreamReader(New FileStream(giornale, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                    testo = String.Concat(lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(r) CStr(JObject.Parse(r)("received"))))
-                End Using
-            End If
-            If attesi.All(Function(a) testo.Contains(a)) Then Exit Do
-            Threading.Thread.Sleep(100)
-        Loop While Now < fine
-        Return testo
-    End Function
 
     ''' <summary>
     ''' Runs the three jobs with the printer given (model, port, folder) as the till's only device, on
@@ -134,9 +95,9 @@ Public Class StampantiTests
                       Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
                       Select Case n
                           Case 2
-                              ScriviRisposte("SP_LEGGI_CONTO", Conto("CLI001"))
+                              ScriviRisposte("SP_LEGGI_CONTO", Conto("CLI001", {"A001", "ACQUA NATURALE", "1", "1.50"}, {"A002", "CAFFE", "2", "1.20"}))
                           Case 3
-                              ScriviRisposte("SP_LEGGI_CONTO", Conto("", True))
+                              ScriviRisposte("SP_LEGGI_CONTO", Conto(""))
                               scontrino.CaricaDatiContoAttivo(1)
                               scontrino.CTRLREMOTO_Registratore()
                       End Select
@@ -175,11 +136,10 @@ Public Class StampantiTests
     <InlineData("DATAPROCESS", "", "1,20 X 2,00", "ROSSI SRL", "")>
     Public Sub StampanteACartella_ScontrinoFatturaEChiusura(ByVal misuratore As String, ByVal modello As String, ByVal scontrino As String, ByVal fattura As String, ByVal chiusura As String)
         Dim cartella As String = Path.Combine(_dati, "Stampante") & Path.DirectorySeparatorChar
-        Avvia("folder", "stampante.jsonl", "--output """ & Path.Combine(_dati, "Output") & """ --ext Out", cartella)
+        AvviaStandInDispositivo("folder", Path.Combine(_dati, "stampante.jsonl"), "--output """ & Path.Combine(_dati, "Output") & """ --ext Out", cartella)
         Assert.Equal(FatturaElettronica, ScontrinoFatturaChiusura(misuratore, 1, cartella & modello))
-        Dim presi As String = Ricevuto("stampante.jsonl", scontrino, fattura, chiusura)
         For Each atteso As String In {scontrino, fattura, chiusura}
-            Assert.Contains(atteso, presi)
+            Assert.Contains(atteso, Stampato(atteso, 1, Path.Combine(_dati, "stampante.jsonl")))
         Next
     End Sub
 
@@ -196,7 +156,7 @@ Public Class StampantiTests
                                                           ByVal cliente As String, ByVal fattura As String, ByVal chiusura As String)
         Linea(porta)
         Assert.Equal(FatturaElettronica, ScontrinoFatturaChiusura(misuratore, porta, percorso))
-        Dim presi As String = Ricevuto("COM" & porta & ".jsonl", chiusura)
+        Dim presi As String = Stampato(chiusura, 1, Path.Combine(_dati, "COM" & porta & ".jsonl"))
         Dim posti As Integer() = {presi.IndexOf(scontrino), presi.IndexOf(cliente), presi.IndexOf(fattura), presi.IndexOf(chiusura)}
         Assert.True(posti(0) >= 0 AndAlso posti(0) < posti(1) AndAlso posti(1) < posti(2) AndAlso posti(2) < posti(3), presi)
     End Sub
@@ -263,10 +223,9 @@ Public Class StampantiTests
     ''' </summary>
     <Fact>
     Public Sub StampanteDiSistema_ScontrinoFatturaEChiusura()
-        Dim riga As String = Avvia("ipp", "ipp.jsonl", "--printer CASSA01", "0")
+        ServizioDiStampa(Path.Combine(_dati, "ipp.jsonl"), "--printer CASSA01")
         Dim messaggi As String()
         Try
-            Environment.SetEnvironmentVariable("CUPS_SERVER", riga.Substring(riga.LastIndexOf(" "c) + 1))
             messaggi = ScontrinoFatturaChiusura("STAMPANTE DI SISTEMA", 1, "CASSA01")
         Finally
             ' Mono keeps the list of printers it last read and reads it again only while empty: it is left empty, as the next print service found expects
@@ -313,10 +272,10 @@ Public Class StampantiTests
                                                         End If
                                                     End Sub)
         Assert.Empty(messaggi)
-        Dim epson As String = Ricevuto("COM48.jsonl", "1,10")
+        Dim epson As String = Stampato("1,10", 1, Path.Combine(_dati, "COM48.jsonl"))
         Assert.Contains(ChrW(12).ToString(), epson)
         Dim righe As String() = epson.Substring(epson.LastIndexOf(ChrW(12)) + 1).Select(Function(c, i) New With {c, i}).GroupBy(Function(x) x.i \ 20, Function(x) x.c).Select(Function(g) New String(g.ToArray())).ToArray()
-        Dim rch As String = Ricevuto("COM46.jsonl", ChrW(31) & "$" & ChrW(20) & ChrW(2))
+        Dim rch As String = Stampato(ChrW(31) & "$" & ChrW(20) & ChrW(2), 1, Path.Combine(_dati, "COM46.jsonl"))
         Dim posti As Char(,) = New Char(2, 20) {}
         For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(rch.Substring(rch.LastIndexOf(ChrW(27) & "@")), ChrW(31) & "\$([\x01-\x14])([\x01\x02])(.)", Text.RegularExpressions.RegexOptions.Singleline)
             posti(AscW(m.Groups(2).Value), AscW(m.Groups(1).Value)) = m.Groups(3).Value(0)

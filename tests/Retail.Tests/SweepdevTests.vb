@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.IO
 Imports System.Threading
 Imports System.Windows.Forms
@@ -12,7 +11,6 @@ Imports Retail
 Public Class SweepdevTests
     Inherits Banco
 
-    Private _standIn As Process
     Private ReadOnly _culturaDiPrimaPredefinita As Globalization.CultureInfo = Globalization.CultureInfo.DefaultThreadCurrentCulture
 
     Public Sub New()
@@ -23,17 +21,12 @@ Public Class SweepdevTests
     Public Overrides Sub Dispose()
         Operatore._permessi = New Operatore._tipologiaOperatore
         Globalization.CultureInfo.DefaultThreadCurrentCulture = _culturaDiPrimaPredefinita
-        If _standIn IsNot Nothing Then
-            If Not _standIn.HasExited Then _standIn.Kill()
-            _standIn.Dispose()
-        End If
         MyBase.Dispose()
     End Sub
 
     ''' <summary>Starts the stand-in on a free port and returns the port.</summary>
     Private Function Avvia(ByVal modo As String) As Integer
-        _standIn = AvviaStandInDispositivo(modo, Giornale())
-        Dim riga As String = _standIn.StandardOutput.ReadLine()
+        Dim riga As String = AvviaStandInDispositivo(modo, Giornale())
         Return CInt(riga.Substring(riga.LastIndexOf(":"c) + 1))
     End Function
 
@@ -56,15 +49,6 @@ Public Class SweepdevTests
                                           Return ricevuto.ToString()
                                       End Function).ToArray()
     End Function
-
-    ''' <summary>Pumps the UI thread's messages until the condition holds or the seconds pass.</summary>
-    Private Shared Sub Attendi(ByVal condizione As Func(Of Boolean), Optional ByVal secondi As Integer = 10)
-        Dim fine As Date = Now.AddSeconds(secondi)
-        Do Until condizione() OrElse Now > fine
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-    End Sub
 
     ''' <summary>
     ''' B065 from the main window's button (mode 1, no amount): the levels of the stand-in's pieces

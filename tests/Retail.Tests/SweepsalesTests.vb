@@ -1,6 +1,5 @@
 Imports System.Diagnostics
 Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Retail
 
@@ -26,7 +25,7 @@ Public Class SweepsalesTests
         ScriviRisposte("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}")
         ScriviRisposte("SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}")
         ScriviRisposte("SP_NEW_TURNI_SELECT_PREDEFINITO", "{""output"":{""@codTurno"":""T1"",""@denominazione"":""PRANZO""}}")
-        ScriviRisposte("SP_LEGGI_CONTO", Conto())
+        ScriviRisposte("SP_LEGGI_CONTO", Conto(""))
     End Sub
 
     ''' <summary>Types a code into the receipt's article box and presses Enter.</summary>
@@ -34,23 +33,6 @@ Public Class SweepsalesTests
         scontrino._txtCodArticolo.Text = codice
         Evento(scontrino._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
     End Sub
-
-    ''' <summary>The article SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE finds for the barcode read.</summary>
-    Private Shared Function Articolo(ByVal codice As String, ByVal descrizione As String, ByVal prezzo As String) As String
-        Return "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""]," &
-               """rows"":[[""" & codice & """,""10"",""" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & prezzo & ",0,false,false,false]]}]}"
-    End Function
-
-    ''' <summary>A row of the open bill as SP_LEGGI_CONTO returns it (the row the program wrote).</summary>
-    Private Shared Function Riga(ByVal id As Integer, ByVal codice As String, ByVal descrizione As String, ByVal quantita As String, ByVal prezzo As String) As String
-        Return "[" & id & ",""" & codice & """,""10"",""1" & descrizione.PadLeft(20 + descrizione.Length, "0"c) & """,false," & quantita & "," & prezzo & ",0,false,null,null,null," & id & ",""L1"",false,0,null,null,null]"
-    End Function
-
-    Private Shared Function Conto(ParamArray righe As String()) As String
-        Return "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
-               """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[" & String.Join(",", righe) & "]}]," &
-               """output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}"
-    End Function
 
     ''' <summary>
     ''' The fiscal receipt's rows as SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO returns
@@ -61,23 +43,6 @@ Public Class SweepsalesTests
         Return "{""results"":[{""columns"":[""PORTA:int"",""MISURATORE:nvarchar(50)"",""BAUD:int"",""PARITA:nvarchar(5)"",""DATO:int"",""STOP:int"",""FLUSSO:int"",""PERCORSO:nvarchar(200)"",""RULLO:int"",""DISPLAYSIZE:int"",""DISPLAYRIGHE:int""," &
                """VARIAZIONESUTOT:decimal(18,2)"",""TOTALESCONTRINO:decimal(18,2)"",""PAGTICKET:decimal(18,2)"",""PAGCREDITO:decimal(18,2)"",""PAGCONTANTE:decimal(18,2)"",""RESTOTICKET:decimal(18,2)"",""SCONTRINOFINALE:bit"",""ANNULLORESO:nvarchar(50)"",""REPARTO:int""," &
                """DESCRIZIONE:nvarchar(1000)"",""PREZZO:decimal(18,2)"",""QUANTITA:decimal(18,3)"",""PRZQTA:decimal(18,2)"",""IVA:decimal(18,2)"",""VALORESCOMAG:decimal(18,2)"",""NONFISCALE:bit""],""rows"":[" & String.Join(",", righe) & "]}],""output"":{""@ultimoScontrinoSet"":true}}"
-    End Function
-
-    ''' <summary>Waits up to ten seconds for the fiscal printer's stand-in to take a command file with the text.</summary>
-    Private Function Stampato(ByVal testo As String) As String
-        Dim giornale As String = Path.Combine(_radice, "fpmate.jsonl")
-        Dim fine As Date = Now.AddSeconds(10)
-        Do
-            If File.Exists(giornale) Then
-                Using lettore As New StreamReader(New FileStream(giornale, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                    Dim ricevuto As String = String.Concat(lettore.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(r) CStr(Newtonsoft.Json.Linq.JObject.Parse(r)("received"))))
-                    If ricevuto.Contains(testo) OrElse Now > fine Then Return ricevuto
-                End Using
-            ElseIf Now > fine Then
-                Return ""
-            End If
-            Thread.Sleep(100)
-        Loop
     End Function
 
     ''' <summary>
@@ -109,12 +74,12 @@ Public Class SweepsalesTests
                            ScriviRisposte("SP_CHECK_BARCODE_EDICOLA", "{""output"":{""@rows"":1,""@isEdicola"":false,""@isVenditaAPeso"":false,""@pesoArticoloVenditaAPeso"":0,""@codArticoloVenditaAPeso"":""""}}")
                            ScriviRisposte("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A001", "ACQUA NATURALE", "1.50"))
                            ScriviRisposte("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}")
-                           ScriviRisposte("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50")))
+                           ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "1", "1.50"}))
                            Scansiona(scontrino, "8001")
                        Case 3
                            ScriviRisposte("SP_GET_ARTICOLO_FOR_SCONTRINO_BY_BARCODE", Articolo("A002", "CAFFE", "1.20"))
                            ScriviRisposte("SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":2},""rowsAffected"":1}")
-                           ScriviRisposte("SP_LEGGI_CONTO", Conto(Riga(1, "A001", "ACQUA NATURALE", "1", "1.50"), Riga(2, "A002", "CAFFE", "2", "1.20")))
+                           ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "1", "1.50"}, {"A002", "CAFFE", "2", "1.20"}))
                            scontrino._txtTastierinoOutput.Text = "2"
                            Scansiona(scontrino, "8002")
                            totale = scontrino.TOTCONTO
