@@ -260,69 +260,14 @@ Public Class CashDevicesTests
     End Sub
 
     ''' <summary>
-    ''' The detailed withdrawal from the running program: the main window's cash button opens B060
-    ''' for the machine's management; once IDLE its detailed withdrawal opens B061 with the pieces
-    ''' held, two 5 euro notes taken there and confirmed are paid out by the machine (Cashout), and
-    ''' B060 shows the levels read again.
+    ''' Runs the program with the Glory machine's stand-in (with the options given): the main window's
+    ''' cash button opens B060 for the machine's management, handed every 200 ms, while its
+    ''' controller waits (11), to 'passo' until that gives True; then B060's event listener is
+    ''' stopped and B060 left. The other windows go to 'altre'. Returns the boxes' texts.
     ''' </summary>
-    <Fact>
-    Public Sub Glory_PrelievoDettagliatoDaB061()
-        Dim riga As String = AvviaDispositivo("glory", "0")
-        Dim b060 As B060_DispositivoGloryCashEVO = Nothing, disponibili As String = "", pezzi500 As String = ""
-        Dim messaggi = Programma(
-            Function(principale, n)
-                Chiama(principale, "_pbp_X12_ClickPlus", principale._pbp_X12, EventArgs.Empty, False)
-                Return False
-            End Function,
-            Sub(f)
-                If TypeOf f Is B060_DispositivoGloryCashEVO Then
-                    b060 = CType(f, B060_DispositivoGloryCashEVO)
-                    Dim passi As New Timer With {.Interval = 200}
-                    AddHandler passi.Tick, Sub()
-                                               If b060.statoController <> 11 OrElse b060._guidance <> "IDLE" OrElse b060._lblCount_00500.Text = "" Then Exit Sub
-                                               If disponibili = "" Then
-                                                   disponibili = b060._lblCount_00500.Text
-                                                   b060._btnPrelievoDettagliato.PerformClick()
-                                               ElseIf b060._lblCount_00500.Text <> disponibili Then
-                                                   passi.Dispose()
-                                                   pezzi500 = b060._lblCount_00500.Text
-                                                   ' the event listener lives as long as the program; here it is stopped while B060 still answers its trace calls
-                                                   Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(b060), Threading.Thread)
-                                                   ascolto.Abort()
-                                                   Attendi(Function() Not ascolto.IsAlive, 5)
-                                                   b060._btnAnnulla.PerformClick()
-                                               End If
-                                           End Sub
-                    passi.Start()
-                ElseIf TypeOf f Is B061_DispositivoGloryCashEVO_Cambio Then
-                    Dim b061 = CType(f, B061_DispositivoGloryCashEVO_Cambio)
-                    b061._bnP_00500.PerformClick()
-                    b061._bnP_00500.PerformClick()
-                    b061._btnCONFERMA.PerformClick()
-                End If
-            End Sub, impostazioni:={"//GLORYCashEVO_state", "True", "//GLORYCashEVO_PrinterName", "",
-                                    "//GLORYCashEVO_WebServiceURL", "http://127.0.0.1:" & riga.Substring(riga.LastIndexOf(":"c) + 1) & "/axis2/services/BrueBoxService"})
-        _VG_GLORYCashEVO_state = False
-        ' the withdrawal's slip is printed once the machine has paid: no printer is set
-        Assert.Equal({"Nessuna stampante impostata."}, messaggi)
-        Assert.Equal("20", disponibili)
-        Assert.Equal("18", pezzi500)
-        ' the machine is asked for those pieces only: value and pieces of each Denomination asked
-        Dim cashout As String = RigheDispositivo("<CashoutRequest").Single(Function(r) r.Contains("<CashoutRequest"))
-        Assert.Equal({"500 x 2"}, Text.RegularExpressions.Regex.Matches(cashout, "fv=\\""(\d+)\\""[^>]*><(?:\w+:)?Piece>([1-9]\d*)<").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value & " x " & m.Groups(2).Value).ToArray())
-    End Sub
-
-    ''' <summary>
-    ''' B062, the recovery screen, from the running program: the main window's cash button opens B060;
-    ''' a deposit of 20,00 typed there jams at the machine (--fault 60), whose error event brings B062
-    ''' with the error's code (hex) and the URL of its recovery page (Mono's WebBrowser, which has no
-    ''' engine here, does not load it); B062 closed, B060's reset sends the machine its Reset, after
-    ''' which it is IDLE again.
-    ''' </summary>
-    <Fact>
-    Public Sub Glory_RipristinoDaB062()
-        Dim riga As String = AvviaDispositivo("glory", "0", "--fault 60")
-        Dim codice As String = Nothing, passo As Integer = 0
+    Private Function ProgrammaGlory(ByVal opzioni As String, ByVal passo As Func(Of B060_DispositivoGloryCashEVO, Boolean), ByVal altre As Action(Of Form),
+                                    Optional ByVal tastierino As Queue(Of String) = Nothing) As List(Of String)
+        Dim riga As String = AvviaDispositivo("glory", "0", opzioni)
         Dim messaggi = Programma(
             Function(principale, n)
                 Chiama(principale, "_pbp_X12_ClickPlus", principale._pbp_X12, EventArgs.Empty, False)
@@ -333,31 +278,90 @@ Public Class CashDevicesTests
                     Dim b060 = CType(f, B060_DispositivoGloryCashEVO)
                     Dim passi As New Timer With {.Interval = 200}
                     AddHandler passi.Tick, Sub()
-                                               If b060.statoController <> 11 Then Exit Sub
-                                               If passo = 0 AndAlso b060._guidance = "IDLE" AndAlso b060._lblCount_00500.Text <> "" Then
-                                                   passo = 1
-                                                   b060._btnDeposito.PerformClick()
-                                               ElseIf passo = 1 AndAlso codice IsNot Nothing AndAlso b060._guidance = "ERROR" Then
-                                                   passo = 2
-                                                   b060._btnReset.PerformClick()
-                                               ElseIf passo = 2 AndAlso b060._guidance = "IDLE" Then
-                                                   passi.Dispose()
-                                                   Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(b060), Threading.Thread)
-                                                   ascolto.Abort()
-                                                   Attendi(Function() Not ascolto.IsAlive, 5)
-                                                   b060._btnAnnulla.PerformClick()
-                                               End If
+                                               If b060.statoController <> 11 OrElse Not passo(b060) Then Exit Sub
+                                               passi.Dispose()
+                                               ' the event listener lives as long as the program; here it is stopped while B060 still answers its trace calls
+                                               Dim ascolto = CType(GetType(B060_DispositivoGloryCashEVO).GetField("_threadASCOLTO", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(b060), Threading.Thread)
+                                               ascolto.Abort()
+                                               Attendi(Function() Not ascolto.IsAlive, 5)
+                                               b060._btnAnnulla.PerformClick()
                                            End Sub
                     passi.Start()
-                ElseIf TypeOf f Is B062_DispositivoGloryCashEVO_Ripristino Then
+                Else
+                    altre(f)
+                End If
+            End Sub, tastierino:=tastierino,
+            impostazioni:={"//GLORYCashEVO_state", "True", "//GLORYCashEVO_PrinterName", "",
+                           "//GLORYCashEVO_WebServiceURL", "http://127.0.0.1:" & riga.Substring(riga.LastIndexOf(":"c) + 1) & "/axis2/services/BrueBoxService"})
+        _VG_GLORYCashEVO_state = False
+        Return messaggi
+    End Function
+
+    ''' <summary>
+    ''' The detailed withdrawal from the running program: once B060 is IDLE its detailed withdrawal
+    ''' opens B061 with the pieces held, two 5 euro notes taken there and confirmed are paid out by
+    ''' the machine (Cashout), and B060 shows the levels read again.
+    ''' </summary>
+    <Fact>
+    Public Sub Glory_PrelievoDettagliatoDaB061()
+        Dim disponibili As String = "", pezzi500 As String = ""
+        Dim messaggi = ProgrammaGlory("",
+            Function(b060)
+                If b060._guidance <> "IDLE" OrElse b060._lblCount_00500.Text = "" Then Return False
+                If disponibili = "" Then
+                    disponibili = b060._lblCount_00500.Text
+                    b060._btnPrelievoDettagliato.PerformClick()
+                    Return False
+                End If
+                pezzi500 = b060._lblCount_00500.Text
+                Return pezzi500 <> disponibili
+            End Function,
+            Sub(f)
+                If TypeOf f Is B061_DispositivoGloryCashEVO_Cambio Then
+                    Dim b061 = CType(f, B061_DispositivoGloryCashEVO_Cambio)
+                    b061._bnP_00500.PerformClick()
+                    b061._bnP_00500.PerformClick()
+                    b061._btnCONFERMA.PerformClick()
+                End If
+            End Sub)
+        ' the withdrawal's slip is printed once the machine has paid: no printer is set
+        Assert.Equal({"Nessuna stampante impostata."}, messaggi)
+        Assert.Equal("20", disponibili)
+        Assert.Equal("18", pezzi500)
+        ' the machine is asked for those pieces only: value and pieces of each Denomination asked
+        Dim cashout As String = RigheDispositivo("<CashoutRequest").Single(Function(r) r.Contains("<CashoutRequest"))
+        Assert.Equal({"500 x 2"}, Text.RegularExpressions.Regex.Matches(cashout, "fv=\\""(\d+)\\""[^>]*><(?:\w+:)?Piece>([1-9]\d*)<").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value & " x " & m.Groups(2).Value).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' B062, the recovery screen, from the running program: a deposit of 20,00 typed on B060 jams at
+    ''' the machine (--fault 60), whose error event brings B062 with the error's code (hex) and the
+    ''' URL of its recovery page (Mono's WebBrowser, which has no engine here, does not load it);
+    ''' B062 closed, B060's reset sends the machine its Reset, after which it is IDLE again.
+    ''' </summary>
+    <Fact>
+    Public Sub Glory_RipristinoDaB062()
+        Dim codice As String = Nothing, passo As Integer = 0
+        Dim messaggi = ProgrammaGlory("--fault 60",
+            Function(b060)
+                If passo = 0 AndAlso b060._guidance = "IDLE" AndAlso b060._lblCount_00500.Text <> "" Then
+                    passo = 1
+                    b060._btnDeposito.PerformClick()
+                ElseIf passo = 1 AndAlso codice IsNot Nothing AndAlso b060._guidance = "ERROR" Then
+                    passo = 2
+                    b060._btnReset.PerformClick()
+                Else
+                    Return passo = 2 AndAlso b060._guidance = "IDLE"
+                End If
+                Return False
+            End Function,
+            Sub(f)
+                If TypeOf f Is B062_DispositivoGloryCashEVO_Ripristino Then
                     Dim b062 = CType(f, B062_DispositivoGloryCashEVO_Ripristino)
                     codice = b062._lblErrorCode.Text
                     b062._btnAnnulla.PerformClick()
                 End If
-            End Sub, tastierino:=New Queue(Of String)({"20"}),
-            impostazioni:={"//GLORYCashEVO_state", "True", "//GLORYCashEVO_PrinterName", "",
-                           "//GLORYCashEVO_WebServiceURL", "http://127.0.0.1:" & riga.Substring(riga.LastIndexOf(":"c) + 1) & "/axis2/services/BrueBoxService"})
-        _VG_GLORYCashEVO_state = False
+            End Sub, New Queue(Of String)({"20"}))
         ' the error's slip (no printer set) and B060's reset question
         Assert.Equal({"Nessuna stampante impostata.", "Procedere con il RESET del dispositivo?"}, messaggi)
         ' error 60 shown as the program writes it
