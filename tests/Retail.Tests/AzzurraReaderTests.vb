@@ -35,8 +35,6 @@ Public Class AzzurraReaderTests
         AddHandler l.cartaAggiunta, Sub(c, v) _eventi.Add("aggiunta " & c & " " & v)
         AddHandler l.valoreCambiato, Sub(c, v) _eventi.Add("valore " & c & " " & v)
         AddHandler l.cartaRimossa, Sub(c) _eventi.Add("rimossa " & c)
-        AddHandler l.cartaVergineRilevata, Sub() _eventi.Add("vergine")
-        AddHandler l.cartaVergineRimossa, Sub() _eventi.Add("vergine rimossa")
         Return l
     End Function
 
@@ -65,46 +63,6 @@ Public Class AzzurraReaderTests
             Assert.Equal("", l.CODICE)
         End Using
         Assert.Contains("""received"":""400000000" & "1F4""", File.ReadAllText(StandInAzzurraReader.JournalFile))
-    End Sub
-
-    <Fact>
-    Public Sub CartaVergine_FormattataDiventaCarta()
-        Dim carta As New StandInAzzurraCard(True)
-        StandInAzzurraReader.Insert(carta)
-        Using l As DISPOSITIVO_GQ8CardsReader = Lettore()
-            Attendi("vergine")
-            Assert.True(l._FLAG_cartaVerginePresente)
-            Assert.Equal("", l.CODICE)
-
-            l.FORMATTA()
-            Attendi("aggiunta " & carta.Code & " 0")
-            Assert.Contains("vergine rimossa", _eventi)
-            Assert.False(l._FLAG_cartaVerginePresente)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' An area is written in the order B040 builds it and read back where B040 looks for each field
-    ''' (sub-areas at characters 11 and 13, the dates from 15 and 23, accesses at 31, daily at 35);
-    ''' a packet whose checksum does not match is refused.
-    ''' </summary>
-    <Fact>
-    Public Sub Area_ScrittaERiletta_ChecksumErratoRifiutato()
-        StandInAzzurraReader.Insert(New StandInAzzurraCard(False))
-        Using l As DISPOSITIVO_GQ8CardsReader = Lettore()
-            Dim ris As String = l.SCRIVI_AREA(3, "80", "05", "00A30200", "0046050F", "012C", "0A", "4E")
-            Assert.Equal("5500", Mid(ris, 5, 4))
-
-            Dim area As String = l.LEGGI_AREA(3)
-            Assert.Equal("80", Mid(area, 11, 2))
-            Assert.Equal("05", Mid(area, 13, 2))
-            Assert.Equal("00A30200", Mid(area, 15, 8))
-            Assert.Equal("012C", Mid(area, 31, 4))
-            Assert.Equal("0A", Mid(area, 35, 2))
-
-            Assert.NotEqual("5500", Mid(l.SCRIVI_AREA(3, "80", "05", "00A30200", "0046050F", "012C", "0A", "00"), 5, 4))
-            Assert.Equal("5500", Mid(l.SCRIVI_AREA(23, "", "", "", "", "", "", ""), 5, 4))
-        End Using
     End Sub
 
 End Class

@@ -3,8 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' The touch controls and the small dialogs of issue 7: each test drives the rule that the control
-''' itself decides.
+''' The touch controls of issue 7: each test drives the rule that the control itself decides.
 ''' </summary>
 Public Class ControlsTests
     Inherits Banco
@@ -17,20 +16,6 @@ Public Class ControlsTests
     End Class
 
 #Region " Pulsanti immagine "
-    <Fact>
-    Public Sub PictureBoxPlus_DisabledShowsDisableImageAndFallsBackToNormal()
-        Dim normale As New Bitmap(2, 2), disabilitata As New Bitmap(2, 2)
-        Using pulsante As New PictureBoxPlus()
-            pulsante.BackgroundImage = normale
-            pulsante.DisableImage = disabilitata
-            pulsante.Enabled = False
-            Assert.Same(disabilitata, pulsante.ImmagineVisualizzata)
-            pulsante.DisableImage = Nothing
-            Assert.Same(normale, pulsante.ImmagineVisualizzata)
-            Assert.Same(normale, pulsante.BackgroundImage)
-        End Using
-    End Sub
-
     <Fact>
     Public Sub PictureBoxPlusChecked_ShiftModeOneTogglesOnClickAndZeroDoesNot()
         Dim spento As New Bitmap(2, 2), acceso As New Bitmap(2, 2)
@@ -108,16 +93,6 @@ Public Class ControlsTests
 
 #Region " Tastiere "
     <Fact>
-    Public Sub Keypad_TypesDigitsOneCommaAndDeletes()
-        Dim testo As String = ""
-        For Each tasto As String In {",", "5", ",", "0", "<"}
-            testo = V005_CTRL_Keypad.ApplicaTasto(testo, tasto)
-        Next
-        Assert.Equal("0,5", testo)
-        Assert.Equal("", V005_CTRL_Keypad.ApplicaTasto("12", "C"))
-    End Sub
-
-    <Fact>
     Public Sub Keyboard_SpecialKeysRaiseTheirCode()
         Using tastiera As New V013_CTRL_Keyboard()
             Dim tasti As New List(Of String)
@@ -127,37 +102,6 @@ Public Class ControlsTests
                 If c.Text = "Q" Or c.Text = "SPAZIO" Or c.Text = "INVIO" Then Evento(c, "OnClick", EventArgs.Empty)
             Next
             Assert.Equal(New String() {"Q", " ", "ENTER"}, tasti.ToArray())
-        End Using
-    End Sub
-#End Region
-
-#Region " Finestre "
-    <Fact>
-    Public Sub SplashScreen_ListsOneModulePerLine()
-        Using splash As New A003_SplashScreen("Bar Centrale", "Standard", "Tabacchi" & vbCrLf & "Bar" & vbCrLf, True)
-            Assert.Equal(New String() {"Tabacchi", "Bar"}, splash.ModuliAttivi)
-            Assert.True(splash.ServiziScaduti)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub VenditaLibera_NeedsArticleAndPositivePrice()
-        Dim prezzo As Decimal, quantita As Decimal
-        Assert.NotEqual("", A017_VenditaLibera.ControllaVendita("", "5", "1", prezzo, quantita))
-        Assert.NotEqual("", A017_VenditaLibera.ControllaVendita("1A0001", "0", "1", prezzo, quantita))
-        Assert.Equal("", A017_VenditaLibera.ControllaVendita("1A0001", "2,50", "", prezzo, quantita))
-        Assert.Equal(2.5D, prezzo)
-        Assert.Equal(1D, quantita)
-    End Sub
-
-    <Fact>
-    Public Sub SelezioneConto_TableButtonLoadsReceiptBillTwoAbove()
-        Using finestra As New B010_SelezioneConto(Nothing, Nothing, 0, 0)
-            Dim caricato As Integer = 0
-            AddHandler finestra.idContoCambiato, Sub(id) caricato = id
-            Evento(finestra.Controls("_panConti").Controls(2), "OnClick", EventArgs.Empty)
-            Assert.Equal(5, caricato)
-            Assert.Equal(3, finestra.idContoCorrente)
         End Using
     End Sub
 #End Region

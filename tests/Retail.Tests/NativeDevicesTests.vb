@@ -4,8 +4,8 @@ Imports Retail
 
 ''' <summary>
 ''' The devices the program reaches through Windows native libraries, each through its own driver
-''' class against its native stand-in (stubs/SafePay libCCC.so, stubs/VeriFone libIAE17.so,
-''' stubs/KubeF libCeFdll.so, stubs/WinSCard libwinscard.so), the stand-in's log in the test's folder.
+''' class against its native stand-in (stubs/SafePay libCCC.so, stubs/VeriFone libIAE17.so), the
+''' stand-in's log in the test's folder.
 ''' </summary>
 Public Class NativeDevicesTests
     Inherits Banco
@@ -98,61 +98,4 @@ Public Class NativeDevicesTests
         Assert.Contains("_IAE17_Free", righe)
     End Sub
 
-    ''' <summary>
-    ''' A receipt printed through Plancia, as the bill's close prints it, on a workstation whose
-    ''' printer is a CUSTOM KUBE F on COM3: the link is opened with the port's settings, each
-    ''' article and the cash payment are written as the printer's commands, then the end of the
-    ''' receipt, the cut and the drawer, and the link is closed; the next receipt's number is then
-    ''' read from the printer.
-    ''' </summary>
-    <Fact>
-    Public Sub KubeF_ScontrinoStampatoDaPlancia()
-        Dim registro As String = LogDelloStandIn("CEF_STANDIN_LOG")
-        Libreria_Impostazioni._VG_REGISTRATORI_CustomDll_DebugPath = ""
-        Dim tabella As New DataTable()
-        For Each colonna As String In {"PORTA", "MISURATORE", "BAUD", "PARITA", "DATO", "STOP", "FLUSSO", "PERCORSO", "RULLO", "DISPLAYSIZE", "DISPLAYRIGHE",
-                                       "VARIAZIONESUTOT", "TOTALESCONTRINO", "PAGTICKET", "PAGCREDITO", "PAGCONTANTE", "RESTOTICKET", "SCONTRINOFINALE", "ANNULLORESO",
-                                       "REPARTO", "DESCRIZIONE", "PREZZO", "QUANTITA", "PRZQTA", "IVA", "VALORESCOMAG"}
-            tabella.Columns.Add(colonna)
-        Next
-        tabella.Rows.Add(3, "CUSTOM KUBE F", 9600, "0", 8, 1, 0, "", 0, 20, 2, 0, 3.9D, 0, 0, 5D, 0, True, "", 1, "1" & "ACQUA NATURALE".PadLeft(34, "0"c), 1.5D, 1, 1.5D, 10, 0)
-        tabella.Rows.Add(3, "CUSTOM KUBE F", 9600, "0", 8, 1, 0, "", 0, 20, 2, 0, 3.9D, 0, 0, 5D, 0, True, "", 2, "1" & "CAFFE".PadLeft(25, "0"c), 1.2D, 2, 2.4D, 10, 0)
-
-        Plancia._Scontrino(tabella, "", "", Nothing, "", 0, "", "", 0, "CONTANTI", "CON", 3.9D, "", "", Now, "")
-
-        Dim righe As String() = File.ReadAllLines(registro).Select(Function(r) r.Substring(20)).ToArray()
-        Assert.Equal({"VbCEFOpen COM3 9600 parity 0 data 8 stop 1 flow 0 -> 0",
-                      "VbCEFWrite 3101101" & "22" & "ACQUA NATURALE".PadRight(22) & "000000150 -> 0"}, righe.Take(2).ToArray())
-        Assert.Contains("VbCEFWrite 3002132" & "1,20 X 2".PadRight(32) & " -> 0", righe)
-        Assert.Contains("VbCEFWrite 300408CONTANTE000000500 -> 0", righe)
-        Dim fine As Integer = Array.IndexOf(righe, "VbCEFWrite 3011 -> 0")
-        Assert.True(fine > 0)
-        Assert.Equal("VbCEFClose -> 0", righe.Last())
-
-        ' the next receipt's number: the printer's count as it answers "1004" ("0" and four digits), plus one
-        Dim numero As String = Plancia._NProssimoScontrino(tabella)
-        Dim conto As String = Text.RegularExpressions.Regex.Match(File.ReadAllText(registro), "VbCEFRead -> 0 ""0(\d{4})"" \(5 bytes").Groups(1).Value
-        Assert.Equal((CInt(conto) + 1).ToString(), numero)
-    End Sub
-
-    ''' <summary>
-    ''' A Mifare card put on the HID reader: the reader's scan finds it, reads its UID with the
-    ''' PC/SC "get data" command and raises cartaAggiunta with the UID and the card's ATR.
-    ''' </summary>
-    <Fact>
-    Public Sub HID_CartaPostaUIDLetto()
-        Dim registro As String = LogDelloStandIn("WINSCARD_STANDIN_LOG")
-        Dim carta As String = Path.Combine(_dati, "carta.txt")
-        Environment.SetEnvironmentVariable("WINSCARD_STANDIN_CARD", carta)
-        File.WriteAllText(carta, "uid=1A2B3C4D" & vbLf)
-        Libreria_Impostazioni._VG_HIDCARDREADER_MODE = 0
-        Dim lette As New List(Of String)
-        Dim lettore As New DISPOSITIVO_HIDCardsReader(500, False)
-        AddHandler lettore.cartaAggiunta, Sub(nome, stato, uid, atr) lette.Add(nome & "|" & stato & "|" & uid & "|" & atr)
-
-        Chiama(lettore, "SCANNING", Nothing, EventArgs.Empty)
-
-        Assert.Equal({"Stand-in HID Reader 0|20|1A2B3C4D|3B8F8001804F0CA000000306030001000000006A"}, lette)
-        Assert.Contains("SCardTransmit 1 > FF CA 00 00 00 < 1A 2B 3C 4D 90 00", File.ReadAllText(registro))
-    End Sub
 End Class

@@ -144,6 +144,30 @@ Public Class StampantiTests
     End Sub
 
     ''' <summary>
+    ''' The receipt number that A130 writes on a delivery note not yet collected, asked of the till's
+    ''' printer (Plancia._NProssimoScontrino): FPMate's read-back through its command folder gives the
+    ''' last receipt it took (none yet), KUBE F's receipt count asked on its link gives the next one.
+    ''' </summary>
+    <Theory>
+    <InlineData("EPSON FPMATE", "0")>
+    <InlineData("CUSTOM KUBE F", "1")>
+    Public Sub ProssimoScontrino_NumeroChiestoAlMisuratore(ByVal misuratore As String, ByVal atteso As String)
+        Dim cartella As String = Path.Combine(_dati, "Stampante") & Path.DirectorySeparatorChar
+        AvviaStandInDispositivo("folder", Path.Combine(_dati, "stampante.jsonl"), "--output """ & Path.Combine(_dati, "Output") & """ --ext Out", cartella)
+        Environment.SetEnvironmentVariable("CEF_STANDIN_LOG", Path.Combine(_dati, "cefdll.log"))
+        Dim tabella As New DataTable()
+        For Each colonna As String In (Colonne & "|VARIAZIONESUTOT|TOTALESCONTRINO|PAGTICKET|PAGCREDITO|PAGCONTANTE|RESTOTICKET|SCONTRINOFINALE").Split("|"c)
+            tabella.Columns.Add(colonna.Split(":"c)(0))
+        Next
+        tabella.Rows.Add(3, misuratore, 9600, "0", 8, 1, 0, cartella, 0, 20, 2, 0, 0, 0, 0, 0, 0, True)
+        Try
+            Assert.Equal(atteso, Plancia._NProssimoScontrino(tabella))
+        Finally
+            Environment.SetEnvironmentVariable("CEF_STANDIN_LOG", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The serial fiscal printers, each alone on its line (the stand-in's pseudo-terminal, echoing as
     ''' they do): the receipt, then the invoice (its non-fiscal document with the customer and the
     ''' total), then the Z report reach the line in that order as the printer's commands (RCH

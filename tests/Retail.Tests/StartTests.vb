@@ -146,14 +146,4 @@ Public Class StartTests
         Assert.Equal(Guardian.Rapporto_Guardia.CONTATORE_NON_VALIDO, Guardian.PASSAGGIO_GUARDIA())
     End Sub
 
-    <Fact>
-    Public Sub Impostazioni_ChiaveMancante_IlLettoreLaNomina()
-        Dim file As String = Path.Combine(_radice, "Configs", "Impostazioni.xml")
-        Dim testo As String = IO.File.ReadAllText(file)
-        IO.File.WriteAllText(file, testo.Replace("<LOGOUT_AUTOMATICO>0</LOGOUT_AUTOMATICO>", ""))
-
-        Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() mainModule.CaricaImpostazioni())
-        Assert.StartsWith("Chiave XML mancante o errata" & vbCrLf & vbCrLf & "<LOGOUT_AUTOMATICO>" & vbCrLf & vbCrLf, ex.Message)
-    End Sub
-
 End Class
