@@ -8,7 +8,6 @@ Public Class A003_SplashScreen
 #Region "DICHIARAZIONI"
     Private Const NOMEFORM As String = "A003_SplashScreen"
     Private _moduliAttivi() As String = New String() {}
-    Private _serviziScaduti As Boolean = False
 #End Region
 
 #Region "INIT"
@@ -22,7 +21,6 @@ Public Class A003_SplashScreen
             _lblProprietario.Text = proprietario
             _lblVersione.Text = IIf(versione = "", "", "Versione " & versione)
             _lblModuli.Text = IIf(_moduliAttivi.Length = 0, "Nessun modulo attivo", String.Join(vbCrLf, _moduliAttivi))
-            _serviziScaduti = serviziScaduti
             _lblServiziScaduti.Visible = serviziScaduti
 
             _timerChiusura.Enabled = True
@@ -30,20 +28,6 @@ Public Class A003_SplashScreen
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         End Try
     End Sub
-#End Region
-
-#Region "PROPRIETA'"
-    Public ReadOnly Property ModuliAttivi() As String()
-        Get
-            Return _moduliAttivi
-        End Get
-    End Property
-
-    Public ReadOnly Property ServiziScaduti() As Boolean
-        Get
-            Return _serviziScaduti
-        End Get
-    End Property
 #End Region
 
 #Region "EVENTI"

@@ -106,7 +106,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             ' The code names no procedure for this write. The name pairs the twin screen's row save
             ' (SP_MULTIAZ_UPDATE_RESI_RICEVUTI_DA_CENTRALE in A187_MultiAz_NoteCredito, same @idriga,
             ' decimal(18,9) quantity and @esito) with this screen's own row delete
-            ' (SP_MULTIAZ_DELETE_ORDINI_RICEVUTI_DA_CENTRALE); the lead confirms it.
+            ' (SP_MULTIAZ_DELETE_ORDINI_RICEVUTI_DA_CENTRALE).
             EseguiSPInTransazione(conn, Nothing, "SP_MULTIAZ_UPDATE_ORDINI_RICEVUTI_DA_CENTRALE", par)
 
             esito = CBool(par(2).Value)

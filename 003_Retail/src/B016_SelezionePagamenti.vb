@@ -44,15 +44,6 @@ Public Class B016_SelezionePagamenti
     End Sub
 #End Region
 
-#Region "PROPRIETA'"
-    ''' <summary>The code chosen, or the one given when nothing was chosen.</summary>
-    Public ReadOnly Property CodicePagamentoScelto() As String
-        Get
-            Return _codicePagamento
-        End Get
-    End Property
-#End Region
-
 #Region "METODI"
     Private Function LeggiPagamenti() As DataTable
         Dim risultato As New DataTable("PAGAMENTI")

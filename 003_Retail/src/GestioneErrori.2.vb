@@ -48,49 +48,6 @@ Partial Public Module GestioneErrori
             Msg.Err(msgErr, True, True)
         End Try
     End Sub
-
-
-    ''' <summary>
-    ''' Gestione tracciatura dell'errore su DB (tabella TRACCIAMENTO_ERRORI), in aree transazionali
-    ''' CALL FORM_XXXX
-    ''' Try
-    '''     component    
-    ''' Catch ex As Exception
-    '''     stack = GestioneErrori.TraceErrDB(...)
-    '''     Throw New Exception(stack)
-    ''' End Try
-    ''' </summary>
-    Public Function TraceErrDB(ByVal eccezione As Exception, _
-                                    Optional ByVal percorsoRoot As String = Nothing, _
-                                    Optional ByVal codProgramma As String = "", _
-                                    Optional ByVal modulo As String = "", _
-                                    Optional ByVal errMod As Integer = 0) As String
-        ' This only builds and returns the text; nothing is written here.
-        Dim msgom As String
-
-        ' A message that already contains the FERMARICORSIVO text is returned unchanged, without
-        ' the context fields.
-        If InStr(eccezione.Message.ToString, FERMARICORSIVO) > 0 Then
-
-            msgom = eccezione.Message
-
-        Else
-
-            ' Fields are joined with ";" in this order: company, date, operator code, name,
-            ' message, stack, station. A ";" inside the message or stack shifts the fields for
-            ' anyone splitting the text.
-            msgom = AppParameters.Azienda + ";" + _
-                    Date.Now() + ";" + _
-                    Operatore._codice + ";" + _
-                    Operatore._nome + ";" + _
-                    eccezione.Message + ";" + _
-                    eccezione.StackTrace + ";" + _
-                    AppParameters.Postazione
-
-        End If
-
-        TraceErrDB = msgom
-    End Function
 #End Region
 
 End Module

@@ -28,12 +28,8 @@ namespace CrystalDecisions.Windows.Forms
 
         public int ActiveViewIndex { get; set; }
         public bool DisplayGroupTree { get; set; }
-        public bool DisplayToolbar { get; set; } = true;
         public string SelectionFormula { get; set; } = "";
         public string ViewTimeSelectionFormula { get; set; } = "";
-
-        /// <summary>The text now shown.</summary>
-        public string ShownText { get { return _text.Text; } }
 
         /// <summary>Shown again when it appears: the parameters and data set after ReportSource are in it too.</summary>
         protected override void OnVisibleChanged(EventArgs e) { base.OnVisibleChanged(e); if (Visible) RefreshReport(); }

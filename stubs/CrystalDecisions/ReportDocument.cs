@@ -22,9 +22,6 @@ namespace CrystalDecisions.Shared
 
     public class PdfRtfWordFormatOptions
     {
-        public int FirstPageNumber { get; set; }
-        public int LastPageNumber { get; set; }
-        public bool UsePageRange { get; set; }
     }
 
     public class ExportOptions
@@ -51,7 +48,6 @@ namespace CrystalDecisions.CrystalReports.Engine
         public string LogonUser { get; private set; }
         public string LogonServer { get; private set; }
         public string LogonDatabase { get; private set; }
-        public bool IsLoaded { get { return FileName != null; } }
 
         /// <summary>The parameters in the order they were set; setting one again replaces its value.</summary>
         public IList<KeyValuePair<string, object>> ParameterValues { get { return _parameters.AsReadOnly(); } }

@@ -50,10 +50,6 @@ namespace GemBox.Spreadsheet
             return ws;
         }
 
-        public int Count { get { return _sheets.Count; } }
-
-        public ExcelWorksheet this[int index] { get { return _sheets[index]; } }
-
         public IEnumerator<ExcelWorksheet> GetEnumerator() { return _sheets.GetEnumerator(); }
 
         System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() { return GetEnumerator(); }

@@ -16,23 +16,16 @@ namespace Microsoft.PointOfService
 
     public class DirectIOData
     {
-        public DirectIOData(int data, object obj) { Data = data; Object = obj; }
-        public int Data { get; }
+        public DirectIOData(object obj) { Object = obj; }
         public object Object { get; }
     }
 
     public class DirectIOEventArgs : EventArgs
     {
-        public DirectIOEventArgs(int eventNumber, int data, object obj) { EventNumber = eventNumber; Data = data; Object = obj; }
-        public int EventNumber { get; }
-        public int Data { get; }
-        public object Object { get; }
     }
 
     public class StatusUpdateEventArgs : EventArgs
     {
-        public StatusUpdateEventArgs(int status) { Status = status; }
-        public int Status { get; }
     }
 
     public class DeviceErrorEventArgs : EventArgs
@@ -95,7 +88,7 @@ namespace Microsoft.PointOfService.RCHGROUP.UPOS
                 _serial.Open();
                 _reader = new StreamReader(_serial.BaseStream, Encoding.ASCII);
                 _writer = new StreamWriter(_serial.BaseStream, Encoding.ASCII) { AutoFlush = true, NewLine = "\r" };
-                StatusUpdateEvent?.Invoke(this, new StatusUpdateEventArgs(1));
+                StatusUpdateEvent?.Invoke(this, new StatusUpdateEventArgs());
             }
             catch (Exception ex) when (!(ex is PosException))
             {
@@ -136,10 +129,10 @@ namespace Microsoft.PointOfService.RCHGROUP.UPOS
             catch (Exception ex) when (ex is IOException || ex is TimeoutException)
             {
                 TimeOutEvent?.Invoke("No reply to " + obj);
-                throw new PosException("No reply from the printer", ErrorCode.Timeout);
+                throw new PosException("No reply from the printer");
             }
-            var result = new DirectIOData(data, reply);
-            DirectIOEvent?.Invoke(this, new DirectIOEventArgs(command, data, reply));
+            var result = new DirectIOData(reply);
+            DirectIOEvent?.Invoke(this, new DirectIOEventArgs());
             return result;
         }
 
@@ -153,7 +146,7 @@ namespace Microsoft.PointOfService.RCHGROUP.UPOS
         private void Fail(ErrorCode code, string message)
         {
             ErrorEvent?.Invoke(this, new DeviceErrorEventArgs(code, 0));
-            throw new PosException(message, code);
+            throw new PosException(message);
         }
 
         public void Dispose() { Close(); }
@@ -161,7 +154,6 @@ namespace Microsoft.PointOfService.RCHGROUP.UPOS
 
     public class PosException : Exception
     {
-        public PosException(string message, ErrorCode code) : base(message) { ErrorCode = code; }
-        public ErrorCode ErrorCode { get; }
+        public PosException(string message) : base(message) { }
     }
 }
