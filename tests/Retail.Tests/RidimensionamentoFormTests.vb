@@ -3,32 +3,9 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' The shared helpers of issue 6 whose own rule decides a job's result.
+''' RidimensionamentoForm, the shared helper of issue 6 that scales a form and its controls from
+''' the screen it was drawn for to this one.
 ''' </summary>
-Public Class GestioneStringheTests
-
-    <Fact>
-    Public Sub SPCV_TurnsDecimalPointIntoComma()
-        Assert.Equal("1234,50", GestioneStringhe.SPCV("1234.50"))
-    End Sub
-
-    <Fact>
-    Public Sub ControlloPIVAValida_ChecksTheControlDigit()
-        Assert.True(GestioneStringhe.ControlloPIVAValida("06363391001"))
-        Assert.False(GestioneStringhe.ControlloPIVAValida("06363391002"))
-        Assert.False(GestioneStringhe.ControlloPIVAValida("0636339100"))
-    End Sub
-
-    <Fact>
-    Public Sub ControlloCFISValido_ChecksTheControlLetter()
-        Assert.True(GestioneStringhe.ControlloCFISValido("rssmra85t10a562s"))
-        Assert.False(GestioneStringhe.ControlloCFISValido("RSSMRA85T10A562T"))
-        ' an 11-digit codice fiscale follows the partita IVA rule
-        Assert.True(GestioneStringhe.ControlloCFISValido("06363391001"))
-    End Sub
-
-End Class
-
 Public Class RidimensionamentoFormTests
 
     <Fact>
