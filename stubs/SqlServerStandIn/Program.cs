@@ -18,7 +18,9 @@
 //     "DELETE.PRECONTIEMESSI_CONTI"), or the verb alone ("SELECT"). Leading SET options are skipped.
 //     Every journal line shows the key and whether a file answered.
 //   a call that passes an input parameter is answered first by <key>@<PARAM>=<value>.json, if there
-//     is one for any of its input values ("SP_X@DESCRITTIVO=ftpHost.json"), else by <key>.json.
+//     is one for any of its input values ("SP_X@DESCRITTIVO=ftpHost.json"), else by <key>.json; a
+//     text's comparisons of a name with quoted text count as input values, named by the word before
+//     the "=" ("SELECT * FROM T WHERE T.ID = 'A1'" by "SELECT.T@ID=A1.json").
 // A file (JSON; // comments allowed; every key optional):
 //   { "results": [ { "columns": ["ID:int", "NOME:nvarchar(50)", "PREZZO:decimal(10,2)", "NOTE"],
 //                    "rows": [ [1, "Rossi", 2.50, null] ] } ],   one object per result set
@@ -93,6 +95,8 @@ namespace SqlServerStandIn
             "sp_cursorprepexec", "sp_cursorunprepare", "sp_cursorfetch", "sp_cursoroption", "sp_cursorclose",
             "sp_executesql", "sp_prepare", "sp_execute", "sp_prepexec", "sp_prepexecrpc", "sp_unprepare" };
         private static long _lastTransaction;
+        /// <summary>A name compared with quoted text in a statement: OBJECT_NAME(object_id) = 'T' gives object_id and T.</summary>
+        private static readonly Regex Compared = new Regex(@"(\w+)\)?\s*=\s*N?'((?:[^']|'')*)'");
 
         private readonly TcpClient _client;
         private readonly NetworkStream _stream;
@@ -311,6 +315,8 @@ namespace SqlServerStandIn
             for (int i = first; i < ps.Count && file == null && variants; i++)
                 if (!ps[i].Out && !string.IsNullOrEmpty(ps[i].Name))
                     file = _data.Find(key + "@" + ps[i].Name.TrimStart('@') + "=" + Convert.ToString(ps[i].Value, CultureInfo.InvariantCulture));
+            for (Match m = variants && text != null ? Compared.Match(text) : Match.Empty; m.Success && file == null; m = m.NextMatch())
+                file = _data.Find(key + "@" + m.Groups[1].Value + "=" + m.Groups[2].Value.Replace("''", "'"));
             if (file == null) file = _data.Find(key);
             entry.Add("file", file == null ? null : Path.GetFileName(file));
             if (text != null) entry.Add("text", text);
