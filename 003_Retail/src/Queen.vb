@@ -211,13 +211,13 @@ Public Class Queen
             Else
                 Throw New SystemException("Recupero in " & _TABLENAME & " con codice (" & _ID & ") non riuscito.")
             End If
-            reader.Close()
-            reader.Dispose()
 
             _SYNC = True
         Catch ex As Exception
             Throw (ex)
         Finally
+            ' the reader is closed before an error goes on, so that the caller's transaction can still roll back
+            If Not IsNothing(reader) Then reader.Close()
             'Chiusura
             If IsNothing(tran) Then
                 GestioneDB.KillConn(conn)

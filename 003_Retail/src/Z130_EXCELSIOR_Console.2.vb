@@ -5,8 +5,8 @@ Partial Public Class Z130_EXCELSIOR_Console
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
-    ''' The setter only stores the value. Labels and map are refreshed only when
-    ''' AggiornaVisualizzazioneDateGiorni or MAPPA_DB_LOAD runs.
+    ''' The setter stores the value and refreshes the period labels; the map is refreshed only when
+    ''' MAPPA_DB_LOAD runs.
     ''' </summary>
     Property EXCELSIOR_DATA_DAL(Optional nonAggiornareImpegni As Boolean = False) As Date
         Get
@@ -14,6 +14,7 @@ Partial Public Class Z130_EXCELSIOR_Console
         End Get
         Set(value As Date)
             _EXCELSIOR_DATA_DAL = value
+            AggiornaVisualizzazioneDateGiorni()
         End Set
     End Property
 
@@ -23,6 +24,7 @@ Partial Public Class Z130_EXCELSIOR_Console
         End Get
         Set(value As Date)
             _EXCELSIOR_DATA_AL = value
+            AggiornaVisualizzazioneDateGiorni()
         End Set
     End Property
 
@@ -109,13 +111,18 @@ Partial Public Class Z130_EXCELSIOR_Console
             ' returns to 0.
             _planningGeneralOffsetMese = 0
 
+            ' The map and plannings read the state of each object as of today, from the first
+            ' load on (the mode selector below loads the map).
+            _EXCELSIOR_DATA_TODAY = Date.Today
+
             If Not _EXCELSIOR_Initialize Then
                 ' The first range is today 00:00 to tomorrow 00:00, a single day with an exclusive
-                ' end.
-                Me.EXCELSIOR_DATA_DAL(False) = New Date(Year(Now), Month(Now), Now.Day, 0, 0, 0)
+                ' end. The end is set first: each setter refreshes the labels, which show the day
+                ' before the end.
                 With Me
                     .EXCELSIOR_DATA_AL(False) = New Date(Year(Now), Month(Now), Now.Day, 0, 0, 0).AddDays(1)
                 End With
+                Me.EXCELSIOR_DATA_DAL(False) = New Date(Year(Now), Month(Now), Now.Day, 0, 0, 0)
                 Call EXCELSIOR_ModalitySelector(_btn_Excelsior_Normal, Nothing)
 
                 _lbl_Excelsior_INFO_N.Text = ""
@@ -127,8 +134,7 @@ Partial Public Class Z130_EXCELSIOR_Console
             End If
 
             ' Reloaded on every call, not only the first, so the map reflects the current range
-            ' and mode; the map and plannings read the state of each object as of today.
-            _EXCELSIOR_DATA_TODAY = Date.Today
+            ' and mode.
             Call MAPPA_DB_LOAD(_EXCELSIOR_ACTUAL_MAP)
 
             Me.Focus()

@@ -127,10 +127,11 @@ Imports System.Math
     ''' </summary>
     Private _EXCELSIOR_ImpegnoSelezionatoHome As String
     Private _EXCELSIOR_OggettoSelezionatoEditor As Integer
-    Private _ImpegniTableName As String
+    ' the bookings' tables (as its procedures Z5_EXCELSIOR_IMPEGNI_... name them)
+    Private _ImpegniTableName As String = "Z5_EXCELSIOR_IMPEGNI"
     Private _ImpegniQueen As Queen
 
-    Private _ImpegniOggettiTableName As String
+    Private _ImpegniOggettiTableName As String = "Z5_EXCELSIOR_IMPEGNI_OGGETTI"
     ''' <summary>
     ''' The array is Nothing until it is dimensioned, and each element stays Nothing until a Queen
     ''' instance is assigned to it.

@@ -185,6 +185,95 @@ Public Class ConsolesTests
     End Sub
 
     ''' <summary>
+    ''' Job 23, the hotel's bookings (Z130 EXCELSIOR, X02 with EXCELSIOR on): three nights six months
+    ''' ahead picked on the console's DAL and AL labels, rooms 101 and 102 (80 a night) booked and
+    ''' saved into Z5_EXCELSIOR_IMPEGNI and Z5_EXCELSIOR_IMPEGNI_OGGETTI; the booking found again by
+    ''' the search (X010) with its rooms and period, room 102 dropped and saved, then found and deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Excelsior_PrenotazioneSalvataRitrovataCambiataEliminata()
+        Dim dal As New Date(Date.Today.Year, (Date.Today.Month + 5) Mod 12 + 1, 10)
+        Dim id = Function(n As Integer) Queen.IDPrefix & n.ToString().PadLeft(8)
+        Dim data = Function(d As Date) """" & d.ToString("yyyy-MM-dd") & """"
+        Dim meta As String = "ID|AUX|DEFAULTVALUE:bit|STATICO:bit|UTENTE|CREATEDON:datetime|LASTMODIFIED:datetime|ELIMINATO:bit|", riga As String = """"",false,false,"""",""2026-01-02"",""2026-01-02"",false,"
+        Dim camera = Function(n As Integer) Tabella(meta & "IDIMPEGNO|ID_OBJ|DAL:datetime|AL:datetime|STATO:int|TOTALE:decimal|ALIVA:decimal",
+                                                    """" & id(n) & """," & riga & """" & id(1) & """,""CA100" & n & """," & data(dal) & "," & data(dal.AddDays(3)) & ",4,240,0")
+        ScriviRisposte("Z5_EXCELSIOR_MAP_SELECT_BY_DAL_AL", Tabella("ID_OBJ|ID_OBJ_TYPE:smallint|OBJ_STATE:smallint|TESTO_1|TESTO_2|TESTO_3|TESTO_4|IDIMPEGNO",
+                                                                    """CA1001"",1,0,""PIANO 1"",""101"","""","""",""""", """CA1002"",1,0,""PIANO 1"",""102"","""","""","""""),
+                       "SELECT.columns@object_id=Z5_EXCELSIOR_IMPEGNI", Campi("DAL", 61, "AL", 61, "STATO", 56, "PAGATO", 56, "ACCONTO", 56, "NOTE", 231, "CODSCONTRINO", 231, "CODCLIENTE", 231, "DENOMINAZIONE", 231),
+                       "SELECT.columns@object_id=Z5_EXCELSIOR_IMPEGNI_OGGETTI", Campi("IDIMPEGNO", 231, "ID_OBJ", 231, "DAL", 61, "AL", 61, "STATO", 56, "TOTALE", 106, "ALIVA", 106),
+                       "SELECT.Z5_EXCELSIOR_IMPEGNI", Tabella("N:int", "1"), "SELECT.Z5_EXCELSIOR_IMPEGNI_OGGETTI", Tabella("N:int", "1"),
+                       "SELECT.Z5_EXCELSIOR_IMPEGNI@ID=" & id(1), Tabella(meta & "DAL:datetime|AL:datetime|STATO:int|PAGATO:int|ACCONTO:int|NOTE|CODSCONTRINO|CODCLIENTE|DENOMINAZIONE",
+                                                                          """" & id(1) & """," & riga & data(dal) & "," & data(dal.AddDays(3)) & ",4,0,0,""Nessuna"","""",""CLIGEN"",""Pren. cliente GEN"""),
+                       "SELECT.Z5_EXCELSIOR_IMPEGNI_OGGETTI@IDIMPEGNO=" & id(1), Tabella("ID", """" & id(1) & """", """" & id(2) & """"),
+                       "SELECT.Z5_EXCELSIOR_IMPEGNI_OGGETTI@ID=" & id(1), camera(1), "SELECT.Z5_EXCELSIOR_IMPEGNI_OGGETTI@ID=" & id(2), camera(2),
+                       "Z5_BELMEVEL_IMPEGNI_SELECT_FULL", Tabella("ID|DENOMINAZIONE|DALFRM|ALFRM", """" & id(1) & """,""Pren. cliente GEN"",""10"",""12"""),
+                       "Z5_EXCELSIOR_IMPEGNI_GET_CODE_CLIENTE_GENERICO", "{""output"":{""@CODE"":""CLIGEN""}}", "Z5_EXCELSIOR_IMPEGNI_GET_PAGATO", "{""output"":{""@PAGATO"":false}}",
+                       "Z5_EXCELSIOR_LINK_IMPEGNI_CONTI_GET_IDCONTO", "{""output"":{""@IDCONTO"":-1}}",
+                       "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_INSERT", "{""output"":{""@DEFAULTVALUE"":false}}", "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_UPDATE", "{""output"":{""@DEFAULTVALUE"":false}}")
+        Guardian._Mod_PLAYA = True
+        Dim giorniScelti As New Queue(Of Integer)({10, 12}), periodi As New List(Of String), mostrate As New List(Of String)
+        Dim messaggi As List(Of String) = MyBase.Programma(
+            Function(principale, n)
+                Dim console As Z130_EXCELSIOR_Console = principale._panEXCELSIORConsole
+                Dim pulsante = Function(nome As String) CType(console.Controls(nome), Button)
+                Dim cerca = Sub()
+                                Evento(console._lbl_Excelsior_INFO_I, "OnClick", EventArgs.Empty)
+                                Dim scelte As Boolean() = CType(GetType(Z130_EXCELSIOR_Console).GetField("_SEL", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(console), Boolean())
+                                mostrate.Add(console._lbl_Excelsior_INFO_I.Text & ": " & String.Join(" ", Enumerable.Range(1, 50).Where(Function(i) scelte(i)).Select(Function(i) pulsante("BTN" & i.ToString("000")).Text)) &
+                                             " " & console._lbl_Excelsior_DAL_I.Text & " " & console._lbl_Excelsior_AL_I.Text)
+                            End Sub
+                Select Case n
+                    Case 1
+                        principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                        periodi.Add(console._lbl_Excelsior_DAL_N.Text)
+                        Evento(console._lbl_Excelsior_DAL_N, "OnClick", EventArgs.Empty)
+                        Evento(console._lbl_Excelsior_AL_N, "OnClick", EventArgs.Empty)
+                        periodi.AddRange({console._lbl_Excelsior_DAL_N.Text, console._lbl_Excelsior_AL_N.Text, console._lbl_Excelsior_GIORNI_N.Text})
+                    Case 2
+                        console._btn_Excelsior_Impegni.PerformClick()
+                        pulsante("BTN001").PerformClick()
+                        pulsante("BTN002").PerformClick()
+                        console._btn_Excelsior_InsAgg_I.PerformClick()
+                    Case 3
+                        cerca()
+                        pulsante("BTN002").PerformClick()
+                        console._btn_Excelsior_InsAgg_I.PerformClick()
+                    Case 4
+                        ScriviRisposte("SELECT.Z5_EXCELSIOR_IMPEGNI_OGGETTI@IDIMPEGNO=" & id(1), Tabella("ID", """" & id(1) & """"))
+                        cerca()
+                        console._btn_Excelsior_Elimina_I.PerformClick()
+                End Select
+                Return n < 4
+            End Function,
+            Sub(f)
+                If TypeOf f Is V025_CommonDataSelector Then
+                    Dim selettore As V025_CommonDataSelector = CType(f, V025_CommonDataSelector)
+                    CType(selettore.Controls.Find("_btnMese" & dal.Month, True)(0), Button).PerformClick()
+                    Dim giorno As String = giorniScelti.Dequeue().ToString()
+                    Enumerable.Range(1, 42).Select(Function(i) CType(selettore.Controls.Find("_btn" & i, True)(0), Button)).First(Function(b) b.Visible AndAlso b.Text = giorno).PerformClick()
+                    selettore._bnConferma.PerformClick()
+                ElseIf TypeOf f Is X010_RicercaGeneralizzata Then
+                    Dim ricerca As X010_RicercaGeneralizzata = CType(f, X010_RicercaGeneralizzata)
+                    ricerca._txtRicerca.Text = "Pren. cliente GEN"
+                    Evento(ricerca._pcbCheck, "OnClick", EventArgs.Empty)
+                End If
+            End Sub, impostazioni:={"//EXCELSIOR_State", "True", "//EXCELSIOR_CA1_Prezzo", "80"}, sbloccate:=True)
+        Dim periodo As String = "DAL " & F_Data.GetDataStandard(dal, 1) & vbCrLf & F_Data.GetNomeGiorno(dal.DayOfWeek) & " AL " & F_Data.GetDataStandard(dal.AddDays(2), 1) & vbCrLf & F_Data.GetNomeGiorno(dal.AddDays(2).DayOfWeek)
+        Assert.Equal({"OGGI " & F_Data.GetDataStandard(Date.Today, 1) & vbCrLf & F_Data.GetNomeGiorno(Date.Today.DayOfWeek), periodo & " 3 g"}, {periodi(0), String.Join(" ", periodi.Skip(1))})
+        Assert.Equal({"Pren. cliente GEN: 101 102 " & periodo, "Pren. cliente GEN: 101 " & periodo}, mostrate.ToArray())
+        Assert.Equal({"Eliminare?"}, messaggi.ToArray())
+        Dim testi = Function(chiave As String) Chiamate(chiave).Select(Function(c) CStr(Newtonsoft.Json.Linq.JObject.Parse(c)("text"))).ToArray()
+        Dim sql = Function(d As Date) "'" & d.Day & "/" & d.Month & "/" & d.Year & " 0:0:0'"
+        Assert.EndsWith("," & sql(dal) & "," & sql(dal.AddDays(3)) & ",4,0,0,'Nessuna','','CLIGEN','Pren. cliente GEN');", testi("INSERT.Z5_EXCELSIOR_IMPEGNI").Single())
+        Assert.Equal({"CA1001", "CA1002"}, testi("INSERT.Z5_EXCELSIOR_IMPEGNI_OGGETTI").Select(Function(t) Text.RegularExpressions.Regex.Match(t, ",'" & Text.RegularExpressions.Regex.Escape(id(1)) & "','(CA100\d)'," & sql(dal) & "," & sql(dal.AddDays(3)) & ",4,240,0\);$").Groups(1).Value).ToArray())
+        Dim cancellate = Function(tabella As String) testi("UPDATE." & tabella).Where(Function(t) t.Contains("ELIMINATO = 'True'")).Select(Function(t) Text.RegularExpressions.Regex.Match(t, "WHERE ID = '([^']*)'").Groups(1).Value).ToArray()
+        Assert.Equal({id(2), id(1)}, cancellate("Z5_EXCELSIOR_IMPEGNI_OGGETTI"))
+        Assert.Equal({id(1)}, cancellate("Z5_EXCELSIOR_IMPEGNI"))
+        Assert.Empty(Chiamate("rollback"))
+    End Sub
+
+    ''' <summary>
     ''' What SqlBulkCopy asks of a table before it writes (the stand-in's SELECT.table): no open
     ''' transaction, the table's columns (its own identity first, then those given, name:type) and
     ''' their collations.
