@@ -1,7 +1,9 @@
 // DeviceStandIns: the CashDro cash machine (its web service Cashdro3WS, as B065 calls it) and the
 // VNE AutomaticCash (its JSON command service, as B068 calls it). Each keeps a CashStore: a
 // payment stores the amount asked, a payout takes it from the pieces held, and the level queries
-// report those pieces. Every operation completes at once, exactly, with no change due.
+// report those pieces. Every operation completes at once, with no change due; a payout that the
+// pieces held cannot cover pays what they allow and is reported short: its totalout (what was paid,
+// negative) does not make up its total (the amount asked).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -116,7 +118,7 @@ namespace DeviceStandIns
                 ["operation"] = new JObject
                 {
                     ["operationidAs"] = op.Id.ToString(), ["batchid"] = "", ["state"] = op.Finished ? "F" : "E",
-                    ["total"] = (payout ? -op.Amount : op.Amount).ToString(), ["totalin"] = op.TotalIn.ToString(),
+                    ["total"] = op.Amount.ToString(), ["totalin"] = op.TotalIn.ToString(),
                     ["totalout"] = op.TotalOut.ToString(), ["type"] = op.Type,
                     ["datefinish"] = DateTime.Now.ToString("yyyy-MM-dd"), ["hourfinish"] = DateTime.Now.ToString("HH:mm:ss"),
                     ["amountchangenotavailable"] = "0", ["totalrounded"] = op.Amount.ToString(), ["error"] = "",

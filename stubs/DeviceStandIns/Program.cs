@@ -14,6 +14,7 @@
 //                    [--columns file] gives the machine's columns in that same format
 //   lsrv     <port>  LSRV vending machine web service WsExportData (SOAP: GetStock, InsertVendita,
 //                    GetLastIDSales, GetSales) at any path                                        (LSRV.vb)
+//                    [--columns file] gives the machine's columns, as for evx
 //   glory    <port>  Glory BrueBox web service (SOAP, bruebox.xsd) and, after RegisterEvent, the
 //                    event connection to the Url/Port the program registers (55561)                (B060-B062)
 //                    [--fault id]: the next change jams with that device error (its recovery page served
@@ -75,7 +76,7 @@ namespace DeviceStandIns
                 case "cashdro": return Http(new CashDroStandIn(journal), target, mode, journal, true);
                 case "vne": return Http(new VneStandIn(journal), target, mode, journal, false);
                 case "evx": return Http(new EvxStandIn(journal, Option(options, "columns")), target, mode, journal, false);
-                case "lsrv": return Http(new LsrvStandIn(journal), target, mode, journal, false);
+                case "lsrv": return Http(new LsrvStandIn(journal, Option(options, "columns")), target, mode, journal, false);
                 case "glory": return Http(new GloryStandIn(journal, Option(options, "fault")), target, mode, journal, false);
                 case "satispay": return Http(new SatispayStandIn(journal, Option(options, "declining")), target, mode, journal, true);
                 case "export": return Http(new ExportStandIn(journal), target, mode, journal, false);

@@ -2,14 +2,15 @@
 //  - EvxStandIn: the Evx vending machine's stock page (Evx.vb posts an empty form and reads one
 //    "column;level;product code;EAN;max level" line a column);
 //  - LsrvStandIn: the LSRV vending machine's web service WsExportData (RefLVDistributor): GetStock
-//    answers the machine's columns as a DataTable, InsertVendita takes one piece of the product
-//    named (remaining pieces, 0 for the last, -1 when empty, -2 when not loaded), GetLastIDSales and
-//    GetSales report the sales so taken;
+//    answers the machine's columns (those of --columns, as Evx's) as a DataTable, InsertVendita
+//    takes one piece of the product named (remaining pieces, 0 for the last, -1 when empty, -2 when
+//    not loaded), GetLastIDSales and GetSales report the sales so taken;
 //  - GloryStandIn: the Glory BrueBox web service (bruebox.xsd, SOAP 1.1, bare): every XxxRequest is
 //    answered by its XxxResponse with result="0", its Id/SeqNo/User echoed; RegisterEvent opens
 //    the event connection to the Url and Port given and sends StatusChangeEvent messages
 //    (NUL-terminated <BbxEventRequest>) for the cash-in, change and collect operations; a Cashout
-//    pays the pieces it lists (or its amount) from the cash held, which Inventory reports; with
+//    pays the pieces it lists (or its amount) from the cash held, which Inventory reports, and a
+//    Change of a negative amount pays that amount from it (a positive one is taken in); with
 //    --fault the next change's notes jam: the machine sends that error (GlyCashierEvent eventError,
 //    its id and the URL of its recovery page, which the stand-in serves on GET) and ERROR (13), answers
 //    that change with result 100, and refuses every operation (100) and reports ERROR until a Reset;
@@ -170,10 +171,10 @@ namespace DeviceStandIns
     public sealed class LsrvStandIn : IHttpHandler
     {
         static readonly XNamespace Ns = "http://tempuri.org/";
-        readonly List<VendingColumn> _columns = VendingColumn.Load(null);
+        readonly List<VendingColumn> _columns;
         readonly List<string[]> _sales = new List<string[]>();
 
-        public LsrvStandIn(Journal journal) { }
+        public LsrvStandIn(Journal journal, string columnsFile) { _columns = VendingColumn.Load(columnsFile); }
 
         public HttpReply Handle(HttpRequest r, string peer)
         {
@@ -283,10 +284,19 @@ namespace DeviceStandIns
                             break;
                         }
                         long amount = Amount(request);
-                        _cash.PayIn(amount);
-                        _deposit = amount;
-                        SendStatus(4, amount, user);   // DEPOSIT COUNTING: the amount is in
-                        SendStatus(1, amount, user);
+                        if (amount < 0)
+                        {
+                            // a negative amount is a payout (B060's withdrawal): it is paid from the cash held
+                            SendStatus(5, _cash.PayOut(-amount), user);   // DISPENSE
+                            SendStatus(1, 0, user);
+                        }
+                        else
+                        {
+                            _cash.PayIn(amount);
+                            _deposit = amount;
+                            SendStatus(4, amount, user);   // DEPOSIT COUNTING: the amount is in
+                            SendStatus(1, amount, user);
+                        }
                         // the operation ends once the cash is counted: the events come before the reply
                         System.Threading.Thread.Sleep(1000);
                         response.Add(new XElement(Ns + "Amount", amount.ToString()));

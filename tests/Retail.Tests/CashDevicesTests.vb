@@ -298,23 +298,29 @@ Public Class CashDevicesTests
     End Function
 
     ''' <summary>
-    ''' The detailed withdrawal from the running program: once B060 is IDLE its detailed withdrawal
-    ''' opens B061 with the pieces held, two 5 euro notes taken there and confirmed are paid out by
-    ''' the machine (Cashout), and B060 shows the levels read again.
+    ''' The withdrawals from the running program: once B060 is IDLE its detailed withdrawal opens
+    ''' B061 with the pieces held, two 5 euro notes taken there and confirmed are paid out by the
+    ''' machine (Cashout), and B060 shows the levels read again; then a withdrawal of 7,50 typed on
+    ''' B060 is asked as a change of -750, which the machine pays from its pieces (a 5 euro note, a
+    ''' 2 euro and a 50 cent coin), and B060 shows those levels.
     ''' </summary>
     <Fact>
     Public Sub Glory_PrelievoDettagliatoDaB061()
-        Dim disponibili As String = "", pezzi500 As String = ""
+        Dim disponibili As String = "", pezzi500 As String = "", pezzi As String = ""
         Dim messaggi = ProgrammaGlory("",
             Function(b060)
                 If b060._guidance <> "IDLE" OrElse b060._lblCount_00500.Text = "" Then Return False
                 If disponibili = "" Then
                     disponibili = b060._lblCount_00500.Text
                     b060._btnPrelievoDettagliato.PerformClick()
-                    Return False
+                ElseIf pezzi500 = "" AndAlso b060._lblCount_00500.Text <> disponibili Then
+                    pezzi500 = b060._lblCount_00500.Text
+                    b060._btnPrelievo.PerformClick()
+                ElseIf pezzi500 <> "" AndAlso b060._lblCount_00500.Text <> pezzi500 Then
+                    pezzi = String.Join(" ", {b060._lblCount_00500, b060._lblCount_00200, b060._lblCount_00050}.Select(Function(l) l.Text))
+                    Return True
                 End If
-                pezzi500 = b060._lblCount_00500.Text
-                Return pezzi500 <> disponibili
+                Return False
             End Function,
             Sub(f)
                 If TypeOf f Is B061_DispositivoGloryCashEVO_Cambio Then
@@ -323,11 +329,13 @@ Public Class CashDevicesTests
                     b061._bnP_00500.PerformClick()
                     b061._btnCONFERMA.PerformClick()
                 End If
-            End Sub)
-        ' the withdrawal's slip is printed once the machine has paid: no printer is set
-        Assert.Equal({"Nessuna stampante impostata."}, messaggi)
+            End Sub, New Queue(Of String)({"7.5"}))
+        ' each withdrawal's slip is printed once the machine has paid: no printer is set
+        Assert.Equal({"Nessuna stampante impostata.", "Nessuna stampante impostata."}, messaggi)
         Assert.Equal("20", disponibili)
         Assert.Equal("18", pezzi500)
+        Assert.Equal("17 49 49", pezzi)
+        Assert.Contains(RigheDispositivo("<ChangeRequest"), Function(r) r.Contains("<ChangeRequest") AndAlso r.Contains("<Amount>-750</Amount>"))
         ' the machine is asked for those pieces only: value and pieces of each Denomination asked
         Dim cashout As String = RigheDispositivo("<CashoutRequest").Single(Function(r) r.Contains("<CashoutRequest"))
         Assert.Equal({"500 x 2"}, Text.RegularExpressions.Regex.Matches(cashout, "fv=\\""(\d+)\\""[^>]*><(?:\w+:)?Piece>([1-9]\d*)<").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value & " x " & m.Groups(2).Value).ToArray())

@@ -128,14 +128,17 @@ Public Class DeviceScreensTests
 
     ''' <summary>
     ''' Job 22, the vending machines from their screens: the machines listed (an LSRV on its web
-    ''' service, an Evx on its stock page) are read at the start; the vending chart (C002, X05 I04) shows
-    ''' each one's columns as the stand-ins hold them (level and room left); then a product's button
-    ''' on the tobacco touch panel (A019, the LSRV's touch group), with no motor of its own, has the
-    ''' LSRV drop one piece of the product's supplier code and sells it on the receipt.
+    ''' service with the columns given to its stand-in, an Evx on its stock page) are read at the
+    ''' start; a product's button on the tobacco touch panel (A019, the LSRV's touch group), with no
+    ''' motor of its own, has the LSRV drop one piece of the product's supplier code and sells it on
+    ''' the receipt; then the vending chart (C002, X05 I04) shows each one's columns as the stand-ins
+    ''' hold them (level and room left), the LSRV's with the piece sold.
     ''' </summary>
     <Fact>
     Public Sub Vending_ColonneSulGraficoEPezzoVendutoDalTouch()
-        Dim lsrv As String = "http://127.0.0.1:" & Dispositivo("lsrv") & "/WsExportData.asmx", evx As String = "127.0.0.1:" & Dispositivo("evx") & "/stock"
+        Dim colonneLsrv As String = Path.Combine(_dati, "colonne-lsrv.txt")
+        File.WriteAllLines(colonneLsrv, {"21;4;ART001;8000000000017;6", "22;7;ART002;8000000000024;9"})
+        Dim lsrv As String = "http://127.0.0.1:" & Dispositivo("lsrv", "--columns """ & colonneLsrv & """") & "/WsExportData.asmx", evx As String = "127.0.0.1:" & Dispositivo("evx") & "/stock"
         Guardian._Mod_InterfVending = True
         ScriviRisposte("SP_VENDING_MACHINES_LIST_MACHINES", Tabella("DENOMINAZIONE|CMD|TIPO:tinyint|CODPOSTAZIONE|IDTOUCH:int|COD_CLIENTE|COD_OPERATORE|IDRIGA:int",
                                                                    """LASER  "",""" & lsrv & """,1,""CASSA01"",1,"""","""",1", """EVX"",""" & evx & """,2,""CASSA01"",0,"""","""",2"),
@@ -152,6 +155,9 @@ Public Class DeviceScreensTests
                        "SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA", "1", "1.50"}))
         Dim colonne As New List(Of String)
         Dim messaggi = Programma(Function(principale, n)
+                                     Chiama(principale, "_pbp_T09_Click", principale, EventArgs.Empty)
+                                     principale.RIPETITORE_TOUCH_AGGIORNA()
+                                     Evento(principale.A019_TouchTabacchi1._CTRLTouch2.Controls.Cast(Of Control)().Single(Function(c) c.GetType().Name = "PictureTouch"), "OnClick", EventArgs.Empty)
                                      Percorso(principale, A010_Principale.StatiPanDin.STAMPE, "I04")
                                      Dim c002 As C002_VendingMachine_Graphs = Application.OpenForms.OfType(Of C002_VendingMachine_Graphs)().Single()
                                      Evento(c002._cmbListMachines, "OnDropDown", EventArgs.Empty)
@@ -161,14 +167,11 @@ Public Class DeviceScreensTests
                                          colonne.Add(String.Join(" ", c002.Chart.Series("partePiena").Points.Select(Function(p) p.AxisLabel & "=" & p.YValues(0) & "+" & c002.Chart.Series("parteVuota").Points(c002.Chart.Series("partePiena").Points.IndexOf(p)).YValues(0))))
                                      Next
                                      c002.Close()
-                                     Chiama(principale, "_pbp_T09_Click", principale, EventArgs.Empty)
-                                     principale.RIPETITORE_TOUCH_AGGIORNA()
-                                     Evento(principale.A019_TouchTabacchi1._CTRLTouch2.Controls.Cast(Of Control)().Single(Function(c) c.GetType().Name = "PictureTouch"), "OnClick", EventArgs.Empty)
                                      Return False
                                  End Function, impostazioni:={"//TOUCHTABACCHI_Attivo", "True"})
         Assert.True(messaggi.Count = 0, String.Join(" | ", messaggi))
-        ' the stand-ins' machine: column 11 holds 8 of 10, 12 holds 5, 13 is empty
-        Assert.Equal({"Col. n° 11=8+2 Col. n° 12=5+5 Col. n° 13=0+10", "Col. n° 11=8+2 Col. n° 12=5+5 Col. n° 13=0+10"}, colonne.ToArray())
+        ' the LSRV's columns as given, 21 with the piece sold (3 of 6); the Evx stand-in's own: 11 holds 8 of 10, 12 holds 5, 13 is empty
+        Assert.Equal({"Col. n° 21=3+3 Col. n° 22=7+2", "Col. n° 11=8+2 Col. n° 12=5+5 Col. n° 13=0+10"}, colonne.ToArray())
         Assert.Contains(Ricevuti("lsrv"), Function(r) r.Contains("<GetStock"))
         Assert.Single(Ricevuti("evx"), Function(r) r.StartsWith("POST /stock "))
         Assert.Contains(Ricevuti("lsrv"), Function(r) r.Contains("<InsertVendita") AndAlso r.Contains("<codFIT>ART001</codFIT>"))

@@ -52,25 +52,35 @@ Public Class SweepdevTests
 
     ''' <summary>
     ''' B065 from the main window's button (mode 1, no amount): the levels of the stand-in's pieces
-    ''' are shown; Incasso starts the collection, whose end is imported.
+    ''' are shown; Incasso starts the collection, whose end is imported. A payout of 7,50 typed
+    ''' after Prelievo is paid in full (nothing left to pay, the pieces taken); one of 5000 with
+    ''' 1.886,50 in the machine pays what it holds and is reported as not paid out.
     ''' </summary>
     <Fact>
-    Public Sub CashDro_DalPannelloLivelliEIncasso()
+    Public Sub CashDro_DalPannelloLivelliIncassoEdErogazione()
         _VG_CashDro_IpAddress = "127.0.0.1:" & Avvia("cashdro")
         _VG_CashDro_UID = "admin"
         _VG_CashDro_PWD = "segreta"
-        Dim totale As String = "", righe As String() = Nothing
+        Operatore._permessi.CASHKEEPER_EMISSIONE = True
+        Dim totale As String = "", righe As String() = Nothing, erogati As New List(Of String)
         Dim messaggi = Esegui(Sub()
                                   Using form As New B065_DispositivoCashDro(Nothing, Nothing, 0D, 0D, 1, 0)
                                       form.Show()
                                       totale = form._lblTotale.Text
                                       form._btnIncasso.PerformClick()
                                       Attendi(Function() RigheGiornale().Any(Function(r) r.Contains("setOperationImported")))
+                                      For n As Integer = 2 To 3
+                                          form._btnPrelievo.PerformClick()
+                                          Attendi(Function() RigheGiornale().Count(Function(r) r.Contains("setOperationImported")) = n)
+                                          erogati.Add(String.Join(" ", {form._lblCAMBIO, form._lblTotale, form._lblCount_00500, form._lblCount_00200, form._lblCount_00050}.Select(Function(l) l.Text)))
+                                      Next
                                       form.Close()
                                   End Using
-                              End Sub)
-        Assert.Empty(messaggi)
+                              End Sub, New Queue(Of String)({"7.5", "5000"}))
+        Assert.Equal({"Erogazione non riuscita."}, messaggi.ToArray())
         Assert.Equal(Format(1894D, "#,##0.00"), totale)
+        ' still to pay, the machine's total and its 5 euro, 2 euro and 50 cent pieces
+        Assert.Equal({Format(0D, "#,##0.00") & " " & Format(1886.5D, "#,##0.00") & " 19 49 49", Format(3113.5D, "#,##0.00") & " " & Format(0D, "#,##0.00") & " 0 0 0"}, erogati.ToArray())
         righe = RigheGiornale()
         Assert.Contains(righe, Function(r) r.Contains("operation=startOperation") AndAlso r.Contains("type=16") AndAlso r.Contains("posuser=OP001"))
         Assert.Contains(righe, Function(r) r.Contains("operation=setOperationImported"))
