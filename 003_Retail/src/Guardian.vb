@@ -113,15 +113,15 @@ Public NotInheritable Class Guardian
     End Function
 
     ''' <summary>
-    ''' The key request as upper-case base-32 text, read out by telephone in groups of 8.
+    ''' The key request, hex digits (the coded partita IVA and the serial), 4 bits each, as upper-case
+    ''' base-32 text: 25 characters for 31 digits, within A002's six boxes (44), read out in groups of 8.
     ''' </summary>
     Public Shared Function Encode(ByVal testo As String) As String
         Const ALFABETO As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ234567"
-        Dim dati As Byte() = Text.Encoding.ASCII.GetBytes(testo)
         Dim risultato As New Text.StringBuilder()
         Dim buffer As Integer = 0, bit As Integer = 0
-        For Each b As Byte In dati
-            buffer = (buffer << 8) Or b : bit += 8
+        For Each c As Char In testo
+            buffer = (buffer << 4) Or Convert.ToInt32(c.ToString(), 16) : bit += 4
             While bit >= 5
                 risultato.Append(ALFABETO((buffer >> (bit - 5)) And 31)) : bit -= 5
             End While
