@@ -129,7 +129,9 @@ Public Class StartTests
                 Using a002 As New A002_Attivazione(Nothing, Nothing, 0, 0)
                     a002.Show()
                     a002._bnCreazioneChiaveRichiesta.PerformClick()
-                    Assert.Equal(8, a002._txtRA.Text.Length)
+                    Dim richiesta As String = String.Concat({a002._txtRA, a002._txtRB, a002._txtRC, a002._txtRD, a002._txtRE, a002._txtRF}.Select(Function(c) c.Text))
+                    Assert.Equal(25, richiesta.Length)
+                    Assert.Equal(richiesta, File.ReadAllText(Directory.GetFiles(_radice, "*.kar", SearchOption.AllDirectories).Single()))
                     a002._bnAttivazioneTelefonica.PerformClick()
                     For Each casella As TextBox In {a002._txtKA, a002._txtKB, a002._txtKC, a002._txtKD, a002._txtKE, a002._txtKF}
                         casella.Text = "ABCDE12345"
