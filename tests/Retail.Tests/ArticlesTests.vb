@@ -307,7 +307,7 @@ Public Class ArticlesTests
         Dim aggiornamento As String = Chiamate("SP_UPDATE_QUANTITACONFEZIONI").Single()
         Assert.Equal("""1B0000000007""", Valore(aggiornamento, "@codeconfezione"))
         Assert.Equal("4.0", Valore(aggiornamento, "@qta"))
-        Assert.Equal("""OP001""", Valore(aggiornamento, "@codiceOperatore"))
+        Assert.Equal("""RAD001OP00000001""", Valore(aggiornamento, "@codiceOperatore"))
         Assert.Equal(2, Chiamate("SP_SELECT_CONFEZIONI_QUANTITA").Length)
     End Sub
 

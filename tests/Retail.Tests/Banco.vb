@@ -30,7 +30,7 @@ Public MustInherit Class Banco
         Guardian._TempoResiduo = 365
         AppParameters._radiceCodiceEntita = "RAD"
         AppParameters._radiceAzienda = "001"
-        Operatore._codice = "OP001"
+        Operatore._codice = "RAD001OP00000001"
         ' the culture the program is written for (its keypad writes the decimal comma)
         Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("it-IT")
     End Sub

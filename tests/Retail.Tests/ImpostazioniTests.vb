@@ -155,9 +155,9 @@ Public Class ImpostazioniTests
 
         Assert.Equal(1, accessi)
         Assert.True(Operatore._connesso)
-        Assert.Equal("OP001", Operatore._codice.Trim())
+        Assert.Equal("RAD001OP00000001", Operatore._codice.Trim())
         Dim uscita As String = Chiamate("SP_NEW_TRACCIAMENTO_LOGIN_OPERATORI_INSERT").First(Function(c) c.Contains("""name"":""@IN"",""type"":""bit"",""out"":false,""value"":false"))
-        Assert.Contains("""name"":""@CODOPERATORE"",""type"":""nchar(16)"",""out"":false,""value"":""OP001", uscita)
+        Assert.Contains("""name"":""@CODOPERATORE"",""type"":""nchar(16)"",""out"":false,""value"":""RAD001OP00000001", uscita)
         Assert.Contains("""name"":""@CODPOSTAZIONE"",""type"":""nchar(10)"",""out"":false,""value"":""" & AppParameters.Postazione, uscita)
     End Sub
 

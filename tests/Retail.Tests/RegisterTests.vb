@@ -265,7 +265,7 @@ Public Class RegisterTests
         Assert.Equal({"FONDO CASSA", "PRELEVAMENTO"}, importi.ToArray())
         Assert.Equal({"Causale Obbligatoria"}, messaggi.ToArray())
         Dim apertura As String = Chiamate("SP_CASSETTI_OPERATORI_INSERT_CASSETTO").Single()
-        Assert.Equal("""OP001""", Valore(apertura, "@CODOPERATORE"))
+        Assert.Equal("""RAD001OP00000001""", Valore(apertura, "@CODOPERATORE"))
         Assert.Equal("""CASSA01""", Valore(apertura, "@CODPOSTAZIONE"))
         Dim prelievo As String = Chiamate("SP_CASSETTI_OPERATORI_UPDATE_CASSETTO").Single()
         Assert.Equal("""CAS0000000000008""", Valore(prelievo, "@CODICE_CASSETTO"))

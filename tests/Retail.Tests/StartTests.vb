@@ -109,7 +109,7 @@ Public Class StartTests
         Assert.Equal({"Chiudere l'applicazione?"}, messaggi.ToArray())
         Assert.Equal({"A003_SplashScreen", "A005_LogForm", "A010_Principale", "V030_CommonMessageViewer"}, finestre.ToArray())
         Assert.Equal({"AMMINISTRATORE"}, operatori.ToArray())
-        Assert.Equal("OP001", Operatore._codice.Trim())
+        Assert.Equal("RAD001OP00000001", Operatore._codice.Trim())
         Dim journal As String = File.ReadAllText(Path.Combine(_dati, "journal.jsonl"))
         Assert.Contains("""SP_LOGIN_UTENTE""", journal)
         Assert.Contains("""1234""", journal)

@@ -72,7 +72,7 @@ Public Class SweepdevTests
         Assert.Empty(messaggi)
         Assert.Equal(Format(1894D, "#,##0.00"), totale)
         righe = RigheGiornale()
-        Assert.Contains(righe, Function(r) r.Contains("operation=startOperation") AndAlso r.Contains("type=16") AndAlso r.Contains("posuser=OP001"))
+        Assert.Contains(righe, Function(r) r.Contains("operation=startOperation") AndAlso r.Contains("type=16") AndAlso r.Contains("posuser=RAD001OP00000001"))
         Assert.Contains(righe, Function(r) r.Contains("operation=setOperationImported"))
     End Sub
 
