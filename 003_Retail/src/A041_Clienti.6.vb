@@ -244,19 +244,19 @@ Partial Public Class A041_Clienti
     ''' Setting Text to 0 stores "0", not "", so UpdateCliente parses it instead of taking the empty
     ''' branch.
     ''' </summary>
-    Private Sub _txtSconto_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _txtSconto_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtSconto.GotFocus
         _txtAliqSconto.Text = 0
     End Sub
 
-    Private Sub _txtAliqSconto_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _txtAliqSconto_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtAliqSconto.GotFocus
         _txtSconto.Text = 0
     End Sub
 
-    Private Sub _txtMaggiorazione_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _txtMaggiorazione_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtMaggiorazione.GotFocus
         _txtAliqMaggiorazione.Text = 0
     End Sub
 
-    Private Sub _txtAliqMaggiorazione_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _txtAliqMaggiorazione_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtAliqMaggiorazione.GotFocus
         _txtMaggiorazione.Text = 0
     End Sub
 

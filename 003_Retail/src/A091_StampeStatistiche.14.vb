@@ -261,7 +261,7 @@ Partial Public Class A091_StampeStatistiche
     ''' Outside sales mode, choosing a customer type forces the periodic range, locks both period
     ''' buttons and drops any single customer already chosen.
     ''' </summary>
-    Private Sub _rbTipoCliente_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _rbTipoCliente_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _rbTipoCliente.CheckedChanged
         If _rbTipoCliente.Checked = True Then
             If _rbVendite.Checked = False Then
                 _rb_periodico.Checked = True

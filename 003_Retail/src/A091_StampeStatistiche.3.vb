@@ -510,7 +510,7 @@ Partial Public Class A091_StampeStatistiche
         End Try
     End Sub
 
-    Private Sub _bnScontrini_Click(sender As Object, e As EventArgs)
+    Private Sub _bnScontrini_Click(sender As Object, e As EventArgs) Handles _bnScontrini.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -546,7 +546,7 @@ Partial Public Class A091_StampeStatistiche
         End Try
     End Sub
 
-    Private Sub _bnPostazione_Click(sender As Object, e As EventArgs)
+    Private Sub _bnPostazione_Click(sender As Object, e As EventArgs) Handles _bnPostazione.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""

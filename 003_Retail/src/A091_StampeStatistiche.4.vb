@@ -33,7 +33,7 @@ Partial Public Class A091_StampeStatistiche
             msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub _bnTurno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _bnTurno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnTurno.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -48,7 +48,7 @@ Partial Public Class A091_StampeStatistiche
             msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub _bnCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _bnCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnCliente.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -67,7 +67,7 @@ Partial Public Class A091_StampeStatistiche
             msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub _bnTipoCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _bnTipoCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnTipoCliente.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -115,7 +115,7 @@ Partial Public Class A091_StampeStatistiche
             msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub _bnOperatore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _bnOperatore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnOperatore.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -133,7 +133,7 @@ Partial Public Class A091_StampeStatistiche
             msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub _bnReparti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _bnReparti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnReparti.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -148,7 +148,7 @@ Partial Public Class A091_StampeStatistiche
             msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub _bnAliquoteIva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _bnAliquoteIva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnAliquoteIva.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -225,7 +225,7 @@ Partial Public Class A091_StampeStatistiche
     ''' The greater-than filter is available only with receipt grouping. Leaving that grouping
     ''' unchecks the box and resets the threshold to "0", so no hidden threshold stays set.
     ''' </summary>
-    Private Sub _rbScontrini_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbScontrini_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbScontrini.CheckedChanged
         If _rbScontrini.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -240,7 +240,7 @@ Partial Public Class A091_StampeStatistiche
         End If
         If _rbOrdiniEsterni.Checked Then _chkOrdiniEstSoloTotali.Enabled = True
     End Sub
-    Private Sub _rbPostazione_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbPostazione_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbPostazione.CheckedChanged
         If _rbPostazione.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -254,7 +254,7 @@ Partial Public Class A091_StampeStatistiche
             _rb_periodico.Enabled = False
         End If
     End Sub
-    Private Sub _rbTurno_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbTurno_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbTurno.CheckedChanged
         If _rbTurno.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -266,7 +266,7 @@ Partial Public Class A091_StampeStatistiche
     ''' options, all unchecked. The customer type search is disabled while the customer search stays
     ''' available.
     ''' </summary>
-    Private Sub _rbCliente_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbCliente_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbCliente.CheckedChanged
         If _rbCliente.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -293,7 +293,7 @@ Partial Public Class A091_StampeStatistiche
             _chkOrdiniEstSoloTotali.Checked = False
         End If
     End Sub
-    Private Sub _rbOperatore_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbOperatore_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbOperatore.CheckedChanged
         If _rbOperatore.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -337,7 +337,7 @@ Partial Public Class A091_StampeStatistiche
     ''' This is the only handler here that re-enables the period options, and it resets the
     ''' selection to daily.
     ''' </summary>
-    Private Sub _rdbNessunaSuddivisione_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub _rdbNessunaSuddivisione_CheckedChanged(sender As Object, e As EventArgs) Handles _rdbNessunaSuddivisione.CheckedChanged
         If _rdbNessunaSuddivisione.Checked = True Then
             _rb_giornaliero.Checked = True
             _rb_giornaliero.Enabled = True
@@ -361,7 +361,7 @@ Partial Public Class A091_StampeStatistiche
     Private Sub _txtBoxOraFi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtBoxOraFi.Click
         _txtBoxOraFi.SelectAll()
     End Sub
-    Private Sub _lblBoxMinFi_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _lblBoxMinFi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtBoxMinFi.Click
         _txtBoxMinFi.SelectAll()
     End Sub
     ''' <summary>
@@ -400,7 +400,7 @@ Partial Public Class A091_StampeStatistiche
     ''' <summary>
     ''' The same rule applies to the end minutes, applied to _txtBoxMinFi.
     ''' </summary>
-    Private Sub _lblBoxMinFi_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _lblBoxMinFi_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtBoxMinFi.LostFocus
         If IsNumeric(_txtBoxMinFi.Text) Then
             If CInt(_txtBoxMinFi.Text) > 59 Then _txtBoxMinFi.Text = "00"
             If CInt(_txtBoxMinFi.Text) < 10 Then _txtBoxMinFi.Text = "0" & CInt(_txtBoxMinFi.Text)

@@ -78,7 +78,7 @@ Partial Public Class A180_MapTouch
                 .MODALITAFUNZIONAMENTO = _modalitaProgrammazione
             End With
 
-            _dataAttuale = Now
+            DATA_ATTUALE = Now
 
             If _VG_inizializzazioneAvvenuta Then
 

@@ -666,7 +666,7 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
 
 #End Region
 
-    Private Sub _txtPLUS_Fido_LostFocus(sender As Object, e As EventArgs)
+    Private Sub _txtPLUS_Fido_LostFocus(sender As Object, e As EventArgs) Handles _txtPLUS_Fido.LostFocus
         Try
             If Trim(Me._txtPLUS_Fido.Text) = "" Then
                 Me._txtPLUS_Fido.Text = "0"
@@ -679,7 +679,7 @@ Public Class A195_New_Ordini_GenerazioneAutomatica
         End Try
     End Sub
 
-    Private Sub _txtPLUS_AumentoPerc_LostFocus(sender As Object, e As EventArgs)
+    Private Sub _txtPLUS_AumentoPerc_LostFocus(sender As Object, e As EventArgs) Handles _txtPLUS_AumentoPerc.LostFocus
         Try
             If Trim(Me._txtPLUS_AumentoPerc.Text) = "" Then
                 Me._txtPLUS_AumentoPerc.Text = "0"

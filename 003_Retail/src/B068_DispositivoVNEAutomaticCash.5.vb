@@ -55,7 +55,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
                             ' The device reports cents, e.g. 1250 becomes 12.50.
                             inserted = CInt(stato("payment_details")("inserted")) / 100
                             _lblDEPOSITO.Text = stdFRM(inserted)
-                            SendDepositChange(inserted)
+                            If _modalita = ModalitaLavoro.daScontrino Then SendDepositChange(inserted)
                             ' Uses the fresh inserted value instead of reading the label again.
                             _lblCAMBIO.Text = stdFRM(i_ValoreTransazione - inserted)
                             Me.Refresh()

@@ -207,8 +207,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
             ' nothing.
             Static _deposito As Decimal
             If deposito <> _deposito Then
-                ' _chiamante must be an A012_Scontrino, or the cast throws and the exception goes
-                ' to the caller.
+                ' Called only from the receipt (daScontrino), whose caller is the A012_Scontrino.
                 DirectCast(_chiamante, A012_Scontrino).DB_EVENTI_SQL_INSERT_WithoutCA(590, "Deposito aggiornato", "", deposito)
                 _deposito = deposito
             End If

@@ -253,7 +253,7 @@ Partial Public Class Z030_SELRILIA_Console
 
 #End Region
 
-    Private Sub Z030_SELRILIA_Console_Disposed(sender As Object, e As EventArgs)
+    Private Sub Z030_SELRILIA_Console_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         Try
             SELEZIONE_SINCRONIZZATA_RESET(Postazione)
             SELRILIA_SINCRONIZZA_MAPPA()
@@ -262,7 +262,7 @@ Partial Public Class Z030_SELRILIA_Console
         End Try
     End Sub
 
-    Private Sub _rtbOUTPUT_Click(sender As Object, e As EventArgs)
+    Private Sub _rtbOUTPUT_Click(sender As Object, e As EventArgs) Handles _rtbOUTPUT.Click
         Try
             ' Clicking the output box clears the log.
             Me._rtbOUTPUT.Text = ""

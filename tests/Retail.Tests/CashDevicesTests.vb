@@ -373,6 +373,42 @@ Public Class CashDevicesTests
     End Sub
 
     ''' <summary>
+    ''' VNE AutomaticCash from the running program: the main window's cash button opens B068 for the
+    ''' machine's management (mode 1), whose login carries the number of the operator logged in; a
+    ''' cash-in of 12,50 typed on its keypad is asked of the machine and followed until completed,
+    ''' after which the screen holds no pending payment and closes.
+    ''' </summary>
+    <Fact>
+    Public Sub VNE_IncassoDallaGestione()
+        Dim riga As String = AvviaDispositivo("vne", "0")
+        Dim pendente As String = "", dopo As String = Nothing
+        Dim messaggi = Programma(
+            Function(principale, n)
+                Chiama(principale, "_pbp_X12_ClickPlus", principale._pbp_X12, EventArgs.Empty, False)
+                Return False
+            End Function,
+            Sub(f)
+                If TypeOf f Is B068_DispositivoVNEAutomaticCash Then
+                    Dim b068 = CType(f, B068_DispositivoVNEAutomaticCash)
+                    b068._btnCMD_01.PerformClick()
+                    pendente = b068._txtPagamentoPendente.Text
+                    Attendi(Function() b068._txtPagamentoPendente.Text = "")
+                    dopo = b068._txtPagamentoPendente.Text
+                    b068._btnAnnulla.PerformClick()
+                End If
+            End Sub, New Queue(Of String)({"12.5"}),
+            {"//VNEAutomaticCash_Enable", "True", "//VNEAutomaticCash_PollingInterval", "500",
+             "//VNEAutomaticCash_URL", "http://127.0.0.1:" & riga.Substring(riga.LastIndexOf(":"c) + 1) & "/selfcashapi"})
+        Assert.Empty(messaggi)
+        Assert.Equal("1", pendente)
+        Assert.Equal("", dopo)
+        Dim righe = RigheDispositivo()
+        Assert.Contains(righe, Function(r) r.Contains("{\""tipo\"":40,\""opName\"":1}"))
+        Assert.Contains(righe, Function(r) r.Contains("{\""tipo\"":1,\""importo\"":1250}"))
+        Assert.Contains(righe, Function(r) r.Contains("{\""tipo\"":2,\""id\"":1}"))
+    End Sub
+
+    ''' <summary>
     ''' The workstation's device rows as the bill's close hands them to Plancia: one printer (its
     ''' model, port and folder), two articles (1,50 water, 2 x 1,20 coffee) paid 5,00 in cash.
     ''' </summary>

@@ -72,6 +72,36 @@ Public Class PrintsTests
     End Sub
 
     ''' <summary>
+    ''' Job 18, cash balancing (A091 from its route, X05 I02) filtered by a workstation: its search
+    ''' button opens the search (Z010), whose pick is the workstation the procedure reads and the
+    ''' report names; an end minute of 75 is set back to 00 on leaving its box, as the start's is.
+    ''' </summary>
+    <Fact>
+    Public Sub QuadraturaCassa_LaPostazioneScelta_FiltraIlReport()
+        Installa()
+        ScriviRisposte("SP_SELECT_POSTAZIONI", Tabella("CODICE|DENOMINAZIONE", """CASSA02"",""Cassa bar"""),
+                       "SP_SELECT_POSTAZIONE_FROM_CODICE", Tabella("DENOMINAZIONE", """Cassa bar"""))
+        Dim rapporti As New List(Of String)
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A091_StampeStatistiche)(A010_Principale.StatiPanDin.STAMPE, "I02", {
+            Sub(a091)
+                a091._rb_quadraturaCassa.Checked = True
+                a091._bnPostazione.PerformClick()
+            End Sub,
+            Sub(a091)
+                a091._dtpAlladata.Value = New Date(2026, 3, 31)
+                a091._txtBoxMinFi.Text = "75"
+                Evento(a091._txtBoxMinFi, "OnLostFocus", EventArgs.Empty)
+                a091._bnEsegui.PerformClick()
+                a091.Close()
+            End Sub},
+            SceltaDallaRicerca(0), rapporti:=rapporti)
+        Assert.Empty(messaggi)
+        Assert.Equal("""CASSA02""", Valore(Chiamate("SP_REPORT_QUADRATURA_CASSA_BY_POSTAZIONE").Single(), "@codPostazione"))
+        Assert.Contains("tipo=CASSA BAR", rapporti)
+        Assert.Contains("dataFineVendita=" & New Date(2026, 3, 31, 23, 0, 0).ToString(), rapporti)
+    End Sub
+
+    ''' <summary>
     ''' Job 18, price lists (A090, X05 I01): with no print chosen the screen refuses; the price
     ''' lists go to the report window with the owner and the company the procedure hands back in
     ''' its output parameter, read once the rows are loaded.
