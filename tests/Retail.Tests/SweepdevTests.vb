@@ -82,7 +82,7 @@ Public Class SweepdevTests
         ' still to pay, the machine's total and its 5 euro, 2 euro and 50 cent pieces
         Assert.Equal({Format(0D, "#,##0.00") & " " & Format(1886.5D, "#,##0.00") & " 19 49 49", Format(3113.5D, "#,##0.00") & " " & Format(0D, "#,##0.00") & " 0 0 0"}, erogati.ToArray())
         righe = RigheGiornale()
-        Assert.Contains(righe, Function(r) r.Contains("operation=startOperation") AndAlso r.Contains("type=16") AndAlso r.Contains("posuser=OP001"))
+        Assert.Contains(righe, Function(r) r.Contains("operation=startOperation") AndAlso r.Contains("type=16") AndAlso r.Contains("posuser=RAD001OP00000001"))
         Assert.Contains(righe, Function(r) r.Contains("operation=setOperationImported"))
     End Sub
 
