@@ -428,7 +428,7 @@ Partial Public Class A091_StampeStatistiche
     End Function
 
 
-    Private Sub _bnSettore_Click(sender As Object, e As EventArgs)
+    Private Sub _bnSettore_Click(sender As Object, e As EventArgs) Handles _bnSettore.Click
         Try
             ' These are cleared before the dialog opens so that a result left from an earlier
             ' search is not applied again.
@@ -452,7 +452,7 @@ Partial Public Class A091_StampeStatistiche
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         End Try
     End Sub
-    Private Sub _bnGruppo_Click(sender As Object, e As EventArgs)
+    Private Sub _bnGruppo_Click(sender As Object, e As EventArgs) Handles _bnGruppo.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -469,7 +469,7 @@ Partial Public Class A091_StampeStatistiche
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         End Try
     End Sub
-    Private Sub _bnCategoria_Click(sender As Object, e As EventArgs)
+    Private Sub _bnCategoria_Click(sender As Object, e As EventArgs) Handles _bnCategoria.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -488,7 +488,7 @@ Partial Public Class A091_StampeStatistiche
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
         End Try
     End Sub
-    Private Sub _bnProdotti_Click(sender As Object, e As EventArgs)
+    Private Sub _bnProdotti_Click(sender As Object, e As EventArgs) Handles _bnProdotti.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""

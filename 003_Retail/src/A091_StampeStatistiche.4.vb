@@ -83,7 +83,7 @@ Partial Public Class A091_StampeStatistiche
             msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
-    Private Sub _bnFornitore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _bnFornitore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnFornitore.Click
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
@@ -183,7 +183,7 @@ Partial Public Class A091_StampeStatistiche
     ''' Each grouping choice forces the periodic breakdown and locks both period options. Only
     ''' _rdbNessunaSuddivisione enables them again.
     ''' </summary>
-    Private Sub _rbSettore_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbSettore_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbSettore.CheckedChanged
         If _rbSettore.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -194,13 +194,13 @@ Partial Public Class A091_StampeStatistiche
     ''' Unlike the other groupings this one does not select periodic. The current period option
     ''' stays selected but locked.
     ''' </summary>
-    Private Sub _rbGruppo_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbGruppo_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbGruppo.CheckedChanged
         If _rbGruppo.Checked Then
             _rb_giornaliero.Enabled = False
             _rb_periodico.Enabled = False
         End If
     End Sub
-    Private Sub _rbCategoria_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbCategoria_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbCategoria.CheckedChanged
         If _rbCategoria.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -210,7 +210,7 @@ Partial Public Class A091_StampeStatistiche
         ' Product and supplier grouping disable and uncheck it.
         If _rbOrdiniEsterni.Checked Then _chkOrdiniEstSoloTotali.Enabled = True
     End Sub
-    Private Sub _rbProdotti_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbProdotti_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbProdotti.CheckedChanged
         If _rbProdotti.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -282,7 +282,7 @@ Partial Public Class A091_StampeStatistiche
             _bnTipoCliente.Enabled = False
         End If
     End Sub
-    Private Sub _rbFornitore_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbFornitore_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbFornitore.CheckedChanged
         If _rbFornitore.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
@@ -312,14 +312,14 @@ Partial Public Class A091_StampeStatistiche
             _chkMaxVenduto.Enabled = False
         End If
     End Sub
-    Private Sub _rbReparti_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbReparti_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbReparti.CheckedChanged
         If _rbReparti.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
             _rb_periodico.Enabled = False
         End If
     End Sub
-    Private Sub _rbAliquoteIva_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub _rbAliquoteIva_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles _rbAliquoteIva.CheckedChanged
         If _rbAliquoteIva.Checked Then
             _rb_periodico.Checked = True
             _rb_giornaliero.Enabled = False
