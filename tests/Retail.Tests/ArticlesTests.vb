@@ -109,10 +109,10 @@ Public Class ArticlesTests
                 End If
             End Sub,
             tastierino:=New Queue(Of String)({"12", "75"}), impostazioni:={"//CALLANIA_State", "True", "//ARTICOLI_ALTRO_Attiva", "True"})
-        ' (the stock's confirmation: its dictionary keys are not in the install's ITA.xml)
-        Assert.Equal({"Dati Incompleti, eventuali Aggiunte/Modifiche non verrano salvate!", "W.M." & vbCrLf & "W.M."}, messaggi)
+        Assert.Equal({"Dati Incompleti, eventuali Aggiunte/Modifiche non verrano salvate!", Localizzazione._DG("88880545") & vbCrLf & Localizzazione._DG("88880546")}, messaggi)
         Dim confezione As String = Chiamate("SP_INSERT_CONFEZIONITEMPORANEE").Single()
         Assert.Equal("6.0", Valore(confezione, "@qta"))
+        Assert.Equal("""CONF. COLTRANE - BLUE TRAIN - JAZZ DA 6""", Valore(confezione, "@denominazione"))
         Assert.Equal("108.0", Valore(confezione, "@prezzovendita"))
         Assert.Equal("""8009876543227""", Valore(confezione, "@codebarcode"))
         Assert.Equal("5.0", Valore(confezione, "@aliqmaggiorazioneven"))
@@ -274,6 +274,39 @@ Public Class ArticlesTests
         Assert.Empty(messaggi)
         Assert.Equal(1, fornitori)
         Assert.Equal("""1A0000000042""", Valore(Chiamate("SP_SELECT_ARTICOLI_FORNITORI").Single(), "@code"))
+    End Sub
+
+    ''' <summary>
+    ''' A030 (B01) with the packed article found: its pack, double-clicked, opens A027 in update mode,
+    ''' whose save updates the pack under its code (the save tells update from insert by the insert
+    ''' button's caption) and names it from the article and its quantity.
+    ''' </summary>
+    <Fact>
+    Public Sub Confezioni_LaConfezioneCaricataSiAggiorna()
+        Guardian._Mod_BAR = True
+        Installa()
+        ArticoloTrovato()
+        ScriviRisposte("SP_SELECT_CONFEZIONE_BYCODE_FROM_CONFEZIONI", Tabella("DENOMINAZIONE|CODCONFFORNITORE|SCONTO:float|MAGGIORAZIONE:float|ALIQSCONTO:float|ALIQMAGGIORAZIONE:float|PREZZOVENDITA:float|PREZZO:float|CODFORNITORE|QUANTITA|CODICEABARRE|CONFEZIONI|VALORESCMAGG:float|VALORESCMAGGVEN:float|ISDEFAULT:bit",
+                                                                                   """CONF. ACQUA X6"",""ART-0042-6"",0,0,0,0,2.7,1.2,""F0001"",""6"",""8001234567906"",""3"",0,0,true"),
+                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
+                       "SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
+                       "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
+                       "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
+                       "SP_UPDATE_CONFEZIONI", "{""rowsAffected"":1}")
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            AddressOf CercaPerBarcode,
+            Sub(a030)
+                a030._lstConfezione.SelectedIndex = 0
+                Evento(a030._lstConfezione, "OnDoubleClick", EventArgs.Empty)
+            End Sub},
+            Sub(f)
+                If TypeOf f Is A027_Confezioni Then CType(f, A027_Confezioni)._bnInserisce.PerformClick()
+            End Sub)
+        Assert.Empty(messaggi)
+        Dim aggiornamento As String = Chiamate("SP_UPDATE_CONFEZIONI").Single()
+        Assert.Equal("""1B0000000007""", Valore(aggiornamento, "@code"))
+        Assert.Equal("""CONF. ACQUA NATURALE 1L DA 6""", Valore(aggiornamento, "@denominazione"))
+        Assert.Empty(Chiamate("SP_INSERT_CONFEZIONITEMPORANEE"))
     End Sub
 
     ''' <summary>
