@@ -505,7 +505,8 @@ Public Class A032_ArticoliComposti
             Next i
         End If
 
-        _gridArticoliFigli.DataSource = _articoliFigliTable
+        ' Bound again after the fill: Mono's DataGrid does not show rows added to the table it is bound to.
+        _gridArticoliFigli.DataSource = Nothing : _gridArticoliFigli.DataSource = _articoliFigliTable
     End Sub
 
     Private Sub AggiungiRigaArticoliFigli(ByVal itemToAdd As _Strutture.ArticoloCompostoFiglio)

@@ -200,21 +200,22 @@ Public Class ArticlesTests
     End Sub
 
     ''' <summary>
-    ''' A032 (B03): the composite article and its component are picked in their searches (Z010);
-    ''' a quantity that is not a number is refused, then the component is saved with its
-    ''' quantity and waste and the composite reloaded.
+    ''' A032 (B03): the composite article and its components are picked in their searches (Z010);
+    ''' a quantity that is not a number is refused, then two components in a row are each saved
+    ''' with quantity and waste, the composite reloaded with them and the component's fields cleared.
     ''' </summary>
     <Fact>
     Public Sub Composti_ComponenteAggiuntoAlComposto()
         Guardian._Mod_BAR = True
         Installa()
+        Dim figli As String = "CODICE|DESCRIZIONE|UNITA|ARTICOLOCOMPOSTO:bit|QUANTITAINUDMA:decimal(18,4)|SCARTOINUDMA:decimal(18,4)"
+        Dim aperol As String = """1A0000000051"",""APEROL 1L"",""litri"",false,0.06,0.01", prosecco As String = """1A0000000052"",""PROSECCO"",""litri"",false,0.09,0"
         ScriviRisposte("SP_SELECT_ARTICOLI_COMPOSTI", Tabella("CODICE|DENOMINAZIONE", """1A0000000050"",""SPRITZ"""),
                        "SP_SELECT_ARTICOLI_COMPOSTI_BYCODE", Tabella("DESCRIZIONE", """SPRITZ"""),
                        "SP_SELECT_ARTICOLI", Tabella("CODICE|CODFOR|DENOMINAZIONE|BARCODE", """1A0000000051"",""A-51"",""APEROL 1L"",""8001111111111"""),
-                       "SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODE", Tabella("CODICE|DESCRIZIONE|UNITA|ARTICOLOCOMPOSTO:bit|QUANTITAINUDMA:decimal(18,4)|SCARTOINUDMA:decimal(18,4)",
-                                                                           """1A0000000051"",""APEROL 1L"",""litri"",false,0,0"),
+                       "SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODE", Tabella(figli, aperol),
                        "SP_INSERT_ARTICOLI_COMPOSTI", "{""rowsAffected"":1}")
-        Dim padre As String = Nothing, figlio As String = Nothing
+        Dim padre As String = Nothing, figlio As String = Nothing, svuotati As New List(Of String)
         Dim messaggi As String() = ProgrammaSulPercorso(Of A032_ArticoliComposti)(A010_Principale.StatiPanDin.ARTICOLI, "B03", {
             Sub(a032) a032._bnRicerca.PerformClick(),
             Sub(a032) a032._bnRicercaArticoloFiglio.PerformClick(),
@@ -225,18 +226,31 @@ Public Class ArticlesTests
                 a032._bnInserisciArticoloFiglio.PerformClick()
                 a032._txtQuantitaArticoloFiglio.Text = "0,06"
                 a032._txtScartoArticoloFiglio.Text = "0,01"
+                ScriviRisposte("SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO", Tabella(figli, aperol))
                 a032._bnInserisciArticoloFiglio.PerformClick()
+                svuotati.Add(a032._txtCodiceArticoloFiglio.Text & a032._txtQuantitaArticoloFiglio.Text)
+                ' the second component, found by the next search
+                ScriviRisposte("SP_SELECT_ARTICOLI", Tabella("CODICE|CODFOR|DENOMINAZIONE|BARCODE", """1A0000000052"",""P-52"",""PROSECCO"",""8002222222222"""),
+                               "SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODE", Tabella(figli, prosecco), "SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO", Tabella(figli, aperol, prosecco))
+            End Sub,
+            Sub(a032) a032._bnRicercaArticoloFiglio.PerformClick(),
+            Sub(a032)
+                a032._txtQuantitaArticoloFiglio.Text = "0,09"
+                a032._bnInserisciArticoloFiglio.PerformClick()
+                svuotati.Add(a032._txtCodiceArticoloFiglio.Text & a032._txtQuantitaArticoloFiglio.Text)
             End Sub},
             SceltaDallaRicerca(1))
         Assert.Equal({Localizzazione._DG("00070516")}, messaggi)
         Assert.Equal("1A0000000050 SPRITZ", padre)
         Assert.Equal("1A0000000051 APEROL 1L", figlio)
-        Dim inserimento As String = Chiamate("SP_INSERT_ARTICOLI_COMPOSTI").Single()
-        Assert.Equal("""1A0000000050""", Valore(inserimento, "@codarticolocomposto"))
-        Assert.Equal("""1A0000000051""", Valore(inserimento, "@codarticolofiglio"))
-        Assert.Equal("0.06", Valore(inserimento, "@quantitainudma"))
-        Assert.Equal("0.01", Valore(inserimento, "@scartoinudma"))
-        Assert.Equal(2, Chiamate("SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO").Length)
+        Dim inserimenti As String() = Chiamate("SP_INSERT_ARTICOLI_COMPOSTI")
+        Assert.Equal({"""1A0000000051""", """1A0000000052"""}, inserimenti.Select(Function(c) Valore(c, "@codarticolofiglio")))
+        Assert.All(inserimenti, Sub(c) Assert.Equal("""1A0000000050""", Valore(c, "@codarticolocomposto")))
+        Assert.Equal("0.06", Valore(inserimenti(0), "@quantitainudma"))
+        Assert.Equal("0.01", Valore(inserimenti(0), "@scartoinudma"))
+        Assert.Equal("0.09", Valore(inserimenti(1), "@quantitainudma"))
+        Assert.Equal({"", ""}, svuotati)
+        Assert.Equal(3, Chiamate("SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO").Length)
     End Sub
 
     ''' <summary>The answers for A030 (B01) finding the packed article 1A0000000042 by its barcode 8001234567890, with its pack.</summary>
