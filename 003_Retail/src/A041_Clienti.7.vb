@@ -152,7 +152,8 @@ Partial Public Class A041_Clienti
 
                 ' After a pick, the list is hidden and its table emptied, so the next lookup
                 ' starts from nothing.
-                TABELLACOMUNI_ANA.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI_ANA.Rows.Clear))
 
             End If
 
@@ -186,7 +187,8 @@ Partial Public Class A041_Clienti
                 dgViewCopy.Visible = False
                 dgViewCopy = Nothing
 
-                TABELLACOMUNI_STABILE.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI_STABILE.Rows.Clear))
 
             End If
 

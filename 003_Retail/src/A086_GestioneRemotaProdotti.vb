@@ -1178,7 +1178,8 @@ Public Class A086_GestioneRemotaProdotti
             If Not IsNothing(dgv) Then
                 dgv.Visible = False
                 dgv = Nothing
-                TABELLARICERCADESC.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
             End If
         End Try
     End Sub

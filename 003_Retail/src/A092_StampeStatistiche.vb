@@ -1395,8 +1395,9 @@ Public Class A092_StampeStatistiche
             If Not IsNothing(_NameGriglia) Then
                 _NameGriglia.Visible = False
                 _NameGriglia = Nothing
-                TABELLARICERCADESC.Rows.Clear()
-                TABELLARICERCACOD.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If
         End Try
     End Sub

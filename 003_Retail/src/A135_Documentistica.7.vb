@@ -102,7 +102,8 @@ Partial Public Class A135_Documentistica
             If IsNothing(QualeGriglia) = False Then
                 QualeGriglia.Visible = False
                 QualeGriglia = Nothing
-                TABELLARICERCADESC.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
             End If
 
         End Try

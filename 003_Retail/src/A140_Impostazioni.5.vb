@@ -644,7 +644,8 @@ Partial Public Class A140_Impostazioni
             If Not IsNothing(grid) Then
                 grid.Visible = False
                 grid = Nothing
-                TABELLARICERCADESC.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
 
             End If
         End Try

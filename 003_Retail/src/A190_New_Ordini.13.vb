@@ -18,6 +18,8 @@ Partial Public Class A190_New_Ordini
                 Throw New Exception()
             Else
                 'chiudiamo la progressbar
+                ' closed with a result: Mono re-enables the dialog's owners only when its close goes through with one
+                _progressBarForm.DialogResult = DialogResult.OK
                 _progressBarForm.Hide()
 
                 If _spedisciOk Then

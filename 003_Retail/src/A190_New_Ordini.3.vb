@@ -215,7 +215,8 @@ _dgv_clienti.CellMouseClick
                                                    CByte(miniGriglia.Item("ID", miniGriglia.CurrentCell.RowIndex).Value), _
                                                    RIGO, Kg, Conf) Then
                             _dgv_righeMAXI.CurrentCell.Value = CStr(miniGriglia.Item("VALORE", miniGriglia.CurrentCell.RowIndex).Value.trim)
-                            _dgv_righeMAXI.Item("RIGO", _dgv_righeMAXI.CurrentCell.RowIndex).Value = RIGO
+                            ' "rigo" as the grid names it (Mono's column lookup by name is case-sensitive)
+                            _dgv_righeMAXI.Item("rigo", _dgv_righeMAXI.CurrentCell.RowIndex).Value = RIGO
                             _dgv_righeMAXI.Item("KG", _dgv_righeMAXI.CurrentCell.RowIndex).Value = Kg
                             _dgv_righeMAXI.Item("Conf", _dgv_righeMAXI.CurrentCell.RowIndex).Value = Conf
                         End If
@@ -226,7 +227,7 @@ _dgv_clienti.CellMouseClick
                                                    CByte(miniGriglia.Item("ID", miniGriglia.CurrentCell.RowIndex).Value), _
                                                    RIGO, Kg, Conf) Then
                             _dgv_righe.CurrentCell.Value = CStr(miniGriglia.Item("VALORE", miniGriglia.CurrentCell.RowIndex).Value.trim)
-                            _dgv_righe.Item("RIGO", _dgv_righe.CurrentCell.RowIndex).Value = RIGO
+                            _dgv_righe.Item("rigo", _dgv_righe.CurrentCell.RowIndex).Value = RIGO
                             _dgv_righe.Item("KG", _dgv_righe.CurrentCell.RowIndex).Value = Kg
                             _dgv_righe.Item("Conf", _dgv_righe.CurrentCell.RowIndex).Value = Conf
                         End If
@@ -274,8 +275,9 @@ _dgv_ListaXDescrizione.CellMouseClick, _dgv_ListaXCodiceFornitore.CellMouseClick
                 miniListaRicerca = Nothing
                 ' Both search lists and both search boxes are emptied after every pick, even if
                 ' the insert failed.
-                TABELLARICERCADESC.Rows.Clear()
-                TABELLARICERCACOD.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If
             _txt_descrizione.Text = ""
             _txt_codice.Text = ""

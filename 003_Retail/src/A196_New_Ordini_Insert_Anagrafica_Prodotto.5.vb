@@ -57,7 +57,8 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             If Not IsNothing(datagrd) Then
                 datagrd.Visible = False
                 datagrd = Nothing
-                TABELLARICERCA.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCA.Rows.Clear))
             End If
         End Try
     End Sub
@@ -335,7 +336,8 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             If Not IsNothing(datagrd) Then
                 datagrd.Visible = False
                 datagrd = Nothing
-                TABELLAFORNITORI.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLAFORNITORI.Rows.Clear))
             End If
         End Try
     End Sub
@@ -669,7 +671,8 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 datagrd.Visible = False
                 datagrd = Nothing
                 ' Clearing the shared table also empties the other unit grid if it is showing.
-                TABELLAUNITA.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLAUNITA.Rows.Clear))
             End If
         End Try
     End Sub

@@ -155,8 +155,9 @@ Public Class A197_New_Ordini_ProgressBar
         End Try
     End Sub
     Private Sub A197_New_Ordini_ProgressBar_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Every close is refused while _chiudi is False, including the title-bar button.
-        If Not _chiudi Then
+        ' Every close is refused while _chiudi is False, including the title-bar button, but the one
+        ' its caller asks for by giving the dialog its result.
+        If Not _chiudi AndAlso DialogResult = DialogResult.None Then
             e.Cancel = True
         End If
     End Sub

@@ -706,8 +706,9 @@ Public Class A201_New_Ordini_AssociaBarcode
             If Not IsNothing(cellaLV) Then
                 cellaLV.Visible = False
                 cellaLV = Nothing
-                TABELLARICERCADESC.Rows.Clear()
-                TABELLARICERCACOD.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
 
             End If
             _txt_descrizione.Text = ""

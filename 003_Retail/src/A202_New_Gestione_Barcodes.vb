@@ -782,8 +782,9 @@ Public Class A202_New_Gestione_Barcodes
                 myDataGridView.Visible = False
                 myDataGridView = Nothing
 
-                TABELLARICERCADESC.Rows.Clear()
-                TABELLARICERCACOD.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If
         End Try
     End Sub

@@ -528,8 +528,9 @@ Partial Public Class A206_SpostamentiMerci
             If Not IsNothing(dgv) Then
                 dgv.Visible = False
                 dgv = Nothing
-                Me.TABELLARICERCADESC.Rows.Clear()
-                Me.TABELLARICERCACOD.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf Me.TABELLARICERCADESC.Rows.Clear))
+                BeginInvoke(New MethodInvoker(AddressOf Me.TABELLARICERCACOD.Rows.Clear))
             End If
             Me._txt_descrizione.Text = ""
             Me._txt_codice.Text = ""

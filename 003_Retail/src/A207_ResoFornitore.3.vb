@@ -417,8 +417,9 @@ Partial Public Class A207_ResoFornitore
                 griglia.Visible = False
                 griglia = Nothing
 
-                TABELLARICERCADESC.Rows.Clear()
-                TABELLARICERCACOD.Rows.Clear()
+                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
+                BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If
             _txt_descrizione.Text = "" : _txt_codice.Text = ""
         End Try

@@ -492,6 +492,35 @@ Public Class OrdiniTests
     End Sub
 
     ''' <summary>
+    ''' Job 15, a product found by its name in A190's search on the new order: its row clicked
+    ''' with the mouse (the grid's own down, up and click) adds it to the order at its price and
+    ''' empties the list.
+    ''' </summary>
+    <Fact>
+    Public Sub RicercaPerNome_RigaCliccataAggiunta()
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_PRODOTTO_BYPREFISSO", "{""results"":[{""columns"":[""CODICE"",""CODICEFORNITORE"",""NOMEFORNITORE"",""PREZZO:decimal(18,9)"",""DESCRIZIONE"",""GIACENZA"",""ORDGENERALE"",""VANTAGGIOSO:int""]," &
+                        """rows"":[[""A001"",""B77"",""PANIFICIO"",1.5,""PANE 1KG"",""4"",""0"",0]]}]}",
+                    "SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE", "{""output"":{""@idriga"":8,""@prezzoVendita"":0,""@qtaGiaPresente"":0,""@isPresent"":0,""@scontoAssoluto"":0,""@scontoPerc"":0,""@prezzoAcq"":1.5}}")
+        Dim righe As Integer = -1
+        NuovoOrdine(Sub(a190)
+                        a190._txt_descrizione.Text = "PANE"
+                        Evento(a190._txt_descrizione, "OnKeyUp", New KeyEventArgs(Keys.E))
+                        Dim lista As DataGridView = a190._dgv_ListaXDescrizione
+                        Dim cella As Drawing.Rectangle = lista.GetCellDisplayRectangle(lista.Columns("DESCRIZIONE").Index, 0, False)
+                        For Each metodo As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                            Evento(lista, metodo, New MouseEventArgs(MouseButtons.Left, 1, cella.X + 5, cella.Y + 5, 0))
+                        Next
+                        Application.DoEvents()
+                        righe = lista.Rows.Count
+                    End Sub, Nothing)
+        Assert.Empty(_messaggi)
+        Assert.Equal(0, righe)
+        Dim riga As String = Chiamate("SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE").Single()
+        Assert.Equal("""A001""", Valore(riga, "@codiceProdotto"))
+        Assert.Equal("1.500000000", Valore(riga, "@prezzo"))
+    End Sub
+
+    ''' <summary>
     ''' Job 15, the Easy check of an order's arrival (A198, from A190's Easy button, shown for an
     ''' order on its way, clicked in A190's order list): its containers (A203, from A198's containers button) register the box typed with
     ''' its quantities; the barcode then scanned in automatic mode adds 1 to its order line's
@@ -589,7 +618,7 @@ Public Class OrdiniTests
     ''' receive button with "generate sale" ticked): the order is received, the customer of the
     ''' order chosen loads its lines, all ticked take their arrived quantities, and the unload rings
     ''' them up on the main window's receipt for that customer, prints it and closes each order line
-    ''' with the receipt's code.
+    ''' with the receipt's code; A190 and the main window take clicks again.
     ''' </summary>
     <Fact>
     Public Sub ScaricoInVendita_ScontrinoERigheChiuse()
@@ -631,6 +660,7 @@ Public Class OrdiniTests
                        "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,"""",1,""100000000000000000000PANE 1KG"",1.50,6,9.00,10,0,false").TrimEnd("}"c) &
                        ",""output"":{""@ultimoScontrinoSet"":true}}")
         Stampante()
+        Dim abilitate As Boolean() = Nothing
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
                       Dim a190 As A190_New_Ordini = Schermo(Of A190_New_Ordini)()
@@ -640,6 +670,7 @@ Public Class OrdiniTests
                       Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_numero, New DataGridViewCellMouseEventArgs(a190._dgv_numero.CurrentCell.ColumnIndex, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                       a190._chkGeneraVendita.Checked = True
                       a190._bn_ricevi.PerformClick()
+                      abilitate = {a190.Enabled, principale.Enabled}
                       Return False
                   End Function,
                   Sub(f)
@@ -651,6 +682,8 @@ Public Class OrdiniTests
                       End If
                   End Sub, impostazioni:={"//NEW_ORDINI_AbilitaVendita", "True"}, risposta:=Function(testo) If(testo.StartsWith("Si desidera generare"), DialogResult.Cancel, CType(Nothing, DialogResult?)))
         Assert.Equal(2, _messaggi.Count)
+        ' A190 and the main window take clicks again once the receipt's progress dialog is over
+        Assert.Equal({True, True}, abilitate)
         Dim riga As String = Chiamate("SP_NEW_ORDINI_SCARICHI_GEST_RIGA").Single()
         Assert.Equal("""31""", Valore(riga, "@univoco"))
         Assert.Equal(6D, CDec(Val(Valore(riga, "@qtamodificata"))))
