@@ -453,6 +453,14 @@ Public MustInherit Class Banco
         Evento(griglia, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
     End Sub
 
+    ''' <summary>A click of the mouse's left button inside a cell of the grid (row, column), as the user gives it: the grid's own down, up and click.</summary>
+    Protected Shared Sub ClicCella(ByVal griglia As DataGridView, ByVal riga As Integer, ByVal colonna As Integer)
+        Dim cella As Drawing.Rectangle = griglia.GetCellDisplayRectangle(colonna, riga, False)
+        For Each metodo As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            Evento(griglia, metodo, New MouseEventArgs(MouseButtons.Left, 1, cella.X + 5, cella.Y + 5, 0))
+        Next
+    End Sub
+
     ''' <summary>Starts stubs/DeviceStandIns (ended by Dispose) in the mode given on a free port (or the port, path or folder given), with the journal and the options given; returns its first line, once ready, which says where it listens.</summary>
     Protected Function AvviaStandInDispositivo(ByVal modo As String, ByVal giornale As String, Optional ByVal opzioni As String = "", Optional ByVal porta As String = "0") As String
         Dim exe As String = Path.Combine(Radice("stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe"), "stubs/DeviceStandIns/bin/Debug/DeviceStandIns.exe")

@@ -505,13 +505,9 @@ Public Class OrdiniTests
         NuovoOrdine(Sub(a190)
                         a190._txt_descrizione.Text = "PANE"
                         Evento(a190._txt_descrizione, "OnKeyUp", New KeyEventArgs(Keys.E))
-                        Dim lista As DataGridView = a190._dgv_ListaXDescrizione
-                        Dim cella As Drawing.Rectangle = lista.GetCellDisplayRectangle(lista.Columns("DESCRIZIONE").Index, 0, False)
-                        For Each metodo As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
-                            Evento(lista, metodo, New MouseEventArgs(MouseButtons.Left, 1, cella.X + 5, cella.Y + 5, 0))
-                        Next
+                        ClicCella(a190._dgv_ListaXDescrizione, 0, a190._dgv_ListaXDescrizione.Columns("DESCRIZIONE").Index)
                         Application.DoEvents()
-                        righe = lista.Rows.Count
+                        righe = a190._dgv_ListaXDescrizione.Rows.Count
                     End Sub, Nothing)
         Assert.Empty(_messaggi)
         Assert.Equal(0, righe)

@@ -44,6 +44,35 @@ Public Class RegistriesTests
     End Sub
 
     ''' <summary>
+    ''' Job 13, a causal edited (A211, D06 from the main window): the drawer causal found by its
+    ''' prefix and clicked in the list with the mouse shows its name and default flag; renamed, it
+    ''' is saved under its code.
+    ''' </summary>
+    <Fact>
+    Public Sub Causali_CausaleCliccataEModificata()
+        Installa()
+        AvviaServer("SP_CAUSALI_SELECT_BYPREFISSO", Tabella("CODICE|DESCRIZIONE|isDefault:bit", """CAU0000000000003"",""PRELIEVO"",true"))
+        Dim scelta As String = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A211_AnaCausali)(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, "D06", {
+            Sub(a211)
+                a211._rbCassetto.Checked = True
+                a211._txtDenominazione.Text = "prel"
+                Evento(a211._txtDenominazione, "OnKeyUp", New KeyEventArgs(Keys.L))
+                ClicCella(a211._dgv_Lista, 0, a211._dgv_Lista.Columns("DESCRIZIONE").Index)
+                scelta = a211._txtDenominazione.Text & " " & a211._chkIsDefault.Checked & " " & a211._bnInserisce.Text
+                a211._txtDenominazione.Text = "prelievo serale"
+                a211._bnInserisce.PerformClick()
+            End Sub})
+        Assert.Empty(messaggi)
+        Assert.Equal("PRELIEVO True Aggiorna", scelta)
+        Dim modifica As String = Chiamate("SP_CAUSALI_UPDATE").Single()
+        Assert.Equal("""CAU0000000000003""", Valore(modifica, "@codice"))
+        Assert.Equal("""PRELIEVO SERALE""", Valore(modifica, "@descrizione"))
+        Assert.Equal("true", Valore(modifica, "@isDefault"))
+        Assert.Equal("1", Valore(modifica, "@tipo"))
+    End Sub
+
+    ''' <summary>
     ''' Job 11, sectors (A021): the list comes from SP_SETTORI_SELECT; a new sector passes the
     ''' duplicate check and is saved under the station's keys; an empty name is refused.
     ''' </summary>
