@@ -181,4 +181,35 @@ Public Class PrintsTests
         Assert.Contains("""PageSize"":""Custom.", lavori(0))
         Assert.Contains("""pages"":3", lavori(1))
     End Sub
+    ''' <summary>
+    ''' Job 19, label system (A300, G02 from the main window): the printer is picked from the list of
+    ''' the print service's printers, then the label paper from the list of that printer's papers
+    ''' (X010, its row clicked); A300 shows both.
+    ''' </summary>
+    <Fact>
+    Public Sub Etichette_StampanteECartaSceltiDalleListe()
+        Guardian._Mod_LABELSYSTEM = True
+        ServizioDiStampa(Path.Combine(_dati, "ipp.jsonl"))
+        Installa()
+        Dim liste As New List(Of String), scelte As String = Nothing
+        Try
+            ProgrammaSulPercorso(Of A300_LabelSystem)(A010_Principale.StatiPanDin.SETTAGGI, "G02", {
+                Sub(a300) Evento(a300._lblStampanteSEL, "OnClick", EventArgs.Empty),
+                Sub(a300) Evento(a300._lblFormatoCartaSEL, "OnClick", EventArgs.Empty),
+                Sub(a300) scelte = a300._lblStampanteSEL.Text & " / " & a300._lblFormatoCartaSEL.Text},
+                Sub(f)
+                    If TypeOf f Is X010_RicercaGeneralizzata Then
+                        Dim griglia As DataGridView = CType(f, X010_RicercaGeneralizzata)._dgvRicerca
+                        Dim righe As DataGridViewRow() = griglia.Rows.Cast(Of DataGridViewRow)().ToArray()
+                        liste.Add(String.Join(",", righe.Select(Function(r) CStr(r.Cells(0).Value))))
+                        righe.First(Function(r) {"LABEL01", "Etichetta 100x50"}.Contains(CStr(r.Cells(0).Value))).Selected = True
+                        Evento(griglia, "OnClick", EventArgs.Empty)
+                    End If
+                End Sub, impostazioni:={"//LabelSystem_PrinterName", ""})
+        Finally
+            Guardian._Mod_LABELSYSTEM = False
+        End Try
+        Assert.Equal({"LABEL01", "Etichetta 100x50,A4"}, liste)
+        Assert.Equal("LABEL01 / Etichetta 100x50", scelte)
+    End Sub
 End Class
