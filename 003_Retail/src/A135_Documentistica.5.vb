@@ -111,6 +111,8 @@ Partial Public Class A135_Documentistica
 
             Dim STrans As SqlClient.SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(CNS, STrans, "SP_NEWDOCUMENTI_SELECT_CORPO_DOCUMENTI", pr, TABELLACORPO)
+            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
+            _dgv_corpo.DataSource = Nothing : _dgv_corpo.DataSource = TABELLACORPO
 
             ' Totals are recalculated only after the table has been refilled, so they match the
             ' rows just loaded.

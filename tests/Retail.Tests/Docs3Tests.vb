@@ -15,7 +15,7 @@ Public Class Docs3Tests
 
     ''' <summary>
     ''' Job 16, documents (A135, H01): 'FATTURA' lists the invoices (type 2); the invoice's row
-    ''' clicked (its customer and totals loaded) and a new number typed in it, the header is saved
+    ''' clicked (its customer, totals and body rows loaded) and a new number typed in it, the header is saved
     ''' with the row's code and date for the default merchant, and the row keeps the new number.
     ''' </summary>
     <Fact>
@@ -31,13 +31,14 @@ Public Class Docs3Tests
                     "SP_FATTURA_NOTE_DI_CREDITO_RETURN", "{""output"":{""@numOUT"":""""}}",
                     "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_STORICO", "{""output"":{""@importoTotaleDocumento"":""122.00"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoNettoDocumento"":""100.0000""," &
                         """@variazioneMerceSuTotale"":""0.0000"",""@importoLordoDocumento"":""122.00"",""@importoPagamento"":""122.00""}}",
-                    "SP_NEWDOCUMENTI_SELECT_CORPO_DOCUMENTI", "{""output"":{""@CAUSALE"":"""",""@DENCAUSALE"":""""}}",
+                    "SP_NEWDOCUMENTI_SELECT_CORPO_DOCUMENTI", Tabella("UNIVOCO:bigint|CODICE|DENOMINAZIONE|QTA:decimal(18,9)|PREZZOVENDITA:decimal(18,9)|TOTLORDO:decimal(18,9)|TOT:decimal(18,9)|SCONTO:decimal(18,9)|MAGGIORAZIONE:decimal(18,9)|ELIMINATO_LOGICO:bit",
+                        "31,""A001"",""PANE 1KG"",2,50,100,100,0,0,false").TrimEnd("}"c) & ",""output"":{""@CAUSALE"":"""",""@DENCAUSALE"":""""}}",
                     "SP_NEWDOCUMENTI_UPDATE_INTESTAZIONE_DOCUMENTO", "{""output"":{""@esito"":true}}")
         ' what the start loads (mainModule.AvvioApplicazione): the merchants
         Using esercenti As New listOfEsercenti()
             Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
         End Using
-        Dim numero As Object = Nothing
+        Dim numero As Object = Nothing, corpo As String = Nothing
         Dim messaggi As List(Of String) = Esegui(
             Sub()
                 Using a135 As New A135_Documentistica(Nothing, Nothing, 0, 0)
@@ -48,6 +49,7 @@ Public Class Docs3Tests
                     ' the click on the invoice's row, then the new number typed in its cell
                     Dim riquadro As Drawing.Rectangle = griglia.GetCellDisplayRectangle(griglia.Columns("NUMERO").Index, 0, False)
                     Chiama(a135, "_dgv_intestazioni_MouseClick", griglia, New MouseEventArgs(MouseButtons.Left, 1, riquadro.X + 3, riquadro.Y + 3, 0))
+                    corpo = String.Join(" ", From c As DataGridViewCell In a135._dgv_corpo.Rows(0).Cells Where c.Visible Select CStr(c.FormattedValue))
                     griglia.CurrentCell = griglia("NUMERO", 0)
                     Chiama(a135, "CellbeginEditIntestazioni", griglia, New DataGridViewCellCancelEventArgs(griglia.CurrentCell.ColumnIndex, 0))
                     griglia.CurrentCell.Value = 9
@@ -66,6 +68,7 @@ Public Class Docs3Tests
         Assert.Contains("""name"":""@aa"",""type"":""int"",""out"":false,""value"":2024", salvataggio)
         Assert.Contains("""name"":""@codEsercente"",""type"":""nchar(16)"",""out"":false,""value"":""E01", salvataggio)
         Assert.Equal(9, CInt(numero))
+        Assert.Equal("A001 PANE 1KG 2 50 100 100 0 0", corpo)
     End Sub
 
 End Class
