@@ -164,6 +164,39 @@ Public Class OrdiniTests
         Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
     End Sub
 
+    ''' <summary>
+    ''' Job 15, a credit note for goods a branch returned (A187_MultiAz_NoteCredito, X04 then H09):
+    ''' the return picked from its list shows its rows; the quantity reloaded typed in the second
+    ''' row is saved for that row's id.
+    ''' </summary>
+    <Fact>
+    Public Sub NotaCreditoMultiazienda_QuantitaSalvataPerLaRiga()
+        Guardian._Mod_MULTIAZIENDA = True
+        Installa()
+        AvviaServer("SP_MULTIAZ_CHECK_RESI_FOR_PERIFERICO", Tabella("CODRESO|CODCLIENTE|NUMRESO:int|DATACREAZIONE|DENOMINAZIONE", """RES0000000000004"",""CLI001"",4,""10/12/2026"",""FILIALE NORD"""),
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("FILIALE NORD SRL"),
+                    "SP_MULTIAZ_SELECT_RESI_FOR_PERIFERICO", Tabella("CODICE|DENOMINAZIONE|CODUNITA|QTARESA:decimal(18,9)|QTARICARICATA:decimal(18,9)|QTARIMANENTE:decimal(18,9)|" &
+                        "TOTQTARICARICATA:decimal(18,9)|PRZACQ:decimal(18,9)|IVA|NOTE|GIACENZA|UPDATED:bit|IDRIGA:bigint",
+                        """A001"",""PANE 1KG"",""PZ"",5,0,5,0,1.5,""4"","""",""10"",false,42", """A002"",""LATTE 1L"",""PZ"",3,0,3,0,0.9,""4"","""",""8"",false,43"),
+                    "SP_MULTIAZ_UPDATE_RESI_RICEVUTI_DA_CENTRALE", "{""output"":{""@esito"":true}}", "SP_SELECT_NEXT_ID_FOR_NOTE_DI_CREDITO", "{""output"":{""@nextId"":3}}")
+        Dim righe As String = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A187_MultiAz_NoteCredito)(A010_Principale.StatiPanDin.DOCUMENTI, "H09", {
+            Sub(nota)
+                Evento(nota._cmb_ListaResi, "OnDropDown", EventArgs.Empty)
+                nota._cmb_ListaResi.SelectedIndex = 0
+                righe = String.Join(",", From r As DataGridViewRow In nota._dgv_lista.Rows Select CStr(r.Cells("DENOMINAZIONE").Value))
+                nota._dgv_lista.CurrentCell = nota._dgv_lista("QTARICARICATA", 1)
+                nota._dgv_lista.BeginEdit(True)
+                nota._dgv_lista.EditingControl.Text = "2"
+                nota._dgv_lista.EndEdit()
+            End Sub}, impostazioni:={"//NewFormMultiAzOrdiniInterni", "True"})
+        Assert.Empty(messaggi)
+        Assert.Equal("PANE 1KG,LATTE 1L", righe)
+        Dim modifica As String = Chiamate("SP_MULTIAZ_UPDATE_RESI_RICEVUTI_DA_CENTRALE").Single()
+        Assert.Equal("43", Valore(modifica, "@idriga"))
+        Assert.Equal(2D, CDec(Val(Valore(modifica, "@qtainRicarico"))))
+    End Sub
+
     ''' <summary>The answers A190 needs for a supplier's new order (as SweepdocTests' orders test gives them), with those given.</summary>
     Private Sub AvviaOrdini(ParamArray altre As String())
         AvviaServer({"SP_NEW_ORDINI_SELECT_FORNITORI", "{""results"":[{""columns"":[""CODFORNITORE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""PANIFICIO""]]}]}",
