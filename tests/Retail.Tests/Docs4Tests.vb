@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' Issue 11, jobs 5/16 (A130, the document made from the receipt), 17 (a document sent again to the
+''' Issue 11, jobs 5/16 (A130, the document made from the receipt; A131's deferred invoice), 17 (a document sent again to the
 ''' tax agency's service from A214) and 19 (A213, the merchants), each opened by its route as the
 ''' program opens it, against stubs/SqlServerStandIn on a data folder of the test's own.
 ''' </summary>
@@ -141,13 +141,6 @@ Public Class Docs4Tests
     <Fact>
     Public Sub DocumentoDalConto_FatturaElettronicaRegistrata()
         Installa()
-        Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
-        Dim colonne As List(Of String) = esercente("results")(0)("columns").Select(Function(c) CStr(c)).ToList()
-        esercente("results")(0)("rows")(0)(colonne.IndexOf("FE_PATH_XML_FILE")) = _dati & Path.DirectorySeparatorChar
-        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_INDIRIZZO")) = "VIA ROMA"
-        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_COMUNE")) = "ROMA"
-        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_CAP")) = "00100"
-        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_PROV")) = "RM"
         ' the bill of customer CLI001: 2 x 12.20 of coffee beans
         ScriviRisposte("SP_LEGGI_CONTO", "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
                         """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[[1,""A001"",""10"",""1" & "CAFFE IN GRANI".PadLeft(34, "0"c) & """,false,2,12.20,0,false,null,null,null,1,""L1"",false,0,null,null,null]]}]," &
@@ -155,7 +148,7 @@ Public Class Docs4Tests
                        "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
                        "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
         Stampante()
-        ScriviRisposte("SP_ESERCENTE_CARICADATI", esercente.ToString(),
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", EsercenteConSede(),
                     "SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}",
                     "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
                     "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
@@ -209,6 +202,66 @@ Public Class Docs4Tests
         Assert.Contains("<Denominazione>ROSSI E FIGLI SPA</Denominazione>", xml)
         Assert.Contains("<Numero>/A8</Numero>", xml)
         Assert.Contains("<ImportoTotaleDocumento>24.40</ImportoTotaleDocumento>", xml)
+    End Sub
+
+    ''' <summary>The default merchant E01 (SweepdocTests) with its seat in Rome, its electronic files written to the data folder.</summary>
+    Private Function EsercenteConSede() As String
+        Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
+        Dim colonne As List(Of String) = esercente("results")(0)("columns").Select(Function(c) CStr(c)).ToList()
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("FE_PATH_XML_FILE")) = _dati & Path.DirectorySeparatorChar
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_INDIRIZZO")) = "VIA ROMA"
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_COMUNE")) = "ROMA"
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_CAP")) = "00100"
+        esercente("results")(0)("rows")(0)(colonne.IndexOf("DA_PROV")) = "RM"
+        Return esercente.ToString()
+    End Function
+
+    ''' <summary>
+    ''' Job 16, deferred invoicing (A131, X04 then H03): the customer with delivery notes in the
+    ''' period, clicked in its list with the mouse, is read by its code and shows its delivery note
+    ''' with the total; 'Registra' makes the invoice of that note for the customer.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneDifferita_FatturaDelDdtDelCliente()
+        Installa()
+        AvviaServer("SP_ESERCENTE_CARICADATI", EsercenteConSede(),
+                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%"""),
+                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                    "SP_NEW_FT_DIFFERITA_SELECT_CLIENTI", Tabella("FATTAUTOMATICA:bit|DENOMINAZIONE|PIVA|COMUNE|CFISC|DOCESCLUSI:int|CODCLIENTE", "false,""ROSSI E FIGLI SPA"",""09876543210"",""MILANO"","""",0,""CLI001"""),
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
+                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                    "SP_NEW_FT_DIFFERITA_SELECT_DOC_FOR_CLIENTE", Tabella("NUMERO|DATA|ESCLUSO:bit|CODICE", """12"",""02/12/2026"",false,""DDT0000000000012"""),
+                    "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO", Tabella("ALIQUOTAIVA|NATURA_IVA|IMPONIBILEIMPORTO|IMPOSTA|ARROTONDAMENTO|ESIGIBILITA|RIF_NORMATIVO", """22.00"","""",""20.00"",""4.40"",""0.00"",""I"",""""").TrimEnd("}"c) &
+                        ",""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}",
+                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA|NUMERODDT|DATADDT",
+                        """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""",""12"",""2026-12-02"""),
+                    "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
+                    "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
+                    "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
+                    "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
+                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
+                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
+                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}")
+        Dim ddt As String = Nothing, totale As String = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A131_FatturazioneDifferita)(A010_Principale.StatiPanDin.DOCUMENTI, "H03", {
+            Sub(a131)
+                ClicCella(a131._dgv_Clienti, 0, a131._dgv_Clienti.Columns("DENOMINAZIONE").Index)
+                ddt = String.Join(" ", From r As DataGridViewRow In a131._dgv_DDT.Rows Select CStr(r.Cells("NUMERO").Value) & " " & CStr(r.Cells("DATA").Value))
+                totale = a131._txtTotaleFattura.Text
+                a131._bnRegistra.PerformClick()
+            End Sub})
+        Assert.Equal({Localizzazione._DG("00270512"), "Fattura Elettronica generata correttamente," & vbCrLf & "il file XML sarà inviato come pianificato."}, messaggi)
+        Assert.Equal("""CLI001""", Valore(Chiamate("SP_SELECT_FULL_CLIENTE_FROM_CODICE").Last(), "@code"))
+        Assert.Equal("12 02/12/2026", ddt)
+        Assert.Equal("24,40", totale)
+        Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
+        Assert.Equal("8", Valore(fattura, "@numero"))
+        Assert.Equal("E01", Valore(fattura, "@codEsercente").Trim(""""c, " "c))
+        Dim ddtFatturato As String = Chiamate("SP_UPDATE_DDT_EMESSI_FROM_CODFATTURA").Single()
+        Assert.Equal("""DOC0000000000088""", Valore(ddtFatturato, "@codFattura"))
+        Assert.Equal("CLI001", Valore(ddtFatturato, "@codcliente").Trim(""""c, " "c))
     End Sub
 
 End Class
