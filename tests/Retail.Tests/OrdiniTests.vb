@@ -164,6 +164,39 @@ Public Class OrdiniTests
         Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
     End Sub
 
+    ''' <summary>
+    ''' Job 15, a credit note for goods a branch returned (A187_MultiAz_NoteCredito, X04 then H09):
+    ''' the return picked from its list shows its rows; the quantity reloaded typed in the second
+    ''' row is saved for that row's id.
+    ''' </summary>
+    <Fact>
+    Public Sub NotaCreditoMultiazienda_QuantitaSalvataPerLaRiga()
+        Guardian._Mod_MULTIAZIENDA = True
+        Installa()
+        AvviaServer("SP_MULTIAZ_CHECK_RESI_FOR_PERIFERICO", Tabella("CODRESO|CODCLIENTE|NUMRESO:int|DATACREAZIONE|DENOMINAZIONE", """RES0000000000004"",""CLI001"",4,""10/12/2026"",""FILIALE NORD"""),
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("FILIALE NORD SRL"),
+                    "SP_MULTIAZ_SELECT_RESI_FOR_PERIFERICO", Tabella("CODICE|DENOMINAZIONE|CODUNITA|QTARESA:decimal(18,9)|QTARICARICATA:decimal(18,9)|QTARIMANENTE:decimal(18,9)|" &
+                        "TOTQTARICARICATA:decimal(18,9)|PRZACQ:decimal(18,9)|IVA|NOTE|GIACENZA|UPDATED:bit|IDRIGA:bigint",
+                        """A001"",""PANE 1KG"",""PZ"",5,0,5,0,1.5,""4"","""",""10"",false,42", """A002"",""LATTE 1L"",""PZ"",3,0,3,0,0.9,""4"","""",""8"",false,43"),
+                    "SP_MULTIAZ_UPDATE_RESI_RICEVUTI_DA_CENTRALE", "{""output"":{""@esito"":true}}", "SP_SELECT_NEXT_ID_FOR_NOTE_DI_CREDITO", "{""output"":{""@nextId"":3}}")
+        Dim righe As String = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A187_MultiAz_NoteCredito)(A010_Principale.StatiPanDin.DOCUMENTI, "H09", {
+            Sub(nota)
+                Evento(nota._cmb_ListaResi, "OnDropDown", EventArgs.Empty)
+                nota._cmb_ListaResi.SelectedIndex = 0
+                righe = String.Join(",", From r As DataGridViewRow In nota._dgv_lista.Rows Select CStr(r.Cells("DENOMINAZIONE").Value))
+                nota._dgv_lista.CurrentCell = nota._dgv_lista("QTARICARICATA", 1)
+                nota._dgv_lista.BeginEdit(True)
+                nota._dgv_lista.EditingControl.Text = "2"
+                nota._dgv_lista.EndEdit()
+            End Sub}, impostazioni:={"//NewFormMultiAzOrdiniInterni", "True"})
+        Assert.Empty(messaggi)
+        Assert.Equal("PANE 1KG,LATTE 1L", righe)
+        Dim modifica As String = Chiamate("SP_MULTIAZ_UPDATE_RESI_RICEVUTI_DA_CENTRALE").Single()
+        Assert.Equal("43", Valore(modifica, "@idriga"))
+        Assert.Equal(2D, CDec(Val(Valore(modifica, "@qtainRicarico"))))
+    End Sub
+
     ''' <summary>The answers A190 needs for a supplier's new order (as SweepdocTests' orders test gives them), with those given.</summary>
     Private Sub AvviaOrdini(ParamArray altre As String())
         AvviaServer({"SP_NEW_ORDINI_SELECT_FORNITORI", "{""results"":[{""columns"":[""CODFORNITORE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""PANIFICIO""]]}]}",
@@ -492,6 +525,31 @@ Public Class OrdiniTests
     End Sub
 
     ''' <summary>
+    ''' Job 15, a product found by its name in A190's search on the new order: its row clicked
+    ''' with the mouse (the grid's own down, up and click) adds it to the order at its price and
+    ''' empties the list.
+    ''' </summary>
+    <Fact>
+    Public Sub RicercaPerNome_RigaCliccataAggiunta()
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_PRODOTTO_BYPREFISSO", "{""results"":[{""columns"":[""CODICE"",""CODICEFORNITORE"",""NOMEFORNITORE"",""PREZZO:decimal(18,9)"",""DESCRIZIONE"",""GIACENZA"",""ORDGENERALE"",""VANTAGGIOSO:int""]," &
+                        """rows"":[[""A001"",""B77"",""PANIFICIO"",1.5,""PANE 1KG"",""4"",""0"",0]]}]}",
+                    "SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE", "{""output"":{""@idriga"":8,""@prezzoVendita"":0,""@qtaGiaPresente"":0,""@isPresent"":0,""@scontoAssoluto"":0,""@scontoPerc"":0,""@prezzoAcq"":1.5}}")
+        Dim righe As Integer = -1
+        NuovoOrdine(Sub(a190)
+                        a190._txt_descrizione.Text = "PANE"
+                        Evento(a190._txt_descrizione, "OnKeyUp", New KeyEventArgs(Keys.E))
+                        ClicCella(a190._dgv_ListaXDescrizione, 0, a190._dgv_ListaXDescrizione.Columns("DESCRIZIONE").Index)
+                        Application.DoEvents()
+                        righe = a190._dgv_ListaXDescrizione.Rows.Count
+                    End Sub, Nothing)
+        Assert.Empty(_messaggi)
+        Assert.Equal(0, righe)
+        Dim riga As String = Chiamate("SP_NEW_ORDINI_INSERT_PRODOTTO_IN_ORDINE").Single()
+        Assert.Equal("""A001""", Valore(riga, "@codiceProdotto"))
+        Assert.Equal("1.500000000", Valore(riga, "@prezzo"))
+    End Sub
+
+    ''' <summary>
     ''' Job 15, the Easy check of an order's arrival (A198, from A190's Easy button, shown for an
     ''' order on its way, clicked in A190's order list): its containers (A203, from A198's containers button) register the box typed with
     ''' its quantities; the barcode then scanned in automatic mode adds 1 to its order line's
@@ -589,7 +647,7 @@ Public Class OrdiniTests
     ''' receive button with "generate sale" ticked): the order is received, the customer of the
     ''' order chosen loads its lines, all ticked take their arrived quantities, and the unload rings
     ''' them up on the main window's receipt for that customer, prints it and closes each order line
-    ''' with the receipt's code.
+    ''' with the receipt's code; A190 and the main window take clicks again.
     ''' </summary>
     <Fact>
     Public Sub ScaricoInVendita_ScontrinoERigheChiuse()
@@ -631,6 +689,7 @@ Public Class OrdiniTests
                        "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,"""",1,""100000000000000000000PANE 1KG"",1.50,6,9.00,10,0,false").TrimEnd("}"c) &
                        ",""output"":{""@ultimoScontrinoSet"":true}}")
         Stampante()
+        Dim abilitate As Boolean() = Nothing
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
                       Dim a190 As A190_New_Ordini = Schermo(Of A190_New_Ordini)()
@@ -640,6 +699,7 @@ Public Class OrdiniTests
                       Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_numero, New DataGridViewCellMouseEventArgs(a190._dgv_numero.CurrentCell.ColumnIndex, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                       a190._chkGeneraVendita.Checked = True
                       a190._bn_ricevi.PerformClick()
+                      abilitate = {a190.Enabled, principale.Enabled}
                       Return False
                   End Function,
                   Sub(f)
@@ -651,6 +711,8 @@ Public Class OrdiniTests
                       End If
                   End Sub, impostazioni:={"//NEW_ORDINI_AbilitaVendita", "True"}, risposta:=Function(testo) If(testo.StartsWith("Si desidera generare"), DialogResult.Cancel, CType(Nothing, DialogResult?)))
         Assert.Equal(2, _messaggi.Count)
+        ' A190 and the main window take clicks again once the receipt's progress dialog is over
+        Assert.Equal({True, True}, abilitate)
         Dim riga As String = Chiamate("SP_NEW_ORDINI_SCARICHI_GEST_RIGA").Single()
         Assert.Equal("""31""", Valore(riga, "@univoco"))
         Assert.Equal(6D, CDec(Val(Valore(riga, "@qtamodificata"))))
