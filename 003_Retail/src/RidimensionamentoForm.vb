@@ -42,7 +42,12 @@ Public Class RidimensionamentoForm
         _N_initWidth = If(formMinWidth > 0, formMinWidth, ref_formparam.Width)
         _N_initHeight = If(formMinHeight > 0, formMinHeight, ref_formparam.Height)
 
-        MemorizzaControlli(_form)
+        Dim proprio As SizeF = FattoreCarattere(_form)
+        If Not proprio.IsEmpty AndAlso proprio <> New SizeF(1, 1) AndAlso formMinWidth > 0 AndAlso formMinHeight > 0 Then
+            ' a form its caller has sized already (moving its anchored controls) goes back to the size Mono's scaling gave it
+            _form.ClientSize = New Size(CInt((_N_initWidth - 2 * _borderFrameWidth) * proprio.Width), CInt((_N_initHeight - _titleBarHeight - 2 * _borderFrameHeight) * proprio.Height))
+        End If
+        MemorizzaControlli(_form, If(proprio.IsEmpty, New SizeF(1, 1), proprio))
 
         ' la form segue il rapporto tra lo schermo corrente e quello per cui è stata disegnata
         Dim schermo As Rectangle = Screen.PrimaryScreen.Bounds
@@ -95,12 +100,34 @@ Public Class RidimensionamentoForm
         _form.ResumeLayout()
     End Sub
 
-    Private Sub MemorizzaControlli(ByVal contenitore As Control)
+    ' The designers drew every form for a font of 6x13 (their AutoScaleDimensions); under Mono the default font
+    ' measures 7x14, so AutoScaleMode.Font has already scaled each form and user control by 7/6 x 14/13: its own
+    ' size and its controls (a nested form or user control is only moved, its size stays as its parent gave it).
+    ' The bounds kept here are the designer's again.
+    Private Sub MemorizzaControlli(ByVal contenitore As Control, ByVal fattore As SizeF)
         For Each controllo As Control In contenitore.Controls
-            _iniziali(controllo) = New KeyValuePair(Of Rectangle, Single)(controllo.Bounds, controllo.Font.Size)
-            MemorizzaControlli(controllo)
+            Dim b As Rectangle = controllo.Bounds
+            Dim proprio As SizeF = FattoreCarattere(controllo)
+            Dim dimensione As SizeF = If(proprio.IsEmpty, fattore, New SizeF(1, 1))
+            _iniziali(controllo) = New KeyValuePair(Of Rectangle, Single)(New Rectangle(CInt(b.X / fattore.Width), CInt(b.Y / fattore.Height), _
+                CInt(b.Width / dimensione.Width), CInt(b.Height / dimensione.Height)), controllo.Font.Size)
+            MemorizzaControlli(controllo, If(proprio.IsEmpty, fattore, proprio))
         Next
     End Sub
+
+    ''' <summary>
+    ''' The scaling that AutoScaleMode.Font gave the controls of a form or user control with a scaling of its own
+    ''' (Empty for any other control), whose scaling is then switched off: it would scale them once more each
+    ''' time SCALAFORM sets their fonts.
+    ''' </summary>
+    Private Shared Function FattoreCarattere(ByVal controllo As Control) As SizeF
+        Dim contenitore As ContainerControl = TryCast(controllo, ContainerControl)
+        If IsNothing(contenitore) OrElse contenitore.AutoScaleMode = AutoScaleMode.Inherit Then Return SizeF.Empty
+        Dim fattore As New SizeF(1, 1)
+        If contenitore.AutoScaleMode = AutoScaleMode.Font Then fattore = New SizeF(contenitore.AutoScaleDimensions.Width / 6, contenitore.AutoScaleDimensions.Height / 13)
+        contenitore.AutoScaleMode = AutoScaleMode.None
+        Return fattore
+    End Function
 
     Private Sub form_Resize(ByVal sender As Object, ByVal e As EventArgs)
         If TypeOf _form Is Form AndAlso CType(_form, Form).WindowState = FormWindowState.Minimized Then Exit Sub

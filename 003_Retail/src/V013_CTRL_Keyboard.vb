@@ -25,6 +25,7 @@ Public Class V013_CTRL_Keyboard
 
     Public Sub New()
         InitializeComponent()
+        Me.SuspendLayout()
         For r As Integer = 0 To _righe.Length - 1
             For Each testo As String In _righe(r).Split(" "c)
                 Dim tasto As New Button
@@ -39,6 +40,7 @@ Public Class V013_CTRL_Keyboard
                 Me.Controls.Add(tasto)
             Next
         Next
+        Me.ResumeLayout(False)
         DisponiTasti()
     End Sub
 
@@ -55,7 +57,9 @@ Public Class V013_CTRL_Keyboard
         Next
     End Sub
 
-    Private Sub Me_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
+    ' On each layout, not only on Resize: the keys follow the keyboard's size also after their own
+    ' bounds were set from outside (the form's RidimensionamentoForm sets them after the keyboard's).
+    Private Sub Me_Layout(ByVal sender As Object, ByVal e As LayoutEventArgs) Handles Me.Layout
         If Me.Controls.Count > 0 Then DisponiTasti()
     End Sub
 

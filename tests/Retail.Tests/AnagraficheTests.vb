@@ -277,7 +277,7 @@ Public Class AnagraficheTests
     End Function
 
     ''' <summary>The columns of PROMOZIONI (sys.columns: name, type id) that Queen reads for A048.</summary>
-    Private Shared ReadOnly ColonnePromozioni As String = "{""results"":[{""columns"":[""name:nvarchar(128)"",""system_type_id:tinyint""],""rows"":[" &
+    Friend Shared ReadOnly ColonnePromozioni As String = "{""results"":[{""columns"":[""name:nvarchar(128)"",""system_type_id:tinyint""],""rows"":[" &
         String.Join(",", {"DENOMINAZIONE:231", "NOTE:231", "CODENTITATIPO:231", "TIPO:56", "VALORE1:106", "VALORE2:106", "ATTIVA:104", "SEMPRE:104", "RISERVATA:104", "DAL:61", "AL:61"}.
             Select(Function(c) "[""" & c.Split(":"c)(0) & """," & c.Split(":"c)(1) & "]")) & "]}]}"
 

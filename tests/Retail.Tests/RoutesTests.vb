@@ -157,4 +157,90 @@ Public Class RoutesTests
         Dim attesi As List(Of String) = percorsi.Select(Function(p) CStr(p(1)) & " " & CStr(p(2))).ToList()
         Assert.True(attesi.SequenceEqual(esito), "routes:" & vbLf & String.Join(vbLf, tutto))
     End Sub
+
+    ''' <summary>
+    ''' Issue 23: the windows come out at the size their RidimensionamentoForm gives them, with the
+    ''' buttons inside. The main window (its keys not covered by the sale panels, the receipt within
+    ''' the screen) and the login; A030, A048, A090 and A091 from their routes; from A048 its discount
+    ''' keypad V006 and A049, from A049 its search X010; A184 from the take-away key (X08), its keyboard
+    ''' V014 and time selector V021 from its labels; B026 from the menu key's long press (X09). Each is
+    ''' checked at its size on this 1280x1024 screen and at its size on a 1024x768 one (the size its
+    ''' resizer gives it there, whose controls it follows), then closed.
+    ''' </summary>
+    <Fact>
+    Public Sub Finestre_IPulsantiStannoDentro()
+        Dim A = A010_Principale.StatiPanDin.ANAGRAFICHE, B = A010_Principale.StatiPanDin.ARTICOLI, I = A010_Principale.StatiPanDin.STAMPE
+        Dim aperture As Action(Of A010_Principale)() = {
+            Sub(p) Chiama(p, "_pbp_X08_Click", p, EventArgs.Empty), Sub(p) Chiama(p, "_pbp_X09_ClickPlus", p._pbp_X09, EventArgs.Empty, True),
+            Sub(p) Percorso(p, B, "B01"), Sub(p) Percorso(p, A, "A11"), Sub(p) Percorso(p, I, "I01"), Sub(p) Percorso(p, I, "I02")}
+        ' what a window opens from its own controls before it is closed
+        Dim dentro As New Dictionary(Of String, String()) From {{"A048_Promozioni", {"_lblValore", "_btnPromozioniRiservate"}}, {"A049_PromozioniRiservate", {"_lblPROMOZIONE"}},
+                                                                {"A184_GestioneAsporto", {"_lblNomePrenotazione", "_lblOrario"}}}
+        Dim fuori As New List(Of String), viste As New List(Of String), prossima As Integer = 0
+        Installa()
+        AvviaServer("SELECT.columns", AnagraficheTests.ColonnePromozioni, "PROMOZIONI_SELECT_FULL", Tabella("ID|DENOMINAZIONE", """PRO     7"",""SCONTO CAFFE"""),
+                    "SP_PORTATE_SELECT_FULL", Tabella("ID|DENOMINAZIONE|ORDINE:int"))
+        Dim messaggi As List(Of String) = Programma(Function(principale, n)
+                      If Application.OpenForms.Cast(Of Form)().Any(Function(s) s.Visible AndAlso Not TypeOf s Is A010_Principale) Then Return True
+                      fuori.AddRange(PulsantiFuori(principale))
+                      If prossima = aperture.Length Then Return False
+                      aperture(prossima)(principale)
+                      prossima += 1
+                      Return True
+                  End Function,
+                  altre:=Sub(f)
+                             If TypeOf f Is A003_SplashScreen Then Exit Sub
+                             viste.Add(f.GetType().Name)
+                             fuori.AddRange(PulsantiFuori(f))
+                             For Each nome As String In If(dentro.ContainsKey(f.GetType().Name), dentro(f.GetType().Name), {})
+                                 Evento(f.Controls.Find(nome, True)(0), "OnClick", EventArgs.Empty)
+                             Next
+                             f.Close()
+                             Dim esci As Control = {"_bnEsci", "_bn_esci", "_btnChiudi", "_bnAnnulla"}.SelectMany(Function(k) f.Controls.Find(k, True)).FirstOrDefault()
+                             If f.Visible AndAlso esci IsNot Nothing Then Evento(esci, "OnClick", EventArgs.Empty)
+                         End Sub,
+                  password:=Function()
+                                fuori.AddRange(PulsantiFuori(Schermo(Of A005_LogForm)()))
+                                Return "1234"
+                            End Function, impostazioni:={"//PROMOZIONI_State", "True"})
+        Assert.Equal({"A184_GestioneAsporto", "V014_CommonKeyboard", "V021_CommonTimeSelector2", "B026_MenuAnagrafica", "A030_ArticoliAnagrafica", "A048_Promozioni",
+                      "V006_CommonKeypad", "A049_PromozioniRiservate", "X010_RicercaGeneralizzata", "A090_StampeAnagrafiche", "A091_StampeStatistiche"}, viste.ToArray())
+        Assert.Empty(messaggi)
+        Assert.True(fuori.Count = 0, String.Join(vbLf, fuori))
+    End Sub
+
+    ''' <summary>
+    ''' The window's visible buttons (Button, and the PictureBoxPlus keys) that lie outside their
+    ''' container's client area (or their container outside its own, up to the window) or under a
+    ''' control in front of their container, at the window's size and at its size on a 1024x768 screen.
+    ''' </summary>
+    Private Shared Function PulsantiFuori(ByVal finestra As Form) As List(Of String)
+        Dim esito As New List(Of String), schermo As Drawing.Rectangle = Screen.PrimaryScreen.Bounds
+        Dim stato As FormWindowState = finestra.WindowState, dimensione As Drawing.Size = finestra.Size
+        For Each misura As Drawing.Size In {dimensione, New Drawing.Size(dimensione.Width * 1024 \ schermo.Width, dimensione.Height * 768 \ schermo.Height)}
+            finestra.WindowState = FormWindowState.Normal
+            finestra.Size = misura
+            Dim pulsanti As New List(Of Control), contenitori As New Stack(Of Control)({finestra})
+            Do While contenitori.Count > 0
+                For Each c As Control In contenitori.Pop().Controls
+                    If Not c.Visible Then Continue For
+                    contenitori.Push(c)
+                    If TypeOf c Is Button OrElse TypeOf c Is PictureBoxPlus Then pulsanti.Add(c)
+                Next
+            Loop
+            For Each pulsante As Control In pulsanti
+                Dim c As Control = pulsante
+                Do Until c.Parent Is finestra OrElse Not c.Parent.ClientRectangle.Contains(c.Bounds)
+                    c = c.Parent
+                Loop
+                Dim area As New Drawing.Rectangle(finestra.PointToClient(pulsante.Parent.PointToScreen(pulsante.Location)), pulsante.Size)
+                If Not c.Parent.ClientRectangle.Contains(c.Bounds) OrElse finestra.Controls.Cast(Of Control)().TakeWhile(Function(x) x IsNot c).Any(Function(x) x.Visible AndAlso x.Bounds.IntersectsWith(area)) Then
+                    esito.Add(finestra.GetType().Name & " " & finestra.ClientSize.ToString() & ": " & pulsante.Name & " " & area.ToString() & " in " & c.Parent.Name & " " & c.Parent.ClientSize.ToString())
+                End If
+            Next
+        Next
+        finestra.Size = dimensione
+        finestra.WindowState = stato
+        Return esito
+    End Function
 End Class
