@@ -217,6 +217,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             par(1) = GestioneDB.GetPar__IN("@keyaz", AppParameters.Azienda, SqlDbType.NChar, 3)
             par(2) = GestioneDB.GetPar__IN("@tipo", _tipoOrdine, SqlDbType.TinyInt)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE", par, TABELLARIGHE)
+            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
+            _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))

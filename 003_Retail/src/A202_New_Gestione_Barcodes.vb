@@ -937,6 +937,8 @@ Public Class A202_New_Gestione_Barcodes
             parArray(0) = GestioneDB.GetPar__IN("@codProdotto", _codiceProdotto, SqlDbType.NChar, 16)
 
             Call GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_NEW_BARCODES_SELECT_EAN_ASSOCIATI", parArray, TABELLAEAN)
+            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
+            _dgvBarcodes.DataSource = Nothing : _dgvBarcodes.DataSource = TABELLAEAN
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))

@@ -248,6 +248,8 @@ Partial Public Class A207_ResoFornitore
             End If
             pars(2) = GestioneDB.GetPar__IN("@TUTTIGLIANNI", Me._VisualizzaOrdiniAnnoCorrente, SqlDbType.TinyInt)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_RESI_FORNITORE_SELECT_LISTA_ORDINE", pars, Me.TABELLARIFORDINE)
+            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
+            Me._dgv_RifOrdine.DataSource = Nothing : Me._dgv_RifOrdine.DataSource = Me.TABELLARIFORDINE
 
             Me._dgv_RifOrdine.ClearSelection()
 

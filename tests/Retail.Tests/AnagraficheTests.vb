@@ -435,14 +435,16 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
-    ''' Job 13, shifts (A063, D04): a shift the procedure refuses (its message) moves no counter;
+    ''' Job 13, shifts (A063, D04): the stored shifts are listed; a shift the procedure refuses (its message) moves no counter;
     ''' accepted, it is inserted upper-cased and trimmed with its hours, the next progressive number
     ''' and price list L1, and the counter moved on.
     ''' </summary>
     <Fact>
     Public Sub Turni_NuovoTurnoInserito()
+        Dim turno As String = Nothing
         Dim messaggi As String() = Percorso(Of A063_Turni)(A010_Principale.StatiPanDin.ANAGRAFICHESECONDARIE, "D04",
             Sub(a063)
+                turno = CStr(a063._dgvTurni("DENOMINAZIONE", 0).Value)
                 a063._txtDenominazione.Text = " serale "
                 a063._dtp_OraInizio.Value = Today.AddHours(18)
                 a063._dtp_OraFine.Value = Today.AddHours(23).AddMinutes(30).AddSeconds(40)
@@ -451,8 +453,10 @@ Public Class AnagraficheTests
                 a063._bn_Inserisci.PerformClick()
             End Sub,
             {"SP_SELECT_PROGID_TURNI", "{""output"":{""@progid"":6}}",
+             "SP_NEW_TURNI_SELECT", Tabella("CODTURNO|DENOMINAZIONE|INIZIO:datetime|FINE:datetime|PREDEFINITO:bit|LISTINO", """5"",""MATTINO"",""1900-01-01 08:00:00"",""1900-01-01 13:00:00"",true,""LISTINO 1"""),
              "SP_NEW_TURNI_INSERT_RIGA", "{""output"":{""@msg"":""Orari sovrapposti a un altro turno.""}}"})
         Assert.Equal({"Orari sovrapposti a un altro turno."}, messaggi)
+        Assert.Equal("MATTINO", turno)
         Dim inserimento As String = Chiamate("SP_NEW_TURNI_INSERT_RIGA").Last()
         Assert.Equal("""SERALE""", Valore(inserimento, "@denominazione"))
         Assert.Equal("""" & Today.ToString("yyyy-MM-dd") & " 18:00:00.000""", Valore(inserimento, "@inizio"))

@@ -552,7 +552,7 @@ Public Class OrdiniTests
     ''' <summary>
     ''' Job 15, the Easy check of an order's arrival (A198, from A190's Easy button, shown for an
     ''' order on its way, clicked in A190's order list): its containers (A203, from A198's containers button) register the box typed with
-    ''' its quantities; the barcode then scanned in automatic mode adds 1 to its order line's
+    ''' its quantities and list the articles passed into it; the barcode then scanned in automatic mode adds 1 to its order line's
     ''' arrived quantity and to the box, and the line is found again in the reloaded grid.
     ''' </summary>
     <Fact>
@@ -561,12 +561,12 @@ Public Class OrdiniTests
                     "SP_NEW_ORDINI_SELECT_NUMERO_ORDINE_BY_FORNITORE", "{""results"":[{""columns"":[""CODORDINE"",""CODFORNITORE"",""NUMEROORDINE:int""],""rows"":[[""ORD0000000000011"",""F002"",11]]}]}",
                     "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE_FOR_EASY_CONTROL", "{""results"":[{""columns"":[""id:bigint"",""codProdottoFornitore"",""descrizione"",""qtaRic:decimal(18,9)"",""qtaArr:decimal(18,9)"",""differenza:decimal(18,9)"",""modificato:bit""]," &
                         """rows"":[[7,""B77"",""PANE 1KG"",6,1,-5,true]]}],""output"":{""@totaleOrdine"":9,""@totaleRighe"":1,""@denFornitore"":""PANIFICIO"",""@codClienteOUT"":"""",""@denCliente"":"""",""@totaleKG"":0,""@totaleOrdineVendita"":0}}",
-                    "SP_NEW_ORDINI_SELECT_CONTENITORE", "{""output"":{""@qtaArt"":10,""@qtaConf"":2,""@qtaArtSum"":10,""@qtaConfSum"":2}}",
+                    "SP_NEW_ORDINI_SELECT_CONTENITORE", "{""results"":[{""columns"":[""CODFORN"",""DESCRIZIONE"",""QTA:decimal(18,9)"",""QTARICHIESTA:decimal(18,9)""],""rows"":[[""B77"",""PANE 1KG"",1,6]]}],""output"":{""@qtaArt"":10,""@qtaConf"":2,""@qtaArtSum"":10,""@qtaConfSum"":2}}",
                     "SP_NEW_ORDINI_SELECT_SIT_CONTENITORE", "{""output"":{""@msg"":"""",""@qtaTOT"":0,""@qtaConfTOT"":0,""@tipo"":0}}",
                     "SP_NEW_ORDINI_SELECT_PRODOTTO_FOR_EASY_CONTROL", "{""output"":{""@idResult"":7,""@qtainConf"":1}}",
                     "SP_NEW_ORDINI_UPDATE_RIGA_ORDINE_FOR_EASY_CONTROL", "{""output"":{""@qtamodificataOUT"":1,""@msg"":"""",""@totaleOrdine"":9,""@totaleRighe"":1,""@conf"":0,""@kg"":0,""@totaleKG"":0,""@totaleOrdineVendita"":0}}",
                     "SP_NEW_ORDINI_UPDATE_RIGA_ORDINE_GEST_CONTENITORI", "{""output"":{""@msg"":"""",""@qtamodificataOUT"":1,""@codProdotto"":""A001""}}")
-        Dim riga As Integer = -1
+        Dim riga As Integer = -1, passata As String = Nothing
         NuovoOrdine(Sub(a190)
                         a190._dgv_numero.CurrentCell = a190._dgv_numero.Rows(0).Cells("NUMEROORDINE")
                         Chiama(a190, "_dgv_griglie_CellMouseUp", a190._dgv_numero, New DataGridViewCellMouseEventArgs(a190._dgv_numero.CurrentCell.ColumnIndex, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
@@ -586,6 +586,7 @@ Public Class OrdiniTests
                             a203._txt_qtArt.Text = "10"
                             a203._txt_qtaConf.Text = "2"
                             a203._bnInserisci.PerformClick()
+                            passata = CStr(a203._dgw_Articoli_Passati("DESCRIZIONE", 0).Value)
                         End If
                     End Sub)
         Assert.Empty(_messaggi)
@@ -601,12 +602,13 @@ Public Class OrdiniTests
         Assert.Equal("""SC01""", Valore(contenitore, "@codContenitore"))
         Assert.Equal("7", Valore(contenitore, "@idRiga"))
         Assert.Equal(0, riga)
+        Assert.Equal("PANE 1KG", passata)
     End Sub
 
     ''' <summary>
     ''' Job 15, old orders (A200, from A190's old-orders button, shown with its setting on): the
-    ''' old order in preparation clicked is imported as a new order for its supplier, its lines
-    ''' staged and brought in, in one committed transaction.
+    ''' old order in preparation clicked shows its lines and is imported as a new order for its
+    ''' supplier, its lines staged and brought in, in one committed transaction.
     ''' </summary>
     <Fact>
     Public Sub OrdiniVecchi_Importazione()
@@ -614,6 +616,7 @@ Public Class OrdiniTests
                         """rows"":[[5,""PANIFICIO"",""2026-12-01 10:30:00"",""OLD0000000000005"",""F002""]]}]}",
                     "SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE", "{""results"":[{""columns"":[""CODFORNITORE"",""DENOMINAZIONE"",""QUANTITA:decimal(18,9)"",""UNITA"",""DENCLIENTE"",""CLIENTE"",""CODARTICOLO""]," &
                         """rows"":[[""B77"",""PANE 1KG"",6,""PZ"","""","""",""A001""]]}]}")
+        Dim articolo As String = Nothing
         NuovoOrdine(Sub(a190) a190._btn_ordini_old.PerformClick(),
                     Sub(f)
                         If TypeOf f Is A200_New_Ordini_OrdiniOld Then
@@ -621,11 +624,13 @@ Public Class OrdiniTests
                             a200._bn_Compilazione.PerformClick()
                             a200._dgv_Lista.CurrentCell = a200._dgv_Lista.Rows(0).Cells("NUMEROORDINE")
                             Chiama(a200, "_dgv_Lista_CellMouseUp", a200._dgv_Lista, New DataGridViewCellMouseEventArgs(0, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                            articolo = CStr(a200._dgv_righe("DENOMINAZIONE", 0).Value)
                             a200._bn_importOrdine.PerformClick()
                             a200._bnEsci.PerformClick()
                         End If
                     End Sub, impostazioni:={"//NEW_ORDINI_I_Ordini_Old_visible", "SI"})
         Assert.Equal({"Importazione Ordine Effettuata!"}, _messaggi.ToArray())
+        Assert.Equal("PANE 1KG", articolo)
         Assert.Equal("""OLD0000000000005""", Valore(Chiamate("SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE").Last(), "@codOrdine"))
         Dim ordine As String = Chiamate("SP_NEW_ORDINI_INSERT_ORDINE").Last()
         Assert.Equal("""F002""", Valore(ordine, "@codFornitore"))

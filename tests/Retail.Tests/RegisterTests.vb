@@ -134,7 +134,7 @@ Public Class RegisterTests
         AvviaServer("SP_STORICO_INVENTARI_GENERA_INVENTARIO", "{""output"":{""@inventario"":41}}",
                     "SP_STORICO_INVENTARI_SELECT_PRODOTTO_BY_BARCODE", "{""output"":{""@codProdotto"":""1A0000000042""}}")
         ScriviRisposte(Giacenze)
-        Dim righe As Integer = -1, titolo As String = Nothing, situazione As Object = Nothing, fatto As Boolean = False
+        Dim righe As Integer = -1, titolo As String = Nothing, situazione As Object = Nothing, fatto As Boolean = False, articolo As String = Nothing
         Dim rapporti As New List(Of String)
         Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) Percorso(principale, A010_Principale.StatiPanDin.ANAGRAFICHE, "A01"), Function() fatto),
             Sub(f)
@@ -152,12 +152,14 @@ Public Class RegisterTests
                     a205._txt_barcode.Text = "8001234567890"
                     Evento(a205._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     righe = a205._dgv_righe.RowCount
+                    articolo = CStr(a205._dgv_righe("DESCRIZIONE", 0).Value)
                     a205._bnEsci.PerformClick()
                 End If
             End Sub, impostazioni:={"//STORICO_INVENTARI", "SI"}, rapporti:=rapporti)
 
         Assert.Equal("Inventario N° 42", titolo)
         Assert.Equal(1, righe)
+        Assert.Equal("ACQUA NATURALE 1L", articolo)
         Assert.Equal(13D, CDec(situazione))
         Assert.Equal("""8001234567890""", Valore(Chiamate("SP_STORICO_INVENTARI_SELECT_PRODOTTO_BY_BARCODE").Single(), "@barCode"))
         Dim giacenza As String = Chiamate("SP_UPDATE_GIACENZA_BYPRODOTTO").Single()

@@ -171,7 +171,7 @@ Public Class RegistriesTests
         AvviaServer("SP_STORICO_SPOSTAMENTI_INSERT_PRODOTTO_BY_BARCODE", "{""output"":{""@IDRIGA"":7}}",
                     "SP_STORICO_SPOSTAMENTI_SELECT", "{""results"":[{""columns"":[""IDRIGA:bigint"",""DESCRIZIONE"",""SEGNO"",""QTA:decimal(18,4)"",""DATARIGA:datetime""]," &
                     """rows"":[[7,""ACQUA NATURALE 1L"",""+"",1,""2024-05-31 18:30:00""]]}],""output"":{""@TOTDOCUMENTO"":0.45}}")
-        Dim righe As Integer = -1
+        Dim righe As Integer = -1, descrizione As String = Nothing
         Dim rapporti As New List(Of String)
         Dim messaggi As List(Of String) = Esegui(
             Sub()
@@ -180,6 +180,7 @@ Public Class RegistriesTests
                     a206._txt_barcode.Text = " 8001234567890 "
                     Evento(a206._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     righe = a206._dgv_righe.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+                    descrizione = CStr(a206._dgv_righe("DESCRIZIONE", 0).Value)
                     File.WriteAllText(Path.Combine(_dati, "SP_STORICO_SPOSTAMENTI_INSERT_PRODOTTO_BY_BARCODE.json"), "{""output"":{""@IDRIGA"":-2}}")
                     a206._txt_barcode.Text = "123"
                     Evento(a206._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
@@ -190,19 +191,21 @@ Public Class RegistriesTests
         Assert.Equal({"Barcode NON univoco!", "La cartella per il salvataggio Automatico del File PDF non Esiste, verrà comunque Visualizzato il Documento."}, messaggi.ToArray())
         Assert.NotEmpty(rapporti) ' the report window was shown
         Assert.Equal(1, righe)
+        Assert.Equal("ACQUA NATURALE 1L", descrizione)
         Assert.Equal(3, Chiamate("SP_STORICO_SPOSTAMENTI_SELECT").Length) ' open, after the new row, the print
         Assert.Contains("""name"":""@EAN"",""type"":""nchar(20)"",""out"":false,""value"":""8001234567890""", Chiamate("SP_STORICO_SPOSTAMENTI_INSERT_PRODOTTO_BY_BARCODE")(0))
     End Sub
 
     ''' <summary>
     ''' Job 9, article barcodes (A202): a barcode typed before a product is chosen is refused; the
-    ''' product found by its barcode gets a new default barcode.
+    ''' product found by its barcode lists its barcodes and gets a new default barcode.
     ''' </summary>
     <Fact>
     Public Sub Barcodes_NuovoBarcodeDefaultAlProdottoTrovato()
         AvviaServer("SP_NEW_BARCODES_SELECT_PRODOTTO_BY_EAN", "{""output"":{""@MSG"":"""",""@CODE"":""1A0000000042"",""@DESCRIZIONE"":""ACQUA NATURALE 1L"",""@CODEFORNITORE"":""F-77""}}",
-                    "SP_NEW_BARCODES_INSERT_BARCODES", "{""output"":{""@msg"":""""}}")
-        Dim descrizione As String = Nothing
+                    "SP_NEW_BARCODES_INSERT_BARCODES", "{""output"":{""@msg"":""""}}",
+                    "SP_NEW_BARCODES_SELECT_EAN_ASSOCIATI", Tabella("EAN|QTA:decimal|CORRENTE:bit|CODICE", """8001234567890"",1,true,""1A0000000042"""))
+        Dim descrizione As String = Nothing, ean As String = Nothing
         Dim messaggi As List(Of String) = Esegui(
             Sub()
                 Using a202 As New A202_New_Gestione_Barcodes(Nothing, Nothing, 0, 0)
@@ -212,6 +215,7 @@ Public Class RegistriesTests
                     a202._txt_barcode.Text = "8001234567890"
                     Evento(a202._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Return))
                     descrizione = a202._txt_descrizione.Text
+                    ean = CStr(a202._dgvBarcodes("EAN", 0).Value)
                     a202._txtEanSingolo.Text = " 2000000000017 "
                     Evento(a202._txtEanSingolo, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     a202._bn_esci.PerformClick()
@@ -219,6 +223,7 @@ Public Class RegistriesTests
             End Sub)
         Assert.Equal({"PRIMA, Selezionare il Prodotto desiderato", "Per il prodotto selezionato si vuole impostare come Default questo Barcode?"}, messaggi.ToArray())
         Assert.Equal("ACQUA NATURALE 1L", descrizione)
+        Assert.Equal("8001234567890", ean)
         Dim inserimento As String = Chiamate("SP_NEW_BARCODES_INSERT_BARCODES").Single()
         Assert.Contains("""name"":""@codArticolo"",""type"":""nchar(16)"",""out"":false,""value"":""1A0000000042""", inserimento)
         Assert.Contains("""name"":""@barcode"",""type"":""nchar(20)"",""out"":false,""value"":""2000000000017""", inserimento)
