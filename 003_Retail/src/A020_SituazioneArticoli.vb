@@ -263,7 +263,7 @@ Public Class A020_SituazioneArticoli
                 .HeaderText = ""
                 .DataPropertyName = "CODARTICOLO"
                 .Name = "CODARTICOLO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = "" ' | formattazione dei numeri 
@@ -277,7 +277,7 @@ Public Class A020_SituazioneArticoli
                 .HeaderText = ""
                 .DataPropertyName = "CODFORNITORE"
                 .Name = "CODFORNITORE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = "" ' | formattazione dei numeri 
@@ -292,7 +292,7 @@ Public Class A020_SituazioneArticoli
                 .HeaderText = ""
                 .DataPropertyName = "GIACENZAGLOBALE"
                 .Name = "GIACENZAGLOBALE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -307,7 +307,7 @@ Public Class A020_SituazioneArticoli
                 .HeaderText = ""
                 .DataPropertyName = "LIVELLO"
                 .Name = "LIVELLO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

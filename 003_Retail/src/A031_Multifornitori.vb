@@ -273,7 +273,7 @@ Public Class A031_Multifornitori
                 .HeaderText = ""
                 .DataPropertyName = "COD"
                 .Name = "COD"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' Parametri di Formattazione
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -287,7 +287,7 @@ Public Class A031_Multifornitori
                 .HeaderText = ""
                 .DataPropertyName = "CODFORNITORE"
                 .Name = "CODFORNITORE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' Parametri di Formattazione
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -396,7 +396,7 @@ Public Class A031_Multifornitori
                 .HeaderText = ""
                 .DataPropertyName = "COD"
                 .Name = "COD"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' Parametri di Formattazione
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -412,7 +412,7 @@ Public Class A031_Multifornitori
                 .HeaderText = ""
                 .DataPropertyName = "ISDEFAULT"
                 .Name = "ISDEFAULT"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' Parametri di Formattazione
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -426,7 +426,7 @@ Public Class A031_Multifornitori
                 .HeaderText = ""
                 .DataPropertyName = "CODFORNITORE"
                 .Name = "CODFORNITORE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' Parametri di Formattazione
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -1397,7 +1397,7 @@ Public Class A031_Multifornitori
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' Parametri di Formattazione
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -1474,7 +1474,7 @@ Public Class A031_Multifornitori
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' Parametri di Formattazione
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft

@@ -712,7 +712,7 @@ Public Class A040_Fornitori
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE" ' importatissima!!! in quanto usata come label per la gestione del dbcliccl
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -728,7 +728,7 @@ Public Class A040_Fornitori
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA" ' importatissima!!! in quanto usata come label per la gestione del dbcliccl
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft

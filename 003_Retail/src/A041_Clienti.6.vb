@@ -483,7 +483,7 @@ Partial Public Class A041_Clienti
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -495,7 +495,7 @@ Partial Public Class A041_Clienti
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

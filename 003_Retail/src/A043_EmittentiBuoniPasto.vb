@@ -1552,7 +1552,7 @@ Public Class A043_EmittentiBuoniPasto
                 'Name: il nome usato per riferirsi alla colonna tramite codice
                 .Name = "CODICE"
                 'Width: la larghezza della colonna
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 'Formato stringa (come nel ToString del .Net Framework)
@@ -1578,7 +1578,7 @@ Public Class A043_EmittentiBuoniPasto
                 'Name: il nome usato per riferirsi alla colonna tramite codice
                 .Name = "IDRIGA"
                 'Width: la larghezza della colonna
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 'Formato stringa (come nel ToString del .Net Framework)

@@ -750,7 +750,7 @@ Public Class A050_AnagraficaEdicola
                 .HeaderText = "CODARTICOLO"
                 .DataPropertyName = "CODARTICOLO"
                 .Name = "CODARTICOLO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell().Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate().Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate().Style.Format = "" 'default

@@ -257,7 +257,7 @@ Public Class A063_Turni
                 .HeaderText = ""
                 .DataPropertyName = "CODTURNO"
                 .Name = "CODTURNO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .CellTemplate.Style.Format = ""
                 .ReadOnly = True
                 .ValueType = GetType(System.String)
@@ -659,7 +659,7 @@ Public Class A063_Turni
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -366,7 +366,7 @@ Public Class A064_Comuni
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -493,7 +493,7 @@ Public Class A086_GestioneRemotaProdotti
                 .HeaderText = ""
                 .DataPropertyName = "ID_GRUPPO"
                 .Name = "ID_GRUPPO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -1049,7 +1049,7 @@ Public Class A086_GestioneRemotaProdotti
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

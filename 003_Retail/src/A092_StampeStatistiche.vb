@@ -271,7 +271,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = ""
                 .DataPropertyName = "CODPOSTAZIONE"
                 .Name = "CODPOSTAZIONE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -1533,7 +1533,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "ORDGENERALE"
                 .DataPropertyName = "ORDGENERALE"
                 .Name = "ORDGENERALE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1546,7 +1546,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "VANTAGGIOSO"
                 .DataPropertyName = "VANTAGGIOSO"
                 .Name = "VANTAGGIOSO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1559,7 +1559,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -1688,7 +1688,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "ORDGENERALE"
                 .DataPropertyName = "ORDGENERALE"
                 .Name = "ORDGENERALE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1701,7 +1701,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "VANTAGGIOSO"
                 .DataPropertyName = "VANTAGGIOSO"
                 .Name = "VANTAGGIOSO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -1714,7 +1714,7 @@ Public Class A092_StampeStatistiche
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -371,7 +371,7 @@ Partial Public Class A131_FatturazioneDifferita
                 .HeaderText = ""
                 .DataPropertyName = "CODCLIENTE"
                 .Name = "CODCLIENTE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -490,7 +490,7 @@ Partial Public Class A131_FatturazioneDifferita
                 .HeaderText = ""
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft

@@ -45,7 +45,7 @@ Partial Public Class A135_Documentistica
                 .HeaderText = "Codice"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -212,7 +212,7 @@ Partial Public Class A135_Documentistica
                 .HeaderText = "codiceCLI"
                 .DataPropertyName = "codiceCLI"
                 .Name = "codiceCLI"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -235,7 +235,7 @@ Partial Public Class A135_Documentistica
                 .HeaderText = "tipoSezionale"
                 .DataPropertyName = "TIPOSEZIONALE"
                 .Name = "TIPOSEZIONALE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter

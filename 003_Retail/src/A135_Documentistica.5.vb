@@ -440,7 +440,7 @@ Partial Public Class A135_Documentistica
                 .HeaderText = "UNIVOCO"
                 .DataPropertyName = "UNIVOCO"
                 .Name = "UNIVOCO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -599,7 +599,7 @@ Partial Public Class A135_Documentistica
                 .HeaderText = "eliminato"
                 .DataPropertyName = "ELIMINATO_LOGICO"
                 .Name = "ELIMINATO_LOGICO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""

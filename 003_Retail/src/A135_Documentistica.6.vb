@@ -471,7 +471,7 @@ Partial Class A135_Documentistica
                 .HeaderText = "ORDGENERALE"
                 .DataPropertyName = "ORDGENERALE"
                 .Name = "ORDGENERALE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -484,7 +484,7 @@ Partial Class A135_Documentistica
                 .HeaderText = "VANTAGGIOSO"
                 .DataPropertyName = "VANTAGGIOSO"
                 .Name = "VANTAGGIOSO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -497,7 +497,7 @@ Partial Class A135_Documentistica
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -365,7 +365,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 .HeaderText = ""
                 .DataPropertyName = "STATO"
                 .Name = "STATO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .ReadOnly = True
                 .ValueType = GetType(Byte)
 
@@ -379,7 +379,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 .HeaderText = ""
                 .DataPropertyName = "CODCLIENTE"
                 .Name = "CODCLIENTE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .ReadOnly = True
                 .ValueType = GetType(String)
 
@@ -393,7 +393,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 .HeaderText = ""
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .ReadOnly = True
                 .ValueType = GetType(String)
 

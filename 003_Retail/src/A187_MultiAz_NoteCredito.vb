@@ -692,7 +692,7 @@ Public Class A187_MultiAz_NoteCredito
                 .HeaderText = "UPDATED"
                 .DataPropertyName = "UPDATED"
                 .Name = "UPDATED"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -704,7 +704,7 @@ Public Class A187_MultiAz_NoteCredito
                 .HeaderText = "IDRIGA"
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

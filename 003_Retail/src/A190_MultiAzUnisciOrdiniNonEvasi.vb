@@ -395,7 +395,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .HeaderText = "IDRIGA"
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -407,7 +407,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .HeaderText = "CODAZIENDA"
                 .DataPropertyName = "CODAZIENDA"
                 .Name = "CODAZIENDA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -421,7 +421,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .HeaderText = "CODPRODOTTO"
                 .DataPropertyName = "CODPRODOTTO"
                 .Name = "CODPRODOTTO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

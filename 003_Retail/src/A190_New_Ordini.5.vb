@@ -140,7 +140,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "ID"
                 .DataPropertyName = "ID"
                 .Name = "ID"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -203,7 +203,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "CODORDINE"
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""

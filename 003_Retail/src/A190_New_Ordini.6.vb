@@ -43,7 +43,7 @@ Partial Public Class A190_New_Ordini
                 ' Name and DataPropertyName are kept identical here. Renaming a source field needs
                 ' both changed, or lookups by name and the binding drift apart.
                 .Name = "id"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -59,7 +59,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "codProdotto"
                 .DataPropertyName = "codProdotto"
                 .Name = "codProdotto"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -268,7 +268,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "modificato"
                 .DataPropertyName = "modificato"
                 .Name = "modificato"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -283,7 +283,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderText = "eliminato"
                 .DataPropertyName = "eliminato_logico"
                 .Name = "eliminato_logico"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True

@@ -174,7 +174,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 .HeaderText = "CODORDINE"
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -522,7 +522,7 @@ Partial Public Class A191_New_Ordini_Operazioni
                 .HeaderText = ""
                 .DataPropertyName = "ID"
                 .Name = "ID"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .HeaderCell.Style.Font = New Font("Microsoft Sans Serif", 8.25!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter

@@ -328,7 +328,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 ' procedure.
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
 

@@ -140,7 +140,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -405,7 +405,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 .HeaderText = "ID"
                 .DataPropertyName = "ID"
                 .Name = "ID"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -457,7 +457,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 .HeaderText = "ID"
                 .DataPropertyName = "ID"
                 .Name = "ID"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

@@ -563,7 +563,7 @@ Public Class A198_New_Ordini_Controllo_Easy
                 .HeaderText = "eliminato"
                 .DataPropertyName = "eliminato_logico"
                 .Name = "eliminato_logico"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft ' allinea a sinistra il testo delle intestazioni di colonna
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter ' allinea al centro i dati nelle righe della griglia
                 .ReadOnly = True
@@ -590,7 +590,7 @@ Public Class A198_New_Ordini_Controllo_Easy
                 .HeaderText = "id"
                 .DataPropertyName = "id"
                 .Name = "id"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft ' allinea a sinistra il testo delle intestazioni di colonna
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -604,7 +604,7 @@ Public Class A198_New_Ordini_Controllo_Easy
                 .HeaderText = "modificato"
                 .DataPropertyName = "modificato"
                 .Name = "modificato"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft ' allinea a sinistra il testo delle intestazioni di colonna
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

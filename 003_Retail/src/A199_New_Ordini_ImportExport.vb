@@ -595,7 +595,7 @@ Public Class A199_New_Ordini_ImportExport
             .HeaderText = "Belneza"
             .DataPropertyName = "Belneza"
             .Name = "Belneza"
-            .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+            .Width = .MinimumWidth
             .HeaderCell.Style.ForeColor = Color.SteelBlue
             .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .CellTemplate.Style.Format = ""
@@ -609,7 +609,7 @@ Public Class A199_New_Ordini_ImportExport
             .HeaderText = "TipoFile"
             .DataPropertyName = "TipoFile"
             .Name = "TipoFile"
-            .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+            .Width = .MinimumWidth
             .HeaderCell.Style.ForeColor = Color.SteelBlue
             .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .CellTemplate.Style.Format = ""
@@ -622,7 +622,7 @@ Public Class A199_New_Ordini_ImportExport
             .HeaderText = ""
             .DataPropertyName = "codCliente"
             .Name = "codCliente"
-            .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+            .Width = .MinimumWidth
             .HeaderCell.Style.ForeColor = Color.SteelBlue
             .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .CellTemplate.Style.Format = ""
@@ -707,7 +707,7 @@ Public Class A199_New_Ordini_ImportExport
             .HeaderText = "udmCode"
             .DataPropertyName = "udmCode"
             .Name = "udmCode"
-            .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+            .Width = .MinimumWidth
             .HeaderCell.Style.ForeColor = Color.SteelBlue
             .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .CellTemplate.Style.Format = ""
@@ -954,7 +954,7 @@ Public Class A199_New_Ordini_ImportExport
             .HeaderText = ""
             .DataPropertyName = "CODICE"
             .Name = "CODICE"
-            .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+            .Width = .MinimumWidth
             .HeaderCell.Style.ForeColor = Color.SteelBlue
             .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .CellTemplate.Style.Format = ""

@@ -595,7 +595,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
                 ' Hidden with zero width but kept, because the mouse-up handler reads it by name.
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -611,7 +611,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .Name = "CODFORNITORE"
                 ' Hidden; holds the supplier code that the mouse-up handler copies into
                 ' _codFornitore.
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -741,7 +741,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 ' Hidden; holds the customer code sent as @codCliente for each line, while
                 ' DENCLIENTE is only displayed.
                 .Name = "CLIENTE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -755,7 +755,7 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .HeaderText = ""
                 .DataPropertyName = "CODARTICOLO"
                 .Name = "CODARTICOLO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -306,7 +306,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 .HeaderText = "ORDGENERALE"
                 .DataPropertyName = "ORDGENERALE"
                 .Name = "ORDGENERALE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 ' ORDGENERALE, VANTAGGIOSO and CODICE are hidden but must stay. The handlers read
                 ' VANTAGGIOSO and CODICE by name.
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
@@ -321,7 +321,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 .HeaderText = "VANTAGGIOSO"
                 .DataPropertyName = "VANTAGGIOSO"
                 .Name = "VANTAGGIOSO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -334,7 +334,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -451,7 +451,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 .HeaderText = "ORDGENERALE"
                 .DataPropertyName = "ORDGENERALE"
                 .Name = "ORDGENERALE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -465,7 +465,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 .HeaderText = "VANTAGGIOSO"
                 .DataPropertyName = "VANTAGGIOSO"
                 .Name = "VANTAGGIOSO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -478,7 +478,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                 .HeaderText = "CODICE"
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft

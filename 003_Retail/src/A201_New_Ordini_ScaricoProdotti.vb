@@ -676,7 +676,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "kg"
                 .Name = "kg"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -688,7 +688,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "univoco"
                 .Name = "univoco"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -701,7 +701,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "codordine"
                 .Name = "codordine"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -714,7 +714,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
                 .HeaderText = ""
                 .DataPropertyName = "codProdotto"
                 .Name = "codProdotto"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""

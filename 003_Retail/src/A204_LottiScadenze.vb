@@ -324,7 +324,7 @@ Public Class A204_LottiScadenze
                     .HeaderText = ""
                     .DataPropertyName = "CODINTERNO"
                     .Name = "CODINTERNO"
-                    .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                    .Width = .MinimumWidth
                     .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                     .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                     .CellTemplate.Style.Format = "" 'FORMATTAZIONE Dati

@@ -233,7 +233,7 @@ Public Class A205_GiacenzeEasy
             With dgvC51
                 .Visible = False
                 .HeaderText = "" : .DataPropertyName = "CODICETGS" : .Name = "CODICETGS"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True : .ValueType = GetType(String)
@@ -242,7 +242,7 @@ Public Class A205_GiacenzeEasy
             With dgvC5
                 .Visible = False
                 .HeaderText = "" : .DataPropertyName = "IDRIGA" : .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True : .ValueType = GetType(System.Int64)

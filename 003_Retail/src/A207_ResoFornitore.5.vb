@@ -94,7 +94,7 @@ Partial Public Class A207_ResoFornitore
                 .HeaderText = ""
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

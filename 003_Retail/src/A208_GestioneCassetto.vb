@@ -547,7 +547,7 @@ Public Class A208_GestioneCassetto
                 .HeaderText = ""
                 .DataPropertyName = "idcassetto"
                 .Name = "idcassetto"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
@@ -640,7 +640,7 @@ Public Class A208_GestioneCassetto
                 .HeaderText = ""
                 .DataPropertyName = "idcassetto"
                 .Name = "idcassetto"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True

@@ -218,7 +218,7 @@ Public Class A209_New_OrdiniOnScontrino
                 .HeaderText = ""
                 .DataPropertyName = "CODORDINE"
                 .Name = "CODORDINE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .CellTemplate.Style.Format = ""
                 .ReadOnly = True
                 .Visible = False
@@ -230,7 +230,7 @@ Public Class A209_New_OrdiniOnScontrino
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .ReadOnly = True
                 .Visible = False
                 .ValueType = GetType(Int32)

@@ -964,7 +964,7 @@ Public Class A210_Gestione_CassettiOperatori
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
                 ' Hidden, but its value is the key used for _distintaPagamenti.
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = String.Empty

@@ -349,7 +349,7 @@ Public Class A211_AnaCausali
                 .DataPropertyName = "CODICE"
                 .Name = "CODICE"
                 ' Hidden key column. Its value becomes _codCausale when a row is picked.
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
 
@@ -366,7 +366,7 @@ Public Class A211_AnaCausali
                 .HeaderText = ""
                 .DataPropertyName = "isDefault"
                 .Name = "isDefault"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
 
                 .ReadOnly = True
                 .ValueType = GetType(Boolean)

@@ -202,7 +202,7 @@ Public Class A212_CassettiOperatoriBackOffice
                 .HeaderText = ""
                 .DataPropertyName = "CODICEPOSTAZIONE"
                 .Name = "CODICEPOSTAZIONE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -216,7 +216,7 @@ Public Class A212_CassettiOperatoriBackOffice
                 .HeaderText = ""
                 .DataPropertyName = "CODICECASSETTO"
                 .Name = "CODICECASSETTO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -585,7 +585,7 @@ Public Class A214_AdE_Pannello
                 .HeaderText = "Blocca Notifica"
                 .DataPropertyName = "BLOCCATO"
                 .Name = "BLOCCATO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = False
@@ -796,7 +796,7 @@ Public Class A214_AdE_Pannello
                 .HeaderText = ""
                 .DataPropertyName = "UNIVOCO"
                 .Name = "UNIVOCO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

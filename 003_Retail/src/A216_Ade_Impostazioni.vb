@@ -438,7 +438,7 @@ Public Class A216_Ade_Impostazioni
                 .Name = "ABILITA"
                 ' Width 0 on a visible column is raised to the column's minimum width.
                 ' AutoSizeColumnsMode AllCells then sizes it.
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = False
@@ -455,7 +455,7 @@ Public Class A216_Ade_Impostazioni
                 .HeaderText = ""
                 .DataPropertyName = "CODPOSTAZIONE"
                 .Name = "CODPOSTAZIONE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

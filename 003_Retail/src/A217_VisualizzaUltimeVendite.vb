@@ -219,7 +219,7 @@ Public Class A217_VisualizzaUltimeVendite
                 .HeaderText = ""
                 .DataPropertyName = "CODSCONTRINO"
                 .Name = "CODSCONTRINO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -233,7 +233,7 @@ Public Class A217_VisualizzaUltimeVendite
                 .HeaderText = ""
                 .DataPropertyName = "SECONDARIO"
                 .Name = "SECONDARIO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True

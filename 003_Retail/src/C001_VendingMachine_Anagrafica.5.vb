@@ -177,7 +177,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "IDRIGA"
         .Name = "IDRIGA"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .ReadOnly = True
@@ -192,7 +192,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "ENDPOINT_REFERENCE"
         .Name = "ENDPOINT_REFERENCE"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -206,7 +206,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "LAST_CHECKPOINT"
         .Name = "LAST_CHECKPOINT"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .ReadOnly = True
@@ -219,7 +219,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "TYPELOG"
         .Name = "TYPELOG"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -233,7 +233,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "PATHLOG"
         .Name = "PATHLOG"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -247,7 +247,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "NAMELOG"
         .Name = "NAMELOG"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -261,7 +261,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "NUMEROMAXINVIIMAIL"
         .Name = "NUMEROMAXINVIIMAIL"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .ReadOnly = True
@@ -274,7 +274,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "MSMTP"
         .Name = "MSMTP"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -288,7 +288,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "MMITTENTE"
         .Name = "MMITTENTE"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -302,7 +302,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "MUSR"
         .Name = "MUSR"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -318,7 +318,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "MPWD"
         .Name = "MPWD"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -332,7 +332,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "MOGGETTO"
         .Name = "MOGGETTO"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -346,7 +346,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "MBODY"
         .Name = "MBODY"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -360,7 +360,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "MAILSCDSERVINVIATA"
         .Name = "MAILSCDSERVINVIATA"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .CellTemplate.Style.Format = ""
@@ -374,7 +374,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         .HeaderText = ""
         .DataPropertyName = "TIMER"
         .Name = "TIMER"
-        .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+        .Width = .MinimumWidth
         .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
         .ReadOnly = True

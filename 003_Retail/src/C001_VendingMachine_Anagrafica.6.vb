@@ -128,7 +128,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -143,7 +143,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "LAST_CHECKPOINT"
                 .Name = "LAST_CHECKPOINT"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -156,7 +156,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TYPELOG"
                 .Name = "TYPELOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -170,7 +170,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "PATHLOG"
                 .Name = "PATHLOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -184,7 +184,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NAMELOG"
                 .Name = "NAMELOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -198,7 +198,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NUMEROMAXINVIIMAIL"
                 .Name = "NUMEROMAXINVIIMAIL"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -211,7 +211,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MSMTP"
                 .Name = "MSMTP"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -225,7 +225,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MMITTENTE"
                 .Name = "MMITTENTE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -239,7 +239,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBCC"
                 .Name = "MBCC"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -253,7 +253,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MUSR"
                 .Name = "MUSR"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -267,7 +267,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MPWD"
                 .Name = "MPWD"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -281,7 +281,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MOGGETTO"
                 .Name = "MOGGETTO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -295,7 +295,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBODY"
                 .Name = "MBODY"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -309,7 +309,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MAILSCDSERVINVIATA"
                 .Name = "MAILSCDSERVINVIATA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -323,7 +323,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "IDSERVIZIO"
                 .Name = "IDSERVIZIO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -337,7 +337,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TIMER"
                 .Name = "TIMER"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -350,7 +350,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "STOPJOB"
                 .Name = "STOPJOB"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

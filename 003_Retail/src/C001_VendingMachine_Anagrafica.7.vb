@@ -144,7 +144,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -157,7 +157,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "LAST_CHECKPOINT"
                 .Name = "LAST_CHECKPOINT"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -169,7 +169,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TYPELOG"
                 .Name = "TYPELOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -182,7 +182,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "PATHLOG"
                 .Name = "PATHLOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -195,7 +195,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NAMELOG"
                 .Name = "NAMELOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -208,7 +208,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NUMEROMAXINVIIMAIL"
                 .Name = "NUMEROMAXINVIIMAIL"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -221,7 +221,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MSMTP"
                 .Name = "MSMTP"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -235,7 +235,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MMITTENTE"
                 .Name = "MMITTENTE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -249,7 +249,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBCC"
                 .Name = "MBCC"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -263,7 +263,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MUSR"
                 .Name = "MUSR"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -276,7 +276,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MPWD"
                 .Name = "MPWD"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -290,7 +290,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MOGGETTO"
                 .Name = "MOGGETTO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -304,7 +304,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBODY"
                 .Name = "MBODY"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -318,7 +318,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MAILSCDSERVINVIATA"
                 .Name = "MAILSCDSERVINVIATA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -332,7 +332,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "URIREG"
                 .Name = "URIREG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Format = ""
@@ -345,7 +345,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TIMER"
                 .Name = "TIMER"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -358,7 +358,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "STOPJOB"
                 .Name = "STOPJOB"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True

@@ -182,7 +182,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -197,7 +197,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "LAST_CHECKPOINT"
                 .Name = "LAST_CHECKPOINT"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -211,7 +211,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TYPELOG"
                 .Name = "TYPELOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -226,7 +226,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "PATHLOG"
                 .Name = "PATHLOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -241,7 +241,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NAMELOG"
                 .Name = "NAMELOG"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -258,7 +258,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "NUMEROMAXINVIIMAIL"
                 .Name = "NUMEROMAXINVIIMAIL"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -271,7 +271,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MSMTP"
                 .Name = "MSMTP"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -285,7 +285,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MMITTENTE"
                 .Name = "MMITTENTE"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -299,7 +299,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBCC"
                 .Name = "MBCC"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -313,7 +313,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MUSR"
                 .Name = "MUSR"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -327,7 +327,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MPWD"
                 .Name = "MPWD"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -341,7 +341,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MOGGETTO"
                 .Name = "MOGGETTO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -355,7 +355,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MBODY"
                 .Name = "MBODY"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -369,7 +369,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "MAILSCDSERVINVIATA"
                 .Name = "MAILSCDSERVINVIATA"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -383,7 +383,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "IDSERVIZIO"
                 .Name = "IDSERVIZIO"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -397,7 +397,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "TIMER"
                 .Name = "TIMER"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
@@ -410,7 +410,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .HeaderText = ""
                 .DataPropertyName = "STOPJOB"
                 .Name = "STOPJOB"
-                .Width = .MinimumWidth ' 0: Mono refuses a width under the minimum, .NET sets the minimum
+                .Width = .MinimumWidth
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .ReadOnly = True
