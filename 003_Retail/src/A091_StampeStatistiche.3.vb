@@ -224,7 +224,7 @@ Partial Public Class A091_StampeStatistiche
 #End Region 'fine _____________________________________________________________________
 
 #Region "EVENTS"
-    Private Sub bnAnnulla_Click(sender As Object, e As EventArgs)
+    Private Sub bnAnnulla_Click(sender As Object, e As EventArgs) Handles _bnAnnulla.Click
         Try
             _cmbTipoArchivio.SelectedValue = ItemsListaArchivi.P
 

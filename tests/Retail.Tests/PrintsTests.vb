@@ -74,7 +74,8 @@ Public Class PrintsTests
     ''' <summary>
     ''' Job 18, cash balancing (A091 from its route, X05 I02) filtered by a workstation: its search
     ''' button opens the search (Z010), whose pick is the workstation the procedure reads and the
-    ''' report names; an end minute of 75 is set back to 00 on leaving its box, as the start's is.
+    ''' report names; an end minute of 75 is set back to 00 on leaving its box, as the start's is;
+    ''' its Esci closes it.
     ''' </summary>
     <Fact>
     Public Sub QuadraturaCassa_LaPostazioneScelta_FiltraIlReport()
@@ -92,7 +93,8 @@ Public Class PrintsTests
                 a091._txtBoxMinFi.Text = "75"
                 Evento(a091._txtBoxMinFi, "OnLostFocus", EventArgs.Empty)
                 a091._bnEsegui.PerformClick()
-                a091.Close()
+                a091._bnAnnulla.PerformClick()
+                Assert.True(a091.IsDisposed)
             End Sub},
             SceltaDallaRicerca(0), rapporti:=rapporti)
         Assert.Empty(messaggi)
