@@ -481,7 +481,7 @@ Partial Public Class A012_Scontrino
                         ' array and the loop below never runs. The payload is then
                         ' {"STAMPANTI":[]}.
                         Dim stampanti() As String = New String(PrinterSettings.InstalledPrinters.Count - 1) {}
-                        CType(PrinterSettings.InstalledPrinters, ICollection).CopyTo(stampanti, 0) ' through ICollection: Mono does not implement the typed CopyTo
+                        CType(PrinterSettings.InstalledPrinters, ICollection).CopyTo(stampanti, 0)
 
                         IDevento = Long.Parse(CStr(vRow.Item(3))) 'id della richiesta (procediura su belneza_order_ipc)
 

@@ -1527,7 +1527,6 @@ Public Class A031_Multifornitori
             If Not IsNothing(griglia) Then
                 griglia.Visible = False
                 griglia = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If

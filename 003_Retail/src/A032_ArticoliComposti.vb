@@ -351,7 +351,7 @@ Public Class A032_ArticoliComposti
 
                     ' A child chosen from the search is new to the parent, so any selected grid
                     ' row is unselected and the button goes to insert mode.
-                    If _gridArticoliFigli.CurrentRowIndex > -1 AndAlso _gridArticoliFigli.CurrentRowIndex < _articoliFigliTable.Rows.Count Then ' (Mono keeps it at 0 on a grid with no rows)
+                    If _gridArticoliFigli.CurrentRowIndex > -1 AndAlso _gridArticoliFigli.CurrentRowIndex < _articoliFigliTable.Rows.Count Then
                         _gridArticoliFigli.UnSelect(_gridArticoliFigli.CurrentRowIndex)
                     End If
                     Me.switchAggiornaInserisciArticoloFiglio(False)
@@ -394,7 +394,7 @@ Public Class A032_ArticoliComposti
                     _txtScartoArticoloFiglio.Text = ""
                     _txtUnitaArticoloFiglio.Text = ""
 
-                    If _gridArticoliFigli.CurrentRowIndex > -1 AndAlso _gridArticoliFigli.CurrentRowIndex < _articoliFigliTable.Rows.Count Then ' (Mono keeps it at 0 on a grid with no rows)
+                    If _gridArticoliFigli.CurrentRowIndex > -1 AndAlso _gridArticoliFigli.CurrentRowIndex < _articoliFigliTable.Rows.Count Then
                         _gridArticoliFigli.UnSelect(_gridArticoliFigli.CurrentRowIndex)
                     End If
                     Me.switchAggiornaInserisciArticoloFiglio(False)
@@ -505,7 +505,6 @@ Public Class A032_ArticoliComposti
             Next i
         End If
 
-        ' Bound again after the fill: Mono's DataGrid does not show rows added to the table it is bound to.
         _gridArticoliFigli.DataSource = Nothing : _gridArticoliFigli.DataSource = _articoliFigliTable
     End Sub
 

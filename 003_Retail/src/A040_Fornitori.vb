@@ -849,7 +849,6 @@ Public Class A040_Fornitori
             If Not IsNothing(gridview) Then
                 gridview.Visible = False
                 gridview = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI.Rows.Clear))
             End If
         End Try

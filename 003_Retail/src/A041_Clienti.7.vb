@@ -152,7 +152,6 @@ Partial Public Class A041_Clienti
 
                 ' After a pick, the list is hidden and its table emptied, so the next lookup
                 ' starts from nothing.
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI_ANA.Rows.Clear))
 
             End If
@@ -187,7 +186,6 @@ Partial Public Class A041_Clienti
                 dgViewCopy.Visible = False
                 dgViewCopy = Nothing
 
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI_STABILE.Rows.Clear))
 
             End If

@@ -1696,7 +1696,6 @@ Public Class A043_EmittentiBuoniPasto
             If Not IsNothing(pippo) Then
                 pippo.Visible = False
                 pippo = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI.Rows.Clear))
             End If
         End Try

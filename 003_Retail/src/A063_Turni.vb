@@ -365,7 +365,6 @@ Public Class A063_Turni
             Dim Transaction As SqlClient.SqlTransaction = Nothing
 
             GestioneDB.FillDataTableBySPInTransazione(connection, Transaction, "SP_NEW_TURNI_SELECT", parameters, TABELLARIGHE)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             Me._dgvTurni.DataSource = Nothing : Me._dgvTurni.DataSource = TABELLARIGHE
 
             ' Delete is enabled only when there are rows to delete.

@@ -428,7 +428,6 @@ Public Class A064_Comuni
             If Not (IsNothing(objGrid)) Then
                 objGrid.Visible = False
                 objGrid = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf Me.TABELLA.Rows.Clear))
             End If
         End Try

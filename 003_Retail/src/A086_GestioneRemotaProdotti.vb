@@ -1178,7 +1178,6 @@ Public Class A086_GestioneRemotaProdotti
             If Not IsNothing(dgv) Then
                 dgv.Visible = False
                 dgv = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
             End If
         End Try

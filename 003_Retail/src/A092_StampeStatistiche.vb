@@ -199,7 +199,6 @@ Public Class A092_StampeStatistiche
 
         Try
 
-            ' bound once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding)
             riempiGrigliaAziende()
             _dgvListaAziende.DataSource = TABELLARIGHEAZIENDE
 
@@ -1395,7 +1394,6 @@ Public Class A092_StampeStatistiche
             If Not IsNothing(_NameGriglia) Then
                 _NameGriglia.Visible = False
                 _NameGriglia = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If

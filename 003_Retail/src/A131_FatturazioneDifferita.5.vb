@@ -546,7 +546,6 @@ Partial Public Class A131_FatturazioneDifferita
             pars(4) = GestioneDB.GetPar__IN("@codEsercente", _Esercente._codice, SqlDbType.NChar, 16)
             ' Nothing is passed as the transaction, so the query runs on the connection alone.
             GestioneDB.FillDataTableBySPInTransazione(cns, Nothing, "SP_NEW_FT_DIFFERITA_SELECT_CLIENTI", pars, TABELLACLIENTI)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_Clienti.DataSource = Nothing : _dgv_Clienti.DataSource = TABELLACLIENTI
 
         Catch ex As Exception
@@ -587,7 +586,6 @@ Partial Public Class A131_FatturazioneDifferita
             pars(4) = GestioneDB.GetPar__IN("@tipo", CType(_rbFatture.Checked, Object), SqlDbType.Bit)
             pars(5) = GestioneDB.GetPar__IN("@codEsercente", _Esercente._codice, SqlDbType.NChar, 16)
             GestioneDB.FillDataTableBySPInTransazione(cns, Nothing, "SP_NEW_FT_DIFFERITA_SELECT_DOC_FOR_CLIENTE", pars, TABELLADDT)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_DDT.DataSource = Nothing : _dgv_DDT.DataSource = TABELLADDT
 
             ' definizione stato bottone salvataggio

@@ -111,7 +111,6 @@ Partial Public Class A135_Documentistica
 
             Dim STrans As SqlClient.SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(CNS, STrans, "SP_NEWDOCUMENTI_SELECT_CORPO_DOCUMENTI", pr, TABELLACORPO)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_corpo.DataSource = Nothing : _dgv_corpo.DataSource = TABELLACORPO
 
             ' Totals are recalculated only after the table has been refilled, so they match the
@@ -256,7 +255,6 @@ Partial Public Class A135_Documentistica
 
             Dim STrans As SqlClient.SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(CNS, STrans, "SP_NEWDOCUMENTI_SELECT_INTESTAZIONI_DOCUMENTI", pr, TABELLA)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_intestazioni.DataSource = Nothing : _dgv_intestazioni.DataSource = TABELLA
 
             Dim _cnt As DataGridViewColumn

@@ -102,7 +102,6 @@ Partial Public Class A135_Documentistica
             If IsNothing(QualeGriglia) = False Then
                 QualeGriglia.Visible = False
                 QualeGriglia = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
             End If
 

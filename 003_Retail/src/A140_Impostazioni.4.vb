@@ -78,7 +78,6 @@ Partial Public Class A140_Impostazioni
             _dgv_ordini_fast.DataSource = DS.Tables("Lista")
             ' The template ID stays in the bound table for editing, but it is hidden from view. If
             ' the SP returns no "ID" column, this throws and the Catch reports it.
-            ' "id" as formattaGriglia names it (Mono's column lookup by name is case-sensitive)
             _dgv_ordini_fast.Columns("id").Visible = False
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))

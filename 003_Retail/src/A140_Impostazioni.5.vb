@@ -644,7 +644,6 @@ Partial Public Class A140_Impostazioni
             If Not IsNothing(grid) Then
                 grid.Visible = False
                 grid = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
 
             End If

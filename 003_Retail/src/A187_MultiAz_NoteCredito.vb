@@ -755,7 +755,6 @@ Public Class A187_MultiAz_NoteCredito
             Dim par(0) As SqlClient.SqlParameter
             par(0) = GestioneDB.GetPar__IN("@codReso", _codiceReso, SqlDbType.NChar, 16)
             GestioneDB.FillDataTableBySPInTransazione(Cn, Nothing, "SP_MULTIAZ_SELECT_RESI_FOR_PERIFERICO", par, _TABELLA)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_lista.DataSource = Nothing : _dgv_lista.DataSource = _TABELLA
 
             For Each _row As DataGridViewRow In _dgv_lista.Rows

@@ -215,7 +215,6 @@ _dgv_clienti.CellMouseClick
                                                    CByte(miniGriglia.Item("ID", miniGriglia.CurrentCell.RowIndex).Value), _
                                                    RIGO, Kg, Conf) Then
                             _dgv_righeMAXI.CurrentCell.Value = CStr(miniGriglia.Item("VALORE", miniGriglia.CurrentCell.RowIndex).Value.trim)
-                            ' "rigo" as the grid names it (Mono's column lookup by name is case-sensitive)
                             _dgv_righeMAXI.Item("rigo", _dgv_righeMAXI.CurrentCell.RowIndex).Value = RIGO
                             _dgv_righeMAXI.Item("KG", _dgv_righeMAXI.CurrentCell.RowIndex).Value = Kg
                             _dgv_righeMAXI.Item("Conf", _dgv_righeMAXI.CurrentCell.RowIndex).Value = Conf
@@ -275,7 +274,6 @@ _dgv_ListaXDescrizione.CellMouseClick, _dgv_ListaXCodiceFornitore.CellMouseClick
                 miniListaRicerca = Nothing
                 ' Both search lists and both search boxes are emptied after every pick, even if
                 ' the insert failed.
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If

@@ -84,7 +84,6 @@ Partial Public Class A190_New_Ordini
                 parApp(7) = GestioneDB.GetPar__IN("@Ordinamento", _ordinamento, SqlDbType.TinyInt)
                 parApp(8) = GestioneDB.GetPar__IN("@OrdinamentoCrescente", _ordinamentoCrescente, SqlDbType.Bit)
                 GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE", parApp, TABELLARIGHE)
-                ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
                 _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
 
                 'controllo se la riga era già modificata

@@ -246,7 +246,6 @@ Partial Public Class A191_New_Ordini_Operazioni
             CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
             GestioneDB.FillDataTableBySPInTransazione(CNS, Nothing, "SP_NEW_ORDINI_SELECT_ORDINI_ELIMINATI", Nothing, TABELLORDINIELIMINATI)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_listaNumeri.DataSource = Nothing : _dgv_listaNumeri.DataSource = TABELLORDINIELIMINATI
 
             _dgv_listaNumeri.ClearSelection()

@@ -57,7 +57,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             If Not IsNothing(datagrd) Then
                 datagrd.Visible = False
                 datagrd = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCA.Rows.Clear))
             End If
         End Try
@@ -336,7 +335,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             If Not IsNothing(datagrd) Then
                 datagrd.Visible = False
                 datagrd = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLAFORNITORI.Rows.Clear))
             End If
         End Try
@@ -671,7 +669,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 datagrd.Visible = False
                 datagrd = Nothing
                 ' Clearing the shared table also empties the other unit grid if it is showing.
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLAUNITA.Rows.Clear))
             End If
         End Try

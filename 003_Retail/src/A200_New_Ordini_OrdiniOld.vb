@@ -188,7 +188,6 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             par(2) = GestioneDB.GetPar__IN("@codFornitore", _codFornitore, SqlDbType.NChar, 16)
 
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_ORDINI_OLD_SELECT_LISTA", par, TABELLALISTA)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_Lista.DataSource = Nothing : _dgv_Lista.DataSource = TABELLALISTA
 
             ' Leaves no row highlighted, matching _codordineOLD, which the caller has just
@@ -217,7 +216,6 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             par(1) = GestioneDB.GetPar__IN("@keyaz", AppParameters.Azienda, SqlDbType.NChar, 3)
             par(2) = GestioneDB.GetPar__IN("@tipo", _tipoOrdine, SqlDbType.TinyInt)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE", par, TABELLARIGHE)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
 
         Catch ex As Exception

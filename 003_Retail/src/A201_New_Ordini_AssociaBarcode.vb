@@ -706,7 +706,6 @@ Public Class A201_New_Ordini_AssociaBarcode
             If Not IsNothing(cellaLV) Then
                 cellaLV.Visible = False
                 cellaLV = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
 

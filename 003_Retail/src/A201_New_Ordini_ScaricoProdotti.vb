@@ -400,7 +400,6 @@ Public Class A201_New_Ordini_ScaricoProdotti
             ' An empty code is what Load and the empty customer entry pass.
             pars(3) = GestioneDB.GetPar__IN("@codcliente", cliente, SqlDbType.NChar, 16)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SCARICHI_SELECT", pars, TABELLARIGHE)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
             ' Output totals are rounded to 9 decimals away from zero and shown without trailing
             ' zeros, e.g. 12.500000000 becomes "12.5" and 0 becomes "0".
@@ -469,7 +468,6 @@ Public Class A201_New_Ordini_ScaricoProdotti
             ' Only CellbeginEdit sets this flag and Finally clears it, so an end-edit without a
             ' matching begin never calls the procedure.
             If _editRigaCorpoOrdine Then
-                ' "univoco" as formattagrigliaRighe names it (Mono's column lookup by name is case-sensitive)
                 If Not gestioneRiga(CStr(dgv.Item("univoco", dgv.CurrentCell.RowIndex).Value), CDec(dgv.Item("qtaVenduta", dgv.CurrentCell.RowIndex).Value)) Then
                     Exit Sub
                 End If

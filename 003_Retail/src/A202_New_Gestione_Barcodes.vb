@@ -782,7 +782,6 @@ Public Class A202_New_Gestione_Barcodes
                 myDataGridView.Visible = False
                 myDataGridView = Nothing
 
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If
@@ -937,7 +936,6 @@ Public Class A202_New_Gestione_Barcodes
             parArray(0) = GestioneDB.GetPar__IN("@codProdotto", _codiceProdotto, SqlDbType.NChar, 16)
 
             Call GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_NEW_BARCODES_SELECT_EAN_ASSOCIATI", parArray, TABELLAEAN)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgvBarcodes.DataSource = Nothing : _dgvBarcodes.DataSource = TABELLAEAN
 
         Catch ex As Exception

@@ -921,7 +921,6 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
                                        "SP_NEW_ORDINI_SELECT_CONTENITORE",
                                        parametriSP,
                                        TABELLARIGHEART)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgw_Articoli_Passati.DataSource = Nothing : _dgw_Articoli_Passati.DataSource = TABELLARIGHEART
 
 
@@ -941,7 +940,6 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
                                        "SP_NEW_ORDINI_SELECT_CONTENITORE",
                                        parametriSPC,
                                        TABELLARIGHECONF)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgw_Conf_Passate.DataSource = Nothing : _dgw_Conf_Passate.DataSource = TABELLARIGHECONF
 
             '###########################################################

@@ -367,7 +367,6 @@ Public Class A204_LottiScadenze
                 PARS(0) = GetPar__IN("@DALLA", _dtp_dallaData.Value, SqlDbType.SmallDateTime)
                 PARS(1) = GetPar__IN("@ALLA", _dtp_allaData.Value, SqlDbType.SmallDateTime)
                 FillDataTableBySPInTransazione(CONN, Nothing, "SP_SELECT_LOTTOSCADENZA_LISTA", PARS, _TABELLA)
-                ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
                 _dgw_elenco.DataSource = Nothing : _dgw_elenco.DataSource = _TABELLA
             Catch ex As Exception
                 Msg.Err(TraceErr(ex, _VG_errRoot, "", MSGPREFX & NOMEFORM, _VG_errMode))

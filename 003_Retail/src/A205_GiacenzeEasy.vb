@@ -290,7 +290,6 @@ Public Class A205_GiacenzeEasy
             ' On the first call the fill also creates the table's columns. The grid columns bind
             ' to them by DataPropertyName.
             GestioneDB.FillDataTableBySPInTransazione(CNS, Nothing, "SP_STORICO_INVENTARI_SELECT", PARS, Me.TABELLARIGHE)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = Me.TABELLARIGHE
             ' No row stays highlighted until findProdottoInGriglia picks the scanned one.
             _dgv_righe.ClearSelection()

@@ -199,7 +199,6 @@ Partial Public Class A206_SpostamentiMerci
             parNames(2) = GestioneDB.GetParDecimal_OUT("@TOTDOCUMENTO", 0, 18, 9, 0)
             parNames(3) = GestioneDB.GetPar__IN("@TIPOOGGETTO", Libreria_Impostazioni._VG_STORICO_SPOSTAMENTI_TIPOOGGETTO, SqlDbType.NVarChar, 400)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_STORICO_SPOSTAMENTI_SELECT", parNames, TABELLARIGHE)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
             ' The fonts are set after the fill because the SEGNO and DATARIGA columns must already
             ' exist in the grid.

@@ -528,7 +528,6 @@ Partial Public Class A206_SpostamentiMerci
             If Not IsNothing(dgv) Then
                 dgv.Visible = False
                 dgv = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf Me.TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf Me.TABELLARICERCACOD.Rows.Clear))
             End If

@@ -417,7 +417,6 @@ Partial Public Class A207_ResoFornitore
                 griglia.Visible = False
                 griglia = Nothing
 
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
             End If

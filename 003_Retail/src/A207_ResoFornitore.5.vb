@@ -153,7 +153,6 @@ Partial Public Class A207_ResoFornitore
             pars(11) = GestioneDB.GetPar_OUT("@CAUSALE", String.Empty, SqlDbType.NChar, 16)
             pars(12) = GestioneDB.GetPar_OUT("@DENCAUSALE", String.Empty, SqlDbType.NVarChar, 4000)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_RESI_FORNITORE_SELECT_RIGHE", pars, TABELLAPRODOTTI)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             Me._dgv_Prodotti.DataSource = Nothing : Me._dgv_Prodotti.DataSource = TABELLAPRODOTTI
 
             ' Number, supplier, date, notes and closed state come from the procedure only for a
@@ -248,7 +247,6 @@ Partial Public Class A207_ResoFornitore
             End If
             pars(2) = GestioneDB.GetPar__IN("@TUTTIGLIANNI", Me._VisualizzaOrdiniAnnoCorrente, SqlDbType.TinyInt)
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_RESI_FORNITORE_SELECT_LISTA_ORDINE", pars, Me.TABELLARIFORDINE)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             Me._dgv_RifOrdine.DataSource = Nothing : Me._dgv_RifOrdine.DataSource = Me.TABELLARIFORDINE
 
             Me._dgv_RifOrdine.ClearSelection()

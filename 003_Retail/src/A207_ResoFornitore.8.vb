@@ -671,7 +671,6 @@ Partial Public Class A207_ResoFornitore
             If Not IsNothing(_grigliaNumDoc) Then
                 _grigliaNumDoc.Visible = False
                 _grigliaNumDoc = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLAHOLES.Rows.Clear))
             End If
 

@@ -194,8 +194,6 @@ Public Class A208_GestioneCassetto
 
     Private Sub A208_GestioneCassetto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            ' caricaDati runs first, so the tables have the procedures' columns when the grids
-            ' are bound (Mono maps DataPropertyName only to the columns present at binding).
             ' AutoGenerateColumns is already off, so only the columns built in the formatta
             ' methods appear, matched by DataPropertyName.
             Me.caricaDati()

@@ -261,7 +261,6 @@ Public Class A209_New_OrdiniOnScontrino
             cn.Open()
             Dim tr As SqlTransaction = Nothing
             GestioneDB.FillDataTableBySPInTransazione(cn, tr, "SP_NEW_ORDINI_ON_VENDITA_SELECT_TESTATE", Nothing, TABELLATESTATE)
-            ' Bound again once the table has the procedure's columns (Mono maps DataPropertyName only to the columns present at binding).
             _dgv_Testate.DataSource = Nothing : _dgv_Testate.DataSource = TABELLATESTATE
             ' No row appears selected after a load. A row must be clicked to load an order into
             ' _result.

@@ -403,7 +403,6 @@ Public Class A211_AnaCausali
             ' The row is read from CurrentCell rather than e.RowIndex, so it is the row the grid
             ' has made current.
             _txtDenominazione.Text = DGV.Item("DESCRIZIONE", DGV.CurrentCell.RowIndex).Value
-            ' "isDefault" as formattagriglia names it (Mono's column lookup by name is case-sensitive)
             _chkIsDefault.Checked = DGV.Item("isDefault", DGV.CurrentCell.RowIndex).Value
             _codCausale = DGV.Item("CODICE", DGV.CurrentCell.RowIndex).Value
 
@@ -420,7 +419,6 @@ Public Class A211_AnaCausali
                 DGV.Visible = False
                 DGV = Nothing
 
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLA.Rows.Clear))
 
             End If

@@ -257,7 +257,6 @@ Public Class A212_CassettiOperatoriBackOffice
             parList(0) = GestioneDB.GetPar__IN("@CODICEOPERATORE", Operatore._codice.Trim(), SqlDbType.NChar, 16)
 
             GestioneDB.FillDataTableBySPInTransazione(_CONN, Nothing, "SP_CASSETTI_OPERATORI_LISTOF_POSTICIPATI", parList, TABELLARIGHE)
-            ' bound again once the table has its columns (Mono leaves a grid bound before that empty)
             _dgv_righe.DataSource = Nothing : _dgv_righe.DataSource = TABELLARIGHE
 
         Catch ex As Exception

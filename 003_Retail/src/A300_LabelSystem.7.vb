@@ -326,7 +326,7 @@ Partial Public Class A300_LabelSystem
                 ' With no printers installed the array is empty, with upper bound -1, and the list
                 ' is empty.
                 ReDim myArr(PrinterSettings.InstalledPrinters.Count - 1)
-                CType(PrinterSettings.InstalledPrinters, ICollection).CopyTo(myArr, 0) ' through ICollection: Mono does not implement the typed CopyTo
+                CType(PrinterSettings.InstalledPrinters, ICollection).CopyTo(myArr, 0)
                 myDT = StringCollectionToDT(myArr)
                 '
                 _ricercaMODE = 8000
@@ -348,7 +348,7 @@ Partial Public Class A300_LabelSystem
             ' Paper sizes come from the printer currently set on _docToPrint, so they follow the
             ' printer last applied there.
             ReDim myArr(_docToPrint.DefaultPageSettings.PrinterSettings.PaperSizes.Count - 1)
-            CType(_docToPrint.DefaultPageSettings.PrinterSettings.PaperSizes, ICollection).CopyTo(myArr, 0) ' through ICollection: Mono does not implement the typed CopyTo
+            CType(_docToPrint.DefaultPageSettings.PrinterSettings.PaperSizes, ICollection).CopyTo(myArr, 0)
             myDT = PaperSizeCollectionToDT(myArr)
             '
             _ricercaMODE = 8001

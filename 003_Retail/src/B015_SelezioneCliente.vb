@@ -473,7 +473,6 @@ Public Class B015_SelezioneCliente
             ' Cleared first because Fill appends to existing rows rather than replacing them.
             _tbClienti.Rows.Clear()
             _da.Fill(_tbClienti)
-            ' Bound again after the fill: Mono's DataGrid does not show rows added to the table it is bound to.
             _gridClienti.DataSource = Nothing : _gridClienti.DataSource = _tbClienti
 
         Catch ex As Exception

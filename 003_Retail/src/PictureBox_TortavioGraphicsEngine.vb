@@ -119,7 +119,6 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
                     _charSize = g.MeasureString(txt, fnt).ToSize
                     widthOutput = _charSize.Width
                     heightOutput = _charSize.Height
-                    ' Mono measures some control codes (NUL) at width 0, and a bitmap needs 1 pixel
                     TEXTURE = New Bitmap(Math.Max(_charSize.Width, 1), Math.Max(_charSize.Height, 1))
                 End Using
                 Dim tRect As New Rectangle(PuntoDiPartenza, _charSize)
@@ -168,7 +167,6 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
                     _charSize = g.MeasureString(txt, fnt).ToSize
                     widthOutput = _charSize.Width
                     heightOutput = _charSize.Height
-                    ' Mono measures some control codes (NUL) at width 0, and a bitmap needs 1 pixel
                     TEXTURE = New Bitmap(Math.Max(_charSize.Width, 1), Math.Max(_charSize.Height, 1))
                 End Using
                 Dim tRect As New Rectangle(PuntoDiPartenza, _charSize)

@@ -255,7 +255,6 @@ Partial Public Class A135_Documentistica
             If Not IsNothing(griglia) Then
                 griglia.Visible = False
                 griglia = Nothing
-                ' cleared once the grid's own click is over (Mono's OnMouseClick reads the clicked cell after this handler)
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACLIENTI.Rows.Clear))
             End If
         End Try
