@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' The cash machines, card readers, fiscal printers and displays of issue 12 that the other device
+''' The cash machines, card readers, fiscal printers and displays that the other device
 ''' tests leave out, each from its own screen or driver class against its stand-in in
 ''' stubs/DeviceStandIns (started on a folder, port or pseudo-terminal of the test's own).
 ''' </summary>

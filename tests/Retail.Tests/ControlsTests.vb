@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' The touch controls of issue 7: each test drives the rule that the control itself decides.
+''' The touch controls: each test drives the rule that the control itself decides.
 ''' </summary>
 Public Class ControlsTests
     Inherits Banco

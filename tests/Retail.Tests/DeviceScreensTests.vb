@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' Issue 12, the device jobs from the screens that use them in the running program (the start
+''' The device jobs from the screens that use them in the running program (the start
 ''' behind the licence check, the login, the main window): each device's stand-in in
 ''' stubs/DeviceStandIns is started on a free port with a journal of the test's own, and the test
 ''' asserts on what it received.

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' Issue 11, job 16 (documents): A135 opened as A010's OPEN_ method builds it, its invoice's
+''' Job 16 (documents): A135 opened as A010's OPEN_ method builds it, its invoice's
 ''' header saved, and what reached stubs/SqlServerStandIn read from its journal.
 ''' </summary>
 Public Class Docs3Tests

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' Issue 11, jobs 5/16 (A130, the document made from the receipt; A131's deferred invoice), 17 (a document sent again to the
+''' Jobs 5/16 (A130, the document made from the receipt; A131's deferred invoice), 17 (a document sent again to the
 ''' tax agency's service from A214) and 19 (A213, the merchants), each opened by its route as the
 ''' program opens it, against stubs/SqlServerStandIn on a data folder of the test's own.
 ''' </summary>

@@ -6,7 +6,8 @@ Imports AzzurraReader
 Imports Retail
 
 ''' <summary>
-''' The events issue 10 joined, run from their screens as the user does (click, type, choose),
+''' The screens' events (A062's exchange rates, A187's fulfilled quantities, B064's low levels, B040's
+''' area dates), run from their screens as the user does (click, type, choose),
 ''' against stubs/SqlServerStandIn on a data folder of the test's own, the CKeeperLibV2 stand-in
 ''' and the Azzurra reader stand-in. A131's free-number list is in SweepdocTests.
 ''' </summary>
@@ -19,7 +20,7 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>
-    ''' A062 in the running program (issue 10 item 6), started behind the licence check as
+    ''' A062 in the running program, started behind the licence check as
     ''' A010AzzurraTests starts it: ANAGRAFICHE, its secondary registries (A10) and D03 open the
     ''' currencies screen and grey D03; an exchange rate that is no number is refused, a good one is
     ''' saved with the next progressive id; closing the screen gives D03 back.
@@ -67,7 +68,7 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>
-    ''' A187 (issue 10 item 2), a received order's lines: typing a new fulfilled quantity into a
+    ''' A187, a received order's lines: typing a new fulfilled quantity into a
     ''' QTAEVASA cell saves it for the row's IDRIGA and marks the row UPDATED; a save the database
     ''' refuses (@esito false) puts the old quantity back and leaves the row unmarked. The
     ''' 'partial lines' filter reloads the order with @tipo 1.
@@ -109,7 +110,7 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>
-    ''' B064 from the main window's button (mode 1), issue 10 item 4: a note's low level typed above
+    ''' B064 from the main window's button (mode 1): a note's low level typed above
     ''' its maximum (50 on the stand-in) is set at the maximum; a coin's low level sets the one
     ''' level all coins share. Each shows on the labels and in the event list.
     ''' </summary>
@@ -147,8 +148,8 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>
-    ''' B040 on a card of the Azzurra reader stand-in (see AzzurraReaderTests for LD_PRELOAD), issue
-    ''' 10 item 3: an area valid 1/3/2025-31/12/2025; a start chosen in 2026 carries the end along,
+    ''' B040 on a card of the Azzurra reader stand-in (see AzzurraReaderTests for LD_PRELOAD):
+    ''' an area valid 1/3/2025-31/12/2025; a start chosen in 2026 carries the end along,
     ''' an end chosen back in 2025 pulls the start with it, so the start never follows the end. The
     ''' area written holds the dates chosen.
     ''' </summary>

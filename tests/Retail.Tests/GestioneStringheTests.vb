@@ -1,7 +1,7 @@
 Imports Retail
 
 ''' <summary>
-''' The shared helpers of issue 6 whose own rule decides a job's result.
+''' The shared helpers whose own rule decides a job's result.
 ''' </summary>
 Public Class GestioneStringheTests
 

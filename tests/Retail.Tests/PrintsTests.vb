@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' Issue 11 jobs 18 (prints and statistics), 19 (the label system) and 22 (the vending chart):
+''' Jobs 18 (prints and statistics), 19 (the label system) and 22 (the vending chart):
 ''' each screen built as the main window's OPEN_ method builds it, behind the licence check, with
 ''' the settings of a copy of the install root and the SQL Server stand-in on the test's own data
 ''' folder; the label printer is stubs/DeviceStandIns "ipp", the print service Mono prints to.

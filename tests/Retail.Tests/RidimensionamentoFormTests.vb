@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' RidimensionamentoForm, the shared helper of issue 6 that scales a form and its controls from
+''' RidimensionamentoForm, the shared helper that scales a form and its controls from
 ''' the screen it was drawn for to this one.
 ''' </summary>
 Public Class RidimensionamentoFormTests

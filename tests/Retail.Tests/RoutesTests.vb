@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Retail
 
 ''' <summary>
-''' Issue 11: every screen of the main window's dynamic panel opens by its route, in the running
+''' Every screen of the main window's dynamic panel opens by its route, in the running
 ''' program behind the licence check (Banco.Programma), against stubs/SqlServerStandIn on a data folder of the test's own.
 ''' </summary>
 Public Class RoutesTests
@@ -159,7 +159,7 @@ Public Class RoutesTests
     End Sub
 
     ''' <summary>
-    ''' Issue 23: the windows come out at the size their RidimensionamentoForm gives them, with the
+    ''' The windows come out at the size their RidimensionamentoForm gives them, with the
     ''' buttons inside. The main window (its keys not covered by the sale panels, the receipt within
     ''' the screen) and the login; A030, A048, A090 and A091 from their routes; from A048 its discount
     ''' keypad V006 and A049, from A049 its search X010; A184 from the take-away key (X08), its keyboard

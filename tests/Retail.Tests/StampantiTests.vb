@@ -3,7 +3,7 @@ Imports Newtonsoft.Json.Linq
 Imports Retail
 
 ''' <summary>
-''' Issue 12, each fiscal printer family and the customer displays from the running program (the
+''' Each fiscal printer family and the customer displays from the running program (the
 ''' start behind the licence check, the login, the main window) with the device as the till's own
 ''' (SP_REGISTRATORI_MISCONF_POSTAZIONE): the bill closed on A012 as a receipt, the next bill (of
 ''' customer CLI001, ROSSI SRL) closed as the immediate invoice chosen on A130, and the fiscal close

@@ -143,7 +143,7 @@ Public Class SweepdocTests
     End Function
 
     ''' <summary>
-    ''' Job 16, deferred invoicing (A131, H03), its free-number list (issue 10 item 1): '+' lists the
+    ''' Job 16, deferred invoicing (A131, H03), its free-number list: '+' lists the
     ''' numbers left free among the invoices (type 7) of the document date's year, for the company
     ''' and the default merchant; Down in the number field moves into the list and Enter there copies
     ''' the number and hides the list. With 'attestati' chosen the list asks for type 8, and a click
