@@ -835,6 +835,7 @@ Public Class Z010_RicercaGeneralizzata
         Dim rsCli As _Strutture.RisultatiRicercaGenerica
         Dim rsOpe As _Strutture.RisultatiRicercaGenerica
         Dim rsTur As _Strutture.RisultatiRicercaGenerica
+        Dim rsTcl As _Strutture.RisultatiRicercaGenerica
         Dim rsAli As _Strutture.RisultatiRicercaGenerica
         Dim rsSct As _Strutture.RisultatiRicercaGenerica
         Dim rsEmoB As _Strutture.RisultatiRicercaGenerica 'rimasto vecchio per rilascio retail5.2
@@ -1125,6 +1126,11 @@ Public Class Z010_RicercaGeneralizzata
                                 CType(._chiamante, A024_TipologieOperatori).tipologiaoperatore = Operatore.GETFULL_tipologiaOperatore(_codeItemSelected)
 
                             Case _Enumerazioni.ValueCallerToReturned.Tipologiacliente
+                                If _modToOpen = _Enumerazioni.ModalityQuery.StatisticheForm Then
+                                    rsTcl.Codice = _codeItemSelected
+                                    rsTcl.Descrizione = _descrizioneItemSelected
+                                    CType(._chiamante, A091_StampeStatistiche).BufferRicerca = rsTcl
+                                End If
 
                             Case _Enumerazioni.ValueCallerToReturned.Valute
                                 CType(._chiamante, A062_Valute).Valuta = GetfullValutabycode(_codeItemSelected)

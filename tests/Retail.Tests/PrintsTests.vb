@@ -28,15 +28,17 @@ Public Class PrintsTests
 
     ''' <summary>
     ''' Job 18, sales statistic (A091, X05 I02): movements with no product are refused; the sales
-    ''' of the period chosen run the procedure with its dates and the company of the box, and the
-    ''' report window loads the template named by pathReports, with the period, the owner and the
-    ''' company as parameters, the rows the stand-in gives, and its PDF copy.
+    ''' of the period chosen run the procedure with its dates, the company of the box and the
+    ''' customer type picked in the search (Z010), and the report window loads the template named
+    ''' by pathReports, with the period, the owner and the company as parameters, the rows the
+    ''' stand-in gives, and its PDF copy.
     ''' </summary>
     <Fact>
     Public Sub StatisticaVendite_PeriodoEAziendaAlReportConLeRigheDelloStandIn()
         Avvia({}, "SP_SELECT_DENOMINAZIONE_AZIENDE", Tabella("DENOMINAZIONE", """BAR CENTRALE"""),
               "SP_GET_CODAZIENDA_BY_DENOMINAZIONE", "{""output"":{""@codazienda"":""001""}}",
-              "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE", Tabella("CODICE|DESCRIZIONE|QTA:int|TOTALE:decimal(10,2)", """A1"",""CAFFE"",40,44.00", """A2"",""CORNETTO"",12,14.40"))
+              "SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE", Tabella("CODICE|DESCRIZIONE|QTA:int|TOTALE:decimal(10,2)", """A1"",""CAFFE"",40,44.00", """A2"",""CORNETTO"",12,14.40"),
+              "SP_SELECT_TIPOLOGIECLIENTI", Tabella("CODICE|DENOMINAZIONE", """TC2"",""AZIENDE"""))
         Operatore._permessi.STATISTICHE_FILTRO_VENDITE = True
         Operatore._permessi.STATISTICHE_FILTRO_MOVIMENTI = True
         Dim rapporto As Object = Nothing
@@ -49,14 +51,17 @@ Public Class PrintsTests
                 a091._rbVendite.Checked = True
                 a091._dtpDalladata.Value = New Date(2026, 3, 1)
                 a091._dtpAlladata.Value = New Date(2026, 3, 31)
+                a091._bnTipoCliente.PerformClick()
+                Assert.Equal("AZIENDE", a091._txtTipoCliente.Text)
                 a091._bnEsegui.PerformClick()
                 Dim viewer As ReportViewer = Application.OpenForms.OfType(Of ReportViewer)().Single()
                 rapporto = viewer.crptViewer.ReportSource
                 viewer.Close()
                 a091.Close()
-            End Sub)
+            End Sub, altre:=SceltaDallaRicerca(0))
         Assert.Equal({Localizzazione._DG("88880591")}, messaggi.ToArray())
         Dim chiamata As String = Chiamate("SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_ALL_LISTINI").Single()
+        Assert.Equal("""TC2""", Valore(chiamata, "@codTipoCliente"))
         Assert.Contains("""name"":""@codazienda"",""type"":""varchar(100)"",""out"":false,""value"":""001""", chiamata)
         Assert.Contains("""name"":""@initdate"",""type"":""smalldatetime"",""out"":false,""value"":""2026-03-01 00:00:00.000""", chiamata)
         Assert.Contains("""name"":""@enddate"",""type"":""smalldatetime"",""out"":false,""value"":""2026-03-31 23:59:00.000""", chiamata)
