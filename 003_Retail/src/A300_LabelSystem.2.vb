@@ -17,8 +17,9 @@ Partial Public Class A300_LabelSystem
         Set(ByVal value As String)
             _prtNameBUF = value
             ' An unknown printer name does not throw here; PrinterSettings.IsValid becomes false
-            ' instead.
-            _docToPrint.PrinterSettings.PrinterName = _prtNameBUF
+            ' instead. An empty name selects the default printer, as .NET Framework does with "" (Mono
+            ' refuses "").
+            _docToPrint.PrinterSettings.PrinterName = If(_prtNameBUF = "", New Printing.PrinterSettings().PrinterName, _prtNameBUF)
             ' Shows the name exactly as it was assigned, not a name resolved from the installed
             ' printers.
             _lblStampanteSEL.Text = _prtNameBUF

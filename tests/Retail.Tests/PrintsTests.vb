@@ -214,18 +214,18 @@ Public Class PrintsTests
         Assert.Contains("""pages"":3", lavori(1))
     End Sub
     ''' <summary>
-    ''' Job 19, label system (A300, G02 from the main window): the printer is picked from the list of
-    ''' the print service's printers, then the label paper from the list of that printer's papers
-    ''' (X010, its row clicked); A300 shows both.
+    ''' Job 19, label system (A300, G02 from the main window): with the settings naming no printer it
+    ''' opens without a box; the printer is picked from the list of the print service's printers, then
+    ''' the label paper from the list of that printer's papers (X010, its row clicked); A300 shows both.
     ''' </summary>
     <Fact>
     Public Sub Etichette_StampanteECartaSceltiDalleListe()
         Guardian._Mod_LABELSYSTEM = True
         ServizioDiStampa(Path.Combine(_dati, "ipp.jsonl"))
         Installa()
-        Dim liste As New List(Of String), scelte As String = Nothing
+        Dim liste As New List(Of String), scelte As String = Nothing, messaggi As String()
         Try
-            ProgrammaSulPercorso(Of A300_LabelSystem)(A010_Principale.StatiPanDin.SETTAGGI, "G02", {
+            messaggi = ProgrammaSulPercorso(Of A300_LabelSystem)(A010_Principale.StatiPanDin.SETTAGGI, "G02", {
                 Sub(a300) Evento(a300._lblStampanteSEL, "OnClick", EventArgs.Empty),
                 Sub(a300) Evento(a300._lblFormatoCartaSEL, "OnClick", EventArgs.Empty),
                 Sub(a300) scelte = a300._lblStampanteSEL.Text & " / " & a300._lblFormatoCartaSEL.Text},
@@ -241,6 +241,7 @@ Public Class PrintsTests
         Finally
             Guardian._Mod_LABELSYSTEM = False
         End Try
+        Assert.Empty(messaggi)
         Assert.Equal({"LABEL01", "Etichetta 100x50,A4"}, liste)
         Assert.Equal("LABEL01 / Etichetta 100x50", scelte)
     End Sub
