@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # The program's start as installed. The install root is 003_Retail/install/ (Configs/Impostazioni.xml,
-# the dictionary LINGUA/ITA.xml, IMG/, License/); the program runs two folders below it, from
+# the dictionary LINGUA/ITA.xml, the skins' images IMMAGINI/<skin>/, License/); the program runs two folders below it, from
 # 003_Retail/install/bin/Retail/, where this script copies the build. First it starts the SQL Server
 # stand-in stubs/SqlServerStandIn on 127.0.0.1:14330 (serverdb in Impostazioni.xml) answering from the
 # data folder given as the first argument, else stubs/SqlServerStandIn/data/ (journal: journal.jsonl there), then the program under Mono

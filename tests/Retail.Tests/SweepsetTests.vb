@@ -19,8 +19,8 @@ Public Class SweepsetTests
     ''' <summary>
     ''' Job 19, settings (A140, G07): the screen reads Impostazioni.xml and the current skin,
     ''' language and document; a skin outside the three is refused; the name changed on the screen is
-    ''' written to the file with the language path and document code the stand-in gives, the skin is
-    ''' saved, and the restart notice is shown.
+    ''' written to the file with the language path and document code the stand-in gives and the skin's
+    ''' image folder, which the install holds; the skin is saved, and the restart notice is shown.
     ''' </summary>
     <Fact>
     Public Sub Impostazioni_SalvaNelFileEAvvisaDelRiavvio()
@@ -59,6 +59,7 @@ Public Class SweepsetTests
         Assert.Equal("Bar Centrale", xml.GetValue("//cliente/text()"))
         Assert.Equal("LINGUA/ITA.xml", xml.GetValue("//linguaRoot/text()"))
         Assert.Equal("1", xml.GetValue("//documentoDefault/text()"))
+        Assert.True(File.Exists(Path.Combine(_radice, xml.GetValue("//imageRoot/text()").Replace("\"c, "/"c), "TESTI", "COLOR.XML")))
         Assert.Contains("""value"":""GREEN""", Chiamate("SP_UPDATE_SKIN_ATTUALE").Single())
     End Sub
 
