@@ -432,7 +432,6 @@ Partial Class A131_FatturazioneDifferita
         Me._dgv_DDT.AllowUserToDeleteRows = False
         Me._dgv_DDT.AllowUserToResizeColumns = False
         Me._dgv_DDT.AllowUserToResizeRows = False
-        Me._dgv_DDT.Anchor = System.Windows.Forms.AnchorStyles.None
         Me._dgv_DDT.BackgroundColor = System.Drawing.Color.Gainsboro
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
@@ -526,7 +525,6 @@ Partial Class A131_FatturazioneDifferita
         Me._dgv_Clienti.AllowUserToDeleteRows = False
         Me._dgv_Clienti.AllowUserToResizeColumns = False
         Me._dgv_Clienti.AllowUserToResizeRows = False
-        Me._dgv_Clienti.Anchor = System.Windows.Forms.AnchorStyles.None
         Me._dgv_Clienti.BackgroundColor = System.Drawing.Color.Gainsboro
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle4.BackColor = System.Drawing.SystemColors.Control

@@ -65,7 +65,8 @@ Public Class V005_CTRL_Keypad
         Next
     End Sub
 
-    Private Sub Me_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
+    ' On each layout, not only on Resize: the keys follow the keypad also after RidimensionamentoForm has set their own bounds.
+    Private Sub Me_Layout(ByVal sender As Object, ByVal e As LayoutEventArgs) Handles Me.Layout
         If Me.Controls.Count > _tasti.GetUpperBound(0) Then DisponiTasti()
     End Sub
 

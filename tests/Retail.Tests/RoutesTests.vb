@@ -161,25 +161,38 @@ Public Class RoutesTests
     ''' <summary>
     ''' Issue 23: the windows come out at the size their RidimensionamentoForm gives them, with the
     ''' buttons inside. The main window (its keys not covered by the sale panels, the receipt within
-    ''' the screen) and the login; A030, A048, A090 and A091 from their routes; from A048 its discount
-    ''' keypad V006 and A049, from A049 its search X010; A184 from the take-away key (X08), its keyboard
-    ''' V014 and time selector V021 from its labels; B026 from the menu key's long press (X09). Each is
+    ''' the screen) and the login; A030, A048, A090, A091 and A131 (its grids within their frames) from
+    ''' their routes; from A048 its discount keypad V006 and A049, from A049 its search X010; A184 from
+    ''' the take-away key (X08), its keyboard V014 and time selector V021 from its labels; B026 from the
+    ''' menu key's long press (X09); on the open bill, B013 from the change key (T13) and B019 from a
+    ''' fidelity card read into the receipt's article box, their keys within their keypads. Each is
     ''' checked at its size on this 1280x1024 screen and at its size on a 1024x768 one (the size its
     ''' resizer gives it there, whose controls it follows), then closed.
     ''' </summary>
     <Fact>
     Public Sub Finestre_IPulsantiStannoDentro()
-        Dim A = A010_Principale.StatiPanDin.ANAGRAFICHE, B = A010_Principale.StatiPanDin.ARTICOLI, I = A010_Principale.StatiPanDin.STAMPE
+        Dim A = A010_Principale.StatiPanDin.ANAGRAFICHE, B = A010_Principale.StatiPanDin.ARTICOLI, I = A010_Principale.StatiPanDin.STAMPE, H = A010_Principale.StatiPanDin.DOCUMENTI
         Dim aperture As Action(Of A010_Principale)() = {
             Sub(p) Chiama(p, "_pbp_X08_Click", p, EventArgs.Empty), Sub(p) Chiama(p, "_pbp_X09_ClickPlus", p._pbp_X09, EventArgs.Empty, True),
-            Sub(p) Percorso(p, B, "B01"), Sub(p) Percorso(p, A, "A11"), Sub(p) Percorso(p, I, "I01"), Sub(p) Percorso(p, I, "I02")}
+            Sub(p) Percorso(p, B, "B01"), Sub(p) Percorso(p, A, "A11"), Sub(p) Percorso(p, I, "I01"), Sub(p) Percorso(p, I, "I02"), Sub(p) Percorso(p, H, "H03"),
+            Sub(p) Chiama(p, "_pbp_T13_Click", p, EventArgs.Empty),
+            Sub(p)
+                p.A012_Scontrino1._txtCodArticolo.Text = "PAY000001"
+                Evento(p.A012_Scontrino1._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            End Sub}
         ' what a window opens from its own controls before it is closed
         Dim dentro As New Dictionary(Of String, String()) From {{"A048_Promozioni", {"_lblValore", "_btnPromozioniRiservate"}}, {"A049_PromozioniRiservate", {"_lblPROMOZIONE"}},
                                                                 {"A184_GestioneAsporto", {"_lblNomePrenotazione", "_lblOrario"}}}
         Dim fuori As New List(Of String), viste As New List(Of String), prossima As Integer = 0
         Installa()
-        AvviaServer("SELECT.columns", AnagraficheTests.ColonnePromozioni, "PROMOZIONI_SELECT_FULL", Tabella("ID|DENOMINAZIONE", """PRO     7"",""SCONTO CAFFE"""),
-                    "SP_PORTATE_SELECT_FULL", Tabella("ID|DENOMINAZIONE|ORDINE:int"))
+        ' the default merchant, the next invoice number and a VAT rate (A131 asks for them); the open bill (B013 and B019 work on its total) and the fidelity card read on it
+        Guardian._HandycapProgramma = False
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"), "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                    "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""]]}]}", "SELECT.columns", AnagraficheTests.ColonnePromozioni, "PROMOZIONI_SELECT_FULL", Tabella("ID|DENOMINAZIONE", """PRO     7"",""SCONTO CAFFE"""),
+                    "SP_PORTATE_SELECT_FULL", Tabella("ID|DENOMINAZIONE|ORDINE:int"), "SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "1", "10.00"}),
+                    "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", "{""output"":{""@esito"":0,""@totaleContoScontato"":9.00,""@scontoMaggiorazione"":1.00}}",
+                    "SP_SELECT_DATI_FIDELITY_BYBARCODE", Tabella("IDTIPOLOGIA:int|IDUNITA:int|VALORECORRENTE:decimal(18,3)|CODICEFIDELITY:nvarchar(16)|DENOMINAZIONECLIENTE:nvarchar(100)|CODICECLIENTE:nvarchar(16)|DESCRIZIONETIPOLOGIA:nvarchar(50)|DESCRIZIONEUNITA:nvarchar(50)|FIDOMASSIMO:decimal(18,3)|STAMPATAGLIANDO:bit|PUNTI:int|EURO:int",
+                                                                 "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0"))
         Dim messaggi As List(Of String) = Programma(Function(principale, n)
                       If Application.OpenForms.Cast(Of Form)().Any(Function(s) s.Visible AndAlso Not TypeOf s Is A010_Principale) Then Return True
                       fuori.AddRange(PulsantiFuori(principale))
@@ -204,15 +217,17 @@ Public Class RoutesTests
                                 Return "1234"
                             End Function, impostazioni:={"//PROMOZIONI_State", "True"})
         Assert.Equal({"A184_GestioneAsporto", "V014_CommonKeyboard", "V021_CommonTimeSelector2", "B026_MenuAnagrafica", "A030_ArticoliAnagrafica", "A048_Promozioni",
-                      "V006_CommonKeypad", "A049_PromozioniRiservate", "X010_RicercaGeneralizzata", "A090_StampeAnagrafiche", "A091_StampeStatistiche"}, viste.ToArray())
+                      "V006_CommonKeypad", "A049_PromozioniRiservate", "X010_RicercaGeneralizzata", "A090_StampeAnagrafiche", "A091_StampeStatistiche",
+                      "A131_FatturazioneDifferita", "B013_ImpostazioneResto", "B019_Fidelity"}, viste.ToArray())
         Assert.Empty(messaggi)
         Assert.True(fuori.Count = 0, String.Join(vbLf, fuori))
     End Sub
 
     ''' <summary>
-    ''' The window's visible buttons (Button, and the PictureBoxPlus keys) that lie outside their
-    ''' container's client area (or their container outside its own, up to the window) or under a
-    ''' control in front of their container, at the window's size and at its size on a 1024x768 screen.
+    ''' The window's visible buttons (Button, and the PictureBoxPlus keys) and grids that lie outside
+    ''' their container's client area (or their container outside its own, up to the window), and its
+    ''' buttons under a control in front of their container, at the window's size and at its size on a
+    ''' 1024x768 screen.
     ''' </summary>
     Private Shared Function PulsantiFuori(ByVal finestra As Form) As List(Of String)
         Dim esito As New List(Of String), schermo As Drawing.Rectangle = Screen.PrimaryScreen.Bounds
@@ -225,7 +240,7 @@ Public Class RoutesTests
                 For Each c As Control In contenitori.Pop().Controls
                     If Not c.Visible Then Continue For
                     contenitori.Push(c)
-                    If TypeOf c Is Button OrElse TypeOf c Is PictureBoxPlus Then pulsanti.Add(c)
+                    If TypeOf c Is Button OrElse TypeOf c Is PictureBoxPlus OrElse TypeOf c Is DataGridView Then pulsanti.Add(c)
                 Next
             Loop
             For Each pulsante As Control In pulsanti
@@ -234,7 +249,7 @@ Public Class RoutesTests
                     c = c.Parent
                 Loop
                 Dim area As New Drawing.Rectangle(finestra.PointToClient(pulsante.Parent.PointToScreen(pulsante.Location)), pulsante.Size)
-                If Not c.Parent.ClientRectangle.Contains(c.Bounds) OrElse finestra.Controls.Cast(Of Control)().TakeWhile(Function(x) x IsNot c).Any(Function(x) x.Visible AndAlso x.Bounds.IntersectsWith(area)) Then
+                If Not c.Parent.ClientRectangle.Contains(c.Bounds) OrElse TypeOf pulsante IsNot DataGridView AndAlso finestra.Controls.Cast(Of Control)().TakeWhile(Function(x) x IsNot c).Any(Function(x) x.Visible AndAlso x.Bounds.IntersectsWith(area)) Then
                     esito.Add(finestra.GetType().Name & " " & finestra.ClientSize.ToString() & ": " & pulsante.Name & " " & area.ToString() & " in " & c.Parent.Name & " " & c.Parent.ClientSize.ToString())
                 End If
             Next
