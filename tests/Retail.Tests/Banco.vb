@@ -59,11 +59,11 @@ Public MustInherit Class Banco
         Return cartella
     End Function
 
-    ''' <summary>Copies a folder of the repository (its 'bin' folders left out), as the install puts it on a till.</summary>
+    ''' <summary>Copies a folder of the repository (its 'bin' folders left out), as the install puts it on a till; a file already there (a test's own answer) stays.</summary>
     Protected Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
         Directory.CreateDirectory(destinazione)
         For Each f As String In Directory.GetFiles(origine)
-            File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
+            If Not File.Exists(Path.Combine(destinazione, Path.GetFileName(f))) Then File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
         Next
         For Each d As String In Directory.GetDirectories(origine)
             If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))
