@@ -214,6 +214,8 @@ Public Class A045_AnagraficheVarianti
                             ' Values are given in column order, 14 in all. "<-" is the
                             ' clear-loose-item button and "CANC" the delete button.
                             .Rows.Add(__codice, __denominazione, __PPOS, __PNEG, __P1, __P2, __P3, __P4, __CODICEARTICOLOSFUSO, __QTAINUDMASFUSO, __UDMAARTICOLOSFUSO, __ARTICOLOSFUSO, "<-", "CANC")
+                            .Rows(.Rows.Count - 1).ReadOnly = False
+                            For Each __cella As DataGridViewCell In .Rows(.Rows.Count - 1).Cells : __cella.ReadOnly = True : Next
                             '----------------------------------------------------------------------------------------------------------------------------------------------------
                             With .Rows(.Rows.Count - 1).Cells("ColDELSFUSO").Style
                                 .BackColor = Color.Silver
@@ -248,6 +250,8 @@ Public Class A045_AnagraficheVarianti
                     ' uses @MODE 1, and its button reads "INS" instead of "CANC". It is added even
                     ' when the query returns no rows.
                     .Rows.Add("", "", "0,00", "0,00", "0,00", "0,00", "0,00", "0,00", "", 0, "", "", "<-", "INS")
+                    .Rows(.Rows.Count - 1).ReadOnly = False
+                    For Each __cella As DataGridViewCell In .Rows(.Rows.Count - 1).Cells : __cella.ReadOnly = True : Next
                     With .Rows(.Rows.Count - 1).Cells("ColDELSFUSO").Style
                         .BackColor = Color.Silver
                         .SelectionBackColor = Color.Yellow

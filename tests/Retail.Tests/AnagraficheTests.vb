@@ -92,8 +92,9 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
-    ''' Job 11, variants (A045, A09): the list loads; a variant typed on the insert row is saved
-    ''' (mode 1, its price read with the comma), one with no name is not; the listed one is deleted.
+    ''' Job 11, variants (A045, A09): the list loads; a variant typed in the insert row's cells is
+    ''' saved by Enter (mode 1, its price read with the comma), one with no name is not; the unit
+    ''' cell takes no typing; the listed one is deleted.
     ''' </summary>
     <Fact>
     Public Sub Varianti_NuovaVarianteSalvataEEliminata()
@@ -104,9 +105,16 @@ Public Class AnagraficheTests
                 griglia.EndEdit()
                 Clic(griglia, 13, griglia.Rows.Count - 1)
                 info.Add(a045._lblInfo.Text)
-                griglia.Rows(griglia.Rows.Count - 1).Cells("ColDENOMINAZIONE").Value = "DOPPIO"
-                griglia.Rows(griglia.Rows.Count - 1).Cells("ColPPOS").Value = "0,50"
-                Clic(griglia, 13, griglia.Rows.Count - 1)
+                ' typed as the user does: the price, then the name and Enter (the unit cell takes no typing)
+                griglia.CurrentCell = griglia.Rows(0).Cells("ColUDMAARTICOLOSFUSO")
+                Assert.False(griglia.IsCurrentCellInEditMode)
+                griglia.CurrentCell = griglia.Rows(griglia.Rows.Count - 1).Cells("ColPPOS")
+                Assert.True(griglia.IsCurrentCellInEditMode)
+                griglia.EditingControl.Text = "0,50"
+                griglia.CurrentCell = griglia.Rows(griglia.Rows.Count - 1).Cells("ColDENOMINAZIONE")
+                Assert.True(griglia.IsCurrentCellInEditMode)
+                griglia.EditingControl.Text = "DOPPIO"
+                Evento(griglia.EditingControl, "OnKeyUp", New KeyEventArgs(Keys.Enter))
                 info.Add(a045._lblInfo.Text)
                 Clic(griglia, 13, 0)
                 info.Add(a045._lblInfo.Text)
