@@ -544,7 +544,7 @@ Public Class A090_StampeAnagrafiche
         End If
     End Sub
     Private Sub _rbMarca_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _rbMarca.CheckedChanged
-        If Not _rbAliquoteIva.Checked Then
+        If Not _rbMarca.Checked Then
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             _txtMarche.Text = ""

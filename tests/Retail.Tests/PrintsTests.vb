@@ -133,6 +133,28 @@ Public Class PrintsTests
     End Sub
 
     ''' <summary>
+    ''' Job 18, articles' registry (A090, X05 I01): a brand picked in the search (Z010) and then left
+    ''' for a VAT rate picked there goes no more to the print, which gets the VAT rate alone.
+    ''' </summary>
+    <Fact>
+    Public Sub AnagraficaArticoli_LaMarcaLasciataPerLAliquotaNonVaAlReport()
+        Avvia({}, "SP_SELECT_MARCHE", Tabella("CODICE|DENOMINAZIONE", """MAR01"",""BARILLA"""),
+              "SP_SELECT_ALIQUOTE", Tabella("CODICE|DENOMINAZIONE", """22"",""IVA 22%"""),
+              "SP_SELECT_ALIQUOTA_FROM_CODICE", Tabella("DENOMINAZIONE", """IVA 22%"""))
+        Esegui(Sub()
+                   Dim a090 As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+                   a090.Show()
+                   a090._bnMarche.PerformClick()
+                   a090._bnAliquoteIva.PerformClick()
+                   a090._bnEsegui.PerformClick()
+                   Application.OpenForms.OfType(Of ReportViewer)().Single().Close()
+                   a090.Close()
+               End Sub, altre:=SceltaDallaRicerca(0))
+        Dim chiamata As String = Chiamate("SP_REPORT_ANAGRAFICA_ARTICOLI").Single()
+        Assert.Equal({"""22""", """"""}, {Valore(chiamata, "@p6"), Valore(chiamata, "@p7")})
+    End Sub
+
+    ''' <summary>
     ''' Job 18, sales of every company (A092, X05 I03): the period chosen on the screen, day and hour,
     ''' is the one the procedure gathers and the report window shows.
     ''' </summary>
