@@ -428,7 +428,6 @@ Partial Class A192_New_Ordini_Info_Ordini
         Me._dgv_Dettaglio.AllowUserToDeleteRows = False
         Me._dgv_Dettaglio.AllowUserToResizeColumns = False
         Me._dgv_Dettaglio.AllowUserToResizeRows = False
-        Me._dgv_Dettaglio.Anchor = System.Windows.Forms.AnchorStyles.None
         Me._dgv_Dettaglio.BackgroundColor = System.Drawing.Color.Gainsboro
         Me._dgv_Dettaglio.BorderStyle = System.Windows.Forms.BorderStyle.None
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft

@@ -68,7 +68,6 @@ Partial Class A199_New_Ordini_ImportExport
         Me._dgv_Lista.AllowUserToDeleteRows = False
         Me._dgv_Lista.AllowUserToResizeColumns = False
         Me._dgv_Lista.AllowUserToResizeRows = False
-        Me._dgv_Lista.Anchor = System.Windows.Forms.AnchorStyles.None
         Me._dgv_Lista.BackgroundColor = System.Drawing.Color.Gainsboro
         DataGridViewCellStyle17.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle17.BackColor = System.Drawing.SystemColors.Control
@@ -256,7 +255,6 @@ Partial Class A199_New_Ordini_ImportExport
         Me._dgv_Dettaglio.AllowUserToDeleteRows = False
         Me._dgv_Dettaglio.AllowUserToResizeColumns = False
         Me._dgv_Dettaglio.AllowUserToResizeRows = False
-        Me._dgv_Dettaglio.Anchor = System.Windows.Forms.AnchorStyles.None
         Me._dgv_Dettaglio.BackgroundColor = System.Drawing.Color.Gainsboro
         DataGridViewCellStyle23.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle23.BackColor = System.Drawing.SystemColors.Control

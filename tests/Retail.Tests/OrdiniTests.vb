@@ -236,6 +236,7 @@ Public Class OrdiniTests
                   End Function,
                   Sub(f)
                       If TypeOf f Is A199_New_Ordini_ImportExport Then CType(f, A199_New_Ordini_ImportExport)._bn_Export.PerformClick()
+                      If TypeOf f Is A199_New_Ordini_ImportExport Then Assert.True(CType(f, A199_New_Ordini_ImportExport)._dgv_Lista.Top >= CType(f, A199_New_Ordini_ImportExport)._lblListaOrdini.Bottom, "the list lies under its label")
                   End Sub)
         Assert.Equal({"Selezionare prima l'Ordine nel riquadro a sinistra!", "Esportare L'ordine n° 12 ?", "Ordine Esportato con Successo in: " & cartella}, _messaggi.ToArray())
         Dim file As String = IO.Directory.GetFiles(cartella).Single()
@@ -423,6 +424,7 @@ Public Class OrdiniTests
                             a192._bn_Ordine_generico.PerformClick()
                             a192._bn_Note.PerformClick()
                             a192._bn_esci.PerformClick()
+                            Assert.True(a192._dgv_Dettaglio.Top >= a192.TextBox2.Bottom, "the VAT grid lies under its column titles")
                         ElseIf TypeOf f Is A193_New_Ordini_Note Then
                             Dim a193 As A193_New_Ordini_Note = CType(f, A193_New_Ordini_Note)
                             a193._txtnDdt.Text = "DDT 55"
