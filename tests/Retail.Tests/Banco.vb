@@ -63,7 +63,8 @@ Public MustInherit Class Banco
     Protected Shared Sub Copia(ByVal origine As String, ByVal destinazione As String)
         Directory.CreateDirectory(destinazione)
         For Each f As String In Directory.GetFiles(origine)
-            If Not File.Exists(Path.Combine(destinazione, Path.GetFileName(f))) Then File.Copy(f, Path.Combine(destinazione, Path.GetFileName(f)))
+            Dim copia As String = Path.Combine(destinazione, Path.GetFileName(f))
+            If Not File.Exists(copia) Then File.Copy(f, copia)
         Next
         For Each d As String In Directory.GetDirectories(origine)
             If Path.GetFileName(d) <> "bin" Then Copia(d, Path.Combine(destinazione, Path.GetFileName(d)))

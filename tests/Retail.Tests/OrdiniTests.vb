@@ -235,8 +235,10 @@ Public Class OrdiniTests
                       Return False
                   End Function,
                   Sub(f)
-                      If TypeOf f Is A199_New_Ordini_ImportExport Then CType(f, A199_New_Ordini_ImportExport)._bn_Export.PerformClick()
-                      If TypeOf f Is A199_New_Ordini_ImportExport Then Assert.True(CType(f, A199_New_Ordini_ImportExport)._dgv_Lista.Top >= CType(f, A199_New_Ordini_ImportExport)._lblListaOrdini.Bottom, "the list lies under its label")
+                      Dim a199 As A199_New_Ordini_ImportExport = TryCast(f, A199_New_Ordini_ImportExport)
+                      If a199 Is Nothing Then Exit Sub
+                      a199._bn_Export.PerformClick()
+                      Assert.True(a199._dgv_Lista.Top >= a199._lblListaOrdini.Bottom, "the list lies under its label")
                   End Sub)
         Assert.Equal({"Selezionare prima l'Ordine nel riquadro a sinistra!", "Esportare L'ordine n° 12 ?", "Ordine Esportato con Successo in: " & cartella}, _messaggi.ToArray())
         Dim file As String = IO.Directory.GetFiles(cartella).Single()
