@@ -112,6 +112,8 @@ Public Class RidimensionamentoForm
             _iniziali(controllo) = New KeyValuePair(Of Rectangle, Single)(New Rectangle(CInt(b.X / fattore.Width), CInt(b.Y / fattore.Height), _
                 CInt(b.Width / dimensione.Width), CInt(b.Height / dimensione.Height)), controllo.Font.Size)
             MemorizzaControlli(controllo, If(proprio.IsEmpty, fattore, proprio))
+            ' under Mono a grid is laid out again once bound, so its DisplayedCells columns take the width of the rows its DataSource gives
+            If TypeOf controllo Is DataGridView AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler CType(controllo, DataGridView).DataBindingComplete, Sub(griglia, e) CType(griglia, DataGridView).PerformLayout()
         Next
     End Sub
 

@@ -161,7 +161,8 @@ Public Class RoutesTests
     ''' <summary>
     ''' The windows come out at the size their RidimensionamentoForm gives them, with the
     ''' buttons inside. The main window (its keys not covered by the sale panels, the receipt within
-    ''' the screen) and the login; A030, A048, A090, A091 and A131 (its grids within their frames) from
+    ''' the screen) and the login; A030, A048, A090, A091 and A131 (its grids within their frames, its
+    ''' customer clicked: its delivery note's "Visualizza Documento" button as wide as its text) from
     ''' their routes; from A048 its discount keypad V006 and A049, from A049 its search X010; A184 from
     ''' the take-away key (X08), its keyboard V014 and time selector V021 from its labels; B026 from the
     ''' menu key's long press (X09); on the open bill, B013 from the change key (T13) and B019 from a
@@ -185,14 +186,19 @@ Public Class RoutesTests
                                                                 {"A184_GestioneAsporto", {"_lblNomePrenotazione", "_lblOrario"}}}
         Dim fuori As New List(Of String), viste As New List(Of String), prossima As Integer = 0
         Installa()
-        ' the default merchant, the next invoice number and a VAT rate (A131 asks for them); the open bill (B013 and B019 work on its total) and the fidelity card read on it
+        ' the default merchant, the next invoice number and a VAT rate (A131 asks for them), a customer with a delivery note and its total (A131 lists them); the open bill (B013 and B019 work on its total) and the fidelity card read on it
         Guardian._HandycapProgramma = False
         AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"), "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
                     "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""]]}]}", "SELECT.columns", AnagraficheTests.ColonnePromozioni, "PROMOZIONI_SELECT_FULL", Tabella("ID|DENOMINAZIONE", """PRO     7"",""SCONTO CAFFE"""),
                     "SP_PORTATE_SELECT_FULL", Tabella("ID|DENOMINAZIONE|ORDINE:int"), "SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "1", "10.00"}),
                     "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", "{""output"":{""@esito"":0,""@totaleContoScontato"":9.00,""@scontoMaggiorazione"":1.00}}",
                     "SP_SELECT_DATI_FIDELITY_BYBARCODE", Tabella("IDTIPOLOGIA:int|IDUNITA:int|VALORECORRENTE:decimal(18,3)|CODICEFIDELITY:nvarchar(16)|DENOMINAZIONECLIENTE:nvarchar(100)|CODICECLIENTE:nvarchar(16)|DESCRIZIONETIPOLOGIA:nvarchar(50)|DESCRIZIONEUNITA:nvarchar(50)|FIDOMASSIMO:decimal(18,3)|STAMPATAGLIANDO:bit|PUNTI:int|EURO:int",
-                                                                 "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0"))
+                                                                 "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0"),
+                    "SP_NEW_FT_DIFFERITA_SELECT_CLIENTI", Tabella("FATTAUTOMATICA:bit|DENOMINAZIONE|PIVA|COMUNE|CFISC|DOCESCLUSI:int|CODCLIENTE", "false,""ROSSI E FIGLI SPA"",""09876543210"",""MILANO"","""",0,""CLI001"""),
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"), "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}", "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                    "SP_NEW_FT_DIFFERITA_SELECT_DOC_FOR_CLIENTE", Tabella("NUMERO|DATA|ESCLUSO:bit|CODICE", """12"",""02/12/2026"",false,""DDT0000000000012"""),
+                    "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO", "{""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}")
         Dim messaggi As List(Of String) = Programma(Function(principale, n)
                       If Application.OpenForms.Cast(Of Form)().Any(Function(s) s.Visible AndAlso Not TypeOf s Is A010_Principale) Then Return True
                       fuori.AddRange(PulsantiFuori(principale))
@@ -204,6 +210,7 @@ Public Class RoutesTests
                   altre:=Sub(f)
                              If TypeOf f Is A003_SplashScreen Then Exit Sub
                              viste.Add(f.GetType().Name)
+                             If TypeOf f Is A131_FatturazioneDifferita Then ClicCella(CType(f, A131_FatturazioneDifferita)._dgv_Clienti, 0, 1)
                              fuori.AddRange(PulsantiFuori(f))
                              For Each nome As String In If(dentro.ContainsKey(f.GetType().Name), dentro(f.GetType().Name), {})
                                  Evento(f.Controls.Find(nome, True)(0), "OnClick", EventArgs.Empty)
@@ -225,9 +232,10 @@ Public Class RoutesTests
 
     ''' <summary>
     ''' The window's visible buttons (Button, and the PictureBoxPlus keys) and grids that lie outside
-    ''' their container's client area (or their container outside its own, up to the window), and its
-    ''' buttons under a control in front of their container, at the window's size and at its size on a
-    ''' 1024x768 screen.
+    ''' their container's client area (or their container outside its own, up to the window), its
+    ''' buttons under a control in front of their container, and its grids' button columns (that show
+    ''' their Text) narrower than their text on a grid with rows, at the window's size and at its size
+    ''' on a 1024x768 screen.
     ''' </summary>
     Private Shared Function PulsantiFuori(ByVal finestra As Form) As List(Of String)
         Dim esito As New List(Of String), schermo As Drawing.Rectangle = Screen.PrimaryScreen.Bounds
@@ -252,6 +260,13 @@ Public Class RoutesTests
                 If Not c.Parent.ClientRectangle.Contains(c.Bounds) OrElse TypeOf pulsante IsNot DataGridView AndAlso finestra.Controls.Cast(Of Control)().TakeWhile(Function(x) x IsNot c).Any(Function(x) x.Visible AndAlso x.Bounds.IntersectsWith(area)) Then
                     esito.Add(finestra.GetType().Name & " " & finestra.ClientSize.ToString() & ": " & pulsante.Name & " " & area.ToString() & " in " & c.Parent.Name & " " & c.Parent.ClientSize.ToString())
                 End If
+            Next
+            For Each griglia As DataGridView In pulsanti.OfType(Of DataGridView)().Where(Function(g) g.Rows.Count > 0)
+                For Each colonna As DataGridViewButtonColumn In griglia.Columns.OfType(Of DataGridViewButtonColumn)().Where(Function(k) k.Visible AndAlso k.UseColumnTextForButtonValue)
+                    If colonna.Width < TextRenderer.MeasureText(colonna.Text, griglia.Rows(0).Cells(colonna.Index).InheritedStyle.Font).Width Then
+                        esito.Add(finestra.GetType().Name & " " & finestra.ClientSize.ToString() & ": " & griglia.Name & "." & colonna.Name & " " & colonna.Width & " px for """ & colonna.Text & """")
+                    End If
+                Next
             Next
         Next
         finestra.Size = dimensione
