@@ -192,12 +192,12 @@ _dgv_clienti.CellMouseClick
                         If _dgv_righeMAXI.CurrentCell.Value = CStr(miniGriglia.Item("CLIENTE", miniGriglia.CurrentCell.RowIndex).Value) Then Exit Sub
                         ' The database is updated first, and the grid cell changes only when the
                         ' update reports success.
-                        If aggiornaClienteRigaOrdine(CLng(_dgv_righeMAXI.Item("ID", _dgv_righeMAXI.CurrentCell.RowIndex).Value), CStr(miniGriglia.Item("CODICE", miniGriglia.CurrentCell.RowIndex).Value)) Then
+                        If aggiornaClienteRigaOrdine(CLng(_dgv_righeMAXI.Item("id", _dgv_righeMAXI.CurrentCell.RowIndex).Value), CStr(miniGriglia.Item("CODICE", miniGriglia.CurrentCell.RowIndex).Value)) Then
                             _dgv_righeMAXI.CurrentCell.Value = CStr(miniGriglia.Item("CLIENTE", miniGriglia.CurrentCell.RowIndex).Value.trim)
                         End If
                     Else
                         If _dgv_righe.CurrentCell.Value = CStr(miniGriglia.Item("CLIENTE", miniGriglia.CurrentCell.RowIndex).Value) Then Exit Sub
-                        If aggiornaClienteRigaOrdine(CLng(_dgv_righe.Item("ID", _dgv_righe.CurrentCell.RowIndex).Value), CStr(miniGriglia.Item("CODICE", miniGriglia.CurrentCell.RowIndex).Value)) Then
+                        If aggiornaClienteRigaOrdine(CLng(_dgv_righe.Item("id", _dgv_righe.CurrentCell.RowIndex).Value), CStr(miniGriglia.Item("CODICE", miniGriglia.CurrentCell.RowIndex).Value)) Then
                             _dgv_righe.CurrentCell.Value = CStr(miniGriglia.Item("CLIENTE", miniGriglia.CurrentCell.RowIndex).Value.trim)
                         End If
                     End If
@@ -211,7 +211,7 @@ _dgv_clienti.CellMouseClick
                     If _dgv_righeMAXI.Visible Then
                         If _dgv_righeMAXI.CurrentCell.Value = CStr(miniGriglia.Item("VALORE", miniGriglia.CurrentCell.RowIndex).Value) Then Exit Sub
 
-                        If aggiornaUnitaRigaOrdine(CLng(_dgv_righeMAXI.Item("ID", _dgv_righeMAXI.CurrentCell.RowIndex).Value), _
+                        If aggiornaUnitaRigaOrdine(CLng(_dgv_righeMAXI.Item("id", _dgv_righeMAXI.CurrentCell.RowIndex).Value), _
                                                    CByte(miniGriglia.Item("ID", miniGriglia.CurrentCell.RowIndex).Value), _
                                                    RIGO, Kg, Conf) Then
                             _dgv_righeMAXI.CurrentCell.Value = CStr(miniGriglia.Item("VALORE", miniGriglia.CurrentCell.RowIndex).Value.trim)
@@ -222,7 +222,7 @@ _dgv_clienti.CellMouseClick
                     Else
                         If _dgv_righe.CurrentCell.Value = CStr(miniGriglia.Item("VALORE", miniGriglia.CurrentCell.RowIndex).Value) Then Exit Sub
 
-                        If aggiornaUnitaRigaOrdine(CLng(_dgv_righe.Item("ID", _dgv_righe.CurrentCell.RowIndex).Value), _
+                        If aggiornaUnitaRigaOrdine(CLng(_dgv_righe.Item("id", _dgv_righe.CurrentCell.RowIndex).Value), _
                                                    CByte(miniGriglia.Item("ID", miniGriglia.CurrentCell.RowIndex).Value), _
                                                    RIGO, Kg, Conf) Then
                             _dgv_righe.CurrentCell.Value = CStr(miniGriglia.Item("VALORE", miniGriglia.CurrentCell.RowIndex).Value.trim)

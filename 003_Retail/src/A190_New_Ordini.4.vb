@@ -41,12 +41,13 @@ Partial Public Class A190_New_Ordini
                 parApp(7) = GestioneDB.GetPar__IN("@Ordinamento", _ordinamento, SqlDbType.TinyInt)
                 parApp(8) = GestioneDB.GetPar__IN("@OrdinamentoCrescente", _ordinamentoCrescente, SqlDbType.Bit)
                 GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE", parApp, TABELLARIGHEMAXI)
+                _dgv_righeMAXI.DataSource = Nothing : _dgv_righeMAXI.DataSource = TABELLARIGHEMAXI
 
                 'controllo se la riga era già modificata
                 For Each oRow In _dgv_righeMAXI.Rows
                     ' Row colours are not stored in the DataTable and are lost on refill, so rows
                     ' the procedure flags as MODIFICATO are coloured again after every load.
-                    If CBool(_dgv_righeMAXI("MODIFICATO", oRow.Index).Value) Then
+                    If CBool(_dgv_righeMAXI("modificato", oRow.Index).Value) Then
                         coloraRigheGriglia(_dgv_righeMAXI, Color.PaleGoldenrod, oRow.Index)
                     End If
                 Next

@@ -40,13 +40,13 @@ Partial Public Class A190_New_Ordini
                     .Columns("automatico").Visible = CBool(row.Item("AUTOMATICO"))
                     .Columns("KG").Visible = CBool(row.Item("KG"))
                     .Columns("Conf").Visible = CBool(row.Item("CONF"))
-                    .Columns("statvenduto").Visible = CBool(row.Item("VENDITE"))
+                    .Columns("statVenduto").Visible = CBool(row.Item("VENDITE"))
                     .Columns("btnAnagrafica").Visible = CBool(row.Item("BTNANA"))
                     .Columns("scontoValore").Visible = CBool(row.Item("SCVALORE"))
                     .Columns("scontoPerc").Visible = CBool(row.Item("SCPERC"))
                     .Columns("prezzoAcqNetto").Visible = CBool(row.Item("PRZACQNETTO"))
                     .Columns("IsMultiFornitore").Visible = CBool(row.Item("ISMULTIFORNITORE"))
-                    .Columns("RIGOVENDITA").Visible = CBool(row.Item("RIGOVENDITA"))
+                    .Columns("rigoVendita").Visible = CBool(row.Item("RIGOVENDITA"))
 
                     ' Setting a DisplayIndex shifts other columns to make room, so the order of
                     ' these assignments affects the final layout when stored positions collide.
@@ -62,13 +62,13 @@ Partial Public Class A190_New_Ordini
                     .Columns("automatico").DisplayIndex = CInt(row.Item("posAutomatico"))
                     .Columns("KG").DisplayIndex = CInt(row.Item("PosKG"))
                     .Columns("Conf").DisplayIndex = CInt(row.Item("posCONF"))
-                    .Columns("statvenduto").DisplayIndex = CInt(row.Item("posVENDITE"))
+                    .Columns("statVenduto").DisplayIndex = CInt(row.Item("posVENDITE"))
                     .Columns("btnAnagrafica").DisplayIndex = CInt(row.Item("posBTNANA"))
                     .Columns("scontoValore").DisplayIndex = CInt(row.Item("posSCVALORE"))
                     .Columns("scontoPerc").DisplayIndex = CInt(row.Item("posSCPERC"))
                     .Columns("prezzoAcqNetto").DisplayIndex = CInt(row.Item("posPRZACQNETTO"))
                     .Columns("IsMultiFornitore").DisplayIndex = CInt(row.Item("posISMULTIFORNITORE"))
-                    .Columns("RIGOVENDITA").DisplayIndex = CInt(row.Item("posRIGOVENDITA"))
+                    .Columns("rigoVendita").DisplayIndex = CInt(row.Item("posRIGOVENDITA"))
 
                 End With
             Next

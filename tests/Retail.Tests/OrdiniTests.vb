@@ -404,7 +404,8 @@ Public Class OrdiniTests
     ''' <summary>
     ''' Job 15, an order's info (A192, from A190's info button on the new order) shows its VAT
     ''' totals and prints the supplier's order; its notes (A193, from A192's notes button) keep the
-    ''' supplier's document number and the notes typed, saved on the way out.
+    ''' supplier's document number and the notes typed, saved on the way out. The enlarged grid
+    ''' (GRIGLIA ZOOM +) then shows the order's line.
     ''' </summary>
     <Fact>
     Public Sub InfoOrdine_StampaENote()
@@ -417,8 +418,12 @@ Public Class OrdiniTests
                     "SP_NEW_ORDINI_SEGNALA_VALORI_ZERO", "{""output"":{""@result"":false}}",
                     "SP_NEW_ORDINI_GET_CORPO_FOR_REPORT", "{""results"":[{""columns"":[""CODPRODOTTO"",""DESCRIZIONE"",""QTA:decimal(18,9)""],""rows"":[[""B77"",""PANE 1KG"",6]]}]," &
                         """output"":{""@destinazioneMerce"":"""",""@tipoPagamento"":"""",""@rifDoc"":"""",""@tipoDoc"":"""",""@dataDoc"":"""",""@note"":""CONSEGNA MATTINO"",""@totVendita"":""0""}}"}).ToArray())
-        Dim rapporti As New List(Of String), aliquota As String = Nothing
-        NuovoOrdine(Sub(a190) a190._bn_info.PerformClick(),
+        Dim rapporti As New List(Of String), aliquota As String = Nothing, zoom As String = Nothing
+        NuovoOrdine(Sub(a190)
+                        a190._bn_info.PerformClick()
+                        a190._bn_cambiaGrigliaRighe.PerformClick()
+                        zoom = String.Join(",", From r As DataGridViewRow In a190._dgv_righeMAXI.Rows Select r.Cells("descrizione").Value)
+                    End Sub,
                     Sub(f)
                         If TypeOf f Is A192_New_Ordini_Info_Ordini Then
                             Dim a192 As A192_New_Ordini_Info_Ordini = CType(f, A192_New_Ordini_Info_Ordini)
@@ -437,6 +442,7 @@ Public Class OrdiniTests
                     End Sub, rapporti)
         Assert.Empty(_messaggi)
         Assert.Equal("0,36", aliquota)
+        Assert.Equal("PANE 1KG", zoom)
         Assert.Contains("IntestatarioR1=PANIFICIO SRL", rapporti)
         Assert.Contains("NumeroDocumento=12", rapporti)
         Assert.Contains("TotaleDocumento=9,36", rapporti)
