@@ -106,6 +106,8 @@ Public Class RidimensionamentoForm
     ' The bounds kept here are the designer's again.
     Private Sub MemorizzaControlli(ByVal contenitore As Control, ByVal fattore As SizeF)
         For Each controllo As Control In contenitore.Controls
+            ' a masked box with no text colour of its own shows the window text's, as on .NET Framework
+            If TypeOf controllo Is MaskedTextBox AndAlso controllo.ForeColor = contenitore.ForeColor AndAlso Not IsNothing(Type.GetType("Mono.Runtime")) Then controllo.ForeColor = SystemColors.WindowText
             Dim b As Rectangle = controllo.Bounds
             Dim proprio As SizeF = FattoreCarattere(controllo)
             Dim dimensione As SizeF = If(proprio.IsEmpty, fattore, New SizeF(1, 1))

@@ -160,7 +160,8 @@ Public Class RoutesTests
 
     ''' <summary>
     ''' The windows come out at the size their RidimensionamentoForm gives them, with the
-    ''' buttons inside. The main window (its keys not covered by the sale panels, the receipt within
+    ''' buttons inside and the text of their masked and number boxes not in the boxes' back colour.
+    ''' The main window (its keys not covered by the sale panels, the receipt within
     ''' the screen) and the login; A030, A048, A090, A091 and A131 (its grids within their frames) from
     ''' their routes; from A048 its discount keypad V006 and A049, from A049 its search X010; A184 from
     ''' the take-away key (X08), its keyboard V014 and time selector V021 from its labels; B026 from the
@@ -226,8 +227,8 @@ Public Class RoutesTests
     ''' <summary>
     ''' The window's visible buttons (Button, and the PictureBoxPlus keys) and grids that lie outside
     ''' their container's client area (or their container outside its own, up to the window), and its
-    ''' buttons under a control in front of their container, at the window's size and at its size on a
-    ''' 1024x768 screen.
+    ''' buttons under a control in front of their container, and its visible masked boxes and number boxes
+    ''' whose text has their back colour, at the window's size and at its size on a 1024x768 screen.
     ''' </summary>
     Private Shared Function PulsantiFuori(ByVal finestra As Form) As List(Of String)
         Dim esito As New List(Of String), schermo As Drawing.Rectangle = Screen.PrimaryScreen.Bounds
@@ -241,6 +242,9 @@ Public Class RoutesTests
                     If Not c.Visible Then Continue For
                     contenitori.Push(c)
                     If TypeOf c Is Button OrElse TypeOf c Is PictureBoxPlus OrElse TypeOf c Is DataGridView Then pulsanti.Add(c)
+                    If (TypeOf c Is MaskedTextBox OrElse TypeOf c Is TextBox AndAlso TypeOf c.Parent Is NumericUpDown) AndAlso c.ForeColor.ToArgb() = c.BackColor.ToArgb() Then
+                        esito.Add(finestra.GetType().Name & " " & finestra.ClientSize.ToString() & ": " & c.Parent.Name & "." & c.Name & " text " & c.ForeColor.ToString() & " on " & c.BackColor.ToString())
+                    End If
                 Next
             Loop
             For Each pulsante As Control In pulsanti
