@@ -252,6 +252,7 @@ Partial Class C001_VendingMachine_Anagrafica
         Me._dgvLSRV.MultiSelect = False
         Me._dgvLSRV.Name = "_dgvLSRV"
         Me._dgvLSRV.RowHeadersVisible = False
+        Me._dgvLSRV.RowHeadersWidth = 200
         Me._dgvLSRV.RowTemplate.Height = 30
         Me._dgvLSRV.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me._dgvLSRV.Size = New System.Drawing.Size(851, 278)
@@ -331,6 +332,7 @@ Partial Class C001_VendingMachine_Anagrafica
         Me._dgvAM.MultiSelect = False
         Me._dgvAM.Name = "_dgvAM"
         Me._dgvAM.RowHeadersVisible = False
+        Me._dgvAM.RowHeadersWidth = 200
         Me._dgvAM.RowTemplate.Height = 30
         Me._dgvAM.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me._dgvAM.Size = New System.Drawing.Size(857, 284)
@@ -370,6 +372,7 @@ Partial Class C001_VendingMachine_Anagrafica
         Me._dgvTecnoD.MultiSelect = False
         Me._dgvTecnoD.Name = "_dgvTecnoD"
         Me._dgvTecnoD.RowHeadersVisible = False
+        Me._dgvTecnoD.RowHeadersWidth = 200
         Me._dgvTecnoD.RowTemplate.Height = 30
         Me._dgvTecnoD.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me._dgvTecnoD.Size = New System.Drawing.Size(857, 284)
@@ -444,6 +447,7 @@ Partial Class C001_VendingMachine_Anagrafica
         Me._dgvAutoMatika.MultiSelect = False
         Me._dgvAutoMatika.Name = "_dgvAutoMatika"
         Me._dgvAutoMatika.RowHeadersVisible = False
+        Me._dgvAutoMatika.RowHeadersWidth = 200
         Me._dgvAutoMatika.RowTemplate.Height = 30
         Me._dgvAutoMatika.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me._dgvAutoMatika.Size = New System.Drawing.Size(851, 278)
