@@ -275,7 +275,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             ' Only button cells on data rows delete. The row is taken from CurrentCell, which a
             ' click has already moved to the clicked row.
             If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewButtonColumn And e.RowIndex <> -1 Then
-                If deleteRiga(CInt(dgv.Item("IDRIGA", dgv.CurrentCell.RowIndex).Value)) Then AggiornaGrigliaLSRV()
+                If deleteRiga(CInt(dgv.Item("IDRIGA", dgv.CurrentCell.RowIndex).Value)) Then BeginInvoke(New MethodInvoker(AddressOf AggiornaGrigliaLSRV))
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

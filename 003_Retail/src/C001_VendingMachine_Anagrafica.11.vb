@@ -68,7 +68,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             ' Row index -1 is the column header row, so header clicks never delete anything.
             If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewButtonColumn And Not e.RowIndex = -1 Then
                 If deleteRiga(CInt(dgv.Item("IDRIGA", dgv.CurrentCell.RowIndex).Value)) Then
-                    AggiornaGrigliaAM()
+                    BeginInvoke(New MethodInvoker(AddressOf AggiornaGrigliaAM))
                 End If
             End If
 
@@ -249,7 +249,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
             If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewButtonColumn And Not e.RowIndex = -1 Then
                 If deleteRiga(CInt(dgv.Item("IDRIGA", dgv.CurrentCell.RowIndex).Value)) Then
-                    AggiornaGrigliaTECNOD()
+                    BeginInvoke(New MethodInvoker(AddressOf AggiornaGrigliaTECNOD))
                 End If
             End If
 
@@ -391,7 +391,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
             If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewButtonColumn And Not e.RowIndex = -1 Then
                 If deleteRiga(CInt(dgv.Item("IDRIGA", dgv.CurrentCell.RowIndex).Value)) Then
-                    AggiornaGrigliaAutomatika()
+                    BeginInvoke(New MethodInvoker(AddressOf AggiornaGrigliaAutomatika))
                 End If
             End If
 
