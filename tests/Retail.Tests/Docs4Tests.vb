@@ -216,6 +216,17 @@ Public Class Docs4Tests
         Return esercente.ToString()
     End Function
 
+    ''' <summary>A131's answers: a customer with delivery note 12 in the period, its data and the note's VAT summary and total (24,40).</summary>
+    Friend Shared ReadOnly ClienteConDdt As String() = {
+        "SP_NEW_FT_DIFFERITA_SELECT_CLIENTI", Tabella("FATTAUTOMATICA:bit|DENOMINAZIONE|PIVA|COMUNE|CFISC|DOCESCLUSI:int|CODCLIENTE", "false,""ROSSI E FIGLI SPA"",""09876543210"",""MILANO"","""",0,""CLI001"""),
+        "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
+        "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+        "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
+        "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+        "SP_NEW_FT_DIFFERITA_SELECT_DOC_FOR_CLIENTE", Tabella("NUMERO|DATA|ESCLUSO:bit|CODICE", """12"",""02/12/2026"",false,""DDT0000000000012"""),
+        "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO", Tabella("ALIQUOTAIVA|NATURA_IVA|IMPONIBILEIMPORTO|IMPOSTA|ARROTONDAMENTO|ESIGIBILITA|RIF_NORMATIVO", """22.00"","""",""20.00"",""4.40"",""0.00"",""I"",""""").TrimEnd("}"c) &
+            ",""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}"}
+
     ''' <summary>
     ''' Job 16, deferred invoicing (A131, X04 then H03): the customer with delivery notes in the
     ''' period, clicked in its list with the mouse, is read by its code and shows its delivery note
@@ -224,17 +235,9 @@ Public Class Docs4Tests
     <Fact>
     Public Sub FatturazioneDifferita_FatturaDelDdtDelCliente()
         Installa()
-        AvviaServer("SP_ESERCENTE_CARICADATI", EsercenteConSede(),
+        AvviaServer(ClienteConDdt.Concat({"SP_ESERCENTE_CARICADATI", EsercenteConSede(),
                     "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%"""),
                     "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
-                    "SP_NEW_FT_DIFFERITA_SELECT_CLIENTI", Tabella("FATTAUTOMATICA:bit|DENOMINAZIONE|PIVA|COMUNE|CFISC|DOCESCLUSI:int|CODCLIENTE", "false,""ROSSI E FIGLI SPA"",""09876543210"",""MILANO"","""",0,""CLI001"""),
-                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
-                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
-                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
-                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
-                    "SP_NEW_FT_DIFFERITA_SELECT_DOC_FOR_CLIENTE", Tabella("NUMERO|DATA|ESCLUSO:bit|CODICE", """12"",""02/12/2026"",false,""DDT0000000000012"""),
-                    "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO", Tabella("ALIQUOTAIVA|NATURA_IVA|IMPONIBILEIMPORTO|IMPOSTA|ARROTONDAMENTO|ESIGIBILITA|RIF_NORMATIVO", """22.00"","""",""20.00"",""4.40"",""0.00"",""I"",""""").TrimEnd("}"c) &
-                        ",""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}",
                     "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA|NUMERODDT|DATADDT",
                         """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""",""12"",""2026-12-02"""),
                     "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
@@ -243,7 +246,7 @@ Public Class Docs4Tests
                     "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
                     "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
                     "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
-                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}")
+                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}"}).ToArray())
         Dim ddt As String = Nothing, totale As String = Nothing
         Dim messaggi As String() = ProgrammaSulPercorso(Of A131_FatturazioneDifferita)(A010_Principale.StatiPanDin.DOCUMENTI, "H03", {
             Sub(a131)

@@ -189,17 +189,12 @@ Public Class RoutesTests
         Installa()
         ' the default merchant, the next invoice number and a VAT rate (A131 asks for them), a customer with a delivery note and its total (A131 lists them); the open bill (B013 and B019 work on its total) and the fidelity card read on it
         Guardian._HandycapProgramma = False
-        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"), "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+        AvviaServer(Docs4Tests.ClienteConDdt.Concat({"SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"), "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
                     "SP_ALIQUOTE_SELECT", "{""results"":[{""columns"":[""CODICE:int"",""DENOMINAZIONE""],""rows"":[[26,""22%""]]}]}", "SELECT.columns", AnagraficheTests.ColonnePromozioni, "PROMOZIONI_SELECT_FULL", Tabella("ID|DENOMINAZIONE", """PRO     7"",""SCONTO CAFFE"""),
                     "SP_PORTATE_SELECT_FULL", Tabella("ID|DENOMINAZIONE|ORDINE:int"), "SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "1", "10.00"}),
                     "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", "{""output"":{""@esito"":0,""@totaleContoScontato"":9.00,""@scontoMaggiorazione"":1.00}}",
                     "SP_SELECT_DATI_FIDELITY_BYBARCODE", Tabella("IDTIPOLOGIA:int|IDUNITA:int|VALORECORRENTE:decimal(18,3)|CODICEFIDELITY:nvarchar(16)|DENOMINAZIONECLIENTE:nvarchar(100)|CODICECLIENTE:nvarchar(16)|DESCRIZIONETIPOLOGIA:nvarchar(50)|DESCRIZIONEUNITA:nvarchar(50)|FIDOMASSIMO:decimal(18,3)|STAMPATAGLIANDO:bit|PUNTI:int|EURO:int",
-                                                                 "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0"),
-                    "SP_NEW_FT_DIFFERITA_SELECT_CLIENTI", Tabella("FATTAUTOMATICA:bit|DENOMINAZIONE|PIVA|COMUNE|CFISC|DOCESCLUSI:int|CODCLIENTE", "false,""ROSSI E FIGLI SPA"",""09876543210"",""MILANO"","""",0,""CLI001"""),
-                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"), "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
-                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}", "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
-                    "SP_NEW_FT_DIFFERITA_SELECT_DOC_FOR_CLIENTE", Tabella("NUMERO|DATA|ESCLUSO:bit|CODICE", """12"",""02/12/2026"",false,""DDT0000000000012"""),
-                    "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FT_DIFFERITE_FROM_STORICO", "{""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}")
+                                                                 "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0")}).ToArray())
         Dim messaggi As List(Of String) = Programma(Function(principale, n)
                       If Application.OpenForms.Cast(Of Form)().Any(Function(s) s.Visible AndAlso Not TypeOf s Is A010_Principale) Then Return True
                       fuori.AddRange(PulsantiFuori(principale))
