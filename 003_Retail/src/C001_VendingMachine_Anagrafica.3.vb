@@ -225,6 +225,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             GestioneDB.FillDataTableBySPInTransazione(Dbconn, Nothing, _
                                                       "SP_NEW_ORDINI_SELECT_CLIENTI_FOR_RIGHE_ORDINE", Nothing, _
                                                       TABELLACLIENTI)
+            _dgv_clienti.DataSource = Nothing : _dgv_clienti.DataSource = TABELLACLIENTI
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -248,6 +249,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             GestioneDB.FillDataTableBySPInTransazione(Dbconn, Nothing, _
                                                       "SP_SELECT_POSTAZIONI", IN_Param, _
                                                       TABELLAPOSTAZIONI)
+            _dgv_postazioni.DataSource = Nothing : _dgv_postazioni.DataSource = TABELLAPOSTAZIONI
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -271,6 +273,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             GestioneDB.FillDataTableBySPInTransazione(Dbconn, Nothing, _
                                                       "SP_SELECT_OPERATORI", IN_Param, _
                                                       TABELLAOPERATORI)
+            _dgv_operatori.DataSource = Nothing : _dgv_operatori.DataSource = TABELLAOPERATORI
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -303,6 +306,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 .Rows.Add("Terzo Tasto in basso", "7")
                 .Rows.Add("Quarto Tasto in basso", "8")
             End With
+            _dgv_IdTouch.DataSource = Nothing : _dgv_IdTouch.DataSource = IDTOUCH
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

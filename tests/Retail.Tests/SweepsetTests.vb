@@ -65,27 +65,33 @@ Public Class SweepsetTests
 
     ''' <summary>
     ''' Job 22, vending machines (C001, D07): "add distributor" on the LaserVideo page inserts a row
-    ''' of type 1 and shows it; starting the connector with that row's settings still empty is refused.
+    ''' of type 1 and shows it with its customer's name for its code; starting the connector with that
+    ''' row's other settings still empty is refused.
     ''' </summary>
     <Fact>
     Public Sub Distributori_AggiuntoUnLaserVideo_AvvioSenzaSettaggiRifiutato()
         Guardian._Mod_InterfVending = True
-        ScriviRisposte("SP_VENDING_MACHINES_SETTINGS_INSERT_RIGA", "{""output"":{""@esito"":true}}")
-        Dim righe As New List(Of Integer)
+        ScriviRisposte("SP_VENDING_MACHINES_SETTINGS_INSERT_RIGA", "{""output"":{""@esito"":true}}",
+                       "SP_NEW_ORDINI_SELECT_CLIENTI_FOR_RIGHE_ORDINE", Tabella("CODICE|CLIENTE", """CLI001"",""BAR SPORT"""),
+                       "SP_SELECT_OPERATORI", Tabella("CODICE|DENOMINAZIONE", """OP001"",""MARIO ROSSI"""),
+                       "SP_SELECT_POSTAZIONI", Tabella("CODICE|DENOMINAZIONE", """CASSA01"",""CASSA BANCO"""))
+        Dim righe As New List(Of Integer), cliente As Object = Nothing
         Dim messaggi As List(Of String) = Esegui(
             Sub()
                 Using c001 As New C001_VendingMachine_Anagrafica(Nothing, Nothing, 0, 0)
                     c001.Show()
                     righe.Add(c001._dgvLSRV.Rows.Count)
                     ' the row the procedure adds, as the settings list gives it back
-                    ScriviRisposte("SP_LSRV_SELECT_SETTINGS", Tabella("IDRIGA:int|COD_POSTAZIONE|COD_CLIENTE|COD_OPERATORE|URL_REFERENCE|GATE_REFERENCE|IDTOUCH:int", "7,"""","""","""","""","""",1"))
+                    ScriviRisposte("SP_LSRV_SELECT_SETTINGS", Tabella("IDRIGA:int|COD_POSTAZIONE|COD_CLIENTE|COD_OPERATORE|URL_REFERENCE|GATE_REFERENCE|IDTOUCH", "7,"""",""CLI001"","""","""","""",""1"""))
                     c001.AddMachine.PerformClick()
                     righe.Add(c001._dgvLSRV.Rows.Count)
+                    cliente = c001._dgvLSRV("COD_CLIENTE", 0).Value
                     c001._bnAvvia.PerformClick()
                 End Using
             End Sub)
         Guardian._Mod_InterfVending = False
         Assert.Equal({0, 1}, righe.ToArray())
+        Assert.Equal("BAR SPORT", cliente)
         Assert.Equal({"Settaggi Mancanti"}, messaggi.ToArray())
         Assert.Contains("""name"":""@tipo"",""type"":""tinyint"",""out"":false,""value"":1", Chiamate("SP_VENDING_MACHINES_SETTINGS_INSERT_RIGA").Single())
     End Sub
