@@ -597,6 +597,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
             End If
             ' A cell's own Style overrides the row's DefaultCellStyle set just below, so this cell
             ' stays green inside the gold row.
+            _dgv_lista.CurrentCell.Style = New DataGridViewCellStyle(_dgv_lista.CurrentCell.Style)
             _dgv_lista.CurrentCell.Style.BackColor = Color.LightGreen
             Dim style As New DataGridViewCellStyle
             style.BackColor = Color.Gold

@@ -156,6 +156,7 @@ Partial Public Class A190_New_Ordini
     ''' </summary>
     Private Sub stileCellaGriglia(griglia As DataGridView, nRiga As Integer, ncol As Integer, carattere As String, altezza As Single, bold As FontStyle, red As Byte, green As Byte, blue As Byte, backcolor As Boolean)
         Try
+            griglia(ncol, nRiga).Style = New DataGridViewCellStyle(griglia(ncol, nRiga).Style)
             If backcolor Then
                 griglia(ncol, nRiga).Style.BackColor = System.Drawing.Color.FromArgb(CType(CType(red, Integer), Byte), CType(CType(green, Integer), Byte), CType(CType(blue, Integer), Byte))
             Else
@@ -419,6 +420,7 @@ Partial Public Class A190_New_Ordini
                         ' Rows with VANTAGGIOSO = 1 get a bold light red price, marking the
                         ' better-priced items.
                         If (CLng(_dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("VANTAGGIOSO").Value) = 1) Then
+                            _dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style)
                             _dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style.Font = New System.Drawing.Font("Tahoma", 10, FontStyle.Bold)
                             _dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Integer), Byte), CType(CType(128, Integer), Byte), CType(CType(128, Integer), Byte))
                         End If
@@ -481,6 +483,7 @@ Partial Public Class A190_New_Ordini
                     _dgv_ListaXDescrizione.ClearSelection()
                     For Each _row As DataGridViewRow In _dgv_ListaXDescrizione.Rows
                         If (CLng(_dgv_ListaXDescrizione.Rows(_row.Index).Cells("VANTAGGIOSO").Value) = 1) Then
+                            _dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style)
                             _dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style.Font = New System.Drawing.Font("Tahoma", 10, FontStyle.Bold)
                             _dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Integer), Byte), CType(CType(128, Integer), Byte), CType(CType(128, Integer), Byte))
                         End If

@@ -845,6 +845,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
 
     Private Sub statoRiga(ByRef dgv As DataGridView, ByVal selezionato As Boolean)
         Try
+            dgv.Item("selezionato", dgv.CurrentCell.RowIndex).Style = New DataGridViewCellStyle(dgv.Item("selezionato", dgv.CurrentCell.RowIndex).Style)
             dgv.Item("selezionato", dgv.CurrentCell.RowIndex).Style.BackColor = IIf(selezionato, Color.Blue, Color.White)
             ' The handler is detached while the box is unticked; otherwise clearing one row would
             ' fire the select-all handler and set every row to 0.

@@ -660,9 +660,9 @@ Public Class OrdiniTests
     ''' <summary>
     ''' Job 15, an arrived order unloaded into a sale (A201_New_Ordini_ScaricoProdotti, from A190's
     ''' receive button with "generate sale" ticked): the order is received, the customer of the
-    ''' order chosen loads its lines, all ticked take their arrived quantities, and the unload rings
-    ''' them up on the main window's receipt for that customer, prints it and closes each order line
-    ''' with the receipt's code; A190 and the main window take clicks again.
+    ''' order chosen loads its lines, the first two clicked take each its own arrived quantity, and
+    ''' the unload rings them up on the main window's receipt for that customer, prints it and closes
+    ''' each order line with the receipt's code; A190 and the main window take clicks again.
     ''' </summary>
     <Fact>
     Public Sub ScaricoInVendita_ScontrinoERigheChiuse()
@@ -675,7 +675,8 @@ Public Class OrdiniTests
                     "SP_SELECT_CLIENTI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CLI001"",""BAR SPORT""]]}]}",
                     "SP_NEW_ORDINI_CHECK_CLIENTE_IN_ORDINE", "{""output"":{""@result"":1}}",
                     "SP_NEW_ORDINI_SCARICHI_SELECT", "{""results"":[{""columns"":[""codProdottoFornitore"",""descrizione"",""qtaArr:decimal(18,9)"",""qtaVenduta:decimal(18,9)"",""udm"",""prezzo:decimal(18,9)"",""giacenza"",""kg:decimal(18,9)"",""univoco"",""codordine"",""codProdotto""]," &
-                        """rows"":[[""B77"",""PANE 1KG"",6,0,""PZ"",1.50,""4"",0,""31"",""ORD0000000000011"",""A001""]]}],""output"":{""@totaleKG"":0,""@qta"":0}}",
+                        """rows"":[[""B77"",""PANE 1KG"",6,0,""PZ"",1.50,""4"",0,""31"",""ORD0000000000011"",""A001""],[""B78"",""FOCACCIA"",4,0,""PZ"",2,""0"",0,""32"",""ORD0000000000011"",""A002""]," &
+                        "[""B79"",""GRISSINI"",10,0,""PZ"",1,""0"",0,""33"",""ORD0000000000011"",""A003""]]}],""output"":{""@totaleKG"":0,""@qta"":0}}",
                     "SP_NEW_ORDINI_SCARICHI_GEST_RIGA", "{""output"":{""@totaleKG"":0,""@qta"":6,""@esito"":true}}",
                     "SP_NEW_ORDINI_SCARICHI_SELECT_BY_ORDINE_RICEVUTO", "{""results"":[{""columns"":[""CODPRODOTTO"",""QUANTITA:decimal(18,9)"",""UNIVOCO:bigint""],""rows"":[[""A001"",6,31]]}]}",
                     "SP_NEW_ORDINI_SCARICHI_CHIUDI_RIGA", "{""output"":{""@esito"":true}}",
@@ -721,16 +722,19 @@ Public Class OrdiniTests
                       If TypeOf f Is A201_New_Ordini_ScaricoProdotti Then
                           Dim a201 As A201_New_Ordini_ScaricoProdotti = CType(f, A201_New_Ordini_ScaricoProdotti)
                           a201._cmb_cliente.SelectedIndex = 1
-                          a201._chkSelectALL.Checked = True
+                          For r As Integer = 0 To 1
+                              a201._dgv_righe.CurrentCell = a201._dgv_righe.Rows(r).Cells("selezionato")
+                              Chiama(a201, "_dgv_righe_CellContentClick", a201._dgv_righe, New DataGridViewCellEventArgs(0, r))
+                          Next
                           a201._bnScarico.PerformClick()
                       End If
                   End Sub, impostazioni:={"//NEW_ORDINI_AbilitaVendita", "True"}, risposta:=Function(testo) If(testo.StartsWith("Si desidera generare"), DialogResult.Cancel, CType(Nothing, DialogResult?)))
         Assert.Equal(2, _messaggi.Count)
         ' A190 and the main window take clicks again once the receipt's progress dialog is over
         Assert.Equal({True, True}, abilitate)
-        Dim riga As String = Chiamate("SP_NEW_ORDINI_SCARICHI_GEST_RIGA").Single()
-        Assert.Equal("""31""", Valore(riga, "@univoco"))
-        Assert.Equal(6D, CDec(Val(Valore(riga, "@qtamodificata"))))
+        Dim righe As String() = Chiamate("SP_NEW_ORDINI_SCARICHI_GEST_RIGA")
+        Assert.Equal({"""31""", """32"""}, righe.Select(Function(c) Valore(c, "@univoco")))
+        Assert.Equal({6D, 4D}, righe.Select(Function(c) CDec(Val(Valore(c, "@qtamodificata")))))
         Assert.Equal("""A001""", Valore(Chiamate("SP_SCRIVI_CONTO").Single(), "@codarticolo"))
         Assert.Contains(Chiamate("SP_INSERT_CLIENTE_IN_SCONTRINO"), Function(c) Valore(c, "@idconto") = "4997" AndAlso Valore(c, "@codcliente") = """CLI001""")
         Assert.Equal("4997", Valore(Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO").Single(), "@idConto"))
