@@ -363,7 +363,7 @@ Partial Public Class A012_Scontrino
                     ' _FRSinibition must be below RowCount. Otherwise the error is reported and
                     ' nothing is selected.
                     ' Mono leaves no current cell after binding (.NET makes the first row current)
-                    If .CurrentCell Is Nothing Then .CurrentCell = .Rows(_FRSinibition).Cells(7)
+                    If .CurrentCell Is Nothing Then .CurrentCell = .Rows(_FRSinibition).Cells(0)
                     .Rows(_FRSinibition).Cells(7).Selected = True 'prendo la 7 perchè è la 1 colonna visibile cliccabile (l'utente)
                     .Rows(_FRSinibition).Selected = True 'seleziono la riga.. ma ste 2 istruzioni devono essere fatte in ordine.. anche per il BindingSource!
                 End If

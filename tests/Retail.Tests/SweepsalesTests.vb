@@ -49,7 +49,8 @@ Public Class SweepsalesTests
     ''' Jobs 4 and 5 on the main window's receipt: an unknown barcode is refused with its message;
     ''' ACQUA (1.50) is read, then CAFFE (1.20) with quantity 2 typed on the keypad first. Each is
     ''' written to the open bill with the price found and the quantity typed, and the bill's total
-    ''' is worked out from its rows (1.50 + 2 x 1.20 = 3.90). Closing the bill asks for a receipt
+    ''' is worked out from its rows (1.50 + 2 x 1.20 = 3.90); the bill grid stays at its first
+    ''' shown column (no sideways scroll). Closing the bill asks for a receipt
     ''' number, stores the receipt under it with the default cash payment in one transaction,
     ''' records the last sale with that total, and prints the receipt through Plancia on the EPSON
     ''' FPMATE driver: its command file reaches the printer's stand-in.
@@ -62,7 +63,7 @@ Public Class SweepsalesTests
         ScriviRisposte("SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}")
         ScriviRisposte("SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
         ScriviRisposte("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Scontrino("3.90", """1" & "ACQUA NATURALE".PadLeft(34, "0"c) & """,1.50,1,1.50", """1" & "CAFFE".PadLeft(25, "0"c) & """,1.20,2,2.40"))
-        Dim totale As Decimal, righe As Integer, avvisi As Integer
+        Dim totale As Decimal, righe As Integer, avvisi As Integer, scorrimento As Integer
         Programma(Function(principale, n)
                    Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
                    Select Case n
@@ -84,6 +85,7 @@ Public Class SweepsalesTests
                            Scansiona(scontrino, "8002")
                            totale = scontrino.TOTCONTO
                            righe = scontrino._gridDataNEW.Rows.Count
+                           scorrimento = scontrino._gridDataNEW.HorizontalScrollingOffset
                        Case 4
                            Evento(scontrino._btnChiudiConto, "OnClick", EventArgs.Empty)
                            Return False
@@ -94,6 +96,7 @@ Public Class SweepsalesTests
         ' (the main window's keyboard timer calls the Win32 GetAsyncKeyState, which Mono lacks: its box is the start's, not the receipt's)
         Assert.Equal({Localizzazione._DG("88880537")}, _messaggi.Skip(avvisi).Where(Function(m) Not m.StartsWith("GetAsyncKeyState")).ToArray())
         Assert.Equal(2, righe)
+        Assert.Equal(0, scorrimento)
         Assert.Equal(3.9D, totale)
         Dim scritture As String() = Chiamate("SP_SCRIVI_CONTO")
         Assert.Equal(2, scritture.Length)
