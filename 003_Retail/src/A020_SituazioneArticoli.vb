@@ -1551,6 +1551,7 @@ Public Class A020_SituazioneArticoli
         Try
             ' When backcolor is True only the background is set. When False, the font and text
             ' colour are set instead.
+            griglia.Item(ncol, nRiga).Style = New DataGridViewCellStyle(griglia.Item(ncol, nRiga).Style)
             If backcolor = True Then
                 griglia.Item(ncol, nRiga).Style.BackColor = Color.FromArgb(red, green, blue)
             Else

@@ -527,6 +527,7 @@ Public Class A031_Multifornitori
 
     Private Sub stileCellaGriglia(ByVal griglia As DataGridView, ByVal nRiga As Integer, ByVal ncol As Integer, ByVal carattere As String, ByVal altezza As Single, ByVal bold As FontStyle, ByVal red As Byte, ByVal green As Byte, ByVal blue As Byte, ByVal backcolor As Boolean)
         Try
+            griglia(ncol, nRiga).Style = New DataGridViewCellStyle(griglia(ncol, nRiga).Style)
             If backcolor Then
                 griglia(ncol, nRiga).Style.BackColor = Color.FromArgb(red, green, blue)
             Else

@@ -1293,6 +1293,7 @@ Public Class A092_StampeStatistiche
                         ' Rows with VANTAGGIOSO equal to 1 get their PREZZO cell in bold,
                         ' red-tinted text. Both columns are looked up by name.
                         If CLng(_dgv_ListaXCodiceFornitore.Rows(dgv.Index).Cells("VANTAGGIOSO").Value) = 1 Then
+                            _dgv_ListaXCodiceFornitore.Rows(dgv.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXCodiceFornitore.Rows(dgv.Index).Cells("PREZZO").Style)
                             _dgv_ListaXCodiceFornitore.Rows(dgv.Index).Cells("PREZZO").Style.Font = New Font("Tahoma", 10, FontStyle.Bold)
                             _dgv_ListaXCodiceFornitore.Rows(dgv.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
                         End If
@@ -1349,6 +1350,7 @@ Public Class A092_StampeStatistiche
 
                     For Each dgv As DataGridViewRow In _dgv_ListaXDescrizione.Rows
                         If CLng(_dgv_ListaXDescrizione.Rows(dgv.Index).Cells("VANTAGGIOSO").Value) = 1 Then
+                            _dgv_ListaXDescrizione.Rows(dgv.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXDescrizione.Rows(dgv.Index).Cells("PREZZO").Style)
                             _dgv_ListaXDescrizione.Rows(dgv.Index).Cells("PREZZO").Style.Font = New Font("Tahoma", 10, FontStyle.Bold)
                             _dgv_ListaXDescrizione.Rows(dgv.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
                         End If

@@ -499,10 +499,12 @@ Partial Public Class A135_Documentistica
                                                         _dgv_intestazioni("AA", _dgv_intestazioni.CurrentCell.RowIndex).Value) Then
                                     '   Se è stata modificata una nuova riga annullo il colore della precedente
                                     If Not IsNothing(penultimaRigaModificataIntestazione) Then
+                                        penultimaRigaModificataIntestazione.Style = New DataGridViewCellStyle(penultimaRigaModificataIntestazione.Style)
                                         penultimaRigaModificataIntestazione.Style.BackColor = Color.Gold
                                     End If
 
                                     '   Coloro la cella della stessa colonna
+                                    _dgv_intestazioni.CurrentCell.Style = New DataGridViewCellStyle(_dgv_intestazioni.CurrentCell.Style)
                                     _dgv_intestazioni.CurrentCell.Style.BackColor = Color.LightGreen
 
                                     '   Creo un nuovo oggetto CellStyle e ne imposto la proprietà BackColor su Gold

@@ -69,9 +69,11 @@ Partial Class A135_Documentistica
                         ' The previously saved row's UNIVOCO cell turns gold. The cell just edited
                         ' is green until the next save. Every saved row keeps a gold background.
                         If Not penultimaRigaModificataCorpo Is Nothing Then
+                            penultimaRigaModificataCorpo.Style = New DataGridViewCellStyle(penultimaRigaModificataCorpo.Style)
                             penultimaRigaModificataCorpo.Style.BackColor = Color.Gold
                         End If
 
+                        _dgv_corpo.CurrentCell.Style = New DataGridViewCellStyle(_dgv_corpo.CurrentCell.Style)
                         _dgv_corpo.CurrentCell.Style.BackColor = Color.LightGreen
 
                         stile = New DataGridViewCellStyle

@@ -56,6 +56,7 @@ Partial Public Class A135_Documentistica
                         ' A VANTAGGIOSO value of 1 marks the product as more convenient for the
                         ' customer. Only its PREZZO cell gets the bold, red-tinted font.
                         If _dgv_ListaXDescrizione.Rows(row.Index).Cells("VANTAGGIOSO").Value = 1 Then
+                            _dgv_ListaXDescrizione.Rows(row.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXDescrizione.Rows(row.Index).Cells("PREZZO").Style)
                             _dgv_ListaXDescrizione.Rows(row.Index).Cells("PREZZO").Style.Font = New Drawing.Font(_VG_FONT_ROW_RICERCA_NEW_ORDINI.Name, 10, FontStyle.Bold)
                             _dgv_ListaXDescrizione.Rows(row.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
                         End If

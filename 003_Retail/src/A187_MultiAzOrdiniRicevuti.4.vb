@@ -66,8 +66,10 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 _dgv_lista.Item("UPDATED", _dgv_lista.CurrentCell.RowIndex).Value = True
 
                 If penultimaRigaModificata IsNot Nothing Then
+                    penultimaRigaModificata.Style = New DataGridViewCellStyle(penultimaRigaModificata.Style)
                     penultimaRigaModificata.Style.BackColor = Color.Gold
                 End If
+                _dgv_lista.CurrentCell.Style = New DataGridViewCellStyle(_dgv_lista.CurrentCell.Style)
                 _dgv_lista.CurrentCell.Style.BackColor = Color.LightGreen
 
                 Dim rowStyle As New DataGridViewCellStyle

@@ -828,9 +828,11 @@ Public Class A187_MultiAz_NoteCredito
                 ' Only the most recently edited cell stays LightGreen. The cell edited before it
                 ' is turned Gold here, the colour that marks updated rows.
                 If penultimaRigaModificata IsNot Nothing Then
+                    penultimaRigaModificata.Style = New DataGridViewCellStyle(penultimaRigaModificata.Style)
                     penultimaRigaModificata.Style.BackColor = Color.Gold
                 End If
 
+                _dgv_lista.CurrentCell.Style = New DataGridViewCellStyle(_dgv_lista.CurrentCell.Style)
                 _dgv_lista.CurrentCell.Style.BackColor = Color.LightGreen
 
                 Dim rowStyle As DataGridViewCellStyle = New DataGridViewCellStyle

@@ -1523,6 +1523,7 @@ Public Class A198_New_Ordini_Controllo_Easy
         Try
 
 
+            griglia.Item(ncol, nRiga).Style = New DataGridViewCellStyle(griglia.Item(ncol, nRiga).Style)
             If backcolor Then
                 griglia.Item(ncol, nRiga).Style.BackColor = System.Drawing.Color.FromArgb(red, green, blue)
             Else

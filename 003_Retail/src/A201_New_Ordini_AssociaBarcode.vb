@@ -583,6 +583,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                         ' rows are then left unstyled.
                         For Each RigaBirra As DataGridViewRow In _dgv_ListaXCodiceFornitore.Rows
                             If CLng(_dgv_ListaXCodiceFornitore.Rows(RigaBirra.Index).Cells("VANTAGGIOSO").Value) = 1 Then
+                                _dgv_ListaXCodiceFornitore.Rows(RigaBirra.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXCodiceFornitore.Rows(RigaBirra.Index).Cells("PREZZO").Style)
                                 _dgv_ListaXCodiceFornitore.Rows(RigaBirra.Index).Cells("PREZZO").Style.Font = New Font("Tahoma", 10, FontStyle.Bold)
                                 _dgv_ListaXCodiceFornitore.Rows(RigaBirra.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
                             End If
@@ -651,6 +652,7 @@ Public Class A201_New_Ordini_AssociaBarcode
                             ' Only rows the procedure flags with VANTAGGIOSO = 1 get the bold
                             ' price. Rows with any other value keep the default style.
                             If CLng(_dgv_ListaXDescrizione.Rows(RigaBirra.Index).Cells("VANTAGGIOSO").Value) = 1 Then
+                                _dgv_ListaXDescrizione.Rows(RigaBirra.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXDescrizione.Rows(RigaBirra.Index).Cells("PREZZO").Style)
                                 _dgv_ListaXDescrizione.Rows(RigaBirra.Index).Cells("PREZZO").Style.Font = New Font("Tahoma", 10, FontStyle.Bold)
                                 _dgv_ListaXDescrizione.Rows(RigaBirra.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
                             End If

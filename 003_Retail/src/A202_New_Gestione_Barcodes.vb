@@ -600,6 +600,7 @@ Public Class A202_New_Gestione_Barcodes
                         ' Rows with VANTAGGIOSO = 1 get a bold, pink price. The hidden column must
                         ' stay in the grid because it is read here by name.
                         If CLng(_dgv_ListaXCodiceFornitore.Rows(ROW1.Index).Cells("VANTAGGIOSO").Value) = 1 Then
+                            _dgv_ListaXCodiceFornitore.Rows(ROW1.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXCodiceFornitore.Rows(ROW1.Index).Cells("PREZZO").Style)
                             _dgv_ListaXCodiceFornitore.Rows(ROW1.Index).Cells("PREZZO").Style.Font = New Font("Tahoma", 10, System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Regular)
                             _dgv_ListaXCodiceFornitore.Rows(ROW1.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
                         End If
@@ -657,6 +658,7 @@ Public Class A202_New_Gestione_Barcodes
                     _dgv_ListaXDescrizione.ClearSelection()
                     For Each ROW2 As DataGridViewRow In _dgv_ListaXDescrizione.Rows
                         If CLng(_dgv_ListaXDescrizione.Rows(ROW2.Index).Cells("VANTAGGIOSO").Value) = 1 Then
+                            _dgv_ListaXDescrizione.Rows(ROW2.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXDescrizione.Rows(ROW2.Index).Cells("PREZZO").Style)
                             _dgv_ListaXDescrizione.Rows(ROW2.Index).Cells("PREZZO").Style.Font = New Font("Tahoma", 10, System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Regular)
                             _dgv_ListaXDescrizione.Rows(ROW2.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
                         End If

@@ -479,6 +479,7 @@ Partial Public Class A207_ResoFornitore
                     For Each row In Me._dgv_ListaXCodiceFornitore.Rows
                         ' Only rows with VANTAGGIOSO equal to 1 get the price in bold light red.
                         If CLng(Me._dgv_ListaXCodiceFornitore.Rows(row.Index).Cells("VANTAGGIOSO").Value) = 1 Then
+                            Me._dgv_ListaXCodiceFornitore.Rows(row.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(Me._dgv_ListaXCodiceFornitore.Rows(row.Index).Cells("PREZZO").Style)
                             Me._dgv_ListaXCodiceFornitore.Rows(row.Index).Cells("PREZZO").Style.Font = New Drawing.Font("Tahoma", 10, FontStyle.Bold)
                             Me._dgv_ListaXCodiceFornitore.Rows(row.Index).Cells("PREZZO").Style.ForeColor = Drawing.Color.FromArgb(255, 128, 128)
                         End If

@@ -46,6 +46,7 @@ Partial Public Class A207_ResoFornitore
                         ' Runs after binding so the rows exist. Products whose VANTAGGIOSO flag is
                         ' 1 get their price shown in bold light red.
                         If _dgv_ListaXDescrizione.Rows(_R.Index).Cells("VANTAGGIOSO").Value = 1 Then
+                            _dgv_ListaXDescrizione.Rows(_R.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXDescrizione.Rows(_R.Index).Cells("PREZZO").Style)
                             _dgv_ListaXDescrizione.Rows(_R.Index).Cells("PREZZO").Style.Font = New Font("Tahoma", 10, FontStyle.Bold)
                             _dgv_ListaXDescrizione.Rows(_R.Index).Cells("PREZZO").Style.ForeColor = Color.FromArgb(255, 128, 128)
 

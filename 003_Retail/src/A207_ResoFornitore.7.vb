@@ -200,6 +200,7 @@ Partial Public Class A207_ResoFornitore
             'SE BACKCOLOR E' TRUE SIGNIFICA CHE STO PASSANDO UN COLORE DI SFONDO CELLA
             'ANZICHE' IL COLORE DEL CARATTERE (CARATTERI VENGONO PASSATI VUOTI
             '======================================================================
+            griglia.Item(ncol, nRiga).Style = New DataGridViewCellStyle(griglia.Item(ncol, nRiga).Style)
             If backcolor = True Then
                 ' Item takes the column first, then the row. When backcolor is True, the font
                 ' arguments are ignored.
