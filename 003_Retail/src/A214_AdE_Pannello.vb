@@ -871,6 +871,7 @@ Public Class A214_AdE_Pannello
                             ' (pink, to be regenerated), the next sets True (grey, not chosen),
                             ' and the one after sets False again. Only False entries are
                             ' regenerated.
+                            dgv.Rows(dgv.CurrentCell.RowIndex).DefaultCellStyle = New DataGridViewCellStyle(dgv.Rows(dgv.CurrentCell.RowIndex).DefaultCellStyle)
                             If _listaDocDaRigenerare.ContainsKey(univoco) AndAlso _listaDocDaRigenerare(univoco) = False Then
 
                                 dgv.Rows(dgv.CurrentCell.RowIndex).DefaultCellStyle.BackColor = Color.LightGray
