@@ -869,6 +869,10 @@ Public Class A201_New_Ordini_ScaricoProdotti
         _listaClienti = Nothing
         _cmb_cliente.Items.Clear()
         _cmb_cliente.Items.Add("")
+        ' The empty entry starts selected without the question.
+        RemoveHandler _cmb_cliente.SelectedIndexChanged, AddressOf _cmb_cliente_selected
+        _cmb_cliente.SelectedIndex = 0
+        AddHandler _cmb_cliente.SelectedIndexChanged, AddressOf _cmb_cliente_selected
         Call aggiungiElementoMatriceStringhe(_listaClienti)
         ' _listaClienti and the combo items are kept in parallel: index i of the array is the code
         ' of item i, and index 0 is the empty entry on both sides. _cmb_cliente_selected relies on

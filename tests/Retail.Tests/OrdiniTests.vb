@@ -659,10 +659,11 @@ Public Class OrdiniTests
 
     ''' <summary>
     ''' Job 15, an arrived order unloaded into a sale (A201_New_Ordini_ScaricoProdotti, from A190's
-    ''' receive button with "generate sale" ticked): the order is received, the customer of the
-    ''' order chosen loads its lines, the first two clicked take each its own arrived quantity, and
-    ''' the unload rings them up on the main window's receipt for that customer, prints it and closes
-    ''' each order line with the receipt's code; A190 and the main window take clicks again.
+    ''' receive button with "generate sale" ticked): the order is received, the focus leaving the
+    ''' empty customer box asks nothing, the customer of the order chosen loads its lines, the first
+    ''' two clicked take each its own arrived quantity, and the unload rings them up on the main
+    ''' window's receipt for that customer, prints it and closes each order line with the receipt's
+    ''' code; A190 and the main window take clicks again.
     ''' </summary>
     <Fact>
     Public Sub ScaricoInVendita_ScontrinoERigheChiuse()
@@ -721,6 +722,8 @@ Public Class OrdiniTests
                   Sub(f)
                       If TypeOf f Is A201_New_Ordini_ScaricoProdotti Then
                           Dim a201 As A201_New_Ordini_ScaricoProdotti = CType(f, A201_New_Ordini_ScaricoProdotti)
+                          ' The focus leaves the customer box, as a click on a row does: no question
+                          a201._dgv_righe.Focus()
                           a201._cmb_cliente.SelectedIndex = 1
                           For r As Integer = 0 To 1
                               a201._dgv_righe.CurrentCell = a201._dgv_righe.Rows(r).Cells("selezionato")
