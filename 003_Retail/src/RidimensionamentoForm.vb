@@ -96,6 +96,8 @@ Public Class RidimensionamentoForm
             If dimensioneCarattere >= 1 Then
                 controllo.Font = New Font(controllo.Font.FontFamily, dimensioneCarattere, controllo.Font.Style)
             End If
+            ' under Mono a combo box keeps the designer's item height whatever its font: its items take their font's height, as on .NET Framework
+            If TypeOf controllo Is ComboBox AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then CType(controllo, ComboBox).ItemHeight = controllo.Font.Height + 2
         Next
         _form.ResumeLayout()
     End Sub

@@ -706,7 +706,7 @@ Public Class OrdiniTests
                        "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,"""",1,""100000000000000000000PANE 1KG"",1.50,6,9.00,10,0,false").TrimEnd("}"c) &
                        ",""output"":{""@ultimoScontrinoSet"":true}}")
         Stampante()
-        Dim abilitate As Boolean() = Nothing
+        Dim abilitate As Boolean() = Nothing, vociIntere As Boolean
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
                       Dim a190 As A190_New_Ordini = Schermo(Of A190_New_Ordini)()
@@ -722,6 +722,7 @@ Public Class OrdiniTests
                   Sub(f)
                       If TypeOf f Is A201_New_Ordini_ScaricoProdotti Then
                           Dim a201 As A201_New_Ordini_ScaricoProdotti = CType(f, A201_New_Ordini_ScaricoProdotti)
+                          vociIntere = a201._cmb_cliente.ItemHeight >= a201._cmb_cliente.Font.Height
                           ' The focus leaves the customer box, as a click on a row does: no question
                           a201._dgv_righe.Focus()
                           a201._cmb_cliente.SelectedIndex = 1
@@ -733,6 +734,8 @@ Public Class OrdiniTests
                       End If
                   End Sub, impostazioni:={"//NEW_ORDINI_AbilitaVendita", "True"}, risposta:=Function(testo) If(testo.StartsWith("Si desidera generare"), DialogResult.Cancel, CType(Nothing, DialogResult?)))
         Assert.Equal(2, _messaggi.Count)
+        ' the customer list's items are as high as the font the screen's size gave the box, so their names show
+        Assert.True(vociIntere)
         ' A190 and the main window take clicks again once the receipt's progress dialog is over
         Assert.Equal({True, True}, abilitate)
         Dim righe As String() = Chiamate("SP_NEW_ORDINI_SCARICHI_GEST_RIGA")
