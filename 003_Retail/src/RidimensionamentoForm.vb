@@ -96,6 +96,12 @@ Public Class RidimensionamentoForm
             If dimensioneCarattere >= 1 Then
                 controllo.Font = New Font(controllo.Font.FontFamily, dimensioneCarattere, controllo.Font.Style)
             End If
+            ' under Mono a date picker's date gets a font in which it fits the picker, as on .NET Framework; its calendar keeps the scaled font
+            If TypeOf controllo Is DateTimePicker AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                Dim calendario As Font = controllo.Font
+                controllo.Font = New Font(calendario.FontFamily, CarattereData(CType(controllo, DateTimePicker), nuovo.Width), calendario.Style)
+                CType(controllo, DateTimePicker).CalendarFont = calendario
+            End If
         Next
         _form.ResumeLayout()
     End Sub
@@ -131,6 +137,29 @@ Public Class RidimensionamentoForm
         If contenitore.AutoScaleMode = AutoScaleMode.Font Then fattore = New SizeF(contenitore.AutoScaleDimensions.Width / 6, contenitore.AutoScaleDimensions.Height / 13)
         contenitore.AutoScaleMode = AutoScaleMode.None
         Return fattore
+    End Function
+
+    ''' <summary>
+    ''' Under Mono, the size of a date picker's font (its own at most) at which its widest date fits the given width:
+    ''' Mono lays each field of the date (day, separator, month, ...) out as wide as the field's widest value and 1 px
+    ''' more, from 2 px into the picker to 2 px before its drop-down button (or its up-down arrows, 17 px).
+    ''' </summary>
+    Private Shared Function CarattereData(ByVal data As DateTimePicker, ByVal larghezza As Integer) As Single
+        Dim formato As String = If(data.Format = DateTimePickerFormat.Custom, data.CustomFormat, If(data.Format = DateTimePickerFormat.Short, "d", If(data.Format = DateTimePickerFormat.Time, "T", "D")))
+        Dim testo As String = String.Empty
+        Dim carattere As Single = data.Font.Size
+        Using immagine As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(immagine)
+            ' the widest month and weekday, with a two-digit day, are among the 22nd to the 28th of the months
+            For giorno As Integer = 0 To 83
+                Dim t As String = New Date(2000, giorno \ 7 + 1, 22 + giorno Mod 7, 23, 58, 58).ToString(formato)
+                If g.MeasureString(t, data.Font).Width > g.MeasureString(testo, data.Font).Width Then testo = t
+            Next
+            Dim spazio As Integer = larghezza - If(data.ShowUpDown, 17, SystemInformation.VerticalScrollBarWidth) - 4 - System.Text.RegularExpressions.Regex.Matches(testo, "\w+|\W+").Count
+            Do While carattere > 1 AndAlso g.MeasureString(testo, New Font(data.Font.FontFamily, carattere, data.Font.Style), 250, StringFormat.GenericTypographic).Width > spazio
+                carattere -= 0.25F
+            Loop
+        End Using
+        Return carattere
     End Function
 
     Private Sub form_Resize(ByVal sender As Object, ByVal e As EventArgs)

@@ -177,6 +177,7 @@ Public Class RegistriesTests
             Sub()
                 Using a206 As New A206_SpostamentiMerci(Nothing, Nothing, 0, 0)
                     a206.Show()
+                    Assert.True(TextRenderer.MeasureText(a206._dtp_dal.Text, a206._dtp_dal.Font).Width <= a206._dtp_dal.Width - SystemInformation.VerticalScrollBarWidth) ' the date fits beside the drop-down button
                     a206._txt_barcode.Text = " 8001234567890 "
                     Evento(a206._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     righe = a206._dgv_righe.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
