@@ -118,6 +118,8 @@ Public Class RidimensionamentoForm
             MemorizzaControlli(controllo, If(proprio.IsEmpty, fattore, proprio))
             ' under Mono a grid is laid out again once bound, so its DisplayedCells columns take the width of the rows its DataSource gives
             If TypeOf controllo Is DataGridView AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler CType(controllo, DataGridView).DataBindingComplete, Sub(griglia, e) CType(griglia, DataGridView).PerformLayout()
+            ' under Mono a click on the arrow of an empty combo box raises DropDown without opening the list: the list opens once its DropDown handlers have filled it
+            If TypeOf controllo Is ComboBox AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler CType(controllo, ComboBox).DropDown, AddressOf ApriLista
         Next
     End Sub
 
@@ -134,6 +136,18 @@ Public Class RidimensionamentoForm
         contenitore.AutoScaleMode = AutoScaleMode.None
         Return fattore
     End Function
+
+    ''' <summary>
+    ''' Opens the list of the combo box whose DropDown handlers have run, without raising DropDown again
+    ''' </summary>
+    Private Shared Sub ApriLista(ByVal sender As Object, ByVal e As EventArgs)
+        Dim gestori As ComponentModel.EventHandlerList = CType(GetType(ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(sender, Nothing), ComponentModel.EventHandlerList)
+        Dim chiave As Object = GetType(ComboBox).GetField("DropDownEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim gestore As [Delegate] = gestori(chiave)
+        gestori(chiave) = Nothing
+        CType(sender, ComboBox).DroppedDown = True
+        gestori(chiave) = gestore
+    End Sub
 
     Private Sub form_Resize(ByVal sender As Object, ByVal e As EventArgs)
         If TypeOf _form Is Form AndAlso CType(_form, Form).WindowState = FormWindowState.Minimized Then Exit Sub

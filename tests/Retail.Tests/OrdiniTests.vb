@@ -40,14 +40,15 @@ Public Class OrdiniTests
                     "SP_NEWRESIFORNITORE_CALCOLO_TOTALI", "{""results"":[{""columns"":[""DENOMINAZIONE"",""IMPONIBILE:decimal(18,9)"",""IVA:decimal(18,9)""],""rows"":[[""22%"",0.30,0.07]]}]," &
                         """output"":{""@totaleImponibile"":0.30,""@totaleIva"":0.07,""@totaleMerce"":0.30,""@totaleVariazione"":0}}",
                     "SP_RESI_FORNITORE_REGISTRA_DOCUMENTO", "{""output"":{""@MSG"":""""}}")
-        Dim rapporti As New List(Of String), riga As String = Nothing
+        Dim rapporti As New List(Of String), riga As String = Nothing, aperta As Boolean
         Programma(Function(principale, n)
                       Select Case n
                           Case 1
                               Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H06")
                           Case 2
                               Dim a207 As A207_ResoFornitore = Schermo(Of A207_ResoFornitore)()
-                              Evento(a207._cmbFornitore, "OnDropDown", EventArgs.Empty)
+                              Evento(a207._cmbFornitore, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, a207._cmbFornitore.Width - 8, 8, 0))
+                              aperta = a207._cmbFornitore.DroppedDown
                               a207._cmbFornitore.SelectedIndex = 2
                               a207._txt_barcode.Text = "8001234567890"
                               Evento(a207._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
@@ -60,6 +61,8 @@ Public Class OrdiniTests
                       End Select
                       Return True
                   End Function, rapporti:=rapporti)
+        ' a click on the supplier box's arrow opens its list, which the click filled
+        Assert.True(aperta)
         Assert.Equal({"Documento di Reso generato ed aperto con successo.", "Numero Documento Reso a Fornitore già Presente.",
                       "Registrare il Documento di Reso con la Data e Ora Visualizzate?"}, _messaggi.ToArray())
         Dim documento As String = Chiamate("SP_RESI_FORNITORE_INSERT_NEW_DOC").Single()
