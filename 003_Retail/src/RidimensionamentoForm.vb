@@ -150,13 +150,14 @@ Public Class RidimensionamentoForm
     ''' </summary>
     Private Shared Function CarattereData(ByVal data As DateTimePicker, ByVal larghezza As Integer) As Single
         Dim formato As String = If(data.Format = DateTimePickerFormat.Custom, data.CustomFormat, If(data.Format = DateTimePickerFormat.Short, "d", If(data.Format = DateTimePickerFormat.Time, "T", "D")))
-        Dim testo As String = String.Empty
+        Dim testo As String = String.Empty, larghezzaTesto As Single = 0
         Dim carattere As Single = data.Font.Size
         Using immagine As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(immagine)
             ' the widest month and weekday, with a two-digit day, are among the 22nd to the 28th of the months
             For giorno As Integer = 0 To 83
                 Dim t As String = New Date(2000, giorno \ 7 + 1, 22 + giorno Mod 7, 23, 58, 58).ToString(formato)
-                If g.MeasureString(t, data.Font).Width > g.MeasureString(testo, data.Font).Width Then testo = t
+                Dim l As Single = g.MeasureString(t, data.Font).Width
+                If l > larghezzaTesto Then testo = t : larghezzaTesto = l
             Next
             Dim spazio As Integer = larghezza - If(data.ShowUpDown, 17, SystemInformation.VerticalScrollBarWidth) - 4 - System.Text.RegularExpressions.Regex.Matches(testo, "\w+|\W+").Count
             Do While carattere > 1 AndAlso g.MeasureString(testo, New Font(data.Font.FontFamily, carattere, data.Font.Style), 250, StringFormat.GenericTypographic).Width > spazio
