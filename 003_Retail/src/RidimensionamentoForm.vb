@@ -168,9 +168,11 @@ Public Class RidimensionamentoForm
     End Function
 
     ''' <summary>
-    ''' Opens the list of the combo box whose DropDown handlers have run, without raising DropDown again
+    ''' Opens the list of the combo box whose DropDown handlers have run, where Mono showed none, without raising DropDown again
     ''' </summary>
     Private Shared Sub ApriLista(ByVal sender As Object, ByVal e As EventArgs)
+        Dim lista As Control = CType(GetType(ComboBox).GetField("listbox_ctrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(sender), Control)
+        If lista IsNot Nothing AndAlso lista.Visible Then Exit Sub
         Dim gestori As ComponentModel.EventHandlerList = CType(GetType(ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(sender, Nothing), ComponentModel.EventHandlerList)
         Dim chiave As Object = GetType(ComboBox).GetField("DropDownEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
         Dim gestore As [Delegate] = gestori(chiave)

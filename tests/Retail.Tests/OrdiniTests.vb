@@ -40,7 +40,7 @@ Public Class OrdiniTests
                     "SP_NEWRESIFORNITORE_CALCOLO_TOTALI", "{""results"":[{""columns"":[""DENOMINAZIONE"",""IMPONIBILE:decimal(18,9)"",""IVA:decimal(18,9)""],""rows"":[[""22%"",0.30,0.07]]}]," &
                         """output"":{""@totaleImponibile"":0.30,""@totaleIva"":0.07,""@totaleMerce"":0.30,""@totaleVariazione"":0}}",
                     "SP_RESI_FORNITORE_REGISTRA_DOCUMENTO", "{""output"":{""@MSG"":""""}}")
-        Dim rapporti As New List(Of String), riga As String = Nothing, aperta As Boolean
+        Dim rapporti As New List(Of String), riga As String = Nothing, aperta As Boolean, riaperta As Integer
         Programma(Function(principale, n)
                       Select Case n
                           Case 1
@@ -50,6 +50,9 @@ Public Class OrdiniTests
                               Evento(a207._cmbFornitore, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, a207._cmbFornitore.Width - 8, 8, 0))
                               aperta = a207._cmbFornitore.DroppedDown
                               a207._cmbFornitore.SelectedIndex = 2
+                              a207._cmbFornitore.DroppedDown = False
+                              Evento(a207._cmbFornitore, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, a207._cmbFornitore.Width - 8, 8, 0))
+                              riaperta = Chiamate("SP_RESI_FORNITORE_INSERT_NEW_DOC").Length
                               a207._txt_barcode.Text = "8001234567890"
                               Evento(a207._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                               riga = CStr(a207._dgv_Prodotti.Rows(0).Cells("DENOMINAZIONE").Value)
@@ -63,6 +66,8 @@ Public Class OrdiniTests
                   End Function, rapporti:=rapporti)
         ' a click on the supplier box's arrow opens its list, which the click filled
         Assert.True(aperta)
+        ' reopening the list of the chosen supplier inserts no other document
+        Assert.Equal(1, riaperta)
         Assert.Equal({"Documento di Reso generato ed aperto con successo.", "Numero Documento Reso a Fornitore già Presente.",
                       "Registrare il Documento di Reso con la Data e Ora Visualizzate?"}, _messaggi.ToArray())
         Dim documento As String = Chiamate("SP_RESI_FORNITORE_INSERT_NEW_DOC").Single()
