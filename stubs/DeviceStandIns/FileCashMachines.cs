@@ -26,7 +26,7 @@ namespace DeviceStandIns
     public static class FileCashMachines
     {
         /// <summary>Writes a reply file whole (through a temporary name), as the program reads it at once.</summary>
-        static void Reply(string folder, string name, string text)
+        internal static void Reply(string folder, string name, string text)
         {
             string tmp = Path.Combine(folder, "." + name + ".tmp");
             File.WriteAllText(tmp, text);

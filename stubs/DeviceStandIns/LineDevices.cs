@@ -208,7 +208,7 @@ namespace DeviceStandIns
                         // one character after the receipt number, six after LastTotAC's state ("T": read)
                         replied = "LastNumSF=" + receipts + "\nLastTotAC=T\nEND\r\n";
                         string outName = name.Length > 3 ? name.Substring(0, name.Length - 3) + extension : name + "." + extension;
-                        File.WriteAllText(Path.Combine(outputFolder, outName), replied);
+                        FileCashMachines.Reply(outputFolder, outName, replied);
                     }
                     File.Delete(file);
                     journal.Write(name, text, replied);
