@@ -1,4 +1,0 @@
-Partial Class A030_ArticoliAnagrafica
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class A130_Documentistica
-    Inherits System.Windows.Forms.Form
-
-End Class
