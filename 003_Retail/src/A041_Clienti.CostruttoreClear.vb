@@ -197,7 +197,7 @@ Partial Public Class A041_Clienti
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Fornitori_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub A041_Clienti_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Try
             ' The insert button's caption doubles as the mode flag; the user is asked only in that
             ' mode and only if some field holds text. Answering no cancels the close. If an

@@ -108,7 +108,7 @@ Public Class A189_MultiAzAccorpaOrdiniEsterni
     ''' Closing is cancelled unless _chiudi is set, and only the two buttons set it, so the title
     ''' bar close and Alt+F4 leave the dialog open.
     ''' </summary>
-    Private Sub A188_MultiAzAccorpaOrdiniRicevuti_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub A189_MultiAzAccorpaOrdiniEsterni_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not (_chiudi) Then
             e.Cancel = True
         End If

@@ -181,7 +181,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
     ''' Closing is cancelled unless _chiudi is True, and only the ESCI button sets it, so the
     ''' title-bar close box and Alt+F4 do not close the form.
     ''' </summary>
-    Private Sub A191_New_Ordini_Operazioni_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub A192_New_Ordini_Info_Ordini_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         If Not _chiudi Then
             e.Cancel = True

@@ -115,7 +115,7 @@ Public Class A193_New_Ordini_Note
     ''' Only _bn_esci sets _chiudi, so the exit button is the only way to close this form, and it
     ''' always saves first.
     ''' </summary>
-    Private Sub A191_New_Ordini_Operazioni_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub A193_New_Ordini_Note_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'Necessario in quanto premendo la X parte la validazione (controllo dati) della texbox e di conseguenza un messaggio che da errore
         If Not _chiudi Then e.Cancel = True
     End Sub

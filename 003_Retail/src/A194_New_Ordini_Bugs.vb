@@ -145,7 +145,7 @@ Public Class A194_New_Ordini_Bugs
     ''' Cancels every close unless _chiudi is set, and only esci_Click sets it, so the window's
     ''' close box cannot dismiss this dialog. The ESCI button is the only way out.
     ''' </summary>
-    Private Sub A190_New_Ordini_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub A194_New_Ordini_Bugs_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If Me._chiudi = False Then
             e.Cancel = True

@@ -151,7 +151,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         End Try
     End Sub
 
-    Private Sub A190_New_Ordini_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub A201_New_Ordini_ScaricoProdotti_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'non me lo faccio chiudere a meno che non ci pensa il pulsante ESCI
         If Not _chiudi Then
             e.Cancel = True

@@ -156,7 +156,7 @@ Partial Public Class A206_SpostamentiMerci
         End Try
     End Sub
 
-    Private Sub A190_New_Ordini_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub A206_SpostamentiMerci_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Every close request is cancelled unless the exit button has set _chiudi first, so
         ' esci_Click is the only way to close, and its destination check and report always run
         ' before the window goes.

@@ -1098,7 +1098,7 @@ Public Class A208_GestioneCassetto
 
     End Sub
 
-    Private Sub _dgv_ProdottiDataGridView_EditingControlShowing_Conteggiati(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles _dgv_Conteggiati.EditingControlShowing
+    Private Sub _dgv_Conteggiati_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles _dgv_Conteggiati.EditingControlShowing
         ' controllo dei tasti in immissione, solo su colonna DGV_TXT
         Dim _tsNumLavoro As TextBox
         Try
@@ -1259,7 +1259,7 @@ Public Class A208_GestioneCassetto
 
     End Sub
 
-    Private Sub _dgv_ProdottiDataGridView_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles _dgv_Prelevati.EditingControlShowing
+    Private Sub _dgv_Prelevati_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles _dgv_Prelevati.EditingControlShowing
         ' controllo dei tasti in immissione, solo su colonna DGV_TXT
         Dim _tsNumLavoro As TextBox
         Try

@@ -117,7 +117,7 @@ Partial Public Class A213_Esercente
 
 #End Region
 
-    Private Sub A190_New_Ordini_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub A213_Esercente_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing is cancelled every time unless _chiudi has been set to True beforehand, so the
         ' user's close button and Close() calls leave the window open.
         If Not Me._chiudi Then e.Cancel = True

@@ -174,7 +174,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         End Try
     End Sub
 
-    Private Sub _dgv_ProdottiDataGridView_EditingControlShowingLSRV(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles _dgvLSRV.EditingControlShowing
+    Private Sub _dgvLSRV_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles _dgvLSRV.EditingControlShowing
 
         Try
             ' The editing control changes per column, so the KeyPress handler is attached each

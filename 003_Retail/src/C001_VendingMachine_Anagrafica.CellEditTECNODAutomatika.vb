@@ -159,7 +159,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     ''' The grid reuses its editing TextBox, so the key filter checks the current column on every
     ''' key press rather than once here.
     ''' </summary>
-    Private Sub _dgv_ProdottiDataGridView_EditingControlShowingTecnoD(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles _dgvTecnoD.EditingControlShowing
+    Private Sub _dgvTecnoD_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles _dgvTecnoD.EditingControlShowing
         Try
             If TypeOf _dgvTecnoD.EditingControl Is TextBox And Not e.Control Is Nothing Then
                 Dim tb As TextBox = CType(e.Control, TextBox)

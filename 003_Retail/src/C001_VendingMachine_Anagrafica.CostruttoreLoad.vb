@@ -236,7 +236,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     ''' close and Alt+F4. Because this is an MDI child, cancelling here can also stop the MDI parent
     ''' from closing while this form is open.
     ''' </summary>
-    Private Sub A207_ResoFornitore_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub C001_VendingMachine_Anagrafica_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _chiudi = False Then
             e.Cancel = True
         End If

@@ -116,7 +116,7 @@ Public Class C002_VendingMachine_Graphs
     ''' Every close request other than the CHIUDI button is cancelled, including the title bar
     ''' button and closes coming from the MDI container.
     ''' </summary>
-    Private Sub C002_VendingMachine_Giacenze_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub C002_VendingMachine_Graphs_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not _chiudi Then
             e.Cancel = True
         End If
