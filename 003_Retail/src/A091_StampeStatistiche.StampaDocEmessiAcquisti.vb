@@ -143,19 +143,17 @@ Partial Public Class A091_StampeStatistiche
         Try
 
             Dim codiceAzienda As String
-            Dim Data1 As DateTime
-            Dim Data2 As DateTime
+            Dim dataFine As DateTime
+            Dim dataInizio As DateTime
             Dim FILTROsuFatture As Integer
 
             Dim listaParametri(2) As _Strutture.ParametroReport
-            ' Data2 holds the start and Data1 the end, the reverse of what the names suggest. The
-            ' call below passes them in start, end order.
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            dataInizio = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            dataFine = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
-            listaParametri(0).Valore = Data2.ToString
+            listaParametri(0).Valore = dataInizio.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
-            listaParametri(1).Valore = Data1.ToString
+            listaParametri(1).Valore = dataFine.ToString
 
             listaParametri(2).NomeCampo = "nomeRagioneSociale"
             listaParametri(2).Valore = AppParameters.Proprietario
@@ -182,7 +180,7 @@ Partial Public Class A091_StampeStatistiche
                 testo = _codProdotto
             End If
 
-            DS_DA_PASSARE.Tables.Add(GetDatiForStampaAcquisti(Data2, Data1, GetCodAziendaByDenominazione(), FILTROsuFatture, testo))
+            DS_DA_PASSARE.Tables.Add(GetDatiForStampaAcquisti(dataInizio, dataFine, GetCodAziendaByDenominazione(), FILTROsuFatture, testo))
             Dim Visualizzatore As New NuovaReportViewer
 
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_Acquisti.rpt"
@@ -249,17 +247,17 @@ Partial Public Class A091_StampeStatistiche
         Try
 
             Dim codiceAzienda As String
-            Dim Data1 As DateTime
-            Dim Data2 As DateTime
+            Dim dataFine As DateTime
+            Dim dataInizio As DateTime
             Dim FILTROsuFatture As Integer
 
             Dim listaParametri(2) As _Strutture.ParametroReport
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            dataInizio = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            dataFine = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
-            listaParametri(0).Valore = Data2.ToString
+            listaParametri(0).Valore = dataInizio.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
-            listaParametri(1).Valore = Data1.ToString
+            listaParametri(1).Valore = dataFine.ToString
 
             listaParametri(2).NomeCampo = "nomeRagioneSociale"
             listaParametri(2).Valore = AppParameters.Proprietario
@@ -289,7 +287,7 @@ Partial Public Class A091_StampeStatistiche
                 testo = _codCliente
             End If
 
-            DS_DA_PASSARE.Tables.Add(GetDatiForStampaAsporto(Data2, Data1, GetCodAziendaByDenominazione(), FILTROsuFatture, testo))
+            DS_DA_PASSARE.Tables.Add(GetDatiForStampaAsporto(dataInizio, dataFine, GetCodAziendaByDenominazione(), FILTROsuFatture, testo))
             Dim Visualizzatore As New NuovaReportViewer
 
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_Asporto.rpt"
@@ -359,16 +357,16 @@ Partial Public Class A091_StampeStatistiche
         Try
 
             Dim codiceAzienda As String
-            Dim Data1 As DateTime
-            Dim Data2 As DateTime
+            Dim dataFine As DateTime
+            Dim dataInizio As DateTime
 
             Dim listaParametri(3) As _Strutture.ParametroReport
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            dataInizio = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            dataFine = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
-            listaParametri(0).Valore = Data2.ToString
+            listaParametri(0).Valore = dataInizio.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
-            listaParametri(1).Valore = Data1.ToString
+            listaParametri(1).Valore = dataFine.ToString
 
             listaParametri(2).NomeCampo = "nomeRagioneSociale"
             listaParametri(2).Valore = AppParameters.Proprietario
@@ -389,7 +387,7 @@ Partial Public Class A091_StampeStatistiche
 
             codiceAzienda = GetCodAziendaByDenominazione()
 
-            DS_DA_PASSARE.Tables.Add(GetDatiForStampaQuadraturaCassa(Data2, Data1))
+            DS_DA_PASSARE.Tables.Add(GetDatiForStampaQuadraturaCassa(dataInizio, dataFine))
             Dim Visualizzatore As New NuovaReportViewer
 
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_QuadraturaCassa.rpt"
@@ -480,16 +478,16 @@ Partial Public Class A091_StampeStatistiche
         Try
 
             Dim codiceAzienda As String
-            Dim Data1 As DateTime
-            Dim Data2 As DateTime
+            Dim dataFine As DateTime
+            Dim dataInizio As DateTime
 
             Dim listaParametri(2) As _Strutture.ParametroReport
-            Data2 = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            Data1 = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            dataInizio = New DateTime(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            dataFine = New DateTime(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
             listaParametri(0).NomeCampo = "dataInizioVendita"
-            listaParametri(0).Valore = Data2.ToString
+            listaParametri(0).Valore = dataInizio.ToString
             listaParametri(1).NomeCampo = "dataFineVendita"
-            listaParametri(1).Valore = Data1.ToString
+            listaParametri(1).Valore = dataFine.ToString
 
             listaParametri(2).NomeCampo = "nomeRagioneSociale"
             listaParametri(2).Valore = AppParameters.Proprietario
@@ -499,7 +497,7 @@ Partial Public Class A091_StampeStatistiche
 
             codiceAzienda = GetCodAziendaByDenominazione()
 
-            DS_DA_PASSARE.Tables.Add(GetDatiForStampaVendGiac(Data2, Data1))
+            DS_DA_PASSARE.Tables.Add(GetDatiForStampaVendGiac(dataInizio, dataFine))
             Dim Visualizzatore As New NuovaReportViewer
 
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_GIAC+VENDITE.rpt"

@@ -55,7 +55,7 @@ proseguiConElaborazione:
     End Sub
 
     Private Sub _dgv_DDT_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles _dgv_DDT.CellEndEdit
-        Dim ingNaturaPresente As Boolean
+        Dim docEsclusoPresente As Boolean
 
         Try
             ' Removed so the grid cannot re-enter this handler while it is running. The Finally
@@ -65,7 +65,7 @@ proseguiConElaborazione:
                 Exit Sub
             End If
 
-            ingNaturaPresente = False
+            docEsclusoPresente = False
             _bnRegistra.Enabled = False
 
             ' The flag is written to the database for every row, not only the edited one, with one
@@ -76,14 +76,14 @@ proseguiConElaborazione:
                 If Not CType(rigaDGv.Cells("ESCLUSO").Value, Boolean) Then
                     _bnRegistra.Enabled = True
                 Else
-                    ingNaturaPresente = True
+                    docEsclusoPresente = True
                 End If
 
             Next
 
             ' Shows SI on the selected customer row when any document is excluded.
             ' _numRigaDgvClienti must already point at the customer whose documents are listed.
-            _dgv_Clienti.Item("DOCESCLUSI", _numRigaDgvClienti).Value = CStr(IIf(ingNaturaPresente, "SI", "NO"))
+            _dgv_Clienti.Item("DOCESCLUSI", _numRigaDgvClienti).Value = CStr(IIf(docEsclusoPresente, "SI", "NO"))
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))

@@ -377,19 +377,19 @@ Partial Public Class A131_FatturazioneDifferita
             conn.Open()
 
             cmd = conn.CreateCommand
-            Dim idk As SqlParameter = Nothing
+            Dim parNextId As SqlParameter = Nothing
 
             With cmd
                 .CommandText = "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE"
                 .CommandType = CommandType.StoredProcedure
                 AddParameter(cmd, "@codAzienda", ParameterDirection.Input, AppParameters.Azienda, SqlDbType.NChar, 16)
-                idk = AddParameter(cmd, "@nextId", ParameterDirection.Output, 0, SqlDbType.Int)
+                parNextId = AddParameter(cmd, "@nextId", ParameterDirection.Output, 0, SqlDbType.Int)
                 ' 0 is sent when numbering does not follow the year of the chosen date.
                 AddParameter(cmd, "@annoScelto", ParameterDirection.Input, IIf(Libreria_Impostazioni._VG_DOCUMENTI_Segue_numerazione_AnnoImpostato = True, Year(_dtp_DataFatturaDifferita.Value), 0), SqlDbType.Int)
                 AddParameter(cmd, "@codEsercente", ParameterDirection.Input, _Esercente._codice, SqlDbType.NChar, 16)
                 .ExecuteNonQuery()
             End With
-            _DatiGeneraliDoc.Numero = idk.Value
+            _DatiGeneraliDoc.Numero = parNextId.Value
             _txtNumeroDoc.Text = _DatiGeneraliDoc.Numero
             ' NumeroSenzaSezionale starts equal to Numero.
             _DatiGeneraliDoc.NumeroSenzaSezionale = _DatiGeneraliDoc.Numero
@@ -533,19 +533,19 @@ Partial Public Class A131_FatturazioneDifferita
             conn.Open()
 
             cmd = conn.CreateCommand
-            Dim idk As SqlParameter = Nothing
+            Dim parNextId As SqlParameter = Nothing
 
             With cmd
                 .CommandText = "SP_SELECT_NEXT_ID_FOR_ATTESTATIVENDITA_EMESSI"
                 .CommandType = CommandType.StoredProcedure
                 'aggiunta il 05-10-2022 per i nuovi contatori doc
                 AddParameter(cmd, "@codAzienda", ParameterDirection.Input, AppParameters.Azienda, SqlDbType.NChar, 16)
-                idk = AddParameter(cmd, "@nextId", ParameterDirection.Output, 0, SqlDbType.Int)
+                parNextId = AddParameter(cmd, "@nextId", ParameterDirection.Output, 0, SqlDbType.Int)
                 AddParameter(cmd, "@annoScelto", ParameterDirection.Input, IIf(Libreria_Impostazioni._VG_DOCUMENTI_Segue_numerazione_AnnoImpostato = True, Year(_dtp_DataFatturaDifferita.Value), 0), SqlDbType.Int)
                 AddParameter(cmd, "@codEsercente", ParameterDirection.Input, _Esercente._codice, SqlDbType.NChar, 16)
                 .ExecuteNonQuery()
             End With
-            _DatiGeneraliDoc.Numero = idk.Value
+            _DatiGeneraliDoc.Numero = parNextId.Value
             _txtNumeroDoc.Text = _DatiGeneraliDoc.Numero
             _DatiGeneraliDoc.Data = _dtp_DataFatturaDifferita.Value
 

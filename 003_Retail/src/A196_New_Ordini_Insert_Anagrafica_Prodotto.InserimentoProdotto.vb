@@ -137,7 +137,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                             If Msg.Question("Il Prodotto è stato Inserito, Vuoi aiutare i tuoi colleghi inviandolo a BELNEZA ?") Then
 
                                 If creaFileNewProdottiTabacchi() Then
-                                    UploadFileThrowPhp()
+                                    UploadFileThroughPhp()
                                     Msg.Info("Grazie!")
                                 End If
 
@@ -150,7 +150,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                     Case "2"
                         If _prodottoTabacchi Then
                             If creaFileNewProdottiTabacchi() Then
-                                UploadFileThrowPhp()
+                                UploadFileThroughPhp()
                             End If
                         End If
                 End Select
@@ -220,10 +220,10 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
     ''' True only when the response body is exactly "OK", and only then is the local file deleted;
     ''' otherwise the file stays. Errors are traced but not shown to the user.
     ''' </summary>
-    Private Function UploadFileThrowPhp() As Boolean
+    Private Function UploadFileThroughPhp() As Boolean
 
 
-        UploadFileThrowPhp = False
+        UploadFileThroughPhp = False
 
         Try
 
@@ -234,7 +234,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             Dim responseString As String = System.Text.Encoding.ASCII.GetString(returnBytes, 0, returnBytes.Length)
 
             If responseString = "OK" Then
-                UploadFileThrowPhp = True
+                UploadFileThroughPhp = True
                 If System.IO.File.Exists("C:\PROGETTI_RETAIL\" & _fileProdottoTabacchi) Then System.IO.File.Delete("C:\PROGETTI_RETAIL\" & _fileProdottoTabacchi)
             End If
 

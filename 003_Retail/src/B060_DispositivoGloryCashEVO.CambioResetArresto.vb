@@ -438,11 +438,11 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
     Private Sub _btnArresta_Click(sender As System.Object, e As System.EventArgs) Handles _btnArresta.Click
         Dim message As String = "Arresto"
-        Dim Fascio As Boolean
+        Dim confermato As Boolean
 
         Try
-            Fascio = Msg.Question("Procedere con l'arresto del sistema?", True, 0)
-            If Fascio Then
+            confermato = Msg.Question("Procedere con l'arresto del sistema?", True, 0)
+            If confermato Then
                 ' Type 0 goes with the shutdown prompt and also moves the screen to 95. The
                 ' restart handler sends 1 and leaves the state as it is.
                 PowerControlOperation(0, message)
@@ -456,11 +456,11 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
     Private Sub _btnRiavvia_Click(sender As System.Object, e As System.EventArgs) Handles _btnRiavvia.Click
         Dim message As String = "Riavvio"
-        Dim Fascio As Boolean
+        Dim confermato As Boolean
 
         Try
-            Fascio = Msg.Question("Procedere con il riavvio del sistema?", True, 0)
-            If Fascio Then
+            confermato = Msg.Question("Procedere con il riavvio del sistema?", True, 0)
+            If confermato Then
                 PowerControlOperation(1, message)
             End If
 
