@@ -341,8 +341,6 @@ Partial Public Class A019_TouchTabacchi
 
         Try
             'Prelevo l'elenco dei pulsanti associati al gruppo touch corrente 
-            Dim prova As Date = Now
-
             DT_PulsantiTouch = Get_DT_PulsantiTouch(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, AppParameters.Postazione, gruppo)
             ' Old buttons are cleared before any new image is loaded. If the collection fails, the
             ' exception stops the load and the panel stays empty until the next reload.
