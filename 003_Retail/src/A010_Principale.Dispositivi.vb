@@ -63,7 +63,7 @@ Partial Public Class A010_Principale
             ' Lets the click through when any cash-device flag is on. CASHLOGY_FUNZIONI alone is
             ' also enough, so a long click can still reach the CASHLOGY enable prompt below while
             ' that device is off.
-            If Not _VG_CashKeeper_Enable And Not _VG_CASHMATIC_state And Not _VG_CASHLOGY_state And Not _permessi.CASHLOGY_FUNZIONI And Not _VG_GLORYCashEVO_state And Not _VG_SafePay_state And Not _VG_CashGuard_Enable And Not _VG_VNEAutomaticCash_Enable And Not _VG_MISTERUP_state And Not _VG_CashDro_Enabled Then '0051334: Launch1Key bottone inserimento denaro 
+            If Not _VG_CashKeeper_Enable And Not _VG_CASHMATIC_state And Not _VG_CASHLOGY_state And Not _permessi.CASHLOGY_FUNZIONI And Not _VG_GLORYCashEVO_state And Not _VG_SafePay_state And Not _VG_CashGuard_Enable And Not _VG_VNEAutomaticCash_Enable And Not _VG_MISTERUP_state And Not _VG_CashDro_Enabled Then 'Launch1Key bottone inserimento denaro 
                 Msg.Info("Gestione a ciclo chiuso del denaro" & vbNewLine &
                          "Il cassiere non tocca mai il denaro" & vbNewLine &
                          "Azzeramento delle differenze di cassa e degli ammanchi" & vbNewLine &
@@ -140,7 +140,7 @@ Partial Public Class A010_Principale
                 Try
                     ' This device is gated by CASHKEEPER_FUNZIONI, not by a permission of its own.
                     ' The VNEAutomaticCash and CashDro sections use the same permission.
-                    If Not _permessi.CASHKEEPER_FUNZIONI Then '0051096: Gestione permessi periferiche sconosciute a Cinema
+                    If Not _permessi.CASHKEEPER_FUNZIONI Then 'Gestione permessi periferiche sconosciute a Cinema
                         Msg.Info("Permessi CashGuard insufficenti.", True, 0)
                         Exit Sub
                     End If
@@ -158,7 +158,7 @@ Partial Public Class A010_Principale
 
             If _VG_VNEAutomaticCash_Enable Then
                 Try
-                    If Not _permessi.CASHKEEPER_FUNZIONI Then '0051096: Gestione permessi periferiche sconosciute a Cinema
+                    If Not _permessi.CASHKEEPER_FUNZIONI Then 'Gestione permessi periferiche sconosciute a Cinema
                         Msg.Info("Permessi VNEAutomaticCash insufficenti.", True, 0)
                         Exit Sub
                     End If
@@ -246,7 +246,7 @@ Partial Public Class A010_Principale
                 End If
             End If
             '==============================================================================================================
-            If _VG_SafePay_state = True Then '0051066: Attivazione dispositivo SafePay. Lancio1Key sulla voce "Acquisto tessere SOCI e/o ricariche"
+            If _VG_SafePay_state = True Then 'Attivazione dispositivo SafePay. Lancio1Key sulla voce "Acquisto tessere SOCI e/o ricariche"
                 ' Only a _VG_SafePay_diagnostic value of 3 opens the form or handles the deposit.
                 ' With any other value this section does nothing.
                 If _VG_SafePay_diagnostic = 3 Then
@@ -293,7 +293,7 @@ Partial Public Class A010_Principale
                 ' The main form is hidden during the remote call unless debug mode is on. It is
                 ' made visible again straight after.
                 Me.Visible = Not _VG_GLORYCashEVO_debugMode
-                If Not IsNothing(A012_Scontrino1) Then A012_Scontrino1.CTRLREMOTO_GLORYCashEVO(1, 0) '0051400: Visualizzazione denaro inserito dal ragazzino del bar traducendo le info nei decimali del totalone (riga 8). '0051378: Sul pulsante del cash evo visualizzare il denaro inserito e la sua destinazione.
+                If Not IsNothing(A012_Scontrino1) Then A012_Scontrino1.CTRLREMOTO_GLORYCashEVO(1, 0) 'Visualizzazione denaro inserito dal ragazzino del bar traducendo le info nei decimali del totalone (riga 8). Sul pulsante del cash evo visualizzare il denaro inserito e la sua destinazione.
                 Me.Visible = True
                 Me.ResumeLayout()
             End If
@@ -516,9 +516,9 @@ Partial Public Class A010_Principale
     End Sub
     Public Sub _pbp_X02_ClickPlus(sender As Object, e As EventArgs, longClick As Boolean) Handles _pbp_X02.ClickPlus
         ' When the reset-ticket flag is on, every click, short or long, only resets the ticket.
-        If _VG_SCONTRINO_RESTTICKET_Attiva Then '0051496: Implementazione RESET TICKET col tasto più sul tasto pulisci
+        If _VG_SCONTRINO_RESTTICKET_Attiva Then 'Implementazione RESET TICKET col tasto più sul tasto pulisci
             Try
-                If Not IsNothing(A012_Scontrino1) Then A012_Scontrino1.CTRLREMOTO_RestTicket() '0051496: Implementazione RESET TICKET col tasto più sul tasto pulisci
+                If Not IsNothing(A012_Scontrino1) Then A012_Scontrino1.CTRLREMOTO_RestTicket() 'Implementazione RESET TICKET col tasto più sul tasto pulisci
             Catch ex As Exception
                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             End Try
@@ -563,7 +563,7 @@ Partial Public Class A010_Principale
                 Else
                     ' A long click opens the alternative device form only when the flag is on and
                     ' a device instance exists.
-                    If _VG_AZZURRAREADER_ATTIVO AndAlso Not IsNothing(_AZZURRA_Device) Then '0051131: Azzurra alternativo. Lancio1key: gestione 
+                    If _VG_AZZURRAREADER_ATTIVO AndAlso Not IsNothing(_AZZURRA_Device) Then 'Azzurra alternativo. Lancio1key: gestione 
                         Me.SuspendLayout()
                         _formDispositivoAzzurra = New B040_DispositivoAzzurra(Me, Nothing, 0, 0)
                         _formDispositivoAzzurra.ShowDialog(Me)

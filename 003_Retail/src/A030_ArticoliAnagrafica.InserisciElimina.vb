@@ -340,7 +340,7 @@ Partial Public Class A030_ArticoliAnagrafica
                                     AddParameter(cmdTemp, "@code", ParameterDirection.Input, _artArticolo.Codice, SqlDbType.NChar, 16)
 
                                     .ExecuteNonQuery()
-                                End With '0000183
+                                End With
 
 
                                 '___________________________________________

@@ -266,7 +266,7 @@ Partial Public Class A130_Documentistica
                 End Try
 
                 Try
-                    'Implementazione Vecchi Cloni x coupon per soglia #28. Summit 2017 - Priorita 3
+                    'Implementazione Vecchi Cloni x coupon per soglia
                     If Not A012_Scontrino.ControlloVariazioneSuTotaleConto(_totaleNonScontato, _contoAttivo, _variazione, _documentType = _Enumerazioni.ValueDocumentType.U88_PAT, True, _clienteCorrente.codice) Then
                         _variazione = 0
                     Else

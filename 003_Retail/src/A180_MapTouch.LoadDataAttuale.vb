@@ -56,7 +56,7 @@ Partial Public Class A180_MapTouch
 
             CaricaImmagini()
 
-            _pbp_T07.Visible = _VG_MAPPA_TAVOLIPERMANENTI 'fix #1317
+            _pbp_T07.Visible = _VG_MAPPA_TAVOLIPERMANENTI
 
             'CUSTOMS
 

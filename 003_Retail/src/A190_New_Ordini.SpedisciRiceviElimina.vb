@@ -290,7 +290,7 @@ Partial Public Class A190_New_Ordini
             _dgv = CType(sender, DataGridView)
             Dim _hti As DataGridView.HitTestInfo = _dgv.HitTest(e.X, e.Y)
 
-            'RIF. ID 3456: Colorazione e disabilitazione righe ordine quando l'ordine č spedito. 
+            'Colorazione e disabilitazione righe ordine quando l'ordine č spedito. 
             If _hti.RowIndex = -1 Or _editRigaCorpoOrdine Then
                 Exit Sub
             End If
@@ -449,7 +449,7 @@ Partial Public Class A190_New_Ordini
                 OperazioneSuOrdini.Dispose()
             End If
 
-            'RIF. ID 3687: Non deve attivarsi la pianificazione migliorata, che invece č attiva.!
+            'Non deve attivarsi la pianificazione migliorata, che invece č attiva.!
             selectImpostazioniGenerali()
 
             _codFornitore = "TUTTI"
@@ -466,7 +466,7 @@ Partial Public Class A190_New_Ordini
             _dgv_unita.Visible = False
             _dgv_clienti.Visible = False
 
-            'RIF. ID 3454 Richiamiamo la procedura per cambiare il layout della griglia degli ordini
+            'Richiamiamo la procedura per cambiare il layout della griglia degli ordini
             setImpostazionivarie()
 
             _dgv_numero.ClearSelection()
@@ -588,11 +588,9 @@ Partial Public Class A190_New_Ordini
 
             frmOrdineAutomatico.ShowDialog(Me)
 
-            'RIF. ID 5200
             If frmOrdineAutomatico._abortfromOperatore Then
                 eliminaRigheOrdineForAbort()
             Else
-                'RIF. ID 5692 
                 segnalaEventualiErroriGenerazione()
             End If
 

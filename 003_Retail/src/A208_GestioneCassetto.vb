@@ -54,7 +54,7 @@ Public Class A208_GestioneCassetto
             _offsetMDIY = offsetMDIY
 
             With Me
-                'legge e setta successivamente per fixare defect 2625, non faccio altro che rendere idipendente il comportamento
+                'legge e setta successivamente, non faccio altro che rendere idipendente il comportamento
                 'dallo stato in cui si trova l'utente.
 
                 .Width = CInt(435)
@@ -245,7 +245,7 @@ Public Class A208_GestioneCassetto
             ' without its rows.
             transaction = conndb.BeginTransaction(IsolationLevel.ReadUncommitted)
 
-            '#367 dirottare il controllo in db come da movimenti
+            'dirottare il controllo in db come da movimenti
             ReDim params(4)
             params(0) = GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
             params(1) = GetPar__IN("@CODPOSTAZIONE", AppParameters.Postazione, SqlDbType.NChar, 10)
@@ -321,7 +321,7 @@ Public Class A208_GestioneCassetto
         Dim transaction As SqlTransaction = Nothing
         Dim params() As SqlParameter
 
-        '#367 dirottare il controllo in db come da movimenti
+        'dirottare il controllo in db come da movimenti
         Try
             conndb.ConnectionString = GestioneDB.CNS(0)
             conndb.Open()

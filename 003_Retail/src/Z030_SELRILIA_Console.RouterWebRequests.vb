@@ -4,7 +4,7 @@ Imports SOLLANIA
 Partial Public Class Z030_SELRILIA_Console
     Inherits System.Windows.Forms.UserControl
 
-#Region "M4570-M4575-M4570"
+#Region "ENUMS MAPPA E PRECONTO"
 
     Private Enum EGE_MouseMode
         NEW_Spento
@@ -106,14 +106,14 @@ Partial Public Class Z030_SELRILIA_Console
 #End Region
 
 
-#Region "ROUTER M4585"
+#Region "ROUTER"
 
     ''' <summary>
     ''' Mirrors the request fields stored in the database. The INTERNAL_ fields exist only in
     ''' memory.
     ''' </summary>
     Private Structure _WEB_SELRILIA_REQUEST
-        'ELENCO DEI CAMPI PRESENTI SUL DB M4585
+        'ELENCO DEI CAMPI PRESENTI SUL DB
         Public REQUEST_ID As Long
         Public SESSION_ID As String
         Public USER_ID As String
