@@ -5,8 +5,8 @@ Partial Public Class A131_FatturazioneDifferita
 #Region "Cliente"
 
     ''' <summary>
-    ''' Il cliente completo per codice: lo legge Z010_RicercaGeneralizzata.getfullclientebycode,
-    ''' come fa già _bn_ModificaCliente (A131.9).
+    ''' Il cliente completo per codice, letto da Z010_RicercaGeneralizzata.getfullclientebycode su
+    ''' una ricerca CLIENTI creata solo per questa lettura e poi rilasciata.
     ''' </summary>
     Private Function getfullclientebycode(ByVal code As String) As _Strutture.Cliente
         Using cRic As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
@@ -58,7 +58,7 @@ Partial Public Class A131_FatturazioneDifferita
                 ddt(4) = GestioneDB.GetPar__IN("@codOperatore", Operatore._codice, SqlDbType.NChar, 16)
                 ddt(5) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
                 ddt(6) = GestioneDB.GetPar_OUT("@code", "", SqlDbType.NChar, 16)
-                ' The name follows the scheme of SP_CLIENTI_RETURN_COSTI_FATTURAZIONE / _GESTIONE_COSTI_FATTURAZIONE.
+                ' Emette il D.d.t. del costo alla data della fattura; il suo codice torna in @code.
                 GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_CLIENTI_INSERT_DDT_COSTI_FATTURAZIONE", ddt)
                 If Not IsDBNull(ddt(6).Value) Then Me._codDocumentoCostoFatturazione = CStr(ddt(6).Value).Trim
             End Using

@@ -241,7 +241,8 @@ Partial Public Class ReportViewer
     End Property
     ''' <summary>
     ''' The customer filter of the fidelity statistics, as filtroCliente takes it: 0 for every
-    ''' client, 1 Residui, 2 Ricariche, 3 Passaggi (the values ReportViewer.2 and .5 test).
+    ''' client, 1 Residui, 2 Ricariche, 3 Passaggi (the values ReportViewer.CaricaForm.vb and
+    ''' ReportViewer.FillReport.vb test).
     ''' </summary>
     Public Enum FiltroClienteFid
         TUTTI = 0

@@ -207,7 +207,7 @@ Partial Public Class SETDATI
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function IsCODARTICOLONull() As Boolean
             ' This is the only check that keeps the CODARTICOLO getter from throwing. Test it
-            ' before reading any optional field.
+            ' before reading CODARTICOLO.
             Return Me.IsNull(Me.tableRPT_ATT_EMESSI.CODARTICOLOColumn)
         End Function
         
