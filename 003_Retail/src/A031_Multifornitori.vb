@@ -1052,7 +1052,7 @@ Public Class A031_Multifornitori
     ''' Enter on the delete button deletes the supplier of the current row. SuppressKeyPress keeps
     ''' the grid from also moving to the next row.
     ''' </summary>
-    Private Sub _dgv_righe_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvArticoli.KeyDown
+    Private Sub _dgvArticoli_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvArticoli.KeyDown
         Dim griglia As DataGridView = Nothing
         Try
             griglia = New DataGridView

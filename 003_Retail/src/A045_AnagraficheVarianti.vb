@@ -289,7 +289,7 @@ Public Class A045_AnagraficheVarianti
         End Try
     End Sub
 
-    Private Sub _dgvAssociazioneVarianti_CellBeginEdit(sender As System.Object, e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles _dgvVarianti.CellBeginEdit
+    Private Sub _dgvVarianti_CellBeginEdit(sender As System.Object, e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles _dgvVarianti.CellBeginEdit
         Try
             ' Stores the value before editing so CellEndEdit can detect a change and restore it on
             ' failure.
@@ -299,7 +299,7 @@ Public Class A045_AnagraficheVarianti
         End Try
     End Sub
 
-    Private Sub _dgvAssociazioneVarianti_EditingControlShowing(sender As Object, e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles _dgvVarianti.EditingControlShowing
+    Private Sub _dgvVarianti_EditingControlShowing(sender As Object, e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles _dgvVarianti.EditingControlShowing
         Try
             Dim __cella As TextBox = e.Control
             If Not IsNothing(__cella) Then
@@ -333,7 +333,7 @@ Public Class A045_AnagraficheVarianti
         End Try
     End Sub
 
-    Private Sub _dgvAssociazioneVarianti_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles _dgvVarianti.CellEndEdit
+    Private Sub _dgvVarianti_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles _dgvVarianti.CellEndEdit
         Try
             ' Nothing happens unless the value differs from the one captured in CellBeginEdit.
             ' Column 1 is the name, 2 to 7 the prices, and 9 the loose-item quantity. Only rows

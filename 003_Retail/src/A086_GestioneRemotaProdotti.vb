@@ -1144,7 +1144,7 @@ Public Class A086_GestioneRemotaProdotti
     ''' A click on a search result saves the link at once. This requires a real product code and a
     ''' group other than the placeholder (id 0).
     ''' </summary>
-    Private Sub _dgv_ListeRicerca_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_ListaXDescrizione.CellMouseClick
+    Private Sub _dgv_ListaXDescrizione_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_ListaXDescrizione.CellMouseClick
         If e.RowIndex = -1 Then Exit Sub
         Dim dgv As DataGridView = Nothing
         Try
@@ -1187,7 +1187,7 @@ Public Class A086_GestioneRemotaProdotti
     ''' Enter in the search list does the same as a click: it checks the product and group, saves
     ''' the link and reloads the links grid.
     ''' </summary>
-    Private Sub _dgv_ListeRicerca_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaXDescrizione.KeyDown
+    Private Sub _dgv_ListaXDescrizione_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaXDescrizione.KeyDown
         Dim dgv As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then

@@ -79,7 +79,7 @@ Partial Public Class A135_Documentistica
     End Sub
 
 
-    Private Sub _dgv_ListeRicerca_CellMouseClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_ListaXDescrizione.CellMouseClick
+    Private Sub _dgv_ListaXDescrizione_CellMouseClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_ListaXDescrizione.CellMouseClick
 
         ' A click on the column header row carries index -1 and must not trigger a swap.
         If e.RowIndex = -1 Then Exit Sub
@@ -110,7 +110,7 @@ Partial Public Class A135_Documentistica
 
     End Sub
 
-    Private Sub _dgv_ListeRicerca_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaXDescrizione.KeyDown
+    Private Sub _dgv_ListaXDescrizione_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaXDescrizione.KeyDown
         Dim QualeGriglia As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then

@@ -1475,7 +1475,7 @@ Public Class A199_New_Ordini_ImportExport
 
    End Sub
 
-   Private Sub _miniGriglie_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgv_clienti.CellMouseClick
+   Private Sub _dgv_clienti_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgv_clienti.CellMouseClick
       If e.RowIndex = -1 Then Exit Sub
       Try
          If _dgv_Lista.Columns(_dgv_Lista.CurrentCell.ColumnIndex).DataPropertyName <> "Cliente" Then

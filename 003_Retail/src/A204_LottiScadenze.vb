@@ -389,7 +389,7 @@ Public Class A204_LottiScadenze
             Msg.Err(TraceErr(ex, _VG_errRoot, "", MSGPREFX & NOMEFORM, _VG_errMode))
         End Try
     End Sub
-    Private Sub _dgv_righe_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles _dgw_elenco.KeyDown
+    Private Sub _dgw_elenco_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles _dgw_elenco.KeyDown
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView
@@ -418,7 +418,7 @@ Public Class A204_LottiScadenze
         End Try
     End Sub
 
-    Private Sub _dgv_righe_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles _dgw_elenco.CellContentClick
+    Private Sub _dgw_elenco_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles _dgw_elenco.CellContentClick
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView

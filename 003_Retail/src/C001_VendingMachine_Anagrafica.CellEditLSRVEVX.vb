@@ -247,7 +247,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
     End Function
 
-    Private Sub _dgv_righe_KeyDownLSRV(sender As Object, e As KeyEventArgs) Handles _dgvLSRV.KeyDown
+    Private Sub _dgvLSRV_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvLSRV.KeyDown
         Dim dgv As New DataGridView
 
         Try
@@ -267,7 +267,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         End Try
     End Sub
 
-    Private Sub _dgv_righe_CellContentClickLSRV(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvLSRV.CellContentClick
+    Private Sub _dgvLSRV_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvLSRV.CellContentClick
         Dim dgv As New DataGridView
 
         Try
@@ -387,7 +387,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
     End Function
 
-    Private Sub _dgv_righe_KeyDownEVX(sender As Object, e As KeyEventArgs) Handles _dgvEVX.KeyDown
+    Private Sub _dgvEVX_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvEVX.KeyDown
         Dim dgv As New DataGridView
 
         Try
@@ -403,7 +403,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         End Try
     End Sub
 
-    Private Sub _dgv_righe_CellContentClickEVX(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvEVX.CellContentClick
+    Private Sub _dgvEVX_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvEVX.CellContentClick
         Dim dgv As New DataGridView
 
         Try

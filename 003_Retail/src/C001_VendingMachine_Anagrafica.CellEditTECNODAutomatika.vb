@@ -36,7 +36,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         End Try
         Return ret
     End Function
-    Private Sub _dgv_righe_KeyDownAM(sender As Object, e As KeyEventArgs) Handles _dgvAM.KeyDown
+    Private Sub _dgvAM_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvAM.KeyDown
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView
@@ -59,7 +59,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             End If
         End Try
     End Sub
-    Private Sub _dgv_righe_CellContentClickAM(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvAM.CellContentClick
+    Private Sub _dgvAM_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvAM.CellContentClick
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView
@@ -218,7 +218,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         End Try
         Return ret
     End Function
-    Private Sub _dgv_righe_KeyDownTECNOD(sender As Object, e As KeyEventArgs) Handles _dgvTecnoD.KeyDown
+    Private Sub _dgvTecnoD_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvTecnoD.KeyDown
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView
@@ -241,7 +241,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             End If
         End Try
     End Sub
-    Private Sub _dgv_righe_CellContentClickTECNOD(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvTecnoD.CellContentClick
+    Private Sub _dgvTecnoD_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvTecnoD.CellContentClick
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView
@@ -360,7 +360,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         End Try
         Return ret
     End Function
-    Private Sub _dgv_righe_KeyDownAutoMatika(sender As Object, e As KeyEventArgs) Handles _dgvAutoMatika.KeyDown
+    Private Sub _dgvAutoMatika_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvAutoMatika.KeyDown
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView
@@ -383,7 +383,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             End If
         End Try
     End Sub
-    Private Sub _dgv_righe_CellContentClickAutomatika(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvAutoMatika.CellContentClick
+    Private Sub _dgvAutoMatika_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvAutoMatika.CellContentClick
         Dim dgv As DataGridView = Nothing
         Try
             dgv = New DataGridView

@@ -827,7 +827,7 @@ Public Class X010_RicercaGeneralizzata
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
     End Sub
-    Private Sub _dgvProdotti_LostFocus(sender As Object, e As EventArgs) Handles _dgvRicerca.LostFocus
+    Private Sub _dgvRicerca_LostFocus(sender As Object, e As EventArgs) Handles _dgvRicerca.LostFocus
         Try
             ' Drops any remembered row and selection once the grid loses focus.
             _idKp = -1
