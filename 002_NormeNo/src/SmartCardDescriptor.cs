@@ -302,8 +302,8 @@ namespace NormeNo
       {
         if (descriptor.Name == CardTypeFieldName)
         {
-          // A kind with no letter below, which includes Invalid, ForTowelConfig and ForBarConfig,
-          // is written as a single blank. Detection maps a blank back to Invalid.
+          // A kind with no letter below, which includes Invalid, is written as a single blank.
+          // Detection maps a blank back to Invalid.
           string cardTypeSequence = " ";
 
           switch (this.CardType)
@@ -328,6 +328,12 @@ namespace NormeNo
               break;
             case CardTypes.TransportableData:
               cardTypeSequence = "T";
+              break;
+            case CardTypes.ForTowelConfig:
+              cardTypeSequence = "C";
+              break;
+            case CardTypes.ForBarConfig:
+              cardTypeSequence = "L";
               break;
             case CardTypes.ForSTDInformation:
               cardTypeSequence = "M";
