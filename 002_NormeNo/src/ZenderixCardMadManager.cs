@@ -871,7 +871,7 @@ namespace NormeNo
                 WriteBlock(sectorIndexes[i], 3, buff);
             }
 
-            Psc = newPsc;
+            Psc = DoublePsc(newPsc);
             LoadKey(Psc);
             InternalAuthenticate();
         }
@@ -899,7 +899,7 @@ namespace NormeNo
 
             if (!_madInfo.CallaniaSectorsAvailable)
             {
-                _madInfo.SetCallaniaMadInfo();
+                _madInfo.PrepareForWriting();
             }
         }
 

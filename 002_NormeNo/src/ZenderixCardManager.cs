@@ -1330,7 +1330,9 @@ namespace NormeNo
                     MifareWriteBlock(i, blockToWrite);
                 }
             }
-            MifareLoadKey(newPsc);
+            byte[] newKey = new byte[6];
+            Array.Copy(blockToWrite, newKey, 6);
+            MifareLoadKey(newKey);
             MifareAuthenticate();
         }
         #endregion
