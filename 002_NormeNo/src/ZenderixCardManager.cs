@@ -167,6 +167,7 @@ namespace NormeNo
         private static readonly byte[] FactoryPsc=new byte[]{ 0xFF,0xFF,0xFF,0xFF,0xFF,0xFF};
         private ManualResetEvent _outOfCheckForCardPresence = new ManualResetEvent(true);
         private ManualResetEvent _outOfUsageCardSection = new ManualResetEvent(true);
+        private readonly object _timerLock = new object();
         /// <summary>
         /// Card content starts at this byte offset of the chip card memory and is always 224 bytes
         /// long.
@@ -374,21 +375,30 @@ namespace NormeNo
                     "Cannot establish context with error code {0}: {1}", sCardRes,
                     SmartCardStuff.GetSCardErrMsg(sCardRes)));
             }
-            //step 2: searching for card reader
-            SearchForReader(_smartCardType);
+            try
+            {
+                //step 2: searching for card reader
+                SearchForReader(_smartCardType);
 
-            //step 3: startup mcardfile
-            if (_smartCardType == SmartCardType.Chip)
-            {
-                // Forces the first presence check to report a card that is already in the reader
-                // at startup. Without it, a card inserted before Start would produce no event
-                // until its state changed.
-                _firstTime = true;//SLE4442 always reads chip at startup
-                InitializeSLE4442Context();
+                //step 3: startup mcardfile
+                if (_smartCardType == SmartCardType.Chip)
+                {
+                    // Forces the first presence check to report a card that is already in the reader
+                    // at startup. Without it, a card inserted before Start would produce no event
+                    // until its state changed.
+                    _firstTime = true;//SLE4442 always reads chip at startup
+                    InitializeSLE4442Context();
+                }
+                else
+                {
+                    InitializeMifareContext();
+                }
             }
-            else
+            catch
             {
-                InitializeMifareContext();
+                SmartCardStuff.SCardReleaseContext(_hSContext);
+                _hSContext = IntPtr.Zero;
+                throw;
             }
             // This is a one-shot timer: the period is Infinite and the callback re-arms it in its
             // finally block. Two presence checks therefore never overlap, and the next check runs
@@ -403,11 +413,22 @@ namespace NormeNo
                 // Waits for any card operation and any presence check in progress to finish before
                 // the timer is disposed. Otherwise the card handle and context released below
                 // could still be in use on another thread.
+                Timer timer;
+                lock (_timerLock)
+                {
+                    timer = _timerCheckForCardPresence;
+                    _timerCheckForCardPresence = null;
+                }
+                timer.Change(Timeout.Infinite, Timeout.Infinite);
                 _outOfUsageCardSection.WaitOne();
                 _outOfCheckForCardPresence.WaitOne();
-                _timerCheckForCardPresence.Change(Timeout.Infinite, Timeout.Infinite);                
-                _timerCheckForCardPresence.Dispose();
-                _timerCheckForCardPresence = null;
+                using (ManualResetEvent callbacksDone = new ManualResetEvent(false))
+                {
+                    if (timer.Dispose(callbacksDone))
+                    {
+                        callbacksDone.WaitOne();
+                    }
+                }
             }
             _cardStatus = false;
             if (_smartCardType == SmartCardType.Chip)
@@ -534,11 +555,14 @@ namespace NormeNo
             finally
             {
                 // Re-arms the one-shot timer after every check, including failed ones. Stop sets
-                // the field to null after disposing the timer, so no new check is scheduled once
+                // the field to null before disposing the timer, so no new check is scheduled once
                 // Stop has run.
-                if (_timerCheckForCardPresence != null)
+                lock (_timerLock)
                 {
-                    _timerCheckForCardPresence.Change(CheckCardPeriod, Timeout.Infinite);
+                    if (_timerCheckForCardPresence != null)
+                    {
+                        _timerCheckForCardPresence.Change(CheckCardPeriod, Timeout.Infinite);
+                    }
                 }
                 _outOfCheckForCardPresence.Set();
             }
@@ -566,7 +590,13 @@ namespace NormeNo
             // Reopens the gate before re-arming the timer. This way the next callback does not
             // block on _outOfUsageCardSection.
             _outOfUsageCardSection.Set();
-            _timerCheckForCardPresence.Change(CheckCardPeriod, Timeout.Infinite);
+            lock (_timerLock)
+            {
+                if (_timerCheckForCardPresence != null)
+                {
+                    _timerCheckForCardPresence.Change(CheckCardPeriod, Timeout.Infinite);
+                }
+            }
         }
 
         #endregion
