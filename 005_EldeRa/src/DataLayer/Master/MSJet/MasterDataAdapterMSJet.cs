@@ -10,7 +10,7 @@ namespace EldeRa.DataLayer.Master.MSJet
 {
     /// <summary>
     /// Jet (Access) implementation of MasterDataAdapter. Every query runs on the inherited
-    /// Connection, and most of them also run on the inherited Transaction. Every Fill method adds
+    /// Connection and Transaction. Every Fill method adds
     /// its rows to the matching MasterDS table without clearing it first, so calling two Fill
     /// methods on the same table accumulates rows.
     /// </summary>
@@ -43,6 +43,7 @@ namespace EldeRa.DataLayer.Master.MSJet
                 // Query DB
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( "SELECT * FROM Producers ", Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     // Fill adds rows to ds.Producers and keeps any rows the table already holds.
                     adapter.Fill( ds.Producers );
                 }
@@ -120,6 +121,7 @@ namespace EldeRa.DataLayer.Master.MSJet
                 // values end up bound to the wrong column.
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( sql, Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     if( !String.IsNullOrEmpty( code ) )
                     {
                         // Matches the first "?" added for ProducerCode, so this must be added
@@ -157,8 +159,6 @@ namespace EldeRa.DataLayer.Master.MSJet
                         adapter.SelectCommand.Parameters.AddWithValue( String.Empty, stateCode );
                     }
 
-                    // Unlike the Supplier and Wine queries, the select command here gets no
-                    // Transaction assignment.
                     adapter.Fill( ds.Producers );
                 }
             }
@@ -181,6 +181,7 @@ namespace EldeRa.DataLayer.Master.MSJet
             {
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( "SELECT * FROM Producers where ProducerID = ?", Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     // The id is bound as a parameter, not concatenated into the SQL.
                     adapter.SelectCommand.Parameters.AddWithValue( String.Empty, id );
                     adapter.Fill( ds.Producers );
@@ -205,6 +206,7 @@ namespace EldeRa.DataLayer.Master.MSJet
                 // Query DB
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( "SELECT * FROM Producers where ExternalID is NULL ", Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     adapter.Fill( ds.Producers );
                 }
             }
@@ -227,6 +229,7 @@ namespace EldeRa.DataLayer.Master.MSJet
                 // Query DB
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( "SELECT * FROM Producers where ToReplicate = ? ", Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     // The boolean is bound as a parameter so that the OLE DB provider handles the
                     // representation of the Yes/No column.
                     adapter.SelectCommand.Parameters.AddWithValue( String.Empty, true );
@@ -323,9 +326,10 @@ namespace EldeRa.DataLayer.Master.MSJet
                     sql += " AND StateCode LIKE ?";
                 }
 
-                // As in FillProducers, this adapter gets no Transaction assignment.
+                // As in FillProducers, this adapter runs within the current transaction.
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( sql, Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     // The order of these checks must match the order of the conditions appended
                     // above, one parameter for each "?".
                     if( !String.IsNullOrEmpty( code ) )
@@ -599,10 +603,14 @@ namespace EldeRa.DataLayer.Master.MSJet
                     sql_condition += " AND Producers.ProducerName LIKE ?";
                 }
 
-                // Same rule for suppliers. When both filters are set, Jet has to accept two
-                // unparenthesised INNER JOINs chained one after another.
+                // Same rule for suppliers. When both filters are set, the Producers join is
+                // wrapped in parentheses, as Jet requires for chained INNER JOINs.
                 if( !String.IsNullOrEmpty( supplier ) )
                 {
+                    if( !String.IsNullOrEmpty( producer ) )
+                    {
+                        sql_join = " FROM (Wines INNER JOIN Producers ON Wines.ProducerID = Producers.ProducerID)";
+                    }
                     sql_join += " INNER JOIN Suppliers ON Wines.SupplierID = Suppliers.SupplierID";
                     sql_condition += " AND Suppliers.SupplierName LIKE ?";
                 }
@@ -625,6 +633,7 @@ namespace EldeRa.DataLayer.Master.MSJet
                 // barcode, producer, supplier, year, volume. Keep the two sequences in step.
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( sql, Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     if( !String.IsNullOrEmpty( labelName ) )
                     {
                         adapter.SelectCommand.Parameters.AddWithValue( String.Empty, labelName );
@@ -850,6 +859,7 @@ namespace EldeRa.DataLayer.Master.MSJet
                 // through email.
                 using( OleDbDataAdapter adapter = new OleDbDataAdapter( sql, Connection as OleDbConnection ) )
                 {
+                    adapter.SelectCommand.Transaction = Transaction as OleDbTransaction;
                     if( !String.IsNullOrEmpty( code ) )
                     {
                         adapter.SelectCommand.Parameters.AddWithValue( String.Empty, code );
