@@ -34,6 +34,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
             {
                 using (SqlDataAdapter da = new SqlDataAdapter("SELECT * FROM Producers ", Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     da.Fill(ds.Producers);
                 }
             }
@@ -91,6 +92,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
                 // a filter.
                 using (SqlDataAdapter da = new SqlDataAdapter(cmd, Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                      if (!string.IsNullOrEmpty(code))
                     {
                         da.SelectCommand.Parameters.AddWithValue("@producerCode", code);
@@ -139,6 +141,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
             {
                 using (SqlDataAdapter da = new SqlDataAdapter("SELECT * FROM Producers where ProducerID = @producerID", Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     da.SelectCommand.Parameters.AddWithValue("@producerID", id);
 
                     da.Fill(ds.Producers);
@@ -159,6 +162,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
             {
                 using (SqlDataAdapter da = new SqlDataAdapter("SELECT * FROM Producers where ExternalID is NULL ", Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     da.Fill(ds.Producers);
                 }
             }
@@ -178,6 +182,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
             {
                 using (SqlDataAdapter da = new SqlDataAdapter("SELECT * FROM Producers where ToReplicate = @toReplicate ", Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     da.SelectCommand.Parameters.AddWithValue("@toReplicate", true);
 
                     da.Fill(ds.Producers);
@@ -250,6 +255,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
 
                 using (SqlDataAdapter da = new SqlDataAdapter(cmd, Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     if (!string.IsNullOrEmpty(code))
                     {
                         da.SelectCommand.Parameters.AddWithValue("@supplierCode", code);
@@ -517,6 +523,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
                 // Only Wines.* is selected, so the joined columns never reach ds.Wines.
                 using (SqlDataAdapter da = new SqlDataAdapter(stm + stmFrom + stmWHere, Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     if (!string.IsNullOrEmpty(labelName))
                     {
                         da.SelectCommand.Parameters.AddWithValue("@labelName", labelName);
@@ -701,6 +708,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
 
                 using (SqlDataAdapter da = new SqlDataAdapter(cmd, Connection as SqlConnection))
                 {
+                    da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     if (!string.IsNullOrEmpty(code))
                     {
                         da.SelectCommand.Parameters.AddWithValue("@customerCode", code);
