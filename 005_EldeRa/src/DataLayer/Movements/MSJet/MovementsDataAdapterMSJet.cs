@@ -341,12 +341,12 @@ namespace EldeRa.DataLayer.Movements.MSJet
         /// </summary>
         public override int GetLastAmountMovementID(string plantFinal)
         {
-            string commandText = "SELECT COALESCE (MAX(ExternalID), 0) FROM AmountsMovements WHERE PlantFinal = ?";
+            string commandText = "SELECT MAX(ExternalID) FROM AmountsMovements WHERE PlantFinal = ?";
             using (OleDbCommand cmd = new OleDbCommand(commandText, Connection as OleDbConnection, Transaction as OleDbTransaction))
             {
                 cmd.Parameters.AddWithValue(string.Empty, plantFinal);
                 object scalar = cmd.ExecuteScalar();
-                return Convert.ToInt32(scalar);
+                return (scalar == null || scalar == DBNull.Value) ? 0 : Convert.ToInt32(scalar);
             }
         }
         #endregion
@@ -380,12 +380,12 @@ namespace EldeRa.DataLayer.Movements.MSJet
         /// </summary>
         public override int GetLastClosedBottleTransactionID(string plantFinal)
         {
-            string commandText = "SELECT COALESCE (MAX(ExternalID), 0) FROM BottleTransactions WHERE RemovingTime IS NOT NULL AND PlantFinal = ?";
+            string commandText = "SELECT MAX(ExternalID) FROM BottleTransactions WHERE RemovingTime IS NOT NULL AND PlantFinal = ?";
             using (OleDbCommand cmd = new OleDbCommand(commandText, Connection as OleDbConnection, Transaction as OleDbTransaction))
             {
                 cmd.Parameters.AddWithValue(string.Empty, plantFinal);
                 object scalar = cmd.ExecuteScalar();
-                return Convert.ToInt32(scalar);
+                return (scalar == null || scalar == DBNull.Value) ? 0 : Convert.ToInt32(scalar);
             }
         }
         #endregion
@@ -393,12 +393,12 @@ namespace EldeRa.DataLayer.Movements.MSJet
         #region GetLastOpenBottleTransactionID
         public override int GetLastOpenBottleTransactionID(string plantFinal)
         {
-            string commandText = "SELECT COALESCE (MAX(ExternalID), 0) FROM BottleTransactions WHERE RemovingTime IS NULL AND PlantFinal = ?";
+            string commandText = "SELECT MAX(ExternalID) FROM BottleTransactions WHERE RemovingTime IS NULL AND PlantFinal = ?";
             using (OleDbCommand cmd = new OleDbCommand(commandText, Connection as OleDbConnection, Transaction as OleDbTransaction))
             {
                 cmd.Parameters.AddWithValue(string.Empty, plantFinal);
                 object scalar = cmd.ExecuteScalar();
-                return Convert.ToInt32(scalar);
+                return (scalar == null || scalar == DBNull.Value) ? 0 : Convert.ToInt32(scalar);
             }
         }
         #endregion
