@@ -311,8 +311,11 @@ namespace EldeRa
             if (!String.IsNullOrEmpty(userCode))
             {
                 SecurityDS.UsersRow daUpd = this.GetUsersRow(userCode);
-                userID = daUpd.UserID;
-                isUserSystem = daUpd.SystemUser;
+                if (daUpd != null)
+                {
+                    userID = daUpd.UserID;
+                    isUserSystem = daUpd.SystemUser;
+                }
             }
             String tableCode = this.GetCardStringFieldValue("TableCode");
             String userPassword = this.GetCardStringFieldValue("HashPassword");
