@@ -410,7 +410,7 @@ Public Class A005_LogForm
                         ' An unclosed drawer was found. Continuing hands it to this operator;
                         ' refusing releases it and aborts the login.
                         If Msg.Question("Presenza Cassetto non chiuso, continuare con il cassetto esistente?") Then
-                            If Not Libreria_Impostazioni._VG_CASSETTO_OPERATORE.CambiaOperatore(Operatore._codice) Then
+                            If Not Libreria_Impostazioni._VG_CASSETTO_OPERATORE.CambiaOperatore(Operatore._codice.Trim) Then
                                 Msg.Err("Errore nell'assegnazione dell'operatore a cassetto esistente")
                                 GoTo err
                             End If
@@ -477,12 +477,14 @@ fine:
                 If Operatore.LOGIN_BY_BARCODE(_txtBarcode.Text, UserName, Password) Then
                     ' The entry whose text equals the returned user name is selected, and the
                     ' returned password then goes through the normal login path.
+                    _lstNomeUtente.SelectedIndex = -1
                     For i = 0 To _lstNomeUtente.Items.Count - 1
                         If _lstNomeUtente.Items.Item(i).ToString = UserName Then _lstNomeUtente.SelectedIndex = i
                     Next
                     _txtPassword.Text = Password
                     _txtBarcode.Text = ""
                     _btnEntra_Click(Nothing, Nothing)
+                    _logTramiteBc = False
                 Else
                     If Libreria_Impostazioni._VG_TRACCIA_INGRESSI_OPERATORI.ToUpper = "SI" Then
                         ' A failed scan records the scanned text in place of a user name.
