@@ -257,9 +257,10 @@ Partial Public Class A010_Principale
                     _lblMessaggiTemporanei.Visible = False
                 End If
             End If
-            Me._timerTastiera.Enabled = True
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
+        Finally
+            Me._timerTastiera.Enabled = True
         End Try
     End Sub
 
