@@ -192,7 +192,7 @@ Partial Public Class A010_Principale
 
                             If Mid(fileNM, 1, 3).ToUpper = _WEBUPDATE_prefxFileUPDATE.ToUpper Then
                                 dataARR = YYYYMMDDHHMMtoDATE(Mid(fileNM, 8))
-                                If IsNothing(dataARR) Then Throw New Exception("Estrazione data dal Nome del file (" & fileNM & ") non riuscita")
+                                If dataARR = Nothing Then Throw New Exception("Estrazione data dal Nome del file (" & fileNM & ") non riuscita")
                             End If
 
                             Try
@@ -210,7 +210,7 @@ Partial Public Class A010_Principale
                                         For Each _arrin In _arrarr
                                             Try
                                                 Dim _arrinDATA As DateTime = _arrin("DATA_INSERIMENTO")
-                                                If IsNothing(_arrinDATA) Then Throw New Exception("Estrazione data dal record ID (" & _arrin("ID").ToString & ") non riuscita")
+                                                If _arrinDATA = Nothing Then Throw New Exception("Estrazione data dal record ID (" & _arrin("ID").ToString & ") non riuscita")
                                                 DB_AGGTAB2016_INS_AGG_SCR_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, _
                                                                                  _arrinDATA, _
                                                                                  "INS", _
@@ -243,7 +243,7 @@ Partial Public Class A010_Principale
                                         For Each _aggin In _arragg
                                             Try
                                                 Dim _aggDATA As DateTime = _aggin("DATA_AGGIORNAMENTO")
-                                                If IsNothing(_aggDATA) Then Throw New Exception("Estrazione data dal record ID (" & _aggin("ID").ToString & ") non riuscita")
+                                                If _aggDATA = Nothing Then Throw New Exception("Estrazione data dal record ID (" & _aggin("ID").ToString & ") non riuscita")
                                                 DB_AGGTAB2016_INS_AGG_SCR_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, _
                                                                                  _aggDATA, _
                                                                                  "AGG", _
@@ -276,7 +276,7 @@ Partial Public Class A010_Principale
                                         For Each _scrin In _arrscr
                                             Try
                                                 Dim _scrDATA As DateTime = _scrin("DATA_INSERIMENTO")
-                                                If IsNothing(_scrDATA) Then Throw New Exception("Estrazione data dal record ID (" & _scrin("ID").ToString & ") non riuscita")
+                                                If _scrDATA = Nothing Then Throw New Exception("Estrazione data dal record ID (" & _scrin("ID").ToString & ") non riuscita")
                                                 DB_AGGTAB2016_INS_AGG_SCR_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, _
                                                                                  _scrDATA, _
                                                                                  "SCR", _
@@ -324,7 +324,6 @@ Partial Public Class A010_Principale
             End If
         Catch ex As Exception
             DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "CONTROLLO_AGGIORNAMENTO_LOCALE(): " & ex.Message.ToString)
-        Finally
             CONTROLLO_AGGIORNAMENTO_LOCALE = False
         End Try
     End Function
