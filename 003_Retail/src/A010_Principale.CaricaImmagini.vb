@@ -85,7 +85,7 @@ Partial Public Class A010_Principale
             _pbp_T07_Check.A0_BackImage = F_Media.GetImg(_VG_imageRoot & "A010_Principale\PSU_SbloccaTouch.png")
             ' Each state has an unchecked and a CHECKED variant: the SbloccaTouch files fill the
             ' unchecked side and the BloccaTouch files the CHECKED side.
-            _pbp_T07_Check.A1_BackImageCHECKED = F_Media.GetImg(_VG_imageRoot & "A010_Principale\PSU_BloccaTouch_MHR.png")
+            _pbp_T07_Check.A1_BackImageCHECKED = F_Media.GetImg(_VG_imageRoot & "A010_Principale\PSU_BloccaTouch.png")
             _pbp_T07_Check.A2_MouseHoverImage = F_Media.GetImg(_VG_imageRoot & "A010_Principale\PSU_SbloccaTouch_MHR.png")
             _pbp_T07_Check.A3_MouseHoverImageCHECKED = F_Media.GetImg(_VG_imageRoot & "A010_Principale\PSU_BloccaTouch_MHR.png")
             _pbp_T07_Check.A4_MouseClickImage = F_Media.GetImg(_VG_imageRoot & "A010_Principale\PSU_SbloccaTouch_CLK.png")
