@@ -132,9 +132,13 @@ Partial Public Class A010_Principale
             End If
 
             If Libreria_Impostazioni._VG_VNEAutomaticCash_Enable Then
-                ' This call has no Try of its own, so an exception here skips the remaining steps
-                ' and goes straight to the outer handler, which shows the error and exits.
-                B068_DispositivoVNEAutomaticCash.TERMINATE_DEVICE()
+                ' This call has its own Try, so an exception here is only logged and the
+                ' remaining steps still run.
+                Try
+                    B068_DispositivoVNEAutomaticCash.TERMINATE_DEVICE()
+                Catch ex As Exception
+                    GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
+                End Try
             End If
 
             '16-11-2018 CASHDRO
