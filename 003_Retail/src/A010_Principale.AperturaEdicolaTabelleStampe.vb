@@ -165,9 +165,8 @@ Partial Public Class A010_Principale
                 Msg.Info("Settaggi DL non Presenti", True, 0)
                 Exit Sub
             End If
-            ' This message is shown for any non-empty DL list, whatever the answers above. It is
-            ' also shown after Reset_Is_Import has reported its own error, because that method
-            ' does not rethrow.
+            ' This message is shown for any non-empty DL list, whatever the answers above. An
+            ' error from Reset_Is_Import skips it and is shown by the Catch below.
             Msg.Info("Importazione ripristinata", True, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -194,8 +193,8 @@ Partial Public Class A010_Principale
     End Function
 
     ''' <summary>
-    ''' Resets the import state of one DL for one day. Errors are shown here and swallowed, so the
-    ''' caller cannot tell success from failure.
+    ''' Resets the import state of one DL for one day. Errors are passed on to the caller, which
+    ''' shows them.
     ''' </summary>
     Private Sub Reset_Is_Import(ByVal codiceCliente As String,
                                 ByVal codiceAzienda As String,
@@ -222,7 +221,7 @@ Partial Public Class A010_Principale
             GestioneDB.EseguiSPInTransazione(_cn, Nothing, "SP_IGERIV_SET_IS_IMPORT", pars, 0)
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
         Finally
             GestioneDB.KillConn(_cn)
         End Try
