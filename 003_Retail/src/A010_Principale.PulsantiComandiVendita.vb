@@ -45,6 +45,8 @@ Partial Public Class A010_Principale
             Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Catch ex As Exception
+            Me.ResumeLayout()
+            Me.STATI_PULSANTI_PANDIN(A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.PulsantiPanDin.Pulsante_11) = True
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
 
@@ -140,6 +142,7 @@ Partial Public Class A010_Principale
                 If cBoundle.Trim <> "" Then
                     Dim _formBundle As A055_EdicolaBundleDati = New A055_EdicolaBundleDati(Me, Nothing, 0, 0, cBoundle)
                     _formBundle.ShowDialog(Me)
+                    _formBundle.Dispose()
                 End If
 
                 A016_EdicolaBoundleTouch1.Visible = False
@@ -459,6 +462,7 @@ Partial Public Class A010_Principale
             ' The takeaway form is modal, so layout resumes only after it closes.
             Dim _formAsporto As A184_GestioneAsporto = New A184_GestioneAsporto(Me, Nothing, 0, 0)
             _formAsporto.ShowDialog(Me)
+            _formAsporto.Dispose()
             Me.ResumeLayout()
 
         Catch ex As Exception
@@ -495,6 +499,7 @@ Partial Public Class A010_Principale
             Me.SuspendLayout()
             Dim _formMenuAnag As B026_MenuAnagrafica = New B026_MenuAnagrafica(Me, Nothing, 0, 0)
             _formMenuAnag.ShowDialog(Me)
+            _formMenuAnag.Dispose()
             Me.ResumeLayout()
 
         Catch ex As Exception
