@@ -291,6 +291,7 @@ Partial Public Class A012_Scontrino
             _txtCodArticolo.Text = " " & codiceArticolo
             _triggerCodiceEsatto = True
             Me._txtCodArticolo_KeyPress(Me, New KeyPressEventArgs(ChrW(Keys.Enter)))
+            _triggerCodiceEsatto = False
             ' Quantity and price are applied to the current row, expected to be the article just
             ' added.
             If quantitaArticolo <> 1 Then ImpostaQuantitaArticoloCorrente(quantitaArticolo, False)
