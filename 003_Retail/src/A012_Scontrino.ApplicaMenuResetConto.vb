@@ -120,7 +120,7 @@ Partial Public Class A012_Scontrino
       End Try
    End Sub
 
-   Private Function InsertArticoloMenu(ByVal descrizioneMenu As String, ByVal prezzoMenu As Decimal) As Integer
+   Private Function InsertArticoloMenu(ByVal descrizioneMenu As String, ByVal prezzoMenu As Decimal) As Long
       '######################################################
       'ARTICOLO PRESOPORTATA -> DA DEFINIRE A MONTE
       '#######################################################
@@ -165,7 +165,7 @@ Partial Public Class A012_Scontrino
 
       End Try
 
-      Return CInt(returnValue)
+      Return returnValue
    End Function
 
    Private Sub ElaboraPortataContiscontrino(ByVal IDRigaArticoloMenu As Long, ByVal keyaz As String, ByVal MODE As Byte, ByVal NELGIORNO As Byte, ByVal INDATA As Date, ByVal IDPortata As String, ByVal QTAPortata As Integer, ByVal idconto As Long, ByVal codOperatore As String, ByVal codPostazione As String)
