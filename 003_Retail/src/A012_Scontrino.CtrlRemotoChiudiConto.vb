@@ -30,6 +30,7 @@ Partial Public Class A012_Scontrino
                                                        _TOTCONTO <= 100 And Guardian._Mod_RISTORANTE And Not Libreria_Impostazioni._VG_SCONTRINO_RicercaClienteSemprePerDenominazione,
                                                        "")
                 frmSC.ShowDialog(Me)
+                frmSC.Dispose()
 
                 Me.REFOCUS(Nothing, Nothing)
             End If
@@ -48,6 +49,7 @@ Partial Public Class A012_Scontrino
 
             Dim frmSP As New B016_SelezionePagamenti(Me, Nothing, Decimal.Zero, Decimal.Zero, _matriceConti(_idCA).codicePagamento)
             frmSP.ShowDialog(Me)
+            frmSP.Dispose()
             Me.REFOCUS(Nothing, Nothing)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
@@ -76,6 +78,7 @@ Partial Public Class A012_Scontrino
                 If Operatore._permessi.FORM_CHIUSURE_FISCALI Then
                     Dim frmFDS As New B014_FunzioniDispositivi(Nothing, Nothing, Decimal.Zero, Decimal.Zero, chiusuraFiscaleRemota)
                     frmFDS.ShowDialog(Me)
+                    frmFDS.Dispose()
 
                     '------------------------------------------------------
                     'TASTO CAMBIA MODALITA E FEEDBACK
@@ -234,6 +237,7 @@ Partial Public Class A012_Scontrino
             ' The current RestTicket, reset to 0 above, is passed as the keypad's starting value.
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il valore del restTicket...", _matriceConti(_idCA).RestTicket, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
             ' Cancelling skips both the refill and REFOCUS, but the earlier ticket removal has
             ' already been applied.
@@ -410,8 +414,14 @@ Partial Public Class A012_Scontrino
                 If Operatore.LOGIN(username, password, False) Then
 
                     'cambio operatore dello scontrino in database
-                    Me.CambiaOperatoreScontrino(CInt(_idCA), _Pre_Codice, Operatore._codice)
+                    Try
+                        Me.CambiaOperatoreScontrino(CInt(_idCA), _Pre_Codice, Operatore._codice)
+                    Catch
+                        If ripristinaOperatore AndAlso Not Operatore.LOGIN(_Pre_Nome, _Pre_Password, False) Then Application.Exit()
+                        Throw
+                    End Try
 
+                    Dim _Codice_Chiusura As String = Operatore._codice
                     GestioneChiusuraDelConto()
 
                     ' The previous operator is restored by logging in again with the saved name
@@ -425,7 +435,7 @@ Partial Public Class A012_Scontrino
                     End If
 
                     If Libreria_Impostazioni._VG_TRACCIA_INGRESSI_OPERATORI.ToUpper = "SI" Then
-                        Operatore.TRACE_LOGIN(Operatore._codice, AppParameters.Postazione, AppParameters.Azienda, Now, True, False, True, String.Empty, Nothing, True, "Utilizzato per Chiusura Conto")
+                        Operatore.TRACE_LOGIN(_Codice_Chiusura, AppParameters.Postazione, AppParameters.Azienda, Now, True, False, True, String.Empty, Nothing, True, "Utilizzato per Chiusura Conto")
                     End If
 
                 Else
@@ -465,9 +475,9 @@ Partial Public Class A012_Scontrino
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
-            ' Finally still runs after this Exit Sub, so the connection is released.
-            Exit Sub
+            GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
+            ' Finally still runs after this Throw, so the connection is released.
+            Throw
         Finally
             GestioneDB.KillConn(_conn)
         End Try
@@ -496,8 +506,14 @@ Partial Public Class A012_Scontrino
                 If Operatore.LOGIN(username, password, False) Then
 
                     'cambio operatore dello scontrino in database
-                    Me.CambiaOperatoreScontrino(CInt(_idCA), _Pre_Codice, Operatore._codice)
+                    Try
+                        Me.CambiaOperatoreScontrino(CInt(_idCA), _Pre_Codice, Operatore._codice)
+                    Catch
+                        If ripristinaOperatore AndAlso Not Operatore.LOGIN(_Pre_Nome, _Pre_Password, False) Then Application.Exit()
+                        Throw
+                    End Try
 
+                    Dim _Codice_Chiusura As String = Operatore._codice
                     GestioneChiusuraDelContoPALMARE(dbPrincipale, "")
 
                     If ripristinaOperatore Then
@@ -508,7 +524,7 @@ Partial Public Class A012_Scontrino
                     End If
 
                     If Libreria_Impostazioni._VG_TRACCIA_INGRESSI_OPERATORI.ToUpper = "SI" Then
-                        Operatore.TRACE_LOGIN(Operatore._codice, AppParameters.Postazione, AppParameters.Azienda, Now, True, False, True, String.Empty, Nothing, True, "Utilizzato per Chiusura Conto")
+                        Operatore.TRACE_LOGIN(_Codice_Chiusura, AppParameters.Postazione, AppParameters.Azienda, Now, True, False, True, String.Empty, Nothing, True, "Utilizzato per Chiusura Conto")
                     End If
 
                 Else
