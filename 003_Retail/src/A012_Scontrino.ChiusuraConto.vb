@@ -296,7 +296,7 @@ Partial Public Class A012_Scontrino
 
                     ' The account's payment code goes back to the default before closing, and the
                     ' previous code is passed to the closing. The limit checks run after this, so
-                    ' an exit there leaves the default in place.
+                    ' an exit there puts the previous code back.
                     MODALITA_PRECEDENTE_DI_PAGAMENTO = _matriceConti(_idCA).codicePagamento
                     _matriceConti(_idCA).codicePagamento = _codPagamentoDefault
 
@@ -305,12 +305,14 @@ Partial Public Class A012_Scontrino
 
                     If bufferTot > _VG_Importo_massimo Then
                         Call Msg.Err("IL TOTALE DEL CONTO " & vbCrLf & "E' SUPERIORE AL LIMITE IMPOSTATO", True, 0)
+                        _matriceConti(_idCA).codicePagamento = MODALITA_PRECEDENTE_DI_PAGAMENTO
                         Exit Sub
 
                     End If
 
                     If bufferTot < _VG_Importo_minimo Then
                         Call Msg.Err("IL TOTALE DEL CONTO " & vbCrLf & "E' INFERIORE AL LIMITE IMPOSTATO", True, 0)
+                        _matriceConti(_idCA).codicePagamento = MODALITA_PRECEDENTE_DI_PAGAMENTO
                         Exit Sub
 
                     End If
@@ -538,6 +540,7 @@ Partial Public Class A012_Scontrino
 
                     _VG_ESITO = 510 ' _VG_ESITO_MASSIMALE
                     _VG_ESITO_DESC = "Totale superiore al limite impostato."
+                    _matriceConti(_idCA).codicePagamento = MODALITA_PRECEDENTE_DI_PAGAMENTO
 
                     Exit Try
 
@@ -547,6 +550,7 @@ Partial Public Class A012_Scontrino
 
                     _VG_ESITO = 511 ' _VG_ESITO_MINIMALE
                     _VG_ESITO_DESC = "Totale inferiore al limite impostato."
+                    _matriceConti(_idCA).codicePagamento = MODALITA_PRECEDENTE_DI_PAGAMENTO
 
                     Exit Try
 
@@ -612,7 +616,7 @@ Partial Public Class A012_Scontrino
 
             ' A non-zero state set during closing wins. Otherwise rows still present mean the
             ' closing did not complete (540), and none mean 600. An empty bill set to 530 above
-            ' also ends here with no rows and is logged as 600.
+            ' keeps that outcome.
             If statoChiusuraDelConto_ASSIST <> 0 Then
 
                 _VG_ESITO = statoChiusuraDelConto_ASSIST
@@ -625,7 +629,7 @@ Partial Public Class A012_Scontrino
                     _VG_ESITO = 540 '_VG_ESITO_ANNULLATO
                     _VG_ESITO_DESC = "Chiusura conto annullata."
 
-                Else
+                ElseIf _VG_ESITO <> 530 Then
 
                     _VG_ESITO = 600 ' _VG_ESITO_OK
                     _VG_ESITO_DESC = "Conto chiuso correttamente."
