@@ -390,6 +390,8 @@ Partial Public Class A012_Scontrino
             ' Errors are shown and not rethrown, so callers carry on with whatever the procedure
             ' left.
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            KillConn(conn)
         End Try
         '
     End Sub
@@ -427,6 +429,8 @@ Partial Public Class A012_Scontrino
             '
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            KillConn(conn)
         End Try
         '
     End Sub
@@ -472,6 +476,8 @@ Partial Public Class A012_Scontrino
             '
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            KillConn(conn)
         End Try
         '
         Return residuoBuoni
