@@ -86,12 +86,14 @@ Partial Public Class A012_Scontrino
                 End Select
                 '(PERSONALIZZAZIONE SPECIFICO DI COSA METTERE SULLA COMANDA)
 
-                PROGRESSIVO = 0
+                PROGRESSIVO = -1
                 PROGRESSIVOSTORICO = 0
 
                 ' The same PROGRESSIVO is used for the request row update, the event log and the
                 ' ticket tail. Read it once and pass that value on, so all three stay in step.
                 RitornaProgressivoRegistratore(2, PROGRESSIVOSTORICO, PROGRESSIVO)
+                ' The counter is left at -1 when it could not be read; the error has already been shown.
+                ' The ticket is still printed, but no number is recorded or printed for it.
 
                 ' For this ID range the header is replaced outright, so the reprint or deleted
                 ' prefix and the waiter line built above never reach the ticket.
@@ -102,7 +104,7 @@ Partial Public Class A012_Scontrino
                         DESCRIZIONE_CONTO_CUCINA = "ShopRelax - " & nomeUtente
                     End If
 
-                    If IsNumeric(IDtoUpdate) Then
+                    If IsNumeric(IDtoUpdate) AndAlso PROGRESSIVO > -1 Then
                         ' An IDtoUpdate of -1 or lower means there is no request row to stamp with
                         ' the ticket number.
                         If (IDtoUpdate > -1) Then
@@ -125,10 +127,10 @@ Partial Public Class A012_Scontrino
                     End If
 
                     ' Event 595 records which ticket number went out for this account.
-                    DB_EVENTI_SQL_INSERT_WithoutCA(595, "Numero comanda stampata", "", PROGRESSIVO)
+                    If PROGRESSIVO > -1 Then DB_EVENTI_SQL_INSERT_WithoutCA(595, "Numero comanda stampata", "", PROGRESSIVO)
                 End If
 
-                Coda = REG_getCodaComanda(PROGRESSIVO, PROGRESSIVOSTORICO, False, 0, "")
+                Coda = If(PROGRESSIVO > -1, REG_getCodaComanda(PROGRESSIVO, PROGRESSIVOSTORICO, False, 0, ""), "---")
                 Plancia._Comanda(tabella_ordinata, DESCRIZIONE_CONTO_CUCINA, Coda)
             End If
 
