@@ -442,6 +442,7 @@ Partial Public Class A012_Scontrino
                         ' SellBoundle ignores a blank code, so a selection closed without a choice
                         ' adds nothing.
                         codBoundle = form.CodiceBoundle
+                        form.Dispose()
                         SellBoundle(codBoundle)
                     End If
                     ' After a bundle sale the code is not also added as a plain article. With 0
@@ -592,10 +593,11 @@ Partial Public Class A012_Scontrino
                     Dim form As A055_EdicolaBundleDati = _
                         New A055_EdicolaBundleDati(Me, Nothing, 0, 0, codiceBoundle)
                     form.ShowDialog(Me)
+                    form.Dispose()
 
-                    ' Articles are added once the renewal form closes, without checking expiry
-                    ' again.
-                    GetArticlesByCodBoundle(codiceBoundle)
+                    ' Articles are added once the renewal form closes, only if the bundle is
+                    ' no longer expired.
+                    If CheckIsNotExpired(codiceBoundle) Then GetArticlesByCodBoundle(codiceBoundle)
                 Else
                     ' Declining renewal removes the bundle through DeleteBounded.
                     DeleteBounded(codiceBoundle)
