@@ -28,13 +28,14 @@ Partial Public Class A012_Scontrino
     '***********************************************
     '***********************************************
     Private Sub GENERA_DOCUMENTO(ByVal codCliente As String, ByVal contoAttivo As Long, ByVal totaleNonScontato As Decimal, ByVal variazione As Decimal, ByVal CNRImmediato As Boolean, ByVal flagNoContante As Boolean, ByVal flagFatturaImmediata As Boolean)
+        Dim fm As A130_Documentistica = Nothing
         Try
             Dim i As Integer
 
             ' The setup below depends on _idCA. The ranges are 4996 partial, 4998 deposit, 10001
             ' to 15000 automatic bar tables, and anything else is a plain document. Codes 4997 and
             ' 4999 leave the defaults as they are.
-            Dim fm As New A130_Documentistica(Me, Nothing, 0D, 0D, True)
+            fm = New A130_Documentistica(Me, Nothing, 0D, 0D, True)
 
             With fm
 
@@ -158,6 +159,7 @@ Partial Public Class A012_Scontrino
                     SetClienteGenerico(False, False)
                 End If
             End With
+            fm.Dispose()
             fm = Nothing
 
         Catch ex As Exception
@@ -166,6 +168,7 @@ Partial Public Class A012_Scontrino
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             '********************
+            If Not IsNothing(fm) Then fm.Dispose()
             _buffer_NEW_ORDINI_CodOrdineEsterno = String.Empty
 
         End Try
