@@ -75,7 +75,7 @@ Partial Public Class A012_Scontrino
                         ' The first 21 characters of the row are kept as a fixed prefix, and the
                         ' typed text is appended after them. An empty answer leaves the line as it
                         ' is.
-                        Dim newDesc As String = RichiestaDescrizioneArticolo(Mid(descrizioneRiga, 21))
+                        Dim newDesc As String = RichiestaDescrizioneArticolo(Mid(descrizioneRiga, 22))
                         If newDesc = "" Then Exit Sub
 
                         WriteNewDescrizione(numeroID, Mid(descrizioneRiga, 1, 21) & newDesc, True)
@@ -481,14 +481,14 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
             prmSP(4) = GestioneDB.GetPar_OUT("@occorrenze", 0, SqlDbType.Int)
 
             GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_CONTISCONTRINO_GET_OCCORRENZE_ARTICOLO", prmSP)
-            ' Both outputs are copied only after the call succeeds. On error the caller's values
-            ' (0 and -1 in this class) stay as they were.
+            ' Both outputs are copied only after the call succeeds. An error is passed on to the
+            ' caller, so it never goes on with the old values.
             IDRigaMax = prmSP(3).Value
             numeroCopertiAttuali = prmSP(4).Value
 
         Catch ex As Exception
 
-            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
 
         Finally
 
@@ -747,7 +747,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
         Catch ex As Exception
 
-            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
 
         Finally
 

@@ -93,9 +93,8 @@ Partial Public Class A180_MapTouch
                                     If numConto = numContoTavoloDestinazione Then
                                         Continue For
                                     End If
-                                    ' Each database helper shows its own errors and returns
-                                    ' normally, so a failed transfer does not stop the remaining
-                                    ' steps for this source.
+                                    ' A failed transfer throws, so this source is not cleared
+                                    ' and the merge stops there.
                                     RETRANSFERALLROWS(numConto, numContoTavoloDestinazione)
                                 End If
                                 ' Tables earlier merged into this source are read before the
@@ -127,7 +126,7 @@ Partial Public Class A180_MapTouch
     End Sub
     ''' <summary>
     ''' Re-points all rows of IDConto to IDContoNew, passing this workstation's code. Errors are
-    ''' shown, not rethrown.
+    ''' passed on to the caller, so a failed transfer stops the steps that follow it.
     ''' </summary>
     Private Sub RETRANSFERALLROWS(ByVal IDConto As Long, IDContoNew As Long)
         Dim cns As New SqlConnection
@@ -140,7 +139,7 @@ Partial Public Class A180_MapTouch
             params(2) = GestioneDB.GetPar__IN("@codPostazioneCALL", AppParameters.Postazione, SqlDbType.NChar, 10)
             GestioneDB.EseguiSPInTransazione(cns, Nothing, "SP_UPDATE_IDCONTO_RIGA_ALL", params)
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+            Throw
         Finally
             GestioneDB.KillConn(cns)
         End Try
