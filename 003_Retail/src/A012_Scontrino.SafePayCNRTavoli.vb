@@ -624,6 +624,8 @@ RicalsCODE:
             If NO_MSG Then
                 statoChiusuraDelConto_ASSIST = 702
                 statoChiusuraDelContoDesc_ASSIST = "Errore generico."
+            Else
+                Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             End If
 
             returnValue = -2
