@@ -347,10 +347,10 @@ Partial Public Class A012_Scontrino
 
             ElseIf _TOTCONTO < 0 And ID > -1 Then
                 Dim delTot As Decimal = _TOTCONTO - oldPRICE
-                If delTot >= 0 Then
+                If delTot <= 0 Then
                     _matriceConti(_idCA).RestTicket = _matriceConti(_idCA).RestTicket - oldPRICE
                     Me.DelRecordInScontrino(ID)
-                ElseIf delTot < 0 Then
+                ElseIf delTot > 0 Then
                     Dim prezzoRRT As Decimal = -_TOTCONTO
                     _matriceConti(_idCA).RestTicket = _matriceConti(_idCA).RestTicket + prezzoRRT
                     Me.WriteNewPrezzo(ID, prezzoRRT + oldPRICE)
@@ -461,7 +461,7 @@ Partial Public Class A012_Scontrino
             Dim trans As SqlTransaction = Nothing
             GestioneDB.EseguiSPInTransazione(connFce, trans, "SP_GET_TOTALE_SCONTABILE", par)
             ' With no value returned, the scontabile total is 0.
-            If Not IsNothing(par(3).Value) Then
+            If Not IsNothing(par(3).Value) AndAlso Not IsDBNull(par(3).Value) Then
                 oReturn = CType(par(3).Value, Decimal)
             End If
         Catch ex As Exception
