@@ -412,7 +412,8 @@ Partial Public Class A012_Scontrino
                         If vRow.Item(7).ToString.Trim.ToUpper <> "SELFPAY" Then
                             Dim matricola As String = vRow.Item(7).ToString()
                             ret = PROCEDURA_EROGAZIONE_VENDITA_PRODOTTO(matricola, 1)
-                            ret = 1
+                            ' The dispensing gives 0 on success and a negative code on failure; 1 marks success here.
+                            If ret = 0 Then ret = 1
                             ShopRelax_UpdateResponse(codAbilitaScontrinoFiscale, ret)
                         End If
 
@@ -597,7 +598,7 @@ Partial Public Class A012_Scontrino
                         result = "Cn. 2"
                     End If
                 ' Tables are numbered from id 3. For example, id 10 gives "Tavolo 8" or "Tav. 8".
-                Case 3 To 4996
+                Case 3 To 4995
                     If toReg = True Then
                         result = "Tavolo " & (IDconto - 2)
                     Else
@@ -786,6 +787,7 @@ Partial Public Class A012_Scontrino
         End Try
 
         ' Reached only when the Try body throws.
+        If IsNothing(descr) Then Return ""
         Return descr.Value
     End Function
 
