@@ -302,6 +302,7 @@ Partial Public Class A012_Scontrino
                             .idContoCorrente = _idCA - 2
                             .ShowDialog(ParentForm)
                         End With
+                        _formSelezioneContoDinamica.Dispose()
                         _formSelezioneContoDinamica = Nothing
 
                     'applicazione tenuta per i ristoranti FONDAMENTALE
