@@ -486,9 +486,13 @@ Partial Public Class A012_Scontrino
 
             selectedRow = i
             dataGridViewRows = _tbScontrino.Rows
-            ' The first 21 characters of the current row's description are kept, and everything
-            ' after them is replaced by descrizione.
-            descrOLD = dataGridViewRows(i).Item("DESCRIZIONE")
+            ' The first 21 characters of the description of the row with this IDRiga are kept,
+            ' and everything after them is replaced by descrizione.
+            descrOLD = Nothing
+            For Each r As DataRow In dataGridViewRows
+                If CLng(r.Item("IDRIGA")) = IDRiga Then descrOLD = r.Item("DESCRIZIONE")
+            Next
+            If descrOLD Is Nothing Then Exit Sub
 
             'MID COME ISTRUZIONE RITORNA UNA PORZIONE D STRINGA.
 
