@@ -89,6 +89,7 @@ Partial Public Class A012_Scontrino
 
                     frm.ValorizzaDaQRCode(nazione, cf, piva, denom, provincia, cap, comune, via, civico, nazione2)
                     frm.ShowDialog(Me)
+                    frm.Dispose()
 
                     ' The same query runs again after the dialog closes, to see whether the
                     ' customer was saved. If the dialog was cancelled, IDC stays empty and no
@@ -167,6 +168,7 @@ Partial Public Class A012_Scontrino
 
                     frm.ValorizzaDaQRCode(nazione, cf, piva, denom, provincia, cap, comune, via, civico, nazione2)
                     frm.ShowDialog(Me)
+                    frm.Dispose()
 
                     dt = Nothing
                     ExecCMDScalar_FAST(SQL, dt)
@@ -787,7 +789,7 @@ Partial Public Class A012_Scontrino
                 If _fVenditaLibera Or _nextArticleFreeSell Or _nextArticleFreeSellSPECIAL Then
                     If _nextArticleFreeSellSPECIAL Then
                         Dim descrizione As String = RichiestaDescrizioneArticolo(Mid(articolo.Descrizione, 21))
-                        WriteNewDescrizione(articolo.IDRiga, Mid(articolo.Descrizione, 1, 21) & descrizione, False)
+                        WriteNewDescrizione(articolo.IDRiga, Mid(articolo.Descrizione, 1, 20) & descrizione, False)
                     End If
                     If Not MakeFreeSell(articolo.IDRiga, articolo.Euro, Mid(articolo.Descrizione, 21)) Then
                         errore_D_VARIA_PRODOTTO = True
