@@ -543,7 +543,7 @@ Public Class A013_Touch
                         ' group was on screen before the dialog.
                         Me._gruppoVisualizzato = 0
                         Me.AggiornaVisualizzazioneGruppi()
-                        Me.CaricaPulsantiGruppo(gruppoNumber)
+                        Me._CTRLTouch.PULSANTI_CLEAR()
                     End If
 
                 Else                'CLICK SEMPLICE: APERTURA E PULIZIA DEI PULSANTI
