@@ -246,7 +246,7 @@ Public Class A015_Touch_GestionePulsante
 
                     forma_appoggio = _pulsante2.forma
 
-                    Dim FONT_Name_appoggio As String = _pulsante.FONT_Name
+                    Dim FONT_Name_appoggio As String = _pulsante2.FONT_Name
                     Select Case (FONT_Name_appoggio)
                         Case _VG_TOUCH_FONT01_NAME : _rdbFont1.Checked = True
                         Case _VG_TOUCH_FONT02_NAME : _rdbFont2.Checked = True
@@ -254,7 +254,7 @@ Public Class A015_Touch_GestionePulsante
                         Case Else : _rdbFont1.Checked = True
                     End Select
 
-                    _chkCentrato.Checked = _pulsante.FONT_Centrato
+                    _chkCentrato.Checked = _pulsante2.FONT_Centrato
 
             End Select
 
@@ -550,9 +550,9 @@ Public Class A015_Touch_GestionePulsante
             End Select
 
         Catch ex As Exception
-            ' Errors are shown here and not rethrown, so the caller closes the form after a failed
-            ' save just as after a successful one.
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            ' Errors are passed on to the caller, which shows them and keeps the form open after a
+            ' failed save.
+            Throw
         Finally
             ' The connection is released in Finally, so it is freed even when the procedure fails.
             GestioneDB.KillConn(CONN)
@@ -593,7 +593,7 @@ Public Class A015_Touch_GestionePulsante
             End Select
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
         Finally
             GestioneDB.KillConn(CONN)
 
@@ -626,7 +626,7 @@ Public Class A015_Touch_GestionePulsante
             End Select
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
         Finally
             GestioneDB.KillConn(CONN)
 
