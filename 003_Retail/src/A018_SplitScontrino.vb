@@ -661,7 +661,7 @@ Public Class A018_SplitScontrino
 
 
         Catch ex As Exception
-            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
         Finally
             GestioneDB.KillConn(cn)
         End Try
@@ -693,15 +693,15 @@ Public Class A018_SplitScontrino
 
             Else
 
+                ' One stored procedure call moves every line of the source bill to the
+                ' destination.
+                RETRANSFERALLROWS(_idCA, _idCA_DEST)
+
                 'carica la nuova dataGrid rimanente con alcune righe
                 FillConto(_idCA)
 
                 'espleto l'evento
                 RaiseEvent RILEGGICONTO(_idCA_DEST)
-
-                ' One stored procedure call moves every line of the source bill to the
-                ' destination.
-                RETRANSFERALLROWS(_idCA, _idCA_DEST)
 
                 'evento di conto SORGENTE è vuoto
                 RaiseEvent CONTOVUOTO(_idCA)
