@@ -397,7 +397,7 @@ Partial Public Class A019_TouchTabacchi
                     If _matriceGruppi(_gruppoVisualizzato) = "" Then
                         _gruppoVisualizzato = Nothing
                         Call AggiornaVisualizzazioneGruppi()
-                        Call CaricaPulsantiGruppo(gruppo)
+                        Call CaricaPulsantiGruppo(_gruppoVisualizzato)
                     End If
                 Else
                     ' In programming mode a short click on a group with no name opens the creation
