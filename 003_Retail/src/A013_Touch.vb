@@ -766,6 +766,7 @@ Public Class A013_Touch
                 Me.frmImpostazioniPulsante = New A015_Touch_GestionePulsante(Me, Nothing, 0, 0, Me._gruppoVisualizzato, inAggiornamento, pulsante, forma_00_OK, forma_01_OK, _
                                                                              forma_02_OK, forma_03_OK, forma_04_OK, forma_05_OK, forma_06_OK, forma_07_OK, forma_08_OK, tmpPulsante, 0)
                 Me.frmImpostazioniPulsante.ShowDialog(Me)
+                Me.frmImpostazioniPulsante.Dispose()
                 ' Clearing the field unhooks that handler once the dialog closes.
                 Me.frmImpostazioniPulsante = Nothing
 

@@ -118,6 +118,7 @@ Partial Public Class A019_TouchTabacchi
             ' Modal. While the dialog is open, its product-card request is forwarded through
             ' CONNrichiestaAperturaRemotaAnagraficaProdotto.
             frmImpostazioniPulsante.ShowDialog(Me)
+            frmImpostazioniPulsante.Dispose()
             ' Clearing the WithEvents field also detaches its event handler.
             frmImpostazioniPulsante = Nothing
 
