@@ -171,6 +171,7 @@ Partial Public Class A019_TouchTabacchi
                 'STATO ERROR
                 If Msg.Question("Erogazione non riuscita, procedere comunque con la vendita?" & vbCrLf & _
                                       "(" & STR_RES & ")", True, 0) Then
+                    INT_RES = 0
                 Else
                     Return INT_RES
                 End If
