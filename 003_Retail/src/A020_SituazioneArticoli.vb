@@ -580,8 +580,8 @@ Public Class A020_SituazioneArticoli
                 code = prmReturn.Value
             End If
 
-            ' If no row matches, _currentRow keeps its previous value and errCode is left as it
-            ' was. The properties are then read from that row.
+            ' If no row matches, _currentRow is set to -1, so no other article's row is read or
+            ' overwritten; the article itself is still handled through the database.
             SelectRowOnGridByCodArticolo(code, errCode)
             SetPropertyWithCurrentRow(errCode)
         Catch ex As Exception
@@ -595,6 +595,7 @@ Public Class A020_SituazioneArticoli
 
     Private Sub SetPropertyWithCurrentRow(ByRef errCode As Short)
         Try
+            If _currentRow < 0 Then Exit Sub
             ' A DBNull cell becomes 0. For the sfuso property, that 0 is stored as the string "0".
             If Not IsDBNull(_dgv_SituazioneArticoli.Item("QUANTITATOTALESINGOLO", _currentRow).Value) Then
                 GiacenzaArticolo = _dgv_SituazioneArticoli.Item("QUANTITATOTALESINGOLO", _currentRow).Value
@@ -637,6 +638,7 @@ Public Class A020_SituazioneArticoli
                     Exit Sub
                 End If
             Next
+            _currentRow = -1
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode)
             errCode = -1
@@ -646,10 +648,11 @@ Public Class A020_SituazioneArticoli
 
     ''' <summary>
     ''' Writes the cached stock and price values back to the row at _currentRow. That index must
-    ''' already point at the row to update.
+    ''' already point at the row to update; at -1 (the article has no row) nothing is written.
     ''' </summary>
     Public Sub UpdateCurrentRow()
         Try
+            If _currentRow < 0 Then Exit Sub
             _dgv_SituazioneArticoli.Item("QUANTITATOTALESINGOLO", _currentRow).Value = _giacenzaArticolo
             _dgv_SituazioneArticoli.Item("GIACENZASFUSO", _currentRow).Value = _giacenzaSfusoArticolo
             _dgv_SituazioneArticoli.Item("QUANTITASINGOLIINCONFEZIONI", _currentRow).Value = _giacenzaConfezioni
@@ -662,7 +665,7 @@ Public Class A020_SituazioneArticoli
 
     Public Sub SelectCurrentRowOnGrid()
         Try
-            If Not IsNothing(_currentRow) Then _dgv_SituazioneArticoli.CurrentCell = _dgv_SituazioneArticoli.Item("QUANTITATOTALESINGOLO", _currentRow)
+            If _currentRow >= 0 Then _dgv_SituazioneArticoli.CurrentCell = _dgv_SituazioneArticoli.Item("QUANTITATOTALESINGOLO", _currentRow)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode))
         End Try
@@ -1322,7 +1325,11 @@ Public Class A020_SituazioneArticoli
                     KillConn(_conn)
                     ' The reload is in Finally, so the grid shows the database state even after a
                     ' failure.
-                    LoadSituazioneArticoli()
+                    Try
+                        LoadSituazioneArticoli()
+                    Catch ex As Exception
+                        Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot,,, _VG_errMode))
+                    End Try
 
                     Cursor.Current = Cursors.Default
                 End Try
@@ -1804,11 +1811,11 @@ Public Class A020_SituazioneArticoli
 
             storicizzaResultImportazione(conn, tran, dt)
 
-            ' The result report is shown modally before Commit, so the transaction stays open
-            ' until the viewer is closed.
-            generaReportResultImportazione(dt)
-
+            ' The result report is shown modally after Commit, so the transaction is closed
+            ' while the viewer is open.
             tran.Commit()
+
+            generaReportResultImportazione(dt)
         Catch ex As Exception
             If Not IsNothing(tran) Then
                 tran.Rollback()
