@@ -430,8 +430,8 @@ Public Class A021_SettoriGruppiCategorie
                 .Open()
 
                 Dim PARS(2) As SqlClient.SqlParameter
-                PARS(0) = GestioneDB.GetPar__IN("@denominazione", denominazione, SqlDbType.NChar, 16)
-                PARS(1) = GestioneDB.GetPar__IN("@eccezione", eccezione, SqlDbType.NChar, 16)
+                PARS(0) = GestioneDB.GetPar__IN("@denominazione", denominazione, SqlDbType.NVarChar, 200)
+                PARS(1) = GestioneDB.GetPar__IN("@eccezione", eccezione, SqlDbType.NVarChar, 200)
                 PARS(2) = GestioneDB.GetPar_OUT("@giapresente", True, SqlDbType.Bit)
 
                 Call GestioneDB.EseguiSPInTransazione(CNSC, Nothing, "SP_SETTORI_CHECK_FOR_DUPLICATE", PARS, 0)
@@ -747,8 +747,8 @@ Public Class A021_SettoriGruppiCategorie
                 .Open()
 
                 Dim PARS(2) As SqlClient.SqlParameter
-                PARS(0) = GestioneDB.GetPar__IN("@denominazione", denominazione, SqlDbType.NChar, 16)
-                PARS(1) = GestioneDB.GetPar__IN("@eccezione", eccezione, SqlDbType.NChar, 16)
+                PARS(0) = GestioneDB.GetPar__IN("@denominazione", denominazione, SqlDbType.NVarChar, 200)
+                PARS(1) = GestioneDB.GetPar__IN("@eccezione", eccezione, SqlDbType.NVarChar, 200)
                 PARS(2) = GestioneDB.GetPar_OUT("@giapresente", True, SqlDbType.Bit)
 
                 Call GestioneDB.EseguiSPInTransazione(CNSC, Nothing, "SP_GRUPPI_CHECK_FOR_DUPLICATE", PARS, 0)
@@ -1068,7 +1068,7 @@ Public Class A021_SettoriGruppiCategorie
             ElseIf Not IsNumeric(_txtAgio.Text) Then
                 Call Msg.Info(Localizzazione._DG("00570532"))
                 Return False
-            ElseIf Not IsNumeric(_txtReparto.Text) Then
+            ElseIf Not Integer.TryParse(_txtReparto.Text, Nothing) Then
                 Call Msg.Info(Localizzazione._DG("00570533"))
                 Return False
             ElseIf _cmbAliquota.Text = String.Empty Then
@@ -1107,8 +1107,8 @@ Public Class A021_SettoriGruppiCategorie
                 .Open()
 
                 Dim PARS(2) As SqlClient.SqlParameter
-                PARS(0) = GestioneDB.GetPar__IN("@denominazione", denominazione, SqlDbType.NChar, 16)
-                PARS(1) = GestioneDB.GetPar__IN("@eccezione", eccezione, SqlDbType.NChar, 16)
+                PARS(0) = GestioneDB.GetPar__IN("@denominazione", denominazione, SqlDbType.NVarChar, 200)
+                PARS(1) = GestioneDB.GetPar__IN("@eccezione", eccezione, SqlDbType.NVarChar, 200)
                 PARS(2) = GestioneDB.GetPar_OUT("@giapresente", True, SqlDbType.Bit)
 
                 Call GestioneDB.EseguiSPInTransazione(CNSC, Nothing, "SP_CATEGORIE_CHECK_FOR_DUPLICATE", PARS, 0)
