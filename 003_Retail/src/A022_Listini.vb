@@ -1160,14 +1160,14 @@ Public Class A022_Listini
                 ' number.
                 If Not ._rdbCopiaDaCorrente.Checked And Not ._rdbEliminaPrezzo.Checked Then
                     ' se è premuto uno dei tre RDB del prezzo devo vedere che sia stato digitato un valore in txtVariazione.
-                    If Not IsNumeric(Replace(._txtVariazione.Text, ".", ",")) Then
+                    If Not Decimal.TryParse(Replace(._txtVariazione.Text, ",", "."), System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture, valoreVariazione) Then
                         Msg.Info(Localizzazione._DG(MSGPREFX & "0508"), True, 0)
                         Exit Sub
                     Else
-                        ' Dots are turned into commas before the check and the parse. Both "2.5"
-                        ' and "2,5" therefore reach Decimal.Parse as "2,5" and are read with the
-                        ' current culture. The box takes at most 10 characters.
-                        valoreVariazione = Decimal.Parse(Replace(._txtVariazione.Text, ".", ","))
+                        ' Commas are turned into dots before the check and the parse. Both "2.5"
+                        ' and "2,5" therefore reach Decimal.Parse as "2.5" and are read with the
+                        ' invariant culture. The box takes at most 10 characters.
+                        valoreVariazione = Decimal.Parse(Replace(._txtVariazione.Text, ",", "."), System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture)
                     End If
                 End If
 
