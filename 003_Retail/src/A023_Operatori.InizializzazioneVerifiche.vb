@@ -203,20 +203,21 @@ Partial Public Class A023_Operatori
         prm = AddParameter(Cmd, "@progid", ParameterDirection.Output, 0, SqlDbType.Int, 0)
         .ExecuteNonQuery()
       End With
+      ' The output value from the stored procedure is kept in _iCount as well as being returned as
+      ' text.
+      _iCount = prm.Value
+      Return prm.Value.ToString
     Catch ex As Exception
-      Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+      ' The error goes to the caller, which rolls its transaction back and shows it.
+      Throw
     End Try
-    ' The output value from the stored procedure is kept in _iCount as well as being returned as
-    ' text.
-    _iCount = prm.Value
-    Return prm.Value.ToString
   End Function
 
   Private Function CheckIsEmptyForDelete() As Boolean
     Try
       If _txtUtente.Text.Equals("") Then
         Msg.Info(_DG("00440501") + vbCrLf + _DG("00440502"), True, 0)
-        Clear(_txtDenominazione, False)
+        Clear(_txtUtente, False)
         Return True
       End If
     Catch ex As Exception
