@@ -285,7 +285,8 @@ Partial Public Class A023_Operatori
             Next
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            ' The caller rolls its transaction back and shows the error.
+            Throw
         End Try
     End Sub
 
