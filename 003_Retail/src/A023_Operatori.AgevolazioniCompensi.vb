@@ -160,16 +160,16 @@ Partial Public Class A023_Operatori
                         End If
 
                         If Lettore("ALIQBONUS") <> "0" Then
-                            Riga = "Bonus del " & Lettore("ALIQBONUS") & "% sulla categoria " & Lettore("CATEGORIA")
+                            Riga = "Bonus del " & Lettore("ALIQBONUS") & " % sulla categoria " & Lettore("CATEGORIA")
                         End If
 
                     Case "SP_SELECT_OPERATORI_ARTICOLI_BYCODE"
                         If Lettore("BONUS") <> "0" Then
-                            Riga = "Bonus di " & Lettore("BONUS") & " euro sull'articolo " & Lettore("ARTICOLO")
+                            Riga = "Bonus di " & Lettore("BONUS") & " euro sull' articolo " & Lettore("ARTICOLO")
                         End If
 
                         If Lettore("ALIQBONUS") <> "0" Then
-                            Riga = "Bonus del " & Lettore("ALIQBONUS") & "% sull'articolo " & Lettore("ARTICOLO")
+                            Riga = "Bonus del " & Lettore("ALIQBONUS") & " % sull' articolo " & Lettore("ARTICOLO")
                         End If
                 End Select
 
