@@ -40,6 +40,7 @@ Partial Public Class A023_Operatori
             _sequenza = 1
         Else
             _sequenza = 0
+            _modalitaSecondaria_all = False
             _modalitaSecondaria = False
             _lblBoxMinFi.Text = "min"
         End If
@@ -234,6 +235,7 @@ Partial Public Class A023_Operatori
                 reportPath = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Passaggi_operatori.rpt"
                 RV.VisualizzaReport(reportPath, par, setdati, "")
                 RV.ShowDialog(Me)
+                RV.Dispose()
             End If
 
         Catch Err As Exception
@@ -322,22 +324,21 @@ Partial Public Class A023_Operatori
             End If
 
             If CType(sender, Control).Name = "_chk_resi" Then
-                ' And binds tighter than Or, so this reads as (resi and annullati) or prodotti.
-                ' When it holds, resi stays as the only checked box and _filtro becomes 1;
+                ' When resi is checked, it stays as the only checked box and _filtro becomes 1;
                 ' otherwise _filtro keeps its previous value.
-                If _chk_resi.Checked And _chk_annullati.Checked Or _chk_prodotti.Checked Then
+                If _chk_resi.Checked Then
                     _chk_annullati.Checked = False
                     _chk_prodotti.Checked = False
                     _filtro = 1
                 End If
             ElseIf CType(sender, Control).Name = "_chk_annullati" Then
-                If _chk_annullati.Checked And _chk_resi.Checked Or _chk_prodotti.Checked Then
+                If _chk_annullati.Checked Then
                     _chk_prodotti.Checked = False
                     _chk_resi.Checked = False
                     _filtro = 2
                 End If
             Else
-                If _chk_prodotti.Checked And _chk_resi.Checked Or _chk_annullati.Checked Then
+                If _chk_prodotti.Checked Then
                     _chk_resi.Checked = False
                     _chk_annullati.Checked = False
                     _filtro = 0
