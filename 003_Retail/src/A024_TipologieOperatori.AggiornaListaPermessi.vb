@@ -20,12 +20,13 @@ Partial Public Class A024_TipologieOperatori
         Try
             ' Effettuo ricerca generalizzata.
             '
-            Dim fRicercaGen As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, _
+            Using fRicercaGen As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, _
                                                              "TIPOLOGIEOPERATORI", _Enumerazioni.ValueCallerToReturned.Tipologiaoperatore, _
                                                              _Enumerazioni.ModalityQuery.General, "")
-            ' ShowDialog blocks until the search window closes, so nothing after it runs while a
-            ' choice is pending.
-            fRicercaGen.ShowDialog(Me)
+                ' ShowDialog blocks until the search window closes, so nothing after it runs while a
+                ' choice is pending.
+                fRicercaGen.ShowDialog(Me)
+            End Using
         Catch ex As Exception
             ' Errors are traced and shown to the user, not rethrown, so the click handler always
             ' returns normally.
