@@ -433,7 +433,8 @@ Partial Public Class A024_TipologieOperatori
             End With
 
         Catch ex As Exception
-            Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            ' The error goes to the caller, which shows it and attempts no insert.
+            Throw
         End Try
 
         _iCount = _paramProgId.Value

@@ -180,8 +180,8 @@ Partial Public Class A041_Clienti
     ''' </summary>
     Private Function GetProgIdForCodeCliente(ByVal pConn As SqlConnection, ByVal trans As SqlTransaction) As String
         ' Reads the next progressive from SP_SELECT_PROGID_CLIENTI through the @progid output
-        ' parameter, inside the caller's transaction. A failure is only shown as a message; no
-        ' error code is returned.
+        ' parameter, inside the caller's transaction. A failure is passed on to the caller,
+        ' which shows it and rolls the transaction back.
         Dim cmdCodeProg As SqlCommand = pConn.CreateCommand()
         Dim param As New SqlParameter
         Try
@@ -193,7 +193,7 @@ Partial Public Class A041_Clienti
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
         End Try
         ' _iCount receives the same value that is returned as a string.
         _iCount = CInt(param.Value)

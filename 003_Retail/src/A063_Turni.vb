@@ -474,7 +474,8 @@ Public Class A063_Turni
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            ' The error goes to the caller, which shows it and attempts no insert.
+            Throw
         End Try
 
 
