@@ -67,6 +67,7 @@ Public Class A025_ContoSuddiviso
             Me._bufferAnnulloTastierino = False
             Me._tastNum = New V006_CommonKeypad(Me.ParentForm, "Dividi per...", Me._DIVIDIPER, False, False, False, 0, True)
             Me._tastNum.ShowDialog()
+            Me._tastNum.Dispose()
             Me._tastNum = Nothing
 
             ' The keypad value is a Decimal and is converted to Integer when it is passed on.
@@ -102,10 +103,10 @@ Public Class A025_ContoSuddiviso
                 Exit Sub
             Else
                 Dim valoreMINIMO As Decimal
-                ' Refuses a split whose per-person amount would fall below 1. Example: a total of
+                ' Refuses a larger split whose per-person amount would fall below 1. Example: a total of
                 ' 5 split by 6 gives 0.83 and is rejected. The counts are left unchanged.
                 valoreMINIMO = _TOTALEConto / dividiPER
-                If valoreMINIMO < 1 Then
+                If valoreMINIMO < 1 And dividiPER > Me._DIVIDIPER Then
                     Call Msg.Info("Conto troppo esiguo per essere diviso per " & dividiPER, True, 0)
                     Exit Sub
                 End If
@@ -195,6 +196,7 @@ Public Class A025_ContoSuddiviso
             Me._bufferAnnulloTastierino = False
             Me._tastNum = New V006_CommonKeypad(Me.ParentForm, "N° Preconti...", Me._PRECONTI, False, False, False, 0, True)
             Me._tastNum.ShowDialog()
+            Me._tastNum.Dispose()
             Me._tastNum = Nothing
 
             If Not Me._bufferAnnulloTastierino Then
@@ -604,6 +606,7 @@ Public Class A025_ContoSuddiviso
             If Operatore._permessi.VENDITA_VENDITAACLIENTI Then
                 Dim FVF As New B015_SelezioneCliente(Me, Nothing, 0, 0, _TOTALEConto <= 100 And Guardian._Mod_RISTORANTE And Not _VG_SCONTRINO_RicercaClienteSemprePerDenominazione, "")
                 FVF.ShowDialog(Me)
+                FVF.Dispose()
 
                 refCodiceCliente = _BUFFERCodiceCliente
             Else
@@ -658,6 +661,7 @@ Public Class A025_ContoSuddiviso
 
 #Region "Elenco Conti"
     Dim _DTElenco As DataTable = Nothing
+    Private _progressivoTEMP As Integer = 0
 
     ''' <summary>
     ''' Empties only the list. The counters are left as they are.
@@ -763,9 +767,10 @@ Public Class A025_ContoSuddiviso
     Private Sub ADD_ELENCO(ByVal ID As String, ByVal TIPO As String, ByVal CLIENTE As String, ByVal PIVA As String, ByVal CFIS As String)
         Try
             If ID = "TEMP" Then
-                ' A sequence number makes the id unique among the rows present. Example: with two
-                ' rows already present the new id is TEMP3.
-                ID = "TEMP" & Me._DTElenco.Rows.Count + 1
+                ' A running sequence number makes the id unique among the rows present. Example:
+                ' after two TEMP ids have been given the new id is TEMP3.
+                Me._progressivoTEMP += 1
+                ID = "TEMP" & Me._progressivoTEMP
             End If
             Me._DTElenco.Rows.Add(ID.Trim, TIPO.Trim, CLIENTE.Trim, PIVA.Trim, CFIS.Trim)
             Call Me.RefreshELENCO()
@@ -780,7 +785,7 @@ Public Class A025_ContoSuddiviso
                 Dim RIGHE() As DataRow = _DTElenco.Select()
 
                 If _DTElenco.Rows.Count > 0 Then
-                    For i As Integer = 0 To _DTElenco.Rows.Count
+                    For i As Integer = 0 To _DTElenco.Rows.Count - 1
                         If _DTElenco.Rows(i)("TIPO").ToString = tipo Then
                             _DTElenco.Rows(i).Delete()
                             Exit For
@@ -800,7 +805,7 @@ Public Class A025_ContoSuddiviso
                 Dim RIGHE() As DataRow = _DTElenco.Select()
 
                 If _DTElenco.Rows.Count > 0 Then
-                    For i As Integer = 0 To _DTElenco.Rows.Count
+                    For i As Integer = 0 To _DTElenco.Rows.Count - 1
                         If _DTElenco.Rows(i)("TIPO").ToString = tipo And _DTElenco.Rows(i)("ID").ToString = ID Then
                             _DTElenco.Rows(i).Delete()
                             Exit For
