@@ -189,7 +189,7 @@ Partial Public Class A027_Confezioni
             GestioneDB.KillConn(conn)
         End Try
 
-        Return sqlpar_Out.Value.ToString
+        Return Convert.ToString(sqlpar_Out.Value)
 
     End Function
 
@@ -242,7 +242,7 @@ Partial Public Class A027_Confezioni
                     WriteTextValue(_txtPrezzoAcquisto, (Double.Parse(_txtQtaInConfezione.Text) * _artSingolo.PrezzoAcquisto).ToString)
                     WriteTextValue(_txtPrezzoVendita, (Double.Parse(_txtQtaInConfezione.Text) * _artSingolo.PrezzoVendita).ToString)
                     For Each ctrl As Control In _gbGestScontistica.Controls
-                        If ctrl.GetType.ToString.Equals("System.Windows.Forms.Form.TextBox") AndAlso Not ctrl.Text.Equals("0") Then
+                        If ctrl.GetType.ToString.Equals("System.Windows.Forms.TextBox") AndAlso Not ctrl.Text.Equals("0") Then
                             ScontiMaggiorazioni_TextChanged(ctrl, New System.EventArgs)
                         End If
                     Next
@@ -268,7 +268,7 @@ Partial Public Class A027_Confezioni
     Private Sub ScontiMaggiorazioni_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtScontoAcquisto.TextChanged, _txtAliqScontoAcquisto.TextChanged, _txtMaggAcquisto.TextChanged, _txtAliqMaggAcquisto.TextChanged, _txtScontoVendita.TextChanged, _txtAliqScontoVendita.TextChanged, _txtMaggVendita.TextChanged, _txtAliqMaggVendita.TextChanged
         Try
 
-            If IsNumeric(sender) AndAlso Not CheckIsEmpty() AndAlso Not CheckIsNotNumeric() Then
+            If IsNumeric(DirectCast(sender, TextBox).Text) AndAlso Not CheckIsEmpty() AndAlso Not CheckIsNotNumeric() Then
                 ' The order matters. Handlers are detached first, so that zeroing the sibling
                 ' boxes and writing the price do not fire this handler again. They are reattached
                 ' at the end.
@@ -350,7 +350,7 @@ Partial Public Class A027_Confezioni
                     End If
                     _txtPrezzoAcquisto.Text = CStr(valorePrezzo)
                 Case "_txtAliqScontoAcquisto"
-                    valorePrezzo = stdRND(_prezzoOldAcquisto - CLng(_prezzoOldAcquisto * Double.Parse(_txtAliqScontoAcquisto.Text)) \ 100)
+                    valorePrezzo = stdRND(_prezzoOldAcquisto - (_prezzoOldAcquisto * Double.Parse(_txtAliqScontoAcquisto.Text)) / 100)
                     If Double.Parse(_txtQtaInConfezione.Text) = _qtaOld Then
                         WriteTextValue(_txtValScontoMaggAcquisto, (_prezzoOldAcquisto - valorePrezzo).ToString)
                     End If
@@ -365,7 +365,7 @@ Partial Public Class A027_Confezioni
                     End If
                     _txtPrezzoAcquisto.Text = CStr(valorePrezzo)
                 Case "_txtAliqMaggAcquisto"
-                    valorePrezzo = stdRND(_prezzoOldAcquisto + CLng(_prezzoOldAcquisto * Double.Parse(_txtAliqMaggAcquisto.Text)) \ 100)
+                    valorePrezzo = stdRND(_prezzoOldAcquisto + (_prezzoOldAcquisto * Double.Parse(_txtAliqMaggAcquisto.Text)) / 100)
                     If Double.Parse(_txtQtaInConfezione.Text) = _qtaOld Then
                         WriteTextValue(_txtValScontoMaggAcquisto, (valorePrezzo - _prezzoOldAcquisto).ToString)
                     End If
@@ -378,7 +378,7 @@ Partial Public Class A027_Confezioni
                     End If
                     _txtPrezzoVendita.Text = CStr(valorePrezzo)
                 Case "_txtAliqScontoVendita"
-                    valorePrezzo = stdRND(_prezzoOldVendita - CLng(_prezzoOldVendita * Double.Parse(_txtAliqScontoVendita.Text)) \ 100)
+                    valorePrezzo = stdRND(_prezzoOldVendita - (_prezzoOldVendita * Double.Parse(_txtAliqScontoVendita.Text)) / 100)
                     If Double.Parse(_txtQtaInConfezione.Text) = _qtaOld Then
                         WriteTextValue(_txtValScontoMaggVendita, (_prezzoOldVendita - valorePrezzo).ToString)
                     End If
@@ -390,7 +390,7 @@ Partial Public Class A027_Confezioni
                     End If
                     _txtPrezzoVendita.Text = CStr(valorePrezzo)
                 Case "_txtAliqMaggVendita"
-                    valorePrezzo = stdRND(_prezzoOldVendita + CLng(_prezzoOldVendita * Double.Parse(_txtAliqMaggVendita.Text)) \ 100)
+                    valorePrezzo = stdRND(_prezzoOldVendita + (_prezzoOldVendita * Double.Parse(_txtAliqMaggVendita.Text)) / 100)
                     If Double.Parse(_txtQtaInConfezione.Text) = _qtaOld Then
                         WriteTextValue(_txtValScontoMaggVendita, (valorePrezzo - _prezzoOldVendita).ToString)
                     End If
@@ -410,7 +410,7 @@ Partial Public Class A027_Confezioni
     Private Sub Prezzo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _txtPrezzoAcquisto.TextChanged, _txtPrezzoVendita.TextChanged
         Try
 
-            If IsNumeric(sender) AndAlso Not CheckIsEmpty() AndAlso Not CheckIsNotNumeric() Then
+            If IsNumeric(DirectCast(sender, TextBox).Text) AndAlso Not CheckIsEmpty() AndAlso Not CheckIsNotNumeric() Then
                 RemoveEventTextBoxExcept(sender)
                 UpdateScontoOrMaggiorazione(sender)
                 AddEventTextBoxExcept(sender)

@@ -34,7 +34,7 @@ Partial Public Class A027_Confezioni
                             WriteTextValue(_txtAliqMaggAcquisto, percValue.ToString())
                         End If
                         ' Runs whether or not the quantity matched.
-                        ClearOtherTextBoxExcept(_txtAliqMaggAcquisto.Text)
+                        ClearOtherTextBoxExcept(_txtAliqMaggAcquisto)
                     ElseIf newValue < _prezzoOldAcquisto Then
                         If Double.Parse(_txtQtaInConfezione.Text) = _qtaOld Then
                             WriteTextValue(_txtValScontoMaggAcquisto, (_prezzoOldAcquisto - newValue).ToString())
@@ -42,7 +42,7 @@ Partial Public Class A027_Confezioni
                             percValue = CType(stdRND(CDec(100 - (newValue * 100) / _prezzoOldAcquisto)), Double)
                             WriteTextValue(_txtAliqScontoAcquisto, percValue.ToString())
                         End If
-                        ClearOtherTextBoxExcept(_txtAliqScontoAcquisto.Text)
+                        ClearOtherTextBoxExcept(_txtAliqScontoAcquisto)
                     End If
 
 
@@ -53,14 +53,14 @@ Partial Public Class A027_Confezioni
                             percValue = CType(stdRND(CDec((newValue * 100) / _prezzoOldVendita - 100)), Double)
                             WriteTextValue(_txtAliqMaggVendita, percValue.ToString())
                         End If
-                        ClearOtherTextBoxExcept(_txtAliqMaggVendita.Text)
+                        ClearOtherTextBoxExcept(_txtAliqMaggVendita)
                     ElseIf newValue < _prezzoOldVendita Then
                         If Double.Parse(_txtQtaInConfezione.Text) = _qtaOld Then
                             WriteTextValue(_txtValScontoMaggVendita, (_prezzoOldVendita - newValue).ToString())
                             percValue = CType(stdRND(CDec(100 - (newValue * 100) / _prezzoOldVendita)), Double)
                             WriteTextValue(_txtAliqScontoVendita, percValue.ToString())
                         End If
-                        ClearOtherTextBoxExcept(_txtAliqScontoVendita.Text)
+                        ClearOtherTextBoxExcept(_txtAliqScontoVendita)
                     End If
             End Select
         Catch ex As Exception
