@@ -166,11 +166,12 @@ Partial Public Class A027_Confezioni
         Try
             ' Apri la form di stampa etichette
             Dim inserimento_barcode As New A035_StampaEtichette(Me, Nothing, Nothing, Nothing, _codeConfezione)
-            ' Errors raised while the label dialog is open are not reported. Only failures
+            ' Errors raised while the label dialog is open are reported here. Failures
             ' creating the form reach the outer handler.
             Try
                 inserimento_barcode.ShowDialog(Me)
             Catch ex As Exception
+                Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             End Try
 
         Catch ex As Exception
