@@ -89,6 +89,7 @@ Partial Public Class A030_ArticoliAnagrafica
                         OLD_FUNCTION.WriteTextValue(_txtPrezzoAcquisto, value.PrezzoAcquisto)
 
                         'Unità di misura di acquisto
+                        _cmbUdmAcquisto.Items.Clear()
                         If Not IsNothing(value.UnitiesInAcquisto) Then
                             ' The combo is only filled from the database when it drops down, so
                             ' the article's unit is added here for SelectedItem to find a match.
@@ -100,6 +101,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
 
                         'Unità di misura di vendita 
+                        _cmbUdmVendita.Items.Clear()
                         If Not IsNothing(value.UnitiesInVendita) Then
                             _cmbUdmVendita.Items.Add(value.UnitiesInVendita)
                             _cmbUdmVendita.SelectedItem = value.UnitiesInVendita
@@ -111,6 +113,7 @@ Partial Public Class A030_ArticoliAnagrafica
                         ' is opened for this article.
                         _udmAlDropDown = "---"
                         'Unità di misura riordino
+                        _cmbUdmRiordino.Items.Clear()
                         If Not IsNothing(value.UnitiesInRiordino) Then
                             _cmbUdmRiordino.Items.Add(value.UnitiesInRiordino)
                             _cmbUdmRiordino.SelectedItem = value.UnitiesInRiordino
@@ -291,6 +294,8 @@ Partial Public Class A030_ArticoliAnagrafica
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            If Not IsNothing(frmRicerca) Then frmRicerca.Dispose()
         End Try
     End Sub
 
