@@ -42,6 +42,8 @@ Partial Public Class A030_ArticoliAnagrafica
             ' errCode is only written on failure, so callers should start it at 0. The returned
             ' object is never Nothing, even after an error, so errCode is the only failure signal.
             errCode = -1
+        Finally
+            If pConn IsNot Nothing Then pConn.Dispose()
         End Try
         Return oScartaConfezioni
     End Function
@@ -85,10 +87,10 @@ Partial Public Class A030_ArticoliAnagrafica
                                         ' For a composite article with automatic price calculation
                                         ' set to SI (in any case), a blank purchase price is
                                         ' filled with "0". This lets the numeric check accept it,
-                                        ' and the method reports nothing missing.
+                                        ' and the remaining fields are still checked.
                                         If Me._chkArticoloComposto.Checked AndAlso _VG_CALCOLO_AUT_PREZZO_COMPOSTI.ToUpper = "SI" Then
                                             ctrlgb.Text = "0"
-                                            Return False
+                                            Continue For
                                         Else
                                             Msg.Info(Localizzazione._DG("00050519"), True, 0)
                                             Clear(ctrlgb, False)
@@ -250,6 +252,7 @@ Partial Public Class A030_ArticoliAnagrafica
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
 
         End Try
         ' _iCount keeps the number read here for IncrementaContatoreArticoli. Reading it under the
@@ -377,6 +380,7 @@ Partial Public Class A030_ArticoliAnagrafica
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
         End Try
     End Sub
 
