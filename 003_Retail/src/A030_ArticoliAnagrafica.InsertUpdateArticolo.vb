@@ -213,6 +213,7 @@ Partial Public Class A030_ArticoliAnagrafica
                         ' The operation code passed is 1 on insert and 2 on update.
                         If InsertATGEvents(Me._txtCodFornitore.Text, 1, _codArticolo, Me._txtCodiceABarre.Text, False) = False Then
                             If IsNothing(trans) = False Then trans.Rollback()
+                            errCode = -1
                             Exit Sub
                         End If
                     End If
@@ -220,6 +221,7 @@ Partial Public Class A030_ArticoliAnagrafica
                     If Libreria_Impostazioni._VG_LOTTI_SCADENZE_Attiva = True Then
                         If Me.InsertLottoScadenza(trans) = False Then
                             If IsNothing(trans) = False Then trans.Rollback()
+                            errCode = -1
                             Exit Sub
                         End If
                     End If
@@ -248,8 +250,10 @@ Partial Public Class A030_ArticoliAnagrafica
                     End If
 
                 Else
-                    ' When no row is affected, only a message is shown. None of the following
-                    ' steps or the commit run.
+                    ' When no row is affected, the transaction is rolled back and a message is
+                    ' shown. None of the following steps or the commit run.
+                    If IsNothing(trans) = False Then trans.Rollback()
+                    errCode = -1
                     Msg.Err(Localizzazione._DG("88880503") & " ARTICOLI", True, 0)
                 End If
             End With
@@ -463,6 +467,7 @@ Partial Public Class A030_ArticoliAnagrafica
                     If _VG_ATG_GESTIONE = True Then
                         If InsertATGEvents(Me._txtCodFornitore.Text, 2, _artArticolo.Codice, Me._txtCodiceABarre.Text, False) = False Then
                             If IsNothing(trans) = False Then trans.Rollback()
+                            errCode = -1
                             Exit Sub
                         End If
                     End If
@@ -470,6 +475,7 @@ Partial Public Class A030_ArticoliAnagrafica
                     If Libreria_Impostazioni._VG_LOTTI_SCADENZE_Attiva = True Then
                         If Me.InsertLottoScadenza(trans) = False Then
                             If IsNothing(trans) = False Then trans.Rollback()
+                            errCode = -1
                             Exit Sub
                         End If
                     End If
@@ -484,6 +490,8 @@ Partial Public Class A030_ArticoliAnagrafica
                     switchAggiornaInserisci(False)
                     _artArticolo.Codice = ""
                 Else
+                    If IsNothing(trans) = False Then trans.Rollback()
+                    errCode = -1
                     Msg.Err(Localizzazione._DG("88880504") & " ARTICOLI", True, 0)
                 End If
             End With
