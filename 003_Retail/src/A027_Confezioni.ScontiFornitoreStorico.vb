@@ -101,7 +101,7 @@ Partial Public Class A027_Confezioni
                         .CommandText = "SP_SELECT_IS_PRESENT_CODEBARCODE"
 
                         AddParameter(cmd, "@codArticolo", ParameterDirection.Input, codArticolo, SqlDbType.NChar, 16)
-                        AddParameter(cmd, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 16)
+                        AddParameter(cmd, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 20)
                         ' The weight-sale flag is passed so the procedure can apply its own
                         ' barcode rules for scale items.
                         AddParameter(cmd, "@VENDITA_A_PESO_ON", ParameterDirection.Input, _VG_leggi_bilance, SqlDbType.Bit, 0)

@@ -12,8 +12,8 @@ Partial Public Class A030_ArticoliAnagrafica
 
     ''' <summary>
     ''' The caller must have opened _conn and begun trans on it, since this method neither opens nor
-    ''' closes the connection. Errors are shown and swallowed, so the caller's transaction carries
-    ''' on and gets no signal.
+    ''' closes the connection. Errors are shown and then rethrown, so the caller can roll back its
+    ''' transaction.
     ''' </summary>
     Private Sub InsertConfezioniTemporanee(ByVal codeArticle As String, ByVal qtaArtSingolo As Double, ByVal trans As SqlClient.SqlTransaction)
         Dim cmd As SqlClient.SqlCommand = Nothing
@@ -40,6 +40,7 @@ Partial Public Class A030_ArticoliAnagrafica
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
+            Throw
         End Try
     End Sub
 
@@ -68,6 +69,7 @@ Partial Public Class A030_ArticoliAnagrafica
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
+            Throw
         End Try
     End Sub
 
@@ -142,13 +144,14 @@ Partial Public Class A030_ArticoliAnagrafica
                 Try
                     ' The dialog opens with the values from the last use, which persist for the
                     ' form's lifetime.
-                    Dim form = New A029_ScartaConfezioniParametri(Me, Nothing, 0D, 0D, _scartaConfezioni.LivelloGiacenza, _scartaConfezioni.nConf)
-                    With form
-                        .ShowDialog(Me)
-                        ' The values are read back however the dialog was closed.
-                        _scartaConfezioni.LivelloGiacenza = .LivelloGiacenza
-                        _scartaConfezioni.nConf = .nConfDaScartare
-                    End With
+                    Using form = New A029_ScartaConfezioniParametri(Me, Nothing, 0D, 0D, _scartaConfezioni.LivelloGiacenza, _scartaConfezioni.nConf)
+                        With form
+                            .ShowDialog(Me)
+                            ' The values are read back however the dialog was closed.
+                            _scartaConfezioni.LivelloGiacenza = .LivelloGiacenza
+                            _scartaConfezioni.nConf = .nConfDaScartare
+                        End With
+                    End Using
                 Catch ex2 As Exception
                     Msg.Err(GestioneErrori.TraceErr(ex2, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
                 End Try
@@ -243,7 +246,7 @@ Partial Public Class A030_ArticoliAnagrafica
                     Case _Enumerazioni.ModalityIsPresent.Barcode
                         .CommandText = "SP_SELECT_IS_PRESENT_CODEBARCODE"
                         OLD_FUNCTION.AddParameter(cmd, "@codArticolo", ParameterDirection.Input, codArticolo, SqlDbType.NChar, 16)
-                        OLD_FUNCTION.AddParameter(cmd, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 16)
+                        OLD_FUNCTION.AddParameter(cmd, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 20)
                         OLD_FUNCTION.AddParameter(cmd, "@VENDITA_A_PESO_ON", ParameterDirection.Input, Libreria_Impostazioni._VG_leggi_bilance, SqlDbType.Bit, 0)
                     Case _Enumerazioni.ModalityIsPresent.CodArtFornitore
                         .CommandText = "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA"
@@ -299,14 +302,14 @@ Partial Public Class A030_ArticoliAnagrafica
                                 End If
                                 'CONFEZIONE
                             ElseIf validBarcodeForm = _Enumerazioni.ValueCallerToReturned.Confezione Then
-                                ' After CheckTypeBarcode this test always passes. An empty or
-                                ' unknown package code gives index -1 with errorCode still 0,
-                                ' which clears the selection before the double-click handler runs.
-                                If Not IsNothing(_codConfezioneByBarcode) Then
+                                ' An empty package code is skipped, and a code not found in the
+                                ' list is reported as an error before the double-click handler runs.
+                                If Not String.IsNullOrEmpty(_codConfezioneByBarcode) Then
                                     Me.Articolo = GetArticoloFromCode(_codArticoloByBarcode, errorCode)
                                     Select Case errorCode
                                         Case 0
                                             _lstConfezione.SelectedIndex = FindIndexOnListBox(_codConfezioneByBarcode, errorCode)
+                                            If _lstConfezione.SelectedIndex < 0 Then errorCode = -1
                                             Select Case errorCode
                                                 Case 0
                                                     _lstConfezione_DoubleClick(_lstConfezione, New System.EventArgs)
