@@ -12,6 +12,8 @@ Partial Public Class A030_ArticoliAnagrafica
 
 #Region " Dichiarazioni "
 
+    Private _copiaArticoloEseguita As Boolean = False
+
 #End Region
 
 #Region " Objects "
@@ -44,10 +46,13 @@ Partial Public Class A030_ArticoliAnagrafica
                 stamp.DESCRIZIONE = stamp.DESCRIZIONE & " " & prezzoVendita & " €"
             End If
 
-            ' Errors from the label dialog are swallowed with no message.
+            ' Errors from the label dialog are shown to the user.
             Try
                 stamp.ShowDialog(Me)
             Catch ex As Exception
+                Msg.Err(gestioneerrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
+            Finally
+                stamp.Dispose()
             End Try
 
         Catch ex As Exception
@@ -64,11 +69,14 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
 
             Dim copyArticolo As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "ARTICOLI", _Enumerazioni.ValueCallerToReturned.Articolo, _Enumerazioni.ModalityQuery.CopiaArticolo, "")
+            _copiaArticoloEseguita = False
             copyArticolo.ShowDialog(Me)
-            ' Runs after the search dialog closes on every outcome, cancel included, and leaves
+            ' Runs only when an item was copied from the search dialog, and leaves
             ' packaging disabled.
-            Me.Clear(_txtCodiceABarre, False)
-            _bnConfezione.Enabled = False
+            If _copiaArticoloEseguita Then
+                Me.Clear(_txtCodiceABarre, False)
+                _bnConfezione.Enabled = False
+            End If
 
         Catch ex As Exception
             Msg.Err(gestioneerrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
@@ -92,6 +100,7 @@ Partial Public Class A030_ArticoliAnagrafica
                 If Not IsNothing(value.Codice) Then
 
                     scartaConf = 0
+                    _copiaArticoloEseguita = True
 
                     'Cancella la tabella delle confezioni temporanee
                     DeleteConfezioniTemporanee()
