@@ -104,8 +104,9 @@ Partial Public Class A030_ArticoliAnagrafica
                 Call Clear(_txtPrezzoVendita, False)
             End If
 
-            Dim frm As New A047_ParametriArticoloCallania(Me, Nothing, Nothing, Nothing, _txtDenominazione.Text)
-            frm.ShowDialog()
+            Using frm As New A047_ParametriArticoloCallania(Me, Nothing, Nothing, Nothing, _txtDenominazione.Text)
+                frm.ShowDialog()
+            End Using
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -150,7 +151,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
             ' Year 1900 is the placeholder for "no expiry" that InsertLottoScadenza writes, so it
             ' is exempt from the past-date check.
-            If daT < Now AndAlso Year(daT) <> 1900 Then
+            If daT < Date.Today AndAlso Year(daT) <> 1900 Then
                 Call Msg.Info("Impossibile inserire una Data di scadenza Inferiore ad Oggi.", True)
                 Return esito
             End If
