@@ -276,18 +276,19 @@ Public Class A030_ArticoliAnagrafica_Altro
                             Continue For
                         End If
                         ' Field order must match the header line written above. Text fields go
-                        ' through transformData, while ids, price, offer flag, weight and quantity
-                        ' are written exactly as ToString gives them. Status is always "For Sale".
+                        ' through transformData; price and weight are written with a dot as the
+                        ' decimal separator, and ids, offer flag and quantity exactly as ToString
+                        ' gives them. Status is always "For Sale".
                         sw.WriteLine(Row("RELEASE_ID").ToString().Trim + "," +
                                      transformData(Row("MEDIA_CONDITION").ToString()) + "," +
                                      transformData(Row("SLEEVE_CONDITION").ToString()) + "," +
-                                     Row("PRICE").ToString() + "," +
+                                     Convert.ToString(Row("PRICE"), System.Globalization.CultureInfo.InvariantCulture) + "," +
                                      transformData(Row("COMMENTS").ToString()) + "," +
                                      Row("ACCEPT_OFFER").ToString() + "," +
                                      "For Sale," +
                                      Row("EXTERNAL_ID").ToString() + "," +
                                      transformData(Row("LOCATION").ToString()) + "," +
-                                     Row("WEIGHT").ToString() + "," +
+                                     Convert.ToString(Row("WEIGHT"), System.Globalization.CultureInfo.InvariantCulture) + "," +
                                      Row("FORMAT_QUANTITY").ToString())
                     End If
 
@@ -325,7 +326,7 @@ Public Class A030_ArticoliAnagrafica_Altro
 
     ''' <summary>
     ''' Escapes one CSV field. Every quote is doubled, and the whole value is wrapped in quotes only
-    ''' when it contains a comma. For example, 7" a,b becomes "7"" a,b". Input must not be Nothing.
+    ''' when it contains a comma or a quote. For example, 7" a,b becomes "7"" a,b". Input must not be Nothing.
     ''' Callers pass ToString of a column, so DBNull arrives as an empty string.
     ''' </summary>
     Private Function transformData(input As String) As String
@@ -334,7 +335,7 @@ Public Class A030_ArticoliAnagrafica_Altro
             If input.IndexOf("""") <> -1 Then
                 input = input.Replace("""", """""")
             End If
-            If input.IndexOf(",") <> -1 Then
+            If input.IndexOf(",") <> -1 OrElse input.IndexOf("""") <> -1 Then
                 input = """" & input & """"
             End If
 
