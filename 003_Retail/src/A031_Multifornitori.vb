@@ -1160,7 +1160,7 @@ Public Class A031_Multifornitori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         Finally
-            dataReader.Close()
+            If Not IsNothing(dataReader) Then dataReader.Close()
             dataReader = Nothing
             GestioneDB.KillConn(cnn)
         End Try
@@ -1271,7 +1271,7 @@ Public Class A031_Multifornitori
                 End Select
             End Using
         Catch ex As Exception
-            If Not IsNothing(tran) Then tran.Rollback()
+            If Not IsNothing(tran) AndAlso Not IsNothing(tran.Connection) Then tran.Rollback()
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
     End Function
@@ -1615,6 +1615,8 @@ Public Class A031_Multifornitori
                     _dgv_ListaXCodiceFornitore.DataSource = TABELLARICERCACOD
                     _dgv_ListaXCodiceFornitore.Visible = True
                     _dgv_ListaXCodiceFornitore.ClearSelection()
+                Else
+                    _dgv_ListaXCodiceFornitore.Visible = False
                 End If
             ElseIf Not IsNothing(_dgv_ListaXCodiceFornitore) Then
                 _dgv_ListaXCodiceFornitore.Visible = False
@@ -1649,6 +1651,8 @@ Public Class A031_Multifornitori
                     _dgv_ListaXDescrizione.DataSource = TABELLARICERCADESC
                     _dgv_ListaXDescrizione.Visible = True
                     _dgv_ListaXDescrizione.ClearSelection()
+                Else
+                    _dgv_ListaXDescrizione.Visible = False
                 End If
             ElseIf Not IsNothing(_dgv_ListaXDescrizione) Then
                 _dgv_ListaXDescrizione.Visible = False
