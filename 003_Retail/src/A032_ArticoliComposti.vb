@@ -411,6 +411,7 @@ Public Class A032_ArticoliComposti
         Dim ric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI COMPOSTI", _Enumerazioni.ValueCallerToReturned.ArticoloComposto, _
                                                   _Enumerazioni.ModalityQuery.General, "")
         ric.ShowDialog(Me)
+        ric.Dispose()
         ' The setting is compared case-insensitively with "SI". The price is recomputed after the
         ' dialog closes whether or not a parent was picked, passing True for @isSelect; insert,
         ' update and delete pass False.
@@ -435,6 +436,7 @@ Public Class A032_ArticoliComposti
         End If
 
         ric.ShowDialog(Me)
+        ric.Dispose()
     End Sub
 
 
