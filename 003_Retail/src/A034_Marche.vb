@@ -194,8 +194,9 @@ Public Class A034_Marche
             comm.ExecuteNonQuery()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            Throw
         End Try
-        ' _iCount is set from the output parameter even after the catch above has run.
+        ' _iCount is set from the output parameter once the procedure has run.
         _iCount = CInt(par.Value)
         Return par.Value.ToString
     End Function
