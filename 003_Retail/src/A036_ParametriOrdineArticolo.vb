@@ -470,6 +470,7 @@ Public Class A036_ParametriOrdineArticolo
             ' raising valoreConfermato or annullamento, 0 is written to the field.
             _tastNum = New V006_CommonKeypad(Me.ParentForm, _DG("00480502"), 0, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Clearing the WithEvents field detaches the keypad handlers.
             _tastNum = Nothing
 
@@ -499,6 +500,7 @@ Public Class A036_ParametriOrdineArticolo
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, _DG("00480503"), 0, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             ' Verifica dello stato di caricamento
@@ -528,6 +530,7 @@ Public Class A036_ParametriOrdineArticolo
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, _DG("00480504"), 0, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             ' Verifica dello stato di caricamento
@@ -557,6 +560,7 @@ Public Class A036_ParametriOrdineArticolo
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, _DG("00480505"), 0, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             ' Verifica dello stato di caricamento
@@ -586,6 +590,7 @@ Public Class A036_ParametriOrdineArticolo
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, _DG("00480506"), 0, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             ' Verifica dello stato di caricamento
@@ -618,6 +623,7 @@ Public Class A036_ParametriOrdineArticolo
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, _DG("00480507"), 0, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             ' Verifica dello stato di caricamento
