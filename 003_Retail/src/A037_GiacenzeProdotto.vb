@@ -58,6 +58,7 @@ Public Class A037_GiacenzeProdotto
     Private _l5 As Decimal = 0
     Private _lDefault As String = String.Empty
     Private _lDefaultClikkato As Boolean = False
+    Private _coloreListino As Color = Color.Empty
     'Permette di controllare se sono scaturiete o meno delle chiamate da parte degli eventi della list view
     Private _gestisciEventiListViewSelectionChange As Boolean = False
     'Permette di gestire gli eventi del caricamento delel giacenze al momento dell'impostazione di un nuovo codice prodotto senza triggerare più volte il caricamento della stessa
@@ -156,7 +157,7 @@ Public Class A037_GiacenzeProdotto
                     _giacenzaSfusoArticoloUDMA = GetGiacenzaSfusoProdotto(_codiceArticolo)
                     'abbiamo bisogno di sapere quanto è sfuso in pezzi per eseguire le operazioni 
                     _giacenzaSfusoArticoloPEZZI = stdRND(GetQuantitaSfusoInPezzi(_codiceArticolo, _giacenzaSfusoArticoloUDMA))
-                    _giacenzaInConfezione = GetTotaleArticoliInConfezioni(_codiceProdotto)
+                    _giacenzaInConfezione = GetTotaleArticoliInConfezioni(_codiceArticolo)
                     ' The total is the sum of the three counts, all in pieces. Example: 10 single
                     ' items, loose stock converted to 4 pieces, and 24 items inside packs give a
                     ' total of 38.
@@ -204,6 +205,11 @@ Public Class A037_GiacenzeProdotto
                     _lblListino3.Text = stdFRM(_l3)
                     _lblListino4.Text = stdFRM(_l4)
                     _lblListino5.Text = stdFRM(_l5)
+                    _lblListino1.BackColor = _coloreListino
+                    _lblListino2.BackColor = _coloreListino
+                    _lblListino3.BackColor = _coloreListino
+                    _lblListino4.BackColor = _coloreListino
+                    _lblListino5.BackColor = _coloreListino
                     Select Case _lDefault.ToUpper()
                         Case "L1"
                             _lblListino1.BackColor = Color.Yellow
@@ -1022,6 +1028,7 @@ Public Class A037_GiacenzeProdotto
 
             ' ShowDialog is modal, so the buffers are final when it returns.
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -1065,6 +1072,7 @@ Public Class A037_GiacenzeProdotto
             _tastNum = New V006_CommonKeypad(Me.ParentForm, infoTextTast, bufferLetto, True, True, False, qntINVD, True)
 
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -1095,6 +1103,7 @@ Public Class A037_GiacenzeProdotto
             _tastNum = New V006_CommonKeypad(Me.ParentForm, infoTextTast, bufferLetto, False, True, False, qntINVD, True)
 
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -1154,6 +1163,7 @@ Public Class A037_GiacenzeProdotto
             _tastNum = New V006_CommonKeypad(Me.ParentForm, infoTextTast, bufferLetto, True, True, False, qntINVD, True)
 
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -1198,6 +1208,7 @@ Public Class A037_GiacenzeProdotto
             End If
             If _VG_CAUSALI_ON_DEMAND.ToUpper = "SI" AndAlso _codCausale.Trim = String.Empty Then
                 Msg.Info("Inserire la Causale per la modifica.", True, 0)
+                sender = Nothing
                 Exit Sub
             End If
             ' Only the item count is rounded with stdRND. The loose quantity is sent exactly as
@@ -1230,7 +1241,7 @@ Public Class A037_GiacenzeProdotto
                 giacenzaProdottoTemp = IIf(_isConfezione, GetGiacenzaConfezioni(_codiceProdotto), GetGiacenzaArticolo(_codiceProdotto))
                 ' The stock is written only when the item count or the loose quantity differs from
                 ' what is stored. Prices are always sent afterwards through aggiornaPrezzi.
-                If Not (newGiac = giacenzaProdottoTemp) Or Not (newGiacSfuso = GetGiacenzaSfusoProdotto(_codiceProdotto)) Then
+                If Not (newGiac = giacenzaProdottoTemp) Or Not (newGiacSfuso = GetGiacenzaSfusoProdotto(_codiceArticolo)) Then
                     If SetGiacenzaWithoutDate(_codiceProdotto, newGiac, newGiacSfuso, _isConfezione) <> 0 Then Exit Sub
                 End If
                 aggiornaPrezzi()
@@ -1256,8 +1267,9 @@ Public Class A037_GiacenzeProdotto
         Finally
             Cursor.Current = Cursors.Default
             ' The form closes only when a real button click triggered the save. Exit Sub inside
-            ' the Try still runs this Finally, so a save refused by the checks above, or one that
-            ' failed, also closes the form when it came from the button.
+            ' the Try still runs this Finally, so a save refused by the other checks above, or one
+            ' that failed, also closes the form when it came from the button; a missing reason
+            ' keeps it open.
             If Not (IsNothing(sender)) Then Me.Close()
         End Try
     End Sub
@@ -1618,6 +1630,7 @@ Public Class A037_GiacenzeProdotto
             ' Inizializzazione normale
             ' --------------------------------------------------------------------------------
             InitializeComponent()
+            _coloreListino = _lblListino1.BackColor
 
             ' --------------------------------------------------------------------------------
             ' Memorizza il riferimento alla classe chiamante (Se esiste!)
