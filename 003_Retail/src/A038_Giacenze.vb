@@ -507,7 +507,7 @@ Public Class A038_Giacenze
 
             'INPUT PARAMETERS
             'output parameter handling
-            AddParameter(mycmd, "@codarticolo", ParameterDirection.Input, Me._txtCodArticolo.Text, SqlDbType.NChar, 16)
+            AddParameter(mycmd, "@codarticolo", ParameterDirection.Input, Me._codArticolo, SqlDbType.NChar, 16)
             Dim pQta As SqlParameter = AddParameter(mycmd, "@qta", ParameterDirection.Output, 0, SqlDbType.Float)
             mycmd.ExecuteNonQuery()
             If pQta.Value.ToString.Equals("") Then
@@ -543,9 +543,9 @@ Public Class A038_Giacenze
                         ' procedure behind the grid must return it.
                         Dim frmConfezioni As New A028_ConfezioniQuantita(Me, Nothing, _
                                                                          0, 0, _
-                                                                         CStr(dt.Rows(row).Item("CODICE")), _
-                                                                         CDbl(dt.Rows(row).Item("QUANTITA")), _
-                                                                         CBool(dt.Rows(row).Item("ISCONFEZIONETEMPORANEA")))
+                                                                         CStr(dt.DefaultView(row).Item("CODICE")), _
+                                                                         CDbl(dt.DefaultView(row).Item("QUANTITA")), _
+                                                                         CBool(dt.DefaultView(row).Item("ISCONFEZIONETEMPORANEA")))
                         frmConfezioni.ShowDialog(Me)
                     End If
                 End If
@@ -618,6 +618,7 @@ Public Class A038_Giacenze
     Private Sub _bnImposta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnImposta.Click
         'entering in this block only if  the field qtaSingolo was modified, 
         'otherwise no query is executed for this article
+        If Not IsNumeric(Me._txtQtaSingolo.Text) Then Exit Sub
         If CDbl(Me._txtQtaSingolo.Text) <> Me._qtaArticolo Then
             Dim FlagSi As Boolean
             ' Only a value different from the baseline reaches this question. On No the baseline
@@ -700,11 +701,12 @@ Public Class A038_Giacenze
             mycmd.ExecuteNonQuery()
 
             ' Runs before Commit. On an exception from the procedure, both this and Commit are
-            ' skipped and errCode is left as passed.
+            ' skipped and errCode is set to -1.
             Me.UpdateQuantitaTotale()
             t.Commit()
 
         Catch ex As Exception
+            errCode = -1
             Dim msgErrore As String = GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
             Msg.Err(msgErrore)
         End Try
