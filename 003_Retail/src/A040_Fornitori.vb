@@ -201,6 +201,7 @@ Public Class A040_Fornitori
     Private Sub Clear(ByVal startObject As Object, Optional ByVal clean As Boolean = True)
         If clean Then
             ClearInput(Me)
+            _artFornitore = Nothing
             _txt_comune.Text = ""
             _txt_Prov.Text = String.Empty
             _txt_cap.Text = String.Empty
@@ -280,6 +281,7 @@ Public Class A040_Fornitori
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
         End Try
         _iCount = param.Value
         Return param.Value.ToString
@@ -403,7 +405,7 @@ Public Class A040_Fornitori
                             End If
                         End If
                         ' An empty _codComune means the town was not chosen from the lookup grid,
-                        ' or its CAP or province was edited afterwards. In that case a new town
+                        ' or its name, CAP or province was edited afterwards. In that case a new town
                         ' row is created and its returned code is used.
                         If _codComune = String.Empty Then
                             AddParameter(cmd, "@codcomune", ParameterDirection.Input, creaComune(), SqlDbType.VarChar, 0)
@@ -500,9 +502,10 @@ Public Class A040_Fornitori
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
             ' The search dialog is modal and owned by this form.
-            Dim nfric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", _
+            Using nfric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", _
                                        _Enumerazioni.ValueCallerToReturned.Fornitore, _Enumerazioni.ModalityQuery.FornitoriForm, "")
-            nfric.ShowDialog(CType(Me, System.Windows.Forms.IWin32Window))
+                nfric.ShowDialog(CType(Me, System.Windows.Forms.IWin32Window))
+            End Using
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -626,7 +629,7 @@ Public Class A040_Fornitori
                 _cmbPagamenti.Items.Add("")
                 With sqlRead
                     Do While .Read
-                        If Not IsNothing(sqlRead(0)) Then _cmbPagamenti.Items.Add(sqlRead(0))
+                        If Not IsDBNull(sqlRead(0)) Then _cmbPagamenti.Items.Add(sqlRead(0))
                     Loop
                     .Close()
                 End With
@@ -758,6 +761,8 @@ Public Class A040_Fornitori
 
             If e.KeyData = Keys.Down Then
                 spostaGrigliaSuDatagrid = True
+            Else
+                _codComune = String.Empty
             End If
 
             LoadGridRicerca(spostaGrigliaSuDatagrid)
@@ -810,6 +815,8 @@ Public Class A040_Fornitori
                         gridview.DataSource = TABELLACOMUNI
                         gridview.Visible = True
                         gridview.ClearSelection()
+                    Else
+                        gridview.Visible = False
                     End If
                 Else
                     If Not IsNothing(gridview) Then
@@ -919,6 +926,8 @@ Public Class A040_Fornitori
 
         Catch ex As Exception
             Throw ex
+        Finally
+            KillConn(b_CNSscarico)
         End Try
         Return codice
     End Function

@@ -100,6 +100,7 @@ Partial Public Class A041_Clienti
         Try
             Dim ric As New Retail.Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
             ric.ShowDialog(Me)
+            ric.Dispose()
             _dgv_ListaComuni.Visible = False
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

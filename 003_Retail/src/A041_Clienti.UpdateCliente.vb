@@ -528,7 +528,8 @@ Partial Public Class A041_Clienti
 #End Region
 
     ''' <summary>
-    ''' Only the Down arrow passes True to LoadGridRicerca; every other key passes False.
+    ''' Only the Down arrow passes True to LoadGridRicerca; every other key passes False and drops
+    ''' the code of the town picked before.
     ''' </summary>
     Private Sub _txt_comune_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _txt_comune.KeyUp
 
@@ -537,6 +538,8 @@ Partial Public Class A041_Clienti
             Dim pressed As Boolean = False
             If e.KeyData = Keys.Down Then
                 pressed = True
+            Else
+                _codComune = String.Empty
             End If
 
             LoadGridRicerca(pressed, _dgv_ListaComuni)

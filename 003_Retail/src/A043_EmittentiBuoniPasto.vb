@@ -1403,7 +1403,7 @@ Public Class A043_EmittentiBuoniPasto
                     WriteTextValue(_txtVia, value.via)
                     _txt_cap.Text = Trim(value.cap)
                     ' With a code taken from the record, the save reuses it. creaComune runs only
-                    ' after the CAP or province box is edited and the code is cleared.
+                    ' after the town, CAP or province box is edited and the code is cleared.
                     _codComune = Trim(value.CodiceComune)
                     _txt_comune.Text = Trim(value.nomecomune)
                     _txt_Prov.Text = Trim(value.prov)
@@ -1615,6 +1615,8 @@ Public Class A043_EmittentiBuoniPasto
             Dim spostaSuGriglia As Boolean = False
             If e.KeyData = Keys.Down Then
                 spostaSuGriglia = True
+            Else
+                _codComune = String.Empty
             End If
             LoadGridRicerca(spostaSuGriglia)
         Catch ex As Exception
@@ -1658,6 +1660,8 @@ Public Class A043_EmittentiBuoniPasto
                     ' resetto la  selezione della griglia
                     griglia.ClearSelection()
                     Exit Sub
+                Else
+                    griglia.Visible = False
                 End If
             Else
                 If IsNothing(griglia) = False Then

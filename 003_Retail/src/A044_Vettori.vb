@@ -456,6 +456,7 @@ Public Class A044_Vettori
             Dim _ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VETTORI", _Enumerazioni.ValueCallerToReturned.Vettore, _Enumerazioni.ModalityQuery.General, "")
 
             _ricerca.ShowDialog(Me)
+            _ricerca.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try

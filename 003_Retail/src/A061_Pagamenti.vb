@@ -418,6 +418,7 @@ Public Class A061_Pagamenti
             Dim frmRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", _Enumerazioni.ValueCallerToReturned.TipologiePagamenti, _Enumerazioni.ModalityQuery.General, "")
 
             frmRicerca.ShowDialog(Me)
+            frmRicerca.Dispose()
 
         Catch ex As Exception
             msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

@@ -490,6 +490,7 @@ Public Class A062_Valute
 
             Dim Z010 As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VALUTE", _Enumerazioni.ValueCallerToReturned.Valute, _Enumerazioni.ModalityQuery.General, "")
             Z010.ShowDialog(Me)
+            Z010.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
