@@ -194,9 +194,8 @@ Public Class A040_Fornitori
 
     ''' <summary>
     ''' ClearInput wipes the form's inputs, and the three town fields are then cleared explicitly.
-    ''' CONTANTI is added and selected so the payment type is never blank after a clear. Each call
-    ''' adds another CONTANTI item, until the next DropDown reloads the list. startObject receives
-    ''' the focus whether or not clean is set.
+    ''' CONTANTI is added, when the list does not hold it yet, and selected so the payment type is
+    ''' never blank after a clear. startObject receives the focus whether or not clean is set.
     ''' </summary>
     Private Sub Clear(ByVal startObject As Object, Optional ByVal clean As Boolean = True)
         If clean Then
@@ -207,7 +206,7 @@ Public Class A040_Fornitori
             _txt_cap.Text = String.Empty
             With _cmbPagamenti
                 If Not IsNothing("CONTANTI") Then
-                    .Items.Add("CONTANTI")
+                    If Not .Items.Contains("CONTANTI") Then .Items.Add("CONTANTI")
                     .SelectedItem = "CONTANTI"
                 Else
                     .SelectedItem = ""

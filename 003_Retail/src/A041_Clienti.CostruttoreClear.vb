@@ -280,7 +280,7 @@ Partial Public Class A041_Clienti
             Me._txt_comune.Text = ""
             With Me._cmbTipologiaCliente
                 If Not IsNothing("TIPOLOGIA CLIENTE INIZIALE") Then
-                    .Items.Add("TIPOLOGIA CLIENTE INIZIALE")
+                    If Not .Items.Contains("TIPOLOGIA CLIENTE INIZIALE") Then .Items.Add("TIPOLOGIA CLIENTE INIZIALE")
                     .SelectedItem = "TIPOLOGIA CLIENTE INIZIALE"
                 Else
                     .SelectedItem = ""
@@ -288,7 +288,7 @@ Partial Public Class A041_Clienti
             End With
             With Me._cmbPagamenti
                 If Not IsNothing("CONTANTI") Then
-                    .Items.Add("CONTANTI")
+                    If Not .Items.Contains("CONTANTI") Then .Items.Add("CONTANTI")
                     .SelectedItem = "CONTANTI"
                 Else
                     .SelectedItem = ""
@@ -332,7 +332,7 @@ Partial Public Class A041_Clienti
         'aggiunto per default
         With Me._cmbPagamenti
             If Not IsNothing("CONTANTI") Then
-                .Items.Add("CONTANTI")
+                If Not .Items.Contains("CONTANTI") Then .Items.Add("CONTANTI")
                 .SelectedItem = "CONTANTI"
             Else
                 .SelectedItem = ""

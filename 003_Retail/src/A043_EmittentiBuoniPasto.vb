@@ -294,7 +294,7 @@ Public Class A043_EmittentiBuoniPasto
             _txt_cap.Text = String.Empty
             With _cmbPagamenti
                 If Not IsNothing("CONTANTI") Then
-                    .Items.Add("CONTANTI")
+                    If Not .Items.Contains("CONTANTI") Then .Items.Add("CONTANTI")
                     .SelectedItem = "CONTANTI"
                 Else
                     .SelectedItem = ""
