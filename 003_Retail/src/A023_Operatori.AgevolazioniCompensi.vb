@@ -17,7 +17,7 @@ Partial Public Class A023_Operatori
                     ' list from the database. The next DropDown repopulates the list and discards
                     ' this item.
                     If Not IsNothing(value.comune) Then
-                        .Items.Add(value.comune)
+                        If Not .Items.Contains(value.comune) Then .Items.Add(value.comune)
                         .SelectedItem = value.comune
                     Else
                         .SelectedItem = ""
@@ -35,7 +35,7 @@ Partial Public Class A023_Operatori
                 _codiceAzienda = value.codiceAzienda
                 With _cmbTipologiaOperatore
                     If Not IsNothing(value.tipologiaoperatore) Then
-                        .Items.Add(value.tipologiaoperatore)
+                        If Not .Items.Contains(value.tipologiaoperatore) Then .Items.Add(value.tipologiaoperatore)
                         .SelectedItem = value.tipologiaoperatore
                     Else
                         .SelectedItem = ""

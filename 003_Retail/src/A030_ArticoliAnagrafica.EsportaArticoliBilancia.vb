@@ -132,7 +132,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
                     With _cmbUdmAcquisto
                         If Not IsNothing(value.UnitiesInAcquisto) Then
-                            .Items.Add(value.UnitiesInAcquisto)
+                            If Not .Items.Contains(value.UnitiesInAcquisto) Then .Items.Add(value.UnitiesInAcquisto)
                             .SelectedItem = value.UnitiesInAcquisto
                         Else
                             .SelectedItem = ""
@@ -141,7 +141,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
                     With _cmbUdmVendita
                         If Not IsNothing(value.UnitiesInVendita) Then
-                            .Items.Add(value.UnitiesInVendita)
+                            If Not .Items.Contains(value.UnitiesInVendita) Then .Items.Add(value.UnitiesInVendita)
                             .SelectedItem = value.UnitiesInVendita
                         Else
                             .SelectedItem = ""
@@ -150,7 +150,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
                     With _cmbUdmRiordino
                         If Not IsNothing(value.UnitiesInRiordino) Then
-                            .Items.Add(value.UnitiesInRiordino)
+                            If Not .Items.Contains(value.UnitiesInRiordino) Then .Items.Add(value.UnitiesInRiordino)
                             .SelectedItem = value.UnitiesInRiordino
                         Else
                             .SelectedItem = ""

@@ -583,7 +583,7 @@ Public Class A040_Fornitori
                 WriteTextValue(_txtTelefono, value.Telefono)
                 With _cmbPagamenti
                     If Not IsNothing(value.TipologiaPagamento) Then
-                        .Items.Add(value.TipologiaPagamento)
+                        If Not .Items.Contains(value.TipologiaPagamento) Then .Items.Add(value.TipologiaPagamento)
                         .SelectedItem = value.TipologiaPagamento
                     Else
                         .SelectedItem = ""

@@ -244,7 +244,7 @@ Partial Public Class A041_Clienti
                     If Not IsNothing(value.TipologiaPagamento) Then
                         ' The value is added to Items before it is selected, because SelectedItem
                         ' only selects an object that is already in the list.
-                        .Items.Add(value.TipologiaPagamento)
+                        If Not .Items.Contains(value.TipologiaPagamento) Then .Items.Add(value.TipologiaPagamento)
                         .SelectedItem = value.TipologiaPagamento
                     Else
                         .SelectedItem = ""
@@ -267,7 +267,7 @@ Partial Public Class A041_Clienti
 
                 With _cmbTipologiaCliente
                     If Not IsNothing(value.tipologiacliente) Then
-                        .Items.Add(value.tipologiacliente)
+                        If Not .Items.Contains(value.tipologiacliente) Then .Items.Add(value.tipologiacliente)
                         .SelectedItem = value.tipologiacliente
                     Else
                         .SelectedItem = ""
@@ -410,10 +410,6 @@ Partial Public Class A041_Clienti
             Dr = Cmd.ExecuteReader
             While Dr.Read
                 If Dr("CODICE").ToString <> "" Then
-                    ' Grows the array by one slot first, so UBound below points at the new empty
-                    ' slot that fid fills.
-                    aggiungiElementoMatriceFidelity(_matriceZFidelity)
-
                     fid = New _Strutture.Fidelity
                     fid.codice = Dr("CODICE").ToString
                     fid.euro = Decimal.Parse(CStr(Dr("EURO")))
@@ -434,6 +430,10 @@ Partial Public Class A041_Clienti
                     fid.barcode2D = Dr("BARCODE2D").ToString
                     fid.improntaBiometrica = Dr("IMPRONTABIOMETRICA").ToString
                     fid.ShopRelaxPassword = CStr(Dr("PSW"))
+
+                    ' Grows the array by one slot only once the card is fully read, so UBound
+                    ' below points at the new empty slot that fid fills.
+                    aggiungiElementoMatriceFidelity(_matriceZFidelity)
 
                     _matriceZFidelity(UBound(_matriceZFidelity)) = fid
                 End If

@@ -1412,7 +1412,7 @@ Public Class A043_EmittentiBuoniPasto
                         ' The combo is a DropDownList, which can only select an existing item, so
                         ' the stored payment type is added before being selected.
                         If Not IsNothing(value.TipologiaPagamento) Then
-                            .Items.Add(value.TipologiaPagamento)
+                            If Not .Items.Contains(value.TipologiaPagamento) Then .Items.Add(value.TipologiaPagamento)
                             .SelectedItem = value.TipologiaPagamento
                         Else
                             .SelectedItem = ""

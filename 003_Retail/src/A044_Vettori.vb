@@ -480,7 +480,7 @@ Public Class A044_Vettori
                 ' in the list. The list is rebuilt on the next drop-down.
                 With Me._cmbComune
                     If Not IsNothing(value.Comune) Then
-                        .Items.Add(value.Comune)
+                        If Not .Items.Contains(value.Comune) Then .Items.Add(value.Comune)
                         .SelectedItem = value.Comune
                     Else
                         .SelectedItem = ""
