@@ -233,10 +233,6 @@ Partial Public Class A041_Clienti
                 Next
             End If
 
-            'ELIMINO E INSERISCO LE NUOVE PROMOZIONI
-            eliminaPromozioniAssociate(_codCliente)
-            inserisciPromozioniAssociate(_IDPromozione, _codCliente)
-
             If Not (GestioneCostiFatturazione(sqlC, trans, False)) Then
                 trans.Rollback()
                 Exit Sub
@@ -248,6 +244,9 @@ Partial Public Class A041_Clienti
             trans.Commit()
 
             KillConn(_conn)
+            'ELIMINO E INSERISCO LE NUOVE PROMOZIONI
+            eliminaPromozioniAssociate(_codCliente)
+            inserisciPromozioniAssociate(_IDPromozione, _codCliente)
             deleteCategorieForFidelity()
             For i As Integer = 0 To _dgv_categorieEscluse.Rows.Count - 1
                 Categorie_escluse_Fidelity(_codCliente, CStr(_dgv_categorieEscluse.Rows(i).Cells(0).Value))

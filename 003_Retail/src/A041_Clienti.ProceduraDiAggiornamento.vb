@@ -201,7 +201,7 @@ Partial Public Class A041_Clienti
 #End Region
 
     ''' <summary>
-    ''' Saves the customer, cards, promotions and billing costs in one transaction. Category
+    ''' Saves the customer, cards and billing costs in one transaction. Promotions, category
     ''' exclusions and the form reset run only after the commit.
     ''' </summary>
     Private Sub proceduraDiAggiornamento()
@@ -261,10 +261,6 @@ Partial Public Class A041_Clienti
                 Next
             End If
 
-            'PROMOZIONE
-            Call eliminaPromozioniAssociate(_codCliente)
-            Call inserisciPromozioniAssociate(_IDPromozione, _codCliente)
-
             ' A False result rolls back everything done above, including the card changes.
             If Not GestioneCostiFatturazione(pCmd, trans, False) Then
                 trans.Rollback() : Exit Sub
@@ -272,6 +268,10 @@ Partial Public Class A041_Clienti
 
             trans.Commit()
             GestioneDB.KillConn(_conn)
+
+            'PROMOZIONE
+            Call eliminaPromozioniAssociate(_codCliente)
+            Call inserisciPromozioniAssociate(_IDPromozione, _codCliente)
 
             ' Exclusions run after the commit, outside the transaction. The existing exclusions
             ' are deleted first, and then one is added per grid row.
