@@ -65,6 +65,8 @@ Partial Public Class A041_Clienti
                             DGW_Copy.Visible = True
                             DGW_Copy.ClearSelection()
 
+                        Else
+                            DGW_Copy.Visible = False
                         End If
 
                     Else
@@ -98,6 +100,8 @@ Partial Public Class A041_Clienti
                             DGW_Copy.Visible = True
                             DGW_Copy.ClearSelection()
 
+                        Else
+                            DGW_Copy.Visible = False
                         End If
 
                     Else
@@ -327,6 +331,8 @@ Partial Public Class A041_Clienti
 
         Catch ex As Exception
             Throw ex
+        Finally
+            KillConn(_conn)
         End Try
 
 
