@@ -190,7 +190,7 @@ Public Class A042_TipologieClienti
             ' compares the same text the procedure receives.
             pathFiglio = pathFiglio.ToUpper
             ' validazioni preliminari
-            If pathFiglio = "" Then
+            If _txtNomeNodo.Text = "" Then
                 Msg.Info(_DG(MSGPREFX & "0501"), True, 0)
                 ' Codice tab accessibile con questo livello non valido
                 Exit Try
@@ -239,6 +239,7 @@ Public Class A042_TipologieClienti
             Else
                 pathFiglio = GetPathPadre(_lblPercorsoNodo.Text) & separatore & _txtNomeNodo.Text
             End If
+            pathFiglio = pathFiglio.ToUpper
             ' validazioni preliminari
             If path = "" Then
                 Msg.Info(_DG(MSGPREFX & "0505"), True, 0)
@@ -248,6 +249,12 @@ Public Class A042_TipologieClienti
             If _txtNomeNodo.Text = "" Then
                 Msg.Info(_DG(MSGPREFX & "0507"), True, 0)
                 'Descrizione tipologia da aggiungere non specificata"
+                Exit Try
+            End If
+            ' controllo l'unicità del percorso
+            Dim nodoEsistente As TreeNode = GetNodoByFullPath(_tvcTC.Nodes, pathFiglio)
+            If Not IsNothing(nodoEsistente) AndAlso nodoEsistente IsNot _tvcTC.SelectedNode Then
+                Msg.Info(_DG(MSGPREFX & "0503"), True, 0)
                 Exit Try
             End If
             ' apertura connessione
