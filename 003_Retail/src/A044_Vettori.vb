@@ -232,6 +232,7 @@ Public Class A044_Vettori
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
         End Try
         ' _iCount is set here as a side effect; the insert path depends on it after this call.
         _iCount = param.Value
@@ -483,7 +484,7 @@ Public Class A044_Vettori
                         If Not .Items.Contains(value.Comune) Then .Items.Add(value.Comune)
                         .SelectedItem = value.Comune
                     Else
-                        .SelectedItem = ""
+                        .Text = ""
                     End If
                 End With
                 WriteTextValue(Me._txtTelefono, value.Telefono)
