@@ -234,7 +234,7 @@ Public Class A046_AssociazioniVariantiArticoli
             End If
 
             If restorePosition And FSDRI > -1 Then
-                _dgvARTICOLIVARIANTI.FirstDisplayedScrollingRowIndex = FSDRI
+                If _dgvARTICOLIVARIANTI.Rows.Count > 0 Then _dgvARTICOLIVARIANTI.FirstDisplayedScrollingRowIndex = Math.Min(FSDRI, _dgvARTICOLIVARIANTI.Rows.Count - 1)
                 For r As Integer = 0 To _dgvARTICOLIVARIANTI.Rows.Count - 1
                     ' This selects the first row of the previously selected article's group. Its
                     ' code was trimmed when captured, so the comparison is trimmed too.
@@ -296,7 +296,7 @@ Public Class A046_AssociazioniVariantiArticoli
                     ' Trim does not meet DBNull here. A blank variant code means the row carries
                     ' no link to remove.
                     Dim pCODVARSELECTED As String = _dgvARTICOLIVARIANTI.Rows(e.RowIndex).Cells("ColCODICEVARIANTE").Value
-                    If Not pCODVARSELECTED.Trim = "" Then
+                    If Not pCODVARSELECTED.Trim = "" AndAlso e.Clicks = 1 Then
                         Dim pCODART As String = _dgvARTICOLIVARIANTI.Rows(e.RowIndex).Cells("ColCODICEARTICOLO").Value
                         DB_VARIANTI_DISASSOCIA(pCODVARSELECTED, pCODART, 0, "")
                         CaricaDGV_ARTICOLIVARIANTI(True)
@@ -634,9 +634,8 @@ Public Class A046_AssociazioniVariantiArticoli
     Private Sub ADD_CLIPBOARD(ByVal codiceVariante As String, ByVal denominazioneVariante As String)
         Try
             ' Single quotes are doubled so a code containing ' does not break the Select filter.
-            ' Because of Like with a trailing %, a code is added only when no stored code begins
-            ' with it.
-            Dim tbCK() As System.Data.DataRow = _DTClipBoard.Select("CODVARIANTE Like '" & Replace(codiceVariante.Trim, "'", "''") & "%'")
+            ' A code is added only when no stored code is equal to it.
+            Dim tbCK() As System.Data.DataRow = _DTClipBoard.Select("CODVARIANTE = '" & Replace(codiceVariante.Trim, "'", "''") & "'")
             ' UBound of an empty array is -1, so this gives 0 when there is no match.
             Dim pSELECTED As Integer = UBound(tbCK) + 1
             If pSELECTED = 0 Then _DTClipBoard.Rows.Add(codiceVariante.Trim, denominazioneVariante.Trim)
@@ -747,7 +746,7 @@ Public Class A046_AssociazioniVariantiArticoli
                 Case 3
                     'CLICK SULLA FRECCIA PER RIMUOVERE
                     'elimino la variante selezionata su KEY selected DTW
-                    REMOVE_CLIPBOARD(_dgvCLIPBOARD.Rows(e.RowIndex).Cells("ColCODICEVARIANTECLIP").Value)
+                    If e.Clicks = 1 Then REMOVE_CLIPBOARD(_dgvCLIPBOARD.Rows(e.RowIndex).Cells("ColCODICEVARIANTECLIP").Value)
 
             End Select
 
