@@ -327,6 +327,7 @@ Public Class A047_ParametriArticoloCallania
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Immettere la quantità...", 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Clearing the WithEvents field detaches the handlers from the closed keypad.
             ' ShowDialog blocks, so the buffers are already filled when this line runs.
             _tastNum = Nothing
@@ -347,6 +348,7 @@ Public Class A047_ParametriArticoloCallania
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Immettere la quantità...", 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If _bufferAnnulloTastierino = False Then
@@ -365,6 +367,7 @@ Public Class A047_ParametriArticoloCallania
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Immettere la quantità...", 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If _bufferAnnulloTastierino = False Then
@@ -383,6 +386,7 @@ Public Class A047_ParametriArticoloCallania
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Immettere il prezzo...", 0D, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If _bufferAnnulloTastierino = False Then
@@ -401,6 +405,7 @@ Public Class A047_ParametriArticoloCallania
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Immettere il prezzo...", 0D, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If _bufferAnnulloTastierino = False Then
@@ -419,6 +424,7 @@ Public Class A047_ParametriArticoloCallania
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Immettere il prezzo...", 0D, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If _bufferAnnulloTastierino = False Then
