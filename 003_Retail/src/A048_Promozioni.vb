@@ -462,7 +462,7 @@ Public Class A048_Promozioni
                 TRN.Commit()
 
             Catch ex As Exception
-                TRN.Rollback()
+                If Not IsNothing(TRN) Then TRN.Rollback()
                 Throw ex
             Finally
                 Call GestioneDB.KillConn(CNT)
