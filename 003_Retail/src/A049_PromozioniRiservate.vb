@@ -271,6 +271,7 @@ Public Class A049_PromozioniRiservate
                     If f01 = 0 And f02 = 0 Then Continue For
 
                     'ETA (se rispetta i criteri altrimenti no Assegnazione gruppo)
+                    If _rdbETA_NF.Checked = False AndAlso IsDBNull(MYROW.Item("ETA")) Then Continue For
                     Dim e01 As Integer = If(_rdbETA_NF.Checked = False AndAlso (Not (_rdbETA_MaggioreUgualeA.Checked) OrElse CInt(MYROW.Item("ETA")) < CInt(_lblETA_MaggioreUgualeA.Text)), 0, 1)
                     ' e02 is 1 only with the at-most option checked and ETA not above the bound,
                     ' so a bound of 18 keeps ages up to 18. OrElse short-circuits, so CInt never
@@ -279,8 +280,8 @@ Public Class A049_PromozioniRiservate
                     ' ecomplex is 1 when no age filter is set, when the at-least test passes (ETA
                     ' at or above its bound, e.g. 18 keeps 18 and up) or when the at-most test
                     ' passes. ETA is read with CInt only once an option other than any-age is
-                    ' checked. A DBNull ETA then throws, the outer Catch ends the loop, and
-                    ' customers already assigned keep their promotion.
+                    ' checked. A row with a DBNull ETA is skipped before that point, so it does
+                    ' not match any age filter.
                     Dim ecomplex As Integer = e01 Or e02
                     ' The between test is inclusive at both ends. With bounds 18 and 90, ages 18
                     ' and 90 pass and 17 and 91 are skipped. The bounds are not reordered, so a
@@ -876,6 +877,7 @@ Public Class A049_PromozioniRiservate
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire l'età...", bufferPre, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             ' Cancelling leaves the previous bound unchanged.
@@ -901,6 +903,7 @@ Public Class A049_PromozioniRiservate
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire l'età...", bufferPre, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -925,6 +928,7 @@ Public Class A049_PromozioniRiservate
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire l'età...", bufferPre, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -949,6 +953,7 @@ Public Class A049_PromozioniRiservate
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire l'età...", bufferPre, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
