@@ -343,6 +343,7 @@ Public Class A050_AnagraficaEdicola
             _txtCodiceABarre.Select()
             Dim ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI_EDICOLA", _Enumerazioni.ValueCallerToReturned.ArticoloEdicola, _Enumerazioni.ModalityQuery.AnaArticoliEdicolaForm, "")
             ricerca.ShowDialog(Me)
+            ricerca.Dispose()
             _txtCodiceABarre.Focus()
 
         Catch ex As Exception
@@ -561,6 +562,7 @@ Public Class A050_AnagraficaEdicola
                     _codArticolo = ""
                 Else
                     Msg.Err(_DG("88880504") & " ARTICOLI")
+                    errCode = -1
                 End If
             End With
         Catch ex As Exception
