@@ -145,13 +145,15 @@ Partial Public Class A052_EdicolaDistribuzione
             id = _lstRicercaCliente.SelectedIndex
             If id > -1 Then
                 ' Setting Text fires TextChanged, which re-runs the search with the full name.
-                _txtRicercaCliente.Text = _matriceClienti(id).Denominazione : clienteSelezionato = _matriceClienti(id)
+                Dim cliente As ClienteInt = _matriceClienti(id)
+                _txtRicercaCliente.Text = cliente.Denominazione : clienteSelezionato = cliente
                 _txtRicercaCliente.BackColor = Color.FromArgb(255, 255, 255, 192) : _txtRicercaCliente.Focus() : SendKeys.Send("{END}")
                 ' Resetting to -1 fires this handler again, and the id > -1 guard ignores that
                 ' call.
                 _lstRicercaCliente.SelectedIndex = -1
             End If
         Catch ex As Exception
+            Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
