@@ -450,9 +450,9 @@ Partial Public Class A052_EdicolaDistribuzione
 
             par(0) = GestioneDB.GetPar__IN("@CODEVASIONE", prodotto.CodEvasione, SqlDbType.NChar, 16)
             par(1) = GestioneDB.GetPar__IN("@CODCLIENTE", prodotto.CodCliente, SqlDbType.NChar, 16)
-            ' The evasion, return and last-update dates are all stamped with Now, not taken from
-            ' the product's own dates. SmallDateTime keeps whole minutes only.
-            par(2) = GestioneDB.GetPar__IN("@DATAEVASIONE", Now, SqlDbType.SmallDateTime)
+            ' The evasion date is the product's own date, or Now when it has none. The return and
+            ' last-update dates are stamped with Now. SmallDateTime keeps whole minutes only.
+            par(2) = GestioneDB.GetPar__IN("@DATAEVASIONE", If(prodotto.DataEvasione = Nothing, Now, prodotto.DataEvasione), SqlDbType.SmallDateTime)
             par(3) = GestioneDB.GetPar__IN("@CODINFORETE", prodotto.CodInforete, SqlDbType.NVarChar, 150)
             par(4) = GestioneDB.GetPar__IN("@CODARTICOLO", prodotto.CodiceArticolo, SqlDbType.NChar, 16)
             par(5) = GestioneDB.GetPar__IN("@BARCODE", prodotto.Barcode, SqlDbType.NChar, 20)
