@@ -62,6 +62,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
             myResp.VisualizzaReport(fileReport, params, ds, logo)
             myResp.ShowDialog(Me)
+            myResp.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
