@@ -318,7 +318,7 @@ Public Class A055_EdicolaBundleDati
     Private Sub _btnPiu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _btnPiu.Click
         ' 364 is the last value that may be raised, so the count tops out at 365, the same limit
         ' the box accepts.
-        If Me._numGiorni < 364 Then
+        If Me._numGiorni < 365 Then
             Me._numGiorni += 1
             Me._txtGiorni.Text = Me._numGiorni.ToString
         End If
@@ -527,11 +527,11 @@ Public Class A055_EdicolaBundleDati
                         Return True
                     End If
 
-                    ' The stored span in days, compared with the day count in every mode. Start on
+                    ' The stored span in days, compared with the day count in mode 2 only. Start on
                     ' the 1st and end on the 11th gives 10.
                     deltaDate = DateDiff(DateInterval.Day, dataInizio, dataFine)
 
-                    If deltaDate <> Me._numGiorni Then
+                    If Me._modalitaFine = 2 And deltaDate <> Me._numGiorni Then
                         .Close()
                         Return True
                     End If
