@@ -195,9 +195,9 @@ Public Class A056_EdicolaBundleSelezione
 				tblCustomers = DirectCast(Me._gridData.DataSource, DataTable)
 
 				' Row -1 or past the last row selects nothing and leaves the dialog open.
-				If Not (righe > -1 And righe < tblCustomers.Rows.Count) Then Return
+				If Not (righe > -1 And righe < tblCustomers.DefaultView.Count) Then Return
 
-				_codBoundle = tblCustomers.Rows(righe)("CODICE").ToString
+				_codBoundle = tblCustomers.DefaultView(righe)("CODICE").ToString
 				Me.Close()
 			End If
 
