@@ -417,7 +417,7 @@ Public Class A058_EdicolaSmartEDI
             End If
 
             'nome file scontrini
-            If _DL.Contains(" ") Then
+            If _DL = String.Empty OrElse _DL.Contains(" ") Then
                 Throw New Exception("Nella tabella SMARTEDI_SETTINGS il campo DL NON deve essere vuoto e non sono ammessi spazi nel campo.")
             End If
             ' PV must be exactly 4 characters because file names start with it. DwlBolle and
@@ -649,6 +649,8 @@ Public Class A058_EdicolaSmartEDI
                     ' file is still generated and counted.
                     If _FTPHOST <> String.Empty AndAlso _FTPUID <> String.Empty AndAlso _FTPPWD <> String.Empty Then
                         UplVendite()
+                    Else
+                        GESTIONE_INFO_A_VIDEO(11)
                     End If
                     cont += 1
                     ' The local sales file is deleted after every pass that produced one, whether
