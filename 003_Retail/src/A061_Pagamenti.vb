@@ -280,9 +280,10 @@ Public Class A061_Pagamenti
             End With
         Catch ex As Exception
             msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Throw
         End Try
-        ' Read outside the Try, so a failed procedure call still reaches these lines after the
-        ' error message.
+        ' Read outside the Try. A failed procedure call is raised again after the error message,
+        ' so these lines run only when the call succeeded.
         Me._iCount = _parFederalTax.Value
         Return _parFederalTax.Value.ToString
 
