@@ -420,10 +420,10 @@ Public Class A062_Valute
                     '@image varchar(50)	
                     OLD_FUNCTION.AddParameter(cmd, "@image", ParameterDirection.Input, _txtImmagineDivisa.Text, SqlDbType.VarChar, 0)
 
-                    ' The update counts as successful only when more than one row is reported as
-                    ' affected. A result of one row or none shows the error message and leaves the
+                    ' The update counts as successful only when exactly one row is reported as
+                    ' affected. Any other result shows the error message and leaves the
                     ' form in its current mode.
-                    If .ExecuteNonQuery > 1 Then
+                    If .ExecuteNonQuery = 1 Then
 
                         Clear(Me._txtDivisa)
                         _bnInserisce.Text = Localizzazione._DG("00700515")
