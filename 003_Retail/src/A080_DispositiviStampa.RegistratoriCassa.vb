@@ -435,6 +435,8 @@ Partial Public Class A080_DispositiviStampa
 
 		Catch ex As Exception
 			Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", , Libreria_Impostazioni._VG_errMode), True)
+		Finally
+			GestioneDB.KillConn(_Conn)
 		End Try
 	End Sub
 
