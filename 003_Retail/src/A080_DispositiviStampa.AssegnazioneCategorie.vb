@@ -77,7 +77,8 @@ Partial Public Class A080_DispositiviStampa
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            ' The caller reports the error and does not commit the transaction.
+            Throw
         End Try
     End Sub
 
@@ -145,7 +146,8 @@ Partial Public Class A080_DispositiviStampa
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            ' The caller reports the error and does not commit the transaction.
+            Throw
         End Try
     End Sub
 
@@ -217,7 +219,8 @@ Partial Public Class A080_DispositiviStampa
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            ' The caller reports the error and does not commit the transaction.
+            Throw
         End Try
     End Sub
 
