@@ -183,6 +183,7 @@ Partial Public Class A080_DispositiviStampa
                 KillConn(ConnRoot)
             End If
         Catch ex As Exception
+            KillConn(ConnRoot)
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
     End Sub
@@ -403,6 +404,7 @@ Partial Public Class A080_DispositiviStampa
                 KillConn(ConnRoot)
             End If
         Catch ex As Exception
+            KillConn(ConnRoot)
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
     End Sub
@@ -614,6 +616,7 @@ Partial Public Class A080_DispositiviStampa
                 KillConn(ConnRoot)
             End If
         Catch ex As Exception
+            KillConn(ConnRoot)
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
     End Sub
