@@ -377,7 +377,7 @@ Partial Public Class A080_DispositiviStampa
                 Dim gruppoComanda As Integer = Integer.Parse(_lsvSuddivisioneComande.SelectedItems(0).SubItems(2).Text)
                 ' Groups run from 1 to the number of categories loaded, then wrap: with 4
                 ' categories, group 4 becomes 1 and group 2 becomes 3.
-                If gruppoComanda = _numeroCategoriePresenti Then
+                If gruppoComanda >= _numeroCategoriePresenti Then
                     'ricicliamo su uno dei numeri liberi
                     gruppoComanda = 1
                 Else
