@@ -84,7 +84,7 @@ Partial Public Class A080_DispositiviStampa
                                 ' Evitiamo di riportare le porte già aggiunte nelle altre due combo
                                 ' Evitiamo di riportare eventuali valori nulli!!!
                                 If cReader(0).ToString <> _CmbPorta.Text And cReader(0).ToString <> _cmbPortaAzzurra.Text Then
-                                    If Not IsNothing(cReader(0)) Then
+                                    If Not IsDBNull(cReader(0)) Then
                                         _cmbPortaPhotoEuro.Items.Add(cReader(0))
                                     End If
 
@@ -105,7 +105,7 @@ Partial Public Class A080_DispositiviStampa
 
                                 ' Evitiamo di riportare le porte già aggiunte nelle altre due combo
                                 If cReader(0).ToString <> _CmbPorta.Text And cReader(0).ToString <> _cmbPortaPhotoEuro.Text Then
-                                    If Not IsNothing(cReader(0)) Then
+                                    If Not IsDBNull(cReader(0)) Then
                                         _cmbPortaAzzurra.Items.Add(cReader(0))
                                     End If
                                 End If
@@ -167,7 +167,7 @@ Partial Public Class A080_DispositiviStampa
                                     trans.Rollback()
                                 End If
 
-                                _portaPhotoEuro = ""
+                                If errCodeRim = 0 Then _portaPhotoEuro = ""
 
                             Catch ex As Exception
                                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -212,7 +212,7 @@ Partial Public Class A080_DispositiviStampa
                                 trans.Rollback()
                             End If
 
-                            _portaPhotoEuro = _cmbPortaPhotoEuro.Text
+                            If errCode = 0 Then _portaPhotoEuro = _cmbPortaPhotoEuro.Text
 
                         Catch ex As Exception
                             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -277,6 +277,8 @@ Partial Public Class A080_DispositiviStampa
                             ' and the ex2 handler below deals with it. The device is created
                             ' before any database work, so a failed connection leaves the saved
                             ' assignment untouched.
+                            ' The reader in use is kept until the new port is saved.
+                            Dim lettorePrecedente As DISPOSITIVO_GQ8CardsReader = CType(_chiamante, A010_Principale)._AZZURRA_Device
                             CType(_chiamante, A010_Principale)._AZZURRA_Device = New DISPOSITIVO_GQ8CardsReader(CInt(Mid(_cmbPortaAzzurra.Text, 4)), _VG_AZZURRAREADER_TIMESCAN, True)
                             ' variabili di comodo
                             Dim cConn As SqlConnection = Nothing
@@ -312,10 +314,21 @@ Partial Public Class A080_DispositiviStampa
                                 End If
 
                                 ' Recorded as the current port once the database step has
-                                ' finished.
-                                _portaAzzurra = _cmbPortaAzzurra.Text
+                                ' succeeded, and the previous reader is released; otherwise the
+                                ' reader just opened is released and the previous one restored.
+                                If errCode = 0 Then
+                                    _portaAzzurra = _cmbPortaAzzurra.Text
+                                    If Not IsNothing(lettorePrecedente) Then lettorePrecedente.Dispose()
+                                Else
+                                    CType(_chiamante, A010_Principale)._AZZURRA_Device.Dispose()
+                                    CType(_chiamante, A010_Principale)._AZZURRA_Device = lettorePrecedente
+                                End If
 
                             Catch ex As Exception
+                                If _portaAzzurra <> _cmbPortaAzzurra.Text Then
+                                    CType(_chiamante, A010_Principale)._AZZURRA_Device.Dispose()
+                                    CType(_chiamante, A010_Principale)._AZZURRA_Device = lettorePrecedente
+                                End If
                                 Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
                             Finally
                                 GestioneDB.KillConn(cConn)
