@@ -298,6 +298,7 @@ Public Class A082_ImpostazioniTouch
             End With
 
         Catch ex As Exception
+            GestioneDB.KillConn(_conn)
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
@@ -343,6 +344,7 @@ Public Class A082_ImpostazioniTouch
                 Clear(_cmbSorgente)
             End With
         Catch ex As Exception
+            GestioneDB.KillConn(_conn)
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
