@@ -207,7 +207,8 @@ Public Class A083_ImpronteBiometriche
                 lvItem.SubItems.Add(dr(7).ToString)  'MOVIMENTOCORRENTEGIORNALIERO
                 lvItem.SubItems.Add(dr(8).ToString)  'DATAULTIMOMOVIMENTO
                 lvItem.SubItems.Add(dr(9).ToString)  'ACCESSOUTENTE
-                lvItem.SubItems.Add(dr(10).ToString)  'ACCESSOPASSWORD
+                Dim pwdSubItem As ListViewItem.ListViewSubItem = lvItem.SubItems.Add("********")  'ACCESSOPASSWORD
+                pwdSubItem.Tag = dr(10).ToString
                 lvItem.SubItems.Add(dr(11).ToString)  'DATAULTIMOAGGIORNAMENTO
                 lvItem.SubItems.Add(dr(12).ToString)  'ELIMINATO
 
@@ -252,8 +253,8 @@ Public Class A083_ImpronteBiometriche
                 _txtMovimentoCorrenteGiornaliero.Text = _lstImpronte.SelectedItems(0).SubItems(7).Text
                 _txtDataUltimoMovimento.Text = _lstImpronte.SelectedItems(0).SubItems(8).Text
                 _txtAccessoUtente.Text = _lstImpronte.SelectedItems(0).SubItems(9).Text
-                _txtAccessoPassword.Text = _lstImpronte.SelectedItems(0).SubItems(10).Text
-                _txtConfermaPassword.Text = _lstImpronte.SelectedItems(0).SubItems(10).Text
+                _txtAccessoPassword.Text = CStr(_lstImpronte.SelectedItems(0).SubItems(10).Tag)
+                _txtConfermaPassword.Text = CStr(_lstImpronte.SelectedItems(0).SubItems(10).Tag)
 
             Else
                 'annullo le informazioni inserite
