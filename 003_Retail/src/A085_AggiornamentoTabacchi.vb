@@ -570,9 +570,9 @@ Public Class A085_AggiornamentoTabacchi
             Return _recordAggiornamentiPresenti
 
         Catch Exc As Exception
-            Call GestioneErrori.TraceErr(Exc, _VG_errRoot, "", "", _VG_errMode)
-            ' Any failure here is only traced and reads as "no pending records". The caller then
-            ' skips the price update and shows no message.
+            Call Msg.Err(GestioneErrori.TraceErr(Exc, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            ' Any failure here is shown and then reads as "no pending records". The caller then
+            ' skips the price update.
             Return False
         Finally
             Call GestioneDB.KillConn(cn)
@@ -592,8 +592,8 @@ Public Class A085_AggiornamentoTabacchi
 
             Return True
         Catch Exc As Exception
-            Call GestioneErrori.TraceErr(Exc, _VG_errRoot, "", "", _VG_errMode)
-            ' On failure the error is only traced. The caller then skips the success message and
+            Call Msg.Err(GestioneErrori.TraceErr(Exc, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            ' On failure the error is shown. The caller then skips the success message and
             ' just resets the cursor.
             Return False
         Finally
