@@ -1112,19 +1112,20 @@ Public Class A086_GestioneRemotaProdotti
                 CN.Open()
                 ' The connection is opened even when the text is empty. The Finally closes it in
                 ' every case.
-                If _txtProdotto.Text.Length > 0 And Not _txtProdotto.Text.Equals("") Then
+                If _txtProdotto.Text.Trim.Length > 0 Then
                     'Creazione Parametri
                     Dim PAR(2) As SqlClient.SqlParameter
                     PAR(0) = GestioneDB.GetPar__IN("@PREFIX", _txtProdotto.Text.Trim, SqlDbType.VarChar, 100)
                     PAR(1) = GestioneDB.GetPar__IN("@TIPOINPUT", 2, SqlDbType.TinyInt, 0)
                     PAR(2) = GestioneDB.GetPar_OUT("@MSG", String.Empty, SqlDbType.NVarChar, 100)
                     GestioneDB.FillDataTableBySPInTransazione(CN, Nothing, "SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", PAR, TABELLARICERCADESC)
-                    ' With no match, the list's visibility is left as it was, so it is not hidden
-                    ' here.
+                    ' With no match, the list is hidden, so it never shows an empty table.
                     If TABELLARICERCADESC.Rows.Count > 0 Then
                         _dgv_ListaXDescrizione.DataSource = TABELLARICERCADESC
                         _dgv_ListaXDescrizione.Visible = True
                         _dgv_ListaXDescrizione.ClearSelection()
+                    Else
+                        _dgv_ListaXDescrizione.Visible = False
                     End If
                 Else
                     If Not IsNothing(_dgv_ListaXDescrizione) Then

@@ -618,11 +618,13 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
                     If TABELLAUNITA.Rows.Count > 0 Then
                         ' The grid is hidden while the data source is swapped and then shown. When
-                        ' no rows come back, its visibility is left as it was.
+                        ' no rows come back, it is hidden.
                         datagrdModelli.Visible = False
                         datagrdModelli.DataSource = TABELLAUNITA
                         datagrdModelli.Visible = True
                         datagrdModelli.ClearSelection()
+                    Else
+                        datagrdModelli.Visible = False
                     End If
 
                 Else

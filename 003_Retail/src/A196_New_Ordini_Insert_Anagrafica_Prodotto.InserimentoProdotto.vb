@@ -534,6 +534,8 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                         gridRicerca.DataSource = TABELLARICERCA
                         gridRicerca.Visible = True
                         gridRicerca.ClearSelection()
+                    Else
+                        gridRicerca.Visible = False
                     End If
                 Else
                     If Not IsNothing(gridRicerca) Then

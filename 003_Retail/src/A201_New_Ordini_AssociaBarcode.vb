@@ -589,6 +589,8 @@ Public Class A201_New_Ordini_AssociaBarcode
                             End If
                         Next RigaBirra
 
+                    Else
+                        _dgv_ListaXCodiceFornitore.Visible = False
                     End If
                 Else
                     If Not IsNothing(_dgv_ListaXCodiceFornitore) Then _dgv_ListaXCodiceFornitore.Visible = False
@@ -658,6 +660,8 @@ Public Class A201_New_Ordini_AssociaBarcode
                             End If
                         Next RigaBirra
 
+                    Else
+                        _dgv_ListaXDescrizione.Visible = False
                     End If
 
                 Else

@@ -606,6 +606,8 @@ Public Class A202_New_Gestione_Barcodes
                         End If
                     Next
                     Exit Sub
+                Else
+                    _dgv_ListaXCodiceFornitore.Visible = False
                 End If
             Else
                 If Not IsNothing(_dgv_ListaXCodiceFornitore) Then
@@ -665,6 +667,8 @@ Public Class A202_New_Gestione_Barcodes
                     Next
 
                     Exit Sub
+                Else
+                    _dgv_ListaXDescrizione.Visible = False
                 End If
             Else
                 If Not IsNothing(_dgv_ListaXDescrizione) Then

@@ -52,6 +52,8 @@ Partial Public Class A207_ResoFornitore
 
                         End If
                     Next
+                Else
+                    _dgv_ListaXDescrizione.Visible = False
                 End If
 
             Else

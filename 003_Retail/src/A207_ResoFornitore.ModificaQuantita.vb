@@ -484,6 +484,8 @@ Partial Public Class A207_ResoFornitore
                             Me._dgv_ListaXCodiceFornitore.Rows(row.Index).Cells("PREZZO").Style.ForeColor = Drawing.Color.FromArgb(255, 128, 128)
                         End If
                     Next
+                Else
+                    Me._dgv_ListaXCodiceFornitore.Visible = False
                 End If
             Else
                 'pulisco eventuale risultato
