@@ -376,9 +376,9 @@ Partial Public Class A091_StampeStatistiche
             Parametri(2).Valore = AppParameters.Proprietario
 
             Parametri(3).NomeCampo = "depositoAzienda"
-            ' The header always reads "Tutte", whatever the company combo holds. The company
-            ' filter actually applied goes in @codAz.
-            Parametri(3).Valore = "Tutte"
+            ' The header reads "Tutte" when the company combo is empty, and the selected company
+            ' otherwise. The company filter actually applied goes in @codAz.
+            Parametri(3).Valore = If(_cmbAziende.Text = "", "Tutte", _cmbAziende.Text)
             Dim dsCartLoad_car_Header As New DataSet("SETDATI")
             codAziendaSelezionata = GetCodAziendaByDenominazione()
 
