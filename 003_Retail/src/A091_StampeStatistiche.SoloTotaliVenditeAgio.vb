@@ -487,6 +487,7 @@ Partial Public Class A091_StampeStatistiche
             ' ShowDialog blocks until the viewer closes, so the wait cursor is reset in Finally
             ' only after that.
             nuovoReport.ShowDialog(Me)
+            nuovoReport.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True, 0)
@@ -582,6 +583,7 @@ Partial Public Class A091_StampeStatistiche
             Dim Pathreport As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\STORICO_SPOSTAMENTI_MERCI_REPORT_CONTROLLO.rpt"
             newViewer.VisualizzaReport(Pathreport, listaParametri, dataset, String.Empty)
             newViewer.ShowDialog(Me)
+            newViewer.Dispose()
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True, 0)

@@ -50,9 +50,10 @@ Partial Public Class A091_StampeStatistiche
             ' on every machine that prints the report.
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Doc_Emessi.rpt"
             Visualizzatore.VisualizzaReport(path, listaParametri, DS_DA_PASSARE, "")
-            ' ShowDialog is modal, so this form waits until the viewer is closed. Nothing in this
-            ' method disposes the viewer.
+            ' ShowDialog is modal, so this form waits until the viewer is closed. The viewer is
+            ' then disposed.
             Visualizzatore.ShowDialog(Me)
+            Visualizzatore.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
 
@@ -186,6 +187,7 @@ Partial Public Class A091_StampeStatistiche
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_Acquisti.rpt"
             Visualizzatore.VisualizzaReport(path, listaParametri, DS_DA_PASSARE, "")
             Visualizzatore.ShowDialog(Me)
+            Visualizzatore.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
@@ -294,6 +296,7 @@ Partial Public Class A091_StampeStatistiche
 
             Visualizzatore.VisualizzaReport(path, listaParametri, DS_DA_PASSARE, "")
             Visualizzatore.ShowDialog(Me)
+            Visualizzatore.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
@@ -393,6 +396,7 @@ Partial Public Class A091_StampeStatistiche
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_QuadraturaCassa.rpt"
             Visualizzatore.VisualizzaReport(path, listaParametri, DS_DA_PASSARE, "")
             Visualizzatore.ShowDialog(Me)
+            Visualizzatore.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
@@ -503,6 +507,7 @@ Partial Public Class A091_StampeStatistiche
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_GIAC+VENDITE.rpt"
             Visualizzatore.VisualizzaReport(path, listaParametri, DS_DA_PASSARE, "")
             Visualizzatore.ShowDialog(Me)
+            Visualizzatore.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
@@ -594,6 +599,7 @@ Partial Public Class A091_StampeStatistiche
             Dim path As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Report_BP.rpt"
             Visualizzatore.VisualizzaReport(path, listaParametri, DS_DA_PASSARE, "")
             Visualizzatore.ShowDialog(Me)
+            Visualizzatore.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try

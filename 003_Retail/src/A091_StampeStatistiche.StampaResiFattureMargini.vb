@@ -105,6 +105,7 @@ Partial Public Class A091_StampeStatistiche
             rv.VisualizzaReport(mNomeReport, Parametri, dsCartLoad_car_Header, "")
 
             rv.ShowDialog(Me)
+            rv.Dispose()
         Catch ex As Exception
             ' Any failure in building dates, running the procedures or opening the viewer ends
             ' here as a message. No report is shown.
@@ -300,6 +301,7 @@ Partial Public Class A091_StampeStatistiche
             rv.VisualizzaReport(mNomeReport, Parametri, dsCartLoad_car_Header, "")
 
             rv.ShowDialog(Me)
+            rv.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         End Try
@@ -497,6 +499,7 @@ Partial Public Class A091_StampeStatistiche
             rv.VisualizzaReport(mNomeReport, Parametri, dsCartLoad_car_Header, "")
 
             rv.ShowDialog(Me)
+            rv.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         End Try

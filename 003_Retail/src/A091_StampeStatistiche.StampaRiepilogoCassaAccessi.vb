@@ -36,6 +36,7 @@ Partial Public Class A091_StampeStatistiche
 
             ' Modal, so this Sub stays here until the viewer is closed.
             REP.ShowDialog(Me)
+            REP.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -235,6 +236,7 @@ Partial Public Class A091_StampeStatistiche
             REP.VisualizzaReport(pathRPT, rptVal, dstReport, "")
 
             REP.ShowDialog(Me)
+            REP.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -320,6 +322,7 @@ Partial Public Class A091_StampeStatistiche
             REP.VisualizzaReport(pathRPT, rptVal, dstReport, "")
 
             REP.ShowDialog(Me)
+            REP.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -405,6 +408,7 @@ Partial Public Class A091_StampeStatistiche
             REP.VisualizzaReport(pathRPT, rptVal, dstReport, "")
 
             REP.ShowDialog(Me)
+            REP.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
