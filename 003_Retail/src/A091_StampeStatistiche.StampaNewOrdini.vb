@@ -85,12 +85,13 @@ Partial Public Class A091_StampeStatistiche
             _VC_ParRep(6).NomeCampo = "TotINsingoli"
             _VC_ParRep(6).Valore = totINsingoli
 
-            Dim N_Viewer As New NuovaReportViewer()
+            Using N_Viewer As New NuovaReportViewer()
 
-            N_Viewer.VisualizzaReport(nomeReport, _VC_ParRep, ds, "")
+                N_Viewer.VisualizzaReport(nomeReport, _VC_ParRep, ds, "")
 
-            ' Modal, so this routine returns only after the viewer is closed.
-            N_Viewer.ShowDialog(Me)
+                ' Modal, so this routine returns only after the viewer is closed.
+                N_Viewer.ShowDialog(Me)
+            End Using
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -98,8 +99,8 @@ Partial Public Class A091_StampeStatistiche
     End Sub
     ''' <summary>
     ''' Calls the pre-get procedure with the company, the date range and the workstation, and
-    ''' returns the company name through nomeAz. Errors are shown here and not rethrown, so the
-    ''' caller carries on with nomeAz as it was.
+    ''' returns the company name through nomeAz. Errors are traced here and rethrown, so the
+    ''' caller shows them and prints nothing.
     ''' </summary>
     Private Sub getBaseDatiForOrdiniInterni(ByVal DIni As Date, ByVal DFin As Date, ByRef nomeAz As String)
         Dim Conn As New SqlClient.SqlConnection
@@ -119,10 +120,11 @@ Partial Public Class A091_StampeStatistiche
                 PARS(4) = GetPar_OUT("@nomeAz", String.Empty, SqlDbType.NVarChar, 100)
                 EseguiSPInTransazione(Conn, Nothing, nomeSP, PARS, 0)
                 ' A NULL output arrives as DBNull, and CStr of DBNull throws InvalidCastException.
-                ' Here that is caught and shown like any other error.
+                ' Here that is traced and rethrown like any other error.
                 nomeAz = CStr(PARS(4).Value)
             Catch ex As Exception
-                Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+                GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+                Throw ex
             End Try
         Finally
             ' Conn is created before the outer Try, so this Finally always has a connection to
@@ -305,11 +307,12 @@ Partial Public Class A091_StampeStatistiche
             _VC_ParRep(7).NomeCampo = "TotINsingoli"
             _VC_ParRep(7).Valore = totINsingoli
 
-            Dim N_Viewer As New NuovaReportViewer()
+            Using N_Viewer As New NuovaReportViewer()
 
-            N_Viewer.VisualizzaReport(nomeReport, _VC_ParRep, ds, "")
+                N_Viewer.VisualizzaReport(nomeReport, _VC_ParRep, ds, "")
 
-            N_Viewer.ShowDialog(Me)
+                N_Viewer.ShowDialog(Me)
+            End Using
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -348,7 +351,8 @@ Partial Public Class A091_StampeStatistiche
                 EseguiSPInTransazione(Conn, Nothing, nomeSP, PARS, 0)
                 nomeAz = CStr(PARS(5).Value)
             Catch ex As Exception
-                Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+                GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+                Throw ex
             End Try
         Finally
             GestioneDB.KillConn(Conn)
