@@ -606,6 +606,7 @@ Partial Public Class A091_StampeStatistiche
             ._rb_mag_pos.Enabled = False
             ._rb_mag_NegNulle.Enabled = False
             ._rb_mag_tutte.Enabled = False
+            ._rb_mag_nulle.Enabled = False
             ._rb_mag_PosNeg.Enabled = False
             ._rb_mag_neg.Enabled = False
             ._rbTipoCliente.Enabled = False
