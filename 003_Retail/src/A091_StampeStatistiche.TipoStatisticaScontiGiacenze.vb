@@ -38,9 +38,9 @@ Partial Public Class A091_StampeStatistiche
             ._rbAliquoteIva.Enabled = False : ._txtAliquoteIva.Enabled = False : ._bnAliquoteIva.Enabled = False
             ._rdbNessunaSuddivisione.Enabled = False
             ._rb_giornaliero.Enabled = False
-            ' _rb_mag_nulle is not set here, so it keeps the enabled state left by the previous
-            ' report type.
-            ._rb_periodico.Enabled = False : ._rb_mag_pos.Enabled = False : ._rb_mag_NegNulle.Enabled = False : ._rb_mag_tutte.Enabled = False : ._rb_mag_PosNeg.Enabled = False
+            ' _rb_mag_nulle is disabled here too, so no stock-sign filter keeps the enabled state
+            ' left by the previous report type.
+            ._rb_periodico.Enabled = False : ._rb_mag_pos.Enabled = False : ._rb_mag_NegNulle.Enabled = False : ._rb_mag_tutte.Enabled = False : ._rb_mag_nulle.Enabled = False : ._rb_mag_PosNeg.Enabled = False
             ._rb_mag_neg.Enabled = False
             ._rbTipoCliente.Enabled = False : ._txtTipoCliente.Enabled = False : ._bnTipoCliente.Enabled = False
             ' These check boxes are cleared as well as disabled, so a tick set for another report
@@ -94,9 +94,9 @@ Partial Public Class A091_StampeStatistiche
             ._rbAliquoteIva.Enabled = False : ._txtAliquoteIva.Enabled = False : ._bnAliquoteIva.Enabled = False
             ._rdbNessunaSuddivisione.Enabled = False
             ._rb_giornaliero.Enabled = False
-            ' _rb_mag_nulle is not set here, so it keeps the enabled state left by the previous
-            ' report type.
-            ._rb_periodico.Enabled = False : ._rb_mag_pos.Enabled = False : ._rb_mag_NegNulle.Enabled = False : ._rb_mag_tutte.Enabled = False : ._rb_mag_PosNeg.Enabled = False
+            ' _rb_mag_nulle is disabled here too, so no stock-sign filter keeps the enabled state
+            ' left by the previous report type.
+            ._rb_periodico.Enabled = False : ._rb_mag_pos.Enabled = False : ._rb_mag_NegNulle.Enabled = False : ._rb_mag_tutte.Enabled = False : ._rb_mag_nulle.Enabled = False : ._rb_mag_PosNeg.Enabled = False
             ._rb_mag_neg.Enabled = False
             ._rbTipoCliente.Enabled = False : ._txtTipoCliente.Enabled = False : ._bnTipoCliente.Enabled = False
             ._chk_residui.Checked = False : ._chk_ricariche.Checked = False
@@ -176,8 +176,7 @@ Partial Public Class A091_StampeStatistiche
     End Sub
 
     ''' <summary>
-    ''' Sets the screen for the issued-invoices report. It matches the stock-discount layout, except
-    ''' that _rb_mag_nulle is also disabled explicitly.
+    ''' Sets the screen for the issued-invoices report. It matches the stock-discount layout.
     ''' </summary>
     Private Sub _rbFattureEmesse_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _rbFattureEmesse.CheckedChanged
         With Me
