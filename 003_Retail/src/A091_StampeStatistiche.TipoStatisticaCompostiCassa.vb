@@ -376,10 +376,10 @@ Partial Public Class A091_StampeStatistiche
         _txtFornitore.Enabled = False
         _bnFornitore.Enabled = False
 
-        ' Operator is enabled here without a permission test.
-        _rbOperatore.Enabled = True
-        _txtOperatore.Enabled = True
-        _bnOperatore.Enabled = True
+        ' Operator follows the user's STATISTICHE_FILTRO_OPERATORI permission.
+        _rbOperatore.Enabled = Operatore._permessi.STATISTICHE_FILTRO_OPERATORI
+        _txtOperatore.Enabled = Operatore._permessi.STATISTICHE_FILTRO_OPERATORI
+        _bnOperatore.Enabled = Operatore._permessi.STATISTICHE_FILTRO_OPERATORI
 
         _rbReparti.Enabled = False
         _txtReparti.Enabled = False
@@ -807,12 +807,12 @@ Partial Public Class A091_StampeStatistiche
         _txtFornitore.Enabled = False
         _bnFornitore.Enabled = False
 
-        ' Operator is enabled here without a permission test, and it is the only filter offered.
-        _rbOperatore.Enabled = True
-        _txtOperatore.Enabled = True
-        _bnOperatore.Enabled = True
-        ' The only enabled filter is also made the default selection.
-        _rbOperatore.Checked = True
+        ' Operator follows the user's STATISTICHE_FILTRO_OPERATORI permission, and it is the only filter offered.
+        _rbOperatore.Enabled = Operatore._permessi.STATISTICHE_FILTRO_OPERATORI
+        _txtOperatore.Enabled = Operatore._permessi.STATISTICHE_FILTRO_OPERATORI
+        _bnOperatore.Enabled = Operatore._permessi.STATISTICHE_FILTRO_OPERATORI
+        ' The only enabled filter is also made the default selection when permitted.
+        _rbOperatore.Checked = Operatore._permessi.STATISTICHE_FILTRO_OPERATORI
 
 
         _rbReparti.Enabled = False
