@@ -439,9 +439,9 @@ Partial Public Class A091_StampeStatistiche
                         'ORDINI INTERNI
                     Case 40, 41 'ORDINI Interni
                     ' As above, 40 and 41 do nothing here. In this branch code 42 is gated by the
-                    ' external-orders permission.
+                    ' internal-orders permission.
                     Case 42 'ORDINI INTERNI ALL'AZIENDA
-                        If Operatore._permessi.STATISTICHE_FILTRO_ORDINI_FRN_ESTERNO Then
+                        If Operatore._permessi.STATISTICHE_FILTRO_ORDINI_FRN_INTERNO Then
                             StampaNewOrdiniInterni(42)
                         End If
                         Exit Sub
@@ -476,12 +476,14 @@ Partial Public Class A091_StampeStatistiche
                             If _rbTipoCliente.Checked Then
                                 frmViewer.istipoCliente = True
                             End If
-                            ' This branch has no passaggi option, so with only _chk_passaggi
-                            ' checked the filter falls to TUTTI.
+                            ' The first checked option wins, in the order residui, ricariche,
+                            ' passaggi. With none checked the filter falls to TUTTI.
                             If _chk_residui.Checked Then
                                 frmViewer.filtroCliente = ReportViewer.FiltroClienteFid.RESIDUI
                             ElseIf _chk_ricariche.Checked = True Then
                                 frmViewer.filtroCliente = ReportViewer.FiltroClienteFid.RICARICHE
+                            ElseIf _chk_passaggi.Checked = True Then
+                                frmViewer.filtroCliente = ReportViewer.FiltroClienteFid.PASSAGGI
                             Else
                                 frmViewer.filtroCliente = ReportViewer.FiltroClienteFid.TUTTI
                             End If
