@@ -680,6 +680,7 @@ Public Class A092_StampeStatistiche
             ' ShowDialog blocks until the preview is closed, which holds back the buffer drop in
             ' the caller.
             nwViewReport.ShowDialog(Me)
+            nwViewReport.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -891,6 +892,7 @@ Public Class A092_StampeStatistiche
             nwViewReport.VisualizzaReport(pathrpt, paramrpt, ds, "")
 
             nwViewReport.ShowDialog(Me)
+            nwViewReport.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -1299,6 +1301,8 @@ Public Class A092_StampeStatistiche
                         End If
                     Next
 
+                Else
+                    _dgv_ListaXCodiceFornitore.Visible = False
                 End If
             Else ' txt.length>0
                 If Not (IsNothing(_dgv_ListaXCodiceFornitore)) Then
@@ -1356,6 +1360,8 @@ Public Class A092_StampeStatistiche
                         End If
                     Next
 
+                Else
+                    _dgv_ListaXDescrizione.Visible = False
                 End If
             Else ' txt.length>0
                 If Not (IsNothing(_dgv_ListaXDescrizione)) Then
