@@ -232,6 +232,7 @@ Partial Public Class A130_Documentistica
             viewer.VisualizzaReport(NomeReport, arrayParameters, datase, _PathPdf)
             '++++++++++++++++++++++++++++++++++++
             If visualizzaPdf Then viewer.ShowDialog(Me)
+            viewer.Dispose()
             '=============================fine request 302======================================================
 
 
@@ -451,6 +452,7 @@ Partial Public Class A130_Documentistica
 
             '++++++++++++++++++++++++++++++++++++
             If visualizzaPdf Then viewer.ShowDialog(Me)
+            viewer.Dispose()
             '=========================================fine crea pdf=================================================
 
             Return True

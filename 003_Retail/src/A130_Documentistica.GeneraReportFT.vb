@@ -328,6 +328,7 @@ Partial Public Class A130_Documentistica
             If _documentType <> _Enumerazioni.ValueDocumentType.FatturaImmediata Then
                 _nuovoReportViewer.ShowDialog(Me)
             End If
+            _nuovoReportViewer.Dispose()
             Return True
         Catch ex As Exception
 

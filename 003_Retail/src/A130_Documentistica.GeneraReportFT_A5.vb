@@ -364,6 +364,7 @@ Partial Public Class A130_Documentistica
                 ' ShowDialog is modal, so the method returns only after the viewer is closed.
                 r.ShowDialog(Me)
             End If
+            r.Dispose()
 
             Return True
 

@@ -253,18 +253,19 @@ Partial Public Class A130_Documentistica
             ds.Tables.Add(_DatiRiepilogoDoc)
 
             Dim percorsoTemplate As String = String.Empty
-            percorsoTemplate = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI_A4_doppie.rpt"
+            percorsoTemplate = AppParameters.Path & "\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI_A4_doppie.rpt"
 
-            Dim reportViewer = New NuovaReportViewer
-            ' _PathPdf is handed over here, so any file at that path exists only from this step
-            ' on.
-            reportViewer.VisualizzaReport(percorsoTemplate, ReportParameters, ds, _PathPdf)
+            Using reportViewer As New NuovaReportViewer
+                ' _PathPdf is handed over here, so any file at that path exists only from this step
+                ' on.
+                reportViewer.VisualizzaReport(percorsoTemplate, ReportParameters, ds, _PathPdf)
 
-            If visualizzaPdf Then
-                ' This is modal and blocks until the viewer is closed. With visualizzaPdf False
-                ' the function returns without showing any window.
-                reportViewer.ShowDialog(Me)
-            End If
+                If visualizzaPdf Then
+                    ' This is modal and blocks until the viewer is closed. With visualizzaPdf False
+                    ' the function returns without showing any window.
+                    reportViewer.ShowDialog(Me)
+                End If
+            End Using
 
             Return True
 

@@ -157,6 +157,7 @@ Partial Public Class A130_Documentistica
             ' The PDF is produced by the call above; with visualizzaPdf False it is written
             ' without showing the viewer.
             If visualizzaPdf = True Then myPReviewer.ShowDialog(Me)
+            myPReviewer.Dispose()
 
             Return True
         Catch ex As Exception
