@@ -51,7 +51,7 @@ Partial Public Class A130_Documentistica
         ' when this call fails before building its own path.
         _PathPdf = String.Empty
         Dim isOk As New Boolean
-        Dim viewer As NuovaReportViewer
+        Dim viewer As NuovaReportViewer = Nothing
         Dim ArrayOfParamReport() As _Strutture.ParametroReport
         Dim nomeReportPassHeader As String
         Dim ds As DataSet
@@ -274,7 +274,7 @@ Partial Public Class A130_Documentistica
 
             viewer = New NuovaReportViewer
 
-            viewer.VisualizzaReport("C:\Progetti_Retail\MASTER\Reports\Templates\DOC_INTERNI_Templates\" & "DOC_INTERNO" + ".rpt", ArrayOfParamReport, ds, _PathPdf)
+            viewer.VisualizzaReport(AppParameters.Path & "\Reports\Templates\DOC_INTERNI_Templates\" & "DOC_INTERNO" + ".rpt", ArrayOfParamReport, ds, _PathPdf)
 
             ' The viewer is modal, so the method returns only after the user closes it.
             If visualizzaPdf Then viewer.ShowDialog(Me)
@@ -291,6 +291,9 @@ Partial Public Class A130_Documentistica
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", , _VG_errMode), True)
 
             Return False
+
+        Finally
+            If viewer IsNot Nothing Then viewer.Dispose()
 
         End Try
 
