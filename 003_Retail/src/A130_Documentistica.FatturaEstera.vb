@@ -295,9 +295,11 @@ Partial Public Class A130_Documentistica
             Dim frm As New A041_Clienti(Me, Nothing, 0, 0)
             Dim frm2 As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
             frm.Cliente = frm2.getfullclientebycode(_clienteCorrente.codice)
+            frm2.Dispose()
             frm2 = Nothing
 
             frm.ShowDialog(Me)
+            frm.Dispose()
 
             Dim err As Short = 0
             'ricarico il cliente
@@ -305,7 +307,7 @@ Partial Public Class A130_Documentistica
 
             ShowAnaCliente(err)
             Dim errSet As Short = err
-            If errSet <> err Then
+            If errSet <> 0 Then
                 Msg.Err(_DG("88880505"))
                 Exit Sub
             End If

@@ -46,7 +46,7 @@ Partial Public Class A130_Documentistica
                 ' already set.
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
 
             End If
@@ -74,7 +74,7 @@ Partial Public Class A130_Documentistica
 
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
 
             End If
@@ -97,7 +97,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -142,7 +142,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -163,7 +163,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -186,7 +186,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -208,7 +208,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -230,7 +230,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -252,7 +252,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -274,7 +274,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()
@@ -297,7 +297,7 @@ Partial Public Class A130_Documentistica
                 Me.ShowAnaDocument()
                 If Not _codCliente.Equals("") Then
                     Me.ShowAnaCliente(err)
-                    If err <> err Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
+                    If err <> 0 Then Msg.Err(Localizzazione._DG("88880505"), True, 0) : Exit Sub
                 End If
             End If
             visualizzaDatiAordineAcquisto()

@@ -404,7 +404,7 @@ Partial Public Class A130_Documentistica
                 If (Not _codCliente.Equals("")) Then
                     ShowAnaCliente(err)
                     Select Case err
-                        Case Is <> err
+                        Case Is <> 0
                             Msg.Err(_DG("88880505"), True, 0)
                             Return
                     End Select
@@ -454,7 +454,7 @@ Partial Public Class A130_Documentistica
                 If (Not _codCliente.Equals("")) Then
                     ShowAnaCliente(err)
                     Select Case err
-                        Case Is <> err
+                        Case Is <> 0
                             Msg.Err(_DG("88880505"), True, 0)
                             Return
                     End Select
