@@ -138,6 +138,20 @@ namespace CSharp.Tests
 		}
 
 		[Fact]
+		public void Start_AfterAStartWithoutReader_StartsOnceTheReaderIsThere()
+		{
+			StandInReader.Attached = false;
+			ZenderixCardManager m = new ZenderixCardManager(ZenderixCardManager.SmartCardType.Chip, false, null, null, Virgin);
+			Assert.ThrowsAny<ZenderixCardManager.ZenderixCardManagerException>(() => m.Start());
+			Assert.False(m.CardManagerWorking);
+
+			StandInReader.Attached = true;
+			StandInReader.InsertBlankCard(StandInCardKind.SLE4442);
+			Events events = Start(m);
+			Assert.True(events.Next<ZenderixCardManager.SmartCardInsertedEventArgs>().IsVirginCard);
+		}
+
+		[Fact]
 		public void WriteByLayout_ReadsBackAsPlantCardOfThatType()
 		{
 			StandInReader.InsertBlankCard(StandInCardKind.SLE4442);
