@@ -176,6 +176,32 @@ namespace CSharp.Tests
 		}
 
 		[Fact]
+		public void WriteByLayout_TowelConfigCard_ReadsBackAsThatTypeWithItsContent()
+		{
+			StandInReader.InsertBlankCard(StandInCardKind.SLE4442);
+			ZenderixCardAdvancedManager m = Advanced(ZenderixCardManager.SmartCardType.SLE4442, false);
+			Events events = Start(m);
+			events.Next<ZenderixCardAdvancedManager.SmartCardAdvancedInsertedEventArgs>();
+
+			m.ChangePscFromPscVirginToPlant();
+			SmartCardDescriptor layout = SmartCardDescriptor.GetCardDescriptor(CardTypes.ForTowelConfig);
+			Dictionary<string, string> infos = layout.CreateInfoContainer();
+			infos[SmartCardDescriptor.PlantCodeFieldName] = "0001234";
+			infos[SmartCardDescriptor.PlantFinalFieldName] = "0007";
+			infos[SmartCardDescriptor.CardNumberFieldName] = "00000043";
+			infos[SmartCardDescriptor.ExpirationDateFieldName] = SmartCardDescriptor.SmartCardFieldDescriptor.NeverExpiresDateValue();
+			infos[SmartCardDescriptor.BlobLenFieldName] = "05";
+			infos[SmartCardDescriptor.BlobContentFieldName] = "TOWEL";
+			m.WriteWholeContentOfCard(layout, infos, false);
+
+			Reinsert(events);
+			ZenderixCardAdvancedManager.SmartCardAdvancedInsertedEventArgs e = events.Next<ZenderixCardAdvancedManager.SmartCardAdvancedInsertedEventArgs>();
+			Assert.Equal(ValidationTypes.PlantCard, e.Validation);
+			Assert.Equal(CardTypes.ForTowelConfig, e.Descriptor.CardType);
+			Assert.Equal("TOWEL", e.Descriptor.GetFieldDescriptor(SmartCardDescriptor.BlobContentFieldName).ExtractTextFieldValue(e.CardContent));
+		}
+
+		[Fact]
 		public void Wipe_LeavesAVirginCard()
 		{
 			StandInCard card = new StandInCard(StandInCardKind.SLE4442) { Code = (byte[])Plant.Clone() };
