@@ -294,5 +294,22 @@ namespace CSharp.Tests
 			Assert.Equal(ValidationTypes.PlantCard, e.Validation);
 			Assert.Equal(12.50m, e.Descriptor.GetFieldDescriptor(SmartCardDescriptor.AvailableAmountFieldName1).ExtractDecimalFieldValue(e.CardContent));
 		}
+
+		[Fact]
+		public void Mad_AccessCodeOfThreeBytes_BecomesTheKeyTheCardIsReadWith()
+		{
+			StandInReader.InsertBlankCard(StandInCardKind.Mifare1K);
+			ZenderixCardAdvancedManager m = Advanced(ZenderixCardManager.SmartCardType.RFID, true);
+			Events events = Start(m);
+			ZenderixCardAdvancedManager.SmartCardAdvancedInsertedEventArgs e = events.Next<ZenderixCardAdvancedManager.SmartCardAdvancedInsertedEventArgs>();
+			SmartCardDescriptor layout = SmartCardDescriptor.GetCardDescriptor(CardTypes.ForUser);
+			m.WriteWholeContentOfCard(layout, UserCard(layout), e.IsMadCard);
+
+			m.ChangePscFromPscVirgin(Callania);
+			bool validated;
+			m.MadManager.ReadCard(out validated);
+			Assert.True(validated);
+			Assert.True(m.MadManager.CheckPsc(Callania));
+		}
 	}
 }
