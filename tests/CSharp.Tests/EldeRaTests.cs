@@ -245,6 +245,24 @@ namespace CSharp.Tests
 		}
 
 		[Fact]
+		public void ServiceCardOfAUserNoLongerThere_ReadsBackWithTheUserCodeAndNoUser()
+		{
+			BrowseModeData();
+			Data("SELECT.USERS", @"{ ""results"": [ { ""columns"": [""UserID:int"", ""UserCode:nvarchar(20)"", ""UserPassword:nvarchar(100)"", ""SystemUser:bit""],
+				""rows"": [ [5, ""U005"", """", false] ] } ] }");
+			MoneyCardManager m = Start(PlantCode);
+			InsertBlankCard();
+			Assert.Equal(ValidationTypes.BlankCardInserted, Next<SmartCardAdvancedInsertedEventArgs>().Validation);
+			Assert.Equal(42, m.CreateServiceCard(PlantFinal, Expiry, 5));
+
+			File.Delete(Path.Combine(_folder, "SELECT.USERS.json"));
+			SmartCardAdvancedInsertedEventArgs e = Restart(m);
+			Assert.Equal(CardType.Service, e.CardType);
+			Assert.Equal("U005", e.UserCode);
+			Assert.Equal(0, e.UserID);
+		}
+
+		[Fact]
 		public void UpdateVipCard_WritesTheNewBalance_AsPagacartaDoes()
 		{
 			BrowseModeData();
