@@ -517,4 +517,24 @@ Public Class BillTests
         Assert.Contains("printRecItem|1|PIZZA|2,000|7,50|1|1", Stampato("printRecTotal"))
     End Sub
 
+    ''' <summary>
+    ''' Job 7, merging table T1 (bill 5001, occupied) into T2 (bill 5002) when moving the rows
+    ''' fails on the database: the merge stops, so T1's bill and occupation are not removed.
+    ''' </summary>
+    <Fact>
+    Public Sub UnioneTavoli_SpostamentoRigheFallito_ContoSorgenteTenuto()
+        ScriviRisposte("SP_MAP_TOUCH_P_GET_TAVOLO_BY_CONTO@NUMEROCONTO=5001", "{""output"":{""@NUMEROTAVOLO"":""T1"",""@GRUPPOTOUCH"":1}}",
+                       "SP_MAP_TOUCH_P_GET_TAVOLO_BY_CONTO@NUMEROCONTO=5002", "{""output"":{""@NUMEROTAVOLO"":""T2"",""@GRUPPOTOUCH"":1}}",
+                       "SP_MAP_TOUCH_P_SELECT_PROPRIETA_PULSANTI", Tabella("NOME|A:int|B:int|C:int|PRENOTATO:int|OCCUPATO:int", """T1"",0,0,0,0,2", """T2"",0,0,0,0,2"),
+                       "SP_MAP_STATO_TAVOLI_CHECK_TAVOLO_LIBERO", "{""output"":{""@OK"":false}}",
+                       "SP_UPDATE_IDCONTO_RIGA_ALL", "{""error"":""timeout""}")
+        Programma(Function(principale, n)
+                      Chiama(principale.A012_Scontrino1, "UnisciTavolo_REMOTA", 5001L, 5002L)
+                      Return False
+                  End Function)
+        Assert.Single(Chiamate("SP_UPDATE_IDCONTO_RIGA_ALL"))
+        Assert.Empty(Chiamate("SP_MAP_STATO_TAVOLI_ELIMINA_OCCUPAZIONE"))
+        Assert.Empty(Chiamate("SP_LEGGI_CONTO").Where(Function(c) c.Contains("""value"":5001}")))
+    End Sub
+
 End Class
