@@ -537,4 +537,21 @@ Public Class BillTests
         Assert.Empty(Chiamate("SP_LEGGI_CONTO").Where(Function(c) c.Contains("""value"":5001}")))
     End Sub
 
+    ''' <summary>
+    ''' A ShopRelax payment event (type 19) for bill 5001 whose product cannot be dispensed (no
+    ''' motor holds it): the request is answered with the dispensing's failure code, not 1, and the
+    ''' bill is not closed.
+    ''' </summary>
+    <Fact>
+    Public Sub ShopRelax_ErogazioneFallita_ContoNonChiuso()
+        ScriviRisposte("SP_EVENTI_SQL_SELECT", Tabella("ID:bigint|DATA|TIPO:int|VALORE:bigint|PRODOTTO|COMANDO|RICHIESTA|MATRICOLA|POSTAZIONE",
+                                                       "1,""x"",19,5001,""SHOPRELAX|SATISPAY"",""CASH"",""77"",""M1"",""P1"""))
+        Programma(Function(principale, n)
+                      Chiama(principale.A012_Scontrino1, "VerificaEventiSQL")
+                      Return False
+                  End Function)
+        Assert.Contains("RESPONSE = -10", Chiamate("UPDATE.SHOPRELAX_REQUESTS").Single())
+        Assert.Empty(Chiamate("SP_EVENTI_SQL_INSERT").Where(Function(c) c.Contains("""value"":5001")))
+    End Sub
+
 End Class
