@@ -170,6 +170,32 @@ Public Class SweepregTests
     End Sub
 
     ''' <summary>
+    ''' Job 11, price lists (A022): on a machine whose decimal separator is a dot, a variation typed
+    ''' with a comma, 2,5, reaches SP_LISTINI_MODIFICA_PREZZI as 2.5.
+    ''' </summary>
+    <Fact>
+    Public Sub Listini_VariazioneConLaVirgola_ConSeparatorePunto()
+        AvviaServer("SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
+                    "SP_LISTINI_SELECT_BYCODE", Tabella("CODICE|DENOMINAZIONE", """L2"",""INGROSSO"""))
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("en-US")
+                Using a022 As New A022_Listini(Nothing, Nothing, 0, 0)
+                    a022.Show()
+                    a022._rdbListino2.Checked = True
+                    a022._rdbIncrementaPrezzo.Checked = True
+                    a022._rdbValorePercentuale.Checked = True
+                    a022._rdbART_005CENT.Checked = True
+                    a022._txtVariazione.Text = "2,5"
+                    a022._btnAggiorna.PerformClick()
+                    a022._btnChiudi.PerformClick()
+                End Using
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal("2.5", Valore(Chiamate("SP_LISTINI_MODIFICA_PREZZI").Single(), "@valoreVariazione"))
+    End Sub
+
+    ''' <summary>
     ''' Job 11, operators (A023): a password confirmed wrongly is refused and both boxes emptied;
     ''' typed again, the operator is saved with the next progressive number, the town and the type
     ''' picked from their lists, and the counter is moved on.
