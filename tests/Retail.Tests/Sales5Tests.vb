@@ -370,6 +370,30 @@ Public Class Sales5Tests
     End Sub
 
     ''' <summary>
+    ''' Job 8, A015: when the database refuses the new touch button, the error is shown and the
+    ''' button window stays open with the operator's text, so the save can be tried again.
+    ''' </summary>
+    <Fact>
+    Public Sub Touch_PulsanteRifiutato_FinestraRestaAperta()
+        Dim aperto As Boolean, testo As String = Nothing
+        AvviaServer("SP_TOUCH_P_INSERT_PULSANTE", "{""error"":""posizione occupata""}")
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a015 As New A015_Touch_GestionePulsante(Nothing, Nothing, 0, 0, 3, False, New PanelTouch.PULSANTE With {.posX = 2, .posY = 1, .forma = 0, .codice = "A002", .testo = "CAFFE", .pathImmagine = ""},
+                                                              True, True, True, True, True, True, True, True, True, New PanelTouch2.PULSANTE)
+                    a015.Show()
+                    a015._bnInserisce.PerformClick()
+                    aperto = a015.Visible AndAlso Not a015.IsDisposed
+                    testo = a015._txtTesto.Text
+                End Using
+            End Sub)
+        Assert.Single(Chiamate("SP_TOUCH_P_INSERT_PULSANTE"))
+        Assert.Single(messaggi)
+        Assert.True(aperto)
+        Assert.Equal("CAFFE", testo)
+    End Sub
+
+    ''' <summary>
     ''' Job 25, V021: the main window's take-away key (X08) opens A184; booking with no name is
     ''' refused. The name typed on the keyboard (V014), tomorrow, and the time chosen on the time
     ''' selector its time label opens: 2 then 7 is no hour and leaves 7; 2 then 1 gives 21, the
