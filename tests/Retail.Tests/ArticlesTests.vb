@@ -113,7 +113,7 @@ Public Class ArticlesTests
         Dim confezione As String = Chiamate("SP_INSERT_CONFEZIONITEMPORANEE").Single()
         Assert.Equal("6.0", Valore(confezione, "@qta"))
         Assert.Equal("""CONF. COLTRANE - BLUE TRAIN - JAZZ DA 6""", Valore(confezione, "@denominazione"))
-        Assert.Equal("108.0", Valore(confezione, "@prezzovendita"))
+        Assert.Equal("113.4", Valore(confezione, "@prezzovendita"))
         Assert.Equal("""8009876543227""", Valore(confezione, "@codebarcode"))
         Assert.Equal("5.0", Valore(confezione, "@aliqmaggiorazioneven"))
         Dim articolo As String = Chiamate("SP_INSERT_ARTICOLI").Single()
