@@ -93,6 +93,45 @@ Public Class SweepregTests
     End Sub
 
     ''' <summary>
+    ''' Job 9, articles (A030): when the articles' counter cannot be advanced, the new article is
+    ''' not committed, so its code cannot be handed out again.
+    ''' </summary>
+    <Fact>
+    Public Sub Articoli_ContatoreNonAggiornatoNessunSalvataggio()
+        Operatore._permessi.ARTICOLI_INSERISCI = True
+        Operatore._permessi.ARTICOLI_PREZZOVENDITA = True
+        Operatore._permessi.ARTICOLI_PREZZOACQUISTO = True
+        Operatore._permessi.ARTICOLI_UNITAMISURE = True
+        AvviaServer("SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
+                    "SP_SELECT_CODICE_FROM_MARCA", "{""output"":{""@value"":""M01""}}",
+                    "SP_SELECT_CODICE_FROM_CATEGORIA", "{""output"":{""@value"":""C01""}}",
+                    "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
+                    "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
+                    "SP_CALCOLA_COD_ART_FORNITORE_BELNEZA", "{""output"":{""@codArticoloForn"":""ART-0043""}}",
+                    "SP_SELECT_PROGID_ARTICOLI", "{""output"":{""@progid"":43}}",
+                    "SP_INSERT_ARTICOLI", "{""rowsAffected"":1,""output"":{""@code"":""1A0000000043""}}",
+                    "SP_INSERT_CONTATOREARTICOLI", "{""error"":""contatore non aggiornato""}")
+        Esegui(
+            Sub()
+                Using a030 As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+                    a030.Show()
+                    a030._txtDenominazione.Text = "ACQUA FRIZZANTE 1L"
+                    a030._txtMarca.Text = "FONTI"
+                    a030._txtCategoria.Text = "BEVANDE"
+                    a030._txtFornitore.Text = "ROSSI SRL"
+                    a030._txtCodiceABarre.Text = "8009876543210"
+                    a030._txtPrezzoAcquisto.Text = "0,20"
+                    a030._txtAgio.Text = "0"
+                    a030._txtPrezzoVendita.Text = "0,50"
+                    a030._bnInserisci.Focus()
+                    a030._bnInserisci.PerformClick()
+                End Using
+            End Sub)
+        Assert.NotEmpty(Chiamate("SP_INSERT_CONTATOREARTICOLI"))
+        Assert.Empty(Chiamate("commit"))
+    End Sub
+
+    ''' <summary>
     ''' Job 13, banks (A060): the bank is picked in the search by its ABI, a CAB of five digits
     ''' that is not in the archive opens a new agency, which is saved under ABI+CAB; a CAB of four
     ''' digits leaves the save disabled.
