@@ -68,6 +68,31 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>
+    ''' A062, a loaded currency saved again: the update that reports its one row is taken as done,
+    ''' with no error, and the form goes back to inserting.
+    ''' </summary>
+    <Fact>
+    Public Sub Valute_AggiornamentoDiUnaRiga_Riuscito()
+        ' the save button's caption names the update mode through the dictionary, loaded as the start loads it
+        Libreria_Impostazioni._VG_linguaRoot = Path.Combine(Radice("003_Retail/install/LINGUA/ITA.xml"), "003_Retail", "install", "LINGUA", "ITA.xml")
+        Localizzazione.CaricoDizionarioLocalizzazione()
+        AvviaServer("SP_UPDATE_DIVISE", "{""rowsAffected"":1}")
+        Dim testo As String = ""
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using valute As New A062_Valute(Nothing, Nothing, 0, 0)
+                    valute.Show()
+                    valute.Valuta = New _Strutture.Valute With {.codice = "USD", .divisa = "DOLLARO USA", .cambio = "1,08", .divisariferimento = "EURO", .image = ""}
+                    valute._bnInserisce.PerformClick()
+                    testo = valute._bnInserisce.Text
+                End Using
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal(Localizzazione._DG("00700515"), testo)
+        Assert.Equal("""DOLLARO USA""", Valore(Chiamate("SP_UPDATE_DIVISE").Single(), "@divisa"))
+    End Sub
+
+    ''' <summary>
     ''' A187, a received order's lines: typing a new fulfilled quantity into a
     ''' QTAEVASA cell saves it for the row's IDRIGA and marks the row UPDATED; a save the database
     ''' refuses (@esito false) puts the old quantity back and leaves the row unmarked. The
