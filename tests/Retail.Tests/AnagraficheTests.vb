@@ -357,6 +357,36 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
+    ''' Job 11, reserved promotions (A049) with an age filter: a customer with no age recorded does
+    ''' not match it and the customers after it still get the promotion.
+    ''' </summary>
+    <Fact>
+    Public Sub PromozioniRiservate_ClienteSenzaEta_NonFermaGliAltri()
+        Dim messaggi As String() = Percorso(Of A048_Promozioni)(A010_Principale.StatiPanDin.ANAGRAFICHE, "A11",
+            Sub(a048) a048._btnPromozioniRiservate.PerformClick(),
+            {"SELECT.columns", ColonnePromozioni,
+             "PROMOZIONI_SELECT_PROMOZIONI_CLIENTI", "{""results"":[{""columns"":[""IDCLIENTE"",""DENOMINAZIONE"",""SESSO"",""ETA:int"",""PROFESSIONE"",""CAP"",""TIPOLOGIA""]," &
+                 """rows"":[[""C0001"",""ROSSI"",""M"",null,"""",""20121"",""PRIVATI""],[""C0002"",""BIANCHI"",""F"",30,"""",""00100"",""PRIVATI""]]}]}",
+             "PROMOZIONI_SELECT_FULL", "{""results"":[{""columns"":[""ID"",""DENOMINAZIONE"",""STATO"",""VALIDITA"",""SCONTO""],""rows"":[[""PRO     7"",""SCONTO CAFFE"",""SI"",""SEMPRE"",""10 %""]]}]}"},
+            altre:=Sub(f)
+                       If TypeOf f Is A049_PromozioniRiservate Then
+                           Dim a049 As A049_PromozioniRiservate = CType(f, A049_PromozioniRiservate)
+                           Evento(a049._lblPROMOZIONE, "OnClick", EventArgs.Empty)
+                           a049._rdbETA_MaggioreUgualeA.Checked = True ' at least 18
+                           a049._btnApplica.PerformClick()
+                           a049._btnChiudi.PerformClick()
+                       ElseIf TypeOf f Is X010_RicercaGeneralizzata Then
+                           Dim ricerca As X010_RicercaGeneralizzata = CType(f, X010_RicercaGeneralizzata)
+                           ricerca._txtRicerca.Text = "SCONTO"
+                           Evento(ricerca._pcbCheck, "OnClick", EventArgs.Empty)
+                       End If
+                   End Sub,
+            impostazioni:={"//PROMOZIONI_State", "True"})
+        Assert.Equal({"Applicare la promozione secondo i criteri selezionati?"}, messaggi)
+        Assert.Equal({"INSERT INTO PROMOZIONI_CLIENTI VALUES ('PRO     7','C0002');"}, Chiamate("INSERT.PROMOZIONI_CLIENTI").Select(AddressOf Testo))
+    End Sub
+
+    ''' <summary>
     ''' Job 12, meal-voucher issuers (A043, C05): an issuer with no name is refused; named, with the
     ''' town picked from the list, the payment and a denomination from the catalogue, it is saved with
     ''' the next progressive number, its denomination linked to the code it got, the counter moved on.
