@@ -57,6 +57,30 @@ Public Class ImpostazioniTests
     End Sub
 
     ''' <summary>
+    ''' Job 19, print devices (A080, G01): a click on a category of the order split moves it to the
+    ''' next group; a category whose group is already past the number of categories goes back to 1.
+    ''' </summary>
+    <Fact>
+    Public Sub DispositiviStampa_GruppoComandaOltreIlNumeroTornaA1()
+        ScriviRisposte("SP_REGISTRATORI_GRUPPICOMANDE_SELECT", Tabella("CODCATEGORIA|DENOMINAZIONE|GRUPPO:int", """C01"",""BEVANDE"",1", """C02"",""PIZZE"",5"),
+                       "SP_GET_PHOTOEURO3_BY_POSTAZIONE", "{""output"":{""@porta"":0}}", "SP_SELECT_DENOMINAZIONE_PORTA_FROM_ID", "{""output"":{""@denominazione"":""""}}")
+        Dim righe As Integer = 0
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A080_DispositiviStampa)(A010_Principale.StatiPanDin.SETTAGGI, "G01", {
+            Sub(a080) a080._tbcGenerale.SelectedTab = a080._tbpSuddivisioneComande,
+            Sub(a080)
+                righe = a080._lsvSuddivisioneComande.Items.Count
+                a080._lsvSuddivisioneComande.Items(1).Selected = True
+                a080.Close()
+            End Sub})
+
+        Assert.Empty(messaggi)
+        Assert.Equal(2, righe)
+        Dim gruppo As String = Chiamate("SP_REGISTRATORI_GRUPPICOMANDE_SET").Single()
+        Assert.Contains("""value"":""C02", gruppo)
+        Assert.Equal("1", Valore(gruppo, "@gruppoComande"))
+    End Sub
+
+    ''' <summary>
     ''' Job 19, card printing (A084, G05): a print without the range of customers is refused; the
     ''' two customers chosen through the search (Z010) and two cards a customer go to the report
     ''' window, whose procedure gets the range, the number and the card type.
