@@ -164,6 +164,34 @@ Public Class ImpostazioniTests
     End Sub
 
     ''' <summary>
+    ''' Job 19, remote product update (A086, G06): a new text that finds no product hides the list
+    ''' of the search before, so the Down arrow then has no row to go to and shows no error.
+    ''' </summary>
+    <Fact>
+    Public Sub GestioneRemotaProdotti_NessunProdottoTrovato_ListaNascosta()
+        ScriviRisposte("SELECT.AGGTAB2016_IDGRUPPI_LINK", Tabella("ID_GRUPPO:int|DESCRIZIONE_CATEGORIA_RIFERIMENTO", "1,""SIGARETTE"""),
+                       "SP_AGGTAB2016_MANAGE_CFG_SELECT", Tabella("DESCRIZIONE_CATEGORIA_RIFERIMENTO|DENOMINAZIONE|ID_GRUPPO:int"),
+                       "SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", Tabella("DESCRIZIONE|CODICEFORNITORE|CODICE", """MARLBORO ROSSE"",""T001"",""P0001"""))
+        Dim primaVisibile As Boolean = False, poiVisibile As Boolean = True
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A086_GestioneRemotaProdotti)(A010_Principale.StatiPanDin.SETTAGGI, "G06", {
+            Sub(a086)
+                a086._txtProdotto.Text = "MARL"
+                Evento(a086._txtProdotto, "OnKeyUp", New KeyEventArgs(Keys.L))
+                primaVisibile = a086._dgv_ListaXDescrizione.Visible
+                ScriviRisposte("SP_NEW_MULTIFORNITORI_SELECT_PRODOTTI_BY_PREFISSO", Tabella("DESCRIZIONE|CODICEFORNITORE|CODICE"))
+                a086._txtProdotto.Text = "MARX"
+                Evento(a086._txtProdotto, "OnKeyUp", New KeyEventArgs(Keys.X))
+                Evento(a086._txtProdotto, "OnKeyUp", New KeyEventArgs(Keys.Down))
+                poiVisibile = a086._dgv_ListaXDescrizione.Visible
+                a086.Close()
+            End Sub})
+
+        Assert.True(primaVisibile)
+        Assert.False(poiVisibile)
+        Assert.Empty(messaggi)
+    End Sub
+
+    ''' <summary>
     ''' Job 3, the inactivity logout: with LOGOUT_AUTOMATICO (seconds of no input on the display,
     ''' read by the main window's timer) the operator idle longer is logged out, the logout traced
     ''' for the workstation, and the login asked again; the operator who logs in is connected anew.
