@@ -272,4 +272,29 @@ Public Class PrintsTests
         Assert.Equal({"LABEL01", "Etichetta 100x50,A4"}, liste)
         Assert.Equal("LABEL01 / Etichetta 100x50", scelte)
     End Sub
+
+    ''' <summary>
+    ''' Job 18, fidelity sales (A091) for one company with only "passaggi" ticked: the report
+    ''' window loads the passaggi template.
+    ''' </summary>
+    <Fact>
+    Public Sub StatisticaFidelity_SoloPassaggi_AlReportDeiPassaggi()
+        Avvia({}, "SP_SELECT_DENOMINAZIONE_AZIENDE", Tabella("DENOMINAZIONE", """BAR CENTRALE"""),
+              "SP_GET_CODAZIENDA_BY_DENOMINAZIONE", "{""output"":{""@codazienda"":""001""}}")
+        Operatore._permessi.STATISTICHE_FILTRO_FIDELITY = True
+        Dim rapporto As Object = Nothing
+        Esegui(Sub()
+                   Dim a091 As New A091_StampeStatistiche(Nothing, Nothing, 0, 0)
+                   a091.Show()
+                   a091._rbFidelity.Checked = True
+                   a091._chk_passaggi.Checked = True
+                   a091._bnEsegui.PerformClick()
+                   Dim viewer As ReportViewer = Application.OpenForms.OfType(Of ReportViewer)().Single()
+                   rapporto = viewer.crptViewer.ReportSource
+                   viewer.Close()
+                   a091.Close()
+               End Sub)
+        Assert.Contains("PassaggiFidelityCliente", CStr(rapporto.FileName))
+    End Sub
+
 End Class
