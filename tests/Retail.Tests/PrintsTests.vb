@@ -297,4 +297,28 @@ Public Class PrintsTests
         Assert.Contains("PassaggiFidelityCliente", CStr(rapporto.FileName))
     End Sub
 
+    ''' <summary>
+    ''' Job 18, margins (A091) for the company in the box: the report's header names that company.
+    ''' </summary>
+    <Fact>
+    Public Sub Margini_LAziendaSceltaNellIntestazione()
+        Avvia({}, "SP_SELECT_DENOMINAZIONE_AZIENDE", Tabella("DENOMINAZIONE", """BAR CENTRALE"""),
+              "SP_GET_CODAZIENDA_BY_DENOMINAZIONE", "{""output"":{""@codazienda"":""001""}}")
+        Operatore._permessi.STATISTICHE_FILTRO_MARGINI = True
+        Dim parametri As New Dictionary(Of String, Object)
+        Esegui(Sub()
+                   Dim a091 As New A091_StampeStatistiche(Nothing, Nothing, 0, 0)
+                   a091.Show()
+                   a091._rb_margini.Checked = True
+                   Assert.Equal("BAR CENTRALE", a091._cmbAziende.Text)
+                   a091._bnEsegui.PerformClick()
+                   Dim viewer As NuovaReportViewer = Application.OpenForms.OfType(Of NuovaReportViewer)().Single()
+                   For Each p In CObj(viewer.Controls(0)).ReportSource.ParameterValues
+                       parametri(CStr(p.Key)) = p.Value
+                   Next
+                   viewer.Close()
+                   a091.Close()
+               End Sub)
+        Assert.Equal("BAR CENTRALE", parametri("depositoAzienda"))
+    End Sub
 End Class
