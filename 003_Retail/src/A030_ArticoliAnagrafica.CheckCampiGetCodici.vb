@@ -43,7 +43,7 @@ Partial Public Class A030_ArticoliAnagrafica
             ' object is never Nothing, even after an error, so errCode is the only failure signal.
             errCode = -1
         Finally
-            If pConn IsNot Nothing Then pConn.Dispose()
+            GestioneDB.KillConn(pConn)
         End Try
         Return oScartaConfezioni
     End Function

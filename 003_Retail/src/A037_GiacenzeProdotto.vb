@@ -58,7 +58,6 @@ Public Class A037_GiacenzeProdotto
     Private _l5 As Decimal = 0
     Private _lDefault As String = String.Empty
     Private _lDefaultClikkato As Boolean = False
-    Private _coloreListino As Color = Color.Empty
     'Permette di controllare se sono scaturiete o meno delle chiamate da parte degli eventi della list view
     Private _gestisciEventiListViewSelectionChange As Boolean = False
     'Permette di gestire gli eventi del caricamento delel giacenze al momento dell'impostazione di un nuovo codice prodotto senza triggerare più volte il caricamento della stessa
@@ -205,11 +204,11 @@ Public Class A037_GiacenzeProdotto
                     _lblListino3.Text = stdFRM(_l3)
                     _lblListino4.Text = stdFRM(_l4)
                     _lblListino5.Text = stdFRM(_l5)
-                    _lblListino1.BackColor = _coloreListino
-                    _lblListino2.BackColor = _coloreListino
-                    _lblListino3.BackColor = _coloreListino
-                    _lblListino4.BackColor = _coloreListino
-                    _lblListino5.BackColor = _coloreListino
+                    _lblListino1.BackColor = Color.White
+                    _lblListino2.BackColor = Color.White
+                    _lblListino3.BackColor = Color.White
+                    _lblListino4.BackColor = Color.White
+                    _lblListino5.BackColor = Color.White
                     Select Case _lDefault.ToUpper()
                         Case "L1"
                             _lblListino1.BackColor = Color.Yellow
@@ -1630,7 +1629,6 @@ Public Class A037_GiacenzeProdotto
             ' Inizializzazione normale
             ' --------------------------------------------------------------------------------
             InitializeComponent()
-            _coloreListino = _lblListino1.BackColor
 
             ' --------------------------------------------------------------------------------
             ' Memorizza il riferimento alla classe chiamante (Se esiste!)

@@ -519,9 +519,7 @@ Partial Public Class A091_StampeStatistiche
             ' The start and end are built from the picker dates plus the hour and minute text
             ' boxes, and an empty box counts as 0. If the hour or minute is out of range, the
             ' constructor throws, the Catch reports it and the search dialog is never shown.
-            Dim DataInizioStringa As String = DateAndTime.Day(Me._dtpDalladata.Value).ToString & "/" & Month(Me._dtpDalladata.Value) & "/" & Year(Me._dtpDalladata.Value) & " " & _txtBoxOraIn.Text & ":" & _txtBoxMinIn.Text & ":00"
             Dim dataInizio As DateTime = New DateTime(Year(Me._dtpDalladata.Value), Month(Me._dtpDalladata.Value), DateAndTime.Day(Me._dtpDalladata.Value), CInt(Val(_txtBoxOraIn.Text)), CInt(Val(_txtBoxMinIn.Text)), 0)
-            Dim DataFineStringa As String = DateAndTime.Day(Me._dtpAlladata.Value).ToString & "/" & Month(Me._dtpAlladata.Value) & "/" & Year(Me._dtpAlladata.Value) & " " & _txtBoxOraFi.Text & ":" & _txtBoxMinFi.Text & ":00"
             Dim dataFine As DateTime = New DateTime(Year(Me._dtpAlladata.Value), Month(Me._dtpAlladata.Value), DateAndTime.Day(Me._dtpAlladata.Value), CInt(Val(_txtBoxOraFi.Text)), CInt(Val(_txtBoxMinFi.Text)), 0)
 
             RicercaGenerica.DataInizio = dataInizio
