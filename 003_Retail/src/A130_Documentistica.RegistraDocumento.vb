@@ -377,11 +377,11 @@ Partial Public Class A130_Documentistica
                    _documentType = _Enumerazioni.ValueDocumentType.RicevutaDoppia OrElse _
                    _documentType = _Enumerazioni.ValueDocumentType.U88_PAT OrElse _
                    _documentType = _Enumerazioni.ValueDocumentType.VenditaCarteValori Then
-                    ' A payment failure is shown but not thrown, so the commit below still runs
-                    ' even when the payment insert failed.
+                    ' A payment failure is thrown, so the commit below runs only when the
+                    ' payment insert succeeded.
                     gestionePagamentiDocumenti(cmd, trans, errCode)
                     If errCode <> 0 Then
-                        Msg.Err("Errore nella gestione del pagamento", True, 0)
+                        Throw New Exception("Errore nella gestione del pagamento")
                     End If
                 End If
 
