@@ -112,7 +112,7 @@ Partial Public Class A130_Documentistica
             If Not cliente.denominazione.Trim = String.Empty Then
                 _ParRPT(17).Valore = cliente.denominazione.Trim
             Else
-                _ParRPT(17).Valore = cliente.cognome.Trim & " - " & cliente.cognome.Trim
+                _ParRPT(17).Valore = cliente.cognome.Trim & " - " & cliente.nome.Trim
             End If
 
             _ParRPT(18).NomeCampo = "TotaleMerceScontata"
@@ -152,7 +152,7 @@ Partial Public Class A130_Documentistica
 
             Dim myPReviewer As New NuovaReportViewer
 
-            myPReviewer.VisualizzaReport("C:\Progetti_Retail\MASTER\Reports\Templates\ATTESTATI_EMESSI Templates" & "\StampaAttestatoVenditaImmediatoDettagliato.rpt", _ParRPT, mySet, Me._PathPdf)
+            myPReviewer.VisualizzaReport(AppParameters.Path & "\Reports\Templates\ATTESTATI_EMESSI Templates" & "\StampaAttestatoVenditaImmediatoDettagliato.rpt", _ParRPT, mySet, Me._PathPdf)
 
             ' The PDF is produced by the call above; with visualizzaPdf False it is written
             ' without showing the viewer.
