@@ -227,7 +227,7 @@ Partial Public Class A130_Documentistica
             datase.Tables.Add(_DatiRiepilogoDoc)      'table  Teste 
 
             Dim viewer As New NuovaReportViewer()
-            Dim NomeReport As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt" 'Request 288 16/12/2015
+            Dim NomeReport As String = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt" 'Request 288 16/12/2015
 
             viewer.VisualizzaReport(NomeReport, arrayParameters, datase, _PathPdf)
             '++++++++++++++++++++++++++++++++++++
@@ -442,7 +442,7 @@ Partial Public Class A130_Documentistica
 
             Dim NomeReport As String = String.Empty
 
-            NomeReport = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI.rpt" 'Request 288 16/12/2015
+            NomeReport = AppParameters.Path & "\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI.rpt" 'Request 288 16/12/2015
 
 
 
