@@ -484,7 +484,7 @@ Partial Public Class A131_FatturazioneDifferita
     Private Sub _bnRegistraALL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRegistraALL.Click
         Try
             For Each row As DataGridViewRow In Me._dgv_Clienti.Rows
-                If CType(Me._dgv_Clienti.Item("FATTAUTOMATICA", row.Index).Value, Boolean) Then _generaInSequenza += 1
+                If _generaInSequenza < Byte.MaxValue AndAlso CType(Me._dgv_Clienti.Item("FATTAUTOMATICA", row.Index).Value, Boolean) Then _generaInSequenza += 1
             Next
 
             ' Generazione documenti senza Confermare visualizzazione e Registrazione
@@ -622,6 +622,7 @@ Partial Public Class A131_FatturazioneDifferita
         ' value triggers the billing-cost clean-up below.
         GeneraDocumento = 0
         Cursor.Current = Cursors.WaitCursor
+        Dim generatoTotaleSpeseFatturazione As Boolean = False
         Try
 
             ' aggiornamento dati esercente
@@ -662,7 +663,7 @@ Partial Public Class A131_FatturazioneDifferita
 
             ' Must run before the document is generated so the billing-cost delivery note is
             ' included. If generation then fails, that note is deleted again below.
-            Dim generatoTotaleSpeseFatturazione As Boolean = Me.aggiungiSpeseFatturazione()
+            generatoTotaleSpeseFatturazione = Me.aggiungiSpeseFatturazione()
 
             If Me._rbFatture.Checked Then
                 'Genera salvataggio registrazione Fatture
@@ -684,6 +685,9 @@ Partial Public Class A131_FatturazioneDifferita
             ' An exception inside generation returns -100, which stops an unattended run.
             GeneraDocumento = -100
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            If generatoTotaleSpeseFatturazione AndAlso eDocumento.eliminaDocumento(Me._codDocumentoCostoFatturazione, 1, False, String.Empty, _Cliente.codice, True) <> 1 Then
+                Msg.Err("Errore, D.d.t. di Spese Fatturazione non eliminato, eliminarlo manualmente!", True, 0)
+            End If
         Finally
             _Esercente._FE_sezionale = _Esercente._TMP_sezionale
             ' Cleared so a later failure cannot delete a billing-cost note from an earlier run.
