@@ -170,13 +170,13 @@ Partial Public Class A130_Documentistica
             Dim oResult As SqlParameter = AddParameter(pCmd, "@code", ParameterDirection.Output, "", SqlDbType.NChar, 16)
 
             ' Only a positive row count advances the counter and takes the returned code. With
-            ' zero rows a message is shown, errCode is left as it was and _codDocumento keeps its
-            ' previous value.
+            ' zero rows a message is shown and errCode is set to -1, so the caller does not commit.
             If pCmd.ExecuteNonQuery > 0 Then
                 IncrementaContatoreDocumenti(pCmd)
                 _codDocumento = oResult.Value
             Else
                 Msg.Err(_DG("88880503"))
+                errCode = -1
             End If
             '*********************************************************************
 
@@ -227,6 +227,7 @@ Partial Public Class A130_Documentistica
                 _codDocumento = oResult.Value
             Else
                 Msg.Err(_DG("88880503"))
+                errCode = -1
             End If
 
         Catch ex As Exception

@@ -82,6 +82,9 @@ Partial Public Class A131_FatturazioneDifferita
             ' The report and any electronic-invoice files are produced before confirmation and
             ' before any database write, so every path that does not record the invoice must
             ' delete them.
+            ' Cleared so the deletes below only touch a file saved by this run. File.Exists
+            ' returns False for an empty path.
+            _reportPathSave = ""
             StampaReport(result)
             Select Case result
                 Case -1 ' Errore Fatturazione Elettronica.
@@ -135,7 +138,7 @@ Partial Public Class A131_FatturazioneDifferita
 
                         'Inserisce in FattureEmesse
                         InsertFattura(cmd, Trans, result)
-                        ' InsertFattura sets result only on an exception, so this check also stops
+                        ' InsertFattura sets result only on failure, so this check also stops
                         ' the invoice if StampaReport left a value other than 0.
                         If result <> 0 Then
                             Throw New Exception(Localizzazione._DG("88880505"))
@@ -143,6 +146,13 @@ Partial Public Class A131_FatturazioneDifferita
 
                         'Inserisce in DDTEmessi cod Fattura
                         InsertDdtInFattura(cmd, Trans, result)
+                        If result <> 0 Then
+                            Throw New Exception(Localizzazione._DG("88880505"))
+                        End If
+
+                        'Inserisce in PagamentiEsercente. x scadenzario
+                        ' Registered before the electronic-invoice log, which commits on its own.
+                        gestionePagamentiDocumenti(cmd, Trans, result)
                         If result <> 0 Then
                             Throw New Exception(Localizzazione._DG("88880505"))
                         End If
@@ -175,15 +185,6 @@ Partial Public Class A131_FatturazioneDifferita
                             End Select
                         End If
 
-                        'Inserisce in PagamentiEsercente. x scadenzario
-                        gestionePagamentiDocumenti(cmd, Trans, result)
-                        If result <> 0 Then
-                            result = -100
-                            ' The rollback is done here, so the Catch block below does not run for
-                            ' this failure.
-                            Trans.Rollback()
-                            Exit Sub
-                        End If
 
                         Trans.Commit()
 
@@ -196,6 +197,19 @@ Partial Public Class A131_FatturazioneDifferita
                         If IsNothing(Trans) = False Then
                             Trans.Rollback() : Trans = Nothing
                         End If
+                        If IO.File.Exists(_reportPathSave) Then
+                            IO.File.Delete(_reportPathSave)
+                        End If
+                        If IsNothing(_ADE_percorsiFile) = False Then
+                            If File.Exists(_ADE_percorsiFile.Item("Pdf")) Then
+                                File.Delete(_ADE_percorsiFile.Item("Pdf"))
+                            End If
+                            If cBoolEsito = 1 AndAlso File.Exists(_ADE_percorsiFile.Item("Xml")) Then
+                                File.Delete(_ADE_percorsiFile.Item("Xml"))
+                            End If
+                            _ADE_percorsiFile = Nothing
+                        End If
+                        Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
                     Finally
                         GestioneDB.KillConn(_conn)
                     End Try
@@ -218,7 +232,7 @@ Partial Public Class A131_FatturazioneDifferita
             If IsNothing(_conn) Then _conn = New SqlConnection
             _conn.ConnectionString = GestioneDB.CNS
             _conn.Open()
-            Trans = _conn.BeginTransaction(IsolationLevel.ReadUncommitted)
+            Trans = _conn.BeginTransaction(IsolationLevel.ReadCommitted)
             cmd = _conn.CreateCommand
             cmd.CommandTimeout = 0
 
@@ -290,12 +304,18 @@ Partial Public Class A131_FatturazioneDifferita
             If result <> 0 Then
                 result = -100
                 Trans.Rollback()
+                If IO.File.Exists(_reportPathSave) Then
+                    IO.File.Delete(_reportPathSave)
+                End If
                 Exit Sub
             End If
             gestionePagamentiDocumenti(cmd, Trans, result)
             If result <> 0 Then
                 result = -100
                 Trans.Rollback()
+                If IO.File.Exists(_reportPathSave) Then
+                    IO.File.Delete(_reportPathSave)
+                End If
                 Exit Sub
             End If
             Trans.Commit()
@@ -439,6 +459,7 @@ Partial Public Class A131_FatturazioneDifferita
                     _codDocumento = prmCode.Value
                 Else
                     Msg.Err(Localizzazione._DG("88880503"))
+                    errCode = -1
                 End If
             End With
         Catch ex As Exception
