@@ -54,6 +54,7 @@ Partial Public Class A131_FatturazioneDifferita
 
                 Else
                     Msg.Err(_DG("88880503"), True)
+                    errCode = -1
                 End If
 
             End With
