@@ -663,6 +663,7 @@ Partial Public Class A131_FatturazioneDifferita
                 _txtCUP.Visible = isForFE()
                 _lblCUP.Visible = isForFE()
 
+                _cmbAliquota.Enabled = isEsteraSocieta()
             End If
 
         Catch ex As Exception
