@@ -86,6 +86,7 @@ proseguiConElaborazione:
             _dgv_Clienti.Item("DOCESCLUSI", _numRigaDgvClienti).Value = CStr(IIf(docEsclusoPresente, "SI", "NO"))
 
         Catch ex As Exception
+            _bnRegistra.Enabled = False
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         Finally
             AddHandler _dgv_DDT.CellEndEdit, AddressOf _dgv_DDT_CellEndEdit
@@ -236,7 +237,7 @@ proseguiConElaborazione:
 
         ' An upper bound of 5 gives six parameters, indexes 0 to 5.
         Dim parametri(5) As _Strutture.ParametroReport
-        Dim myReportViewer As NuovaReportViewer
+        Dim myReportViewer As NuovaReportViewer = Nothing
         Dim rptPath As String
         Dim datiReport As DataSet
 
@@ -278,6 +279,10 @@ proseguiConElaborazione:
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+        Finally
+            If myReportViewer IsNot Nothing Then
+                myReportViewer.Dispose()
+            End If
         End Try
     End Sub
 
@@ -393,7 +398,7 @@ proseguiConElaborazione:
             End If
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
         Finally
             GestioneDB.KillConn(cn)
         End Try
