@@ -272,7 +272,7 @@ proseguiConElaborazione:
 
             myReportViewer = New NuovaReportViewer()
 
-            rptPath = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ATTESTATI_EMESSI Templates\AttestatoVenditaDettagliatoSingolo.rpt"
+            rptPath = AppParameters.Path & "\Reports\Templates\ATTESTATI_EMESSI Templates\AttestatoVenditaDettagliatoSingolo.rpt"
 
             myReportViewer.VisualizzaReport(rptPath, parametri, datiReport, "")
             myReportViewer.ShowDialog(Me)

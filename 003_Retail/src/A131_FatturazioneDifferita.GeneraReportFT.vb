@@ -8,6 +8,7 @@ Partial Public Class A131_FatturazioneDifferita
     ''' returns False.
     ''' </summary>
     Private Function GeneraReportFT(ByVal esercenteCorrente As Esercente, ByVal cliente As _Strutture.Cliente, ByVal DettaglioLinee As DataTable, Optional ByVal ForFE As Boolean = True) As Boolean
+        Dim reportPathPrecedente As String = Me._reportPathSave
         Try
             If Not ForFE Then
                 ' Only non-null cells are reformatted; DBNull cells reach the report unchanged.
@@ -16,7 +17,7 @@ Partial Public Class A131_FatturazioneDifferita
                     If Not IsDBNull(dataRowDettaglio.Item("PREZZOUNITARIO")) Then dataRowDettaglio.Item("PREZZOUNITARIO") = GestioneStringhe.SPCV(DecimalValidator(CStr(dataRowDettaglio.Item("PREZZOUNITARIO").trim), "."c, -8, 21, "#.00"))
                     If Not IsDBNull(dataRowDettaglio.Item("PREZZOTOTALE")) Then dataRowDettaglio.Item("PREZZOTOTALE") = GestioneStringhe.SPCV(DecimalValidator(CStr(dataRowDettaglio.Item("PREZZOTOTALE").trim), "."c, -8, 21, "#.00"))
                     If Not IsDBNull(dataRowDettaglio.Item("VALSCMAG")) Then dataRowDettaglio.Item("VALSCMAG") = GestioneStringhe.SPCV(DecimalValidator(CStr(dataRowDettaglio.Item("VALSCMAG").trim), "."c, 2, 15, ""))
-                    If Not IsDBNull(dataRowDettaglio.Item("VALSCMAG")) Then
+                    If Not IsDBNull(dataRowDettaglio.Item("ALIQIVA")) Then
                         ' A rate that does not match the RateType pattern aborts the whole report.
                         ' The "%" added below stays in the row, so the same rows cannot pass
                         ' through this loop again.
@@ -269,7 +270,7 @@ Partial Public Class A131_FatturazioneDifferita
             _dataSet.Tables.Add(_DatiRiepilogoDoc)
 
             Dim _pathReport As String = String.Empty
-            _pathReport = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
+            _pathReport = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
 
             If Not ForFE Then
                 ' The prefix has the pattern BCK_dd_MM_yyyy_HHmmss_, with the hour in 24-hour
@@ -302,9 +303,9 @@ Partial Public Class A131_FatturazioneDifferita
 
         Catch ex As Exception
 
-            ' Deletes whatever file sits at _reportPathSave before the error is traced and
-            ' rethrown to the caller.
-            If IO.File.Exists(_reportPathSave) Then
+            ' Deletes the file at _reportPathSave, when this call set that path, before the
+            ' error is traced and rethrown to the caller.
+            If Me._reportPathSave <> reportPathPrecedente AndAlso IO.File.Exists(_reportPathSave) Then
                 IO.File.Delete(_reportPathSave)
             End If
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
