@@ -168,15 +168,16 @@ Partial Public Class A131_FatturazioneDifferita
             ' before every report.
             dsReport.Tables.Add(DettaglioLinee)
             dsReport.Tables.Add(_DatiRiepilogoDoc)
-            Dim rptViewer As New NuovaReportViewer
+            Using rptViewer As New NuovaReportViewer
 
-            report = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt"
-            rptViewer.VisualizzaReport(report, paramRep, dsReport, "")
-            ' With visualizzaPdf False the report is still handed to the viewer but not shown, and
-            ' True is still returned.
-            If visualizzaPdf Then
-                rptViewer.ShowDialog(Me)
-            End If
+                report = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt"
+                rptViewer.VisualizzaReport(report, paramRep, dsReport, "")
+                ' With visualizzaPdf False the report is still handed to the viewer but not shown, and
+                ' True is still returned.
+                If visualizzaPdf Then
+                    rptViewer.ShowDialog(Me)
+                End If
+            End Using
             Return True
 
         Catch ex As Exception
@@ -483,12 +484,17 @@ Partial Public Class A131_FatturazioneDifferita
     Private Sub OpenAnaCliente()
 
         Try
-            Dim fCliente As New A041_Clienti(Me, Nothing, 0, 0)
-            Dim cRic As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
+            Using fCliente As New A041_Clienti(Me, Nothing, 0, 0)
+                Dim cRic As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
 
-            fCliente.Cliente = cRic.getfullclientebycode(_Cliente.codice)
-            cRic = Nothing
-            fCliente.ShowDialog(Me)
+                Try
+                    fCliente.Cliente = cRic.getfullclientebycode(_Cliente.codice)
+                Finally
+                    cRic.Dispose()
+                End Try
+                cRic = Nothing
+                fCliente.ShowDialog(Me)
+            End Using
             ' The customer is reloaded after the dialog closes so edits made there are shown. This
             ' must come before riempiDatiCliente and isForFE, which both read _Cliente.
             _Cliente = getfullclientebycode(_Cliente.codice)

@@ -298,6 +298,7 @@ Partial Public Class A131_FatturazioneDifferita
             ' The viewer dialog opens only when _generaInSequenza is 0 or 1. Otherwise the report
             ' is produced without being shown.
             If _generaInSequenza <= 1 Then reportviewier.ShowDialog(Me)
+            reportviewier.Dispose()
 
             Return True
 
