@@ -313,13 +313,14 @@ Public Class A132_FatturazioneBuoniPasto
             Dim table As New DataTable
             If _gridBuoni.DataSource.GetType.ToString.Equals("System.Data.DataTable") Then
                 table = CType(_gridBuoni.DataSource, DataTable)
-                If Not (rowIndex > -1 And rowIndex < table.Rows.Count) Then Exit Sub
-                '
-                _codScontrino = table.Rows(rowIndex)("CODSCONTRINO").ToString
-                _taglio = Double.Parse(table.Rows(rowIndex)("TAGLIO").ToString)
-                _qtaIniziale = Double.Parse(table.Rows(rowIndex)("QTAINIZIALE").ToString)
-                _qtaDaFatturare = Double.Parse(table.Rows(rowIndex)("QTADAFATTURARE").ToString)
-                _qtaEsclusa = Double.Parse(table.Rows(rowIndex)("QTAESCLUSI").ToString)
+                If Not (rowIndex > -1 And rowIndex < table.DefaultView.Count) Then Exit Sub
+                ' The grid shows the table's default view, which follows the column sort.
+                Dim row As DataRow = table.DefaultView(rowIndex).Row
+                _codScontrino = row("CODSCONTRINO").ToString
+                _taglio = Double.Parse(row("TAGLIO").ToString)
+                _qtaIniziale = Double.Parse(row("QTAINIZIALE").ToString)
+                _qtaDaFatturare = Double.Parse(row("QTADAFATTURARE").ToString)
+                _qtaEsclusa = Double.Parse(row("QTAESCLUSI").ToString)
                 ' _rowSelected is set only while the A133 dialog is open and is reset to -1
                 ' afterwards, so CallSetRowOnGrid does nothing outside that window.
                 _rowSelected = rowIndex
@@ -341,8 +342,11 @@ Public Class A132_FatturazioneBuoniPasto
         Try
             Dim errCode As Short = 0
             If Not _rowSelected > -1 Then Exit Sub
-            _ds.Tables("SCONTRINI_BUONIPASTO").Rows(_rowSelected)("QTAESCLUSI") = qtaEsclusi
-            _ds.Tables("SCONTRINI_BUONIPASTO").Rows(_rowSelected)("QTADAFATTURARE") = qtaDaFatturare
+            ' _rowSelected is the grid's row, so the row is taken from the default view, which
+            ' follows the column sort.
+            Dim riga As DataRow = _ds.Tables("SCONTRINI_BUONIPASTO").DefaultView(_rowSelected).Row
+            riga("QTAESCLUSI") = qtaEsclusi
+            riga("QTADAFATTURARE") = qtaDaFatturare
             _gridBuoni.SuspendLayout()
             _gridBuoni.Refresh()
             _gridBuoni.ResumeLayout()
@@ -395,14 +399,14 @@ Public Class A132_FatturazioneBuoniPasto
             cmd = conn.CreateCommand
             '
             FindTotalsForReports(cmd, trans, errCode)
-            ' The shown total is the taxable amount plus VAT, e.g. ImpDieci 100 and IvaDieci 10
-            ' give 110.
-            _txtTotaleFattura.Text = (Decimal.Parse(_structTotali.ImpDieci) + Decimal.Parse(_structTotali.IvaDieci)).ToString
             If errCode <> 0 Then
                 trans.Rollback()
-                msg.err(Localizzazione._DG("88880575"), True)
+                _txtTotaleFattura.Text = ""
                 Exit Sub
             Else
+                ' The shown total is the taxable amount plus VAT, e.g. ImpDieci 100 and IvaDieci 10
+                ' give 110.
+                _txtTotaleFattura.Text = (Decimal.Parse(_structTotali.ImpDieci) + Decimal.Parse(_structTotali.IvaDieci)).ToString
                 trans.Commit()
             End If
         Catch ex As Exception
@@ -697,6 +701,7 @@ Public Class A132_FatturazioneBuoniPasto
                     _codFattura = CStr(par.Value)
                 Else
                     msg.Err(Localizzazione._DG("88880503"), True)
+                    errCode = -1
                 End If
             End With
         Catch ex As Exception
@@ -894,19 +899,27 @@ Public Class A132_FatturazioneBuoniPasto
                         WriteTextValue(_txtCodFiscale, value.codfisc)
                         WriteTextValue(_txtVia, value.via)
                         WriteTextValue(_txtComune, value.nomecomune)
-                        ' Values equal to the string "0" are not written, so that box keeps
-                        ' whatever text it already had.
+                        ' Values equal to the string "0" are not written, so that box is left
+                        ' empty.
                         If Not value.Sconto.Equals("0") Then
                             WriteTextValue(_txtSconto, value.Sconto)
+                        Else
+                            _txtSconto.Text = ""
                         End If
                         If Not value.Maggiorazione.Equals("0") Then
                             WriteTextValue(_txtMaggiorazione, value.Maggiorazione)
+                        Else
+                            _txtMaggiorazione.Text = ""
                         End If
                         If Not value.AliqSconto.Equals("0") Then
                             WriteTextValue(_txtAliqSconto, value.AliqSconto)
+                        Else
+                            _txtAliqSconto.Text = ""
                         End If
                         If Not value.AliqMaggiorazione.Equals("0") Then
                             WriteTextValue(_txtAliqMaggiorazione, value.AliqMaggiorazione)
+                        Else
+                            _txtAliqMaggiorazione.Text = ""
                         End If
                         _bnAnnulla.Text = Localizzazione._DG("00280512") 'ANNULLA  rinominato
                         ' Unbinding the grid keeps vouchers listed for the previous issuer off
