@@ -441,11 +441,12 @@ Partial Public Class A135_Documentistica
             '-------------------------------------------------------------------
             ' visualizzazione della stampa in anteprima
             '-------------------------------------------------------------------
-            Dim Report As New NuovaReportViewer()
-            Report.VisualizzaReport(pathFileReport, myField, myDataSet, "")
-            ' With visualizzaPdf False the report is loaded but not shown, and the method still
-            ' returns True.
-            If visualizzaPdf Then Report.ShowDialog(Me)
+            Using Report As New NuovaReportViewer()
+                Report.VisualizzaReport(pathFileReport, myField, myDataSet, "")
+                ' With visualizzaPdf False the report is loaded but not shown, and the method still
+                ' returns True.
+                If visualizzaPdf Then Report.ShowDialog(Me)
+            End Using
 
             '-------------------------------------------------------------------
             ' Ritorno del risultato alla funzione chiamante
