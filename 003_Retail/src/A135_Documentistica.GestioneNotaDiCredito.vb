@@ -279,6 +279,7 @@ Partial Public Class A135_Documentistica
 
             ' With visualizzaPdf False the report is still built but not shown.
             If visualizzaPdf Then rv.ShowDialog(Me)
+            rv.Dispose()
 
             Return True
 
