@@ -129,7 +129,7 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
             If Not (cliente.denominazione.Trim() = String.Empty) Then
                 particular(0).Valore = cliente.denominazione.Trim()
             Else
-                particular(0).Valore = cliente.cognome.Trim() + " - " + cliente.cognome.Trim()
+                particular(0).Valore = cliente.cognome.Trim() + " - " + cliente.nome.Trim()
             End If
 
             particular(1).NomeCampo = "Cessionario_Via"
@@ -332,15 +332,16 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
                 ' spaces turned into underscores.
                 PathPdf = AppParameters.Path + "\Reports\Effettivi\FATTURE_EMESSE\" + Cartella + _clienteCorrente.denominazione.Trim().Replace(Space(1), "_") + "_" + NumeroDocu + "__" & Format(_DatiGeneraliDoc.Data.Day, "00") & Format(_DatiGeneraliDoc.Data.Month, "00") & _DatiGeneraliDoc.Data.Year.ToString() + ".pdf"
             End If
-            ' The template path is absolute and does not follow AppParameters.Path.
-            PathReport = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
+            ' The template path follows AppParameters.Path.
+            PathReport = AppParameters.Path + "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
 
-            Dim viewer As New NuovaReportViewer()
+            Using viewer As New NuovaReportViewer()
 
-            viewer.VisualizzaReport(PathReport, particular, ds, PathPdf)
+                viewer.VisualizzaReport(PathReport, particular, ds, PathPdf)
 
-            ' The dialog is modal, so True is returned only after the viewer closes.
-            viewer.ShowDialog(Me)
+                ' The dialog is modal, so True is returned only after the viewer closes.
+                viewer.ShowDialog(Me)
+            End Using
 
             Return True
         Catch ex As Exception
@@ -433,11 +434,13 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Sub OpenAnaCliente()
         Try
-            Dim ana As New A041_Clienti(Me, Nothing, 0D, 0D)
-            Dim ass As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
-            ana.Cliente = ass.getfullclientebycode(_codCliente)
-            ass = Nothing
-            ana.ShowDialog(Me)
+            Using ana As New A041_Clienti(Me, Nothing, 0D, 0D)
+                Dim ass As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
+                ana.Cliente = ass.getfullclientebycode(_codCliente)
+                ass.Dispose()
+                ass = Nothing
+                ana.ShowDialog(Me)
+            End Using
             Dim ris As Short = 0
             _clienteCorrente = GetClienteByCodeForDocumentistica(_codCliente, ris)
             If ris = -1 Then

@@ -424,7 +424,7 @@ Partial Public Class A135_Documentistica
             ' The printed type is always "Fattura" here. _DatiGeneraliDoc.TipoDocumento is not
             ' used by this report.
             TipoDocumento = "Fattura"
-            pathFileReport = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE_RAGGRUPPATE.rpt"
+            pathFileReport = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE_RAGGRUPPATE.rpt"
 
             myField(39).Valore = TipoDocumento
             '-------------------------------------------------------------------

@@ -221,22 +221,22 @@ Partial Public Class A135_Documentistica
             Select Case _bnAttivo
                 Case 1
                     tipoDocumento = "D.d.T."
-                    rptName = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt"
+                    rptName = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt"
                 Case 2, 14
                     tipoDocumento = "Fattura"
-                    rptName = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
+                    rptName = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
                 Case 15
                     tipoDocumento = "Fattura Acconto"
-                    rptName = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
+                    rptName = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
                 Case 3
                     tipoDocumento = "Ricevuta"
-                    rptName = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI.rpt"
+                    rptName = AppParameters.Path & "\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI.rpt"
                 Case 11
                     tipoDocumento = "Doc. Interno"
-                    rptName = "C:\Progetti_Retail\MASTER\Reports\Templates\DOC_INTERNI_Templates\DOC_INTERNO.rpt"
+                    rptName = AppParameters.Path & "\Reports\Templates\DOC_INTERNI_Templates\DOC_INTERNO.rpt"
                 Case 13
                     tipoDocumento = "Nota di Credito"
-                    rptName = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
+                    rptName = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
 
             End Select
 

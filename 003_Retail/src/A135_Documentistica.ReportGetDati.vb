@@ -163,8 +163,8 @@ Partial Public Class A135_Documentistica
 
             Dim ogg_Stampa As New NuovaReportViewer()
 
-            ' The template is loaded from this fixed path on the machine running the form.
-            ogg_Stampa.VisualizzaReport("C:\Progetti_Retail\MASTER\Reports\Templates\ATTESTATI_EMESSI Templates\NEW_ATT_IMMEDIATO_DETTAGLIATO.rpt", Parametro, dataset_, "")
+            ' The template is loaded from the Reports\Templates folder under AppParameters.Path.
+            ogg_Stampa.VisualizzaReport(AppParameters.Path & "\Reports\Templates\ATTESTATI_EMESSI Templates\NEW_ATT_IMMEDIATO_DETTAGLIATO.rpt", Parametro, dataset_, "")
             ' The dialog is modal with this form as owner, so the method returns only after the
             ' viewer closes.
             ogg_Stampa.ShowDialog(Me)

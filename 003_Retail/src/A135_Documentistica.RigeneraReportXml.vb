@@ -517,9 +517,8 @@ Partial Public Class A135_Documentistica
             dst.Tables.Add(DettaglioLinee)
             dst.Tables.Add(Me._DatiRiepilogoDoc)
             Dim Report_FNAME As String = String.Empty
-            ' The template is loaded from this fixed path, so it must exist on the machine running
-            ' the screen.
-            Report_FNAME = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
+            ' The template is loaded from the Reports\Templates folder under AppParameters.Path.
+            Report_FNAME = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
 
             ' The name is <cessionario>_<numero>_<data>.pdf. The first and last parts pass through
             ' ReplaceCaratteriNonValidi. The name is assigned even when Pdf is False.

@@ -611,7 +611,7 @@ Partial Public Class A135_Documentistica
             myParameter(14).Valore = dataDoc.Value.ToString
 
             Dim frm As New NuovaReportViewer
-            Dim reportPath As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\U88_PATENTINO Templates\NEW_U88_PATENTINO.rpt"
+            Dim reportPath As String = AppParameters.Path & "\Reports\Templates\U88_PATENTINO Templates\NEW_U88_PATENTINO.rpt"
 
             frm.VisualizzaReport(reportPath, myParameter, dataset, "")
 
