@@ -523,11 +523,12 @@ Partial Public Class A135_Documentistica
             ' The name is <cessionario>_<numero>_<data>.pdf. The first and last parts pass through
             ' ReplaceCaratteriNonValidi. The name is assigned even when Pdf is False.
             _NomeFilePDF = ReplaceCaratteriNonValidi(Par(0).Valore) & "_" & numDoc & "_" & ReplaceCaratteriNonValidi(Me._DatiGeneraliDoc.DataStr) & ".pdf"
-            Dim ReportViewer As New NuovaReportViewer
-            ' When Pdf is False an empty export path is passed.
-            ReportViewer.VisualizzaReport(Report_FNAME, Par, dst, IIf(Pdf = False, "", FE_pathDocumento.Text & "\" & _NomeFilePDF))
-            ' The viewer is modal, so the reminder mail is sent only after the user closes it.
-            ReportViewer.ShowDialog(Me)
+            Using ReportViewer As New NuovaReportViewer
+                ' When Pdf is False an empty export path is passed.
+                ReportViewer.VisualizzaReport(Report_FNAME, Par, dst, IIf(Pdf = False, "", FE_pathDocumento.Text & "\" & _NomeFilePDF))
+                ' The viewer is modal, so the reminder mail is sent only after the user closes it.
+                ReportViewer.ShowDialog(Me)
+            End Using
 
             esito = True
             Return esito
