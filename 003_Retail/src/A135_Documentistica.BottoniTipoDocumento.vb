@@ -104,9 +104,9 @@ Partial Public Class A135_Documentistica
         Try
             With t
                 ' The new key must still fit: with limit 6 and six characters already present,
-                ' every key except Backspace (8) and Ctrl+X (24) is refused.
+                ' every key except Backspace (8), Ctrl+C (3) and Ctrl+X (24) is refused.
                 If Not (.Text.Length + 1 <= limiteImmissioneCaratteri) Then
-                    If Not KeyAscii = 24 And Not KeyAscii = 8 Then
+                    If Not KeyAscii = 24 And Not KeyAscii = 3 And Not KeyAscii = 8 Then
                         KeyAscii = 0
                     End If
 

@@ -337,8 +337,8 @@ Partial Public Class A135_Documentistica
             keyAscii = CShort(Asc(e.KeyChar))
 
             'definisco un primo filtro generico che inibisce ogni input per valori esterni
-            'all'intervallo 48-57 e non pari a 45 (segno meno), 24 (ctrl X,C,V) e 8 (backspace)
-            If (keyAscii < 48 And keyAscii <> 24 And keyAscii <> 8 And e.KeyChar <> "-") Then
+            'all'intervallo 48-57 e non pari a 45 (segno meno), 24, 3 e 22 (ctrl X,C,V) e 8 (backspace)
+            If (keyAscii < 48 And keyAscii <> 24 And keyAscii <> 3 And keyAscii <> 22 And keyAscii <> 8 And e.KeyChar <> "-") Then
                 keyAscii = 0
             ElseIf keyAscii > 57 Then
                 keyAscii = 0
@@ -354,7 +354,7 @@ Partial Public Class A135_Documentistica
             End If
 
             'controllo che permetta un solo "meno" inserito all'inizio.
-            If (keyAscii = 45 And txt_SenderTextBox.Text.IndexOf("-") > 0) Then
+            If (keyAscii = 45 And txt_SenderTextBox.Text.IndexOf("-") >= txt_SenderTextBox.SelectionLength) Then
                 keyAscii = 0
             End If
 
