@@ -50,7 +50,7 @@ Partial Public Class A135_Documentistica
 
 
             'Evita vi si inseriscano più di un meno in testa
-            If KeyAscii = 45 And t.Text.IndexOf("-") > 0 Then
+            If KeyAscii = 45 And t.Text.IndexOf("-") >= t.SelectionLength Then
                 KeyAscii = 0
             End If
 
