@@ -474,13 +474,13 @@ Partial Public Class A135_Documentistica
                         Exit Sub
                     End If
 
-                    '   Se i giorni sono maggiori di 31 esco
-                    If CInt(_dgv_intestazioni("GG", _dgv_intestazioni.CurrentCell.RowIndex).Value) > 31 Then
+                    '   Se i giorni sono minori di 1 o maggiori di 31 esco
+                    If CInt(_dgv_intestazioni("GG", _dgv_intestazioni.CurrentCell.RowIndex).Value) < 1 Or CInt(_dgv_intestazioni("GG", _dgv_intestazioni.CurrentCell.RowIndex).Value) > 31 Then
                         Msg.Info("GIORNI NON CORRETTI", True)
                         Exit Sub
                     Else
-                        '   Se il mese è maggiore di 12 esco
-                        If CInt(_dgv_intestazioni("MM", _dgv_intestazioni.CurrentCell.RowIndex).Value) > 12 Then
+                        '   Se il mese è minore di 1 o maggiore di 12 esco
+                        If CInt(_dgv_intestazioni("MM", _dgv_intestazioni.CurrentCell.RowIndex).Value) < 1 Or CInt(_dgv_intestazioni("MM", _dgv_intestazioni.CurrentCell.RowIndex).Value) > 12 Then
                             Msg.Info("MESE NON CORRETTO", True)
                             Exit Sub
                         Else
@@ -490,6 +490,11 @@ Partial Public Class A135_Documentistica
                                 Exit Sub
 
                             Else
+                                '   Se i giorni superano quelli del mese esco
+                                If CInt(_dgv_intestazioni("GG", _dgv_intestazioni.CurrentCell.RowIndex).Value) > Date.DaysInMonth(CInt(_dgv_intestazioni("AA", _dgv_intestazioni.CurrentCell.RowIndex).Value), CInt(_dgv_intestazioni("MM", _dgv_intestazioni.CurrentCell.RowIndex).Value)) Then
+                                    Msg.Info("GIORNI NON CORRETTI", True)
+                                    Exit Sub
+                                End If
                                 ' A database error raised inside this call lands in the Catch
                                 ' below. The Finally then puts the old values back in the row.
                                 If aggiornaRigaIntestazione(_dgv_intestazioni("CODICE", _dgv_intestazioni.CurrentCell.RowIndex).Value,
