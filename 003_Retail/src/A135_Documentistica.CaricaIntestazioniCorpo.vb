@@ -350,6 +350,8 @@ Partial Public Class A135_Documentistica
             ' may no longer be in the filtered list.
             AzzeraVarGestioneDocumenti()
 
+            TABELLA.Rows.Clear()
+
             ' Type 6 highlights the certificates button whenever the list is refiltered.
             If _bnAttivo = 6 Then
 
