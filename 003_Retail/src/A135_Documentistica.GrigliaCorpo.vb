@@ -539,14 +539,14 @@ Partial Class A135_Documentistica
             ' container. That matches the coordinates returned by GetCellDisplayRectangle.
             grigliaContenitore.Controls.Add(grigliaContenuta)
 
-            rettangolo = grigliaContenitore.GetCellDisplayRectangle(grigliaContenitore.CurrentCell.ColumnIndex, grigliaContenitore.CurrentRow.Index, False)
-
             ' If the current row is the last visible one or below it, the container scrolls so
             ' that row is the last one displayed. Example: first displayed 5, 10 rows displayed,
             ' current row 20 gives first displayed 11.
             If grigliaContenitore.FirstDisplayedScrollingRowIndex + grigliaContenitore.DisplayedRowCount(True) <= grigliaContenitore.CurrentRow.Index + 1 Then
                 grigliaContenitore.FirstDisplayedScrollingRowIndex = grigliaContenitore.CurrentRow.Index - grigliaContenitore.DisplayedRowCount(True) + 1
             End If
+
+            rettangolo = grigliaContenitore.GetCellDisplayRectangle(grigliaContenitore.CurrentCell.ColumnIndex, grigliaContenitore.CurrentRow.Index, False)
 
             ' The list opens above the cell past row 12, or when more than 12 rows exist and the
             ' current row is at the bottom of the view. Otherwise it opens one row height below
