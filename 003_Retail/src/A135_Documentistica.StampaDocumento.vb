@@ -534,6 +534,7 @@ Partial Public Class A135_Documentistica
         frm.VisualizzaReport(reportPath, myParameter, dataset, "")
 
         frm.ShowDialog(Me)
+        frm.Dispose()
 
 
     End Sub
