@@ -424,6 +424,8 @@ Partial Public Class A135_Documentistica
             End With
         Catch ex As Exception
             Throw ex
+        Finally
+            GestioneDB.KillConn(conn)
         End Try
         ' The output parameter is read after execution, and the lookup result is its value.
         value = par.Value
@@ -462,6 +464,8 @@ Partial Public Class A135_Documentistica
             End With
         Catch ex As Exception
             Throw ex
+        Finally
+            GestioneDB.KillConn(conn)
         End Try
         value = par.Value()
         GetComune_Dati_ByCode = value
@@ -498,6 +502,8 @@ Partial Public Class A135_Documentistica
             End With
         Catch ex As Exception
             Throw ex
+        Finally
+            GestioneDB.KillConn(conn)
         End Try
         value = par.Value
         GetTipologiaPagamentoByCode = value
