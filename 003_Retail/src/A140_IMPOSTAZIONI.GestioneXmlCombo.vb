@@ -9,6 +9,8 @@ Imports Retail.GestioneDB
 Partial Public Class A140_Impostazioni
     Inherits System.Windows.Forms.Form
 
+    Private _salvataggioFallito As Boolean = False
+
 #Region "metodi pubblici"
 
 #Region "carica immagini"
@@ -93,6 +95,7 @@ Partial Public Class A140_Impostazioni
                 ' The file is written before the change check and before the COPERTO check. An
                 ' exit further down keeps the form open, but the settings are already saved.
                 set_xml()
+                If _salvataggioFallito Then Exit Sub
 
                 ' Each field is compared with the snapshot taken at the end of read_xml. Any
                 ' difference only triggers the restart notice; the values are already saved either
@@ -225,15 +228,14 @@ Partial Public Class A140_Impostazioni
 
                 If _VG_CAMBIO_TURNO_AUTOMATICO = "SI" Then
                     _rb_turniAutomatici.Checked = True
+                    _rbCeccato = "_rb_turniAutomatici"
                 End If
-                ' In this branch _rbCeccato always ends as "_rbLiStinoPermanente", because the
-                ' second assignment overwrites the first.
-                _rbCeccato = "_rb_turniAutomatici"
+                ' In this branch _rbCeccato follows the option that ends up checked.
 
                 If _VG_SCONTRINO_ListinoPermanente = True Then
                     _rbLiStinoPermanente.Checked = True
+                    _rbCeccato = "_rbLiStinoPermanente"
                 End If
-                _rbCeccato = "_rbLiStinoPermanente"
 
             End If
 
@@ -297,6 +299,7 @@ Partial Public Class A140_Impostazioni
     ''' the values written later (_LINGUA_path, _COD_documento) are read after they have run.
     ''' </summary>
     Public Sub set_xml()
+        _salvataggioFallito = False
         Try
 
             Update_skin()
@@ -400,6 +403,7 @@ Partial Public Class A140_Impostazioni
             End With
 
         Catch ex As Exception
+            _salvataggioFallito = True
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
 
@@ -620,7 +624,9 @@ Partial Public Class A140_Impostazioni
 
                 ' The preview is loaded from the path the procedure returns. A missing or
                 ' unreadable file raises an exception, which the Catch below reports.
+                Dim LC_old As Image = _pct.Image
                 _pct.Image = Image.FromFile(CStr(LC_PARAM_path.Value))
+                If LC_old IsNot Nothing Then LC_old.Dispose()
             End With
 
         Catch ex As Exception
