@@ -470,7 +470,7 @@ Partial Public Class A140_Impostazioni
         End If
         ' The supplier code sent is _codfornitore from the last selection, not the combo text
         ' checked here.
-        If _cmb_tiporiordino.Text = "" Or _cmb_fornitore.Text = "" Then
+        If _cmb_tiporiordino.Text = "" Or _cmb_fornitore.Text = "" Or _codfornitore = "" Then
             Msg.Info("Dati mancanti")
             Exit Sub
         End If
@@ -543,6 +543,7 @@ Partial Public Class A140_Impostazioni
                     _txt_nomePulsante.Text = ""
                     _txt_immagine.Text = ""
                     _cmb_fornitore.Text = ""
+                    _codfornitore = Nothing
                     _cmb_tiporiordino.Text = ""
                     _cmb_documenti.Text = ""
                     _txt_ggStatistica.Text = 0
