@@ -19,7 +19,7 @@ Partial Public Class A180_MapTouch
             ' The business day starts at hour _VG_RISTO_OraNuovoGiorno. With that hour at 5, at
             ' 14:00 on the 10th the day began on the 10th at 05:00; at 03:00 on the 10th it began
             ' on the 9th at 05:00.
-            If Now.Hour > _VG_RISTO_OraNuovoGiorno Then
+            If Now.Hour >= _VG_RISTO_OraNuovoGiorno Then
                 'qua siamo quindi ancora oggi, quindi usiamo il prossimo pre - alba
                 prossimoCambio = New DateTime(Now.Year, Now.Month, Now.Day, _VG_RISTO_OraNuovoGiorno, 0, 0)
                 ' Exact DateTime equality: the LED lights only when _prenotazioniDAL holds that
