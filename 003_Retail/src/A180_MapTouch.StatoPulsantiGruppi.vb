@@ -192,22 +192,28 @@ Partial Public Class A180_MapTouch
             Next y
 
             ' CInt(True) is -1 in VB, so 3 And -1 gives 3 (Bold Or Italic) for a group with
-            ' activity, and 3 And 0 gives 0 (Regular) for an idle one. A new Font is built on
-            ' every tick.
-            _GRUPPO01.T1_FONT = New Font(_GRUPPO01.T1_FONT, CType(CInt(3 And CInt(statoGruppo(1))), FontStyle))
-            _GRUPPO02.T1_FONT = New Font(_GRUPPO02.T1_FONT, CType(CInt(3 And CInt(statoGruppo(2))), FontStyle))
-            _GRUPPO03.T1_FONT = New Font(_GRUPPO03.T1_FONT, CType(CInt(3 And CInt(statoGruppo(3))), FontStyle))
-            _GRUPPO04.T1_FONT = New Font(_GRUPPO04.T1_FONT, CType(CInt(3 And CInt(statoGruppo(4))), FontStyle))
-            _GRUPPO05.T1_FONT = New Font(_GRUPPO05.T1_FONT, CType(CInt(3 And CInt(statoGruppo(5))), FontStyle))
-            _GRUPPO06.T1_FONT = New Font(_GRUPPO06.T1_FONT, CType(CInt(3 And CInt(statoGruppo(6))), FontStyle))
-            _GRUPPO07.T1_FONT = New Font(_GRUPPO07.T1_FONT, CType(CInt(3 And CInt(statoGruppo(7))), FontStyle))
-            _GRUPPO08.T1_FONT = New Font(_GRUPPO08.T1_FONT, CType(CInt(3 And CInt(statoGruppo(8))), FontStyle))
+            ' activity, and 3 And 0 gives 0 (Regular) for an idle one. A new Font is built only
+            ' when the style changes.
+            _GRUPPO01.T1_FONT = FontGruppo(_GRUPPO01.T1_FONT, statoGruppo(1))
+            _GRUPPO02.T1_FONT = FontGruppo(_GRUPPO02.T1_FONT, statoGruppo(2))
+            _GRUPPO03.T1_FONT = FontGruppo(_GRUPPO03.T1_FONT, statoGruppo(3))
+            _GRUPPO04.T1_FONT = FontGruppo(_GRUPPO04.T1_FONT, statoGruppo(4))
+            _GRUPPO05.T1_FONT = FontGruppo(_GRUPPO05.T1_FONT, statoGruppo(5))
+            _GRUPPO06.T1_FONT = FontGruppo(_GRUPPO06.T1_FONT, statoGruppo(6))
+            _GRUPPO07.T1_FONT = FontGruppo(_GRUPPO07.T1_FONT, statoGruppo(7))
+            _GRUPPO08.T1_FONT = FontGruppo(_GRUPPO08.T1_FONT, statoGruppo(8))
 
         Catch errZ As Exception
             'GESTIONE ERRORE PRINCIPALE...
             Msg.Err(TraceErr(errZ, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
+
+    Private Function FontGruppo(ByVal fontAttuale As Font, ByVal attivo As Boolean) As Font
+        Dim stile As FontStyle = CType(CInt(3 And CInt(attivo)), FontStyle)
+        If fontAttuale.Style = stile Then Return fontAttuale
+        Return New Font(fontAttuale, stile)
+    End Function
 
     Private Function GetTotaleContoDaScontrino(ByVal nomeTavolo As String) As Decimal
         Dim risultato As Decimal = 0
@@ -291,7 +297,7 @@ Partial Public Class A180_MapTouch
                         'SE NON VI SONO GRUPPI CARICATI PULISCO LA PAGINA (VUOTA)
                         _gruppoVisualizzato = 0
                         AggiornaVisualizzazioneGruppi()
-                        CaricaPulsantiGruppo(numeroGruppo)
+                        CaricaPulsantiGruppo(_gruppoVisualizzato)
                     End If
                 Else
                     'SE IL GRUPPO E' VUOTO GLI PERMETTO SUBITO L'AGGIUNTA...
