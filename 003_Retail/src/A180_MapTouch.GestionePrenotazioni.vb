@@ -469,6 +469,7 @@ Partial Public Class A180_MapTouch
             ' bounds used by the procedures here.
             Dim app As New A183_MapTouch_Prenotazioni(Me, Nothing, 0D, 0D, _gruppoVisualizzato, contoSelezionato, _prenotazioniDAL, _prenotazioniAL)
             app.ShowDialog(Me)
+            app.Dispose()
             Me.ResumeLayout()
             ' The reload runs however the dialog was closed, so changes made inside it show on the
             ' map.
