@@ -69,6 +69,7 @@ Partial Public Class A180_MapTouch
                         ' Looked up once. Every source whose account equals this one is skipped
                         ' below.
                         Dim numContoTavoloDestinazione As Int64 = Get_NumeroContoByNomeTavolo(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, nomeTavoloDestinazione)
+                        Dim postiDestinazione As Integer = tavoliSelezionati(tavoloDestinazione).postiOccupati
                         For ts As Int32 = 0 To numeroTavoli - 1
                             If ts <> tavoloDestinazione Then
                                 _tavoloSorgente = tavoliSelezionati(ts).label2
@@ -110,9 +111,10 @@ Partial Public Class A180_MapTouch
                                         MemorizzaUnioneTavoli(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, CStr(rd("NUMEROTAVOLO_SORG")), numContoTavoloDestinazione, nomeTavoloDestinazione)
                                     Next
                                 End If
-                                ' The source's covers are added to the destination's covers as
-                                ' read when the selection was taken.
-                                SettaPostiOccupazione(nomeTavoloDestinazione, _personeTavoloSorgente + tavoliSelezionati(tavoloDestinazione).postiOccupati)
+                                ' The source's covers are added to the destination's running
+                                ' total of covers.
+                                postiDestinazione += _personeTavoloSorgente
+                                SettaPostiOccupazione(nomeTavoloDestinazione, postiDestinazione)
                             End If
                         Next ts
                         Msg.Info("TAVOLI ACCORPATI AL TAVOLO: " + nomeTavoloDestinazione, True)
@@ -238,6 +240,8 @@ Partial Public Class A180_MapTouch
             sqlDataReader.Close()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            GestioneDB.KillConn(cns)
         End Try
         Return ris
     End Function
@@ -265,6 +269,8 @@ Partial Public Class A180_MapTouch
             sqlDataReader.Close()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            GestioneDB.KillConn(cns)
         End Try
         Return ris
     End Function
