@@ -216,6 +216,7 @@ Partial Public Class A180_MapTouch
         Try
             Sel = New V025_CommonDataSelector(Me, Nothing, Nothing, Nothing, DATA_ATTUALE)
             Sel.ShowDialog(Me)
+            Sel.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         End Try
