@@ -102,6 +102,7 @@ Public Class A183_MapTouch_Prenotazioni
         Try
             Dim SELETTORE As New V025_CommonDataSelector(Me, Nothing, 0, 0, DATA_PRENOTAZIONE)
             SELETTORE.ShowDialog(Me)
+            SELETTORE.Dispose()
         Catch exc As Exception
             Msg.Err(GestioneErrori.TraceErr(exc, _VG_errRoot, , , _VG_errMode), True)
         End Try
@@ -656,10 +657,14 @@ Public Class A183_MapTouch_Prenotazioni
                                 DATAINIZIO = New DateTime(DATAPRENOTAZIONE.Year, DATAPRENOTAZIONE.Month, DATAPRENOTAZIONE.Day, 6, 0, 0)
                                 DATAINIZIO = DateAdd(DateInterval.Day, -1, DATAINIZIO)
                             End If
-                            ' The booking's service-day start is compared with today's date at
-                            ' 06:00. Only bookings whose service day begins today can be seated;
+                            ' The booking's service-day start is compared with the current
+                            ' service-day start, found by the same 06:00 rule. Only bookings whose
+                            ' service day is the current one can be seated;
                             ' any other date stops with a message.
-                            If New DateTime(Now.Year, Now.Month, Now.Day, 6, 0, 0) <> DATAINIZIO Then
+                            Dim ADESSO As DateTime = Now
+                            Dim INIZIOOGGI As New DateTime(ADESSO.Year, ADESSO.Month, ADESSO.Day, 6, 0, 0)
+                            If ADESSO.Hour < 6 Then INIZIOOGGI = DateAdd(DateInterval.Day, -1, INIZIOOGGI)
+                            If INIZIOOGGI <> DATAINIZIO Then
                                 Msg.Info("La prenotazione non è per oggi")
                                 Exit Sub
                             End If
@@ -773,12 +778,16 @@ Public Class A183_MapTouch_Prenotazioni
                 Exit Sub
             End If
 
-            ' Each pass deletes row 0 and reloads the grid, so the loop ends only when the
-            ' filtered query comes back empty. Only rows visible under the current filter are
+            ' Each pass deletes row 0 and reloads the grid, so the loop ends when the
+            ' filtered query comes back empty, or when row 0 is still the same row as in the
+            ' previous pass. Only rows visible under the current filter are
             ' removed.
+            Dim ultimoID As Nullable(Of Int64) = Nothing
             While _dgvPrenotazioni.RowCount > 0
 
                 Dim ID As Int64 = CLng(_dgvPrenotazioni.Rows(0).Cells("Column9").Value)
+                If ultimoID.HasValue AndAlso ultimoID.Value = ID Then Exit While
+                ultimoID = ID
                 Dim STATO As Byte = CByte(_dgvPrenotazioni.Rows(0).Cells("Column13").Value)
                 Select Case STATO
                     Case 0, 1, 2
@@ -943,6 +952,7 @@ Public Class A183_MapTouch_Prenotazioni
 
                 RPT.VisualizzaReport(_sFile_da_Aprire, _arrayparam, DATASET_lordo, _sStampante)
                 RPT.ShowDialog(Me)
+                RPT.Dispose()
 
             End If
 
