@@ -317,15 +317,13 @@ Public Class A185_OrdiniFast
     End Sub
 
     ''' <summary>
-    ''' The MultiAz question is asked on every click at the central workstation. The flag is only
-    ''' ever set to True here, so once accepted it stays True for later runs from this form.
+    ''' The MultiAz question is asked on every click at the central workstation. The flag takes
+    ''' the answer given on that click.
     ''' </summary>
     Private Sub pulsanteClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If Me.isCentraleForMultiAz Then
-                If Msg.Question("Essendo la postazione centrale del circuito MultiAzienda, si desidera includere nel calcolo Automatico anche le vendite delle Az. Periferiche ?", True, 0) Then
-                    _includiVenditeMultiAz = True
-                End If
+                _includiVenditeMultiAz = Msg.Question("Essendo la postazione centrale del circuito MultiAzienda, si desidera includere nel calcolo Automatico anche le vendite delle Az. Periferiche ?", True, 0)
             End If
 
             ' A second click while a job runs starts nothing. The progress box and the cancel
@@ -345,7 +343,7 @@ Public Class A185_OrdiniFast
     ''' <summary>
     ''' Runs on the worker thread. Each helper reports its own failure and returns False, and
     ''' generaOrdine catches its exceptions. A failure therefore ends DoWork normally, with
-    ''' e.Cancelled False and e.Error Nothing.
+    ''' e.Error Nothing; a failure in generaOrdine also sets e.Cancelled.
     ''' </summary>
     Private Sub _bgw_creaOrdine_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _bgw_creaOrdine.DoWork
         Try
@@ -416,6 +414,7 @@ Public Class A185_OrdiniFast
             ' before every branch, including cancel.
             If Me._attivazioneEffettuata Then
                 Dim esito As Boolean = DBG_COMMON.INFOSEC_SwitchAttachDetach(AppParameters.Postazione)
+                Me._attivazioneEffettuata = False
             End If
 
             _bnEsci.Enabled = True
@@ -748,6 +747,7 @@ Public Class A185_OrdiniFast
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            e.Cancel = True
             Exit Try
         Finally
             KillConn(cn)
@@ -964,6 +964,7 @@ Public Class A185_OrdiniFast
 
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            CreateFileXlsxOrdByCodOrdine = 0
         End Try
 
     End Function
