@@ -8,6 +8,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
     Private _offsetMDIX As Decimal = 0
     Private _offsetMDIY As Decimal = 0
     Private _chiudi As Boolean = False
+    Private _ddtRegistrato As Boolean = False
 
     Public Sub New(ByVal chiamante As Form,
                    ByVal contenitoreMDI As Form,
@@ -314,7 +315,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
 
             ' A minus is accepted only at the caret position 0.
             If Input.SelectionStart <> 0 And AsciiChar = 45 Then AsciiChar = 0
-            If AsciiChar = 45 And Input.Text.IndexOf("-") > 0 Then AsciiChar = 0
+            If AsciiChar = 45 And Input.Text.IndexOf("-") >= Input.SelectionLength Then AsciiChar = 0
 
             ' With the caret at the start, '0' is rejected unless leading zeros are allowed.
             If Input.SelectionStart = 0 And AsciiChar = 48 And consentiZeroFirstchar = False Then
@@ -376,7 +377,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
 
             If AsciiChar = 45 And segno = False Then AsciiChar = 0
             If Input.SelectionStart <> 0 And AsciiChar = 45 Then AsciiChar = 0
-            If AsciiChar = 45 And Input.Text.IndexOf("-") > 0 Then AsciiChar = 0
+            If AsciiChar = 45 And Input.Text.IndexOf("-") >= Input.SelectionLength Then AsciiChar = 0
 
             If Input.SelectionStart = 0 And AsciiChar = 48 And consentiZeroFirstchar = False Then
                 AsciiChar = 0
@@ -484,8 +485,11 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             End If
 
             ' An early return from createddt after a rollback does not throw, so the grid reload
-            ' and the clearing below still run in that case.
+            ' and the clearing below are skipped unless the document was committed.
             Me.createddt()
+            If Not _ddtRegistrato Then
+                Exit Sub
+            End If
 
             ' riempio per comulo 
             Me.riempigrigliaOrdini()
@@ -505,6 +509,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Dim totRigheInModEvase As Int32
         Dim result As Int32
         Dim transazione As SqlClient.SqlTransaction = Nothing
+        _ddtRegistrato = False
         Try
             conn = New SqlConnection
             conn.ConnectionString = GestioneDB.CNS(0)
@@ -615,6 +620,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             ' Commit comes before the peripheral order is processed, so that step runs on data
             ' that is already saved and is not part of this transaction.
             transazione.Commit()
+            _ddtRegistrato = True
 
             If _VG_MULTIAZ_MANUALEXP_ORDINI.ToUpper <> "SI" Then
                 ' simulo che il pulsante 'EVADI ORDINE  PERIFERICO'' sia stato premuto
