@@ -285,12 +285,13 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             _parametriReport(2).NomeCampo = "Cliente"
             _parametriReport(2).Valore = _clienteCorrente.denominazione
 
-            Dim frw As New NuovaReportViewer
+            Using frw As New NuovaReportViewer
 
-            Dim _percorsoReport As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\MULTIAZ2_ELENCOPRODOTTI.rpt"
+                Dim _percorsoReport As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\MULTIAZ2_ELENCOPRODOTTI.rpt"
 
-            frw.VisualizzaReport(_percorsoReport, _parametriReport, ds, "")
-            frw.ShowDialog(Me)
+                frw.VisualizzaReport(_percorsoReport, _parametriReport, ds, "")
+                frw.ShowDialog(Me)
+            End Using
 
         Catch ex As Exception
             Throw ex

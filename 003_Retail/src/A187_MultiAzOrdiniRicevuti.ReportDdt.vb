@@ -314,7 +314,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             ' The file name uses _clienteCorrente, not the cliente argument. Spaces become
             ' underscores and the date is written as ddMMyyyy. A blank denominazione gives a name
             ' starting with "DDT__".
-            _PathPdf = AppParameters.Path & "\Reports\Effettivi\DDT_EMESSI\DDT_" + _clienteCorrente.denominazione.trim.Replace(Space(1), "_") + "_" + _DatiGeneraliDoc.Numero + "_" + Format(_DatiGeneraliDoc.Data.Day, "00") + Format(_DatiGeneraliDoc.Data.Month, "00") + _DatiGeneraliDoc.Data.Year.ToString + ".pdf"
+            _PathPdf = AppParameters.Path & "\Reports\Effettivi\DDT_EMESSI\DDT_" + NomeFileValido(_clienteCorrente.denominazione.trim.Replace(Space(1), "_")) + "_" + NomeFileValido(_DatiGeneraliDoc.Numero) + "_" + Format(_DatiGeneraliDoc.Data.Day, "00") + Format(_DatiGeneraliDoc.Data.Month, "00") + _DatiGeneraliDoc.Data.Year.ToString + ".pdf"
 
             ' A DataTable can belong to only one DataSet. Adding these tables to another set while
             ' this one holds them throws.
@@ -322,14 +322,15 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             ds.Tables.Add(DettaglioLinee)
             ds.Tables.Add(_DatiRiepilogoDoc)
 
-            Dim _ReportViewer As New NuovaReportViewer
+            Using _ReportViewer As New NuovaReportViewer
 
-            Dim percorso As String = Nothing
-            percorso = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt"
-            _ReportViewer.VisualizzaReport(percorso, par, ds, _PathPdf)
-            If visualizzaPdf Then
-                _ReportViewer.ShowDialog(Me)
-            End If
+                Dim percorso As String = Nothing
+                percorso = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt"
+                _ReportViewer.VisualizzaReport(percorso, par, ds, _PathPdf)
+                If visualizzaPdf Then
+                    _ReportViewer.ShowDialog(Me)
+                End If
+            End Using
             Return True
         Catch ex As Exception
             ' Removes a partly written PDF so that a failed report does not leave a file under the
@@ -434,6 +435,13 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Return numero
     End Function
 
+    Private Function NomeFileValido(ByVal s As String) As String
+        For Each c As Char In Path.GetInvalidFileNameChars()
+            s = s.Replace(c, "_"c)
+        Next
+        Return s
+    End Function
+
     Private Function IsValid(ByRef value As String, ByVal pattern As String) As Boolean
         Try
             Return Regex.IsMatch(value, pattern)
@@ -447,8 +455,10 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             Dim anc As New A041_Clienti(Me, Nothing, 0, 0)
             Dim rg As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General)
             anc.Cliente = rg.getfullclientebycode(_clienteCorrente.codice)
+            rg.Dispose()
             rg = Nothing
             anc.ShowDialog(Me)
+            anc.Dispose()
             Dim returnValue As Short = 0
             ' Reloads the customer after the edit dialog so that the changes reach the document.
             ' The reload uses _codCliente and replaces _clienteCorrente whatever returnValue is.

@@ -1372,8 +1372,6 @@ Public Class A187_MultiAz_NoteCredito
             '-------------------------------------------------------------------------------------------
             ' generazione
 
-            Dim fR As New NuovaReportViewer
-
             Dim Template As String = ""
 
             Template = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\DDT_EMESSI Templates\NEW_NOTA_CREDITO.rpt"
@@ -1387,8 +1385,10 @@ Public Class A187_MultiAz_NoteCredito
                _txtNumDoc.Text.Trim & "_" & _
                Format(sDataDoc.Day, "00") & Format(sDataDoc.Month, "00") & sDataDoc.Year.ToString + ".pdf"
 
-            fR.VisualizzaReport(Template, rptParameters, ds, Output)
-            fR.ShowDialog(Me)
+            Using fR As New NuovaReportViewer
+                fR.VisualizzaReport(Template, rptParameters, ds, Output)
+                fR.ShowDialog(Me)
+            End Using
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
