@@ -263,6 +263,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             creTabellaTempOrdiniDaAccorpare(conn, tran)
             esegueAccorpamentoOrdini(conn, tran)
             tran.Commit() ' --------- CHIUSURA TRANSAZIONE
+            tran = Nothing
             esito = 0
             ' esito is reset before the lookup, and only -1 counts as an error. Other values go on
             ' to reload the grid.
@@ -385,12 +386,15 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 If e.KeyCode = Keys.Down And l.Visible = True And l.Items.Count > 0 Then
                     l.Focus()
                     l.SelectedIndex = 0
+                    KillConn(conn)
                     Exit Sub
                 End If
                 Try
                     ' Resetting to Nothing and then growing by one element per row keeps the array
                     ' the same length as the list items added below.
                     matriceCodici = Nothing
+                    _lst_codici.Visible = False
+                    _lst_descrizione.Visible = False
                     Dim par(1) As SqlClient.SqlParameter
                     par(0) = GetPar__IN("@prefx", c.Text, SqlDbType.VarChar, 0)
                     Select Case ModalitaRicerca
@@ -426,6 +430,7 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 End Try
             Else
                 l.Visible = False
+                KillConn(conn)
 
             End If
         Catch ex As Exception
