@@ -144,10 +144,11 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 sqlCmd.ExecuteNonQuery()
                 ' The connection is closed before the output value is read. The value stays on the
                 ' parameter object.
-                KillConn(sqlConn)
             End With
         Catch ex As Exception
             Throw ex
+        Finally
+            KillConn(sqlConn)
         End Try
 
         Return parVal.Value
@@ -180,10 +181,11 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                 .Parameters.Add(parVal)
 
                 sqlCmd.ExecuteNonQuery()
-                KillConn(sqlConn)
             End With
         Catch ex As Exception
             Throw ex
+        Finally
+            KillConn(sqlConn)
         End Try
 
         Return parVal.Value
@@ -216,11 +218,12 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             End With
 
             sqlCmd.ExecuteNonQuery()
-            ' Here the call and the close sit outside the With block, with the same effect as in
-            ' the two functions above.
-            KillConn(sqlConn)
+            ' Here the call sits outside the With block, with the same effect as in the two
+            ' functions above.
         Catch ex As Exception
             Throw ex
+        Finally
+            KillConn(sqlConn)
         End Try
 
         Return parVal.Value
