@@ -131,8 +131,6 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             ' Only Enter collapses the list. Other keys leave the grid open for navigation.
             If e.KeyData = Keys.Enter Then
 
-                _txt_Ordine.Text = ""
-
                 If Not IsNothing(dgv) Then
                     dgv.Visible = False
                     dgv = Nothing
@@ -189,14 +187,14 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
 
         Try
 
-            ' These fields are overwritten before the customer check. If that check fails, they
-            ' hold the new order's keys while the detail grid still shows the previous one.
-            _codiceOrdine = CStr(dgv("CODORDINE", dgv.CurrentCell.RowIndex).Value)
-            _codCliente = CStr(dgv("CODCLIENTE", dgv.CurrentCell.RowIndex).Value)
-            _numOrdine = CInt(dgv("NUMEROORDINE", dgv.CurrentCell.RowIndex).Value)
+            ' The new order's keys and customer are read into locals and copied to the fields only
+            ' after the customer check succeeds.
+            Dim codOrdine As String = CStr(dgv("CODORDINE", dgv.CurrentCell.RowIndex).Value)
+            Dim codCliente As String = CStr(dgv("CODCLIENTE", dgv.CurrentCell.RowIndex).Value)
+            Dim numOrdine As Integer = CInt(dgv("NUMEROORDINE", dgv.CurrentCell.RowIndex).Value)
 
             Dim nRinforzato As Short = 0
-            _clienteCorrente = GetClienteByCodeForDocumentistica(_codCliente, nRinforzato)
+            Dim cliente As _Strutture.Cliente = GetClienteByCodeForDocumentistica(codCliente, nRinforzato)
 
             Select Case nRinforzato
 
@@ -206,6 +204,11 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
                     Msg.Err(_DG("88880505"), True, 0) 'Attenzione. Errore nel caricamento del cliente.
                     Exit Sub
             End Select
+
+            _clienteCorrente = cliente
+            _codiceOrdine = codOrdine
+            _codCliente = codCliente
+            _numOrdine = numOrdine
 
             riempigrigliaOrdini()
 
