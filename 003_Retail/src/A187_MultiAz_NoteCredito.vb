@@ -364,7 +364,8 @@ Public Class A187_MultiAz_NoteCredito
 
             Dim errCode As Int16 = 0
 
-            If _cmb_ListaResi.SelectedIndex > -1 Then _codiceReso = _listaResi(_cmb_ListaResi.SelectedIndex)
+            If _cmb_ListaResi.SelectedIndex < 0 Then Exit Sub
+            _codiceReso = _listaResi(_cmb_ListaResi.SelectedIndex)
 
             Dim vals() As String = Split(_codiceReso, "##")
 
@@ -1374,14 +1375,14 @@ Public Class A187_MultiAz_NoteCredito
 
             Dim Template As String = ""
 
-            Template = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\DDT_EMESSI Templates\NEW_NOTA_CREDITO.rpt"
+            Template = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\NEW_NOTA_CREDITO.rpt"
 
             Dim Output As String = ""
             ' Spaces in the customer name become underscores, followed by the number and the date
             ' as ddMMyyyy. For example, "AB CD", number 12, day 5, month 3 gives
             ' "AB_CD_12_0503<year>.pdf".
             Output = AppParameters.Path & "\Reports\Effettivi\DDT_EMESSI\" & _
-               _clienteCorrente.denominazione.Trim.Replace(Space(1), "_") & "_" & _
+               String.Join("_", _clienteCorrente.denominazione.Trim.Replace(Space(1), "_").Split(System.IO.Path.GetInvalidFileNameChars())) & "_" & _
                _txtNumDoc.Text.Trim & "_" & _
                Format(sDataDoc.Day, "00") & Format(sDataDoc.Month, "00") & sDataDoc.Year.ToString + ".pdf"
 
