@@ -384,7 +384,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
             With Me._dgv_lista
                 ' Clearing first keeps a second call from duplicating the columns.
                 .Columns.Clear()
-                ' This overrides the designer's white text colour.
+                ' Rows are dark grey with black text.
                 .DefaultCellStyle.BackColor = Color.DarkGray
                 .DefaultCellStyle.ForeColor = Color.Black
                 .RowHeadersVisible = False
