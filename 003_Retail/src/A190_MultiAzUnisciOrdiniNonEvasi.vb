@@ -582,7 +582,10 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
             Dim colonnaCorrente As String = _dgv_lista.Columns(_dgv_lista.CurrentCell.ColumnIndex).DataPropertyName
             Select Case colonnaCorrente
                 Case "QTAINEVASIONE"
-                    If IsDBNull(_dgv_lista.CurrentCell.Value) Then Exit Sub 'valore vuoto
+                    If IsDBNull(_dgv_lista.CurrentCell.Value) Then
+                        _dgv_lista("UPDATED", _dgv_lista.CurrentCell.RowIndex).Value = False
+                        Exit Sub 'valore vuoto
+                    End If
                     ' _qta holds the value read when editing began. A cell left with the same
                     ' number is not marked as modified and so is not merged.
                     If _qta = CDec(_dgv_lista("QTAINEVASIONE", _dgv_lista.CurrentCell.RowIndex).Value) Then Exit Sub 'valore invariato
@@ -767,6 +770,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                     'intervengo solo sulle row modificate
                     If Not unisciProdotti(CStr(_dgv_lista.Rows(row.Index).Cells("CODPRODOTTO").Value), _
                                           CDec(_dgv_lista.Rows(row.Index).Cells("QTAINEVASIONE").Value)) Then Throw New Exception("Errore Unione Prodotti, UNIONE INTERROTTA!!!!")
+                    _dgv_lista.Rows(row.Index).Cells("UPDATED").Value = False
                     UNIONE_EFFETTUATA += 1
                 End If
             Next
