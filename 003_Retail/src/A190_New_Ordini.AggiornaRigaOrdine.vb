@@ -307,11 +307,10 @@ Partial Public Class A190_New_Ordini
     frmInsertProdottoanagrafica._przAcquisto, False)
             End If
 
-            If Not IsNothing(frmInsertProdottoanagrafica) Then frmInsertProdottoanagrafica.Dispose()
-
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
+            If Not IsNothing(frmInsertProdottoanagrafica) Then frmInsertProdottoanagrafica.Dispose()
             frmInsertProdottoanagrafica = Nothing
             _txt_barcode.Text = ""
             _txt_codice.Text = ""
@@ -338,11 +337,10 @@ Partial Public Class A190_New_Ordini
 frmAssociaBc._przAcquisto, False)
             End If
 
-            If Not IsNothing(frmAssociaBc) Then frmAssociaBc.Dispose()
-
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
+            If Not IsNothing(frmAssociaBc) Then frmAssociaBc.Dispose()
             frmAssociaBc = Nothing
             _txt_barcode.Text = ""
             _txt_codice.Text = ""
