@@ -258,7 +258,7 @@ Partial Public Class A190_New_Ordini
                 swriter = Nothing
             End Using
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
         End Try
     End Sub
     Private Sub CreaFileXML(ByVal dtordine As DataTable, ByVal denFornitore As String, ByVal percorso As String, ByVal nome As String, ByVal ext As String, ByVal tramiteBELNEZA As Boolean)
@@ -279,12 +279,12 @@ Partial Public Class A190_New_Ordini
                 dtordine.WriteXml(percorso & nome & ext, XmlWriteMode.WriteSchema)
             End If
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
         End Try
     End Sub
     ''' <summary>
-    ''' Sends the encrypted order as a multipart/form-data POST. Errors are shown here and not
-    ''' passed back to the caller.
+    ''' Sends the encrypted order as a multipart/form-data POST. Errors are passed back to the
+    ''' caller, which shows them.
     ''' </summary>
     Private Sub sendOnWebBELNEZA(ByVal ord As String, ByVal url As String, ByVal nome As String, ByVal denFornitore As String, ByVal ext As String)
         Try
@@ -326,7 +326,7 @@ Partial Public Class A190_New_Ordini
             ' else is raised and shown as an error.
             If RTrim(resp) <> "ok" Then Throw New Exception("Send ko file: " & nomefile)
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+            Throw
         End Try
     End Sub
 
@@ -428,6 +428,7 @@ Partial Public Class A190_New_Ordini
             ' throws and skips the remaining rows.
             For i As Integer = 0 To dt.Rows.Count - 1 Step 1
                 'CREO IL PDF
+                If Not IsNothing(Me.InfoOrdini) Then Me.InfoOrdini.Dispose()
                 InfoOrdini = New A192_New_Ordini_Info_Ordini(Me, Nothing, Nothing, Nothing, _codOrdine, _tipoOrdine, _numeroOrdine, _codFornitore, _VisibleKG, _Visibleconf, dt.Rows(i)("PATHFILE"))
                 InfoOrdini.generazioneReportComuni()
                 Msg.Info("Il file .PDF dell'ordine n. " & _numeroOrdine & " è salvato in : " & InfoOrdini._pathPDF_ & InfoOrdini._nomePDF_, True)
