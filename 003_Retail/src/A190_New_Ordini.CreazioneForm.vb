@@ -414,7 +414,7 @@ Partial Public Class A190_New_Ordini
                 KeyAscii = 0
             End If
 
-            If KeyAscii = 45 And t.Text.IndexOf("-") > 0 Then KeyAscii = 0
+            If KeyAscii = 45 And t.Text.IndexOf("-") >= t.SelectionLength Then KeyAscii = 0
 
             ' A leading zero is allowed only when consentiZeroFirstchar is True.
             If t.SelectionStart = 0 And KeyAscii = 48 And Not consentiZeroFirstchar Then KeyAscii = 0
@@ -488,7 +488,7 @@ Partial Public Class A190_New_Ordini
                 KeyAscii = 0
             End If
 
-            If KeyAscii = 45 And t.Text.IndexOf("-") > 0 Then KeyAscii = 0
+            If KeyAscii = 45 And t.Text.IndexOf("-") >= t.SelectionLength Then KeyAscii = 0
 
             If t.SelectionStart = 0 And KeyAscii = 48 And Not consentiZeroFirstchar Then KeyAscii = 0
             If t.SelectionStart = 1 And KeyAscii = 48 And t.Text.IndexOf("0") = 0 Then KeyAscii = 0
