@@ -143,7 +143,7 @@ Partial Public Class A190_New_Ordini
                     If _tipoOrdine = 3 Then Exit Sub
                     ' Button columns, the header row, and a line-edit lock set through
                     ' _editRigaCorpoOrdine all block the pickers.
-                    If TypeOf tempGriglia.Columns(e.ColumnIndex) Is DataGridViewButtonColumn Or e.RowIndex = -1 Or _editRigaCorpoOrdine = True Then
+                    If e.ColumnIndex = -1 OrElse TypeOf tempGriglia.Columns(e.ColumnIndex) Is DataGridViewButtonColumn OrElse e.RowIndex = -1 OrElse _editRigaCorpoOrdine = True Then
                         Exit Sub
                     End If
                     ' The column comes from CurrentCell, not from e.ColumnIndex.
@@ -361,6 +361,13 @@ _dgv_ListaXCodiceFornitore.KeyDown
                 decoloraRowsGrid(_dgv_fornitori, Color.DarkGray, -1)
                 'colora le righe del fornitore selezionato
                 coloraRigheGriglia(_dgv_fornitori, Color.LemonChiffon, _dgv_fornitori.CurrentCell.RowIndex)
+                If Not _codFornitore = "TUTTI" And abilitaPulsanteImportExport() And Not _tipoOrdine = 3 Then
+                    _bn_ImportExport.Visible = True
+                Else
+                    _bn_ImportExport.Visible = False
+                End If
+
+                abilitaControlli()
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
