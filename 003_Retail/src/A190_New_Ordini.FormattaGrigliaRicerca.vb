@@ -229,7 +229,7 @@ Partial Public Class A190_New_Ordini
                 .HeaderCell.Style.ForeColor = Color.SteelBlue
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .ReadOnly = True
-                .ValueType = GetType(System.String)
+                .ValueType = GetType(System.Double)
             End With
 
             Dim colGiacenza As New DataGridViewTextBoxColumn
