@@ -106,10 +106,10 @@ Partial Public Class A191_New_Ordini_Operazioni
     ''' </summary>
     Private Sub _bnAssociaUnFornitore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnAssociaAlFornitore.Click
 
-        ' Only blank text is rejected. The code that gets saved is _codFornitore from the last
-        ' selection, not the text shown in the combo, so typed text that matches no item saves
-        ' under the previously selected supplier.
-        If _cmbFornitori.Text.Trim = String.Empty Then
+        ' Blank text, no selection, or text that differs from the selected item is rejected. The
+        ' code that gets saved is _codFornitore from the last selection, so it must match the
+        ' supplier shown in the combo.
+        If _cmbFornitori.Text.Trim = String.Empty OrElse _cmbFornitori.SelectedIndex = -1 OrElse _cmbFornitori.Text <> _cmbFornitori.GetItemText(_cmbFornitori.SelectedItem) Then
             Msg.Info("Valori non Consentiti!", True, 0)
             Exit Sub
         End If
