@@ -301,7 +301,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
             ' On an Integer, Nothing equals 0. This test therefore only stops the restore when no
-            ' row has been clicked since the form opened. The Exit Sub still passes through
+            ' row has been clicked since the form opened or since the last restore. The Exit Sub still passes through
             ' Finally, so the connection opened above is closed.
             If _numeroOrdineEliminato = Nothing OrElse _numeroOrdineEliminato = 0 Then Exit Sub
 
@@ -319,6 +319,8 @@ Partial Public Class A191_New_Ordini_Operazioni
                 Msg.Err(_par(1).Value, True, 0)
             Else
                 Msg.Info(_par(1).Value, True, 0)
+                _numeroOrdineEliminato = 0
+                _codOrdineEliminato = Nothing
                 ' The list is reloaded so the restored order drops out of the deleted-orders grid.
                 riempiGrigliaOrdiniEliminati()
             End If
@@ -368,12 +370,10 @@ Partial Public Class A191_New_Ordini_Operazioni
                 Msg.Err("Spostamento Ordine n° " & _numeroOrdine & " Non Riuscito!", True, 0)
             Else
                 Msg.Info(_par(1).Value, True, 0)
+                ' The button is relabelled only when the move succeeded.
+                _bn_Ricezione.BackColor = Color.Orange
+                _bn_Ricezione.Text = "Ordine n° " & _numeroOrdine & " Spostato in Ricezione"
             End If
-
-            ' This runs after either message above, so the button is relabelled whether or not the
-            ' move succeeded.
-            _bn_Ricezione.BackColor = Color.Orange
-            _bn_Ricezione.Text = "Ordine n° " & _numeroOrdine & " Spostato in Ricezione"
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
@@ -396,10 +396,10 @@ Partial Public Class A191_New_Ordini_Operazioni
             ' Both ends are widened to whole days. The start is midnight of the "from" day and the
             ' end is 23:59 of the "to" day, so picking the same day in both pickers covers that
             ' full day.
-            dataDaFine = CStr(_dtp_da.Value.Day) + "/" + CStr(_dtp_da.Value.Month) + "/" + CStr(_dtp_da.Value.Year) + " 00:00:00"
+            dataDaFine = _dtp_da.Value.Date
             ' 23:59:00 is the last minute SmallDateTime can hold for a day, since that type keeps
             ' no seconds.
-            dataADaFine = CStr(_dtp_a.Value.Day) + "/" + CStr(_dtp_a.Value.Month) + "/" + CStr(_dtp_a.Value.Year) + " 23:59:00"
+            dataADaFine = _dtp_a.Value.Date.Add(New TimeSpan(23, 59, 0))
 
             CNS.ConnectionString = GestioneDB.CNS(0)
             CNS.Open()
