@@ -2,6 +2,9 @@ Partial Public Class A191_New_Ordini_Operazioni
     Inherits System.Windows.Forms.Form
 
     'variabili comboLayout tabacchi
+    Private _codiciCategorieTabacchi() As String
+    Private _codiciFornitoriTabacchi() As String
+    Private _codiciArticoliTabacchi() As String
 
     'impostazioni import export
 
@@ -104,7 +107,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim rLocal As SqlClient.SqlDataReader = Nothing
 
         'pulisce variabili e oggetti
-        _listeTabacchi = Nothing
+        _codiciCategorieTabacchi = Nothing
 
         ' Items and array are emptied together before reloading, so a failed load leaves both
         ' empty rather than mismatched.
@@ -117,11 +120,11 @@ Partial Public Class A191_New_Ordini_Operazioni
             GestioneDB.FillReaderBySPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_CATEGORIE", Nothing, rLocal)
             While rLocal.Read
                 'aggiorno la matrice
-                aggiungiElementoMatriceStringhe(_listeTabacchi)
+                aggiungiElementoMatriceStringhe(_codiciCategorieTabacchi)
                 ' Column 0 is the code kept in the array, and column 1 is the text shown in the
                 ' combo. Both are appended in the same pass, so array index and combo index stay
                 ' aligned.
-                _listeTabacchi(UBound(_listeTabacchi)) = rLocal(0)
+                _codiciCategorieTabacchi(UBound(_codiciCategorieTabacchi)) = rLocal(0)
                 'carico la combo
                 _cmb_CategoriaTabacchi.Items.Add(rLocal(1).trim)
             End While
@@ -144,11 +147,9 @@ Partial Public Class A191_New_Ordini_Operazioni
             ' With no selection (index -1), an empty category code is sent to the procedure.
             Dim codCat As String = ""
             If _cmb_CategoriaTabacchi.SelectedIndex > -1 Then
-                ' _listeTabacchi is shared by the category, supplier, article and send-mode
-                ' combos, and each DropDown rebuilds it from scratch. The selected index maps to
-                ' the right code only when this combo's own DropDown was the last one to fill the
-                ' array.
-                codCat = _listeTabacchi(_cmb_CategoriaTabacchi.SelectedIndex)
+                ' _codiciCategorieTabacchi is filled only by this combo's DropDown, so the
+                ' selected index maps to the matching code.
+                codCat = _codiciCategorieTabacchi(_cmb_CategoriaTabacchi.SelectedIndex)
             End If
 
             connLocal.ConnectionString = GestioneDB.CNS(0)
@@ -172,7 +173,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim rLocal As SqlClient.SqlDataReader = Nothing
 
         'pulisce variabili e oggetti
-        _listeTabacchi = Nothing
+        _codiciFornitoriTabacchi = Nothing
 
         _cmb_FornitoreTabacchi.Items.Clear()
 
@@ -183,8 +184,8 @@ Partial Public Class A191_New_Ordini_Operazioni
             GestioneDB.FillReaderBySPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, rLocal)
             While rLocal.Read
                 'aggiorno la matrice
-                aggiungiElementoMatriceStringhe(_listeTabacchi)
-                _listeTabacchi(UBound(_listeTabacchi)) = rLocal(0)
+                aggiungiElementoMatriceStringhe(_codiciFornitoriTabacchi)
+                _codiciFornitoriTabacchi(UBound(_codiciFornitoriTabacchi)) = rLocal(0)
                 'carico la combo
                 _cmb_FornitoreTabacchi.Items.Add(rLocal(1).trim)
             End While
@@ -204,9 +205,9 @@ Partial Public Class A191_New_Ordini_Operazioni
 
             Dim codFornitore As String = ""
             If _cmb_FornitoreTabacchi.SelectedIndex > -1 Then
-                ' The index is looked up in the shared _listeTabacchi. It matches this combo only
-                ' if the supplier DropDown filled the array last.
-                codFornitore = _listeTabacchi(_cmb_FornitoreTabacchi.SelectedIndex)
+                ' _codiciFornitoriTabacchi is filled only by this combo's DropDown, so the
+                ' selected index maps to the matching code.
+                codFornitore = _codiciFornitoriTabacchi(_cmb_FornitoreTabacchi.SelectedIndex)
             End If
 
             connLocal.ConnectionString = GestioneDB.CNS(0)
@@ -233,7 +234,7 @@ Partial Public Class A191_New_Ordini_Operazioni
         Dim rLocal As SqlClient.SqlDataReader = Nothing
 
         'pulisce variabili e oggetti
-        _listeTabacchi = Nothing
+        _codiciArticoliTabacchi = Nothing
 
         _cmbArticoloTabacchi.Items.Clear()
 
@@ -244,8 +245,8 @@ Partial Public Class A191_New_Ordini_Operazioni
             GestioneDB.FillReaderBySPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_PRODOTTO_DEFAULT_TABACCHI", Nothing, rLocal)
             While rLocal.Read
                 'aggiorno la matrice
-                aggiungiElementoMatriceStringhe(_listeTabacchi)
-                _listeTabacchi(UBound(_listeTabacchi)) = rLocal(0)
+                aggiungiElementoMatriceStringhe(_codiciArticoliTabacchi)
+                _codiciArticoliTabacchi(UBound(_codiciArticoliTabacchi)) = rLocal(0)
                 'carico la combo
                 _cmbArticoloTabacchi.Items.Add(rLocal(1).trim)
             End While
@@ -265,9 +266,9 @@ Partial Public Class A191_New_Ordini_Operazioni
 
             Dim codArticolo As String = ""
             If _cmbArticoloTabacchi.SelectedIndex > -1 Then
-                ' The index is looked up in the shared _listeTabacchi. It matches this combo only
-                ' if the article DropDown filled the array last.
-                codArticolo = _listeTabacchi(_cmbArticoloTabacchi.SelectedIndex)
+                ' _codiciArticoliTabacchi is filled only by this combo's DropDown, so the
+                ' selected index maps to the matching code.
+                codArticolo = _codiciArticoliTabacchi(_cmbArticoloTabacchi.SelectedIndex)
             End If
 
             connLocal.ConnectionString = GestioneDB.CNS(0)
@@ -314,8 +315,7 @@ Partial Public Class A191_New_Ordini_Operazioni
 
             Dim tipoInvio As String = ""
             If _cmb_invioProdottiTabacchi.SelectedIndex > -1 Then
-                ' The index is looked up in the shared _listeTabacchi. It holds "1", "2" or "3"
-                ' only after this combo's DropDown has run.
+                ' _listeTabacchi is filled only by this combo's DropDown, with "1", "2" and "3".
                 tipoInvio = _listeTabacchi(_cmb_invioProdottiTabacchi.SelectedIndex)
             End If
 
@@ -354,8 +354,8 @@ Partial Public Class A191_New_Ordini_Operazioni
 
             GestioneDB.EseguiSPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_IMPOSTAZIONI_GENERALI", parameters, 0)
 
-            ' Only the shown text is set here. _listeTabacchi is not filled, so no code is tied to
-            ' these texts until the matching DropDown loads its list.
+            ' Only the shown text is set here. The code arrays are not filled, so no code is tied
+            ' to these texts until the matching DropDown loads its list.
             _cmb_CategoriaTabacchi.Text = CStr(parameters(0).Value)
             _txt_linkLogista.Text = CStr(parameters(1).Value)
             _cmb_FornitoreTabacchi.Text = CStr(parameters(2).Value)
@@ -418,8 +418,8 @@ Partial Public Class A191_New_Ordini_Operazioni
             connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
-            ' This uses its own array _listaFornitori, so loading it does not disturb the codes in
-            ' _listeTabacchi used by the tobacco combos.
+            ' This uses its own array _listaFornitori, so loading it does not disturb the codes of
+            ' the tobacco combos.
             GestioneDB.FillReaderBySPInTransazione(connLocal, Nothing, "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, rLocal)
             While rLocal.Read
                 'aggiorno la matrice
