@@ -93,6 +93,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             ' Back to insert mode, so the next click adds a new record instead of updating the
             ' last one.
             _bn_InsertImportExport.Text = "Inserisci Settaggio"
+            _idRigaImportExport = 0
 
             _dgv_import.ClearSelection()
             _dgv_export.ClearSelection()
@@ -121,7 +122,8 @@ Partial Public Class A191_New_Ordini_Operazioni
 
         Try
 
-            ' Guards against deleting when no grid row has been clicked since the form opened.
+            ' Guards against deleting when no grid row has been clicked since the form opened or
+            ' since the last save or delete.
             If _idRigaImportExport > 0 Then
 
                 With Cn
@@ -144,6 +146,7 @@ Partial Public Class A191_New_Ordini_Operazioni
 
                 ' After deletion the form returns to insert mode, as after a save.
                 _bn_InsertImportExport.Text = "Inserisci Settaggio"
+                _idRigaImportExport = 0
 
             End If
 
