@@ -42,10 +42,10 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
                 Case "_bn_PrenValoriBollati"
 
-                    ' The selector receives dataConsegna; its result is not read here before the
-                    ' booking report is built.
+                    ' The selector receives dataConsegna; the booking report is built only when
+                    ' the selection is confirmed.
                     Dim afForm As New V025_CommonDataSelector(Me, Nothing, Nothing, Nothing, dataConsegna)
-                    afForm.ShowDialog(Me)
+                    If afForm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
                     generazioneReportPrenotazioneValoriBollati()
 
@@ -82,7 +82,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
                     End If
 
                     Dim afForm As New V025_CommonDataSelector(Me, Nothing, Nothing, Nothing, dataConsegna)
-                    afForm.ShowDialog(Me)
+                    If afForm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
                     ' The same generator serves both fax buttons; True selects the urgent variant.
                     If CType(sender, Button).Name = "_bn_U88DataFax" Then
@@ -179,7 +179,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
             ' Must run before the parameters are filled, because it sets the ByRef strings used
             ' for Porto, CausaleDelTrasporto, Note, Destinazione and TotaleValoreVendita. On
-            ' failure they stay empty and the table comes back without rows.
+            ' failure the error reaches the handler below and no report is shown.
             DsRpt_RptFatt.Tables.Add(GetDatiForDocumento(destinazioneMerce, tipoPagamento, NumRifDoc, tipoRifDoc, dataRifDoc,
                                                          note, totVendita))
 
@@ -297,9 +297,9 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             ' viewer.
             If _cartellaPDF <> "" Then
                 ' The leading backslash means _cartellaPDF is expected without a trailing
-                ' separator. Month, day and time parts are not zero-padded, so 1:15:0 and 11:5:0
-                ' both give "1150", and files from those times on the same day share a name.
-                _nomePDF = "\Ordine_" & _numeroOrdine.ToString & "__" & Now.Year.ToString & "_" & Now.Month & "_" & Now.Day & "_" & Now.Hour & Now.Minute & Now.Second & ".pdf"
+                ' separator. Month and day are not zero-padded; the time parts are padded to two
+                ' digits each, so different times on the same day give different names.
+                _nomePDF = "\Ordine_" & _numeroOrdine.ToString & "__" & Now.Year.ToString & "_" & Now.Month & "_" & Now.Day & "_" & Now.Hour.ToString("00") & Now.Minute.ToString("00") & Now.Second.ToString("00") & ".pdf"
 
                 path = _cartellaPDF & _nomePDF
             End If
@@ -345,7 +345,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             SelPar(8) = GestioneDB.GetPar_OUT("@dataDoc", String.Empty, SqlDbType.NVarChar, 50)
             SelPar(9) = GestioneDB.GetPar_OUT("@note", String.Empty, SqlDbType.VarChar, 4000)
             ' With no sort order selected, SelectedValue is Nothing and ToString throws. The error
-            ' is shown, and an empty table is returned.
+            ' is passed on to the caller.
             SelPar(10) = GestioneDB.GetPar__IN("@ordinamento", _cmbOrdinamentoReport.SelectedValue.ToString, SqlDbType.NChar, 3)
             SelPar(11) = GestioneDB.GetPar_OUT("@totVendita", String.Empty, SqlDbType.VarChar, 50)
 
@@ -361,14 +361,13 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             totVendita = SelPar(11).Value
 
         Catch ex As Exception
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            Throw
         Finally
             ' The connection is released whether or not the fill succeeded.
             GestioneDB.KillConn(conn)
         End Try
 
-        ' After an error this is the table as far as it was filled, possibly empty, so the report
-        ' still opens.
+        ' Reached only when the fill and the output parameters were read without error.
         Return DtTable
     End Function
 End Class

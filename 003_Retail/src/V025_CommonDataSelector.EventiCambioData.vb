@@ -378,7 +378,8 @@ Partial Public Class V025_CommonDataSelector
                 CType(_chiamante, A192_New_Ordini_Info_Ordini).dataConsegna = Me.VALORE
             End If
             ' Reached only if the hand-back above did not throw, so a failed hand-back leaves the
-            ' dialog open.
+            ' dialog open. The OK result tells a confirmation from a cancel or a close.
+            Me.DialogResult = DialogResult.OK
             Me.Close()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
