@@ -329,11 +329,11 @@ Partial Public Class A192_New_Ordini_Info_Ordini
                 End If
 
                 'SALVO CON DATA
-                ef.SaveXls(dir & filename & "_" & _numeroOrdine.ToString & " -- " & Now.Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour & Now.Minute & Now.Second & estensione)
-
-                ' This is built with the same pattern as the saved file name. The caller shows it
+                Dim adesso As DateTime = Now
+                ' This is the saved file name. The caller shows it
                 ' after _VG_percorso_file_excel.
-                _VG_file_excel = filename & "_" & _numeroOrdine.ToString & " -- " & Now.Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour & Now.Minute & Now.Second & estensione
+                _VG_file_excel = filename & "_" & _numeroOrdine.ToString & " -- " & adesso.Year.ToString & "-" & adesso.Month & "-" & adesso.Day & " " & adesso.Hour & adesso.Minute & adesso.Second & estensione
+                ef.SaveXls(dir & _VG_file_excel)
                 Return True
 
             End If
@@ -498,9 +498,8 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             GestioneDB.FillDataTableBySPInTransazione(cn, Nothing, "SP_NEW_ORDINI_GET_CORPO_FOR_REPORT_TABACCHI", par, TBL)
 
         Catch ex As Exception
-            ' Errors are shown here and not rethrown. The caller then gets an empty or partial
-            ' table and the report still opens.
-            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            ' Errors are rethrown. The caller shows them and does not open the report.
+            Throw ex
         Finally
             GestioneDB.KillConn(cn)
         End Try

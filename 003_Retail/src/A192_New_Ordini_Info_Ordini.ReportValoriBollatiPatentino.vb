@@ -170,8 +170,8 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             param(13).NomeCampo = "cognome"
             param(13).Valore = "_"
             Dim set_ As New DataSet("SETDATI")
-            ' Unlike the stamp report there is no row check here, so an empty or failed load still
-            ' opens the viewer.
+            ' Unlike the stamp report there is no row check here, so an empty load still opens
+            ' the viewer; a failed load ends in the catch below.
             Dim rpt_1 As DataTable = GetDatiForU88Pat()
             set_.Tables.Add(rpt_1)
             Dim reportForm As New NuovaReportViewer
@@ -208,7 +208,8 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             par(4) = GestioneDB.GetPar__IN("@escludiValoriAZero", _escludiValoriAZero, SqlDbType.Bit)
             GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_NEW_ORDINI_GET_CORPO_FOR_REPORT_U88_PATENTINO", par, dt)
         Catch ex As Exception
-            Msg.Err(Retail.GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
+            ' Errors are rethrown. The caller shows them and does not open the report.
+            Throw ex
         Finally
             GestioneDB.KillConn(conn)
         End Try
