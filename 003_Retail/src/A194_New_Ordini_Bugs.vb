@@ -351,11 +351,12 @@ Public Class A194_New_Ordini_Bugs
             param(2).Valore = _fornitore
 
 
-            Dim report As New NuovaReportViewer
-            Dim reportApathPercorso As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_BUGS.rpt"
+            Using report As New NuovaReportViewer
+                Dim reportApathPercorso As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_BUGS.rpt"
 
-            report.VisualizzaReport(reportApathPercorso, param, dati)
-            report.ShowDialog(Me)
+                report.VisualizzaReport(reportApathPercorso, param, dati)
+                report.ShowDialog(Me)
+            End Using
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
         End Try
