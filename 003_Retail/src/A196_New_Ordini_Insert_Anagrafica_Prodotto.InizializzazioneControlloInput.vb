@@ -203,6 +203,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 _cmbFornitori.Enabled = Not _openFromOrdini
                 _lbl_fornitore.Visible = Not _openFromOrdini
                 selezionaFornitoreGenerico()
+                If _bnAnnulla Then Return
             End If
 
             ' No single order is selected, so nothing is loaded and the fields stay empty.
@@ -334,6 +335,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
                 _chiudi = True
 
                 Me.Close()
+                Return
 
             End If
 
@@ -435,7 +437,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
             End If
 
-            If tasto = 45 And txt.Text.IndexOf("-") > 0 Then
+            If tasto = 45 And txt.Text.IndexOf("-") >= txt.SelectionLength Then
                 tasto = 0
 
             End If
