@@ -291,7 +291,7 @@ esciControllo:
         Dim valore As Decimal
         Dim valoreScorporato As Decimal
 
-
+        Try
         '--- Controllo il carattere premuto ---
         If (e.KeyCode < Keys.D0 Or e.KeyCode > Keys.D9) And (e.KeyCode < Keys.NumPad0 Or e.KeyCode > Keys.NumPad9) And e.KeyCode _
         <> Keys.Decimal And e.KeyCode <> Keys.Back And e.KeyCode <> Keys.Delete Then Exit Sub
@@ -350,9 +350,13 @@ esciControllo:
                             ' formula, apart from rounding.
                             valoreScorporato = Math.Round(CDec(_prz_Ven.Text / 100) * _agio, _decimaliPrz, MidpointRounding.AwayFromZero)
                         Else
-                            ' With a fixed agio, only that amount is subtracted from the sale
-                            ' price. No VAT is removed here.
-                            valoreScorporato = _agio
+                            ' With a fixed agio, mode 3 removes the agio and then VAT, matching the
+                            ' forward formula. Mode 2 only subtracts the agio.
+                            If _calcoloPrezzi = 3 Then
+                                valoreScorporato = CDec(_prz_Ven.Text) - ((CDec(_prz_Ven.Text) - _agio) / (1 + (_valoreIva / 100)))
+                            Else
+                                valoreScorporato = _agio
+                            End If
                         End If
 
                         ' When the sale price is below the amount to remove, the purchase price
@@ -367,6 +371,9 @@ esciControllo:
 
         End Select
 
+        Catch ex As Exception
+            Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        End Try
     End Sub
     Private Sub _cmb_umr_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles _cmb_umr.KeyPress
         Try
