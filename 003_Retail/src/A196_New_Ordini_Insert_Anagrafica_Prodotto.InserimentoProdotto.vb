@@ -505,9 +505,9 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
             Try
                 gridRicerca = New DataGridView
                 gridRicerca = _dgv_ListaXDescrizione
-                ' The grid is made visible only when the search returned rows, so row 0 exists
+                ' The grid can stay visible after a search with no matches, so row 0 is checked
                 ' here.
-                If spostaSuGriglia And gridRicerca.Visible Then
+                If spostaSuGriglia And gridRicerca.Visible AndAlso gridRicerca.Rows.Count > 0 Then
                     gridRicerca.ClearSelection()
                     gridRicerca.Rows(0).Cells(0).Selected = True
                     gridRicerca.Select()
