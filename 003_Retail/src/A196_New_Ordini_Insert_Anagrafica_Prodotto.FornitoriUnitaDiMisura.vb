@@ -340,7 +340,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         End Try
     End Sub
 
-    Private Sub _dgv_ListaFornitori_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaXDescrizione.KeyDown
+    Private Sub _dgv_ListaFornitori_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaFornitori.KeyDown
         Dim datagrd As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then
