@@ -996,9 +996,9 @@ Public Class A198_New_Ordini_Controllo_Easy
                 If System.IO.File.Exists("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav") Then
                     Dim myplayer As New System.Media.SoundPlayer("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav")
                     myplayer.Play()
-                    _lbl_ProdNonTrovato.Text = param(4).Value
-                    _lbl_ProdNonTrovato.Visible = True
                 End If
+                _lbl_ProdNonTrovato.Text = param(4).Value
+                _lbl_ProdNonTrovato.Visible = True
                 Exit Function
 
             Else
@@ -1411,7 +1411,7 @@ Public Class A198_New_Ordini_Controllo_Easy
     ''' </summary>
     Private Sub generazioneReport()
 
-        Dim f As NuovaReportViewer
+        Dim f As NuovaReportViewer = Nothing
         Try
 
 
@@ -1447,6 +1447,10 @@ Public Class A198_New_Ordini_Controllo_Easy
         Catch ex As Exception
             ' Se si è attivato anche solo un errore ferma tutto
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            If Not IsNothing(f) Then
+                f.Dispose()
+            End If
         End Try
 
     End Sub
@@ -1803,9 +1807,9 @@ Public Class A198_New_Ordini_Controllo_Easy
                         If System.IO.File.Exists("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav") Then
                             Dim myplayer As New System.Media.SoundPlayer("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav")
                             myplayer.Play()
-                            _lbl_ProdNonTrovato.Text = "Nessun Prodotto Trovato !!"
-                            _lbl_ProdNonTrovato.Visible = True
                         End If
+                        _lbl_ProdNonTrovato.Text = "Nessun Prodotto Trovato !!"
+                        _lbl_ProdNonTrovato.Visible = True
 
                     Case Else     ' altrimenti cerco il record del prodotto nella griglia e lo evidenzio
                         Dim qta As Decimal = 0
@@ -1836,7 +1840,7 @@ Public Class A198_New_Ordini_Controllo_Easy
 
                                 ' Column 3 is qtaArr by the order in which formattagrigliaRighe
                                 ' adds the columns.
-                                coloraRigaGrigliaModificata(_dgv_righe, rigaInGriglia, 3)
+                                If rigaInGriglia <> -1 Then coloraRigaGrigliaModificata(_dgv_righe, rigaInGriglia, 3)
 
 
                                 ' The scan is remembered for undo only after a successful update.
@@ -1848,21 +1852,23 @@ Public Class A198_New_Ordini_Controllo_Easy
                                 _ultimaQta = qta
 
                                 'All'interno di differenza verifico lo sforamento delle quantità 
-                                If _dgv_righe.Item("differenza", rigaInGriglia).Value > 0 Then
+                                If rigaInGriglia = -1 Then
+                                    ' La riga non è visibile con il filtro corrente
+                                ElseIf _dgv_righe.Item("differenza", rigaInGriglia).Value > 0 Then
                                     'Creare un SUONO quando la qtaArrivata è superiore alla qtaRichiesta
                                     If System.IO.File.Exists("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav") Then
                                         Dim myplayer As New System.Media.SoundPlayer("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav")
                                         myplayer.Play()
-                                        _lbl_ProdNonTrovato.Text = "Qta Arrivata Maggiore della Richiesta!"
-                                        _lbl_ProdNonTrovato.Visible = True
                                     End If
+                                    _lbl_ProdNonTrovato.Text = "Qta Arrivata Maggiore della Richiesta!"
+                                    _lbl_ProdNonTrovato.Visible = True
                                 Else
                                     'SUONO QUANDO LA QTAARRIVATA è MINORE O UGUALE DELLA QTARICHIESTA
                                     If System.IO.File.Exists("C:\PROGETTI_RETAIL\MASTER\SUONI\closeBill.wav") Then
                                         Dim myplayer As New System.Media.SoundPlayer("C:\PROGETTI_RETAIL\MASTER\SUONI\closeBill.wav")
                                         myplayer.Play()
-                                        _lbl_ProdNonTrovato.Visible = False
                                     End If
+                                    _lbl_ProdNonTrovato.Visible = False
                                 End If
 
                             End If
