@@ -433,7 +433,7 @@ Public Class A199_New_Ordini_ImportExport
             Next
          End Using
       Catch ex As Exception
-         Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+         Throw
       End Try
    End Sub
 
@@ -449,7 +449,7 @@ Public Class A199_New_Ordini_ImportExport
             dtordine.WriteXml(percorso & nome & "_" & _numOrdine & "_" & Format(Now, "ddMMyyyy-HHmmss") & "_" & denFornitore & ext, XmlWriteMode.WriteSchema)
          End If
       Catch ex As Exception
-         Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+         Throw
       End Try
    End Sub
 
@@ -478,11 +478,11 @@ Public Class A199_New_Ordini_ImportExport
          request.ContentLength = headerData.Length + data.Length + footerData.Length
          request.Method = "POST"
          request.Timeout = 30000 '30 sec
-         Dim reqStream As Stream = request.GetRequestStream()
-         reqStream.Write(headerData, 0, headerData.Length)
-         reqStream.Write(data, 0, data.Length)
-         reqStream.Write(footerData, 0, footerData.Length)
-         reqStream.Close()
+         Using reqStream As Stream = request.GetRequestStream()
+            reqStream.Write(headerData, 0, headerData.Length)
+            reqStream.Write(data, 0, data.Length)
+            reqStream.Write(footerData, 0, footerData.Length)
+         End Using
          Dim risposta As String = ""
          Dim reader As New StreamReader(request.GetResponse().GetResponseStream())
          Using reader
@@ -492,7 +492,7 @@ Public Class A199_New_Ordini_ImportExport
             Throw New Exception("Send ko file: " & nomefile)
          End If
       Catch ex As Exception
-         Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+         Throw
       End Try
    End Sub
 
@@ -1132,6 +1132,7 @@ Public Class A199_New_Ordini_ImportExport
                Dim jsonOrdini As String = getListaFileWsBELNEZA()
                If jsonOrdini = "errore" Then
                   Msg.Err("Errore nel reperimento della lista File in WSTGS!", True, 0)
+                  Continue For
                End If
                Dim dtordini As New DataTable("data")
                dtordini = GetDataTableByXmlString(jsonOrdini, "data")
@@ -1181,7 +1182,7 @@ Public Class A199_New_Ordini_ImportExport
 
    Private Sub _dgv_Lista_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgv_Lista.CellMouseUp
       Try
-         If TypeOf _dgv_Lista.Columns(e.ColumnIndex) Is DataGridViewButtonColumn Or e.RowIndex = -1 Then
+         If e.RowIndex = -1 OrElse e.ColumnIndex = -1 OrElse TypeOf _dgv_Lista.Columns(e.ColumnIndex) Is DataGridViewButtonColumn Then
             Exit Sub
          End If
 
@@ -1201,8 +1202,9 @@ Public Class A199_New_Ordini_ImportExport
                _bn_Import.Text = "IMPORTA FILE N° " & _dgv_Lista.CurrentRow.Index + 1
                If CBool(_dgv_Lista("Belneza", _dgv_Lista.CurrentCell.RowIndex).Value) Then
                   Dim Ordine As String = readFile(_dgv_Lista("File", _dgv_Lista.CurrentCell.RowIndex).Value)
-                  If Ordine = "errore" Then
+                  If Ordine = "errore" OrElse Ordine = "-1" Then
                      Msg.Err("Errore nel reperimento del contenuto del File in WSTGS!", True, 0)
+                     Exit Sub
                   End If
 
                   TABELLARIGHE.ReadXml(New System.IO.StringReader(Ordine))
