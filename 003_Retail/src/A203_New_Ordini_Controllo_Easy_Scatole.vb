@@ -130,11 +130,11 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
     End Sub
 
     ''' <summary>
-    ''' Any close request is cancelled unless _chiudi is True. Only ESCI and a successful insert set
+    ''' A user close request is cancelled unless _chiudi is True. Only ESCI and a successful insert set
     ''' it, so the window's own close box leaves the form open.
     ''' </summary>
     Private Sub Controllo_Easy(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        If _chiudi = False Then
+        If _chiudi = False And e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
         End If
 
