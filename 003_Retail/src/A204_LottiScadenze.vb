@@ -511,6 +511,7 @@ Public Class A204_LottiScadenze
             reportViewer.VisualizzaReport(pathRpt, params, ds, "")
             ' Modal, so this form waits until the report window is closed.
             reportViewer.ShowDialog(Me)
+            reportViewer.Dispose()
         Catch ex As Exception
             ' The exception is passed up to the click handler, which logs it.
             Throw ex
