@@ -322,11 +322,11 @@ Public Class A205_GiacenzeEasy
                 Select Case str_codProdotto.Trim
                     Case String.Empty
                         Dim sp As Media.SoundPlayer
+                        _lbl_ProdNonTrovato.Text = "Nessun Prodotto Trovato !!"
+                        _lbl_ProdNonTrovato.Visible = True
                         If IO.File.Exists("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav") Then
                             sp = New Media.SoundPlayer("C:\PROGETTI_RETAIL\MASTER\SUONI\notArticleFound.wav")
                             sp.Play()
-                            _lbl_ProdNonTrovato.Text = "Nessun Prodotto Trovato !!"
-                            _lbl_ProdNonTrovato.Visible = True
 
                         End If
 
@@ -339,16 +339,19 @@ Public Class A205_GiacenzeEasy
                         ' as it was.
                         Dim causali_on_demand As Boolean = IIf(_VG_CAUSALI_ON_DEMAND.ToUpper = "SI", True, False)
                         If causali_on_demand Then _VG_CAUSALI_ON_DEMAND = "NO"
-                        Me.aggiornaGiacenza(str_codProdotto)
-                        If causali_on_demand Then _VG_CAUSALI_ON_DEMAND = "SI"
+                        Try
+                            Me.aggiornaGiacenza(str_codProdotto)
+                        Finally
+                            If causali_on_demand Then _VG_CAUSALI_ON_DEMAND = "SI"
+                        End Try
                         Me.riempiGrigliaRighe()
                         Me.findProdottoInGriglia(str_codProdotto)
                         Dim sp As Media.SoundPlayer
 
+                        _lbl_ProdNonTrovato.Visible = False
                         If IO.File.Exists("C:\PROGETTI_RETAIL\MASTER\SUONI\closeBill.wav") Then
                             sp = New Media.SoundPlayer("C:\PROGETTI_RETAIL\MASTER\SUONI\closeBill.wav")
                             sp.Play()
-                            _lbl_ProdNonTrovato.Visible = False
                         End If
 
                 End Select
