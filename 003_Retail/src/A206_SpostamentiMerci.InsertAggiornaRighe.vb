@@ -376,6 +376,7 @@ Partial Public Class A206_SpostamentiMerci
             grdprint.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\STORICO_SPOSTAMENTI_MERCI_REPORT.rpt", _VL_param, _VL_DS_REPORT, path)
 
             grdprint.ShowDialog(Me)
+            grdprint.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
@@ -490,6 +491,7 @@ Partial Public Class A206_SpostamentiMerci
             grdprint.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\STORICO_SPOSTAMENTI_MERCI_REPORT_STORICO.rpt", _VL_param, _VL_DS_REPORT, String.Empty)
 
             grdprint.ShowDialog(Me)
+            grdprint.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
