@@ -42,8 +42,8 @@ Partial Public Class A206_SpostamentiMerci
             pr(3) = GestioneDB.GetPar__IN("@AORA", Me._dtp_AOraDoc.Value.AddSeconds(-Me._dtp_AOraDoc.Value.Second), SqlDbType.SmallDateTime, 0)
             pr(4) = GestioneDB.GetPar__IN("@KEYAZ", AppParameters.Azienda, SqlDbType.NChar, 3)
             pr(5) = GestioneDB.GetParDecimal_OUT("@TOTDOCUMENTO", 0D, 18, 9, 0)
-            ' _tipoFiltro is 0 for no filter, 1 after the destination list is opened and 2 after
-            ' the origin list is opened. _codiceFiltro carries the code picked from that list.
+            ' _tipoFiltro is 0 for no filter, 1 when a destination is picked and 2 when an origin
+            ' is picked. _codiceFiltro carries the code picked from that list.
             pr(6) = GestioneDB.GetPar__IN("@TIPOFILTRO", Me._tipoFiltro, SqlDbType.NChar, 16)
             pr(7) = GestioneDB.GetPar__IN("@CODEFILTRO", Me._codiceFiltro, SqlDbType.NChar, 16)
             ' The same object-type setting is passed to the query that fills both choice lists.
@@ -115,6 +115,7 @@ Partial Public Class A206_SpostamentiMerci
             If Me._cmb_destinazione.SelectedIndex <= 0 Then
                 Me._tipoFiltro = 0
             Else
+                Me._tipoFiltro = 1
                 Me._codiceFiltro = _listaFiltri(Me._cmb_destinazione.SelectedIndex)
             End If
         Catch ex As Exception
@@ -170,6 +171,7 @@ Partial Public Class A206_SpostamentiMerci
             If Me._cmb_partenza.SelectedIndex <= 0 Then
                 Me._tipoFiltro = 0
             Else
+                Me._tipoFiltro = 2
                 Me._codiceFiltro = _listaFiltri(Me._cmb_partenza.SelectedIndex)
             End If
         Catch ex As Exception
