@@ -154,7 +154,7 @@ Partial Public Class A207_ResoFornitore
             If t.SelectionStart <> 0 And k = 45 Then
                 k = 0
             End If
-            If k = 45 And t.Text.IndexOf("-") > 0 Then
+            If k = 45 And t.Text.IndexOf("-") >= t.SelectionLength Then
                 k = 0
             End If
             'impostazione primo carattere non 0
@@ -207,7 +207,7 @@ Partial Public Class A207_ResoFornitore
             If t.SelectionStart <> 0 And k = 45 Then
                 k = 0
             End If
-            If k = 45 And t.Text.IndexOf("-") > 0 Then
+            If k = 45 And t.Text.IndexOf("-") >= t.SelectionLength Then
                 k = 0
             End If
             'impostazione primo carattere non 0

@@ -874,7 +874,7 @@ Public Class A208_GestioneCassetto
             End If
 
             ' cancella un secondo segno se gia' presente nella textBox
-            If KeyAscii = 45 And t.Text.IndexOf("-") > 0 Then
+            If KeyAscii = 45 And t.Text.IndexOf("-") >= t.SelectionLength Then
                 KeyAscii = 0
             End If
 
