@@ -367,6 +367,11 @@ Public Class A209_New_OrdiniOnScontrino
             End If
             _result = New OrdineCliente
             _result = returnOrdineCliente()
+            If IsNothing(_result) Then
+                _txt_totaleEuro.Text = String.Empty
+                _txt_totaleRighe.Text = String.Empty
+                Exit Sub
+            End If
             _txt_totaleEuro.Text = _result._totaleValore_.ToString
             _txt_totaleRighe.Text = _result._totalerighe_.ToString
         Catch ex As Exception
