@@ -445,12 +445,13 @@ Public Class A210_Gestione_CassettiOperatori
             DS.Tables.Add(_Cassetto.Report(_prospettoRidotto, False))
 
 
-            Dim newReportViewer As New NuovaReportViewer
+            Using newReportViewer As New NuovaReportViewer
 
-            Dim _pathReport As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\ReportCassettiOperatori.rpt"
-            newReportViewer.VisualizzaReport(_pathReport, Parametri, DS, "")
+                Dim _pathReport As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\ReportCassettiOperatori.rpt"
+                newReportViewer.VisualizzaReport(_pathReport, Parametri, DS, "")
 
-            newReportViewer.ShowDialog(Me)
+                newReportViewer.ShowDialog(Me)
+            End Using
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -549,41 +550,40 @@ Public Class A210_Gestione_CassettiOperatori
             ' _dt.Select with no filter returns every row, so the loop covers all of them. An
             ' empty table has already returned above.
             For cnt = 0 To UBound(_dt.Select)
-                Using _Banconota As New TaglioBanconota
-                    With _Banconota
-                        ._simbolo_ = CType(_dt.Rows(cnt)("SIMBOLO"), String)
-                        ._codice_ = _dt.Rows(cnt)("CODICE")
-                        ._nome_ = _dt.Rows(cnt)("NOME")
-                        ._valore_ = CType(_dt.Rows(cnt)("VALORE"), Decimal)
-                        ._tipo_ = _dt.Rows(cnt)("BANCONOTA")
-                        ._pathImg_ = _dt.Rows(cnt)("PATH_IMG")
-                        ._utilizzabile_ = _dt.Rows(cnt)("UTILIZZABILE")
-                        ._univoco_ = _dt.Rows(cnt)("CODICE_TAGLIO")
-                        ._valoreImpostabile_ = _dt.Rows(cnt)("VALORE_IMPOSTABILE")
+                Dim _Banconota As New TaglioBanconota
+                With _Banconota
+                    ._simbolo_ = CType(_dt.Rows(cnt)("SIMBOLO"), String)
+                    ._codice_ = _dt.Rows(cnt)("CODICE")
+                    ._nome_ = _dt.Rows(cnt)("NOME")
+                    ._valore_ = CType(_dt.Rows(cnt)("VALORE"), Decimal)
+                    ._tipo_ = _dt.Rows(cnt)("BANCONOTA")
+                    ._pathImg_ = _dt.Rows(cnt)("PATH_IMG")
+                    ._utilizzabile_ = _dt.Rows(cnt)("UTILIZZABILE")
+                    ._univoco_ = _dt.Rows(cnt)("CODICE_TAGLIO")
+                    ._valoreImpostabile_ = _dt.Rows(cnt)("VALORE_IMPOSTABILE")
 
-                        .Name = "_bn_" & cnt.ToString & "_" & ._nome_
-                        .lbl.Text = ._simbolo_ & " " & ._nome_
-                        .BackgroundImage = ._img_
-                        .BackgroundImageLayout = ImageLayout.Stretch
-                        .ImageAlign = ContentAlignment.MiddleCenter
-                        ' Entered-value cuts are shrunk to 1x1 and take their amount from the
-                        ' keypad rather than a quantity. NumeroValidi becomes 1 here, so the
-                        ' filter below keeps them.
-                        If ._valoreImpostabile_ = True Then
-                            .Size = New Size(1, 1)
-                            NumeroValidi = 1
-                        Else
-                            .Size = New Size(IIf(._tipo_, 110, 70), 70)
-                        End If
-                    End With
-                    'non prendo il taglio poichè abbiamo mostrato 1 solo taglio "impostabile" all'utente
-                    If _Banconota._valoreImpostabile_ = False OrElse NumeroValidi = 1 Then
-                        ' The key is the row index. It is reused as the layout slot when the cuts
-                        ' are placed, and slots exist only for 0 to 11. CType to Byte also fails
-                        ' past 255 rows.
-                        _ElencoTagli.Add(CType(cnt, Byte), _Banconota)
+                    .Name = "_bn_" & cnt.ToString & "_" & ._nome_
+                    .lbl.Text = ._simbolo_ & " " & ._nome_
+                    .BackgroundImage = ._img_
+                    .BackgroundImageLayout = ImageLayout.Stretch
+                    .ImageAlign = ContentAlignment.MiddleCenter
+                    ' Entered-value cuts are shrunk to 1x1 and take their amount from the
+                    ' keypad rather than a quantity. NumeroValidi becomes 1 here, so the
+                    ' filter below keeps them.
+                    If ._valoreImpostabile_ = True Then
+                        .Size = New Size(1, 1)
+                        NumeroValidi = 1
+                    Else
+                        .Size = New Size(IIf(._tipo_, 110, 70), 70)
                     End If
-                End Using
+                End With
+                'non prendo il taglio poichè abbiamo mostrato 1 solo taglio "impostabile" all'utente
+                If _Banconota._valoreImpostabile_ = False OrElse NumeroValidi = 1 Then
+                    ' The key is the row index. It is reused as the layout slot when the cuts
+                    ' are placed, and slots exist only for 0 to 11. CType to Byte also fails
+                    ' past 255 rows.
+                    _ElencoTagli.Add(CType(cnt, Byte), _Banconota)
+                End If
             Next
 
         Catch ex As Exception
@@ -815,7 +815,7 @@ Public Class A210_Gestione_CassettiOperatori
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            RDR.Close()
+            If Not IsNothing(RDR) Then RDR.Close()
             RDR = Nothing
             GestioneDB.KillConn(CNS)
         End Try
@@ -1013,6 +1013,7 @@ Public Class A210_Gestione_CassettiOperatori
             RemoveHandler _dgvDistinta.CellClick, AddressOf _dgvDistinta_CellClick
             _bufferTastierino = 0
             _bufferAnnulloTastierino = False
+            If IsDBNull(grd("VALORE", e.RowIndex).Value) Then Exit Try
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Immetti il valore...", CDec(grd("VALORE", e.RowIndex).Value), False, True, False, 2, True)
             _tastNum.ShowDialog()
             _tastNum = Nothing
