@@ -134,9 +134,9 @@ Public Class A211_AnaCausali
     End Sub
 
     Private Sub A211_AnaCausali_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Any close not started by the Esci button is cancelled, including the title-bar close
+        ' Any user close not started by the Esci button is cancelled, including the title-bar close
         ' box, so _chiudi must be set before calling Close.
-        If _chiudi = False Then
+        If _chiudi = False AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
         End If
     End Sub
@@ -161,9 +161,8 @@ Public Class A211_AnaCausali
 
     Private Sub _bnInserisce_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnInserisce.Click
 
-        ' Only an exactly empty text is rejected. Text made only of spaces passes here and becomes
-        ' empty after Trim.
-        If _txtDenominazione.Text = String.Empty Then
+        ' Empty text, or text made only of spaces, is rejected.
+        If Trim(_txtDenominazione.Text) = String.Empty Then
             Msg.Info("Campi Mancanti.", True, 0)
             Exit Sub
         End If
