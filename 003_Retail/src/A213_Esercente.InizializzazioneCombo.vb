@@ -165,6 +165,7 @@ Partial Public Class A213_Esercente
                 Using l_objReader As New listOfEsercenti
                     _VG_Esercenti_LISTA = l_objReader._lista_
                 End Using
+                Me.gestioneComboListaEsercenti()
             End If
 
             ' The XX and XXXX members are the initial selection of each combo.
