@@ -416,7 +416,7 @@ Partial Public Class A213_Esercente
                 Me._txtCodiceGenNomeFileXml.Text = AppParameters.Azienda
 
                 'cartella applicazione 
-                Dim _pathFolder As String = "C:\Progetti_Retail\MASTER\Reports\Documenti_Elettronici\"
+                Dim _pathFolder As String = _VG_mainRoot & "Reports\Documenti_Elettronici\"
 
                 ' The default document folder is created if it is missing, so the path shown
                 ' always exists when the form opens.
@@ -513,9 +513,10 @@ Partial Public Class A213_Esercente
                 ._PEC_BCCenabled = Me.PEC_enabledBCC.Checked
                 ._PEC_mailADE = Me.PEC_mailADE.Text.Trim
                 ._PEC_mailEsercente = Me.PECmailMittente.Text.Trim
-                ' CInt throws on empty or non-numeric text. The exception is rethrown to the Salva
-                ' handler, which reports it as an error before isOK ever runs.
-                ._PEC_porta = CInt(Me.PEC_porta.Text.Trim)
+                ' With certified mail off, an empty port is left at 0. Otherwise CInt throws on empty
+                ' or non-numeric text; the exception is rethrown to the Salva handler, which reports
+                ' it as an error before isOK ever runs.
+                If Me.PECenabled.Checked OrElse Me.PEC_porta.Text.Trim <> String.Empty Then ._PEC_porta = CInt(Me.PEC_porta.Text.Trim)
                 ._PEC_pwd = Me.PEC_pwd.Text.Trim
                 ._PEC_smtp = Me.PEC_smtp.Text.Trim
                 ._PEC_usr = Me.PEC_usr.Text.Trim

@@ -101,7 +101,7 @@ Partial Public Class A213_Esercente
                 parCmd(51) = GestioneDB.GetPar__IN("@PEC_ENABLED", PECenabled.Checked, SqlDbType.Bit, 0)
                 parCmd(52) = GestioneDB.GetPar__IN("@PEC_MAIL_ESERCENTE", PECmailMittente.Text.Trim, SqlDbType.NVarChar, 400)
                 parCmd(53) = GestioneDB.GetPar__IN("@PEC_SMTP", PEC_smtp.Text.Trim, SqlDbType.NVarChar, 400)
-                parCmd(54) = GestioneDB.GetPar__IN("@PEC_PORTA", PEC_porta.Text.Trim, SqlDbType.Int, 0)
+                parCmd(54) = GestioneDB.GetPar__IN("@PEC_PORTA", If(PEC_porta.Text.Trim = String.Empty, "0", PEC_porta.Text.Trim), SqlDbType.Int, 0)
                 parCmd(55) = GestioneDB.GetPar__IN("@PEC_USR", PEC_usr.Text.Trim, SqlDbType.NVarChar, 400)
                 ' An empty password is sent as an empty string instead of being passed to Encode,
                 ' so a blank field stays blank in the database.
