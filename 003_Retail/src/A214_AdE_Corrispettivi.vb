@@ -167,8 +167,11 @@ Public Class A214_AdE_Corrispettivi
             Msg.Info("Questo file dovrà essere caricato manualmente sul portale dell'Agenzia delle Entrate. Controlla attentamente gli importi dei corrispettivi generati!", True, 0)
             _listaCorrispettivi = generaListaCorrispettivi()
 
-            ' An empty range leaves the buttons as they were.
+            ' An empty range empties the grid and disables the folder box and export.
             If _listaCorrispettivi.Count = 0 Then
+                _bnGeneraXML.Enabled = False
+                FE_pathDocumento.Enabled = False
+                Me._dgv_righe.DataSource = Nothing
                 Exit Sub
             End If
 
