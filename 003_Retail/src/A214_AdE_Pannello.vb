@@ -1131,11 +1131,10 @@ Public Class A214_AdE_Pannello
 
     Private Sub _chkRigeneraSequenza_CheckedChanged(sender As Object, e As EventArgs) Handles _chkRigeneraSequenza.CheckedChanged
         Try
-            ' A new dictionary on every toggle, so entering sequence mode always starts with
+            ' A new dictionary each time sequence mode is entered, so it always starts with
             ' nothing chosen.
-            _listaDocDaRigenerare = New Dictionary(Of String, Boolean)
-
             If CType(sender, CheckBox).Checked Then
+                _listaDocDaRigenerare = New Dictionary(Of String, Boolean)
 
                 If Libreria_Impostazioni._VG_ADE_serviceEnabled Then
                     ' While in sequence mode, BLOCCATO cannot be edited, so clicks on it only
@@ -1219,9 +1218,8 @@ Public Class A214_AdE_Pannello
                             Next
                         Next
 
+                        Msg.Info("File Rigenerati con successo")
                     End If
-
-                    Msg.Info("File Rigenerati con successo")
                 End If
 
                 If Not _cmbFiltri.Enabled Then
@@ -1377,6 +1375,7 @@ Public Class A214_AdE_Pannello
             _cliente = getfullclientebycode(codCliente)
 
             'occorre identificare l' Cedente Cessionario
+            _esercente = Nothing
             For Each E In Libreria_Impostazioni._VG_Esercenti_LISTA
                 ' Merchant codes are compared after trimming the stored code. The first match
                 ' wins.
@@ -1443,6 +1442,7 @@ Public Class A214_AdE_Pannello
             Return True
 
         Catch ex As Exception
+            Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
             Return False
         End Try
 
