@@ -107,8 +107,8 @@ Public Class A214_AdE_Corrispettivi
 
     Private Sub A214_AdE_Corrispettivi_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The form closes only when _chiudi is set, which happens in _bnEsci_Click. Any other
-        ' close request is cancelled.
-        If _chiudi = False Then
+        ' user close request is cancelled.
+        If _chiudi = False AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
         End If
     End Sub

@@ -195,10 +195,10 @@ Public Class A214_AdE_Pannello
 
 #Region "Closing and Form Closed"
     ''' <summary>
-    ''' The close is cancelled unless _bnEsci_Click has set _chiudi first.
+    ''' A user close is cancelled unless _bnEsci_Click has set _chiudi first.
     ''' </summary>
     Private Sub A214_AdE_Pannello_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If _chiudi = False Then
+        If _chiudi = False AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
         End If
     End Sub

@@ -142,9 +142,9 @@ Public Class A215_AdE_Esito_Invii
 
     Private Sub A215_AdE_Esito_Invii_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Any close not started by the Esci button is cancelled here, because _bnEsci_Click is the
-        ' only place in this class that sets _chiudi to True.
-        If _chiudi = False Then
+        ' Any user close not started by the Esci button is cancelled here, because _bnEsci_Click is
+        ' the only place in this class that sets _chiudi to True.
+        If _chiudi = False AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
         End If
 
@@ -520,7 +520,7 @@ Public Class A215_AdE_Esito_Invii
                                             temp &= descrizione.Name & ": " & descrizione.InnerText & vbCrLf
                                         End If
                                         If descrizione.Name = "Suggerimento" Then
-                                            temp &= descrizione.Name & ": " & descrizione.InnerText
+                                            temp &= descrizione.Name & ": " & descrizione.InnerText & vbCrLf
                                         End If
                                     End If
                                 Next
