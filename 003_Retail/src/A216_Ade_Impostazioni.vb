@@ -126,9 +126,9 @@ Public Class A216_Ade_Impostazioni
     '-----------------------------------------------------------------------------------------------------------------------------------
     Private Sub A216_Ade_Impostazioni_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' The close is cancelled unless _chiudi has been set, which happens only in _bnEsci_Click.
-        ' The title-bar button therefore does nothing. CloseReason is not checked, so every other
-        ' close request is cancelled too.
-        If _chiudi = False Then
+        ' The title-bar button therefore does nothing. Other close reasons, such as the MDI parent
+        ' closing or a system shutdown, are let through.
+        If _chiudi = False AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
             Return
         End If
@@ -524,7 +524,7 @@ Public Class A216_Ade_Impostazioni
             _txtUriSchemaXsi.Text = String.Empty
             _chkAddSchemaDs.Checked = False
             _txtSchemaDs.Text = String.Empty
-            _txtUriSchemaXsi.Text = String.Empty
+            _txtUriSchemaDs.Text = String.Empty
             gestioneComboTipoServizio(TipoServizio.NO)
             _txtTiming.Text = "0"
             _txtHHritardoInvio.Text = "0"
