@@ -382,6 +382,7 @@ Public Class A218_AnnulloScontrinoRT
 
             _tastNum = New V006_CommonKeypad(ParentForm, "Inserire il numero della chiusura...", Decimal.Zero, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -411,6 +412,7 @@ Public Class A218_AnnulloScontrinoRT
 
         _tastNum = New V006_CommonKeypad(ParentForm, "Inserire il numero del documento...", Decimal.Zero, False, False, False, 0, True)
         _tastNum.ShowDialog()
+        _tastNum.Dispose()
         _tastNum = Nothing
 
         If Not _bufferAnnulloTastierino Then
