@@ -501,6 +501,7 @@ AGGIORNA_CONTROLLI:
                         'LEFT & RIGHT
                         .DrawLine(_penMargini, Convert.ToSingle(Me._foglioMargineLEFT), 0, Convert.ToSingle(Me._foglioMargineLEFT), Convert.ToSingle(Me._foglioAltezza))
                         .DrawLine(_penMargini, Convert.ToSingle(Me._foglioMargineLEFT + Me._foglioLarghezzaNoMargin), 0, Convert.ToSingle(Me._foglioMargineLEFT + Me._foglioLarghezzaNoMargin), Convert.ToSingle(Me._foglioAltezza))
+                        _penMargini.Dispose()
                     End If
 
                     'LABEL SYSTEM - ELABORAZIONE E STAMPA CASELLE
@@ -532,6 +533,7 @@ AGGIORNA_CONTROLLI:
                                         _rectZonaCambioPaginaBORDO = New Drawing.Rectangle(Me._tegolaX + (Me._tegolaW * _x) + (Me._tegolaSO * _x), Me._tegolaY + (Me._tegolaH * _y) + (Me._tegolaSV * _y), Me._tegolaW + 1, Me._tegolaH + 1)
                                         _reg = New Region(_rectZonaCambioPaginaBORDO)
                                         .Clip = _reg
+                                        _reg.Dispose()
                                     End If
 
                                     'PRECALCOLI
@@ -594,12 +596,14 @@ AGGIORNA_CONTROLLI:
                                         If Me._MATCAS(_ii).StampaBordo Then
                                             Dim _pen As New Pen(Me._MATCAS(_ii).TextColor)
                                             .DrawRectangle(_pen, _rectCas)
+                                            _pen.Dispose()
                                         End If
                                         'RETTANGOLO DI EVIDENZA
                                         If Not stampa AndAlso _ii = Me._indiceCasellaInAggiornamento Then
                                             Dim _pen As New Pen(Color.GreenYellow)
                                             _pen.DashStyle = Drawing2D.DashStyle.Solid
                                             .DrawRectangle(_pen, _rectCas)
+                                            _pen.Dispose()
                                         End If
                                     End If
 
@@ -608,7 +612,10 @@ AGGIORNA_CONTROLLI:
                                         Dim _pen As New Pen(Color.BlueViolet)
                                         _pen.DashStyle = Drawing2D.DashStyle.Dash
                                         .DrawRectangle(_pen, _rectZonaCambioPagina)
+                                        _pen.Dispose()
                                     End If
+                                    _font.Dispose()
+                                    _fntColorBrush.Dispose()
                                 Next
                                 ' _np counts grid cells, not boxes: every box in one cell shows
                                 ' the same label and record. When the box array is Nothing, _np
@@ -627,6 +634,7 @@ AGGIORNA_CONTROLLI:
                         _rectZonaCambioPaginaBORDO = New Drawing.Rectangle(Me._tegolaX, Me._tegolaY, Me._tegolaW + 1, Me._tegolaH + 1)
                         _reg = New Region(_rectZonaCambioPaginaBORDO)
                         .Clip = _reg
+                        _reg.Dispose()
                     End If
 
                     'PULSANTE MOUSE ATTIVO
@@ -634,6 +642,7 @@ AGGIORNA_CONTROLLI:
                         Dim _pen As New Pen(Color.Purple)
                         _pen.DashStyle = Drawing2D.DashStyle.Dash
                         .DrawRectangle(_pen, Me._casellaX, Me._casellaY, Me._casellaW, Me._casellaH)
+                        _pen.Dispose()
                     End If
 
                     If stampa Then
@@ -653,6 +662,7 @@ AGGIORNA_CONTROLLI:
                     'REGULAR END
                 End If
             End With
+            format.Dispose()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
