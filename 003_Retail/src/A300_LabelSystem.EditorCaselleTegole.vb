@@ -101,8 +101,8 @@ Partial Public Class A300_LabelSystem
                                     ByVal e As System.EventArgs) _
                                     Handles _lblFontColor.Click
         Try
-            _ColorDialogFont.ShowDialog()
-            ' Takes whatever colour the dialog holds when it closes.
+            If _ColorDialogFont.ShowDialog() <> DialogResult.OK Then Exit Sub
+            ' Takes the colour chosen in the dialog.
             _lblFontColor.BackColor = _ColorDialogFont.Color
             ' Se è in modalità aggiornamento casella, aggiorna la casella a video
             If _indiceCasellaInAggiornamento > -1 Then AGGIORNA_CASELLA()
