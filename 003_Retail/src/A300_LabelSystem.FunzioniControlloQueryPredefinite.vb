@@ -132,7 +132,7 @@ Partial Public Class A300_LabelSystem
         MMtoCP = 0
 
         Try
-            MMtoCP = Math.Round(Convert.ToDouble(millimetri) / 2.54, 0)
+            MMtoCP = Math.Round(Convert.ToDouble(millimetri) / 0.254, 0)
         Catch ex As Exception
             MMtoCP = 0
         End Try
@@ -170,7 +170,7 @@ Partial Public Class A300_LabelSystem
         CPtoMM = 0
 
         Try
-            CPtoMM = Math.Round(Convert.ToDouble(centesimiPollice) * 2.54, 0)
+            CPtoMM = Math.Round(Convert.ToDouble(centesimiPollice) * 0.254, 0)
         Catch ex As Exception
             CPtoMM = 0
         End Try
