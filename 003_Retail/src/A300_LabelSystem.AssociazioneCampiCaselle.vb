@@ -225,9 +225,9 @@ Partial Public Class A300_LabelSystem
                         _mtbOra.Visible = False
 
                         If _txtDa.Text = "True" Or _txtDa.Text = "1" Then
-                            stringaWhere = _lblFiltro.Text & " = 1"
+                            stringaWhere = _lblFiltro.Text & " = True"
                         ElseIf _txtDa.Text = "False" Or _txtDa.Text = "0" Then
-                            stringaWhere = _lblFiltro.Text & " = 0"
+                            stringaWhere = _lblFiltro.Text & " = False"
                         End If
                     ElseIf tbResult.Columns(_lblFiltro.Text).DataType.Name = "DateTime" Then
                         _lblDa.Visible = True
@@ -265,9 +265,9 @@ Partial Public Class A300_LabelSystem
                         ' Text and numeric filters form an inclusive range. The upper bound
                         ' applies only when a lower bound is given.
                         If _txtDa.Text <> "" Then
-                            stringaWhere = _lblFiltro.Text & " >= '" & _txtDa.Text & "'"
+                            stringaWhere = _lblFiltro.Text & " >= '" & Replace(_txtDa.Text, "'", "''") & "'"
                             If _txtA.Text <> "" Then
-                                stringaWhere = stringaWhere & " AND " & _lblFiltro.Text & " <= '" & _txtA.Text & "'"
+                                stringaWhere = stringaWhere & " AND " & _lblFiltro.Text & " <= '" & Replace(_txtA.Text, "'", "''") & "'"
                             End If
                         End If
                     End If
