@@ -46,7 +46,7 @@ Partial Public Class A300_LabelSystem
     '------------------------------------------------------------------------------------------------------------------------------------------------------
     Private Sub _btnClearCUSTOM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnClearCUSTOM.Click
         Dim MySQL As String
-        Dim cn As SqlClient.SqlConnection
+        Dim cn As SqlClient.SqlConnection = Nothing
 
         Try
             '
@@ -63,6 +63,8 @@ Partial Public Class A300_LabelSystem
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+        Finally
+            If Not IsNothing(cn) Then cn.Dispose()
         End Try
     End Sub
 
@@ -232,7 +234,7 @@ Partial Public Class A300_LabelSystem
                 '
                 If .ShowDialog() = DialogResult.OK Then
                     Stringa = caricaMatriceSuStringa()
-                    F_Files.ScriviNuovo(.FileName, Stringa, 0)
+                    If Not IsNothing(Stringa) Then F_Files.ScriviNuovo(.FileName, Stringa, 0)
                 End If
                 '
                 IO.Directory.SetCurrentDirectory(currentDirectory)
@@ -309,9 +311,9 @@ Partial Public Class A300_LabelSystem
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            Stringa = Nothing
         End Try
-        ' When an error is caught, the message is shown and the text built so far is still
-        ' returned.
+        ' When an error is caught, the message is shown and Nothing is returned.
         Return Stringa
     End Function
     '-----------------------------------------------------------------------------------------------------------------------------------------------------------------------------
