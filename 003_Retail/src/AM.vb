@@ -101,8 +101,8 @@ Public Class AM
     Public Overrides ReadOnly Property _msg_() As String
         Get
 
-            ' This class only ever sets _stato to 1 (any exception) or 2 (WebException), and
-            ' nothing here resets it to 0. With _stato 0 the stored text, initially empty, is
+            ' This class sets _stato to 1 (any exception) or 2 (WebException), and each
+            ' load resets it to 0 when it starts. With _stato 0 the stored text, initially empty, is
             ' returned.
             Select Case _stato
 
@@ -123,6 +123,8 @@ Public Class AM
 #End Region
 
     Private Function stocks() As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS)
+
+        _stato = 0
 
         Dim lista As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS) = Nothing
 
@@ -159,6 +161,8 @@ Public Class AM
         Dim lista As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS) = Nothing
 
         Dim DTListStoredSells As New DataTable("T")
+
+        _stato = 0
 
         Try
 

@@ -19,8 +19,7 @@ Public Class Evx
 
     Private _msg As String = String.Empty
     ''' <summary>
-    ''' Never reset to 0 in this class, so after one failure _stato_ stays non-zero for all later
-    ''' calls on the same instance.
+    ''' Reset to 0 at the start of each load, so _stato_ tells only of the last one.
     ''' </summary>
     Private _stato As Byte = 0
 
@@ -53,6 +52,7 @@ Public Class Evx
 
     Public Overrides ReadOnly Property _listacolonne_() As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS)
         Get
+            Me._stato = 0
             Select Case Me._action
                 Case 0  'SEL
                     Return stocks()

@@ -66,8 +66,8 @@ Public Class LSRV
     Private _msg As String = String.Empty
     ''' <summary>
     ''' 0 means no error, 1 a generic failure, 2 the machine is unreachable, and 3 an unexpected
-    ''' reply. Only InsertSellINT resets it to 0, so an earlier failure stays reported after later
-    ''' successful calls.
+    ''' reply. Each load and InsertSellINT reset it to 0; InsertSell does not, so after it an
+    ''' earlier failure stays reported.
     ''' </summary>
     Private _stato As Byte = 0
 
@@ -120,6 +120,7 @@ Public Class LSRV
     ''' </summary>
     Public Overrides ReadOnly Property _listacolonne_() As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS)
         Get
+            Me._stato = 0
             Select Case Me._action
                 Case 0  'SEL
                     Return stocks()

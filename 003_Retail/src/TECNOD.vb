@@ -100,8 +100,8 @@ Public Class TECNOD
     Public Overrides ReadOnly Property _msg_() As String
         Get
 
-            ' This class only ever sets _stato to 1 (any exception) or 2 (WebException), and
-            ' nothing here resets it to 0. With _stato 0 the stored text, initially empty, is
+            ' This class sets _stato to 1 (any exception) or 2 (WebException), and each
+            ' load resets it to 0 when it starts. With _stato 0 the stored text, initially empty, is
             ' returned.
             Select Case _stato
 
@@ -122,6 +122,8 @@ Public Class TECNOD
 #End Region
 
     Private Function stocks() As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS)
+
+        _stato = 0
 
         Dim lista As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS) = Nothing
 
@@ -158,6 +160,8 @@ Public Class TECNOD
         Dim lista As System.Collections.Generic.Dictionary(Of String, colonnaVendingMachineWithWS) = Nothing
 
         Dim DTListStoredSells As New DataTable("T")
+
+        _stato = 0
 
         Try
 
