@@ -102,8 +102,8 @@ Public Class Automatika
     Public Overrides ReadOnly Property _msg_() As String
         Get
 
-            ' This class only ever sets _stato to 1 (any exception) or 2 (WebException), and
-            ' nothing here resets it to 0. With _stato 0 the stored text, initially empty, is
+            ' This class sets _stato to 1 (any exception) or 2 (WebException), and
+            ' storedSells() resets it to 0 before each load. With _stato 0 the stored text, initially empty, is
             ' returned.
             Select Case _stato
 
@@ -162,6 +162,8 @@ Public Class Automatika
         Dim DTListStoredSells As New DataTable("T")
 
         Try
+
+            _stato = 0
 
             lista = New Dictionary(Of String, colonnaVendingMachineWithWS)
 
