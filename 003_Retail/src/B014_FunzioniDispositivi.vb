@@ -572,9 +572,18 @@ Public Class B014_FunzioniDispositivi
                 End If
             End If
 
-            ' The closure row is written before the registers are checked, so it is stored even
-            ' when the check below reports an error and nothing prints.
-            If Comando = 2 Then
+            Controllo = 0
+
+            EsisteReg = True
+            If Comando = 1 Then EsisteReg = False
+
+            ' A positive result is an error code; nothing is printed, no closure row is stored and
+            ' no command is sent to the registers. Command 1 is the only one checked with
+            ' EsisteReg False.
+            Controllo = Plancia._Controllo(_ds.Tables("TabellaRegistratori"), EsisteReg)
+
+            ' The closure row is written only when the register check above reports no error.
+            If Comando = 2 AndAlso Controllo = 0 Then
                 If Not _VG_SCONTRINO_chiusureFiscaliCentralizzate Then
                     With cmd
 
@@ -615,15 +624,6 @@ Public Class B014_FunzioniDispositivi
 
 
 
-
-            Controllo = 0
-
-            EsisteReg = True
-            If Comando = 1 Then EsisteReg = False
-
-            ' A positive result is an error code; nothing is printed and no command is sent to the
-            ' registers. Command 1 is the only one checked with EsisteReg False.
-            Controllo = Plancia._Controllo(_ds.Tables("TabellaRegistratori"), EsisteReg)
 
             If Controllo > 0 Then
                 Errore = Plancia._DecodeERR(Controllo)
