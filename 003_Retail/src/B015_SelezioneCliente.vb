@@ -382,6 +382,9 @@ Public Class B015_SelezioneCliente
                                 ' apre popup cliente per inserimento nuovo
                                 Me._btnAggiungi_Click(Nothing, Nothing)
                                 Me.FillGridClienti()
+                                If _tbClienti.Rows.Count > 0 Then
+                                    _codCliente = _tbClienti.Rows(0).Item("CODCLIENTE").ToString
+                                End If
                                 ' For the receipt screen, the new customer is set as current and
                                 ' the bill is closed at once.
                                 Dim tipoChiamante As String = _chiamante.GetType.ToString
@@ -411,6 +414,9 @@ Public Class B015_SelezioneCliente
                         ' apre popup cliente per inserimento nuovo
                         Me._btnAggiungi_Click(Nothing, Nothing)
                         Me.FillGridClienti()
+                        If _tbClienti.Rows.Count > 0 Then
+                            _codCliente = _tbClienti.Rows(0).Item("CODCLIENTE").ToString
+                        End If
                         Dim tipoChiamante As String = _chiamante.GetType.ToString
                         Select Case tipoChiamante
                             Case "Retail.A012_Scontrino"
@@ -488,6 +494,7 @@ Public Class B015_SelezioneCliente
             ' Get the hit test information.
             Dim ht As DataGrid.HitTestInfo = _gridClienti.HitTest(e.X, e.Y)
             _rigaCliccata = ht.Row
+            _inibisciMouseUp = False
             ' Starts the long-press countdown. MouseUp stops it first if the press is shorter than
             ' the interval.
             _autoScatto.Enabled = True
@@ -565,6 +572,7 @@ Public Class B015_SelezioneCliente
                                 formAnagraficaCliente.Cliente = frmGuest.getfullclientebycode(tb.Rows(_rigaCliccata).Item("CODCLIENTE"))
                                 frmGuest = Nothing
                                 formAnagraficaCliente.ShowDialog(Me)
+                                formAnagraficaCliente.Dispose()
                             End If
                         Case "Retail.A183_MapTouch_Prenotazioni"
                             CType(_chiamante, A183_MapTouch_Prenotazioni).NOME_PRENOTAZIONE = tb.Rows(_rigaCliccata).Item("DENOMINAZIONE")
@@ -645,6 +653,7 @@ Public Class B015_SelezioneCliente
             formAnagraficaCliente.Cliente = frmGuest.getfullclientebycode(codcliente)
             frmGuest = Nothing
             formAnagraficaCliente.ShowDialog(Me)
+            formAnagraficaCliente.Dispose()
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
@@ -718,6 +727,7 @@ Public Class B015_SelezioneCliente
             ' Modal. The search is rerun only after the dialog closes, so a newly saved customer
             ' shows up in the grid.
             formAnagraficaCliente.ShowDialog(Me)
+            formAnagraficaCliente.Dispose()
 
             ' applica la ricerca
             HandGridClienti(Nothing, Nothing)
