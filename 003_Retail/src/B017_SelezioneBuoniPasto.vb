@@ -987,6 +987,8 @@ Public Class B017_SelezioneBuoniPasto
 
         Try
 
+            If String.IsNullOrEmpty(_codEmittente) Then Exit Sub
+
             ' The buffers are reset before each keypad session, so a value or cancel flag left
             ' from an earlier call is not reused.
             _bufferTastierino = 0
@@ -994,6 +996,7 @@ Public Class B017_SelezioneBuoniPasto
 
             _tastNum = New V006_CommonKeypad(ParentForm, _DG("00140511"), 1, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Dropping the reference detaches the keypad event handlers once the dialog has
             ' closed.
             _tastNum = Nothing
@@ -1198,6 +1201,9 @@ Public Class B017_SelezioneBuoniPasto
                     ' raised earlier by the LoadInfoNuovoEmittente dialog.
                     If errCode <> 0 Then
                         trans.Rollback()
+                        _isInsertSuccesfull = False
+                        _codEmittente = ""
+                        _lblEmittente.Text = _DG("00140501")
                         Exit Sub
                     End If
 
