@@ -264,7 +264,6 @@ Public Class B018_SelezioneBuoniPastoEmittenti
 
                 With _cmbComune
                     If Not IsNothing(_parOut.Value) Then
-                        .Items.Add(_parOut.Value)
                         .SelectedItem = _parOut.Value
                     Else
                         .SelectedItem = ""
@@ -314,7 +313,6 @@ Public Class B018_SelezioneBuoniPastoEmittenti
 
                 With _cmbPagamenti
                     If Not IsNothing(_parOut.Value) Then
-                        .Items.Add(_parOut.Value)
                         .SelectedItem = _parOut.Value
                     Else
                         .SelectedItem = ""
@@ -414,10 +412,10 @@ Public Class B018_SelezioneBuoniPastoEmittenti
                 .Close()
             End With
 
-            KillConn(_conn)
-
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
+        Finally
+            KillConn(_conn)
         End Try
 
     End Sub
