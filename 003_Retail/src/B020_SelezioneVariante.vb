@@ -481,7 +481,7 @@ Public Class B020_SelezioneVariante
             Dim _codVariante As String = Me._dgvVarianti.Rows(e.RowIndex).Cells("Column5").Value.TRIM
             Select Case e.ColumnIndex
 
-                Case 1
+                Case 2
 
                     Call Me.ModificaVarianti(_codVariante, True)
                     Call Me.VisualizzaDescrizione()
@@ -495,7 +495,7 @@ Public Class B020_SelezioneVariante
                     Call Me.VisualizzaDescrizione()
                     Call Me.SINCRONIZZA_SCONTRINO()
 
-                Case 3
+                Case 1
 
                     Call Me.AggiungiRimuoviVarianti(_codVariante)
                     Call Me.VisualizzaDescrizione()

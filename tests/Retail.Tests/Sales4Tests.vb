@@ -67,7 +67,7 @@ Public Class Sales4Tests
                     Posta(b020, Sub()
                                     b020._txtInsertOnFly.Text = "panna"
                                     Evento(b020._txtInsertOnFly, "OnKeyUp", New KeyEventArgs(Keys.Enter))
-                                    Chiama(b020, "_dgvVarianti_CellContentClick", b020._dgvVarianti, New DataGridViewCellEventArgs(1, 0))
+                                    Chiama(b020, "_dgvVarianti_CellContentClick", b020._dgvVarianti, New DataGridViewCellEventArgs(2, 0))
                                     variante = b020._lblDescrizione.Text
                                     b020._bnAnnulla.PerformClick()
                                 End Sub)
