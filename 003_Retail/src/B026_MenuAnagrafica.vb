@@ -100,9 +100,10 @@ Public Class B026_MenuAnagrafica
             '
             ' MIE PRE ASSEGNAZIONI
             '
+            Dim modalitaSalvata As Integer = _VG_MENU_ModalitaConfigurazione
             _btnTAB_Click(_btnComposizioneMenu, Nothing)
             AGGIORNA_DATI_1()
-            Select Case _VG_MENU_ModalitaConfigurazione
+            Select Case modalitaSalvata
                 Case 1
                     Me._rdbGiornaliero.Checked = True
                 Case 2
@@ -357,7 +358,7 @@ Public Class B026_MenuAnagrafica
         Try
             '
             Dim index As Integer = Me._lsbPortate.SelectedIndex
-            If (index < Me._lsbPortate.Items.Count - 1) Then                                                                             'cioè non è l'ultimo
+            If (index > -1 AndAlso index < Me._lsbPortate.Items.Count - 1) Then                                                                             'cioè non è l'ultimo
                 _PORTATA.AumentaOrdine()
                 AGGIORNA_DATI_1()
                 Me._lsbPortate.SelectedIndex = index + 1
@@ -515,6 +516,7 @@ Public Class B026_MenuAnagrafica
             If (_VG_MENU_ModalitaConfigurazione = 2) Then
                 Dim frmSelettoreData As New V025_CommonDataSelector(Me, Nothing, 0, 0, _configurazioneDATA)
                 frmSelettoreData.ShowDialog(Me)
+                frmSelettoreData.Dispose()
             End If
             '
         Catch ex As Exception                                                                                           'ATTIVATORE
@@ -539,6 +541,9 @@ Public Class B026_MenuAnagrafica
 
     Private Sub _btnAggiungiArticolo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _btnAggiungiArticolo.Click
         Try
+            If (_PORTATA2.ID.Trim = "") Then
+                Exit Sub
+            End If
             _CODARTICOLOfromRicerca = ""
             '
             Dim IDGruppoTouch As Long = Get_IDGruppoTouchByDescrizione(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, AppParameters.Postazione, _PORTATA2.DENOMINAZIONE)
@@ -671,7 +676,7 @@ Public Class B026_MenuAnagrafica
             'STAMPA ANTEPRIMA
             S = "{\rtf1\ansi\ansicpg1252\deff0\deflang1040{\fonttbl{\f0\fnil\fcharset0 Arial;}{\f1\fnil\fcharset0 Calibri;}}" & _
                 "{\colortbl ;\red0\green0\blue255;}{\*\generator Msftedit 5.41.21.2510;}\viewkind4\uc1" & _
-                "\pard\sa200\sl276\slmult1\qc\cf0\lang16\b\i\f0\fs36 " & Me._MENU.DENOMINAZIONE
+                "\pard\sa200\sl276\slmult1\qc\cf0\lang16\b\i\f0\fs36 " & TestoRtf(Me._MENU.DENOMINAZIONE)
             Select Case _VG_MENU_ModalitaConfigurazione
                 Case 1
                     S &= "\line\pard\sa200\sl276\slmult1\b\fs20\qc\cf1 Valido il " & F_Data.GetNomeGiorno(CByte(Now.DayOfWeek))
@@ -687,14 +692,14 @@ Public Class B026_MenuAnagrafica
                             Dim currentPORTATA As String = Entita_PORTATA.GetDENOMINAZIONE(.IDPORTATA)
                             Dim stringa As String = .QTA & " " & currentPORTATA
                             Me._lsbPortateQuantita.Items.Add(stringa)
-                            S &= "\line\pard\sa200\sl276\slmult1\b\i0\fs24\qc\cf0 " & currentPORTATA
+                            S &= "\line\pard\sa200\sl276\slmult1\b\i0\fs24\qc\cf0 " & TestoRtf(currentPORTATA)
                             If (.QTA > 1) Then
                                 S = S & " x" & .QTA
                             End If
                             '                            
                             Dim righe() As DataRow = Entita_PORTATA_CONFIGURAZIONE.GetDataTableEntita("", 1, _VG_MENU_ModalitaConfigurazione, CByte(Now.DayOfWeek), Now.Date, .IDPORTATA).Select()
                             For Each riga As DataRow In righe
-                                S &= "\line\pard\sa200\sl276\slmult1\b0\fs20\qc " & riga("DENART")
+                                S &= "\line\pard\sa200\sl276\slmult1\b0\fs20\qc " & TestoRtf(riga("DENART").ToString())
                             Next
                         End With
                     End If
@@ -722,6 +727,12 @@ Public Class B026_MenuAnagrafica
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         End Try
     End Sub
+    Private Function TestoRtf(ByVal testo As String) As String
+        If (testo Is Nothing) Then
+            Return ""
+        End If
+        Return testo.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+    End Function
     Private Sub INNESTO_DATI_3()
         Try
             With Me
@@ -1103,7 +1114,7 @@ Public Class B026_MenuAnagrafica
             '
             S = "{\rtf1\ansi\ansicpg1252\deff0\deflang1040{\fonttbl{\f0\fnil\fcharset0 Arial;}{\f1\fnil\fcharset0 Calibri;}}" & _
                 "{\colortbl ;\red0\green0\blue255;}{\*\generator Msftedit 5.41.21.2510;}\viewkind4\uc1" & _
-                "\pard\sa200\sl276\slmult1\qc\cf0\lang16\b\i\f0\fs96 " & Me._MENU.DENOMINAZIONE
+                "\pard\sa200\sl276\slmult1\qc\cf0\lang16\b\i\f0\fs96 " & TestoRtf(Me._MENU.DENOMINAZIONE)
             Select Case _VG_MENU_ModalitaConfigurazione
                 Case 1
                     S &= "\line\pard\sa200\sl276\slmult1\b\fs40\qc\cf1 Valido il " & F_Data.GetNomeGiorno(CByte(Now.DayOfWeek))
@@ -1118,14 +1129,14 @@ Public Class B026_MenuAnagrafica
                         With Me._MENU.MATRICE_MENU_COMPONENTI(i)
                             Dim currentPORTATA As String = Entita_PORTATA.GetDENOMINAZIONE(.IDPORTATA)
                             Dim stringa As String = .QTA & " " & currentPORTATA
-                            S &= "\line\pard\sa200\sl276\slmult1\b\i0\fs48\qc\cf0 " & currentPORTATA
+                            S &= "\line\pard\sa200\sl276\slmult1\b\i0\fs48\qc\cf0 " & TestoRtf(currentPORTATA)
                             If (.QTA > 1) Then
                                 S = S & " x" & .QTA
                             End If
                             '                            
                             Dim righe() As DataRow = Entita_PORTATA_CONFIGURAZIONE.GetDataTableEntita("", 1, _VG_MENU_ModalitaConfigurazione, CByte(Now.DayOfWeek), Now.Date, .IDPORTATA).Select()
                             For Each riga As DataRow In righe
-                                S &= "\line\pard\sa200\sl276\slmult1\b0\fs40\qc " & riga("DENART")
+                                S &= "\line\pard\sa200\sl276\slmult1\b0\fs40\qc " & TestoRtf(riga("DENART").ToString())
                             Next
                         End With
                     End If
@@ -1237,6 +1248,12 @@ Public Class B026_MenuAnagrafica
                 Next
             End If
             '
+            fontTITOLO.Dispose()
+            fontMODALITA.Dispose()
+            fontPortata.Dispose()
+            fontArticolo.Dispose()
+            format.Dispose()
+            format_LEFT.Dispose()
             e.HasMorePages = False                                                                  'NON EFFETTUARE PIU' COPIE
         Catch ex As Exception
             Throw ex
