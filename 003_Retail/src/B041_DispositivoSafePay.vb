@@ -427,7 +427,7 @@ Public Class B041_DispositivoSafePay
             _lblERR.Visible = True
             _lblERR.Text = Hex(SafePay_Check())
         Catch ex As Exception
-
+            Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
     End Sub
 
@@ -470,6 +470,7 @@ Public Class B041_DispositivoSafePay
     ''' </summary>
     Private PANIC_MODE_ATTIVATO As Boolean = False
     Private Sub _btnPANIC_MODE_Click(sender As Object, e As EventArgs) Handles _btnPANIC_MODE.Click
+        If PANIC_MODE_ATTIVATO Then Exit Sub
         PANIC_MODE_ATTIVATO = True
         _trackBarPANIC.Visible = False
         _progressBar.Visible = True
