@@ -485,6 +485,7 @@ Public Class B042_DispositivoSafePayChange
                 ' value.
                 _tastNum = New V006_CommonKeypad(Me, "Quantità pezzi da " & n & "...", DettaglioEmissione(Pos).QuantitaTaglio, False, False, False, 0, True)
                 _tastNum.ShowDialog()
+                _tastNum.Dispose()
                 _tastNum = Nothing
 
                 ' A cancelled entry leaves the count as it was.
