@@ -212,13 +212,12 @@ Public Class B051_DispositivoCashMatic
 
 
                     If System.IO.File.Exists(_VG_CASHMATIC_path & "pagato.txt") Then
-                        _tmrControlloFile.Enabled = False
                         Dim importo As String = System.IO.File.ReadAllText(_VG_CASHMATIC_path & "pagato.txt")
                         importo = DISPOSITIVO_CASHMATIC.Decode(importo)
                         ' The caller must be an A012_Scontrino. If the cast fails, the inner Catch
-                        ' swallows the error, and with the timer already off the dialog stops
-                        ' polling.
+                        ' swallows the error and the file is tried again on the next tick.
                         DirectCast(_chiamante, A012_Scontrino)._trigger_TransazioneCASHMATICContanteDepositato = CDec(importo) / 100
+                        _tmrControlloFile.Enabled = False
                         DirectCast(_chiamante, A012_Scontrino)._trigger_TransazioneCASHMATICAperta = False
                         ' Close does not leave this method, so the saldato.txt check below still
                         ' runs in this same tick.
@@ -243,10 +242,11 @@ Public Class B051_DispositivoCashMatic
                     ' The not-delivered result is checked before the delivered one, and both
                     ' checks can run in the same tick.
                     If System.IO.File.Exists(_VG_CASHMATIC_path & "nonerogato.txt") Then
-                        _tmrControlloFile.Enabled = False
                         Dim importo As String = System.IO.File.ReadAllText(_VG_CASHMATIC_path & "nonerogato.txt")
                         importo = DISPOSITIVO_CASHMATIC.Decode(importo)
-                        Msg.Info("Importo non erogato per " & Format((CDec(importo) / 100), "0.00") & " €", True, 0)
+                        importo = Format((CDec(importo) / 100), "0.00")
+                        _tmrControlloFile.Enabled = False
+                        Msg.Info("Importo non erogato per " & importo & " €", True, 0)
                         DirectCast(_chiamante, A012_Scontrino)._trigger_TransazioneCASHMATICAperta = False
                         Me.Close()
                     End If
