@@ -196,6 +196,10 @@ Public Class B052_DispositivoCashMaticCassetto
                     ' Step 0 advances only once it has written the request. If checklevels.txt is
                     ' still there, the tick does nothing and the step stays at 0.
                     If Not System.IO.File.Exists(_VG_CASHMATIC_path & "checklevels.txt") Then
+                        ' The previous answer is removed so step 1 waits for the new one.
+                        If System.IO.File.Exists(_VG_CASHMATIC_path & "levels.xml") Then
+                            System.IO.File.Delete(_VG_CASHMATIC_path & "levels.xml")
+                        End If
                         System.IO.File.WriteAllText(_VG_CASHMATIC_path & "checklevels.txt", "Controllo Livelli")
                         avanza = True
 
