@@ -165,6 +165,7 @@ Public Class B057_DispositivoMisterUp
 
     Try
       If File.Exists(_VG_mainRoot & "Configs\MisterUpTransaction.sys") Then
+        e.Cancel = True
         Exit Sub
       End If
     Catch ex As Exception
