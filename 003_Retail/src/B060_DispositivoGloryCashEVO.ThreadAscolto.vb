@@ -187,6 +187,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
             Dim stripPosInStart As Long
 
             Dim cicloDispositivo As Boolean
+            Dim stopRichiesto As Boolean
 
 
             Dim ultimaRicezione As DateTime
@@ -246,6 +247,9 @@ Partial Public Class B060_DispositivoGloryCashEVO
                                 End If
                             Next
 
+                        ElseIf clientASCOLTO.Available = 0 AndAlso clientASCOLTO.Client.Poll(0, SelectMode.SelectRead) Then
+                            TraceApp(TraceEventType.Information, 0, "Client is disconnected.")
+                            Exit Try
                         End If
                         cicloDispositivo = Not _triggerInterrompiThread
 
@@ -260,6 +264,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
                     Loop While cicloDispositivo
 
+                    stopRichiesto = _triggerInterrompiThread
                     _triggerInterrompiThread = False
 
                 Catch ex As Exception
@@ -268,14 +273,18 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
                 End Try
 
-                If clientASCOLTO.Connected Then clientASCOLTO.Close()  'solo se connesso
+                clientASCOLTO.Close()  'chiude anche lo stream associato
                 TraceApp(SourceLevels.Error, 0, "Disconnected")
                 serverASCOLTO.Stop()
                 TraceApp(TraceEventType.Information, 0, "Listener is closed.")
 
 
-                If statoController = 95 Then
+                ' The form stays alive (hidden) between operations and the listener is started
+                ' only once, so it restarts after a disconnect in every state, 95 included, and
+                ' ends only on a stop request.
+                If stopRichiesto Then
                     TraceApp(TraceEventType.Information, 0, "[thread_stop]")
+                    Exit Do
                 Else
                     TraceApp(TraceEventType.Information, 0, "Listener riavviato")
 
