@@ -51,9 +51,9 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 ' section. If none match, that section has a header but no TOTALE row.
                 If inv.Cash(_x).type = FCC_RES_DISPENSABLE_INV Then
                     _DenomType = inv.Cash(_x).Denomination
-                    ' A Denomination array with exactly one entry is skipped. It prints no rows
-                    ' and adds nothing to the totals, but the TOTALE row below is still printed.
-                    If _DenomType.GetLength(0) > 1 Then
+                    ' An empty Denomination array is skipped. It prints no rows and adds
+                    ' nothing to the totals, but the TOTALE row below is still printed.
+                    If _DenomType.GetLength(0) > 0 Then
                         For _y = 0 To _DenomType.GetLength(0) - 1
                             ' DISPENSABILE ESCROW (BANCONOTE)
                             If _DenomType(_y).devid = DEVID_RBW100 Then
