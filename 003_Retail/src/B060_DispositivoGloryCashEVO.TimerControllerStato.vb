@@ -506,9 +506,11 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
     Private Sub clsBrueBoxService_RegisterEventOperationCompleted(ByVal sender As Object, ByVal e As RegisterEventOperationCompletedEventArgs) Handles clsBrueBoxService.RegisterEventOperationCompleted
         Try
-            ' On a failed reply the state stays at 10, and nothing here moves it on.
-            If IsNothing(e.Result.result) Then
-                TraceApp(SourceLevels.Information, 1, "RegisterEvent - Communication Error " + e.Error.ToString())
+            ' On a failed reply the state moves to 5, where the user chooses between retrying and
+            ' giving up.
+            If IsNothing(e.Error) = False OrElse IsNothing(e.Result.result) Then
+                TraceApp(SourceLevels.Information, 1, "RegisterEvent - Communication Error " & If(e.Error IsNot Nothing, e.Error.ToString(), ""))
+                statoController = 5
                 Exit Sub
             End If
 
@@ -524,6 +526,9 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 If IsNothing(_threadASCOLTO) Then
                     threadASCOLTO_AVVIA()
                 End If
+            Else
+                TraceApp(SourceLevels.Information, 1, "RegisterEvent - Register Event failed " & e.Result.result)
+                statoController = 5
             End If
         Catch ex As Exception
             TraceApp(SourceLevels.Information, 1, "RegisterEvent - General Error " + ex.Message.ToString + " Inner Exception: " + If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""))
@@ -552,16 +557,16 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
     Private Sub clsBrueBoxServiceAUX_InventoryOperationCompleted(sender As Object, e As InventoryOperationCompletedEventArgs) Handles clsBrueBoxServiceAUX.InventoryOperationCompleted
         Try
-            ' A transport error returns to idle handling without setting the refresh flag, so no
-            ' retry is scheduled.
+            ' A transport error returns to idle handling, or goes on to event registration after the
+            ' status check, without setting the refresh flag, so no retry is scheduled.
             If IsNothing(e.Error) = False Then
                 TraceApp(SourceLevels.Information, 1, "GetInventory - Communication Error " + e.Error.ToString())
-                statoController = 11
+                statoController = If(statoController = 201, 11, 9)
                 Exit Sub
             End If
 
             If (e.Result.result <> FCC_SUCCESS) Then
-                TraceApp(SourceLevels.Information, 1, "GetInventory - Get Inventory failed " + e.Result.result)
+                TraceApp(SourceLevels.Information, 1, "GetInventory - Get Inventory failed " & e.Result.result)
                 ' A failed result sets the flag, so state 11 retries the refresh through 200
                 ' outside payment mode.
                 _triggerRefreshInventarioONIDLE = True
