@@ -42,7 +42,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
             ' Every key needs _pcb_, _lblCount_ and _lblLevel_ controls in the panel. A missing
             ' name makes Controls return Nothing, and the cast or property access then throws.
             For i As Integer = 0 To BankNoteMoneta.GetLength(0) - 1
-                _panINVENTARIO.Controls("_pcb_" & BankNoteMoneta(i)).Visible = True
+                _panINVENTARIO.Controls("_pcb_" & BankNoteMoneta(i)).Visible = False
 
                 CType(_panINVENTARIO.Controls("_lblCount_" & BankNoteMoneta(i)), Label).Text = "0"
                 CType(_panINVENTARIO.Controls("_lblCount_" & BankNoteMoneta(i)), Label).Visible = False
@@ -71,9 +71,9 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 If inv.Cash(i).type = FCC_RES_DISPENSABLE_INV Then
                     MiniCashDeno = inv.Cash(i).Denomination
 
-                    ' An entry with a single denomination is skipped entirely and adds nothing to
+                    ' An entry with no denominations is skipped entirely and adds nothing to
                     ' the totals.
-                    If MiniCashDeno.GetLength(0) > 1 Then
+                    If MiniCashDeno.GetLength(0) > 0 Then
                         For j As Integer = 0 To MiniCashDeno.GetLength(0) - 1
 
                             '############################################
