@@ -133,6 +133,17 @@ Partial Public Class B060_DispositivoGloryCashEVO
     Private Sub clsBrueBoxService_StartCashinOperationCompleted(ByVal sender As Object, ByVal e As com.glory.fcc.service.StartCashinOperationCompletedEventArgs) Handles clsBrueBoxService.StartCashinOperationCompleted
         Try
             TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 2, "Cashin - End")
+            ' A cash-in that did not start ends the operation at 95, as a failed sales total does.
+            If Not IsNothing(e.Error) Then
+                TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "Cashin - Communication Error: " & e.Error.ToString)
+                statoController = 95
+                Exit Sub
+            End If
+            If e.Result.result <> FCC_SUCCESS Then
+                TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "Cashin - Start Cashin failed: " & e.Result.result)
+                statoController = 95
+                Exit Sub
+            End If
             ' The flag sends one completion to state 1000 instead of 50. It is cleared here and in
             ' EndCashin completion, so it lasts for a single cash-in only.
             If Not _destinazioneStartCashinOperationCompletedDIVERSA Then
