@@ -47,7 +47,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
                             rcvCHANGEinfo = rcvCHANGEinfo & "   " & GestioneMatematica.stdFRM(CDec(_lblTOTALESCONTRINO.Text)) & " €"
                             ' The sign of the slip total picks the heading: negative prints a
                             ' withdrawal, anything else a deposit.
-                            If CInt(_lblTOTALESCONTRINO.Text) < 0 Then
+                            If CDec(_lblTOTALESCONTRINO.Text) < 0 Then
                                 STAMPA_MATRICE("PRELIEVO EFFETTUATO IL:", , rcvCHANGEinfo)
                             Else
                                 STAMPA_MATRICE("DEPOSITO EFFETTUATO IL:", , rcvCHANGEinfo)
@@ -198,9 +198,10 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 Else
                     TraceApp(SourceLevels.Information, 1, "OPERAZIONE DI CAMBIO FALLITA")
                     If statoController = 11 Then
-                        ' Leaving here skips the flag reset at the end of the handler. When the
-                        ' controller is already at state 11, _cambioAnnullato and
-                        ' _CHIUSURA_FAST_APPLICATA keep their values into the next change.
+                        ' Leaving here skips the end of the handler, so _cambioAnnullato and
+                        ' _CHIUSURA_FAST_APPLICATA are cleared before the next change.
+                        _cambioAnnullato = False
+                        _CHIUSURA_FAST_APPLICATA = False
                         Exit Sub
                     End If
 
