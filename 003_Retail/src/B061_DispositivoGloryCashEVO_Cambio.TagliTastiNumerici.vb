@@ -193,6 +193,7 @@ Partial Public Class B061_DispositivoGloryCashEVO_Cambio
             ' ShowDialog blocks until the keypad closes. By then the confirm or cancel handler has
             ' already set the buffers.
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -404,7 +405,7 @@ Partial Public Class B061_DispositivoGloryCashEVO_Cambio
                     ' Every step reads _gapAttuale again, so it must already reflect the pieces
                     ' set in the step before. Counts already chosen are kept and added to, never
                     ' replaced.
-                    _gapSuTaglio = Math.Floor(_gapAttuale / _taglioAttuale(_coin))
+                    _gapSuTaglio = Math.Max(0, Math.Floor(_gapAttuale / _taglioAttuale(_coin)))
                     If _gapSuTaglio <= _stuff - _valoreAttuale Then
                         SET_TAGLIO_BY_VALORE(_taglioAttuale(_coin), _valoreAttuale + _gapSuTaglio)
                     Else
@@ -420,7 +421,7 @@ Partial Public Class B061_DispositivoGloryCashEVO_Cambio
                 _stuff = GET_DISPONIBILITA_BY_TAGLIO(_taglioAttuale(_coin))
                 _valoreAttuale = GET_VALORE_BY_TAGLIO(_taglioAttuale(_coin))
 
-                _gapSuTaglio = Math.Floor(_gapAttuale / _taglioAttuale(_coin))
+                _gapSuTaglio = Math.Max(0, Math.Floor(_gapAttuale / _taglioAttuale(_coin)))
                 If _gapSuTaglio <= _stuff - _valoreAttuale Then
                     SET_TAGLIO_BY_VALORE(_taglioAttuale(_coin), _valoreAttuale + _gapSuTaglio)
                 Else
