@@ -294,7 +294,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
         Return descState
     End Function
 
-    Private Sub IMPOSTAZIONE_MASSIMO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_MAX.Click, _lbl_00005_MAX.Click, _lbl_00010_MAX.Click, _lbl_00020_MAX.Click, _lbl_00002_MAX.Click, _lbl_00050_MAX.Click, _lbl_00100_MAX.Click, _lbl_00200_MAX.Click, _lbl_01000_MAX.Click, _lbl_02000_MAX.Click, _lbl_05000_MAX.Click, _lbl_00500_MAX.Click
+    Private Sub IMPOSTAZIONE_MASSIMO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_MAX.Click, _lbl_00005_MAX.Click, _lbl_00010_MAX.Click, _lbl_00020_MAX.Click, _lbl_00002_MAX.Click, _lbl_00050_MAX.Click, _lbl_00100_MAX.Click, _lbl_00200_MAX.Click, _lbl_01000_MAX.Click, _lbl_02000_MAX.Click, _lbl_05000_MAX.Click, _lbl_00500_MAX.Click, _lbl_10000_MAX.Click, _lbl_20000_MAX.Click
         Try
             ' When _modalita is 0, clicks on the maximum labels do nothing.
             If _modalita = 0 Then Exit Sub
@@ -369,7 +369,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
     ''' value is kept between 0 and the denomination's maximum. Coins share one low level on the
     ''' device, so a coin label sets it for every coin; notes have one per denomination.
     ''' </summary>
-    Private Sub IMPOSTAZIONE_MINIMO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_MIN.Click, _lbl_00005_MIN.Click, _lbl_00010_MIN.Click, _lbl_00020_MIN.Click, _lbl_00002_MIN.Click, _lbl_00050_MIN.Click, _lbl_00100_MIN.Click, _lbl_00200_MIN.Click, _lbl_01000_MIN.Click, _lbl_02000_MIN.Click, _lbl_05000_MIN.Click, _lbl_00500_MIN.Click
+    Private Sub IMPOSTAZIONE_MINIMO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_MIN.Click, _lbl_00005_MIN.Click, _lbl_00010_MIN.Click, _lbl_00020_MIN.Click, _lbl_00002_MIN.Click, _lbl_00050_MIN.Click, _lbl_00100_MIN.Click, _lbl_00200_MIN.Click, _lbl_01000_MIN.Click, _lbl_02000_MIN.Click, _lbl_05000_MIN.Click, _lbl_00500_MIN.Click, _lbl_10000_MIN.Click, _lbl_20000_MIN.Click
         Try
             If _modalita = 0 Then Exit Sub
 
@@ -433,7 +433,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
         End Try
     End Sub
 
-    Private Sub IMPOSTAZIONE_STATO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_STATO.Click, _lbl_00005_STATO.Click, _lbl_00010_STATO.Click, _lbl_00020_STATO.Click, _lbl_00002_STATO.Click, _lbl_00050_STATO.Click, _lbl_00100_STATO.Click, _lbl_00200_STATO.Click, _lbl_01000_STATO.Click, _lbl_02000_STATO.Click, _lbl_05000_STATO.Click, _lbl_00500_STATO.Click
+    Private Sub IMPOSTAZIONE_STATO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _lbl_50000_STATO.Click, _lbl_00005_STATO.Click, _lbl_00010_STATO.Click, _lbl_00020_STATO.Click, _lbl_00002_STATO.Click, _lbl_00050_STATO.Click, _lbl_00100_STATO.Click, _lbl_00200_STATO.Click, _lbl_01000_STATO.Click, _lbl_02000_STATO.Click, _lbl_05000_STATO.Click, _lbl_00500_STATO.Click, _lbl_10000_STATO.Click, _lbl_20000_STATO.Click
         Try
             If _modalita = 0 Then Exit Sub
 
