@@ -238,7 +238,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
         End Try
     End Sub
 
-    Private Sub SET_VALORE_INPUT_LABELS(sender As Object, e As EventArgs) Handles _lbl_50000_INPUT.Click, _lbl_00005_INPUT.Click, _lbl_00010_INPUT.Click, _lbl_00020_INPUT.Click, _lbl_00002_INPUT.Click, _lbl_00050_INPUT.Click, _lbl_00100_INPUT.Click, _lbl_00200_INPUT.Click, _lbl_01000_INPUT.Click, _lbl_02000_INPUT.Click, _lbl_05000_INPUT.Click, _lbl_00500_INPUT.Click
+    Private Sub SET_VALORE_INPUT_LABELS(sender As Object, e As EventArgs) Handles _lbl_50000_INPUT.Click, _lbl_00005_INPUT.Click, _lbl_00010_INPUT.Click, _lbl_00020_INPUT.Click, _lbl_00002_INPUT.Click, _lbl_00050_INPUT.Click, _lbl_00100_INPUT.Click, _lbl_00200_INPUT.Click, _lbl_01000_INPUT.Click, _lbl_02000_INPUT.Click, _lbl_05000_INPUT.Click, _lbl_00500_INPUT.Click, _lbl_10000_INPUT.Click, _lbl_20000_INPUT.Click
         Try
             Dim nomeLabel As String = CType(sender, Control).Name
             ' The five digits after "_lbl_" are the denomination, e.g. "_lbl_00500_INPUT" gives
