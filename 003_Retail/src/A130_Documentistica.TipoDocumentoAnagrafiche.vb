@@ -496,6 +496,7 @@ Partial Public Class A130_Documentistica
                 GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
+            GestioneDB.KillConn(conn)
             Throw ex
         End Try
         Return CStr(param.Value)
@@ -534,6 +535,7 @@ Partial Public Class A130_Documentistica
                 GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
+            GestioneDB.KillConn(conn)
             Throw ex
         End Try
         Return CStr(param.Value)
@@ -569,6 +571,7 @@ Partial Public Class A130_Documentistica
                 GestioneDB.KillConn(conn)
             End With
         Catch ex As Exception
+            GestioneDB.KillConn(conn)
             Throw ex
         End Try
         Return CStr(param.Value)
