@@ -314,9 +314,9 @@ Partial Public Class A130_Documentistica
             ' The printer setting picks the template. Both templates must define every field name
             ' filled above.
             If Libreria_Impostazioni._VG_GENERAL_FatturaSuEPSON_TM_P60 Then
-                nome_rpt = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE_EPSON_TM_P60.rpt"
+                nome_rpt = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE_EPSON_TM_P60.rpt"
             Else
-                nome_rpt = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
+                nome_rpt = AppParameters.Path & "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE.rpt"
             End If
 
             Dim _nuovoReportViewer As New NuovaReportViewer()
