@@ -352,7 +352,7 @@ Partial Public Class A130_Documentistica
                             + ".pdf"
             End If
 
-            NomeTemplateFileA4 = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE_A4_doppie.rpt"
+            NomeTemplateFileA4 = AppParameters.Path + "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE_A4_doppie.rpt"
 
             Dim r As New NuovaReportViewer
 
