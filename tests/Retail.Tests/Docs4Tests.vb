@@ -204,6 +204,58 @@ Public Class Docs4Tests
         Assert.Contains("<ImportoTotaleDocumento>24.40</ImportoTotaleDocumento>", xml)
     End Sub
 
+    ''' <summary>
+    ''' Jobs 5 and 16, the document made from the receipt: when the invoice's payment cannot be
+    ''' recorded, the invoice's transaction is rolled back, not committed, and the bill is not
+    ''' closed with a document code.
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentoDalConto_PagamentoNonRegistrato_FatturaAnnullata()
+        Installa()
+        ScriviRisposte("SP_LEGGI_CONTO", "{""results"":[{""columns"":[""ID:bigint"",""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(1000)"",""CONFEZIONE:bit"",""QUANTITA:decimal(18,9)"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)"",""ISRALRETOR:bit"",""C9:int"",""C10:int"",""C11:int""," &
+                        """IDRIGA:bigint"",""CODLISTINO:nchar(2)"",""ESAUSTIVITA:bit"",""EROGATI:decimal(18,9)"",""C16:int"",""C17:int"",""C18:int""],""rows"":[[1,""A001"",""10"",""1" & "CAFFE IN GRANI".PadLeft(34, "0"c) & """,false,2,12.20,0,false,null,null,null,1,""L1"",false,0,null,null,null]]}]," &
+                       """output"":{""@acconto"":0,""@codCliente"":""CLI001"",""@nomeAcconto"":""""}}",
+                       "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
+                       "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}")
+        Stampante()
+        ScriviRisposte("SP_ESERCENTE_CARICADATI", EsercenteConSede(),
+                    "SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}",
+                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("ROSSI E FIGLI SPA", "09876543210"),
+                    "SP_SELECT_COMUNE_FROM_CODICE", "{""output"":{""@value"":""MILANO""}}",
+                    "SP_SELECT_DATI_COMUNE_FROM_CODICE", "{""output"":{""@value"":""20100""}}",
+                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%""", "27,""10%"""),
+                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                    "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
+                    "SP_DOCUMENTI_VENDITA_DATI_RIEPILOGO_FROM_CONTO", "{""results"":[{""columns"":[""ALIQUOTAIVA"",""NATURA_IVA"",""IMPONIBILEIMPORTO"",""IMPOSTA"",""ARROTONDAMENTO"",""ESIGIBILITA"",""RIF_NORMATIVO""]," &
+                        """rows"":[[""22.00"","""",""20.00"",""4.40"",""0.00"",""I"",""""]]}],""output"":{""@importoTotaleDocumento"":""24.40"",""@arrotondamento"":""0.00"",""@errCode"":0,""@importoTotalePagamento"":""24.40""}}",
+                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_CONTO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA", """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""""),
+                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
+                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
+                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}",
+                    "SP_NEW_DOCUMENTI_INSERT_PAGAMENTO", "{""error"":""pagamento non registrato""}")
+        Programma(
+            Function(principale, n)
+                Libreria_Impostazioni._VG_ADE_generaFisicamenteFilePDF = False
+                principale.A012_Scontrino1.CaricaDatiContoAttivo(1)
+                principale.A012_Scontrino1._btnChiudiConto_Click(Nothing, Nothing)
+                Return False
+            End Function,
+            Sub(f)
+                Dim a130 As A130_Documentistica = TryCast(f, A130_Documentistica)
+                If a130 Is Nothing Then Exit Sub
+                a130._rbFattura.PerformClick()
+                a130._bnRegistra.PerformClick()
+                If a130.Visible Then a130.Close()
+            End Sub)
+        Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Assert.Contains(transazione & ",", Chiamate("SP_NEW_DOCUMENTI_INSERT_PAGAMENTO").Single())
+        Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
+        Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+        Assert.Empty(Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO"))
+    End Sub
+
     ''' <summary>The default merchant E01 (SweepdocTests) with its seat in Rome, its electronic files written to the data folder.</summary>
     Private Function EsercenteConSede() As String
         Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
