@@ -173,6 +173,55 @@ Public Class OrdiniTests
     End Sub
 
     ''' <summary>
+    ''' Job 16, meal-voucher invoicing (A132): when the invoice's insert stores no row, no voucher
+    ''' is stored under an invoice code and the invoice's transaction is rolled back.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneBuoniPasto_FatturaNonInserita_NessunBuonoFatturato()
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                    "SP_SELECT_EMITTENTIBUONIPASTO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE"",""NOMEBREVE""],""rows"":[[""EM01"",""EDENRED"",""EDENRED""]]}]}",
+                    "SP_SELECT_FULL_EMITTENTE_FROM_CODICE", "{""results"":[{""columns"":[" & String.Join(",", ("DENOMINAZIONE COGNOME NOME NOMEBREVE NUMEROCELLULARE CODICEFISCALE FAX INDIRIZZOMAIL CODICECOMUNE PIVA TELEFONO " &
+                        "CODICEPAGAMENTO VIA IBAN IBANDESC WEB SCONTO MAGGIORAZIONE ALIQSCONTO ALIQMAGGIORAZIONE").Split(" "c).Select(Function(c) """" & c & """")) &
+                        "],""rows"":[[""EDENRED ITALIA SRL"","""","""",""EDENRED"","""","""","""","""",""F205"",""01014660417"","""","""",""VIA GALLARATE"","""","""","""",""0"",""0"",""0"",""0""]]}]}",
+                    "SP_SELECT_BUONIPASTO_FOR_FATTURAZIONE_BYCODEMETTITORE", "{""results"":[{""columns"":[""CODSCONTRINO"",""CODEMITTENTE"",""TAGLIO:float"",""QTAINIZIALE:float"",""QTADAFATTURARE:float"",""QTAESCLUSI:float""]," &
+                        """rows"":[[""SCO0000000000009"",""EM01"",7.0,4.0,4.0,0.0]]}]}",
+                    "SP_CALCOLO_TOTALI_FOR_FATTURAZIONE_BUONIPASTO", "{""output"":{""@imponibileDieci"":25.45,""@ivaDieci"":2.55,""@totaleMerce"":28.0,""@varSuTotale"":0,""@totScontato"":28.0,""@totScorporato"":25.45}}",
+                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":21}}",
+                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":0}",
+                    "SP_INSERT_SCONTRINI_BUONIPASTO_FATTUREEMESSE", "{""rowsAffected"":1}")
+        Guardian._Mod_BAR = True
+        Programma(Function(principale, n)
+                      Select Case n
+                          Case 1
+                              Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H05")
+                          Case 2
+                              Dim a132 As A132_FatturazioneBuoniPasto = Schermo(Of A132_FatturazioneBuoniPasto)()
+                              a132._bnRicEmettitore.PerformClick()
+                              a132._bnQuery.PerformClick()
+                              a132._bnRegistra.PerformClick()
+                              Return False
+                      End Select
+                      Return True
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is Z010_RicercaGeneralizzata Then
+                          Dim z010 As Z010_RicercaGeneralizzata = CType(f, Z010_RicercaGeneralizzata)
+                          z010._bnQuery.PerformClick()
+                          Dim cella As Drawing.Rectangle = z010._gridData.GetCellBounds(0, 0)
+                          Evento(z010._gridData, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0))
+                      ElseIf TypeOf f Is ReportViewer Then
+                          f.Close()
+                      End If
+                  End Sub)
+        Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Assert.Empty(Chiamate("SP_INSERT_SCONTRINI_BUONIPASTO_FATTUREEMESSE"))
+        Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
+        Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+    End Sub
+
+    ''' <summary>
     ''' Job 15, a credit note for goods a branch returned (A187_MultiAz_NoteCredito, X04 then H09):
     ''' the return picked from its list shows its rows; the quantity reloaded typed in the second
     ''' row is saved for that row's id.
