@@ -518,6 +518,39 @@ Public Class BillTests
     End Sub
 
     ''' <summary>
+    ''' Job 7, merging three occupied tables on the map (A180's merge button): T1 (2 people) and
+    ''' T2 (3 people) chosen before T3 (4 people) go into T3, whose occupation ends with all 9.
+    ''' </summary>
+    <Fact>
+    Public Sub MappaTavoli_TreTavoliUniti_PostiSommati()
+        ScriviRisposte("SP_MAP_TOUCH_G_SELECT_GRUPPI", Tabella("ID:tinyint|DESCRIZIONE|PREDEFINITO:bit", "1,""SALA"",true"),
+                       "SP_MAP_TOUCH_P_SELECT_PULSANTI", Tabella("X:tinyint|Y:tinyint|FORMA:tinyint|POSTI:tinyint|NUMEROCONTO:bigint|NOME", "2,2,1,4,5001,""T1""", "4,2,1,4,5002,""T2""", "6,2,1,4,5003,""T3"""),
+                       "SP_MAP_TOUCH_P_SELECT_PROPRIETA_PULSANTI", Tabella("NOME|A:int|B:int|C:int|POSTI:int|OCCUPATO:int", """T1"",0,0,0,2,2", """T2"",0,0,0,3,2", """T3"",0,0,0,4,2"),
+                       "SP_MAP_TOUCH_P_GET_CONTO_BY_TAVOLO@NUMEROTAVOLO=T1", "{""output"":{""@NUMEROCONTO"":5001}}",
+                       "SP_MAP_TOUCH_P_GET_CONTO_BY_TAVOLO@NUMEROTAVOLO=T2", "{""output"":{""@NUMEROCONTO"":5002}}",
+                       "SP_MAP_TOUCH_P_GET_CONTO_BY_TAVOLO@NUMEROTAVOLO=T3", "{""output"":{""@NUMEROCONTO"":5003}}")
+        Programma(Function(principale, n)
+                      Dim mappa As A180_MapTouch = principale.A180_MapTouch1
+                      If n = 1 Then
+                          Guardian._Mod_RISTORANTE = True
+                          Chiama(principale, "_pbp_T01_Click", Nothing, EventArgs.Empty)
+                          Return True
+                      End If
+                      Chiama(mappa, "_pbp_T06_Click", Nothing, EventArgs.Empty)
+                      For Each nome As String In {"T1", "T2", "T3"}
+                          Evento(mappa._CTRLTouch.Controls.OfType(Of MapTouch.MapComponent)().Single(Function(t) t.LABEL2 = nome), "OnClick", EventArgs.Empty)
+                      Next
+                      Chiama(mappa, "_pbp_T06_Click", Nothing, EventArgs.Empty)
+                      Return False
+                  End Function)
+        Assert.Equal({"Selezionare i tavoli da accorpare", "TAVOLI ACCORPATI AL TAVOLO: T3"}, _messaggi.ToArray())
+        Dim posti As String() = Chiamate("SP_MAP_STATO_TAVOLI_SETTA_POSTI_OCCUPAZIONE")
+        Assert.Equal(2, posti.Length)
+        Assert.All(posti, Sub(c) Assert.Equal("""T3""", Valore(c, "@NUMEROTAVOLO")))
+        Assert.Equal("9", Valore(posti.Last(), "@NUMEROPOSTI"))
+    End Sub
+
+    ''' <summary>
     ''' Job 7, merging table T1 (bill 5001, occupied) into T2 (bill 5002) when moving the rows
     ''' fails on the database: the merge stops, so T1's bill and occupation are not removed.
     ''' </summary>
