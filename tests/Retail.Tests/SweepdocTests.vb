@@ -124,6 +124,55 @@ Public Class SweepdocTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Job 15, fast orders (A185, H08): when a generation step fails on the database the run ends
+    ''' as cancelled: the lines already written for the new order are removed, the screen says so
+    ''' and stays open, and no spreadsheet is written for the partly generated order.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniFast_PassoGenerazioneFallito_OrdineAnnullato()
+        Dim cartellaLogista As String = Path.Combine(_dati, "logista") & Path.DirectorySeparatorChar
+        GetType(AppParameters).GetField("_percorsoLogista", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, cartellaLogista)
+        GetType(AppParameters).GetField("_nomeFileLogista", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, "ORDINE")
+        AvviaServer("SP_SELECT_FORNITORI_ORDINI_FAST", Tabella("id:bigint|nomePulsante|immagine", "5,""TABACCHI"","""""),
+                    "SP_MULTIAZ_READ_SETTINGS", "{""output"":{""@esito"":false}}",
+                    "SP_SELECT_FORNITORE_ORDINI_FAST", "{""output"":{""@codfornitore"":""LOGISTA"",""@tiporiordino"":1,""@tipodocumentoStampa"":4,""@nomePulsante"":""TABACCHI""," &
+                        """@ggFabbisogno"":7,""@ggStatistica"":30,""@ggArrivo"":2,""@castelletto"":0,""@reintegro"":false,""@tipoStatVendite"":false,""@aumentoPerc"":0," &
+                        """@soloCodiciNumerici"":true,""@abilitaStatVendite"":true}}",
+                    "SP_NEW_ORDINI_INSERT_ORDINE", "{""output"":{""@esito"":true,""@codeordine"":""ORD0000000000031"",""@numeroOrdine"":31}}",
+                    "SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":true}}",
+                    "SP_NEW_ORDINI_GENERAZIONE_CALCOLA_QTA_RIORDINO", "{""error"":""timeout""}",
+                    "SP_NEW_ORDINI_CHECK_BUGS", "{""output"":{""@esito"":false}}",
+                    "SP_NEW_ORDINI_SELECT_IMPOSTAZIONI_GENERALI", "{""output"":{""@categoria"":""TABACCHI"",""@percorsoLogista"":"""",""@Fornitore"":"""",""@Articolo"":"""",""@statoInvioNewProdotti"":""0""}}",
+                    "SP_NEW_ORDINI_GET_CORPO_FOR_LOGISTA", Tabella("CODICE|DESCRIZIONE|QTA:int", """1234"",""MARLBORO ROSSE"",10"))
+        Dim cliccato As Boolean = False, esito As String = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a185 As New A185_OrdiniFast(Nothing, Nothing, 0, 0)
+                    a185.ShowDialog()
+                End Using
+            End Sub,
+            altre:=Sub(f)
+                If TypeOf f Is A185_OrdiniFast Then
+                    Dim a185 As A185_OrdiniFast = CType(f, A185_OrdiniFast)
+                    If Not cliccato Then
+                        cliccato = True
+                        CType(f.Controls("5"), Button).PerformClick()
+                    ElseIf a185._bnEsci.Enabled AndAlso a185._bnEsci.Text = "ESCI" Then
+                        esito = a185._lbl_info.Text
+                        a185._bnEsci.PerformClick()
+                    End If
+                End If
+            End Sub)
+        Assert.True(cliccato)
+        Assert.Equal("GENERAZIONE ANNULLATA", esito)
+        Assert.Single(Chiamate("SP_NEW_ORDINI_GENERAZIONE_CALCOLA_QTA_RIORDINO"))
+        Assert.Empty(Chiamate("SP_NEW_ORDINI_GENERAZIONE_INSERT_PRODOTTI_IN_ORDINE"))
+        Assert.Contains("""name"":""@codOrdine"",""type"":""nchar(16)"",""out"":false,""value"":""ORD0000000000031", Chiamate("SP_NEW_ORDINI_DELETE_RIGHE_FOR_ABORT_UTENTE").Single())
+        Assert.Empty(Chiamate("SP_NEW_ORDINI_GET_CORPO_FOR_LOGISTA"))
+        Assert.False(Directory.Exists(cartellaLogista) AndAlso Directory.GetFiles(cartellaLogista).Any())
+    End Sub
+
     ''' <summary>One merchant, the default, as SP_ESERCENTE_CARICADATI gives it (listOfEsercenti reads every column).</summary>
     Friend Shared Function Esercente(ByVal codice As String) As String
         Dim colonne As String() = ("ISDEFAULT CODICE_AZIENDA PERSONA_GIURIDICA DA_PAESE_ASSEGNANTE DA_CODICE DA_CFISCALE DA_DENOMINAZIONE DA_COGNOME DA_NOME DA_TITOLO DA_EORI_CODE DA_REGIME_FISCALE " &
