@@ -61,4 +61,39 @@ Public Class OrdersTests
         Assert.Empty(Chiamate("rollback"))
     End Sub
 
+    ''' <summary>
+    ''' Job 15, A187's DDT when the number shown is already used (@esito -1): the DDT is not
+    ''' written, and the order and its lines stay on the screen, so 'STAMPA DDT' can be pressed
+    ''' again as the message asks.
+    ''' </summary>
+    <Fact>
+    Public Sub DdtOrdineRicevuto_NumeroGiaPresente_OrdineRestaPerRiprovare()
+        AvviaServer("SP_MULTIAZ_SELECT_ORDINI_FOR_PERIFERICO", "{""results"":[{""columns"":[""IDRIGA:bigint"",""CODICE"",""DENOMINAZIONE"",""CODUNITA"",""QTARICHIESTA:decimal(18,9)""," &
+                    """QTAEVASA:decimal(18,9)"",""QTADAEVADERE:decimal(18,9)"",""GIACENZA:decimal(18,9)"",""UPDATED:bit""],""rows"":[" &
+                    "[101,""A001"",""ACQUA"",""PZ"",10,6,4,50,true],[102,""A002"",""PANE"",""PZ"",5,0,5,20,false]]}]}",
+                    "SP_MULTIAZ_STAMPA_DDT_PERMESSA", "{""output"":{""@esito"":-1}}")
+        Dim campi As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim righe As Integer = -1
+        Dim ordine As Object = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a187 As New A187_MultiAzOrdiniRicevuti(Nothing, Nothing, 0, 0)
+                    GetType(A187_MultiAzOrdiniRicevuti).GetField("_Esercente", campi).SetValue(a187, New Esercente With {._codice = "ES1", ._FE_sezionale = "/A", ._DA_Iban = ""})
+                    GetType(A187_MultiAzOrdiniRicevuti).GetField("_codiceOrdine", campi).SetValue(a187, "ORD1")
+                    GetType(A187_MultiAzOrdiniRicevuti).GetField("_codCliente", campi).SetValue(a187, "CL1")
+                    GetType(A187_MultiAzOrdiniRicevuti).GetField("_clienteCorrente", campi).SetValue(a187, New _Strutture.Cliente With {.codice = "CL1", .denominazione = "Filiale Nord"})
+                    a187._txt_nDdt.Text = "15"
+                    a187._dgv_lista.Handle.ToString()
+                    Chiama(a187, "riempigrigliaOrdini")
+                    Chiama(a187, "_bn_stampa_Evasi_Click", Nothing, EventArgs.Empty)
+                    righe = a187._dgv_lista.Rows.Count
+                    ordine = GetType(A187_MultiAzOrdiniRicevuti).GetField("_codiceOrdine", campi).GetValue(a187)
+                End Using
+            End Sub, secondi:=60)
+        Assert.Contains(messaggi, Function(m) m.Contains("Numero DDT"))
+        Assert.Empty(Chiamate("SP_INSERT_DDT_EMESSI"))
+        Assert.Equal("ORD1", ordine)
+        Assert.Equal(2, righe)
+    End Sub
+
 End Class
