@@ -96,4 +96,32 @@ Public Class OrdersTests
         Assert.Equal(2, righe)
     End Sub
 
+    ''' <summary>
+    ''' Job 15, A190_MultiAzUnisciOrdiniNonEvasi (A187's outstanding items): when a merge stops at a
+    ''' row the database refuses, the rows already merged are not merged again by the next press
+    ''' of the merge button.
+    ''' </summary>
+    <Fact>
+    Public Sub UnisciNonEvasi_DopoUnErrore_RigheGiaUniteNonRiunite()
+        AvviaServer("SP_MULTIAZ_SELECT_ORDINI_DA_UNIRE", Tabella("IDRIGA:bigint|CODAZIENDA|CODPRODOTTO|CODICEF|DENOMINAZIONE|CODUNITA|TOTQTARICHIESTA:decimal(18,9)|QTAINEVASIONE:decimal(18,9)|" &
+                                                                 "TOTQTADAEVADERE:decimal(18,9)|TOTQTAEVASA:decimal(18,9)|UPDATED:bit|GIACENZA:decimal(18,9)",
+                                                                 "1,""AZ1"",""P1"",""F1"",""ACQUA"",""PZ"",10,4,4,6,true,50", "2,""AZ1"",""P2"",""F2"",""PANE"",""PZ"",5,5,5,0,true,20"),
+                    "SP_MULTIAZ_UNISCI_PRODOTTI_INEVASI", "{""output"":{""@esito"":true}}",
+                    "SP_MULTIAZ_UNISCI_PRODOTTI_INEVASI@codProdotto=P2", "{""output"":{""@esito"":false}}")
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a190 As New A190_MultiAzUnisciOrdiniNonEvasi(Nothing, Nothing, 0, 0, "ORD1")
+                    a190._dgv_lista.Handle.ToString()
+                    Chiama(a190, "riempigrigliaOrdini")
+                    Assert.Equal(2, a190._dgv_lista.Rows.Count)
+                    Chiama(a190, "_bn_unisci_Click", Nothing, EventArgs.Empty)
+                    Chiama(a190, "_bn_unisci_Click", Nothing, EventArgs.Empty)
+                End Using
+            End Sub)
+        Assert.Equal(2, messaggi.Where(Function(m) m.Contains("UNIONE INTERROTTA")).Count())
+        Dim unioni As String() = Chiamate("SP_MULTIAZ_UNISCI_PRODOTTI_INEVASI")
+        Assert.Equal(1, unioni.Where(Function(u) Valore(u, "@codProdotto").Contains("P1")).Count())
+        Assert.Equal(2, unioni.Where(Function(u) Valore(u, "@codProdotto").Contains("P2")).Count())
+    End Sub
+
 End Class
