@@ -305,6 +305,22 @@ Public Class OrdiniTests
     End Sub
 
     ''' <summary>
+    ''' Job 15, an order's automatic export once sent (A190, for a supplier set up for it): when its
+    ''' XML file cannot be written (the folder of its settings is missing), the operator is told the
+    ''' order was not exported, and no success is shown.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportAutomatico_FileNonScritto_OrdineNonEsportato()
+        Dim cartella As String = IO.Path.Combine(_dati, "manca") & IO.Path.DirectorySeparatorChar
+        AvviaOrdini("SP_NEW_ORDINI_GET_DATI_FOR_EXPORT", "{""results"":[{""columns"":[""TIPOFILE:int"",""PERCORSO"",""NOME"",""WSTGS:bit""],""rows"":[[0,""" & cartella & """,""ORDINE"",false]]}]}",
+                    "SP_NEW_ORDINI_SELECT_RIGHE_ORDINE_FOR_EXPORT", "{""results"":[{""columns"":[""CODICE"",""QTA"",""UDM""],""rows"":[[""B77"",""6"",""PZ""]]}],""output"":{""@denFornitore"":""PANIFICIO""}}")
+        NuovoOrdine(Sub(a190) Chiama(a190, "exportOrdini"), Nothing)
+        Assert.Equal("Ordine NON Esportato!", _messaggi.Last())
+        Assert.DoesNotContain(_messaggi, Function(m) m.Contains("Successo"))
+        Assert.False(IO.Directory.Exists(cartella))
+    End Sub
+
+    ''' <summary>
     ''' Job 15, received internal orders (A187, X04 then H04, multi-company module). Its merge
     ''' button opens A188: the company picked lists its orders; one order ticked is refused, two
     ''' ticked are merged after the confirmation (each staged, then merged, in one committed
