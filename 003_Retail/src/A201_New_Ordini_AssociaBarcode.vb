@@ -144,13 +144,13 @@ Public Class A201_New_Ordini_AssociaBarcode
     End Sub
 
     ''' <summary>
-    ''' Closing is cancelled unless _chiudi is True, so the title-bar close box and Alt+F4 do
-    ''' nothing. Only a row pick that succeeds and the ANNULLA button set the flag, so every other
-    ''' path to close must set _chiudi first.
+    ''' A close by the user is cancelled unless _chiudi is True, so the title-bar close box and
+    ''' Alt+F4 do nothing. Only a row pick that succeeds and the ANNULLA button set the flag, so
+    ''' every other path to close must set _chiudi first.
     ''' </summary>
     Private Sub _FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
-        If _chiudi = False Then
+        If _chiudi = False And e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
         End If
     End Sub
