@@ -694,11 +694,11 @@ Public Class A202_New_Gestione_Barcodes
             _dgv_ListaXCodiceFornitore.Visible = False
 
             If e.KeyCode = Keys.Return Then
-                ' returnCodeByEan handles its own errors, so the groups below are enabled whether
-                ' or not a product was found.
+                ' returnCodeByEan handles its own errors and clears the product code when none is
+                ' found, so the groups below are enabled only when a product was found.
                 Call returnCodeByEan()
-                _gb_Singolo.Enabled = True
-                _gb_lista.Enabled = True
+                _gb_Singolo.Enabled = (_codiceProdotto <> String.Empty)
+                _gb_lista.Enabled = (_codiceProdotto <> String.Empty)
 
                 _txt_FineGenerazioneEan.Text = 0
                 _txt_InizioGenerazioneEan.Text = 0
@@ -728,8 +728,8 @@ Public Class A202_New_Gestione_Barcodes
             GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_NEW_BARCODES_SELECT_PRODOTTO_BY_EAN", arParam, 0)
 
             ' An empty @MSG means a product was found. Otherwise its text is raised, so the catch
-            ' clears the search boxes and shows it. Values come back as NChar and are trimmed of
-            ' padding. _przAcquisto is not set on this path.
+            ' clears the product code and the search boxes and shows it. Values come back as NChar
+            ' and are trimmed of padding. _przAcquisto is not set on this path.
             If (CType(arParam(1).Value, String).Trim = String.Empty) Then
                 _codiceProdotto = CType(arParam(2).Value, String).Trim
                 _txt_descrizione.Text = CType(arParam(3).Value, String).TrimEnd()
@@ -742,6 +742,7 @@ Public Class A202_New_Gestione_Barcodes
             End If
 
         Catch ex As Exception
+            _codiceProdotto = String.Empty
             _txt_barcode.Text = ""
             _txt_codice.Text = ""
             _txt_descrizione.Text = ""
@@ -1245,6 +1246,7 @@ Public Class A202_New_Gestione_Barcodes
             If Not IsNothing(mastroTran) Then
                 mastroTran.Rollback()
             End If
+            _eanPresenti = String.Empty
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode))
 
         Finally
