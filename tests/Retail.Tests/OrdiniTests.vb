@@ -449,6 +449,32 @@ Public Class OrdiniTests
         Assert.Equal("""ORD0000000000009""", Valore(Chiamate("SP_NEW_ORDINI_RIPRISTINA_ORDINE_ELIMINATO").Single(), "@codOrdine"))
     End Sub
 
+    ''' <summary>
+    ''' Job 15, operations on orders (A191): the tobacco category picked after the tobacco
+    ''' supplier's list was opened is saved with the category's own code.
+    ''' </summary>
+    <Fact>
+    Public Sub OperazioniOrdini_CategoriaTabacchiSalvataColSuoCodice()
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_CATEGORIE", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CAT01"",""PANETTERIA""],[""CAT02"",""TABACCHI""]]}]}",
+                    "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""LOGISTA""]]}]}")
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
+                      Schermo(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A191_New_Ordini_Operazioni Then
+                          Dim a191 As A191_New_Ordini_Operazioni = CType(f, A191_New_Ordini_Operazioni)
+                          Evento(a191._cmb_CategoriaTabacchi, "OnDropDown", EventArgs.Empty)
+                          Evento(a191._cmb_FornitoreTabacchi, "OnDropDown", EventArgs.Empty)
+                          a191._cmb_CategoriaTabacchi.SelectedIndex = 1
+                          a191._bn_esci.PerformClick()
+                      End If
+                  End Sub)
+        Assert.Empty(_messaggi)
+        Assert.Equal("""CAT02""", Valore(Chiamate("SP_NEW_ORDINI_SET_IMPOSTAZIONI_GENERALI_CAT_TABACCHI").Single(), "@codCategoria"))
+    End Sub
+
     ''' <summary>The supplier's record and its town as SP_SELECT_FULL_FORNITORE_FROM_CODICE and its look-ups give them.</summary>
     Private Shared ReadOnly Fornitore As String() = {
         "SP_SELECT_FULL_FORNITORE_FROM_CODICE", "{""results"":[{""columns"":[" & String.Join(",", "DENOMINAZIONE VIA CODICECOMUNE TELEFONO CODICEPAGAMENTO FAX NUMEROCELLULARE INDIRIZZOMAIL CODICEFISCALE PIVA NOMEBREVE COGNOME NOME IBAN IBANDESC WEB".Split(" "c).Select(Function(c) """" & c & """")) &
