@@ -554,6 +554,35 @@ Public Class OrdiniTests
     End Sub
 
     ''' <summary>
+    ''' Job 15, an order's info (A192): the tax-stamp booking asks its delivery date (V025); a
+    ''' cancelled date prints nothing, a confirmed one prints the booking with that date.
+    ''' </summary>
+    <Fact>
+    Public Sub InfoOrdine_PrenotazioneValoriBollatiSoloConDataConfermata()
+        AvviaOrdini(Fornitore.Concat({
+                    "SP_NEW_ORDINI_SELECT_INFO_ORDINE", "{""output"":{""@totaleImponibiliNOscontati"":""9,00"",""@totaleRighe"":""1"",""@numeroPezzi"":""6"",""@numeroConf"":""0"",""@descrPagamento"":"""",""@totaleImponibiliScontati"":""9,00""," &
+                        """@totaleAliquote"":""0,36"",""@totaleLordiAcquistoScontati"":""9,36"",""@totaleLordiAcquistoScontatiArrot"":""9,36"",""@totaliVendita"":""0"",""@valoreSconto"":""0"",""@aliquotaSconto"":""0""}}",
+                    "SP_NEW_ORDINI_SELECT_INFO3_ORDINE", "{""output"":{""@totKg"":0,""@totConf"":0}}",
+                    "SP_NEW_ORDINI_GET_CORPO_FOR_VALORI_BOLLATI", "{""results"":[{""columns"":[""CODPRODOTTO"",""DESCRIZIONE"",""QTA:decimal(18,9)""],""rows"":[[""B77"",""MARCA DA BOLLO"",6]]}],""output"":{""@msg"":""""}}"}).ToArray())
+        Dim rapporti As New List(Of String), conferme As New Queue(Of Boolean)({False, True})
+        NuovoOrdine(Sub(a190) a190._bn_info.PerformClick(),
+                    Sub(f)
+                        If TypeOf f Is A192_New_Ordini_Info_Ordini Then
+                            Dim a192 As A192_New_Ordini_Info_Ordini = CType(f, A192_New_Ordini_Info_Ordini)
+                            a192._bn_PrenValoriBollati.PerformClick()
+                            a192._bn_PrenValoriBollati.PerformClick()
+                            a192._bn_esci.PerformClick()
+                        ElseIf TypeOf f Is V025_CommonDataSelector Then
+                            Dim selettore As V025_CommonDataSelector = CType(f, V025_CommonDataSelector)
+                            If conferme.Dequeue() Then selettore._bnConferma.PerformClick() Else selettore._bnAnnulla.PerformClick()
+                        End If
+                    End Sub, rapporti)
+        Assert.Empty(_messaggi)
+        Assert.Single(Chiamate("SP_NEW_ORDINI_GET_CORPO_FOR_VALORI_BOLLATI"))
+        Assert.Single(rapporti, Function(r) r.StartsWith("data="))
+    End Sub
+
+    ''' <summary>
     ''' Job 15, a new product from the order (A196, from A190's barcode field when the barcode is
     ''' not in the register and its creation is confirmed): 'Inserisci' with no category is
     ''' refused; with the category, units, name and price picked it creates the product for the
