@@ -232,4 +232,32 @@ Public Class RegistriesTests
         Assert.Contains("""name"":""@isDefault"",""type"":""bit"",""out"":false,""value"":true", inserimento)
     End Sub
 
+    ''' <summary>
+    ''' Job 9, article barcodes (A202): a barcode that finds no product, typed after a product was
+    ''' found, leaves no product chosen, so the new barcode then typed is refused, not tied to the
+    ''' product found before.
+    ''' </summary>
+    <Fact>
+    Public Sub Barcodes_BarcodeSenzaProdottoNonLegaIlPrecedente()
+        AvviaServer("SP_NEW_BARCODES_SELECT_PRODOTTO_BY_EAN", "{""output"":{""@MSG"":"""",""@CODE"":""1A0000000042"",""@DESCRIZIONE"":""ACQUA NATURALE 1L"",""@CODEFORNITORE"":""F-77""}}",
+                    "SP_NEW_BARCODES_INSERT_BARCODES", "{""output"":{""@msg"":""""}}",
+                    "SP_NEW_BARCODES_SELECT_EAN_ASSOCIATI", Tabella("EAN|QTA:decimal|CORRENTE:bit|CODICE", """8001234567890"",1,true,""1A0000000042"""))
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a202 As New A202_New_Gestione_Barcodes(Nothing, Nothing, 0, 0)
+                    a202.Show()
+                    a202._txt_barcode.Text = "8001234567890"
+                    Evento(a202._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Return))
+                    ScriviRisposte("SP_NEW_BARCODES_SELECT_PRODOTTO_BY_EAN", "{""output"":{""@MSG"":""Prodotto non trovato"",""@CODE"":"""",""@DESCRIZIONE"":"""",""@CODEFORNITORE"":""""}}")
+                    a202._txt_barcode.Text = "8009999999999"
+                    Evento(a202._txt_barcode, "OnKeyDown", New KeyEventArgs(Keys.Return))
+                    a202._txtEanSingolo.Text = "2000000000017"
+                    Evento(a202._txtEanSingolo, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    a202._bn_esci.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal("PRIMA, Selezionare il Prodotto desiderato", messaggi.Last())
+        Assert.Empty(Chiamate("SP_NEW_BARCODES_INSERT_BARCODES"))
+    End Sub
+
 End Class
