@@ -198,6 +198,31 @@ Public Class RegistriesTests
     End Sub
 
     ''' <summary>
+    ''' Job 10, goods movements (A206): the history printed after an origin, then a destination is
+    ''' chosen from their lists is read for that destination only.
+    ''' </summary>
+    <Fact>
+    Public Sub SpostamentiMerci_StoricoFiltratoPerDestinazione()
+        AvviaServer("SP_STORICO_SPOSTAMENTI_SELECT_PARTENZE_DESTINAZIONI", Tabella("CODICE|DESCRIZIONE", """MAG01"",""MAGAZZINO CENTRALE""", """BAR02"",""BAR PISCINA"""),
+                    "SP_STORICO_SPOSTAMENTI_SELECT_STORICO", "{""output"":{""@TOTDOCUMENTO"":0}}")
+        Dim rapporti As New List(Of String)
+        Esegui(Sub()
+                   Using a206 As New A206_SpostamentiMerci(Nothing, Nothing, 0, 0)
+                       a206.Show()
+                       Chiama(a206, "_cmb_partenza_DropDown", a206._cmb_partenza, EventArgs.Empty)
+                       a206._cmb_partenza.SelectedIndex = 1
+                       Chiama(a206, "_cmb_destinazione_DropDown", a206._cmb_destinazione, EventArgs.Empty)
+                       a206._cmb_destinazione.SelectedIndex = 2
+                       a206._bn_stampaStorico.PerformClick()
+                       a206._bnEsci.PerformClick()
+                   End Using
+               End Sub, rapporti:=rapporti)
+        Dim storico As String = Chiamate("SP_STORICO_SPOSTAMENTI_SELECT_STORICO").First()
+        Assert.Equal("""1""", Valore(storico, "@TIPOFILTRO"))
+        Assert.Equal("""BAR02""", Valore(storico, "@CODEFILTRO"))
+    End Sub
+
+    ''' <summary>
     ''' Job 9, article barcodes (A202): a barcode typed before a product is chosen is refused; the
     ''' product found by its barcode lists its barcodes and gets a new default barcode.
     ''' </summary>
