@@ -211,6 +211,22 @@ Public Class ServicesTests
     End Sub
 
     ''' <summary>
+    ''' Job 6, the fiscal close (C.F.) of the register functions (B014, from the main window's register
+    ''' key) with the till's printer failing Plancia's check (a system printer the machine doesn't
+    ''' list): the error is shown and no closure is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ChiusuraFiscaleDiB014_RegistratoreInErrore_NonLaRegistra()
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE", Tabella("PORTA:int|MISURATORE|BAUD:int|PARITA|DATO:int|STOP:int|FLUSSO:int|PERCORSO|RULLO:int|DISPLAYSIZE:int|DISPLAYRIGHE:int",
+                                                                     "1,""STAMPANTE DI SISTEMA"",9600,""0"",8,1,0,""CASSA99"",0,20,2").Replace("]}]}", "]}],""output"":{""@MINRULLO"":0}}"),
+                       "SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Tabella("PORTA:int|MISURATORE"))
+        Dim messaggi As List(Of String) = FunzioniDispositivi(Nothing, Function(b014) b014._bnChiusuraFiscale)
+        Assert.Equal({"Stampante di sistema non presente."}, messaggi.ToArray())
+        Assert.Empty(Chiamate("SP_INSERT_CHIUSUREFISCALI"))
+        Assert.Empty(Chiamate("SP_INSERT_CHIUSUREFISCALI_GLOBALE"))
+    End Sub
+
+    ''' <summary>
     ''' The stand-in's answer to both of Queen's reads of the bookings' table (it keeps no tables):
     ''' the next number (the first column of the first row) and the booking just written, today's.
     ''' </summary>
