@@ -221,6 +221,31 @@ Public Class RegisterTests
     End Sub
 
     ''' <summary>
+    ''' The menu register (B026, long press of the main window's menu button) opens in the
+    ''' configuration mode the settings hold (1, by day of the week): its radio button shows it and
+    ''' the setting keeps it.
+    ''' </summary>
+    <Fact>
+    Public Sub MenuAnagrafica_ApertaNellaModalitaSalvata()
+        AvviaServer("SP_PORTATE_SELECT_FULL", Tabella("ID|DENOMINAZIONE|ORDINE:int", """PO01"",""PRIMI"",1"))
+        Dim giornaliero As Boolean = False, modalita As Integer = -1, fatto As Boolean = False
+        Dim messaggi As List(Of String) = Programma(ApriEAttendi(Sub(principale) Chiama(principale, "_pbp_X09_ClickPlus", principale._pbp_X09, EventArgs.Empty, True), Function() fatto),
+            Sub(f)
+                If TypeOf f Is B026_MenuAnagrafica Then
+                    Dim b026 As B026_MenuAnagrafica = CType(f, B026_MenuAnagrafica)
+                    giornaliero = b026._rdbGiornaliero.Checked
+                    modalita = _VG_MENU_ModalitaConfigurazione
+                    b026._btnChiudi.PerformClick()
+                    fatto = True
+                End If
+            End Sub, impostazioni:={"//MENU_ModalitaConfigurazione", "1"})
+
+        Assert.Empty(messaggi)
+        Assert.True(giornaliero)
+        Assert.Equal(1, modalita)
+    End Sub
+
+    ''' <summary>
     ''' Job 6, the operator's drawer at the register (A210 from the login and from the register
     ''' functions, B014, drawers on): with no drawer open on the station the login opens one with
     ''' its float (one 50 € note); then B014's withdrawal is refused without a causal, and with
