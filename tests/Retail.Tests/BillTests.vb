@@ -312,6 +312,37 @@ Public Class BillTests
     End Sub
 
     ''' <summary>
+    ''' B015 from the main window's customer button: a valid VAT number that no customer has, with
+    ''' the new customer added on A041 as the question offers, puts that customer on the bill.
+    ''' </summary>
+    <Fact>
+    Public Sub Cliente_NuovoDaPartitaIva_MessoSulConto()
+        ScriviRisposte("SP_LEGGI_CONTO", Conto("", {"A001", "ACQUA NATURALE", "2", "2.00"}),
+                       "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Cliente("BIANCHI SRL", "06363391001"))
+        Programma(Function(principale, n)
+                      If n = 1 Then
+                          principale.A012_Scontrino1.CaricaDatiContoAttivo(1)
+                          Chiama(principale, "_pbp_T08_Timer_ClickPlus", Nothing, Nothing, False)
+                          Return True
+                      End If
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is B015_SelezioneCliente Then
+                          Dim b015 As B015_SelezioneCliente = CType(f, B015_SelezioneCliente)
+                          b015._rdbPIVA.Checked = True
+                          b015._txtRicercaCliente.Text = "06363391001"
+                      ElseIf TypeOf f Is A041_Clienti Then
+                          ' (the customer as the search finds it once A041 has saved it)
+                          ScriviRisposte("SP_SELECT_CLIENTI_FORSCONTRINO_NEW", Tabella("CODCLIENTE|PIVA|DENOMINAZIONE|NOME BREVE|CFIS", """C0021"",""06363391001"",""BIANCHI SRL"",""BIANCHI"","""""))
+                          f.Close()
+                      End If
+                  End Sub)
+        Assert.Contains("Inserire un cliente con PIVA 06363391001", _messaggi)
+        Assert.Contains(Chiamate("SP_INSERT_CLIENTE_IN_SCONTRINO"), Function(a) a.Contains("""value"":""C0021"""))
+    End Sub
+
+    ''' <summary>
     ''' B010, the dynamic bills from the receipt's third bill button: refused without the bar,
     ''' restaurant or beach module; with the bar module it opens on bill 1 (no table highlighted,
     ''' no pre-bill), Tav. 3 loads the receipt's bill 5, and closing the receipt closes bill 5 and
