@@ -101,6 +101,35 @@ Public Class CashDevicesTests
     End Sub
 
     ''' <summary>
+    ''' CashMatic's pagato.txt read while the machine has made it but not yet written the amount:
+    ''' B051 reads it again on its next check and hands the 12,50 paid to the receipt.
+    ''' </summary>
+    <Fact>
+    Public Sub CashMatic_PagatoAncoraVuotoRiletto()
+        Dim cartella As String = Path.Combine(_dati, "Cashmatic") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        _VG_CASHMATIC_path = cartella
+        Dim s As A012_Scontrino = Scontrino()
+        s._trigger_TransazioneCASHMATICAperta = True
+        Dim messaggi = Esegui(Sub()
+                                  File.WriteAllText(cartella & "pagato.txt", "")
+                                  Using form As New B051_DispositivoCashMatic(s, Nothing, 0, 0, True, "1250")
+                                      AddHandler form.Shown, Sub()
+                                                                 ' a few checks see the empty file, then the machine writes the amount
+                                                                 Attendi(Function() False, 2)
+                                                                 File.WriteAllText(cartella & "pagato.txt", DISPOSITIVO_CASHMATIC.Encode("000001250"))
+                                                                 Attendi(Function() Not form.Visible, 5)
+                                                                 If form.Visible Then form.Close()
+                                                             End Sub
+                                      form.ShowDialog()
+                                  End Using
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.False(s._trigger_TransazioneCASHMATICAperta)
+        Assert.Equal(12.5D, s._trigger_TransazioneCASHMATICContanteDepositato)
+    End Sub
+
+    ''' <summary>
     ''' MisterUp as the bill's close opens it for 12,50 in cash: B057 writes I12.50 to ingresso.txt,
     ''' reads the machine's uscita.txt, logs the deposit as an event and hands the amount taken to the
     ''' receipt. A payment of 1000,00 or more is refused.
