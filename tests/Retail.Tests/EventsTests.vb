@@ -173,6 +173,42 @@ Public Class EventsTests
     End Sub
 
     ''' <summary>
+    ''' B064 from the main window's button (mode 1): the 100 and 200 euro notes' labels set their
+    ''' levels as the other notes' do: the maximum of the 100 euro note, the low level of the 200.
+    ''' </summary>
+    <Fact>
+    Public Sub CashKeeper_LivelliDelleBanconoteDa100E200()
+        Dim registro As String = Path.Combine(_dati, "ckeeper.log")
+        Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", registro)
+        _VG_CashKeeper_HostIP = "127.0.0.1"
+        _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
+        Operatore._permessi.CASHKEEPER_CONFIGURAZIONI = True
+        Dim livelli As New List(Of String)
+        Dim eventi As String() = Nothing
+        Try
+            Assert.True(B064_DispositivoCustomCashKeeper.STARTUP_DEVICE())
+            Dim messaggi = Esegui(Sub()
+                                      Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
+                                          form.Show()
+                                          Evento(form._lbl_10000_MAX, "OnClick", EventArgs.Empty)
+                                          Evento(form._lbl_20000_MIN, "OnClick", EventArgs.Empty)
+                                          livelli.AddRange({form._lbl_10000_MAX.Text, form._lbl_20000_MIN.Text})
+                                          eventi = form._lsbTEST.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
+                                          form.Close()
+                                      End Using
+                                  End Sub, New Queue(Of String)({"30", "4"}))
+            Assert.Empty(messaggi)
+        Finally
+            B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
+            _ClassCashKeeper = Nothing
+            Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Nothing)
+        End Try
+        Assert.Equal({"30", "4"}, livelli.ToArray())
+        Assert.Contains("ESITO SET MAX LEVEL 10000 TO 30: True", eventi)
+        Assert.Contains("ESITO SET LOW LEVEL NOTE 20000 TO 4: True", eventi)
+    End Sub
+
+    ''' <summary>
     ''' B040 on a card of the Azzurra reader stand-in (see AzzurraReaderTests for LD_PRELOAD):
     ''' an area valid 1/3/2025-31/12/2025; a start chosen in 2026 carries the end along,
     ''' an end chosen back in 2025 pulls the start with it, so the start never follows the end. The
