@@ -169,6 +169,41 @@ Public Class CashDevicesTests
     End Sub
 
     ''' <summary>
+    ''' MisterUp's window closed by the cashier while the machine still takes the 12,50: the window
+    ''' stays open until the machine's reply, which hands the amount taken to the receipt.
+    ''' </summary>
+    <Fact>
+    Public Sub MisterUp_ChiusoDuranteLaTransazione()
+        Dim cartella As String = Path.Combine(_dati, "MisterUp") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        _VG_mainRoot = _dati & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Path.Combine(_dati, "Configs"))
+        _VG_MISTERUP_port = cartella
+        AvviaServer()
+        Dim s As A012_Scontrino = Scontrino()
+        s._trigger_TransazioneMISTERUPAperta = True
+        Dim messaggi = Esegui(Sub()
+                                  Using form As New B057_DispositivoMisterUp(s, Nothing, 0, 0, 1250)
+                                      ' the machine answers a second after the cashier's close
+                                      Dim macchina As New Timer With {.Interval = 1000}
+                                      AddHandler macchina.Tick, Sub()
+                                                                    macchina.Stop()
+                                                                    File.WriteAllText(cartella & "uscita.txt", "I012.50" & vbCrLf & "I000.00" & vbCrLf & "E000.00" & vbCrLf)
+                                                                End Sub
+                                      AddHandler form.Shown, Sub()
+                                                                 macchina.Start()
+                                                                 form.Close()
+                                                             End Sub
+                                      form.ShowDialog()
+                                      macchina.Dispose()
+                                  End Using
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.False(s._trigger_TransazioneMISTERUPAperta)
+        Assert.Equal(12.5D, s._trigger_TransazioneMISTERUPContanteDepositato)
+    End Sub
+
+    ''' <summary>
     ''' The Mifare reader on its serial line (the stand-in's pseudo-terminal at COM44) as the main
     ''' window keeps it (A010_Principale's MifareForMeClass): a card held to it comes out of
     ''' DISPOSITIVO_MifareForMe's scan as its 12-character code, the frame's start and end taken off.
