@@ -435,13 +435,6 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
         Return numero
     End Function
 
-    Private Function NomeFileValido(ByVal s As String) As String
-        For Each c As Char In Path.GetInvalidFileNameChars()
-            s = s.Replace(c, "_"c)
-        Next
-        Return s
-    End Function
-
     Private Function IsValid(ByRef value As String, ByVal pattern As String) As Boolean
         Try
             Return Regex.IsMatch(value, pattern)

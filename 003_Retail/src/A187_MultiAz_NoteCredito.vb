@@ -1382,7 +1382,7 @@ Public Class A187_MultiAz_NoteCredito
             ' as ddMMyyyy. For example, "AB CD", number 12, day 5, month 3 gives
             ' "AB_CD_12_0503<year>.pdf".
             Output = AppParameters.Path & "\Reports\Effettivi\DDT_EMESSI\" & _
-               String.Join("_", _clienteCorrente.denominazione.Trim.Replace(Space(1), "_").Split(System.IO.Path.GetInvalidFileNameChars())) & "_" & _
+               NomeFileValido(_clienteCorrente.denominazione.Trim.Replace(Space(1), "_")) & "_" & _
                _txtNumDoc.Text.Trim & "_" & _
                Format(sDataDoc.Day, "00") & Format(sDataDoc.Month, "00") & sDataDoc.Year.ToString + ".pdf"
 

@@ -83,6 +83,16 @@ Public Module GestioneStringhe
     End Function
 
     ''' <summary>
+    ''' Sostituisce con "_" ogni carattere non ammesso nel nome di un file: "A/B" diventa "A_B".
+    ''' </summary>
+    Public Function NomeFileValido(ByVal nome As String) As String
+        For Each carattere As Char In System.IO.Path.GetInvalidFileNameChars()
+            nome = nome.Replace(carattere, "_"c)
+        Next
+        Return nome
+    End Function
+
+    ''' <summary>
     ''' Controlla la partita IVA italiana: 11 cifre con l'ultima di controllo.
     ''' </summary>
     Public Function ControlloPIVAValida(ByVal piva As String) As Boolean
