@@ -736,7 +736,7 @@ Partial Public Class A012_Scontrino
                     ' True and the method exits.
                     If IsNothing(_frmVNEAutomaticCash) Then
                         _frmVNEAutomaticCash = New B068_DispositivoVNEAutomaticCash(Me, Nothing, 0, 0, 0, importoIntero)
-                        _frmVNEAutomaticCash.ShowDialog(Me)
+                        If Not _frmVNEAutomaticCash.IsDisposed Then _frmVNEAutomaticCash.ShowDialog(Me)
                         _frmVNEAutomaticCash.Dispose() : _frmVNEAutomaticCash = Nothing
                     End If
                     Me.ResumeLayout()

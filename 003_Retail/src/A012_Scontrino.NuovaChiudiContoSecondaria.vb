@@ -575,7 +575,7 @@ check_erogazione4:
                             ' without saving.
                             If IsNothing(_frmVNEAutomaticCash) Then
                                 _frmVNEAutomaticCash = New B068_DispositivoVNEAutomaticCash(Me, Nothing, 0, 0, 0, IntTot)
-                                _frmVNEAutomaticCash.ShowDialog(Me)
+                                If Not _frmVNEAutomaticCash.IsDisposed Then _frmVNEAutomaticCash.ShowDialog(Me)
                                 _frmVNEAutomaticCash.Dispose()
                                 _frmVNEAutomaticCash = Nothing
                             End If

@@ -21,6 +21,19 @@ Partial Public Class B065_DispositivoCashDro
     ''' </summary>
     Public _operazioneInCorso As String = ""
 
+    Private _chiudiAlLoad As Boolean = False
+
+    ''' <summary>
+    ''' Closes the form, or defers the close to Load when the window does not exist yet.
+    ''' </summary>
+    Private Sub ChiudiForm()
+        If Me.IsHandleCreated Then
+            Me.Close()
+        Else
+            _chiudiAlLoad = True
+        End If
+    End Sub
+
     Protected Overloads Overrides ReadOnly Property CreateParams() As CreateParams
         Get
             Dim myCp As CreateParams = MyBase.CreateParams
@@ -89,6 +102,7 @@ Partial Public Class B065_DispositivoCashDro
     End Sub
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
+            If _chiudiAlLoad Then Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
@@ -179,7 +193,7 @@ Partial Public Class B065_DispositivoCashDro
             ' spacing or key order, counts as unavailable.
             If strRis.Trim <> "{""code"":1,""data"":""""}" Then
                 Msg.Info("Servizio non disponibile.")
-                If modalita = 0 Then Me.Close()
+                If modalita = 0 Then ChiudiForm()
                 Return
             End If
 ' This is the target of the GoTo below. After each cancellation the running operations are listed
@@ -203,7 +217,7 @@ ListaOperazioniInEsecuzione:
                     GoTo ListaOperazioniInEsecuzione
                 Else
                     ' Declining closes the form whatever the mode.
-                    Me.Close()
+                    ChiudiForm()
                     Return
                 End If
             End If
@@ -213,7 +227,7 @@ ListaOperazioniInEsecuzione:
             ' The checkbox decides whether the drawer is included in the displayed levels.
             If Not INTERPRETE_VISUALIZZATORE_ControlloLivelli_2_8(strRis, _chbVediCassetto.Checked) Then
                 Msg.Info("Recuperlo livelli macchina non riuscito.")
-                If modalita = 0 Then Me.Close()
+                If modalita = 0 Then ChiudiForm()
                 Return
             End If
 
@@ -223,7 +237,7 @@ ListaOperazioniInEsecuzione:
                 Select Case importoPagamentoErogazione
                     'case = 0 non fa nulla: chiude e basta 
                     Case Is = 0
-                        If modalita = 0 Then Me.Close()
+                        If modalita = 0 Then ChiudiForm()
                         Return
                     ' Sale. The amount goes into the JSON as a quoted string.
                     Case Is > 0
@@ -249,12 +263,12 @@ ListaOperazioniInEsecuzione:
                                 _tmrCONTROLLER.Enabled = True
                             Else
                                 Msg.Info("Avvio incasso non riuscito.")
-                                If modalita = 0 Then Me.Close()
+                                If modalita = 0 Then ChiudiForm()
                                 Return
                             End If
                         Else
                             Msg.Info("Incasso non riuscito.")
-                            If modalita = 0 Then Me.Close()
+                            If modalita = 0 Then ChiudiForm()
                             Return
                         End If
                     ' Payout. The sign is dropped before sending, e.g. -500 is sent as "500".
@@ -278,12 +292,12 @@ ListaOperazioniInEsecuzione:
                                 _tmrCONTROLLER.Enabled = True
                             Else
                                 Msg.Info("Avvio erogazione non riuscita.")
-                                If modalita = 0 Then Me.Close()
+                                If modalita = 0 Then ChiudiForm()
                                 Return
                             End If
                         Else
                             Msg.Info("Erogazione non riuscita.")
-                            If modalita = 0 Then Me.Close()
+                            If modalita = 0 Then ChiudiForm()
                             Return
                         End If
                 End Select
@@ -292,7 +306,7 @@ ListaOperazioniInEsecuzione:
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
             ' Any exception during setup closes the form in mode 0. In other modes it stays open.
-            If modalita = 0 Then Me.Close()
+            If modalita = 0 Then ChiudiForm()
         Finally
         End Try
     End Sub
