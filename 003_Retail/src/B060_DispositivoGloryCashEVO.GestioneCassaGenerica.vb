@@ -301,6 +301,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 _bufferAnnulloTastierino = False
                 _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il totale da emettere...", 0D, False, True, False, 2, True)
                 _tastNum.ShowDialog()
+                _tastNum.Dispose()
                 _tastNum = Nothing
                 If Not _bufferAnnulloTastierino Then
                     ' The keypad returns euros, which are turned into cents. Convert.ToInt32
@@ -339,6 +340,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
                 _bufferAnnulloTastierino = False
                 _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il totale da incassare...", 0D, False, True, False, 2, True)
                 _tastNum.ShowDialog()
+                _tastNum.Dispose()
                 _tastNum = Nothing
                 If Not _bufferAnnulloTastierino Then
                     Dim importo As Integer = Convert.ToInt32(_bufferTastierino * 100)

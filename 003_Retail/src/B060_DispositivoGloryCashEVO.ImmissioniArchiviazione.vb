@@ -491,6 +491,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire la quantità da mantenere, l'esubero verrà archiviato...", 0, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then

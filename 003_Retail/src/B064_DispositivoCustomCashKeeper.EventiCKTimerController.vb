@@ -253,6 +253,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire la quantità da trasferire...", CInt(_panINVENTARIO.Controls(nomeLabel).Text), False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
             If Not _bufferAnnulloTastierino Then
                 ' The entry is clamped to 0..stock. With 12 pieces in stock, typing 20 stores 12.

@@ -327,6 +327,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
             ' _bufferTastierino and _bufferAnnulloTastierino, which are reset just above.
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il valore del MASSIMO...", CInt(_panINVENTARIO.Controls(iName).Text), False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If (_bufferAnnulloTastierino = False) Then
@@ -393,6 +394,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il valore del MINIMO...", CInt(_panINVENTARIO.Controls(iName).Text), False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If (_bufferAnnulloTastierino = False) Then
@@ -530,6 +532,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il totale da emettere...", 0, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If (_bufferAnnulloTastierino = False) Then
@@ -611,6 +614,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
 
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il totale da incassare...", 0, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If (_bufferAnnulloTastierino = False) Then

@@ -371,6 +371,7 @@ Partial Public Class B065_DispositivoCashDro
 
 
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Releasing the WithEvents reference detaches the keypad handlers.
             _tastNum = Nothing
 

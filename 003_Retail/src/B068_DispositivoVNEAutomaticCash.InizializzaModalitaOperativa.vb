@@ -265,6 +265,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il totale da incassare...", 0, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
             If _bufferAnnulloTastierino = False Then
                 ' Decimal to Integer conversion rounds to nearest, with ties to even. For example,
@@ -338,6 +339,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
             _bufferAnnulloTastierino = False
             _tastNum = New V006_CommonKeypad(Me.ParentForm, "Inserire il totale da emettere...", 0, False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
             If _bufferAnnulloTastierino = False Then
                 ' Same conversion and limits as the payment keypad. The entered amount is positive
