@@ -55,7 +55,7 @@ Partial Public Class B065_DispositivoCashDro
 
             Try
 
-                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=finishOperation&&name=" & name & "&&password=" & password & "&&type=" & termina1elimina2 & "&&operationId=" & operationId
+                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=finishOperation&&name=" & ValoreQuery(name) & "&&password=" & ValoreQuery(password) & "&&type=" & termina1elimina2 & "&&operationId=" & operationId
                 LastCmdExecDEBUG = CMD.CancellaTerminaIdOperazione_2_5.ToString
                 LastWebReqDEBUG = url
                 riga = ExecuteGetRequest(url)
@@ -75,7 +75,7 @@ Partial Public Class B065_DispositivoCashDro
 
             Try
 
-                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=setOperationImported&&name=" & name & "&&password=" & password & "&&operationId=" & operationId
+                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=setOperationImported&&name=" & ValoreQuery(name) & "&&password=" & ValoreQuery(password) & "&&operationId=" & operationId
                 LastCmdExecDEBUG = CMD.ConfermaRicezioneIdOperazione_2_6.ToString
                 LastWebReqDEBUG = url
                 riga = ExecuteGetRequest(url)
@@ -121,7 +121,7 @@ Partial Public Class B065_DispositivoCashDro
             Try
 
 
-                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=getPiecesCurrency&&name=" & name & "&&password=" & password & "&&currencyId=EUR&&includeImages=0&&includeLevels=" & includeLevels
+                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=getPiecesCurrency&&name=" & ValoreQuery(name) & "&&password=" & ValoreQuery(password) & "&&currencyId=EUR&&includeImages=0&&includeLevels=" & includeLevels
                 LastCmdExecDEBUG = CMD.ControlloLivelli_2_8.ToString
                 LastWebReqDEBUG = url
                 riga = ExecuteGetRequest(url)
@@ -244,7 +244,7 @@ Partial Public Class B065_DispositivoCashDro
 
             Try
 
-                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=askOperationExecuting&&name=" & name & "&&password=" & password
+                Dim url As String = "https://" & CashDroIP & "/Cashdro3WS/index.php?operation=askOperationExecuting&&name=" & ValoreQuery(name) & "&&password=" & ValoreQuery(password)
                 LastCmdExecDEBUG = CMD.ListaOperazioniInEsecuzione_2_15.ToString
                 LastWebReqDEBUG = url
                 riga = ExecuteGetRequest(url)
@@ -507,6 +507,8 @@ Partial Public Class B065_DispositivoCashDro
 
             Catch ex As Exception
                 responseString = "#ERR " & ex.Message
+            Finally
+                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
             End Try
 
 
