@@ -73,8 +73,8 @@ Partial Public Class B066_DispositivoCashGuard
                 CODICE_ERRORE = 99
                 MESSAGGIO_ERRORE = "Non effettuato..."
                 CODICE_ERRORE = DirectCast(_ClassCashGuard, cgactivexapi._clsCashGuard).exitCG(MESSAGGIO_ERRORE)
-                ' The connection flag is cleared only when exitCG returns 0. The method still
-                ' returns True whenever nothing throws.
+                ' The connection flag is cleared here when exitCG returns 0, and in any case when
+                ' the object is released below. The method still returns True whenever nothing throws.
                 If CODICE_ERRORE = 0 Then
                     _ClassCashGuard_Connesso = False
                     MESSAGGIO_ERRORE = "CONNESSIONE CHIUSA"
@@ -85,6 +85,7 @@ Partial Public Class B066_DispositivoCashGuard
                 ' After this, STARTUP_DEVICE creates a fresh object before connecting.
                 _ClassCashGuard = Nothing
                 _ClassCashGuard_Instanziato = False
+                _ClassCashGuard_Connesso = False
             End If
             RITORNO = True
         Catch ex As Exception
