@@ -374,7 +374,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
 
                     outputJSON = "{" & _
                                  """tipo"":" & CInt(codiceCMD) & "," & _
-                                 """opName"":" & 123 & _
+                                 """opName"":" & _codiceOperatoreINTERO & _
                                  "}"
 
                     'Esecuzione del comando
