@@ -67,6 +67,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
         Dim responseByteArray() As Byte = Nothing
         Dim requestStream As IO.Stream = Nothing
         Dim responseStream As IO.Stream = Nothing
+        Dim response As Net.WebResponse = Nothing
 
         Try
             Dim request = Net.WebRequest.Create(url)
@@ -84,7 +85,7 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
             ' request is sent.
             requestStream.Close()
 
-            Dim response As Net.WebResponse = request.GetResponse()
+            response = request.GetResponse()
             responseStream = response.GetResponseStream()
 
             Dim ms As IO.MemoryStream = New IO.MemoryStream()
@@ -113,12 +114,18 @@ Partial Public Class B068_DispositivoVNEAutomaticCash
                 Dim sr As IO.StreamReader = New IO.StreamReader(responseStream)
                 Dim responseString As String = sr.ReadToEnd()
                 statusCode = CType(webEx.Response, Net.HttpWebResponse).StatusCode
+                sr.Close()
+                webEx.Response.Close()
             Else
                 statusCode = HttpStatusCode.ExpectationFailed
             End If
 
         Catch ex As Exception
             statusCode = HttpStatusCode.ExpectationFailed
+        Finally
+            If requestStream IsNot Nothing Then requestStream.Close()
+            If responseStream IsNot Nothing Then responseStream.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
 
         Return responseByteArray
