@@ -522,9 +522,9 @@ Partial Public Class B070_SatisPay
             ' cancelled or the form is closing.
             Me._tmrControllo.Enabled = False
 
-            ' A cancel request is sent only once a poll has reported REQUIRED; before the first
-            ' tick the status is empty and the form just closes.
-            If Me._SatisPay_STATUS = "REQUIRED" Then
+            ' A cancel request is sent whenever a charge exists and its status is still REQUIRED,
+            ' not yet polled, or unknown because the last poll failed.
+            If Me._SatisPay_STATUS = "REQUIRED" OrElse Me._SatisPay_STATUS = "" OrElse Me._SatisPay_STATUS = "NORESPONSE" Then
                 If Me._SatisPay_ChargeID.Trim <> "" Then
                     Try
                         If Me.SatispayOnlineClient Is Nothing Then
