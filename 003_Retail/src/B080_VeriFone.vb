@@ -277,7 +277,7 @@ Public Class B080_VeriFone
                 Me._picWait.Visible = True
                 Return
             Else
-                Me._lblAttesaPagamento.Visible = True
+                Me._lblAttesaPagamento.Visible = False
                 Me._picWait.Visible = False
                 Me._tmrThread.Enabled = False
             End If
@@ -695,7 +695,7 @@ Public Class B080_VeriFone
                 ECRData.DatiAggiuntiviTag2 = SerializeUnmanagedByteArray(101, vbNullString)
                 ECRData.DatiAggiuntiviTag3 = SerializeUnmanagedByteArray(101, vbNullString)
                 ECRData.DatiAggiuntiviTag4 = SerializeUnmanagedByteArray(101, vbNullString)
-                ECRData.ExtendedPaymentType = SerializeUnmanagedByteArray(101, vbNullString)
+                ECRData.ExtendedPaymentType = SerializeUnmanagedByteArray(2, vbNullString)
             Catch ex As Exception
                 Throw ex
             End Try
