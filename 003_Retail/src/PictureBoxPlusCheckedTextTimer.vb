@@ -275,6 +275,15 @@ Public Class PictureBoxPlusCheckedTextTimer
         End Try
     End Sub
 
+    Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
+        Try
+            _temporizzatore.Enabled = False
+            MyBase.OnMouseUp(e)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+
     Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
         Try
             MyBase.OnEnabledChanged(e)

@@ -33,6 +33,11 @@ Public Class PictureBoxPlusTimer
         MyBase.OnMouseDown(e)
     End Sub
 
+    Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
+        _temporizzatore.Enabled = False
+        MyBase.OnMouseUp(e)
+    End Sub
+
     Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
         MyBase.OnEnabledChanged(e)
         If Not Me.Enabled Then _temporizzatore.Enabled = False
