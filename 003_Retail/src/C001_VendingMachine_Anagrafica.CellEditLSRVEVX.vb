@@ -30,7 +30,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 Case "_dgvLSRV"
                     ' Clicks on the delete button column and on the header row (-1) open no
                     ' lookup. Neither does a click while the row is being edited.
-                    If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewButtonColumn Or e.RowIndex = -1 Or _editRigaLSRV Then Exit Sub
+                    If e.RowIndex = -1 OrElse e.ColumnIndex = -1 OrElse TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewButtonColumn OrElse _editRigaLSRV Then Exit Sub
                     ' The column is read from CurrentCell, not from e. By mouse-up the clicked
                     ' cell has become current.
                     Select Case dgv.Columns(dgv.CurrentCell.ColumnIndex).DataPropertyName
@@ -112,9 +112,9 @@ Partial Public Class C001_VendingMachine_Anagrafica
             ' end-edit check compares all of them.
             _editRigaLSRV = True
             'ip e porta e mail prima della modifica
-            _ip = CStr(dgv.Item("URL_REFERENCE", e.RowIndex).Value)
-            _porta = CInt(dgv.Item("GATE_REFERENCE", e.RowIndex).Value)
-            _mail = CStr(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
+            _ip = Convert.ToString(dgv.Item("URL_REFERENCE", e.RowIndex).Value)
+            _porta = If(IsDBNull(dgv.Item("GATE_REFERENCE", e.RowIndex).Value), 0, CInt(dgv.Item("GATE_REFERENCE", e.RowIndex).Value))
+            _mail = Convert.ToString(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -182,6 +182,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             If TypeOf _dgvLSRV.EditingControl Is TextBox And e.Control IsNot Nothing Then
                 'se è una textbox ci aggancio anche l'evento onKeyPress
                 Dim txtBox As TextBox = CType(e.Control, TextBox)
+                RemoveHandler txtBox.KeyPress, AddressOf txtBox_KeypressLSRV
                 AddHandler txtBox.KeyPress, AddressOf txtBox_KeypressLSRV
             End If
 
@@ -217,7 +218,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
             Dim param(4) As SqlParameter
             param(0) = GetPar__IN("@idRiga", idRiga, SqlDbType.Int, 0)
-            param(1) = GetPar__IN("@ip", If(ip.StartsWith("http://"), ip, "http://" + ip), SqlDbType.NVarChar, 1000)
+            param(1) = GetPar__IN("@ip", If(ip.StartsWith("http://") OrElse ip.StartsWith("https://"), ip, "http://" + ip), SqlDbType.NVarChar, 1000)
             param(2) = GetPar__IN("@porta", porta, SqlDbType.Int, 0)
             param(3) = GetPar__IN("@mail", mail, SqlDbType.NVarChar, 1000)
             param(4) = GetPar_OUT("@esito", False, SqlDbType.Bit, 0)
@@ -296,8 +297,8 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
             _editRigaEVX = True
             'ip e mail prima della modifica
-            _mailEVX = CStr(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
-            _ipEVX = CStr(dgv.Item("URIREG", e.RowIndex).Value)
+            _mailEVX = Convert.ToString(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
+            _ipEVX = Convert.ToString(dgv.Item("URIREG", e.RowIndex).Value)
 
 
         Catch ex As Exception
@@ -430,8 +431,8 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
             _editRigaAM = True
             'mail e seriale prima della modifica
-            _mailAM = CStr(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
-            _serialAM = CStr(dgv.Item("IDMACHINE", e.RowIndex).Value)
+            _mailAM = Convert.ToString(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
+            _serialAM = Convert.ToString(dgv.Item("IDMACHINE", e.RowIndex).Value)
 
 
         Catch ex As Exception

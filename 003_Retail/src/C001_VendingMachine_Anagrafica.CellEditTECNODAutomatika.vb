@@ -90,9 +90,9 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
             ' These are the row's values before the edit. They serve as the baseline for change
             ' detection and as the values to restore if the edit is not saved.
-            _mailTECNOD = CStr(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
-            _ipTECNOD = CStr(dgv.Item("URL_REFERENCE", e.RowIndex).Value)
-            _portaTECNOD = CInt(dgv.Item("GATE", e.RowIndex).Value)
+            _mailTECNOD = Convert.ToString(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
+            _ipTECNOD = Convert.ToString(dgv.Item("URL_REFERENCE", e.RowIndex).Value)
+            _portaTECNOD = If(IsDBNull(dgv.Item("GATE", e.RowIndex).Value), 0, CInt(dgv.Item("GATE", e.RowIndex).Value))
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -272,8 +272,8 @@ Partial Public Class C001_VendingMachine_Anagrafica
 
             ' These are the row's values before the edit. They are used to detect a change and to
             ' roll the row back.
-            _mailAutomatika = CStr(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
-            _serialAutomatika = CStr(dgv.Item("IDMACHINE", e.RowIndex).Value)
+            _mailAutomatika = Convert.ToString(dgv.Item("MDESTINATARIO", e.RowIndex).Value)
+            _serialAutomatika = Convert.ToString(dgv.Item("IDMACHINE", e.RowIndex).Value)
 
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
