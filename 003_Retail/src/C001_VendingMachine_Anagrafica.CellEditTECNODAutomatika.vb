@@ -163,6 +163,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
         Try
             If TypeOf _dgvTecnoD.EditingControl Is TextBox And Not e.Control Is Nothing Then
                 Dim tb As TextBox = CType(e.Control, TextBox)
+                RemoveHandler tb.KeyPress, AddressOf txtBox_KeypressTecnoD
                 AddHandler tb.KeyPress, AddressOf txtBox_KeypressTecnoD
             End If
 
