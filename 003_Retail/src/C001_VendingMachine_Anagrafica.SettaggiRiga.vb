@@ -97,10 +97,9 @@ Partial Public Class C001_VendingMachine_Anagrafica
             ' Cleared before loading, so if loading throws, the shared list stays Nothing rather
             ' than keeping the old list.
             _VG_VENDING_MACHINES_LISTA = Nothing
-            Using lista As New listsOFVendingMachine
-                lista.CaricalistaSettaggi()
-                _VG_VENDING_MACHINES_LISTA = lista
-            End Using
+            Dim lista As New listsOFVendingMachine
+            lista.CaricalistaSettaggi()
+            _VG_VENDING_MACHINES_LISTA = lista
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode))
         End Try
