@@ -48,7 +48,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 KeyAscii = 0
             End If
 
-            If KeyAscii = 45 And t.Text.IndexOf("-") > 0 Then
+            If KeyAscii = 45 And t.Text.IndexOf("-") >= 0 And t.SelectionLength = 0 Then
                 KeyAscii = 0
             End If
 
@@ -118,7 +118,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 KeyAscii = 0
             End If
 
-            If KeyAscii = 45 And t.Text.IndexOf("-") > 0 Then
+            If KeyAscii = 45 And t.Text.IndexOf("-") >= 0 And t.SelectionLength = 0 Then
                 KeyAscii = 0
             End If
 
