@@ -272,10 +272,11 @@ Public Class C002_VendingMachine_Graphs
         Dim reader As SqlClient.SqlDataReader = Nothing
 
         ' The list is reloaded from the database every time the drop-down opens. Clearing the
-        ' items can raise SelectedIndexChanged with index -1, and the handler then keeps the
-        ' fields of the previous machine.
+        ' items leaves no machine selected, so the run buttons stay disabled until one is picked.
         _listaMacchine = Nothing
         Me._cmbListMachines.Items.Clear()
+        Me._bnEseguiColonna.Enabled = False
+        Me._bnEseguiProdotto.Enabled = False
 
         Try
             connection.ConnectionString = GestioneDB.CNS
@@ -885,6 +886,7 @@ Public Class C002_VendingMachine_Graphs
         Private Function StoreOnTableTmp(ByRef sqlcnn As SqlConnection, ByRef tr As SqlTransaction, ByVal vendite As List(Of sells.rowSell)) As Boolean
             Try
                 For Each sell In vendite
+                    Dim prezzo As Decimal = sell._prezzoVenditaOUT_
                     ' The first invalid row stops the import and shows its message. Nothing from
                     ' the file is kept, because the caller rolls back.
                     If Not sell._rigaOK_ Then
@@ -895,7 +897,7 @@ Public Class C002_VendingMachine_Graphs
                     Dim parameters(5) As SqlParameter
                     parameters(0) = GestioneDB.GetPar__IN("@codeProdotto", sell.codiceAAMS, SqlDbType.NVarChar, 100)
                     parameters(1) = GestioneDB.GetParDecimal__IN("@qta", sell._qtaOUT_, 18, 9)
-                    parameters(2) = GestioneDB.GetParDecimal__IN("@prezzo", sell._prezzoVenditaOUT_, 18, 9)
+                    parameters(2) = GestioneDB.GetParDecimal__IN("@prezzo", prezzo, 18, 9)
                     parameters(3) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit)
                     ' The insert uses AppParameters.Postazione, the workstation running the
                     ' program. The receipt's @codPostazione instead comes from the machine's
