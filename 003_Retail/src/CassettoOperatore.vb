@@ -528,6 +528,7 @@ Public NotInheritable Class CassettoOperatore
                 'Scrivi lo stato della classe in un file di testo.
                 sw.WriteLine("Posiszione Codice: " & pos & " Proprietà: " & Me._codCassetto_ & " Campo: " & Me._codCassetto)
             End Using
+            Return True
         Catch e As Exception
             MessageBox.Show(e.ToString)
         End Try
