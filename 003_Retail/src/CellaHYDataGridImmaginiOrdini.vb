@@ -64,7 +64,9 @@ Public NotInheritable Class DatagridViewCellaOrdiniAutomaticoWithImmagine
         ' x 22 cell gets a 95 x 17 block starting at (X+2, Y+2).
         Dim contornoR As Rectangle = New Rectangle(cellBounds.X + 2, cellBounds.Y + 2, cellBounds.Width - 5, cellBounds.Height - 5)
 
-        graphics.FillRectangle(New SolidBrush(Me.GetColor(CType(dataP, [Boolean]))), contornoR)
+        Using pennello As New SolidBrush(Me.GetColor(CType(dataP, [Boolean])))
+            graphics.FillRectangle(pennello, contornoR)
+        End Using
 
         contornoR = Nothing
 
@@ -120,7 +122,9 @@ Public NotInheritable Class DatagridViewCellaOrdiniMultiprezziWithImmagine
         Dim dataP As Object = DirectCast(value, Boolean)
         Dim contornoR As Rectangle = New Rectangle(cellBounds.X + 2, cellBounds.Y + 2, cellBounds.Width - 5, cellBounds.Height - 5)
 
-        graphics.FillRectangle(New SolidBrush(Me.GetColor(CType(dataP, [Boolean]))), contornoR)
+        Using pennello As New SolidBrush(Me.GetColor(CType(dataP, [Boolean])))
+            graphics.FillRectangle(pennello, contornoR)
+        End Using
 
         contornoR = Nothing
 
