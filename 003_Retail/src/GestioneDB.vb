@@ -866,14 +866,14 @@ Public NotInheritable Class GestioneDB
     Public Shared Function IsValidSmallDateTime(ByVal data As DateTime) As Boolean
         Dim esito As Boolean = False
 
-        ' The bounds are 1 January 1900 00:00 and 6 June 2079 23:59:59, and both ends are
-        ' inclusive. VB date literals are always month/day/year, whatever the machine's regional
-        ' settings.
+        ' The bounds are 1 January 1900 00:00 inclusive and 6 June 2079 23:59:30 exclusive,
+        ' because the server rounds the seconds to the nearest minute. VB date literals are
+        ' always month/day/year, whatever the machine's regional settings.
         Try        '<=== TRY di function
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
             If data >= #1/1/1900# AndAlso _
-               data <= #6/6/2079 11:59:59 PM# Then
+               data < #6/6/2079 11:59:30 PM# Then
                 esito = True
             End If
 
