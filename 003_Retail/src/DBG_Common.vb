@@ -76,7 +76,7 @@ Public NotInheritable Class DBG_COMMON
                     With dtRis.Rows(0)
                         ' IIf evaluates both arms, so RECAPITO is trimmed even when it is blank.
                         output = .Item("BANCA") & vbNewLine & .Item("AGENZIA") & vbNewLine & .Item("INDIRIZZO") & vbNewLine & .Item("CAP") & " " & .Item("COMUNE") & " " & .Item("PROVINCIA") _
-                           & IIf(.Item("RECAPITO").TRIM <> "", vbNewLine & "Contatti: " & .Item("RECAPITO").TRIM, "")
+                           & IIf(.Item("RECAPITO").ToString.Trim <> "", vbNewLine & "Contatti: " & .Item("RECAPITO").ToString.Trim, "")
                     End With
             End Select
 
