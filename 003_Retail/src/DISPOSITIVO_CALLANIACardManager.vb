@@ -47,6 +47,7 @@ Public Class DISPOSITIVO_CALLANIACardManager
             CartaResetParametri()
 
             'Serve per farmi capire se lpelralin, se connesso, deve essere disconnesso e riconnesso
+            If pelralinConnesso Then cardsManager.Stop()
             pelralinConnesso = False
 
             Try
@@ -59,16 +60,16 @@ Public Class DISPOSITIVO_CALLANIACardManager
                 cardsManager.Initialize(nomeProvider, pelralinDBConnection, CType(tipologiaCards, SmartCardType), False, plantCode)
                 cardsManager.Start()
 
-                plantCode = cardsManager.GetSystemSetting("PlantCode")
-                plantFinal = cardsManager.GetSystemSetting("PlantFinal")
-
-                ' Set only after Start and both settings reads succeed. Dispose and the write
+                ' Set as soon as Start succeeds. Dispose and the write
                 ' commands call Stop only when this is True.
                 pelralinConnesso = True
 
+                plantCode = cardsManager.GetSystemSetting("PlantCode")
+                plantFinal = cardsManager.GetSystemSetting("PlantFinal")
+
             Catch ex As Exception
-                ' The SDK error detail is replaced by this message. pelralinConnesso stays False,
-                ' so Dispose will not call Stop.
+                ' The SDK error detail is replaced by this message. pelralinConnesso is True only
+                ' if Start succeeded, so Dispose calls Stop only for a started manager.
                 Throw New Exception("Connsessione PELRALIN non riuscita.")
             End Try
 
