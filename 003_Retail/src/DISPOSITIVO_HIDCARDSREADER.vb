@@ -351,7 +351,7 @@ Public Class DISPOSITIVO_HIDCardsReader
                 SendBuffLen = 5
                 RecvBuffLen = 255
                 retCode = SCardTransmit(hCard, pioSendPci, SendBuff(0), SendBuffLen, pioRecvPci, RecvBuff(0), RecvBuffLen)
-                If RecvBuff(RecvBuffLen - 2) = &H90 And RecvBuff(RecvBuffLen - 1) = 0 Then
+                If retCode = 0 AndAlso RecvBuffLen >= 2 AndAlso RecvBuff(RecvBuffLen - 2) = &H90 AndAlso RecvBuff(RecvBuffLen - 1) = 0 Then
                     ' UID calcolato
                     LetturaUID = mpToHex(RecvBuff)
                     ' RecvBuffLen - 2 drops the status word. A 4-byte UID arrives as 6 bytes and
