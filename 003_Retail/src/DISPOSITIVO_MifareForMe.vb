@@ -19,6 +19,7 @@ Public Class DISPOSITIVO_MifareForMe
     Private _datiRicevuti As String = ""
     Private _temporizzatore As Timer
     Private _matriceEventi() As String = Nothing
+    Private ReadOnly _lockEventi As New Object
 #End Region
 
     Public Sub CONNETTI(ByVal serialNumber As String)
@@ -67,6 +68,8 @@ Public Class DISPOSITIVO_MifareForMe
             Me._temporizzatore.Enabled = False
 
         Catch ex As Exception
+            Me._connesso = False
+            Me._temporizzatore.Enabled = False
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -101,10 +104,12 @@ Public Class DISPOSITIVO_MifareForMe
                 If Me._cartaAttuale = "" Then
                     Me._cartaAttuale = Mid(Me._datiRicevuti, 1, 15)
                     Me._datiRicevuti = Mid(Me._datiRicevuti, 16)
-                    aggiungiElementoMatriceStringhe(Me._matriceEventi)
-                    ' The queued code is characters 2 to 13 of the frame, dropping the first
-                    ' character and the last two.
-                    Me._matriceEventi(UBound(Me._matriceEventi)) = Mid(Me._cartaAttuale, 2, 12)
+                    SyncLock Me._lockEventi
+                        aggiungiElementoMatriceStringhe(Me._matriceEventi)
+                        ' The queued code is characters 2 to 13 of the frame, dropping the first
+                        ' character and the last two.
+                        Me._matriceEventi(UBound(Me._matriceEventi)) = Mid(Me._cartaAttuale, 2, 12)
+                    End SyncLock
                 Else
                     'se leggo due codici consecutivi uguali vuol dire che ho tolto e messo la carta, nel qual caso NON VALIDO il primo ed il secondo
                     'altrimenti leggo solo il secondo e lo invio come evento
@@ -116,8 +121,10 @@ Public Class DISPOSITIVO_MifareForMe
                         Me._cartaAttuale = ""
                     Else
                         Me._cartaAttuale = nuovaCarta
-                        aggiungiElementoMatriceStringhe(Me._matriceEventi)
-                        Me._matriceEventi(UBound(Me._matriceEventi)) = Mid(Me._cartaAttuale, 2, 12)
+                        SyncLock Me._lockEventi
+                            aggiungiElementoMatriceStringhe(Me._matriceEventi)
+                            Me._matriceEventi(UBound(Me._matriceEventi)) = Mid(Me._cartaAttuale, 2, 12)
+                        End SyncLock
                     End If
 
                 End If
@@ -133,9 +140,16 @@ Public Class DISPOSITIVO_MifareForMe
             If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Me._SerialPort.IsOpen AndAlso Me._SerialPort.BytesToRead > 0 Then _SerialPort_DataReceived(Me._SerialPort, Nothing)
             ' Nothing stands for an empty queue. Each tick removes the oldest code first, so codes
             ' are raised in arrival order.
-            If Not IsNothing(Me._matriceEventi) Then
-                Dim i As String = Me._matriceEventi(0)
-                rimuoviElementoMatriceStringhe(Me._matriceEventi, 0)
+            Dim i As String = Nothing
+            Dim trovato As Boolean = False
+            SyncLock Me._lockEventi
+                If Not IsNothing(Me._matriceEventi) Then
+                    i = Me._matriceEventi(0)
+                    rimuoviElementoMatriceStringhe(Me._matriceEventi, 0)
+                    trovato = True
+                End If
+            End SyncLock
+            If trovato Then
                 RaiseEvent cartaAggiunta(i)
             End If
         Catch ex As Exception
