@@ -103,6 +103,7 @@ Public Class DISPOSITIVO_NEUROTEC
                     Me.ChiudiConnessione()
                 End If
             Catch ex As Exception
+                Me.ChiudiConnessione()
                 Throw ex
             End Try
 
@@ -137,6 +138,7 @@ Public Class DISPOSITIVO_NEUROTEC
 
                 Me.ChiudiConnessione()
             Catch ex As Exception
+                Me.ChiudiConnessione()
                 Throw ex
             End Try
 
@@ -189,10 +191,12 @@ Public Class DISPOSITIVO_NEUROTEC
                     ritorno(UBound(ritorno)) = New RigaDati(rowID, immagine, modello, denominazione)
                 End While
 
+                fpReader.Close()
                 fpCreazione.Dispose()
 
                 Me.ChiudiConnessione()
             Catch ex As Exception
+                Me.ChiudiConnessione()
                 Throw ex
             End Try
 
@@ -212,6 +216,7 @@ Public Class DISPOSITIVO_NEUROTEC
 
                 Me.ChiudiConnessione()
             Catch ex As Exception
+                Me.ChiudiConnessione()
                 Throw ex
             End Try
         End Sub
@@ -374,8 +379,10 @@ Public Class DISPOSITIVO_NEUROTEC
 
         Dim impressionRecord As NFRecord = Nothing
 
+        Dim mioEstrattore As NFExtractor = Nothing
+
         Try
-            Dim mioEstrattore As New NFExtractor
+            mioEstrattore = New NFExtractor
             Dim standard As NfeExtractionStatus
             impressionRecord = mioEstrattore.Extract(img, NFPosition.Unknown, NFImpressionType.LiveScanPlain, standard)
 
@@ -389,6 +396,9 @@ Public Class DISPOSITIVO_NEUROTEC
             mioEstrattore.Dispose()
             mioEstrattore = Nothing
         Catch ex As Exception
+            If Not IsNothing(mioEstrattore) Then
+                mioEstrattore.Dispose()
+            End If
             GestoreErroriInterna(ex)
         End Try
     End Sub
