@@ -123,7 +123,7 @@ Public Shared Function SafePay_ProtocolStart() As Integer
     Dim ris As Integer = -1
     Try
         If (SIMULA) Then
-            ris = &H202
+            ris = 202
             Return ris
         End If
         Dim Minor As Int16 = 2
@@ -405,6 +405,7 @@ Public Shared Function SafePay_EMETTI(ByVal _
             Dim Amount1 As Int32 = valoreDaEmettereInCentesimi
             Dim Cash_Cnt1 As New String(Chr(0), 1024 + 512)
             Dim ISO42171 As New String(Chr(0), 1024 + 512)
+            Mid(ISO42171, 1) = "EUR"
             Dim Trans_Type1 As Byte = tipoTransazione
             Dim Exchange_Mode1 As Byte = Libreria_Impostazioni._VG_SafePay_exchangeMode
             ris = CCC_Dispense(Amount1, Trans_Type1, Cash_Cnt1, ISO42171, Exchange_Mode1)
