@@ -988,6 +988,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         ' This is captured before the Try so the Finally can restore the global however the method
         ' ends.
         Dim VG_SCONTRINO_RigaMultipla_Originale As String = _VG_SCONTRINO_RigaMultipla
+        Dim id_old As Integer = -1
         Try
             ' Both the code from the list and the combo text must be non-empty; the empty first
             ' entry maps to an empty code.
@@ -1030,7 +1031,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
             ' The active account id is saved so it can be restored after the receipt, and account
             ' 4997 is reset and made active for this order. The same literal appears in the reset
             ' on cancel, so all of them must stay equal.
-            Dim id_old As Integer = CType(_chiamante, A010_Principale).SCONTRINO_GetIdContoAttivo()
+            id_old = CType(_chiamante, A010_Principale).SCONTRINO_GetIdContoAttivo()
             CType(_chiamante, A010_Principale).A180_MapTouch1_MAPTOUCH_Reset_Conto(4997)
             CType(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(4997)
             CType(_chiamante, A010_Principale).SCONTRINO_SetCodiceOrdineEsterno(_codOrdine)
@@ -1050,9 +1051,11 @@ Public Class A201_New_Ordini_ScaricoProdotti
             CType(_chiamante, A010_Principale).A180_MapTouch1_MAPTOUCH_Seleziona_Cliente(_codCliente)
 
             ' id_old is restored straight after the closure, so the earlier account is active
-            ' again whether or not the receipt is then cancelled.
+            ' again whether or not the receipt is then cancelled; Finally restores it when a step
+            ' before fails.
             CType(_chiamante, A010_Principale).SCONTRINO_ChiusuraDelContoAttivo()
             CType(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(id_old)
+            id_old = -1
             ' _annullaScontrino is public and shared, so code outside this form can set it while
             ' the account is being closed. When it is set, account 4997 is reset and no order line
             ' is closed. Finally clears it for the next run.
@@ -1073,6 +1076,7 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
+            If id_old <> -1 Then CType(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(id_old)
             _VG_SCONTRINO_RigaMultipla = VG_SCONTRINO_RigaMultipla_Originale
             _note = String.Empty
             _annullaScontrino = False

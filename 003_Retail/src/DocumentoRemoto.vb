@@ -76,6 +76,8 @@ Public NotInheritable Class DocumentoRemoto
     End Property
 #End Region
     Public Function Genera() As Boolean
+        Dim idContoAttivoBackup As Integer = 0
+        Dim contoAttivoCambiato As Boolean = False
         Try
             If _codCliente.Trim = String.Empty Then
                 Throw New Exception("Cliente Generico, impossibile generare un Documento")
@@ -84,7 +86,8 @@ Public NotInheritable Class DocumentoRemoto
                 Throw New Exception("Prodotti non presenti nel conto, impossibile generare un Documento")
             End If
             'imposto Temporaneamente la riga SCONTRINO_SetIdContoAttivo
-            Dim idContoAttivoBackup As Integer = CType(_chiamante, A010_Principale).SCONTRINO_GetIdContoAttivo
+            idContoAttivoBackup = CType(_chiamante, A010_Principale).SCONTRINO_GetIdContoAttivo
+            contoAttivoCambiato = True
             CType(_chiamante, A010_Principale).A180_MapTouch1_MAPTOUCH_Reset_Conto(_idConto)
             CType(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(_idConto)
             If _codOrdine.Trim <> String.Empty Then
@@ -106,6 +109,7 @@ Public NotInheritable Class DocumentoRemoto
             CType(_chiamante, A010_Principale).SCONTRINO_ChiusuraDelContoAttivo()
             'ripristino il valore iniziale della riga SCONTRINO_SetIdContoAttivo
             CType(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(idContoAttivoBackup)
+            contoAttivoCambiato = False
             If _annullaOperazione Then
                 CType(_chiamante, A010_Principale).A180_MapTouch1_MAPTOUCH_Reset_Conto(_idConto)
                 Return True
@@ -117,6 +121,9 @@ Public NotInheritable Class DocumentoRemoto
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
             Return False
         Finally
+            If contoAttivoCambiato Then
+                CType(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(idContoAttivoBackup)
+            End If
             Libreria_Impostazioni._VG_SCONTRINO_RigaMultipla = CStr(_statoRigaMultipla)
             Libreria_Impostazioni._VG_DOCUMENTISTICA_ProdottiNONEsentiSuAttestatiEnabled = _statoProdNonEsentiSuATT
         End Try
