@@ -132,10 +132,10 @@ Public Class Entita_Cliente
             Else
                 Throw New SystemException("Recupero Cliente con codice (" & _codice & ") da DB non riuscito")
             End If
-            dr.Dispose()
         Catch ex As Exception
             Throw ex
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
             KillConn(cn)
         End Try
     End Sub
@@ -158,13 +158,13 @@ Public Class Entita_Cliente
                 ' whether the amount is subtracted or added.
                 variazione = stdRND(valore * Math.Abs(_aliquotaSconto) / 100)
                 variazione = -variazione
-                descrizione = "-" & stdFRM(_aliquotaSconto) & "%"
+                descrizione = "-" & stdFRM(Math.Abs(_aliquotaSconto)) & "%"
             ElseIf _maggiorazione <> 0 Then
                 variazione = _maggiorazione
                 descrizione = stdFRM(variazione)
             ElseIf _aliquotaMaggiorazione <> 0 Then
                 variazione = stdRND(valore * Math.Abs(_aliquotaMaggiorazione) / 100)
-                descrizione = stdFRM(_aliquotaMaggiorazione) & "%"
+                descrizione = stdFRM(Math.Abs(_aliquotaMaggiorazione)) & "%"
             End If
         Catch ex As Exception
             Throw ex
@@ -180,11 +180,11 @@ Public Class Entita_Cliente
             If _sconto <> 0 Then
                 descrVariazione = "-" & stdFRM(_sconto)
             ElseIf _aliquotaSconto <> 0 Then
-                descrVariazione = "-" & stdFRM(_aliquotaSconto) & "%"
+                descrVariazione = "-" & stdFRM(Math.Abs(_aliquotaSconto)) & "%"
             ElseIf _maggiorazione <> 0 Then
                 descrVariazione = stdFRM(_maggiorazione)
             ElseIf _aliquotaMaggiorazione <> 0 Then
-                descrVariazione = stdFRM(_aliquotaMaggiorazione) & "%"
+                descrVariazione = stdFRM(Math.Abs(_aliquotaMaggiorazione)) & "%"
             End If
         Catch ex As Exception
             Throw ex
