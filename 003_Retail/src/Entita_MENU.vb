@@ -276,8 +276,8 @@ Public Class Entita_MENU
             'SINCRONIZZO MATRICE COMPONENTI
             SincronizzaMatriceMenuComponenti(conn, tran)
 
-            '~~> ricarico le proprieta da db
-            ValorizzaEntitaDaDB()
+            '~~> ricarico le proprieta da db (solo fuori transazione)
+            If IsNothing(tran) Then ValorizzaEntitaDaDB()
 
         Catch ex As Exception
             Throw ex
@@ -324,8 +324,8 @@ Public Class Entita_MENU
 
             'SINCRONIZZO MATRICE COMPONENTI
             SincronizzaMatriceMenuComponenti(conn, tran, _ELIMINATO)
-            '~~> ricarico le proprieta da db
-            ValorizzaEntitaDaDB()
+            '~~> ricarico le proprieta da db (solo fuori transazione)
+            If IsNothing(tran) Then ValorizzaEntitaDaDB()
 
         Catch ex As Exception
             Throw ex

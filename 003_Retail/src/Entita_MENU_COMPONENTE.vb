@@ -229,8 +229,8 @@ Public Class Entita_MENU_COMPONENTE
             '~~> ripesco l'eventuale ID assegnato 
             Me._ID = parn(0).Value
 
-            '~~> ricarico le proprieta da db
-            ValorizzaEntitaDaDB()
+            '~~> ricarico le proprieta da db (solo fuori transazione)
+            If IsNothing(tran) Then ValorizzaEntitaDaDB()
 
         Catch ex As Exception
             Throw ex
@@ -272,8 +272,8 @@ Public Class Entita_MENU_COMPONENTE
             '~~> eseguo la query
             GestioneDB.EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_UPDATE", parn, 0)
 
-            '~~> ricarico le proprieta da db
-            If _ELIMINATO = False Then ValorizzaEntitaDaDB()
+            '~~> ricarico le proprieta da db (solo fuori transazione)
+            If _ELIMINATO = False AndAlso IsNothing(tran) Then ValorizzaEntitaDaDB()
 
         Catch ex As Exception
             Throw ex
