@@ -116,22 +116,25 @@ Public Class Entita_PORTATA
     ' ------------------------------------------------------------------------
     ' Valorizza l'entita' dal DB
     ' ------------------------------------------------------------------------
-    Public Sub ValorizzaEntitaDaDB()
+    Public Sub ValorizzaEntitaDaDB(Optional ByVal conn As SqlConnection = Nothing, Optional ByVal tran As SqlTransaction = Nothing)
         ' An ID made only of spaces counts as empty.
         If Me._ID.Trim = "" Then Return
+        ' Without tran a new connection from CNS is used; with tran the caller's conn is used and left open.
+        If IsNothing(tran) Then conn = New SqlConnection
 
-        Dim conn As New SqlClient.SqlConnection
         Dim rd As SqlClient.SqlDataReader = Nothing
         Dim par() As System.Data.SqlClient.SqlParameter
 
         Try
-            conn.ConnectionString = CNS
-            conn.Open()
+            If IsNothing(tran) Then
+                conn.ConnectionString = CNS
+                conn.Open()
+            End If
 
             ReDim par(0)
             par(0) = GetPar__IN("@ID", Me._ID, System.Data.SqlDbType.NChar, 16)
 
-            Call FillReaderBySPInTransazione(conn, Nothing, "SP_" & _SPNAME & "_SELECT", par, rd)
+            Call FillReaderBySPInTransazione(conn, tran, "SP_" & _SPNAME & "_SELECT", par, rd)
 
             ' Se trova il record valorizza l'oggetto...
             If rd.HasRows Then
@@ -166,7 +169,8 @@ Public Class Entita_PORTATA
         Catch ex As Exception
             Throw ex
         Finally
-            Call KillConn(conn)
+            If rd IsNot Nothing Then rd.Close()
+            If IsNothing(tran) Then Call KillConn(conn)
         End Try
     End Sub
 
@@ -201,10 +205,10 @@ Public Class Entita_PORTATA
 
             Call EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_INSERT", par, 0)
 
-            ' The reread below opens its own connection from CNS, outside conn and tran.
+            ' The reread below uses the same conn and tran as the insert.
             Me._ID = par(0).Value
             Me._ORDINE = par(5).Value
-            Call Me.ValorizzaEntitaDaDB()
+            Call Me.ValorizzaEntitaDaDB(conn, tran)
 
         Catch ex As Exception
             Throw ex
@@ -240,7 +244,7 @@ Public Class Entita_PORTATA
             Call EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_UPDATE", par, 0)
 
             ' Replaces local values with the stored ones and sets _SYNC to True.
-            Call Me.ValorizzaEntitaDaDB()
+            Call Me.ValorizzaEntitaDaDB(conn, tran)
 
         Catch ex As Exception
             Throw ex

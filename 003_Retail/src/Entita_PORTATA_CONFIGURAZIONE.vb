@@ -205,11 +205,10 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
 
             GestioneDB.EseguiSPInTransazione(conn, tran, "SP_PORTATE_CONFIGURAZIONI_INSERT", inoutParams, 0)
 
-            ' The new ID comes back in the output parameter. The reload then fills KAZI, UTENTE
-            ' and the timestamps from the stored row. The reload opens its own connection rather
-            ' than using conn and tran.
+            ' The new ID comes back in the output parameter. Without tran the reload then fills
+            ' KAZI, UTENTE and the timestamps from the stored row, on a connection of its own.
             Me._ID = CType(inoutParams(0).Value, String)
-            Me.ValorizzaEntitaDaDB()
+            If IsNothing(tran) Then Me.ValorizzaEntitaDaDB()
         Catch ex As Exception
             Throw ex
         Finally
@@ -242,9 +241,9 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
 
             GestioneDB.EseguiSPInTransazione(conn, tran, "SP_PORTATE_CONFIGURAZIONI_UPDATE", inoutParams, 0)
 
-            ' A soft-deleted row is not reloaded, so the local fields and the SYNC flag stay as
-            ' they were before the call.
-            If Not Me._ELIMINATO Then
+            ' A soft-deleted row, or one updated inside tran, is not reloaded, so the local fields
+            ' and the SYNC flag stay as they were before the call.
+            If Not Me._ELIMINATO AndAlso IsNothing(tran) Then
                 Me.ValorizzaEntitaDaDB()
             End If
         Catch ex As Exception
