@@ -214,6 +214,7 @@ Public NotInheritable Class Esercente
             If _DA_numCivico.Length > 0 Then
                 If Not IsValid(_DA_numCivico, _VG_ADE_dictOfRegex("NumeroCivicoType")) Then
                     mancante = "Area Dati Anagrafici incompleta o errata : NumCivico"
+                    Return False
                 End If
             End If
 
@@ -232,12 +233,14 @@ Public NotInheritable Class Esercente
             If _DA_telefono.Length > 0 Then
                 If Not IsValid(_DA_telefono, _VG_ADE_dictOfRegex("TelFaxType")) Then
                     mancante = "Area Contatti Anagrafici errata : Tel"
+                    Return False
                 End If
             End If
 
             If _DA_fax.Length > 0 Then
                 If Not IsValid(_DA_fax, _VG_ADE_dictOfRegex("TelFaxType")) Then
                     mancante = "Area Contatti Anagrafici errata : Fax"
+                    Return False
                 End If
             End If
 
@@ -320,6 +323,7 @@ Public NotInheritable Class Esercente
                 If _SO_numCivico.Length > 0 Then
                     If Not IsValid(_SO_numCivico, _VG_ADE_dictOfRegex("NumeroCivicoType")) Then
                         mancante = "Area Dati Stabile Organizzazione incompleta o errata : NumCivico"
+                        Return False
                     End If
                 End If
 
