@@ -315,7 +315,7 @@ Public NotInheritable Class Exp_Corrispettivi
             Dim boundaryBytes As Byte()
             Dim result As String
             'inserisco il protocollo http: se non è stato inserito
-            If Not url.Contains("http://") Then url = "http://" & url
+            If Not url.Contains("://") Then url = "http://" & url
             'definisco il boundary del multi-part form dati (in sostanza un campo per delimitare i campi spediti)
             boundary = "---------------------------" + DateTime.Now.Ticks.ToString("x")
             'definisco la codifica che verrà usata per i campi spediti nel form ... la codifica per il file invece verrà detta dopo... 
