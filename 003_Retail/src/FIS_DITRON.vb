@@ -1183,7 +1183,7 @@ Public Class FIS_DITRON
             stringa = stringa.Replace("'", " ")
             stringa = stringa.Replace("à", "a")
             stringa = stringa.Replace("é", "e")
-            stringa = stringa.Replace("é", "e")
+            stringa = stringa.Replace("è", "e")
             stringa = stringa.Replace("ì", "i")
             stringa = stringa.Replace("ò", "o")
             stringa = stringa.Replace("ù", "u")
