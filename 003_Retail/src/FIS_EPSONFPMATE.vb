@@ -1507,8 +1507,7 @@ Public Class FIS_EPSONFPMATE : Implements InterfacciaGenerale
 
                     Dim TextLetto As IO.StreamReader = Nothing
                     ' AttendiFileLibero keeps retrying the open. Once the file exists, this waits
-                    ' for the service to release it, and that wait is not bound by the 30-second
-                    ' limit.
+                    ' for the service to release it, and that wait has its own 30-second limit.
                     AttendiFileLibero(TextLetto, NOME_FILETOTAL)
 
                     Dim str As String = TextLetto.ReadToEnd
@@ -1658,15 +1657,22 @@ Public Class FIS_EPSONFPMATE : Implements InterfacciaGenerale
     End Sub
 
     ''' <summary>
-    ''' Calls itself on every failed open, with no pause and no count, until the file opens;
-    ''' strReader then holds the open reader. Each retry adds a stack frame.
+    ''' Retries a failed open after a short pause until the file opens; strReader then holds the
+    ''' open reader. After 30 seconds of failures the last exception is thrown.
     ''' </summary>
     Public Sub AttendiFileLibero(ByRef strReader As IO.StreamReader, ByVal fullPath As String)
-        Try
-            strReader = New IO.StreamReader(fullPath, True)
-        Catch ex As Exception
-            AttendiFileLibero(strReader, fullPath)
-        End Try
+        Dim timeInizio As Date = Now
+        While True
+            Try
+                strReader = New IO.StreamReader(fullPath, True)
+                Exit Sub
+            Catch ex As Exception
+                If DateDiff(DateInterval.Second, timeInizio, Now) >= 30 Then
+                    Throw
+                End If
+                System.Threading.Thread.Sleep(100)
+            End Try
+        End While
     End Sub
 
     ''' <summary>
