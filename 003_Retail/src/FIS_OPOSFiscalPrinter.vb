@@ -140,6 +140,7 @@ Public Class FIS_OPOSFiscalPrinter
                     TestRetour = .ClaimDevice(2000)
                     If TestRetour <> 0 Then
                         Retour = 320
+                        .Close()
                         Exit Try
                     End If
                     .DeviceEnabled = True
@@ -179,6 +180,7 @@ Public Class FIS_OPOSFiscalPrinter
                 End If
                 TestRetour = .ClaimDevice(2000)
                 If TestRetour <> 0 Then
+                    .Close()
                     Throw New System.Exception("Chiamata al dispositivo non riuscita")
                 End If
                 .DeviceEnabled = True
