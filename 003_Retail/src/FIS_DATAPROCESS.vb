@@ -152,6 +152,7 @@ Public Class FIS_DATAPROCESS
                 Me.NOME_FILE = "Scontrino_" + Format(NMAX, "000") + ".txt"
             Loop
 
+            If Me.ListaComandi IsNot Nothing Then Me.ListaComandi.Dispose()
             Me.ListaComandi = New System.IO.StreamWriter(Me._PERCORSO & Me.NOME_FILE, True)
         Catch ex As Exception
             Throw ex

@@ -153,6 +153,7 @@ Public Class FIS_DITRON
         Try
             ' The second argument opens the file in append mode, so commands are added to a file
             ' that already exists rather than replacing it.
+            If ListaComandi IsNot Nothing Then ListaComandi.Dispose()
             ListaComandi = New IO.StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception
             Throw ex

@@ -194,6 +194,7 @@ Public Class FIS_EPSONFPMATE : Implements InterfacciaGenerale
 
             ' The writer appends, so if a file with the same name already exists, these commands
             ' land after its contents.
+            If ListaComandi IsNot Nothing Then ListaComandi.Dispose()
             ListaComandi = New IO.StreamWriter(_PERCORSO & NOME_FILE, True)
             ModalitaComandiImpostata = String.Empty
 

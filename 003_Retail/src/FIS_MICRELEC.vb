@@ -199,6 +199,7 @@ Public Class FIS_MICRELEC
             ' _PERCORSO is concatenated as-is, so it must already end with a path separator. The
             ' writer appends, so an existing file of the same name is extended rather than
             ' replaced.
+            If ListaComandi IsNot Nothing Then ListaComandi.Dispose()
             ListaComandi = New StreamWriter(_PERCORSO + NOME_FILE, True)
 
 

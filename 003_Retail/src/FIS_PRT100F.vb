@@ -130,6 +130,7 @@ Public Class FIS_PRT100F
 
             ' The file does not exist yet, so append mode creates it new. Each COM_OPEN starts a
             ' separate command file.
+            If ListaComandi IsNot Nothing Then ListaComandi.Dispose()
             ListaComandi = New IO.StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception
             Throw ex

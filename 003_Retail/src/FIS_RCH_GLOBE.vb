@@ -169,6 +169,7 @@ Public Class FIS_RCH_GLOBE
             ' _PERCORSO is joined to the name without a separator, so it must end with one. The
             ' writer is opened in append mode, so if a file with the same name exists, the new
             ' commands are added after its content.
+            If ListaComandi IsNot Nothing Then ListaComandi.Dispose()
             ListaComandi = New StreamWriter(_PERCORSO + NOME_FILE, True)
 
         Catch ex As Exception
@@ -335,7 +336,7 @@ Public Class FIS_RCH_GLOBE
             ' stampa il simbolo della fattura
             Me.ListaComandi.WriteLine(">>/?F/*2/$" + Format(numeroFattura - 1, "0000"))
             ' stampa il simbolo con il totale
-            Me.ListaComandi.Write("=F/*5/$" + uniformaValoreGlobe(_TOTALESCONTRINO) + "/&0/]1")
+            Me.ListaComandi.WriteLine("=F/*5/$" + uniformaValoreGlobe(_TOTALESCONTRINO) + "/&0/]1")
 
             strAuxPI = partitaIva
             ' The partita IVA takes precedence, and the codice fiscale is used only when no
