@@ -166,9 +166,9 @@ Public Class FIS_RCH_MULTISERVIZIO
                         End Try
                         If arrayByte.Length >= 5 Then
                             Try
-                                ' The port also goes through CByte, so only 0 to 255 replaces the
+                                ' The port goes through CUShort, so only 0 to 65535 replaces the
                                 ' default 23; anything else keeps 23.
-                                Dim portaTelnet As String = CByte(arrayByte(4))
+                                Dim portaTelnet As String = CUShort(arrayByte(4))
                                 IPPort = CInt(portaTelnet)
                             Catch ex As Exception
                             End Try
@@ -1084,11 +1084,12 @@ Public Class FIS_RCH_MULTISERVIZIO
             STRINGA2 = ""
             lPrimaRiga = Len(primaRiga)
             lSecondaRiga = Len(secondaRiga)
-            ' Each row is forced to 20 characters. On a 16-column display DISP_LOAD keeps only the
-            ' first 32 characters, so the second row shows the end of the first row.
-            If lPrimaRiga >= 20 Then STRINGA1 = Mid(primaRiga, 1, 20) Else STRINGA1 = primaRiga & Space(20 - Len(primaRiga))
+            ' Each row is forced to 16 characters on a 16-column display and to 20 otherwise, so
+            ' each row lands on its own display row.
+            Dim larghezzaRiga As Integer = If(_DISPLAYSIZE = 16, 16, 20)
+            If lPrimaRiga >= larghezzaRiga Then STRINGA1 = Mid(primaRiga, 1, larghezzaRiga) Else STRINGA1 = primaRiga & Space(larghezzaRiga - Len(primaRiga))
 
-            If lSecondaRiga >= 20 Then STRINGA2 = Mid(secondaRiga, 1, 20) Else STRINGA2 = secondaRiga & Space(20 - Len(secondaRiga))
+            If lSecondaRiga >= larghezzaRiga Then STRINGA2 = Mid(secondaRiga, 1, larghezzaRiga) Else STRINGA2 = secondaRiga & Space(larghezzaRiga - Len(secondaRiga))
             DISP_LOAD(STRINGA1 & STRINGA2)
         Catch ex As Exception
             Throw ex
