@@ -140,6 +140,12 @@ Public Class FIS_RCH_SWING
             ' The second argument True opens the file for append, so a colliding name adds to the
             ' existing file instead of replacing it. _PERCORSO is concatenated directly and must
             ' already end with a path separator.
+            If ListaComandi IsNot Nothing Then
+                Try
+                    ListaComandi.Dispose()
+                Catch exChiusura As IOException
+                End Try
+            End If
             ListaComandi = New StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception
             Throw ex
