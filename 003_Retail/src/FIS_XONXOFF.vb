@@ -684,7 +684,7 @@ Public Class FIS_XONXOFF
 
             If _PERCORSO = "Cassetto" Then
 
-                InvioComandoSeriale("a")
+                FUNZ_OPENCASS()
 
             End If
 
@@ -1019,7 +1019,7 @@ Public Class FIS_XONXOFF
 
             If _PERCORSO = "Cassetto" Then
 
-                InvioComandoSeriale("a")
+                FUNZ_OPENCASS()
 
             End If
 
