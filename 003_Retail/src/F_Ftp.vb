@@ -79,11 +79,10 @@ Public NotInheritable Class F_Ftp
 
                 ' ContentLength has to be set before GetRequestStream is called.
                 ftpRequest.ContentLength = fileContents.Length
-                Dim requestStream As System.IO.Stream
-                requestStream = ftpRequest.GetRequestStream()
-
-                requestStream.Write(fileContents, 0, fileContents.Length)
-                requestStream.Close()
+                Using requestStream As System.IO.Stream = ftpRequest.GetRequestStream()
+                    requestStream.Write(fileContents, 0, fileContents.Length)
+                    requestStream.Close()
+                End Using
 
                 ' The local file is deleted only after the server response has been obtained. If
                 ' GetResponse throws, the file stays on disk.
@@ -218,8 +217,8 @@ Public NotInheritable Class F_Ftp
                 objResponse = objRequest.GetResponse()
                 objResponse.Close()
                 objRequest = Nothing
-                ThreadPars.result = True
             End If
+            ThreadPars.result = True
         Catch ex As Exception
             ' The exception is stored rather than thrown because an unhandled exception on a
             ' worker thread would end the process. The caller rethrows it.
