@@ -31,7 +31,7 @@ Public NotInheritable Class F_Web
     Public Shared Function ExecuteGetRequest(ByVal url As String) As String
         Dim res As String = "#ERR 0"
         Try
-            If (Not url.Contains("http://")) Then url = "http://" & url
+            If url.IndexOf("http://", StringComparison.OrdinalIgnoreCase) < 0 AndAlso url.IndexOf("https://", StringComparison.OrdinalIgnoreCase) < 0 Then url = "http://" & url
             Dim request As HttpWebRequest = WebRequest.Create(url)
             With request
                 .Credentials = CredentialCache.DefaultCredentials
@@ -67,7 +67,7 @@ Public NotInheritable Class F_Web
     Public Shared Function ExecutePostRequestUrlEncoded(ByVal url As String, ByVal postData As String) As String
         Dim res As String = "#ERR 0"
         Try
-            If (Not url.Contains("http://")) Then url = "http://" & url
+            If url.IndexOf("http://", StringComparison.OrdinalIgnoreCase) < 0 AndAlso url.IndexOf("https://", StringComparison.OrdinalIgnoreCase) < 0 Then url = "http://" & url
 
             Dim request As HttpWebRequest = WebRequest.Create(url)
             With request
