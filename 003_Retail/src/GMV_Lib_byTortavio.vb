@@ -144,7 +144,7 @@ Public Class GMV_Lib_byTortavio
 
                     stream.ReadTimeout = secondiTimeOut * 1000
                     Dim dataArrivaTimeOutTimeStamp As Date = Now
-                    While stream.DataAvailable
+                    While Not stream.DataAvailable
                         If DateDiff(DateInterval.Second, dataArrivaTimeOutTimeStamp, Now) > secondiTimeOut Then
                             Throw New Exception("TIMEOUT RICEZIONE")
                         End If
@@ -156,7 +156,9 @@ Public Class GMV_Lib_byTortavio
                     ' exactly responseByte bytes have arrived. ReadTimeout bounds each individual
                     ' Read.
                     While nCount <> responseByte
-                        nCount += stream.Read(result, nCount, responseByte - nCount)
+                        Dim letti As Integer = stream.Read(result, nCount, responseByte - nCount)
+                        If letti = 0 Then Throw New Exception("CONNESSIONE CHIUSA")
+                        nCount += letti
                     End While
 
                     stream.Close()
