@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.IO.Ports
+Imports System.Diagnostics
 
 Public Module GestioneComunicazioneSeriale
 
@@ -7,6 +8,7 @@ Public Module GestioneComunicazioneSeriale
 
     Friend WithEvents _comunicatore As New SerialPort
     Private _datiRicevuti As String = ""
+    Private ReadOnly _bloccoRicezione As New Object
     Public _streamToFile_Stream As String = ""
 
 #End Region
@@ -111,17 +113,24 @@ Public Module GestioneComunicazioneSeriale
 
             Next
 
-            ' With controlloRisposta this waits, with no time limit, until the received text
-            ' exactly equals what was sent. _datiRicevuti is filled by DataReceived on another
-            ' thread.
+            ' With controlloRisposta this waits, up to 10 seconds, until the received text exactly
+            ' equals what was sent, and then throws a TimeoutException. _datiRicevuti is filled by
+            ' DataReceived on another thread.
+            Dim attesa As Stopwatch = Stopwatch.StartNew()
             While stringaDati <> _datiRicevuti And controlloRisposta = True
 
                 Dim risp As String = _datiRicevuti
 
+                If attesa.ElapsedMilliseconds > 10000 Then
+                    Throw New TimeoutException()
+                End If
+
             End While
 
             ' Cleared even without the check, so anything received during the call is discarded.
-            _datiRicevuti = ""
+            SyncLock _bloccoRicezione
+                _datiRicevuti = ""
+            End SyncLock
 
         Catch ex As Exception
             Dim eccezione As Exception = ex
@@ -177,7 +186,9 @@ Public Module GestioneComunicazioneSeriale
 
             stringa = _comunicatore.ReadExisting()
 
-            _datiRicevuti &= stringa
+            SyncLock _bloccoRicezione
+                _datiRicevuti &= stringa
+            End SyncLock
 
         Catch ex As Exception
 
