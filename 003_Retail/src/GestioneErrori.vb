@@ -76,7 +76,7 @@ Partial Public Module GestioneErrori
 
             If MassimaLunghezzaRiga(eccezione.Message) > dimensioneFrame Then dimensioneFrame = MassimaLunghezzaRiga(eccezione.Message)
             If MassimaLunghezzaRiga(Trim(eccezione.StackTrace)) > dimensioneFrame Then dimensioneFrame = MassimaLunghezzaRiga(Trim(eccezione.StackTrace))
-            If addInfo <> "" Then If MassimaLunghezzaRiga(addInfo) > dimensioneFrame Then dimensioneFrame = Len(addInfo)
+            If addInfo <> "" Then If MassimaLunghezzaRiga(addInfo) > dimensioneFrame Then dimensioneFrame = MassimaLunghezzaRiga(addInfo)
 
             streamWriter = New IO.StreamWriter(pathFileTrace & "Trace.log", True)
 
