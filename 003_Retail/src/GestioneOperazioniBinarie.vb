@@ -46,7 +46,7 @@ Public Module GestioneOperazioniBinarie
         Try
 
             ' Any length other than 32 returns 0. The last character has weight 1. A leading 1
-            ' pushes the sum to 2^31 and overflows Integer, so negative values do not convert
+            ' carries weight -2^31 (two's complement), so negative values convert
             ' back.
             If Len(valore) = 32 Then
 
@@ -54,7 +54,7 @@ Public Module GestioneOperazioniBinarie
 
                 For contatore As Integer = 32 To 1 Step -1
 
-                    conversioneBinarioDecimale += CInt(Mid(valore, contatore, 1)) * (2 ^ contatore1)
+                    conversioneBinarioDecimale += CInt(Mid(valore, contatore, 1)) * If(contatore1 = 31, -(2 ^ contatore1), 2 ^ contatore1)
                     contatore1 += 1
 
                 Next
