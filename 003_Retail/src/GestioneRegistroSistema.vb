@@ -32,7 +32,9 @@ Public Module GestioneRegistroSistema
     Public Sub creazioneSottoChiaveRegistro_LOCAL_MACHINE(ByVal percorso As String, ByVal chiave As String)
 
         Try
-            Registry.LocalMachine.OpenSubKey(percorso, True).CreateSubKey(chiave)
+            Using parentKey As RegistryKey = Registry.LocalMachine.OpenSubKey(percorso, True)
+                parentKey.CreateSubKey(chiave).Close()
+            End Using
         Catch exCreateKey As Exception
             Throw exCreateKey
         End Try
@@ -51,8 +53,9 @@ Public Module GestioneRegistroSistema
                 key = Registry.LocalMachine.OpenSubKey(percorso & "\" & chiave, True)
             End If
 
-            key.SetValue(sottoChiave, valore, CType(tipo, Microsoft.Win32.RegistryValueKind))
-            key.Close()
+            Using key
+                key.SetValue(sottoChiave, valore, CType(tipo, Microsoft.Win32.RegistryValueKind))
+            End Using
 
         Catch exSetKey As Exception
             Throw exSetKey
@@ -74,8 +77,9 @@ Public Module GestioneRegistroSistema
                 key = Registry.LocalMachine.OpenSubKey(percorso & "\" & chiave, False)
             End If
 
-            ret = key.GetValue(sottoChiave).ToString
-            key.Close()
+            Using key
+                ret = key.GetValue(sottoChiave, "").ToString
+            End Using
 
         Catch exSetKey As Exception
             Throw exSetKey
