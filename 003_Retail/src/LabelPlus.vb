@@ -28,6 +28,16 @@ Public Class LabelPlus
         End Try
     End Sub
 
+    Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
+        Try
+            ' Releasing the button ends the countdown wherever the pointer is.
+            _temporizzatore.Enabled = False
+            MyBase.OnMouseUp(e)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+
     Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
         Try
             MyBase.OnEnabledChanged(e)
