@@ -366,11 +366,11 @@ Public Class NFI_STAMPANTE_SISTEMA
                     ' The printed text is what stands before and after the "ↄF1" marker and
                     ' its size field. Mid is 1-based while IndexOf is 0-based, so any change
                     ' to these offsets has to keep both in mind.
-                    Dim stampa As String = Mid(stringa, 1, stringa.IndexOf("ↄF1") - 1) + Mid(stringa, stringa.IndexOf("ↄF1") + 6)
+                    Dim stampa As String = Mid(stringa, 1, stringa.IndexOf("ↄF1")) + Mid(stringa, stringa.IndexOf("ↄF1") + 7)
                     ' The size field is three characters read with CInt. Non-numeric
                     ' characters there make CInt throw, and the exception is rethrown to the
                     ' caller.
-                    Dim dim1 As Integer = CInt(Mid(stringa, stringa.IndexOf("ↄF1") + 3, 3))
+                    Dim dim1 As Integer = CInt(Mid(stringa, stringa.IndexOf("ↄF1") + 4, 3))
                     GRP_GEST.ADD_TESTO(stampa, New Font("DejaVu Sans Mono DH", dim1, FontStyle.Bold), StringAlignment.Center)
                     Exit Sub
             End Select
@@ -801,7 +801,7 @@ Public Class NFI_STAMPANTE_SISTEMA
                     ' which also becomes 10.
                     Dim intervallo As Integer = (lun - Len(str)) / 2
                     ret = Space(intervallo) & str
-                    ret = ret & Space(lun - Len(str))
+                    ret = ret & Space(lun - Len(ret))
                 End If
             End If
             CentraStringa = ret
