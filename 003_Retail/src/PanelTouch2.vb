@@ -231,8 +231,10 @@ Public Class PanelTouch2
             End Get
             Set(ByVal Value As Image)
                 Try
+                    Dim vecchioSfondo As Image = _sfondoContainer
                     _sfondoContainer = Value
                     AGGIORNA_SFONDO()
+                    If Not IsNothing(vecchioSfondo) AndAlso Not vecchioSfondo Is Value Then vecchioSfondo.Dispose()
                 Catch ex As Exception
                     Throw ex
                 End Try
@@ -244,7 +246,7 @@ Public Class PanelTouch2
             Try
                 _mouseISIN = True
                 AGGIORNA_SFONDO()
-                MyBase.OnMouseHover(e)
+                MyBase.OnMouseEnter(e)
             Catch ex As Exception
                 Throw ex
             End Try
@@ -324,6 +326,13 @@ Public Class PanelTouch2
             Catch ex As Exception
                 Throw ex
             End Try
+        End Sub
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso Not IsNothing(_sfondoContainer) Then
+                _sfondoContainer.Dispose()
+                _sfondoContainer = Nothing
+            End If
+            MyBase.Dispose(disposing)
         End Sub
         Public Property ICON() As Image
             Get
@@ -444,6 +453,8 @@ Public Class PanelTouch2
                     Dim Z As Integer = 0
                     Z = PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
                     PaintScriviStringa(pe, Me.TESTO, fontStringa, Brushes.Black, layoutRettangolo_testoF, testoFormat, True, Brushes.White)
+                    fontStringa.Dispose()
+                    testoFormat.Dispose()
                 Else
                     ' Without an icon, a silver box inset by 5 px stands in for it, and the text
                     ' is centred over the whole button.
@@ -462,6 +473,8 @@ Public Class PanelTouch2
                     Dim Z As Integer = 0
                     Z = PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
                     PaintScriviStringa(pe, Me.TESTO, fontStringa, Brushes.Black, layoutRettangolo_testoF, testoFormat, True, Brushes.White)
+                    fontStringa.Dispose()
+                    testoFormat.Dispose()
                 End If
             Catch ex As Exception
                 Throw ex
@@ -488,7 +501,9 @@ Public Class PanelTouch2
                 ' fontStringa is ByRef, so the caller draws with the last, smaller font.
                 While e.Graphics.MeasureString(stringa, fontStringa, layoutDimensioni, formatoTesto).Height > layoutRettangoloF.Height AndAlso fontStringa.Size > 10
                     Dim size As Single = CType(fontStringa.Size * 0.75, Single)
+                    Dim fontPrecedente As Font = fontStringa
                     fontStringa = New Font(fontStringa.FontFamily, size, fontStringa.Style)
+                    fontPrecedente.Dispose()
                     i += 1
                 End While
             Catch ex As Exception
@@ -593,6 +608,7 @@ Public Class PanelTouch2
     Public Sub SETBACKGROUND(ByVal immagineSfondo As Image)
         Try
             'PER IMMAGINI GRANDI NON PIU' DI 10 MB CI METTIAMO PARECCHIO A PULIRLE QUINDI...(2 SECONDI O PIU')
+            Dim vecchioSfondo As Image = _sfondoTouchResize
             If IsNothing(immagineSfondo) Then
                 _sfondoTouch = Nothing
                 _sfondoTouchResize = Nothing
@@ -600,6 +616,7 @@ Public Class PanelTouch2
                 _sfondoTouch = immagineSfondo
                 _sfondoTouchResize = New Bitmap(immagineSfondo, Me.WTouch, Me.HTouch)
             End If
+            If Not IsNothing(vecchioSfondo) Then vecchioSfondo.Dispose()
             For Each Cont As Control In Me.Controls
                 If Cont.GetType().Equals(GetType(PictureTouch)) Then
                     Dim Cnt As PictureTouch = CType(Cont, PictureTouch)
@@ -613,6 +630,16 @@ Public Class PanelTouch2
     End Sub
     Private Sub Me_Resize(ByVal sender As Object, ByVal e As EventArgs)
         Try
+            ' Buttons are laid out again on the new cell size before the slices are recut.
+            Dim colonne() As Integer = {1, 2, 1, 2, 3, 3, 1, 2, 3}
+            Dim righe() As Integer = {1, 1, 2, 2, 1, 2, 3, 3, 3}
+            For Each Cont As Control In Me.Controls
+                If Cont.GetType().Equals(GetType(PictureTouch)) Then
+                    Dim Cnt As PictureTouch = CType(Cont, PictureTouch)
+                    Cnt.Location = New Point(Me.WMIN * (Cnt.XINGRID - 1), Me.HMIN * (Cnt.YINGRID - 1))
+                    If Cnt.FORMA <= 8 Then Cnt.Size = New Size(Me.WMIN * colonne(Cnt.FORMA), Me.HMIN * righe(Cnt.FORMA))
+                End If
+            Next
             ' Reuses the original image, so the background and button slices follow the new panel
             ' size.
             INIZIALIZZA(_sfondoTouch)
@@ -709,6 +736,8 @@ Public Class PanelTouch2
                         Me.PAINT_Strigliatura(e, pMin, X, Y, (Me.WMIN * 3) - 1, (Me.HMIN * 3) - 1)
                         e.Graphics.DrawRectangle(pMed, X, Y, (Me.WMIN * 3) - 1, (Me.HMIN * 3) - 1)
                 End Select
+                pMin.Dispose()
+                pMed.Dispose()
             End If
 
             ' CONTROLLO (solo in programmazione) 
@@ -835,7 +864,12 @@ Public Class PanelTouch2
     ''Paragrafo di pulizia dei pulsanti visualizzati nel pannello
     Public Sub PULSANTI_CLEAR()
         Try
+            Dim rimossi(Me.Controls.Count - 1) As Control
+            Me.Controls.CopyTo(rimossi, 0)
             Me.Controls.Clear()
+            For Each Cont As Control In rimossi
+                If TypeOf Cont Is PictureTouch Then Cont.Dispose()
+            Next
         Catch ex As Exception
             Throw ex
         End Try
