@@ -78,8 +78,7 @@ Public Class PictureBoxPlusCheckedTextTimer
 
     Public Property T3_FONTCOLOR() As System.Drawing.Color
         Get
-            Dim q As New Pen(_fontColor)
-            Return q.Color
+            Return _fontColor.Color
         End Get
         Set(ByVal Value As System.Drawing.Color)
             Try
@@ -93,8 +92,7 @@ Public Class PictureBoxPlusCheckedTextTimer
 
     Public Property T4_FONTCOLORCHECKED() As System.Drawing.Color
         Get
-            Dim q As New Pen(_fontColorCHECKED)
-            Return q.Color
+            Return _fontColorCHECKED.Color
         End Get
         Set(ByVal Value As System.Drawing.Color)
             Try
@@ -118,8 +116,7 @@ Public Class PictureBoxPlusCheckedTextTimer
 
     Public Property T6_BORDOCOLOR() As System.Drawing.Color
         Get
-            Dim q As New Pen(_bordoColor)
-            Return q.Color
+            Return _bordoColor.Color
         End Get
         Set(ByVal Value As System.Drawing.Color)
             Try
@@ -133,8 +130,7 @@ Public Class PictureBoxPlusCheckedTextTimer
 
     Public Property T7_BORDOCOLORCHECKED() As System.Drawing.Color
         Get
-            Dim q As New Pen(_bordoColorCHECKED)
-            Return q.Color
+            Return _bordoColorCHECKED.Color
         End Get
         Set(ByVal Value As System.Drawing.Color)
             Try
@@ -183,8 +179,10 @@ Public Class PictureBoxPlusCheckedTextTimer
             If Not IsNothing(_markColor) Then
                 ' Two-pixel strip along the left edge. It is drawn before the text so the text
                 ' lies over it.
-                pe.Graphics.DrawLine(New Pen(_markColor), 0, 1, 0, Me.Width - 1)
-                pe.Graphics.DrawLine(New Pen(_markColor), 1, 1, 1, Me.Width - 1)
+                Using pennaMark As New Pen(_markColor)
+                    pe.Graphics.DrawLine(pennaMark, 0, 1, 0, Me.Height - 1)
+                    pe.Graphics.DrawLine(pennaMark, 1, 1, 1, Me.Height - 1)
+                End Using
             End If
 
             If Me.Checked Then
@@ -192,6 +190,11 @@ Public Class PictureBoxPlusCheckedTextTimer
             Else
                 PaintScriviStringa(pe, stringaDaScrivere, fontStato, _fontColor, RettangoloStringaF, FormatStringa, _bordoTesto, _bordoColor)
             End If
+
+            If fontStato IsNot _font Then
+                fontStato.Dispose()
+            End If
+            FormatStringa.Dispose()
 
         Catch ex As Exception
             Throw ex
@@ -213,7 +216,11 @@ Public Class PictureBoxPlusCheckedTextTimer
             Dim sizeF As New SizeF(layoutRettangoloF.Width, CSng(Me.Height * 2))
             Do While (e.Graphics.MeasureString(stringa, fontStringa, sizeF, formatoTesto).Height > layoutRettangoloF.Height AndAlso fontStringa.Size > 6)
                 Dim nuovaDimensione As Single = CSng(fontStringa.Size * 0.75)
+                Dim fontPrecedente As Font = fontStringa
                 fontStringa = New Font(fontStringa.FontFamily, nuovaDimensione, fontStringa.Style)
+                If fontPrecedente IsNot _font Then
+                    fontPrecedente.Dispose()
+                End If
                 i = i + 1
             Loop
 
