@@ -171,7 +171,7 @@ Public NotInheritable Class Plancia
                         '
                         SSMPorte = DR.Item("PORTA").ToString
                         '
-                        IfG.SET_CLASS(0, 0, 0, 0, 0, 0, False, DR.Item("MISURATORE").ToString, True, Integer.Parse(DR.Item("BAUD")), DR.Item("PARITA").ToString, Integer.Parse(DR.Item("DATO")), Integer.Parse(DR.Item("STOP")), Integer.Parse(DR.Item("PORTA")), Integer.Parse(DR.Item("FLUSSO")), DR.Item("PERCORSO").ToString, Integer.Parse(DR.Item("RULLO")), Integer.Parse(DR.Item("DISPLAYSIZE")), Integer.Parse(DR.Item("DISPLAYRIGHE")), "", "", Nothing, 0, "", "", "", 0)
+                        IfG.SET_CLASS(0, 0, 0, 0, 0, 0, False, DR.Item("MISURATORE").ToString, ctrlCarta, Integer.Parse(DR.Item("BAUD")), DR.Item("PARITA").ToString, Integer.Parse(DR.Item("DATO")), Integer.Parse(DR.Item("STOP")), Integer.Parse(DR.Item("PORTA")), Integer.Parse(DR.Item("FLUSSO")), DR.Item("PERCORSO").ToString, Integer.Parse(DR.Item("RULLO")), Integer.Parse(DR.Item("DISPLAYSIZE")), Integer.Parse(DR.Item("DISPLAYRIGHE")), "", "", Nothing, 0, "", "", "", 0)
                         '
                         ritorno = IfG.COM_CTRL()
                         ' Ports after the first failing one are not checked. Zero or negative
@@ -297,6 +297,7 @@ Public NotInheritable Class Plancia
             Dim DRLetti() As DataRow = tabella.Select("", "PORTA DESC")
             If DRLetti.Length > 0 Then
                 Dim DR As DataRow = Nothing
+                Dim DRPrec As DataRow = Nothing
                 ' For each row the article goes first, then its own VALORESCOMAG adjustment on the
                 ' same department, so an adjustment always follows its article. The first text is
                 ' the description from char 22 (see FVU_Mod); the second is chars 2-21, trimmed.
@@ -309,12 +310,12 @@ Public NotInheritable Class Plancia
                             '
                             ' SE RESTO RESTOTICKET NON E' ZERO IMPLEMENTO CON ARTICOLO AD HOC
                             '
-                            IfG.FIS_ADDSCOMAG(Decimal.Parse(DR.Item("VARIAZIONESUTOT")), True, -1)
+                            IfG.FIS_ADDSCOMAG(Decimal.Parse(DRPrec.Item("VARIAZIONESUTOT")), True, -1)
                             IfG.FIS_CLOSE(numeroOrdinazione, righeAggiuntive, descrizioneOrdinazione)
                             '
                             ' STAMPO CODICE A BARRE RESIDUO BUONI PASTO ?
                             '
-                            If _VG_SCONTRINO_StampaResiduoBP = True AndAlso Decimal.Parse(DR.Item("RESTOTICKET") + restoRestoTicket) > 0 Then
+                            If _VG_SCONTRINO_StampaResiduoBP = True AndAlso Decimal.Parse(DRPrec.Item("RESTOTICKET") + restoRestoTicket) > 0 Then
                                 '
                                 IfG.NFIS_RESBP()
                                 '
@@ -356,6 +357,7 @@ Public NotInheritable Class Plancia
                     '
                     IfG.FIS_ADDSCOMAG(Decimal.Parse(DR.Item("VALORESCOMAG")), False, Integer.Parse(DR.Item("REPARTO")))
                     '
+                    DRPrec = DR
                 Next
                 '
                 ' DEVO CHIUDERE ULTIMO MISURATORE
@@ -401,6 +403,7 @@ Public NotInheritable Class Plancia
             Dim SSMPorte As String = ""
             '
             Dim NOMODET As Boolean = True
+            Dim DRPrec As DataRow = Nothing
             '
             IfG = Nothing
             Dim DRLetti() As DataRow = tabella.Select("", "PORTA DESC")
@@ -422,7 +425,7 @@ Public NotInheritable Class Plancia
                             If stampaNonFiscale Then
                                 ' PRODOTTI NORMALI
                                 ' 
-                                IfG.NFIS_ADDSCOMAG(Decimal.Parse(DR.Item("VARIAZIONESUTOT")), True, -1)
+                                IfG.NFIS_ADDSCOMAG(Decimal.Parse(DRPrec.Item("VARIAZIONESUTOT")), True, -1)
                                 ' DISP_LOADTOTRES sits between the total adjustment and
                                 ' NFIS_CLOSE, in the same order as the final close below.
                                 IfG.DISP_LOADTOTRES()
@@ -451,8 +454,11 @@ Public NotInheritable Class Plancia
                             ' A port that prints no slip only has its cash drawer opened, inside
                             ' its own open/close. Its article rows are then skipped below.
                             IfG.COM_OPEN()
-                            IfG.FUNZ_OPENCASS()
-                            IfG.COM_CLOSE()
+                            Try
+                                IfG.FUNZ_OPENCASS()
+                            Finally
+                                IfG.COM_CLOSE()
+                            End Try
                         End If
                     End If
                     ' Aggiungo prima articolo
@@ -461,6 +467,7 @@ Public NotInheritable Class Plancia
                         IfG.NFIS_ADDART(Integer.Parse(DR.Item("REPARTO")), FVU(DR.Item("DESCRIZIONE").ToString), Decimal.Parse(DR.Item("PREZZO")), Decimal.Parse(DR.Item("QUANTITA")), Decimal.Parse(DR.Item("PRZQTA")), Decimal.Parse(DR.Item("IVA")), NOMODET)
                         IfG.NFIS_ADDSCOMAG(Decimal.Parse(DR.Item("VALORESCOMAG")), False, Integer.Parse(DR.Item("REPARTO")))
                     End If
+                    DRPrec = DR
                 Next
                 ' devo chiudere ultimo mis
                 If SSMPorte <> "" Then
@@ -496,6 +503,7 @@ Public NotInheritable Class Plancia
             SSMPorte = ""
             '
             Dim qtLarghezzaColonnaFattura As Integer = 30
+            Dim DRPrec As DataRow = Nothing
             IfG = Nothing
             Dim DRLetti() As DataRow = tabella.Select("", "PORTA DESC")
             If DRLetti.Length > 0 Then
@@ -514,7 +522,7 @@ Public NotInheritable Class Plancia
                             Dim ult_lable_var_tot As String
                             Dim ult_colonnine As String
                             '
-                            ult_var_tot = Decimal.Parse(DR.Item("VARIAZIONESUTOT"))
+                            ult_var_tot = Decimal.Parse(DRPrec.Item("VARIAZIONESUTOT"))
                             If Decimal.Compare(ult_var_tot, 0) < 0 Then
                                 '
                                 ult_lable_var_tot = UniformaStringa("SCONTO SU TOTALE", qtLarghezzaColonnaFattura, True)
@@ -537,7 +545,7 @@ Public NotInheritable Class Plancia
                             ult_totale = UniformaStringa("TOTALE FATTURA EURO", qtLarghezzaColonnaFattura, True)
                             ' The total is read from TOTALESCONTRINO, not summed from the printed
                             ' rows.
-                            ult_colonnine = UniformaStringa(stdFRM(Decimal.Parse(DR.Item("TOTALESCONTRINO"))), 10, False)
+                            ult_colonnine = UniformaStringa(stdFRM(Decimal.Parse(DRPrec.Item("TOTALESCONTRINO"))), 10, False)
                             ult_totale = ult_totale & ult_colonnine
                             '
                             IfG.NFIS_FREEROW(Replace(Replace(ult_totale, "§", ""), "ç", ""), 4)
@@ -583,7 +591,7 @@ Public NotInheritable Class Plancia
                             '
                             ' INTERVENTO AD HOC SU STAMPANTE DI SISTEMA
                             '
-                            Select Case DR.Item("MISURATORE").ToString
+                            Select Case DRPrec.Item("MISURATORE").ToString
                                 Case STP_DI_SISTEMA, STP_DI_SISTEMA_CM
                                     '
                                     IfG.NFIS_FREEROW(Replace(Replace(" ", "§", ""), "ç", ""), 8)
@@ -707,19 +715,21 @@ Public NotInheritable Class Plancia
                         ' comune cap provincia
                         IfG.NFIS_FREEROW(Replace(Replace(Trim(cap), "§", ""), "ç", ""), 8)
                         ' PARTITA IVA
-                        If partitaIva.Trim <> "" Then partitaIva = "PI " & partitaIva
+                        Dim stPI As String = partitaIva
+                        If partitaIva.Trim <> "" Then stPI = "PI " & partitaIva
                         ' CODICE FISCALE
-                        If codiceFiscale.Trim <> "" Then codiceFiscale = "CF " & codiceFiscale
+                        Dim stCF As String = codiceFiscale
+                        If codiceFiscale.Trim <> "" Then stCF = "CF " & codiceFiscale
                         ' 
                         Dim stPIVACF As String
                         ' Produces "PI x CF y" when both are present, only the one that is set
                         ' otherwise, and an empty row when both are blank. Both prefixes are added
-                        ' to the argument variables themselves.
-                        stPIVACF = partitaIva
+                        ' to local copies, so the arguments keep their values.
+                        stPIVACF = stPI
                         If stPIVACF = "" Then
-                            stPIVACF = codiceFiscale
+                            stPIVACF = stCF
                         Else
-                            stPIVACF = stPIVACF & " " & codiceFiscale
+                            stPIVACF = stPIVACF & " " & stCF
                         End If
                         IfG.NFIS_FREEROW(Replace(Replace(Trim(stPIVACF), "§", ""), "ç", ""), 8)
 
@@ -766,6 +776,7 @@ Public NotInheritable Class Plancia
                         label_qt_prz = UniformaStringa("MAGGIORAZIONE", qtLarghezzaColonnaFattura, True) & UniformaStringa(stdFRM(valore_qt_prz), 10, False)
                         IfG.NFIS_FREEROW(Replace(Replace(label_qt_prz, "§", ""), "ç", ""), 8)
                     End If
+                    DRPrec = DR
 
                 Next
                 ' devo chiudere ultimo mis
@@ -898,6 +909,7 @@ Public NotInheritable Class Plancia
                     '
                     IfG.COM_OPEN()
                     '
+                    Try
                     IfG.NFIS_OPENDOC()
                     '
                     If DRLib.Length > 0 Then
@@ -919,7 +931,9 @@ Public NotInheritable Class Plancia
                     '
                     ' CHIUSURA CONNESSIONE
                     '
+                    Finally
                     IfG.COM_CLOSE()
+                    End Try
                 Next
             End If
         Catch ex As Exception
@@ -952,6 +966,7 @@ Public NotInheritable Class Plancia
                 '
                 SSMPorte = ""
                 tot_coperti = 0
+                Dim DRPrec As DataRow = Nothing
                 IfG = Nothing
                 Dim DRLetti() As DataRow = tabella.Select("", "PORTA DESC")
                 If DRLetti.Length > 0 Then
@@ -978,9 +993,9 @@ Public NotInheritable Class Plancia
                                 ' 60.00 over 3 covers prints "Tot. a coperto: " followed by 20.00
                                 ' formatted by stdFRM.
                                 If Not _VG_SCONTRINO_NascondiCorpoProspetto Then
-                                    IfG.NFIS_ADDSCOMAGPROS(Decimal.Parse(DR.Item("VARIAZIONESUTOT")), True, -1)
+                                    IfG.NFIS_ADDSCOMAGPROS(Decimal.Parse(DRPrec.Item("VARIAZIONESUTOT")), True, -1)
                                     ' se esiste coperto imposta valore
-                                    If tot_coperti > 1 Then coperto_tot = vbCr & vbLf & "Tot. a coperto: " & stdFRM(Decimal.Parse(DR.Item("TOTALESCONTRINO")) / tot_coperti)
+                                    If tot_coperti > 1 Then coperto_tot = vbCr & vbLf & "Tot. a coperto: " & stdFRM(Decimal.Parse(DRPrec.Item("TOTALESCONTRINO")) / tot_coperti)
                                 End If
                                 '
                                 ' TOGLIE IL TOTALE INVERTITO ( RAGNATELA )
@@ -1072,6 +1087,7 @@ Public NotInheritable Class Plancia
                             IfG.NFIS_ADDSCOMAGPROS(Decimal.Parse(DR.Item("VALORESCOMAG")), False, Integer.Parse(DR.Item("REPARTO")))
                         End If
                         '
+                        DRPrec = DR
                     Next
                     ' devo chiudere ultimo mis ( Util per prospetto )
                     If SSMPorte <> "" Then
@@ -1319,6 +1335,7 @@ Public NotInheritable Class Plancia
                     '
                     IfG.COM_OPEN()
                     '
+                    Try
                     Select Case Comando
                         ' Codes other than 1, 2, 3, 8 and 16 only open and close the connection.
                         ' Code 16 acts only on the two customer display types; other devices just
@@ -1338,7 +1355,9 @@ Public NotInheritable Class Plancia
                             '
                     End Select
                     '
+                    Finally
                     IfG.COM_CLOSE()
+                    End Try
                 Next
             End If
         Catch ex As Exception
@@ -1361,6 +1380,7 @@ Public NotInheritable Class Plancia
             If DEBUG_RitornaNumeroScontrino = 1 Then ViewDT(tabella, "RitornaNumeroScontrino - DT scontrino")
             Dim SSMPorte As String
             Dim numeroscontrino As String
+            Dim DRPrec As DataRow = Nothing
             SSMPorte = ""
             IfG = Nothing
             Dim DRLetti() As DataRow = tabella.Select("", "PORTA DESC")
@@ -1375,7 +1395,7 @@ Public NotInheritable Class Plancia
                         ' SE UNA PORTA E' STATA ANALIZZATA CHIUDO PRECEDENTE CONNESSIONE
                         '
                         If SSMPorte <> "" Then
-                            If DR.Item("MISURATORE").ToString <> MIS_EPSON_FPMATE Then
+                            If DRPrec.Item("MISURATORE").ToString <> MIS_EPSON_FPMATE Then
                                 IfG.COM_CLOSE()
                             End If
                         End If
@@ -1416,6 +1436,7 @@ Public NotInheritable Class Plancia
                         '
 
                     End If
+                    DRPrec = DR
                 Next
                 ' devo chiudere ultimo mis
                 If SSMPorte <> "" Then
