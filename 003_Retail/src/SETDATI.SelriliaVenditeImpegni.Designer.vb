@@ -204,7 +204,7 @@ Partial Public Class SETDATI
             MyBase.Columns.Add(Me.columnTOTALE_NOCONVENZIONI)
             Me.columnTOTALE_INCASSATO = New Global.System.Data.DataColumn("TOTALE_INCASSATO", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnTOTALE_INCASSATO)
-            Me.columnTOTALE_NOCONVENZIONI.Caption = "TOTALE_INCASSATO"
+            Me.columnTOTALE_NOCONVENZIONI.Caption = "TOTALE_NOCONVENZIONI"
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
