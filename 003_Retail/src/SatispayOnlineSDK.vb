@@ -167,9 +167,9 @@ Public Class SatispayOnlineSDK
                     m_httpClient.CachePolicy = New System.Net.Cache.RequestCachePolicy(System.Net.Cache.RequestCacheLevel.BypassCache)
                 End If
                 'Add default headers to http client
-                m_httpClient.Headers.Add(HttpRequestHeader.Authorization, "Bearer " + m_securityBearer)
+                m_httpClient.Headers.Set(HttpRequestHeader.Authorization, "Bearer " + m_securityBearer)
                 'Content Sata type
-                m_httpClient.Headers.Add(HttpRequestHeader.ContentType, "application/json; charset=UTF-8")
+                m_httpClient.Headers.Set(HttpRequestHeader.ContentType, "application/json; charset=UTF-8")
                 With ret
                     .RequestStatus = True
                     .Response = "initNetwork - OK"
@@ -632,10 +632,12 @@ Public Class SatispayOnlineSDK
             If (m_httpClient.Headers(HttpRequestHeader.ContentType) Is Nothing) Then
                 m_httpClient.Headers.Add(HttpRequestHeader.ContentType, "application/json; charset=UTF-8")
             End If
-            ' The key is added only when the header is absent, so a client that already carries
-            ' one keeps the earlier value.
+            ' The key is added when the header is absent and replaced otherwise, so each request
+            ' carries its own token.
             If (m_httpClient.Headers(SPDefinitions.HEADER_PARAM_IDEMPOTENCY_KEY) Is Nothing) Then
                 m_httpClient.Headers.Add(SPDefinitions.HEADER_PARAM_IDEMPOTENCY_KEY, IdempotencyToken)
+            Else
+                m_httpClient.Headers.Set(SPDefinitions.HEADER_PARAM_IDEMPOTENCY_KEY, IdempotencyToken)
             End If
         End Sub
 
@@ -688,14 +690,23 @@ Public Class SatispayOnlineSDK
                         'If not Ok...
                         Dim myResponseStream As IO.Stream = CType(CType(ex, WebException).Response, HttpWebResponse).GetResponseStream
                         Dim DerError(1023) As Byte
-                        ' There is a single Read into a 1024-byte buffer, so strError holds at
-                        ' most the first 1024 bytes the stream returns on that call.
+                        ' The stream is read in 1024-byte chunks until it ends, so strError holds
+                        ' the whole body.
+                        Dim bodyBytes As New IO.MemoryStream
                         Dim byteswrote As Integer = myResponseStream.Read(DerError, 0, DerError.Length)
-                        Dim strError As String = System.Text.Encoding.UTF8.GetString(DerError, 0, byteswrote)
+                        Do While byteswrote > 0
+                            bodyBytes.Write(DerError, 0, byteswrote)
+                            byteswrote = myResponseStream.Read(DerError, 0, DerError.Length)
+                        Loop
+                        myResponseStream.Close()
+                        Dim strError As String = System.Text.Encoding.UTF8.GetString(bodyBytes.ToArray)
                         ' This runs inside the Catch with no Try of its own, so a body that does
                         ' not parse as SatispayError raises to the caller instead of coming back
                         ' in ret.
                         Dim theError = JsonConvert.DeserializeObject(Of Models.SatispayError)(strError)
+                        If theError Is Nothing Then
+                            theError = New Models.SatispayError With {.code = CInt(toCheck)}
+                        End If
                         'err from server
                         If (CType(CType(ex, WebException).Response, HttpWebResponse).Headers(SPDefinitions.HEADER_PARAM_IDEMPOTENCY_KEY) IsNot Nothing) Then
                             ret.IdempotencyToken = CType(CType(ex, WebException).Response, HttpWebResponse).Headers(SPDefinitions.HEADER_PARAM_IDEMPOTENCY_KEY).ToString
@@ -707,6 +718,7 @@ Public Class SatispayOnlineSDK
                         ret.Response = theError.message
                         ret.RequestStatus = False
                         ret.Wlt = theError.wlt
+                        CType(ex, WebException).Response.Close()
                     End If
                 Else
                     ' This covers non-web exceptions and WebExceptions with no response, such as a
