@@ -532,14 +532,15 @@ Partial Public Class A012_Scontrino
                         Retail.GestioneMatrici.aggiungiElementoMatriceStringhe(percorsoImmagine)
                         percorsoImmagine(UBound(percorsoImmagine)) = vRow.Item(5).ToString.Trim
 
-                        Dim stampante As StampanteSistema = _
+                        Using stampante As StampanteSistema = _
                                     New StampanteSistema(vRow.Item(4).ToString.Trim(), _
                                             _VG_GLORYCashEVO_PrinterFontName, _
                                             _VG_GLORYCashEVO_PrinterFontSize, _
                                             FontStyle.Regular, _
                                             percorsoImmagine)
 
-                        stampante.Stampa()
+                            stampante.Stampa()
+                        End Using
                         '####################################################################################################################################
 
                     End If

@@ -105,8 +105,9 @@ Partial Public Class A041_Clienti
             ' With the blank entry or no printer chosen, nothing is printed and a message is
             ' shown.
             If _cmbStampantiDiSistema.Text <> String.Empty Then
-                Dim _prnCASSA As New StampanteSistema(_cmbStampantiDiSistema.Text, "Courier New", 8, FontStyle.Regular, _vtStampa)
-                _prnCASSA.Stampa()
+                Using _prnCASSA As New StampanteSistema(_cmbStampantiDiSistema.Text, "Courier New", 8, FontStyle.Regular, _vtStampa)
+                    _prnCASSA.Stampa()
+                End Using
             Else
                 Msg.Info(_DG("00150625"), True, 0)
             End If

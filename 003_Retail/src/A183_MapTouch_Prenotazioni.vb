@@ -922,8 +922,9 @@ Public Class A183_MapTouch_Prenotazioni
                             GestioneMatrici.aggiungiElementoMatriceStringhe(_matriceDiStringheDaStampare)
                             _matriceDiStringheDaStampare(UBound(_matriceDiStringheDaStampare)) = GestioneStringhe.UniformaStringa("   ", 36, True) 'riga di scontrino
 
-                            Dim Stampante As New StampanteSistema(_cmbStampantiDiSistema.Text, "Arial", 16, FontStyle.Bold, _matriceDiStringheDaStampare)
-                            Stampante.Stampa()
+                            Using Stampante As New StampanteSistema(_cmbStampantiDiSistema.Text, "Arial", 16, FontStyle.Bold, _matriceDiStringheDaStampare)
+                                Stampante.Stampa()
+                            End Using
                         Next
                     End If
                 End If

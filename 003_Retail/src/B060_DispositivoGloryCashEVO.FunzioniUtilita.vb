@@ -236,8 +236,9 @@ Partial Public Class B060_DispositivoGloryCashEVO
             GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
             StampaTemp(UBound(StampaTemp)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
 
-            Dim StampantePos As New StampanteSistema(_VG_GLORYCashEVO_PrinterName, _VG_GLORYCashEVO_PrinterFontName, _VG_GLORYCashEVO_PrinterFontSize, CType(_VG_GLORYCashEVO_PrinterFontStyle, System.Drawing.FontStyle), StampaTemp)
-            StampantePos.Stampa()
+            Using StampantePos As New StampanteSistema(_VG_GLORYCashEVO_PrinterName, _VG_GLORYCashEVO_PrinterFontName, _VG_GLORYCashEVO_PrinterFontSize, CType(_VG_GLORYCashEVO_PrinterFontStyle, System.Drawing.FontStyle), StampaTemp)
+                StampantePos.Stampa()
+            End Using
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         End Try

@@ -221,8 +221,9 @@ Partial Public Class B060_DispositivoGloryCashEVO
             AggiungiElementoMatriceStringhe(_Elenco_Righe)                                                                      ' __INVENTARIO
             _Elenco_Righe(UBound(_Elenco_Righe, 1)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
             ' ********* SEZIONE DI STAMPA ********* ***************************************************************** INIZIO
-            Dim _ST As New StampanteSistema(_VG_GLORYCashEVO_PrinterName, _VG_GLORYCashEVO_PrinterFontName, _VG_GLORYCashEVO_PrinterFontSize, _VG_GLORYCashEVO_PrinterFontStyle, _Elenco_Righe)
-            _ST.Stampa()
+            Using _ST As New StampanteSistema(_VG_GLORYCashEVO_PrinterName, _VG_GLORYCashEVO_PrinterFontName, _VG_GLORYCashEVO_PrinterFontSize, _VG_GLORYCashEVO_PrinterFontStyle, _Elenco_Righe)
+                _ST.Stampa()
+            End Using
             ' ********* SEZIONE DI STAMPA ********* ************************************************************************* FINE
         Catch ex As Exception
             ' Any exception, such as a missing array, a non-numeric fv or Piece, or an Integer

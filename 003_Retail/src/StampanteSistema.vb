@@ -1,6 +1,7 @@
 Imports System.Drawing.Printing
 
 Public NotInheritable Class StampanteSistema
+    Implements IDisposable
     ''' <summary>
     ''' WithEvents is required for the Handles clause that connects ElaboraStampaDocumento to
     ''' PrintPage.
@@ -48,5 +49,10 @@ Public NotInheritable Class StampanteSistema
         Catch ex As Exception
             Throw ex
         End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Me._fontStampa IsNot Nothing Then Me._fontStampa.Dispose()
+        If Me._docToPrint IsNot Nothing Then Me._docToPrint.Dispose()
     End Sub
 End Class
