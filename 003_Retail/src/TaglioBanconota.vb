@@ -202,11 +202,15 @@ Public NotInheritable Class TaglioBanconota
     Private disposedValue As Boolean ' Per rilevare chiamate ridondanti
 
     ''' <summary>
-    ''' Releases no fields of its own. The first call forces a full collection and waits for
+    ''' Releases the base button and the label font. The first call forces a full collection and waits for
     ''' finalizers, and later calls do nothing.
     ''' </summary>
     Protected Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
+            MyBase.Dispose(disposing)
+            If disposing AndAlso lbl IsNot Nothing AndAlso lbl.Font IsNot Nothing Then
+                lbl.Font.Dispose()
+            End If
             System.GC.Collect()
             System.GC.WaitForPendingFinalizers()
         End If
