@@ -16,15 +16,14 @@ Namespace Utilities.Generiche
                 _nPassaggi = _nPassaggi + 1
                 If IO.File.Exists(percorso_file_dati) Then
                     IO.File.Delete(percorso_file_dati)
-                    ' Reset only after a successful delete. A call for a missing file leaves the
-                    ' count raised.
-                    _nPassaggi = 0
                 End If
+                ' Reset after a successful delete, and also when the file is missing.
+                _nPassaggi = 0
             Catch ex As IO.IOException
                 ' Only IOException is retried, at once and with no delay, one stack frame per
                 ' attempt. After 350 attempts it returns silently without deleting. Other
                 ' exceptions reach the caller.
-                If _nPassaggi = 350 Then
+                If _nPassaggi >= 350 Then
                     _nPassaggi = 0
                     Exit Sub
                 End If
