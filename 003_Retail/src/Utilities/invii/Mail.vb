@@ -51,7 +51,7 @@ Public Class Mail
         Dim _myresult As Boolean = False
 
         Try
-            Dim messaggio As New MailMessage
+            Using messaggio As New MailMessage
 
             With messaggio
                 ' Costruzione del mittente
@@ -86,7 +86,7 @@ Public Class Mail
                     .Attachments.Add(New Attachment(File))
                 End If
 
-                Dim SmtpMail = New SmtpClient(smtp)
+                Using SmtpMail As New SmtpClient(smtp)
                 SmtpMail.Credentials = New NetworkCredential(usr, pwd)
 
                 ' Milliseconds: 30000 is 30 seconds.
@@ -95,7 +95,9 @@ Public Class Mail
                 .DeliveryNotificationOptions = DeliveryNotificationOptions.OnFailure
 
                 SmtpMail.Send(messaggio)
+                End Using
             End With
+            End Using
             _myresult = True
         Catch ex As Exception
             ' Every failure is logged and reported only as False. No exception reaches the caller.
