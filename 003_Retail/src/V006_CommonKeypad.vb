@@ -488,7 +488,7 @@ Public Class V006_CommonKeypad
                     If Len(_stringaNumero) < 14 Then
                         ' Digits shift in from the right with two fixed decimals: 1,23 followed by
                         ' 4 gives 12,30 + 0,04 = 12,34.
-                        _stringaNumero = Format((Me.valore * 10) + (CDec(cifra) / 100), "0.00")
+                        _stringaNumero = "-" & Format((Math.Abs(Me.valore) * 10) + (CDec(cifra) / 100), "0.00")
                         Me.valore = Decimal.Parse(_stringaNumero)
                     End If
                 Else
@@ -539,7 +539,8 @@ Public Class V006_CommonKeypad
         Try
             Dim consentiNegativo As Boolean = _stringaNumero.Contains("-")
             If _virgolaMobile Then
-                ' At zero the entry goes back to the reset text "0,00".
+                ' At zero the entry goes back to the reset text "0,00" ("-0,00" with a negative
+                ' start).
                 If Me.valore = 0 Then
                     Resetta()
                 Else
@@ -597,7 +598,7 @@ Public Class V006_CommonKeypad
         Try
             If _virgolaMobile Then
                 If _flagNumeroNegativo Then
-                    _stringaNumero = Format(0, "0.00")
+                    _stringaNumero = "-" & Format(0, "0.00")
                     Me.valore = Decimal.Parse(_stringaNumero)
                 Else
                     _stringaNumero = Format(0, "0.00")
