@@ -281,7 +281,8 @@ Public Class V014_CommonKeyboard
                     CType(_controlloSincronizzato, TextBox).Text = _lblDisplay.Text
                 ElseIf _controlloSincronizzato.GetType().ToString().Equals("System.Windows.Forms.Label") Then
                     CType(_controlloSincronizzato, Label).Text = _lblDisplay.Text
-
+                ElseIf _controlloSincronizzato.GetType().ToString().Equals("System.Windows.Forms.ComboBox") Then
+                    CType(_controlloSincronizzato, ComboBox).Text = _lblDisplay.Text
                 End If
             End If
 
