@@ -353,7 +353,7 @@ Public Class V021_CommonTimeSelector2
             Dim disegno As Rectangle = New Rectangle(0 + sottrazione, 0 + sottrazione, Me._pcb_00.Width - 1 - (sottrazione * 2), Me._pcb_00.Height - 1 - (sottrazione * 2))
             Dim disegnoAdg As RectangleF = New RectangleF(0 + sottrazione, 0 + sottrazione, Me._pcb_00.Width - 1 - (sottrazione * 2), Me._pcb_00.Height - 1 - (sottrazione * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), disegnoAdg)
+            e.Graphics.DrawEllipse(System.Drawing.Pens.Blue, disegnoAdg)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, _
                     "", "", Libreria_Impostazioni._VG_errMode), True, 0)
@@ -369,7 +369,7 @@ Public Class V021_CommonTimeSelector2
             Dim disegno As Rectangle = New Rectangle(0 + sottrazione, 0 + sottrazione, Me._pcb_15.Width - 1 - (sottrazione * 2), Me._pcb_15.Height - 1 - (sottrazione * 2))
             Dim disegnoAdg As RectangleF = New RectangleF(0 + sottrazione, 0 + sottrazione, Me._pcb_15.Width - 1 - (sottrazione * 2), Me._pcb_15.Height - 1 - (sottrazione * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), disegnoAdg)
+            e.Graphics.DrawEllipse(System.Drawing.Pens.Blue, disegnoAdg)
             ' GDI+ measures angles clockwise from the x axis, so 270 starts at the top. A 90°
             ' sweep fills the first quarter, like a clock face at quarter past.
             e.Graphics.FillPie(System.Drawing.Brushes.Blue, disegno, 270, 90)
@@ -387,7 +387,7 @@ Public Class V021_CommonTimeSelector2
             Dim disegno As Rectangle = New Rectangle(0 + sottrazione, 0 + sottrazione, Me._pcb_30.Width - 1 - (sottrazione * 2), Me._pcb_30.Height - 1 - (sottrazione * 2))
             Dim disegnoAdg As RectangleF = New RectangleF(0 + sottrazione, 0 + sottrazione, Me._pcb_30.Width - 1 - (sottrazione * 2), Me._pcb_30.Height - 1 - (sottrazione * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), disegnoAdg)
+            e.Graphics.DrawEllipse(System.Drawing.Pens.Blue, disegnoAdg)
             ' A 180° sweep fills the right half, for half past.
             e.Graphics.FillPie(System.Drawing.Brushes.Blue, disegno, 270, 180)
         Catch ex As Exception
@@ -404,7 +404,7 @@ Public Class V021_CommonTimeSelector2
             Dim disegno As Rectangle = New Rectangle(0 + sottrazione, 0 + sottrazione, Me._pcb_45.Width - 1 - (sottrazione * 2), Me._pcb_45.Height - 1 - (sottrazione * 2))
             Dim disegnoAdg As RectangleF = New RectangleF(0 + sottrazione, 0 + sottrazione, Me._pcb_45.Width - 1 - (sottrazione * 2), Me._pcb_45.Height - 1 - (sottrazione * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), disegnoAdg)
+            e.Graphics.DrawEllipse(System.Drawing.Pens.Blue, disegnoAdg)
             ' A 270° sweep fills three quarters, for quarter to.
             e.Graphics.FillPie(System.Drawing.Brushes.Blue, disegno, 270, 270)
         Catch ex As Exception
