@@ -52,6 +52,7 @@ Public Class V040_CTRL_ComboBoxErs
         Set(ByVal val As String)
             Try
                 _TXB.Text = ""
+                _CODICE = ""
                 ' Clearing the text first makes the filter match every row, so the search below
                 ' sees the whole table.
                 refreshLista()
@@ -79,6 +80,7 @@ Public Class V040_CTRL_ComboBoxErs
         Set(ByVal val As String)
             Try
                 _TXB.Text = ""
+                _CODICE = ""
                 refreshLista()
                 If _LSB.Items.Count > 0 Then
                     Dim obj As Object
