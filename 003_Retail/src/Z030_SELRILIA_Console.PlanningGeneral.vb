@@ -167,6 +167,7 @@ Partial Public Class Z030_SELRILIA_Console
             ' nothing here reloads the grid afterwards.
             Dim myForm As New Z031_SELRILIA_Stagioni(Me, Nothing, 0D, 0D)
             myForm.ShowDialog(Me)
+            myForm.Dispose()
             Me.ResumeLayout()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -178,6 +179,7 @@ Partial Public Class Z030_SELRILIA_Console
             Me.SuspendLayout()
             Dim myForm As New Z032_SELRILIA_Prezzi(Me, Nothing, 0D, 0D)
             myForm.ShowDialog(Me)
+            myForm.Dispose()
             Me.ResumeLayout()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -189,6 +191,7 @@ Partial Public Class Z030_SELRILIA_Console
             Me.SuspendLayout()
             Dim myForm As New Z036_SELRILIA_Pacchetti(Me, Nothing, 0D, 0D)
             myForm.ShowDialog(Me)
+            myForm.Dispose()
             Me.ResumeLayout()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -200,6 +203,7 @@ Partial Public Class Z030_SELRILIA_Console
             Me.SuspendLayout()
             Dim myForm As New Z035_SELRILIA_Convenzioni(Me, Nothing, 0D, 0D)
             myForm.ShowDialog(Me)
+            myForm.Dispose()
             Me.ResumeLayout()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -213,9 +217,8 @@ Partial Public Class Z030_SELRILIA_Console
                 StampaRiepilogo(GETIDIMPEGNOCORRENTE())
             End If
         Catch ex As Exception
-            ' Unlike the other handlers, this one passes errors to the caller instead of reporting
-            ' them through Msg.Err.
-            Throw ex
+            ' Like the other handlers, this one reports errors through Msg.Err.
+            Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
 
