@@ -82,7 +82,7 @@ Partial Public Class Z030_SELRILIA_Console
             GRP_GEST.ADD_TESTO("", New Font(_FNT_PRO_name, _FNT_PRO_size, FontStyle.Bold), StringAlignment.Center)
             GRP_GEST.ADD_LINEA_SEPARATRICE()
 
-            If Not IsNothing(selezione) Then
+            If Not IsNothing(selezione) AndAlso Not IsNothing(matricolaServizio) Then
 
                 Dim i As Integer
                 Dim obj As String
@@ -505,7 +505,7 @@ Partial Public Class Z030_SELRILIA_Console
                     myTrans2.Commit()
 
                 Catch ex_Transaction As Exception
-                    myTrans2.Rollback()
+                    If Not IsNothing(myTrans2) Then myTrans2.Rollback()
                     Throw ex_Transaction
                 Finally
                     GestioneDB.KillConn(myConn2)
