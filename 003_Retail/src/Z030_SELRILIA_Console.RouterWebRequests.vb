@@ -293,10 +293,10 @@ Partial Public Class Z030_SELRILIA_Console
 
             _lblOGGI_Click(Nothing, Nothing)
 
-            ' The map number is the 17th character of the button name: "_btn_SELRILIA_Mappa" is 16
+            ' The map number is the 20th character of the button name: "_btn_SELRILIA_Mappa" is 19
             ' characters, so "_btn_SELRILIA_Mappa3" gives 3. Renaming these buttons or adding a map
             ' past 9 breaks this parse.
-            Dim A As Integer = CInt(Mid(DirectCast(sender, System.Windows.Forms.Control).Name, 17, 1))
+            Dim A As Integer = CInt(Mid(DirectCast(sender, System.Windows.Forms.Control).Name, 20, 1))
 
             _SELRILIA_ACTUAL_MAP = A
 
