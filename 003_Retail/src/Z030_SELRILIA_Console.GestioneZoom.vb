@@ -774,7 +774,9 @@ Partial Public Class Z030_SELRILIA_Console
             ' Draw Cartesian
             '------------------------------------
             Dim Isrc As String = _VG_mainRoot & "IMMAGINI\SELRILIA\BACKGROUNDS\" & "SfondoSmall2.png"
-            e.Graphics.DrawImage(GetImg(Isrc), 0, 0)
+            Using sfondo As Image = GetImg(Isrc)
+                e.Graphics.DrawImage(sfondo, 0, 0)
+            End Using
 
             e.Graphics.DrawLine(Pens.Black, 0, CInt(ModH / 2), ModW - 1, CInt(ModH / 2))
             e.Graphics.DrawLine(Pens.Black, CInt(ModW / 2) + 0, 0, CInt(ModW / 2), ModH - 1)
@@ -782,7 +784,7 @@ Partial Public Class Z030_SELRILIA_Console
 
             e.Graphics.DrawRectangle(Pens.Blue, tmpN_X, tmpN_Y, tmpW - 1, tmpH - 1)
 
-            Dim Font As New System.Drawing.Font("ArialNarrow", 12, System.Drawing.FontStyle.Regular)
+            Using Font As New System.Drawing.Font("ArialNarrow", 12, System.Drawing.FontStyle.Regular)
             Dim PointText As Point = New Point(5, 5)
 
             ' Four black copies offset by one pixel, then a white one drawn last, give outlined
@@ -804,6 +806,8 @@ Partial Public Class Z030_SELRILIA_Console
                 e.Graphics.DrawString("Ofs " & _PE._offsetAdjustCompatibility, Font, System.Drawing.Brushes.White, PointText.X, PointText.Y)
 
             End If
+
+            End Using
 
         Catch ex As Exception
             Throw ex
