@@ -415,7 +415,7 @@ Partial Public Class Z030_SELRILIA_Console
                 sqlTrans.Commit()
             Catch ex As Exception
                 'ROLLBACK
-                sqlTrans.Rollback()
+                If sqlTrans IsNot Nothing Then sqlTrans.Rollback()
                 Throw ex
             Finally
                 ' The connection is released on both success and failure.
