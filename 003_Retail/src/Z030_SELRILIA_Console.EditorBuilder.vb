@@ -322,6 +322,7 @@ Partial Public Class Z030_SELRILIA_Console
             gr.DrawLine(colore, ofsX, CInt(H / 2) + ofsY, W + ofsX - 1, CInt(H / 2) + ofsY)
             gr.DrawLine(colore, CInt(W / 2) + ofsX, ofsY, CInt(W / 2) + ofsX, (H - 1) + ofsY)
             gr.DrawRectangle(colore, ofsX, ofsY, W, H)
+            gr.Dispose()
 
             backgrndFix = backgrnd
         Catch ex As Exception
