@@ -59,7 +59,7 @@ Partial Public Class Z030_SELRILIA_Console
 
                 End If
 
-                If Not IsNothing(objImpQ) Then
+                If Not IsNothing(impOggQ) Then
 
                     For ii As Integer = 0 To UBound(impOggQ)
 
