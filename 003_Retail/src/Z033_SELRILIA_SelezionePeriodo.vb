@@ -943,6 +943,7 @@ Partial Public Class Z033_SELRILIA_SelezionePeriodo
             ' Modal: the confirm and cancel handlers run before ShowDialog returns, filling the
             ' two buffers read below.
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Dropping the reference also detaches its event handlers.
             _tastNum = Nothing
 
