@@ -356,12 +356,13 @@ Public Class Z034_SELRILIA_Stampe
             ' The counter rises once per click, and each report lowers it just before its viewer
             ' opens. _tmrThread shows _picWait while it is above zero, so the picture marks data
             ' loading, not open viewers.
-            _threadAperti = _threadAperti + 1
+            System.Threading.Interlocked.Increment(_threadAperti)
 
             ' Each click starts its own thread, so several reports can load at once, and
             ' _mioThread keeps only the latest. The thread reads the selection and dates when it
             ' runs, not at the click.
             _mioThread = New System.Threading.Thread(AddressOf metodoThread)
+            _mioThread.SetApartmentState(System.Threading.ApartmentState.STA)
             _mioThread.Start()
 
         Catch ex As Exception
@@ -417,6 +418,7 @@ Public Class Z034_SELRILIA_Stampe
 
     Private Sub REPORT_Vendite()
 
+        Dim attesaChiusa As Boolean = False
         Try
             Dim PARAMETRI(2) As _Strutture.ParametroReport
             PARAMETRI(0).NomeCampo = "dataInizioVendita"
@@ -447,12 +449,14 @@ Public Class Z034_SELRILIA_Stampe
 
             ' The counter is lowered before ShowDialog so the wait picture hides once the data is
             ' loaded, while the viewer stays open on this thread.
-            _threadAperti = _threadAperti - 1
+            System.Threading.Interlocked.Decrement(_threadAperti)
+            attesaChiusa = True
 
             ' ShowDialog blocks this worker thread until the viewer is closed.
             REP.ShowDialog()
 
         Catch ex As Exception
+            If Not attesaChiusa Then System.Threading.Interlocked.Decrement(_threadAperti)
             Throw ex
         End Try
     End Sub
@@ -604,6 +608,7 @@ Public Class Z034_SELRILIA_Stampe
 
     Private Sub REPORT_PrenotazioniMappa()
 
+        Dim attesaChiusa As Boolean = False
         Try
 
             Dim PARAMETRI(2) As _Strutture.ParametroReport
@@ -630,11 +635,13 @@ Public Class Z034_SELRILIA_Stampe
 
             REP.VisualizzaReport(template, PARAMETRI, ds)
 
-            _threadAperti = _threadAperti - 1
+            System.Threading.Interlocked.Decrement(_threadAperti)
+            attesaChiusa = True
 
             REP.ShowDialog()
 
         Catch ex As Exception
+            If Not attesaChiusa Then System.Threading.Interlocked.Decrement(_threadAperti)
             Throw ex
         End Try
     End Sub
@@ -769,6 +776,7 @@ Public Class Z034_SELRILIA_Stampe
 
     Private Sub REPORT_Aperture()
 
+        Dim attesaChiusa As Boolean = False
         Try
             Dim PARAMETRI(2) As _Strutture.ParametroReport
             PARAMETRI(0).NomeCampo = "dataInizio"
@@ -800,11 +808,13 @@ Public Class Z034_SELRILIA_Stampe
 
             REP.VisualizzaReport(template, PARAMETRI, ds)
 
-            _threadAperti = _threadAperti - 1
+            System.Threading.Interlocked.Decrement(_threadAperti)
+            attesaChiusa = True
 
             REP.ShowDialog()
 
         Catch ex As Exception
+            If Not attesaChiusa Then System.Threading.Interlocked.Decrement(_threadAperti)
             Throw ex
         End Try
     End Sub
@@ -881,7 +891,7 @@ Public Class Z034_SELRILIA_Stampe
 
             For Each drn As DataRow In largheDataTable.Rows
 
-                If drn("POS_X") > 0 AndAlso drn("POS_Y") > 5 AndAlso drn("POS_X") < 62 AndAlso drn("POS_Y") < 39 Then
+                If drn("POS_X") > 0 AndAlso drn("POS_Y") > 5 AndAlso drn("POS_X") <= 62 AndAlso drn("POS_Y") <= 39 Then
 
                     ' State codes not listed below leave the cell blank.
                     Select Case (DirectCast(_chiamante, Z030_SELRILIA_Console)).DECODER_OBJ_STATE_TYPE_TO_TEXTURE(CType(drn("ID_OBJ_TYPE"), Int16), CType(drn("OBJ_STATE"), Int16))
