@@ -947,11 +947,10 @@ Public Class A185_OrdiniFast
                 ' PercorsoLogista is joined to the name with no separator, so it must end with
                 ' one. Month, day, hour, minute and second are not zero-padded, so a time of
                 ' 9:05:07 becomes "957".
-                ef.SaveXls(dir & name & "_" & _numeroOrdine.ToString & " -- " & CType(Now.Year, Integer).ToString _
-                                              & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour & Now.Minute & Now.Second & estens)
+                Dim dataOra As String = Now.ToString("yyyy-M-d Hms")
+                ef.SaveXls(dir & name & "_" & _numeroOrdine.ToString & " -- " & dataOra & estens)
 
-                _VG_file_excel = name & "_" & _numeroOrdine.ToString & " -- " & CType(Now.Year, Integer).ToString _
-                                    & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour & Now.Minute & Now.Second & estens
+                _VG_file_excel = name & "_" & _numeroOrdine.ToString & " -- " & dataOra & estens
 
 
             Else

@@ -299,7 +299,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
                 ' The leading backslash means _cartellaPDF is expected without a trailing
                 ' separator. Month and day are not zero-padded; the time parts are padded to two
                 ' digits each, so different times on the same day give different names.
-                _nomePDF = "\Ordine_" & _numeroOrdine.ToString & "__" & Now.Year.ToString & "_" & Now.Month & "_" & Now.Day & "_" & Now.Hour.ToString("00") & Now.Minute.ToString("00") & Now.Second.ToString("00") & ".pdf"
+                _nomePDF = "\Ordine_" & _numeroOrdine.ToString & "__" & Now.ToString("yyyy_M_d_HHmmss") & ".pdf"
 
                 path = _cartellaPDF & _nomePDF
             End If

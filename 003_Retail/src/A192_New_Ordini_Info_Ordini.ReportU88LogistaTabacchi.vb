@@ -184,12 +184,12 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
             If urgente Then
                 If _cartellaPDF <> "" Then
-                    NomeFileConData = _cartellaPDF & "\OrdineU88DataFaxURGENTE_" & _numeroOrdine.ToString & " -- " & Now.Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour.ToString("00") & Now.Minute.ToString("00") & Now.Second.ToString("00") & ".pdf"
+                    NomeFileConData = _cartellaPDF & "\OrdineU88DataFaxURGENTE_" & _numeroOrdine.ToString & " -- " & Now.ToString("yyyy-M-d HHmmss") & ".pdf"
                 End If
                 Rc.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_U88_DATA_FAX_URGENTE.rpt", par, dtsSP, NomeFileConData)
             Else
                 If _cartellaPDF <> "" Then
-                    NomeFileConData = _cartellaPDF & "\OrdineU88DataFax_" & _numeroOrdine.ToString & " -- " & Now.Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour.ToString("00") & Now.Minute.ToString("00") & Now.Second.ToString("00") & ".pdf"
+                    NomeFileConData = _cartellaPDF & "\OrdineU88DataFax_" & _numeroOrdine.ToString & " -- " & Now.ToString("yyyy-M-d HHmmss") & ".pdf"
                 End If
                 Rc.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_U88_DATA_FAX.rpt", par, dtsSP, NomeFileConData)
             End If
@@ -456,8 +456,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
             Dim NomeFileConData As String = ""
             If _cartellaPDF <> "" Then
-                NomeFileConData = _cartellaPDF & "\ReportTABACCHI_" & _numeroOrdine.ToString & " -- " & Now.Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & _
-                    Now.Hour.ToString("00") & Now.Minute.ToString("00") & Now.Second.ToString("00") & ".pdf"
+                NomeFileConData = _cartellaPDF & "\ReportTABACCHI_" & _numeroOrdine.ToString & " -- " & Now.ToString("yyyy-M-d HHmmss") & ".pdf"
             End If
             ' The checkbox picks the grouped template, and it is also sent as @partitionBymarca.
             ' Template and data are therefore always read from the same state.

@@ -72,7 +72,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             ' An empty _cartellaPDF passes an empty name, so no PDF is written. Month and day are
             ' not zero-padded, hour, minute and second are: order 42 at 9:05:07 gives
             ' "ReportPrenotazioneValoriBollati_42 -- <year>-<month>-<day> 090507.pdf".
-            If _cartellaPDF <> "" Then nomePDF = _cartellaPDF & "\ReportPrenotazioneValoriBollati_" & _numeroOrdine.ToString & " -- " & Now.Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour.ToString("00") & Now.Minute.ToString("00") & Now.Second.ToString("00") & ".pdf"
+            If _cartellaPDF <> "" Then nomePDF = _cartellaPDF & "\ReportPrenotazioneValoriBollati_" & _numeroOrdine.ToString & " -- " & Now.ToString("yyyy-M-d HHmmss") & ".pdf"
             reportForm.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_REPORT_VALORI_BOLLATI.rpt", param, set_, nomePDF)
 
             reportForm.ShowDialog(Me)
@@ -179,7 +179,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
             ' File
             Dim nomePDF As String = ""
             ' Same naming scheme as the stamp report; an empty folder means no PDF.
-            If _cartellaPDF <> "" Then nomePDF = _cartellaPDF & "\ReportU88PAT_ORDINI_" & _numeroOrdine.ToString & " -- " & Now.Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour.ToString("00") & Now.Minute.ToString("00") & Now.Second.ToString("00") & ".pdf"
+            If _cartellaPDF <> "" Then nomePDF = _cartellaPDF & "\ReportU88PAT_ORDINI_" & _numeroOrdine.ToString & " -- " & Now.ToString("yyyy-M-d HHmmss") & ".pdf"
             reportForm.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_U88_PATENTINO.rpt", param, set_, nomePDF)
 
             reportForm.ShowDialog(Me)

@@ -181,7 +181,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Try
 
             ' Hour, minute and second are joined without zero padding: 9:07:03 gives "973".
-            _fileProdottoTabacchi = "NewProdotti_" & ProprietarioPIVA.ToString & " -- " & Now.Year.ToString & "-" & CStr(Now.Month) & "-" & Now.Day & " " & Now.Hour & Now.Minute & Now.Second & ".BELNEZA"
+            _fileProdottoTabacchi = "NewProdotti_" & ProprietarioPIVA.ToString & " -- " & Now.ToString("yyyy-M-d Hms") & ".BELNEZA"
 
             If System.IO.File.Exists("C:\PROGETTI_RETAIL\" & _fileProdottoTabacchi) Then System.IO.File.Delete("C:\PROGETTI_RETAIL\" & _fileProdottoTabacchi)
             ' ASCII encoding writes any non-ASCII character, such as an accented letter, as "?".

@@ -371,7 +371,7 @@ Partial Public Class A206_SpostamentiMerci
             Else
                 ' Date and time parts are not zero-padded. For example, 9:05:03 becomes "953" in
                 ' the file name.
-                path = path & "Spostamento_Merce_Num_" & _nDocumento.ToString & " -- " & Now().Year.ToString & "-" & Now.Month & "-" & Now.Day & " " & Now.Hour & Now.Minute & Now.Second & ".pdf"
+                path = path & "Spostamento_Merce_Num_" & _nDocumento.ToString & " -- " & Now.ToString("yyyy-M-d Hms") & ".pdf"
             End If
             grdprint.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\STORICO_SPOSTAMENTI_MERCI_REPORT.rpt", _VL_param, _VL_DS_REPORT, path)
 

@@ -127,17 +127,17 @@ Public Class ZalvonorExportVendite
 
         Try
 
-            ' popolaDt returns an emptied table when the query fails. That case also returns
-            ' True here and writes no file.
+            ' popolaDt throws when the query fails, so that case returns False here and
+            ' writes no file.
             dt = popolaDt("VENDITE")
             If dt.Rows.Count = 0 Then
                 Return True
             End If
 
-            ' Each part reads Now separately. A call at 14:05:09.007 for company "abc" ends in
+            ' All parts come from a single reading of Now. A call at 14:05:09.007 for company "abc" ends in
             ' "V_ABC_..._140509007.CSV". The V_ and S_ prefixes keep the two files apart even
             ' within the same millisecond.
-            _nomeFileVendite = "V_" & Azienda.Trim.ToUpper & "_" & Format(Now.Year, "0000") & "_" & Format(Now.Month, "00") & "_" & Format(Now.Day, "00") & "_" & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & Format(Now.Millisecond, "000") & ".CSV"
+            _nomeFileVendite = "V_" & Azienda.Trim.ToUpper & "_" & Now.ToString("yyyy_MM_dd_HHmmssfff", System.Globalization.CultureInfo.InvariantCulture) & ".CSV"
 
             If System.IO.File.Exists(__venditeFolderExportFile + _nomeFileVendite) Then
                 System.IO.File.Delete(__venditeFolderExportFile + _nomeFileVendite)
@@ -179,7 +179,7 @@ Public Class ZalvonorExportVendite
                 Return True
             End If
 
-            _nomeFileConsumoBasi = "S_" & Azienda.Trim.ToUpper & "_" & Format(Now.Year, "0000") & "_" & Format(Now.Month, "00") & "_" & Format(Now.Day, "00") & "_" & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & Format(Now.Millisecond, "000") & ".CSV"
+            _nomeFileConsumoBasi = "S_" & Azienda.Trim.ToUpper & "_" & Now.ToString("yyyy_MM_dd_HHmmssfff", System.Globalization.CultureInfo.InvariantCulture) & ".CSV"
 
             If System.IO.File.Exists(__venditeFolderExportFile + _nomeFileConsumoBasi) Then
                 System.IO.File.Delete(__venditeFolderExportFile + _nomeFileConsumoBasi)
@@ -227,13 +227,14 @@ Public Class ZalvonorExportVendite
             Return dt
 
         Catch ex As Exception
-            ' Partial rows are discarded, so the caller sees zero rows rather than an
-            ' incomplete set.
+            ' Partial rows are discarded and the error is passed on, so the caller never
+            ' sees an incomplete set.
             If Not IsNothing(dt) Then
                 dt.Clear()
             End If
 
             TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            Throw
         End Try
 
         Return dt
