@@ -241,7 +241,7 @@ Public Class eDocumentoLoader
                 End If
                 ' Provincia is read only for Nazione "IT"; for other countries prov is left as it
                 ' is.
-                If _EDocumentoDOM.DocumentElement.SelectSingleNode("//FatturaElettronicaHeader/CessionarioCommittente/Sede/Nazione").InnerText = "IT" Then
+                If .ADE_Nazione = "IT" Then
                     .prov = _EDocumentoDOM.DocumentElement.SelectSingleNode("//FatturaElettronicaHeader/CessionarioCommittente/Sede/Provincia").InnerText
                 End If
 
