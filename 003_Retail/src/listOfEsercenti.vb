@@ -322,10 +322,11 @@ Public NotInheritable Class listOfEsercenti
 
     Public Shared Sub ripristinaEsercenteCorrente()
         _VG_Esercenti_LISTA.ForEach(AddressOf setNotCorrente)
-        ' This needs exactly one merchant with _default in _VG_Esercenti_LISTA. If there is none,
-        ' Find returns Nothing, IndexOf gives -1 and the indexer throws. If there are several,
+        ' This expects one merchant with _default in _VG_Esercenti_LISTA. If there is none,
+        ' no merchant becomes current. If there are several,
         ' only the first becomes current.
-        _VG_Esercenti_LISTA(_VG_Esercenti_LISTA.IndexOf(_VG_Esercenti_LISTA.Find(AddressOf esercenteDefault)))._corrente = True
+        Dim idxDefault As Integer = _VG_Esercenti_LISTA.FindIndex(AddressOf esercenteDefault)
+        If idxDefault >= 0 Then _VG_Esercenti_LISTA(idxDefault)._corrente = True
     End Sub
 
     Public Shared Sub setNotCorrente(ByVal esercente As Esercente)
