@@ -263,7 +263,7 @@ Public NotInheritable Class textBoxCustomPlus
         Try
 
             ' From here on, KeyAscii = 0 marks the key as refused.
-            Dim KeyAscii As Int16 = Asc(e.KeyChar)
+            Dim KeyAscii As Int16 = CShort(System.Math.Min(AscW(e.KeyChar), CInt(Int16.MaxValue)))
 
             ' A limit of -1 means no limit. With a selection the limit is not checked, because the
             ' typed key replaces the selected text.
@@ -274,9 +274,8 @@ Public NotInheritable Class textBoxCustomPlus
             ' Blocca input
             If KeyAscii = 0 Then
                 Beep()
+                e.KeyChar = ChrW(0)
             End If
-
-            e.KeyChar = Chr(KeyAscii)
 
         Catch ex As Exception
             Throw ex
@@ -341,7 +340,7 @@ Public NotInheritable Class textBoxCustomPlus
             End If
 
             ' Legge non può avere due negativi
-            If KeyAscii = 45 And Me.Text.IndexOf("-") > 0 Then
+            If KeyAscii = 45 And Me.Text.IndexOf("-") >= Me.SelectionLength Then
                 KeyAscii = 0
             End If
 
@@ -419,7 +418,7 @@ Public NotInheritable Class textBoxCustomPlus
             End If
 
             ' Legge non può avere due negativi
-            If KeyAscii = 45 And Me.Text.IndexOf("-") > 0 Then
+            If KeyAscii = 45 And Me.Text.IndexOf("-") >= Me.SelectionLength Then
                 KeyAscii = 0
             End If
 
