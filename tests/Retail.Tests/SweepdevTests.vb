@@ -87,6 +87,27 @@ Public Class SweepdevTests
     End Sub
 
     ''' <summary>
+    ''' B065 as the receipt opens it for a cash payment of 12,50 (mode 0) with the machine off (no
+    ''' one listens at its address): the screen says the service is unavailable and closes, and
+    ''' the receipt's ShowDialog returns.
+    ''' </summary>
+    <Fact>
+    Public Sub CashDro_PagamentoConMacchinaSpenta()
+        Dim libera As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        libera.Start()
+        _VG_CashDro_IpAddress = "127.0.0.1:" & CType(libera.LocalEndpoint, Net.IPEndPoint).Port
+        libera.Stop()
+        Dim esito As DialogResult = DialogResult.None
+        Dim messaggi = Esegui(Sub()
+                                  Using form As New B065_DispositivoCashDro(Nothing, Nothing, 0, 0, 0, 1250)
+                                      esito = form.ShowDialog()
+                                  End Using
+                              End Sub)
+        Assert.Equal({"Servizio non disponibile."}, messaggi.ToArray())
+        Assert.Equal(DialogResult.Cancel, esito)
+    End Sub
+
+    ''' <summary>
     ''' B068 from the main window's button (mode 1): the login carries the operator's number, a
     ''' withdrawal typed on the keypad is asked, followed until paid out and acknowledged; the
     ''' machine's state fills the coin levels.
