@@ -99,6 +99,41 @@ Public Class DeviceScreensTests
     End Sub
 
     ''' <summary>
+    ''' B070 for 12,50: the customer's number confirmed creates the charge on the SatisPay stand-in;
+    ''' ANNULLA pressed at once, before the charge's state is first read, cancels the charge there.
+    ''' </summary>
+    <Fact>
+    Public Sub SatisPay_AnnullaPrimaDellaLetturaDelloStato()
+        Dim porta As Integer = Dispositivo("satispay")
+        Dim chiave As String = _VG_SatisPay_SecurityBearer, produzione As Boolean = _VG_SatisPay_Production, staging As String = _VG_SatisPay_UrlStaging
+        _VG_SatisPay_SecurityBearer = "chiave-di-prova"
+        _VG_SatisPay_Production = False
+        _VG_SatisPay_UrlStaging = "http://127.0.0.1:" & porta & "/"
+        Try
+            Dim messaggi = Esegui(Sub()
+                                      Using b070 As New B070_SatisPay(Nothing, Nothing, 0D, 0D, 1250, "")
+                                          b070.Show()
+                                          For Each c As Char In "3331234567"
+                                              CType(b070.Controls.Find("_btn" & c, True)(0), Button).PerformClick()
+                                          Next
+                                          b070._btnConferma.PerformClick()
+                                          b070._btnAnnulla.PerformClick()
+                                      End Using
+                                  End Sub)
+            Assert.Empty(messaggi)
+        Finally
+            _VG_SatisPay_SecurityBearer = chiave
+            _VG_SatisPay_Production = produzione
+            _VG_SatisPay_UrlStaging = staging
+        End Try
+        Dim richieste = Ricevuti("satispay")
+        Assert.Equal(3, richieste.Length)
+        Assert.StartsWith("POST /online/v1/charges ", richieste(1))
+        Assert.StartsWith("PUT /online/v1/charges/", richieste(2))
+        Assert.Contains("""charge_state"": ""CANCELED""", richieste(2))
+    End Sub
+
+    ''' <summary>
     ''' Cashlogy from the bill's close: a bill paid in cash (the payment code's cash part is the
     ''' settings' cash code) sends the connector the collection of its cents with the operator's
     ''' permissions; one the customer gives up at the machine (9,90) leaves the bill open with the
