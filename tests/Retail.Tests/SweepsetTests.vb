@@ -97,6 +97,35 @@ Public Class SweepsetTests
     End Sub
 
     ''' <summary>
+    ''' Job 22, vending machines (C001, D07): after a row of the LaserVideo page has been edited, the
+    ''' empty alert mail of a second row is opened for editing and left as it is: no error is shown
+    ''' and that row keeps its own address, port and empty mail.
+    ''' </summary>
+    <Fact>
+    Public Sub Distributori_RigaSenzaMailAperta_TieneISuoiValori()
+        Guardian._Mod_InterfVending = True
+        ScriviRisposte("SP_LSRV_SELECT_SETTINGS", Tabella("IDRIGA:int|COD_POSTAZIONE|COD_CLIENTE|COD_OPERATORE|URL_REFERENCE|GATE_REFERENCE:int|MDESTINATARIO|IDTOUCH",
+                                                          "1,""CASSA01"","""","""",""http://10.0.0.1"",8080,""bar@negozio.it"",""1""",
+                                                          "2,""CASSA02"","""","""",""http://10.0.0.2"",8081,null,""2"""))
+        Dim seconda As String = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using c001 As New C001_VendingMachine_Anagrafica(Nothing, Nothing, 0, 0)
+                    c001.Show()
+                    For Each riga As Integer In {0, 1}
+                        c001._dgvLSRV.CurrentCell = c001._dgvLSRV("MDESTINATARIO", riga)
+                        c001._dgvLSRV.BeginEdit(False)
+                        c001._dgvLSRV.EndEdit()
+                    Next
+                    seconda = String.Join("|", {"URL_REFERENCE", "GATE_REFERENCE", "MDESTINATARIO"}.Select(Function(c) Convert.ToString(c001._dgvLSRV(c, 1).Value)))
+                End Using
+            End Sub)
+        Guardian._Mod_InterfVending = False
+        Assert.Empty(messaggi)
+        Assert.Equal("http://10.0.0.2|8081|", seconda)
+    End Sub
+
+    ''' <summary>
     ''' Job 25, the numeric keypad (V006) as the receipt opens it for a price with two decimals and no
     ''' sign: a third decimal and the minus key are ignored, and Invio hands the value to the caller.
     ''' </summary>
