@@ -209,6 +209,28 @@ Public Class PrintsTests
         Assert.All(Chiamate("SP_AM_SELECT_STORED_SELLS"), Sub(c) Assert.Contains("""name"":""@CODPOSTAZIONE"",""type"":""nchar(10)"",""out"":false,""value"":""CASSA01""", c))
     End Sub
     ''' <summary>
+    ''' Job 22, vending chart (C002): the machine list opened again and closed with no machine
+    ''' picked leaves the run buttons off until a machine is picked.
+    ''' </summary>
+    <Fact>
+    Public Sub GraficoVending_ListaRiapertaSenzaScelta_PulsantiSpenti()
+        Avvia({}, "SP_VENDING_MACHINES_LIST_MACHINES", Tabella("DENOMINAZIONE|URL|TIPO:tinyint|CODPOSTAZIONE", """AM BAR  "","""",3,""CASSA01"""))
+        Dim accesi As New List(Of Boolean)
+        Esegui(Sub()
+                   Dim c002 As New C002_VendingMachine_Graphs(Nothing, Nothing, 0, 0)
+                   c002.Show()
+                   For Each aperture As Integer In {1, 2}
+                       Evento(c002._cmbListMachines, "OnDropDown", EventArgs.Empty)
+                       accesi.Add(c002._bnEseguiColonna.Enabled)
+                       c002._cmbListMachines.SelectedIndex = 0
+                       accesi.Add(c002._bnEseguiColonna.Enabled)
+                   Next
+                   c002._btnChiudi.PerformClick()
+               End Sub)
+        Assert.Equal({False, True, False, True}, accesi.ToArray())
+    End Sub
+
+    ''' <summary>
     ''' Job 19, label system (A300, X03 G02): a paper the printer lacks is reported; with the
     ''' settings' printer and label paper, a box drawn on the preview and three labels asked for, the
     ''' print sends one job of three label-sized pages to the printer.
