@@ -231,6 +231,32 @@ Public Class PrintsTests
     End Sub
 
     ''' <summary>
+    ''' Job 22, the AM machine's sales file (C002): a line sold zero times gives no unit price, so
+    ''' the import stops at it with its message and inserts nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub GraficoVending_RigaAQuantitaZeroFermaLImportazione()
+        Avvia({}, "SP_AM_INSERT_MANUAL", "{""output"":{""@esito"":true}}",
+              "SP_AM_CREATE_SCONTRINO_MANUAL", "{""output"":{""@esito"":""""}}",
+              "SP_AM_SAVE_CHECKPOINT", "{""output"":{""@esito"":true}}")
+        Dim csv As String = Path.Combine(_dati, "vendite.csv")
+        File.WriteAllLines(csv, {"AAMS;Descrizione;Qt;PercPezzi;Valore;PercValore", "A001;ACQUA;0;0;1,50;0"})
+        Dim salvate As Boolean = True
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using c002 As New C002_VendingMachine_Graphs(Nothing, Nothing, 0, 0)
+                    Dim argomenti As Object() = {csv, Nothing}
+                    Chiama(c002, "loadVendite", argomenti)
+                    Using am As New C002_VendingMachine_Graphs.prototipoServiceAM("CASSA01", "OP001", "CLI001", csv)
+                        salvate = am.StoreOnDb(CType(argomenti(1), List(Of C002_VendingMachine_Graphs.sells.rowSell)))
+                    End Using
+                End Using
+            End Sub)
+        Assert.False(salvate)
+        Assert.Contains("DivideByZeroException", messaggi.Single())
+        Assert.Empty(Chiamate("SP_AM_INSERT_MANUAL"))
+    End Sub
+    ''' <summary>
     ''' Job 19, label system (A300, X03 G02): a paper the printer lacks is reported; with the
     ''' settings' printer and label paper, a box drawn on the preview and three labels asked for, the
     ''' print sends one job of three label-sized pages to the printer.
