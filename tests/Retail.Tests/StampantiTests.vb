@@ -186,6 +186,18 @@ Public Class StampantiTests
     End Sub
 
     ''' <summary>
+    ''' XONXOFF in drawer-only mode (folder setting "Cassetto") on COM49: of the three jobs only the
+    ''' drawer's command reaches the line, once at the receipt's close and once at the invoice's.
+    ''' </summary>
+    <Fact>
+    Public Sub XonXoffCassetto_ScontrinoEFatturaApronoIlCassetto()
+        Linea(49)
+        Assert.Equal(FatturaElettronica, ScontrinoFatturaChiusura("XONXOFF", 49, "Cassetto"))
+        Dim presi As String = Stampato("a" & ChrW(7), 2, Path.Combine(_dati, "COM49.jsonl"))
+        Assert.Equal("a" & ChrW(7) & "a" & ChrW(7), presi)
+    End Sub
+
+    ''' <summary>
     ''' OPOS FISCAL PRINTER (stubs/Interop.OposFiscalPrinter_1_11_Lib, its journal in OPOS_JOURNAL), its
     ''' profile in the registry as the OPOS setup writes it, where the driver sets its port: the
     ''' receipt's items and cash payment, the invoice as a non-fiscal document to ROSSI SRL and the Z report.
