@@ -282,6 +282,40 @@ Public Class StampantiTests
     End Sub
 
     ''' <summary>
+    ''' An order ticket (Plancia._Comanda) on STAMPANTE DI SISTEMA CASSA01 with the custom trailer (the
+    ''' order count after the size marker, "ↄF1030", then the time, as A012 writes it): one job of one
+    ''' page for CASSA01 whose texts hold the article and the count alone.
+    ''' </summary>
+    <Fact>
+    Public Sub StampanteDiSistema_ComandaConLaCodaPersonalizzata()
+        ServizioDiStampa(Path.Combine(_dati, "ipp.jsonl"), "--printer CASSA01")
+        Dim tabella As New DataTable()
+        For Each colonna As String In (Colonne & "|VARIAZIONESUTOT|TOTALESCONTRINO|PAGTICKET|PAGCREDITO|PAGCONTANTE|RESTOTICKET|SCONTRINOFINALE|" &
+                                       "GRUPPOCOMANDA|QUANTITACOMANDA|REPARTO|DESCRIZIONE|PREZZO|QUANTITA|PRZQTA|IVA|DEDICATA").Split("|"c)
+            tabella.Columns.Add(colonna.Split(":"c)(0))
+        Next
+        tabella.Rows.Add(1, "STAMPANTE DI SISTEMA", 9600, "0", 8, 1, 0, "CASSA01", 0, 20, 2, 0, 0, 0, 0, 0, 0, False, 1, 1, 1, "1".PadRight(21) & "LASAGNE", 8, 1, 8, 10, True)
+        Dim messaggi As List(Of String)
+        Try
+            messaggi = Esegui(Sub() Plancia._Comanda(tabella, "TAVOLO 4" & vbCrLf & "13/12/2017 12:30", "ↄF1030" & 27 & vbCrLf & vbCrLf & "13/12/2017 12:30:00"))
+        Finally
+            ' Mono keeps the list of printers it last read and reads it again only while empty: it is left empty, as the next print service found expects
+            Environment.SetEnvironmentVariable("CUPS_SERVER", Nothing)
+            Esegui(Sub() Assert.Empty(Drawing.Printing.PrinterSettings.InstalledPrinters))
+        End Try
+        Assert.Empty(messaggi)
+        Dim stampati As String() = File.ReadAllLines(Path.Combine(_dati, "ipp.jsonl")).Where(Function(r) r.Contains("""document"":{") AndAlso r.Contains("""pages"":")).ToArray()
+        Assert.Single(stampati)
+        Assert.Contains("/printers/CASSA01""", stampati(0))
+        Assert.Contains("""pages"":1", stampati(0))
+        Dim pagina As String = File.ReadAllText(Directory.GetFiles(_dati, "job-*.ps").Single()).Replace(vbLf, "")
+        Dim testi As String() = Text.RegularExpressions.Regex.Matches(pagina, "\[([^\]]*)\]TJ").Cast(Of Text.RegularExpressions.Match)().Select(
+            Function(m) String.Concat(Text.RegularExpressions.Regex.Matches(m.Groups(1).Value, "\(((?:\\.|[^\\)])*)\)").Cast(Of Text.RegularExpressions.Match)().Select(Function(c) c.Groups(1).Value))).ToArray()
+        Assert.Contains(testi, Function(t) t.Contains("LASAGNE"))
+        Assert.Contains("27", testi)
+    End Sub
+
+    ''' <summary>
     ''' The customer displays among the till's devices, RCH POS on COM46 and EPSON DM-D110 on COM48:
     ''' the cash given on the main window's change key (B013, a 5 euro note) and the bill's close on
     ''' A012 show the bill's total and the change on both, the RCH POS writing each character at its
