@@ -182,6 +182,27 @@ Public Class ServicesTests
     End Sub
 
     ''' <summary>
+    ''' Job 24, the takings export to a receiver whose address is written with its scheme in capitals
+    ''' (HTTP://...): B014's non-fiscal reading posts the takings file to it all the same.
+    ''' </summary>
+    <Fact>
+    Public Sub Corrispettivi_IndirizzoConLoSchemaInMaiuscolo_LiInviaAlRicevitore()
+        Dim porta As Integer = Servizio("export")
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
+        ScriviRisposte("SP_EXPORT_CORRISPETTIVI", Tabella("TIPO_EXP:tinyint|PERCORSO|PERCORSOBCK|NOMEFILE|CATEGORIA_TABACCHI|CATEGORIA_GRATTAVINCI|CODPOSTAZIONEABILITATA",
+                                                          "3,""HTTP://127.0.0.1:" & porta & "/corrispettivi"","""","""","""","""","""""))
+        Guardian._HandycapProgramma = False
+        Dim messaggi As List(Of String)
+        Try
+            messaggi = FunzioniDispositivi({"//EXP_CORRISPETTIVI", "SI"}, Function(b014) b014._bnNonFiscale)
+        Finally
+            Guardian._HandycapProgramma = True
+        End Try
+        Assert.Empty(messaggi)
+        Assert.Contains("_CASSA01.csv", File.ReadAllLines(Giornale("export")).Single())
+    End Sub
+
+    ''' <summary>
     ''' Job 24, the mail: with CHIUSURE_FISCALI_send_mail on, the fiscal close (C.F.) of the register
     ''' functions (B014, from the main window's register key) stores the closure, prints the simple
     ''' report and mails it, one line of the body per report row, to each recipient of the mail
