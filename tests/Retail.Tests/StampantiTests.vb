@@ -168,6 +168,24 @@ Public Class StampantiTests
     End Sub
 
     ''' <summary>
+    ''' FPMate's answer file held by its service for five seconds (open without sharing): the read-back
+    ''' waits for it to be free, then reads it.
+    ''' </summary>
+    <Fact>
+    Public Sub EpsonFpMate_RispostaTenutaDalServizio_LaLeggeQuandoLibera()
+        Dim risposta As String = Path.Combine(_dati, "Scontrino_NSC.Out")
+        File.WriteAllText(risposta, "LastNumSF=3")
+        Dim servizio As New FileStream(risposta, FileMode.Open, FileAccess.Read, FileShare.None)
+        Using rilascio As New Threading.Timer(Sub(s) servizio.Dispose(), Nothing, 5000, Threading.Timeout.Infinite)
+            Dim lettore As StreamReader = Nothing
+            Call New FIS_EPSONFPMATE().AttendiFileLibero(lettore, risposta)
+            Using lettore
+                Assert.Equal("LastNumSF=3", lettore.ReadToEnd())
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The serial fiscal printers, each alone on its line (the stand-in's pseudo-terminal, echoing as
     ''' they do): the receipt, then the invoice (its non-fiscal document with the customer and the
     ''' total), then the Z report reach the line in that order as the printer's commands (RCH
