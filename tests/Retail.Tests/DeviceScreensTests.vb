@@ -258,4 +258,33 @@ Public Class DeviceScreensTests
         Assert.Empty(Directory.GetFiles(cartelle(0)))
     End Sub
 
+    ''' <summary>
+    ''' Job 24, the sales export from the fiscal close of B014: when the sales procedure fails (a
+    ''' timeout), the export's error is shown, no file is left and no checkpoint is saved, so the
+    ''' sales go out with the next export.
+    ''' </summary>
+    <Fact>
+    Public Sub Zalvonor_VenditeNonLette_NessunCheckpoint()
+        Dim cartelle = {"exp", "bck", "remoto"}.Select(Function(c) Directory.CreateDirectory(Path.Combine(_dati, c)).FullName).ToArray()
+        ScriviRisposte("ZALVONOR_SETTINGS_SP_GET", Tabella("VENDITE_PATH_EXP|VENDITE_PATH_BCK|VENDITE_PATH_REMOTO|mailSmtp|mailMittente|mailUsr|mailPwd|mailDestinatario|mailBcc",
+                                                           """" & String.Join(""",""", cartelle) & """,""127.0.0.1"",""cassa@negozio.it"",""cassa"",""segreta"",""sede@negozio.it"","""""),
+                       "ZALVONOR_SP_EXPORT_BASE", "{""output"":{""@UNIVOCO_SC_FINE"":42}}",
+                       "ZALVONOR_SP_EXPORT_VENDITE", "{""error"":""Timeout expired""}",
+                       "ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT", "{""output"":{""@ESITO"":true}}")
+        Dim messaggi = Programma(Function(principale, n)
+                                     principale.A012_Scontrino1.CTRLREMOTO_Registratore()
+                                     Return False
+                                 End Function,
+                                 Sub(f)
+                                     If TypeOf f Is B014_FunzioniDispositivi Then
+                                         CType(f, B014_FunzioniDispositivi)._bnChiusuraFiscale.PerformClick()
+                                         f.Close()
+                                     End If
+                                 End Sub, impostazioni:={"//ZALVONOR_MODE_Export_Sell_Enable", "True"})
+        Assert.Equal({"Errore nell'esportazione delle dati, contattare l'assistenza."}, messaggi.ToArray())
+        Assert.Single(Chiamate("ZALVONOR_SP_EXPORT_VENDITE"))
+        Assert.Empty(Chiamate("ZALVONOR_SETTINGS_SP_SAVE_CHECKPOINT"))
+        Assert.Empty(cartelle.SelectMany(Function(c) Directory.GetFiles(c)))
+    End Sub
+
 End Class
