@@ -102,6 +102,41 @@ Public Class Docs4Tests
     End Sub
 
     ''' <summary>
+    ''' Job 19, merchants (A213): a phone number longer than its format allows (12 characters) is
+    ''' refused with the field named, and the merchant is not saved.
+    ''' </summary>
+    <Fact>
+    Public Sub Esercenti_TelefonoErrato_NonSalvato()
+        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
+                    "SP_ESERCENTE_SALVADATI", "{""output"":{""@RESULT"":1,""@DEFAULT_FORZATO"":false}}")
+        Using esercenti As New listOfEsercenti()
+            Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
+            esercenti.LoadDizionarioREGEX()
+        End Using
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a213 As New A213_Esercente(Nothing, Nothing, 0, 0, False)
+                    a213.Visible = True
+                    Application.DoEvents()
+                    a213._cmbListaEsercenti.SelectedIndex = 1
+                    a213.DA_txtIndirizzo.Text = "VIA ROMA"
+                    a213.DA_txtComune.Text = "MILANO"
+                    a213.DA_txtProv.Text = "MI"
+                    a213.DA_txtCap.Text = "20100"
+                    a213.FE_txtIdPaese.Text = "IT"
+                    a213.FE_txtCodice.Text = "01234567890"
+                    a213.FE_pathDocumento.Text = _dati
+                    a213._txtCodiceGenNomeFileXml.Text = "A01"
+                    a213.DA_telefono.Text = "+39 02 1234 5678"
+                    a213._bnSalva.PerformClick()
+                    a213._bnEsci.PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"Campi Obbligatori mancanti o non Corretti: " & vbNewLine & "Area Contatti Anagrafici errata : Tel"}, messaggi.ToArray())
+        Assert.Empty(Chiamate("SP_ESERCENTE_SALVADATI"))
+    End Sub
+
+    ''' <summary>
     ''' Job 17, the tax agency's panel (A214, X04 then H10) with the sending service in its hosting
     ''' mode: the program does not reach the agency itself, the service sends what the database
     ''' marks. A document's row clicked and regenerated "for sending again" is rebuilt from its
