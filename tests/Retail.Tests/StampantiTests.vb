@@ -186,6 +186,34 @@ Public Class StampantiTests
     End Sub
 
     ''' <summary>
+    ''' An invoice (Plancia._Fattura) whose rows go to two printers (RCH GLOBE each, port 2 with 5,00
+    ''' and port 1 with 2,50, each in a folder of its own): each document closes with its own total,
+    ''' and each gives the customer's VAT number with one prefix.
+    ''' </summary>
+    <Fact>
+    Public Sub Fattura_DuePorte_OgniDocumentoColSuoTotale()
+        Dim tabella As New DataTable(), parlante As New DataTable()
+        For Each colonna As String In (Colonne & "|VARIAZIONESUTOT|TOTALESCONTRINO|PAGTICKET|PAGCREDITO|PAGCONTANTE|RESTOTICKET|SCONTRINOFINALE|REPARTO|DESCRIZIONE|PREZZO|QUANTITA|PRZQTA|IVA|VALORESCOMAG").Split("|"c)
+            tabella.Columns.Add(colonna.Split(":"c)(0))
+        Next
+        parlante.Columns.Add("RIGA")
+        Dim giornali As New List(Of String)
+        For Each porta As Integer In {1, 2}
+            Dim cartella As String = Path.Combine(_dati, "Stampante" & porta) & Path.DirectorySeparatorChar
+            giornali.Add(Path.Combine(_dati, "stampante" & porta & ".jsonl"))
+            AvviaStandInDispositivo("folder", giornali.Last(), "--output """ & Path.Combine(_dati, "Output" & porta) & """ --ext Out", cartella)
+            tabella.Rows.Add(porta, "RCH GLOBE", 9600, "0", 8, 1, 0, cartella, 0, 20, 2, 0, porta * 2.5D, 0, 0, 0, 0, True, 1, "1" & "ACQUA NATURALE".PadLeft(34, "0"c), porta * 2.5D, 1, porta * 2.5D, 10, 0)
+        Next
+        Plancia._Fattura(tabella, parlante, "01234567890", "", "ROSSI SRL", "VIA MILANO 5", "20100 MILANO", 8, "")
+        For Each porta As Integer In {2, 1}
+            Dim presi As String = Stampato("=c", 1, giornali(porta - 1))
+            Assert.Contains(If(porta = 1, "2,50", "5,00"), presi)
+            Assert.DoesNotContain(If(porta = 1, "5,00", "2,50"), presi)
+            Assert.Contains("=""/(PI 01234567890 ", presi)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The serial fiscal printers, each alone on its line (the stand-in's pseudo-terminal, echoing as
     ''' they do): the receipt, then the invoice (its non-fiscal document with the customer and the
     ''' total), then the Z report reach the line in that order as the printer's commands (RCH
