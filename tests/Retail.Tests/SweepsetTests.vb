@@ -148,4 +148,29 @@ Public Class SweepsetTests
         Assert.Equal({12.34D}, confermati.ToArray())
     End Sub
 
+    ''' <summary>
+    ''' The keypad with two fixed decimals on a negative entry, the sign toggled on 0 or the start
+    ''' negative (as the free sale opens it on a negative price): digits 1, 2, 3 give -1,23.
+    ''' </summary>
+    <Fact>
+    Public Sub Tastierino_DueDecimaliNegativo_CifreRestanoNegative()
+        Dim display As New List(Of String), valori As New List(Of Decimal)
+        Esegui(Sub()
+                   For Each inizioNegativo As Boolean In {False, True}
+                       Dim v006 As New V006_CommonKeypad(Nothing, "Prezzo", If(inizioNegativo, -5D, 0D), True, True, False, 2, inizioNegativo, False, 0, False, True, True)
+                       v006.Show()
+                       Dim tasti As New List(Of Button)({v006._btn1, v006._btn2, v006._btn3})
+                       If Not inizioNegativo Then tasti.Insert(0, v006._btnNegativo)
+                       For Each tasto As Button In tasti
+                           tasto.PerformClick()
+                       Next
+                       display.Add(v006._lblDisplay.Text)
+                       valori.Add(v006.valore)
+                       v006.Close()
+                   Next
+               End Sub)
+        Assert.Equal({"-1,23", "-1,23"}, display.ToArray())
+        Assert.Equal({-1.23D, -1.23D}, valori.ToArray())
+    End Sub
+
 End Class
