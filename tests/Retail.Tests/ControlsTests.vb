@@ -34,6 +34,22 @@ Public Class ControlsTests
             Assert.False(radio.Checked)
         End Using
     End Sub
+
+    ''' <summary>A press released without a click (right button, or dragged off) ends the long-press countdown: no click follows.</summary>
+    <Fact>
+    Public Sub LongClickControls_PressReleasedWithoutClickGivesNoClick()
+        For Each controllo As Control In {New ButtonPlus With {.LONGCLICK = 100}, New LabelPlus With {.LONGCLICK = 100},
+                                          New PictureBoxPlusTimer With {.LONGCLICK = 100}, New PictureBoxPlusCheckedTextTimer With {.LONGCLICK = 100}}
+            Using controllo
+                Dim clic As Integer = 0
+                AddHandler controllo.Click, Sub(s, e) clic += 1
+                Evento(controllo, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                Evento(controllo, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                Attendi(Function() clic > 0, 1)
+                Assert.Equal(0, clic)
+            End Using
+        Next
+    End Sub
 #End Region
 
 #Region " Pannelli touch "
