@@ -72,6 +72,20 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub PanelTouch_ResizeLaysTheButtonsOnTheNewCells()
+        Using pannello As New PanelTouch()
+            pannello.Size = New Size(1200, 1000)
+            Dim pulsante As New PanelTouch2.PULSANTE
+            pulsante.posX = 2 : pulsante.posY = 3 : pulsante.forma = 3
+            pulsante.testo = "Caffè" : pulsante.codice = "1A0001" : pulsante.pathImmagine = ""
+            pannello.PULSANTI_ADD(pulsante)
+            ' cells of 50 x 50: the 2x2 button from column 2, row 3
+            pannello.Size = New Size(600, 500)
+            Assert.Equal(New Rectangle(50, 100, 100, 100), pannello.Controls(0).Bounds)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MapTouch_StateRowsColourTablesAndSelectionReturnsThem()
         Using mappa As New MapTouch()
             mappa.Size = New Size(960, 560)
