@@ -136,4 +136,24 @@ Public Class ControlsTests
     End Sub
 #End Region
 
+#Region " Caselle di testo "
+    ''' <summary>With the sign allowed, a minus goes before a number without one; a second minus before "-5" is refused.</summary>
+    <Fact>
+    Public Sub TextBoxCustomPlus_SecondMinusRefused()
+        For Each modo As Char In {"I"c, "D"c}
+            For Each testo As String In {"5", "-5"}
+                Using casella As New textBoxCustomPlus()
+                    casella.BELNEZA_caratteriConsentiti = modo
+                    casella.BELNEZA_Segno = True
+                    casella.Text = testo
+                    casella.SelectionStart = 0
+                    Dim tasto As New KeyPressEventArgs("-"c)
+                    Evento(casella, "OnKeyPress", tasto)
+                    Assert.Equal(If(testo = "5", "-"c, ChrW(0)), tasto.KeyChar)
+                End Using
+            Next
+        Next
+    End Sub
+#End Region
+
 End Class
