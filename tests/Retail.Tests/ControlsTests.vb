@@ -154,6 +154,27 @@ Public Class ControlsTests
             Next
         Next
     End Sub
+
+    ''' <summary>A code that no item has clears the code along with the text, and the event carries it empty.</summary>
+    <Fact>
+    Public Sub ComboBoxErs_UnknownCodeClearsTheCode()
+        Using combo As New V040_CTRL_ComboBoxErs()
+            Dim voci As New DataTable()
+            voci.Columns.Add("CODICE") : voci.Columns.Add("DESCRIZIONE")
+            voci.Rows.Add("IT", "ITALIA") : voci.Rows.Add("FR", "FRANCIA")
+            combo.A_DT_Items = voci
+            combo.A_CODICE = "IT"
+            Dim codici As New List(Of String)
+            AddHandler combo.A_CodiceCambiato, Sub(c, d) codici.Add(c)
+            combo.A_CODICE = "XK"
+            Assert.Equal("", combo.A_CODICE)
+            Assert.Equal("", codici.Last())
+            combo.A_CODICE = "FR"
+            combo.A_DESCRIZIONE = "SPAGNA"
+            Assert.Equal("", combo.A_CODICE)
+            Assert.Equal("", codici.Last())
+        End Using
+    End Sub
 #End Region
 
 End Class
