@@ -54,4 +54,32 @@ Public Class DevicesTests
         Assert.Contains(RigheGiornale(), Function(r) r.Contains("BELNEZA003,1,3,OK"))
     End Sub
 
+    ''' <summary>
+    ''' A serial printer whose commands are checked by their echo (GestioneComunicazioneSeriale.invioDati,
+    ''' as with FLUSSO 3) on a line whose device sends nothing back (the Mifare reader's stand-in,
+    ''' with no card): the send ends with a timeout instead of holding the till forever.
+    ''' </summary>
+    <Fact>
+    Public Sub Seriale_SenzaEcoIlComandoScade()
+        Installa()
+        AvviaSu("mifare", Path.Combine(Environment.CurrentDirectory, "COM49"))
+        Dim errore As Exception = Nothing
+        Dim invio As New Threading.Thread(Sub()
+                                              Try
+                                                  GestioneComunicazioneSeriale.settaComunicazione("COM49", 9600, 0, 8, 1)
+                                                  GestioneComunicazioneSeriale.apriComunicazione()
+                                                  GestioneComunicazioneSeriale.invioDati("Kz1F", True)
+                                              Catch ex As Exception
+                                                  errore = ex
+                                              End Try
+                                          End Sub) With {.IsBackground = True}
+        invio.Start()
+        Try
+            Assert.True(invio.Join(TimeSpan.FromSeconds(30)), "the send still waits for its echo")
+            Assert.IsType(Of TimeoutException)(errore)
+        Finally
+            GestioneComunicazioneSeriale.chiudiComunicazione()
+        End Try
+    End Sub
+
 End Class
