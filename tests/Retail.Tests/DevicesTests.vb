@@ -82,4 +82,40 @@ Public Class DevicesTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The GMV vending controller's exchange (GMV_Lib_byTortavio.SOCKET_CMD, a motor's move) when the
+    ''' controller sends one byte of its three-byte reply and closes the connection: the call ends
+    ''' with an error instead of waiting forever for the rest.
+    ''' </summary>
+    <Fact>
+    Public Sub Gmv_RispostaTroncataNonBlocca()
+        Dim controllore As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        controllore.Start()
+        Dim porta As Integer = CType(controllore.LocalEndpoint, Net.IPEndPoint).Port
+        Dim macchina As New Threading.Thread(Sub()
+                                                 Using cliente As Net.Sockets.TcpClient = controllore.AcceptTcpClient(), flusso As Net.Sockets.NetworkStream = cliente.GetStream()
+                                                     Dim richiesta(3) As Byte
+                                                     flusso.Read(richiesta, 0, richiesta.Length)
+                                                     Threading.Thread.Sleep(300)
+                                                     flusso.Write({CByte(4)}, 0, 1)
+                                                 End Using
+                                             End Sub) With {.IsBackground = True}
+        macchina.Start()
+        Dim errore As Exception = Nothing
+        Dim chiamata As New Threading.Thread(Sub()
+                                                 Try
+                                                     GMV_Lib_byTortavio.SOCKET_CMD("127.0.0.1", porta, {CByte(4), CByte(3), CByte(5), CByte(2)}, 3, 5)
+                                                 Catch ex As Exception
+                                                     errore = ex
+                                                 End Try
+                                             End Sub) With {.IsBackground = True}
+        chiamata.Start()
+        Try
+            Assert.True(chiamata.Join(TimeSpan.FromSeconds(20)), "the call still waits for the rest of the reply")
+            Assert.Equal("CONNESSIONE CHIUSA", errore.Message)
+        Finally
+            controllore.Stop()
+        End Try
+    End Sub
+
 End Class
