@@ -206,6 +206,26 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
+    ''' Job 12, suppliers (A040, C01): the IBAN typed names under it the bank's agency that its ABI
+    ''' and CAB find; an agency stored with no contacts (RECAPITO null) is named without them.
+    ''' </summary>
+    <Fact>
+    Public Sub Fornitori_LIbanNominaLAgenziaSenzaRecapito()
+        Dim banca As String = Nothing
+        Dim messaggi As String() = Percorso(Of A040_Fornitori)(A010_Principale.StatiPanDin.PERSONE, "C01",
+            Sub(a040)
+                a040._txtIBan.Text = "IT60X0542811101000000123456"
+                Evento(a040._txtIBan, "OnKeyUp", New KeyEventArgs(Keys.D6))
+                banca = a040._txtBanca.Text
+            End Sub,
+            {"Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_BY_ABICAB", Tabella("BANCA|AGENZIA|INDIRIZZO|CAP|COMUNE|PROVINCIA|RECAPITO:nvarchar(250)",
+                                                                    """BPER BANCA"",""FILIALE 11"",""VIA ROMA 1"",""20121"",""MILANO"",""MI"",null")})
+        Assert.Empty(messaggi)
+        Assert.Equal("BPER BANCA" & vbNewLine & "FILIALE 11" & vbNewLine & "VIA ROMA 1" & vbNewLine & "20121 MILANO MI", banca)
+        Assert.Contains("""value"":""0542811101""", Chiamate("Z0_ARCHIVIO_BANCHE_AGENZIE_SELECT_BY_ABICAB").Single())
+    End Sub
+
+    ''' <summary>
     ''' Job 12, carriers (A044, C04): a tariff that is not a number is refused; a carrier with its
     ''' tariff written with the comma is saved with the next progressive number, the counter moved on.
     ''' </summary>
