@@ -273,6 +273,29 @@ Public Class CashDevicesTests
     End Sub
 
     ''' <summary>
+    ''' The CALLANIA money card started a second time (Inizializza again on the same device): the
+    ''' first start is stopped, so a blank card put on the reader is announced once.
+    ''' </summary>
+    <Fact>
+    Public Sub Callania_SecondoAvvioAnnunciaLaCartaUnaVolta()
+        AvviaServer("SELECT.SYSTEMSETTINGS", "{""results"":[{""columns"":[""SystemSettingEntry:nvarchar(50) key"",""SystemSettingValue:nvarchar(255)""],""rows"":[[""PlantCode"",""1234567""],[""PlantFinal"",""0001""]]}]}")
+        NormeNo.StandInReader.Remove()
+        Dim eventi As New List(Of String)
+        Dim messaggi = Esegui(Sub()
+                                  Using carte As New DISPOSITIVO_CALLANIACardManager
+                                      AddHandler carte.CALLANIA_CartaVergineInserita, Sub() eventi.Add("vergine")
+                                      carte.Inizializza("System.Data.SqlClient", GestioneDB.CNS)
+                                      carte.Inizializza("System.Data.SqlClient", GestioneDB.CNS)
+                                      NormeNo.StandInReader.Insert(New NormeNo.StandInCard(NormeNo.StandInCardKind.SLE4442) With {.Code = New Byte(2) {}})
+                                      Attendi(Function() eventi.Count > 1, 3)
+                                      NormeNo.StandInReader.Remove()
+                                  End Using
+                              End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal({"vergine"}, eventi.ToArray())
+    End Sub
+
+    ''' <summary>
     ''' Glory as the bill's close opens it for a sale of 12,50 (CTRLREMOTO_GLORYCashEVO, mode 0): after
     ''' the status and the event registration (the program listens on 55561) the screen starts the
     ''' cash-in, sends the sale's total and asks the change operation; the machine's events report
