@@ -292,4 +292,37 @@ Public Class ServicesTests
         Assert.Equal("""" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00.000""", Valore(mappa, "@TODAY"))
     End Sub
 
+    ''' <summary>
+    ''' The console's MAPPA 2 button: the console switches to the second map and asks for it
+    ''' (Z1_SELRILIA_MAP_SELECT_BY_DAL_AL with map 2), with no error shown.
+    ''' </summary>
+    <Fact>
+    Public Sub Selrilia_IlPulsanteMappa2MostraLaSecondaMappa()
+        ScriviRisposte("SELECT.columns", Tabella("name:nvarchar(128)|system_type_id:tinyint",
+                                                 """DAL"",61", """AL"",61", """STATO"",56", """PAGATO"",56", """ACCONTO"",56", """NOTE"",231", """CODSCONTRINO"",231", """CODCLIENTE"",231", """DENOMINAZIONE"",231", """IDPACCHETTO"",231", """IDCONVENZIONE"",231"),
+                       "Z1_SELRILIA_IMPEGNI_GET_CODE_CLIENTE_GENERICO", "{""output"":{""@CODE"":""CLIGEN""}}",
+                       "Z1_SELRILIA_IMPEGNI_GET_PAGATO", "{""output"":{""@PAGATO"":false}}",
+                       "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_INSERT", "{""output"":{""@DEFAULTVALUE"":false}}",
+                       "SELECT.Z1_SELRILIA_IMPEGNI", Prenotazione())
+        Guardian._Mod_PLAYA = True
+        Dim mappa As Integer, messaggi As List(Of String)
+        Try
+            messaggi = Programma(Function(principale, n)
+                                     If n = 1 Then
+                                         principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                                         Return True
+                                     End If
+                                     Dim console As Z030_SELRILIA_Console = principale._panSELRILIAConsole
+                                     console._btn_SELRILIA_Mappa2.PerformClick()
+                                     mappa = console._SELRILIA_ACTUAL_MAP
+                                     Return False
+                                 End Function, impostazioni:={"//EXCELSIOR_State", "False"})
+        Finally
+            Guardian._Mod_PLAYA = False
+        End Try
+        Assert.Empty(messaggi)
+        Assert.Equal(2, mappa)
+        Assert.Equal("2", Valore(Chiamate("Z1_SELRILIA_MAP_SELECT_BY_DAL_AL").Last(), "@ID_MAP"))
+    End Sub
+
 End Class
