@@ -325,4 +325,34 @@ Public Class ServicesTests
         Assert.Equal("2", Valore(Chiamate("Z1_SELRILIA_MAP_SELECT_BY_DAL_AL").Last(), "@ID_MAP"))
     End Sub
 
+    ''' <summary>
+    ''' The console's text for a booking with no item rows yet (Z1_SELRILIA_IMPEGNI_OGGETTI answers
+    ''' none): the customer and the day, with no error shown.
+    ''' </summary>
+    <Fact>
+    Public Sub Selrilia_InfoDiUnaPrenotazioneSenzaOggetti()
+        ScriviRisposte("SELECT.columns", Tabella("name:nvarchar(128)|system_type_id:tinyint",
+                                                 """DAL"",61", """AL"",61", """STATO"",56", """PAGATO"",56", """ACCONTO"",56", """NOTE"",231", """CODSCONTRINO"",231", """CODCLIENTE"",231", """DENOMINAZIONE"",231", """IDPACCHETTO"",231", """IDCONVENZIONE"",231"),
+                       "Z1_SELRILIA_IMPEGNI_GET_CODE_CLIENTE_GENERICO", "{""output"":{""@CODE"":""CLIGEN""}}",
+                       "Z1_SELRILIA_IMPEGNI_GET_PAGATO", "{""output"":{""@PAGATO"":false}}",
+                       "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_INSERT", "{""output"":{""@DEFAULTVALUE"":false}}",
+                       "SELECT.Z1_SELRILIA_IMPEGNI", Prenotazione())
+        Guardian._Mod_PLAYA = True
+        Dim info As String = Nothing, messaggi As List(Of String)
+        Try
+            messaggi = Programma(Function(principale, n)
+                                     If n = 1 Then
+                                         principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                                         Return True
+                                     End If
+                                     info = CStr(Chiama(principale._panSELRILIAConsole, "IMPEGNO_GetInfoByID", "7"))
+                                     Return False
+                                 End Function, impostazioni:={"//EXCELSIOR_State", "False"})
+        Finally
+            Guardian._Mod_PLAYA = False
+        End Try
+        Assert.Empty(messaggi)
+        Assert.Equal("Pren. cliente PER IL " & Date.Today.ToString("dd\/MM\/yyyy") & vbCrLf, info)
+    End Sub
+
 End Class
