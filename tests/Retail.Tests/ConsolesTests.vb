@@ -185,6 +185,27 @@ Public Class ConsolesTests
     End Sub
 
     ''' <summary>
+    ''' Z034's openings map (the map as the report prints it): an umbrella in the map's last column
+    ''' (62) on its last printed line (AO, POS_Y 39) is printed there.
+    ''' </summary>
+    <Fact>
+    Public Sub Stampe_AperturaOmbrelloneNellUltimaColonna()
+        ScriviRisposte("Z1_SELRILIA_MAP_SELECT_BY_DAL_AL", Tabella("ID_OBJ|ID_OBJ_TYPE:smallint|OBJ_STATE:smallint|Z_ORDER:smallint|POS_X:int|POS_Y:int|TESTO_1|TESTO_2|TESTO_3|IDIMPEGNO|PAGATO:bit|DENOMINAZIONE",
+                                                                   """OMB62"",1,0,0,62,39,""62"","""","""","""",false,"""""))
+        Dim ultima As String = Nothing
+        Dim messaggi As List(Of String) = Console(Of Z034_SELRILIA_Stampe)("_pbp_SelriliaStampe_Click",
+                                                  Sub(f)
+                                                      Dim z As Z034_SELRILIA_Stampe = CType(f, Z034_SELRILIA_Stampe)
+                                                      Dim righe As DataTable = CType(Chiama(z, "GetDatiForStampaAperture", Date.Today, Date.Today, 3, "SELRILIA_APERTURE"), DataTable)
+                                                      ultima = CStr(righe.Rows(34)("STRINGA"))
+                                                      z._btnChiudi.PerformClick()
+                                                  End Sub)
+        Assert.Empty(messaggi)
+        Assert.StartsWith(" AO", ultima)
+        Assert.EndsWith(" . ", ultima)
+    End Sub
+
+    ''' <summary>
     ''' Job 23, the hotel's bookings (Z130 EXCELSIOR, X02 with EXCELSIOR on): three nights six months
     ''' ahead picked on the console's DAL and AL labels, rooms 101 and 102 (80 a night) booked and
     ''' saved into Z5_EXCELSIOR_IMPEGNI and Z5_EXCELSIOR_IMPEGNI_OGGETTI; the booking found again by
