@@ -185,6 +185,30 @@ Public Class ConsolesTests
     End Sub
 
     ''' <summary>
+    ''' Z034, the sales print when the database refuses it: the error is shown and, once the print's
+    ''' thread has ended, the wait picture is hidden again.
+    ''' </summary>
+    <Fact>
+    Public Sub Stampe_ErroreDelDatabaseNascondeLAttesa()
+        ScriviRisposte("Z1_SELRILIA_RPT_VENDITE_SEMPLIFICATA", "{""error"":""Timeout scaduto""}")
+        Dim attesa As Boolean = True
+        Dim messaggi As List(Of String) = Console(Of Z034_SELRILIA_Stampe)("_pbp_SelriliaStampe_Click",
+                                                  Sub(f)
+                                                      Dim z As Z034_SELRILIA_Stampe = CType(f, Z034_SELRILIA_Stampe)
+                                                      z._btnEsegui.PerformClick()
+                                                      Dim stampa As Threading.Thread = CType(GetType(Z034_SELRILIA_Stampe).GetField("_mioThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(z), Threading.Thread)
+                                                      Attendi(Function() Not stampa.IsAlive)
+                                                      ' (the wait picture follows the count of prints loading at the timer's ticks)
+                                                      Attendi(Function() False, 1)
+                                                      attesa = z._picWait.Visible
+                                                      z._btnChiudi.PerformClick()
+                                                  End Sub)
+        Assert.Single(messaggi)
+        Assert.Contains("Timeout scaduto", messaggi(0))
+        Assert.False(attesa)
+    End Sub
+
+    ''' <summary>
     ''' Z034's openings map (the map as the report prints it): an umbrella in the map's last column
     ''' (62) on its last printed line (AO, POS_Y 39) is printed there.
     ''' </summary>
