@@ -469,6 +469,31 @@ Public MustInherit Class Banco
         Return _dispositivi.Last().StandardOutput.ReadLine()
     End Function
 
+    ''' <summary>
+    ''' B064 from the main window's button (mode 1) on the CKeeperLibV2 stand-in, its calls logged to
+    ''' ckeeper.log in the test's folder: <paramref name="uso"/> works the screen shown, the keypad
+    ''' answering <paramref name="risposte"/>, and the device is ended after. Returns the messages shown.
+    ''' </summary>
+    Protected Function SchermoCashKeeper(ByVal uso As Action(Of B064_DispositivoCustomCashKeeper), ByVal ParamArray risposte() As String) As List(Of String)
+        Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Path.Combine(_dati, "ckeeper.log"))
+        _VG_CashKeeper_HostIP = "127.0.0.1"
+        _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
+        Try
+            Assert.True(B064_DispositivoCustomCashKeeper.STARTUP_DEVICE())
+            Return Esegui(Sub()
+                              Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
+                                  form.Show()
+                                  uso(form)
+                                  form.Close()
+                              End Using
+                          End Sub, New Queue(Of String)(risposte))
+        Finally
+            B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
+            _ClassCashKeeper = Nothing
+            Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Nothing)
+        End Try
+    End Function
+
     ''' <summary>Starts stubs/DeviceStandIns "ipp", the print service, with the journal and the options given, and points libcups at it (CUPS_SERVER, cleared by Dispose).</summary>
     Protected Sub ServizioDiStampa(ByVal giornale As String, Optional ByVal opzioni As String = "")
         Dim riga As String = AvviaStandInDispositivo("ipp", giornale, opzioni)

@@ -20,20 +20,18 @@ Public Class Docs4Tests
     End Sub
 
     ''' <summary>
-    ''' Job 19, merchants (A213, X03 then G08): the merchant chosen in the list fills the screen; with
-    ''' its name emptied the save is refused with the missing field named, and with a new address it
-    ''' is saved under its own code, as the default, with the address typed.
+    ''' Job 19's screen (A213) as the start leaves it (mainModule.AvvioApplicazione loads the merchants
+    ''' and the fields' patterns): merchant E01 chosen and the fields a save needs filled, then
+    ''' <paramref name="prova"/> changes and saves it, and the screen is closed. Returns the messages shown.
     ''' </summary>
-    <Fact>
-    Public Sub Esercenti_ModificaSalvataDelloStessoCodice()
+    Private Function SalvaEsercente(prova As Action(Of A213_Esercente)) As List(Of String)
         AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
                     "SP_ESERCENTE_SALVADATI", "{""output"":{""@RESULT"":1,""@DEFAULT_FORZATO"":false}}")
-        ' what the start loads (mainModule.AvvioApplicazione): the merchants and the fields' patterns
         Using esercenti As New listOfEsercenti()
             Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
             esercenti.LoadDizionarioREGEX()
         End Using
-        Dim messaggi As List(Of String) = Esegui(
+        Return Esegui(
             Sub()
                 Using a213 As New A213_Esercente(Nothing, Nothing, 0, 0, False)
                     a213.Visible = True
@@ -47,13 +45,26 @@ Public Class Docs4Tests
                     a213.FE_txtCodice.Text = "01234567890"
                     a213.FE_pathDocumento.Text = _dati
                     a213._txtCodiceGenNomeFileXml.Text = "A01"
-                    Dim nome As String = a213.DA_txtDenominazione.Text
-                    a213.DA_txtDenominazione.Text = ""
-                    a213._bnSalva.PerformClick()
-                    a213.DA_txtDenominazione.Text = nome
-                    a213._bnSalva.PerformClick()
+                    prova(a213)
                     a213._bnEsci.PerformClick()
                 End Using
+            End Sub)
+    End Function
+
+    ''' <summary>
+    ''' Job 19, merchants (A213, X03 then G08): the merchant chosen in the list fills the screen; with
+    ''' its name emptied the save is refused with the missing field named, and with a new address it
+    ''' is saved under its own code, as the default, with the address typed.
+    ''' </summary>
+    <Fact>
+    Public Sub Esercenti_ModificaSalvataDelloStessoCodice()
+        Dim messaggi As List(Of String) = SalvaEsercente(
+            Sub(a213)
+                Dim nome As String = a213.DA_txtDenominazione.Text
+                a213.DA_txtDenominazione.Text = ""
+                a213._bnSalva.PerformClick()
+                a213.DA_txtDenominazione.Text = nome
+                a213._bnSalva.PerformClick()
             End Sub)
         Assert.Equal({"Campi Obbligatori mancanti o non Corretti: " & vbNewLine & "Area Dati Anagrafici: Denominazione Mancante o errata",
                       "Si desidera utilizzare questo Esercente come Default per la generazione dei Documenti per tutte le postazioni?"}, messaggi.ToArray())
@@ -71,31 +82,11 @@ Public Class Docs4Tests
     ''' </summary>
     <Fact>
     Public Sub Esercenti_SenzaPec_SalvatoConLaPortaVuota()
-        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
-                    "SP_ESERCENTE_SALVADATI", "{""output"":{""@RESULT"":1,""@DEFAULT_FORZATO"":false}}")
-        Using esercenti As New listOfEsercenti()
-            Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
-            esercenti.LoadDizionarioREGEX()
-        End Using
-        Dim messaggi As List(Of String) = Esegui(
-            Sub()
-                Using a213 As New A213_Esercente(Nothing, Nothing, 0, 0, False)
-                    a213.Visible = True
-                    Application.DoEvents()
-                    a213._cmbListaEsercenti.SelectedIndex = 1
-                    a213.DA_txtIndirizzo.Text = "VIA ROMA"
-                    a213.DA_txtComune.Text = "MILANO"
-                    a213.DA_txtProv.Text = "MI"
-                    a213.DA_txtCap.Text = "20100"
-                    a213.FE_txtIdPaese.Text = "IT"
-                    a213.FE_txtCodice.Text = "01234567890"
-                    a213.FE_pathDocumento.Text = _dati
-                    a213._txtCodiceGenNomeFileXml.Text = "A01"
-                    a213.PECenabled.Checked = False
-                    a213.PEC_porta.Text = ""
-                    a213._bnSalva.PerformClick()
-                    a213._bnEsci.PerformClick()
-                End Using
+        Dim messaggi As List(Of String) = SalvaEsercente(
+            Sub(a213)
+                a213.PECenabled.Checked = False
+                a213.PEC_porta.Text = ""
+                a213._bnSalva.PerformClick()
             End Sub)
         Assert.Equal({"Si desidera utilizzare questo Esercente come Default per la generazione dei Documenti per tutte le postazioni?"}, messaggi.ToArray())
         Assert.Equal("0", Valore(Chiamate("SP_ESERCENTE_SALVADATI").Single(), "@PEC_PORTA"))
@@ -107,30 +98,10 @@ Public Class Docs4Tests
     ''' </summary>
     <Fact>
     Public Sub Esercenti_TelefonoErrato_NonSalvato()
-        AvviaServer("SP_ESERCENTE_CARICADATI", SweepdocTests.Esercente("E01"),
-                    "SP_ESERCENTE_SALVADATI", "{""output"":{""@RESULT"":1,""@DEFAULT_FORZATO"":false}}")
-        Using esercenti As New listOfEsercenti()
-            Libreria_Impostazioni._VG_Esercenti_LISTA = esercenti._lista_
-            esercenti.LoadDizionarioREGEX()
-        End Using
-        Dim messaggi As List(Of String) = Esegui(
-            Sub()
-                Using a213 As New A213_Esercente(Nothing, Nothing, 0, 0, False)
-                    a213.Visible = True
-                    Application.DoEvents()
-                    a213._cmbListaEsercenti.SelectedIndex = 1
-                    a213.DA_txtIndirizzo.Text = "VIA ROMA"
-                    a213.DA_txtComune.Text = "MILANO"
-                    a213.DA_txtProv.Text = "MI"
-                    a213.DA_txtCap.Text = "20100"
-                    a213.FE_txtIdPaese.Text = "IT"
-                    a213.FE_txtCodice.Text = "01234567890"
-                    a213.FE_pathDocumento.Text = _dati
-                    a213._txtCodiceGenNomeFileXml.Text = "A01"
-                    a213.DA_telefono.Text = "+39 02 1234 5678"
-                    a213._bnSalva.PerformClick()
-                    a213._bnEsci.PerformClick()
-                End Using
+        Dim messaggi As List(Of String) = SalvaEsercente(
+            Sub(a213)
+                a213.DA_telefono.Text = "+39 02 1234 5678"
+                a213._bnSalva.PerformClick()
             End Sub)
         Assert.Equal({"Campi Obbligatori mancanti o non Corretti: " & vbNewLine & "Area Contatti Anagrafici errata : Tel"}, messaggi.ToArray())
         Assert.Empty(Chiamate("SP_ESERCENTE_SALVADATI"))

@@ -141,35 +141,19 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub CashKeeper_LivelloMinimo_NonOltreIlMassimo()
-        Dim registro As String = Path.Combine(_dati, "ckeeper.log")
-        Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", registro)
-        _VG_CashKeeper_HostIP = "127.0.0.1"
-        _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
         Operatore._permessi.CASHKEEPER_CONFIGURAZIONI = True
         Dim minimi As New List(Of String)
         Dim eventi As String() = Nothing
-        Try
-            Assert.True(B064_DispositivoCustomCashKeeper.STARTUP_DEVICE())
-            Dim messaggi = Esegui(Sub()
-                                      Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
-                                          form.Show()
-                                          Evento(form._lbl_02000_MIN, "OnClick", EventArgs.Empty)
-                                          Evento(form._lbl_00050_MIN, "OnClick", EventArgs.Empty)
-                                          minimi.AddRange({form._lbl_02000_MAX.Text, form._lbl_02000_MIN.Text, form._lbl_00002_MIN.Text, form._lbl_00200_MIN.Text})
-                                          eventi = form._lsbTEST.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
-                                          form.Close()
-                                      End Using
-                                  End Sub, New Queue(Of String)({"75", "3"}))
-            Assert.Empty(messaggi)
-        Finally
-            B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
-            _ClassCashKeeper = Nothing
-            Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Nothing)
-        End Try
+        Assert.Empty(SchermoCashKeeper(Sub(form)
+                                           Evento(form._lbl_02000_MIN, "OnClick", EventArgs.Empty)
+                                           Evento(form._lbl_00050_MIN, "OnClick", EventArgs.Empty)
+                                           minimi.AddRange({form._lbl_02000_MAX.Text, form._lbl_02000_MIN.Text, form._lbl_00002_MIN.Text, form._lbl_00200_MIN.Text})
+                                           eventi = form._lsbTEST.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
+                                       End Sub, "75", "3"))
         Assert.Equal({"50", "50", "3", "3"}, minimi.ToArray())
         Assert.Contains("ESITO SET LOW LEVEL NOTE 2000 TO 50: True", eventi)
         Assert.Contains("SET COIN LOW LEVEL TO 3", eventi)
-        Assert.Contains("SetLowLevelNotes 2000 50", File.ReadAllLines(registro).Select(Function(r) r.Substring(r.IndexOf(" "c) + 1)))
+        Assert.Contains("SetLowLevelNotes 2000 50", File.ReadAllLines(Path.Combine(_dati, "ckeeper.log")).Select(Function(r) r.Substring(r.IndexOf(" "c) + 1)))
     End Sub
 
     ''' <summary>
@@ -178,31 +162,15 @@ Public Class EventsTests
     ''' </summary>
     <Fact>
     Public Sub CashKeeper_LivelliDelleBanconoteDa100E200()
-        Dim registro As String = Path.Combine(_dati, "ckeeper.log")
-        Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", registro)
-        _VG_CashKeeper_HostIP = "127.0.0.1"
-        _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
         Operatore._permessi.CASHKEEPER_CONFIGURAZIONI = True
         Dim livelli As New List(Of String)
         Dim eventi As String() = Nothing
-        Try
-            Assert.True(B064_DispositivoCustomCashKeeper.STARTUP_DEVICE())
-            Dim messaggi = Esegui(Sub()
-                                      Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
-                                          form.Show()
-                                          Evento(form._lbl_10000_MAX, "OnClick", EventArgs.Empty)
-                                          Evento(form._lbl_20000_MIN, "OnClick", EventArgs.Empty)
-                                          livelli.AddRange({form._lbl_10000_MAX.Text, form._lbl_20000_MIN.Text})
-                                          eventi = form._lsbTEST.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
-                                          form.Close()
-                                      End Using
-                                  End Sub, New Queue(Of String)({"30", "4"}))
-            Assert.Empty(messaggi)
-        Finally
-            B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
-            _ClassCashKeeper = Nothing
-            Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Nothing)
-        End Try
+        Assert.Empty(SchermoCashKeeper(Sub(form)
+                                           Evento(form._lbl_10000_MAX, "OnClick", EventArgs.Empty)
+                                           Evento(form._lbl_20000_MIN, "OnClick", EventArgs.Empty)
+                                           livelli.AddRange({form._lbl_10000_MAX.Text, form._lbl_20000_MIN.Text})
+                                           eventi = form._lsbTEST.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
+                                       End Sub, "30", "4"))
         Assert.Equal({"30", "4"}, livelli.ToArray())
         Assert.Contains("ESITO SET MAX LEVEL 10000 TO 30: True", eventi)
         Assert.Contains("ESITO SET LOW LEVEL NOTE 20000 TO 4: True", eventi)

@@ -155,6 +155,23 @@ Public Class ServicesTests
     End Sub
 
     ''' <summary>
+    ''' B014's non-fiscal reading (N.F.) with EXP_CORRISPETTIVI on and a type 3 export row whose receiver
+    ''' address is <paramref name="schema"/> followed by the export stand-in's; returns the messages shown.
+    ''' </summary>
+    Private Function LetturaNonFiscaleConEsportazione(schema As String) As List(Of String)
+        Dim porta As Integer = Servizio("export")
+        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
+        ScriviRisposte("SP_EXPORT_CORRISPETTIVI", Tabella("TIPO_EXP:tinyint|PERCORSO|PERCORSOBCK|NOMEFILE|CATEGORIA_TABACCHI|CATEGORIA_GRATTAVINCI|CODPOSTAZIONEABILITATA",
+                                                          "3,""" & schema & "127.0.0.1:" & porta & "/corrispettivi"","""","""","""","""","""""))
+        Guardian._HandycapProgramma = False
+        Try
+            Return FunzioniDispositivi({"//EXP_CORRISPETTIVI", "SI"}, Function(b014) b014._bnNonFiscale)
+        Finally
+            Guardian._HandycapProgramma = True
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Job 24, the takings export: the main window's register key (an empty bill) opens the register
     ''' functions (B014); with EXP_CORRISPETTIVI on and a type 3 export row, the non-fiscal reading
     ''' (N.F.) sends the X report to the printer and then posts the takings file, named after the
@@ -162,18 +179,7 @@ Public Class ServicesTests
     ''' </summary>
     <Fact>
     Public Sub Corrispettivi_LaLetturaNonFiscaleDiB014LiInviaAlRicevitore()
-        Dim porta As Integer = Servizio("export")
-        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
-        ScriviRisposte("SP_EXPORT_CORRISPETTIVI", Tabella("TIPO_EXP:tinyint|PERCORSO|PERCORSOBCK|NOMEFILE|CATEGORIA_TABACCHI|CATEGORIA_GRATTAVINCI|CODPOSTAZIONEABILITATA",
-                                                          "3,""127.0.0.1:" & porta & "/corrispettivi"","""","""","""","""","""""))
-        Guardian._HandycapProgramma = False
-        Dim messaggi As List(Of String)
-        Try
-            messaggi = FunzioniDispositivi({"//EXP_CORRISPETTIVI", "SI"}, Function(b014) b014._bnNonFiscale)
-        Finally
-            Guardian._HandycapProgramma = True
-        End Try
-        Assert.Empty(messaggi)
+        Assert.Empty(LetturaNonFiscaleConEsportazione(""))
         Dim inviato As String = File.ReadAllLines(Giornale("export")).Single()
         Dim nome As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(inviato, "filename=\\""(\d{4})(\d\d)(\d\d)(\d\d)(\d\d)(\d\d)_CASSA01\.csv\\""")
         Assert.True(nome.Success, inviato)
@@ -187,18 +193,7 @@ Public Class ServicesTests
     ''' </summary>
     <Fact>
     Public Sub Corrispettivi_IndirizzoConLoSchemaInMaiuscolo_LiInviaAlRicevitore()
-        Dim porta As Integer = Servizio("export")
-        ScriviRisposte("SP_REGISTRATORI_MISCONF_POSTAZIONE_RAPPORTI", Stampante())
-        ScriviRisposte("SP_EXPORT_CORRISPETTIVI", Tabella("TIPO_EXP:tinyint|PERCORSO|PERCORSOBCK|NOMEFILE|CATEGORIA_TABACCHI|CATEGORIA_GRATTAVINCI|CODPOSTAZIONEABILITATA",
-                                                          "3,""HTTP://127.0.0.1:" & porta & "/corrispettivi"","""","""","""","""","""""))
-        Guardian._HandycapProgramma = False
-        Dim messaggi As List(Of String)
-        Try
-            messaggi = FunzioniDispositivi({"//EXP_CORRISPETTIVI", "SI"}, Function(b014) b014._bnNonFiscale)
-        Finally
-            Guardian._HandycapProgramma = True
-        End Try
-        Assert.Empty(messaggi)
+        Assert.Empty(LetturaNonFiscaleConEsportazione("HTTP://"))
         Assert.Contains("_CASSA01.csv", File.ReadAllLines(Giornale("export")).Single())
     End Sub
 

@@ -143,36 +143,21 @@ Public Class SweepdevTests
     ''' </summary>
     <Fact>
     Public Sub CashKeeper_DalPannelloIncassoEdEmissione()
-        Dim registro As String = Path.Combine(_dati, "ckeeper.log")
-        Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", registro)
-        _VG_CashKeeper_HostIP = "127.0.0.1"
-        _ClassCashKeeper = New CKeeperLibV2.CKeeperClass()
         Operatore._permessi.CASHKEEPER_EMISSIONE = True
         Dim dopoIncasso As String = "", totaleBanconote As String = "", dopoEmissione As String = ""
-        Try
-            Assert.True(B064_DispositivoCustomCashKeeper.STARTUP_DEVICE())
-            Dim messaggi = Esegui(Sub()
-                                      Using form As New B064_DispositivoCustomCashKeeper(Nothing, Nothing, 0D, 0D, 1, 0)
-                                          form.Show()
-                                          form._btnIncassa.PerformClick()
-                                          dopoIncasso = form._lbl_02000_VALORE.Text
-                                          totaleBanconote = form._lblTotBanconote.Text
-                                          form._btnEmetti.PerformClick()
-                                          dopoEmissione = form._lbl_02000_VALORE.Text
-                                          form._btnEmetti.PerformClick()
-                                          form.Close()
-                                      End Using
-                                  End Sub, New Queue(Of String)({"20", "20", "20"}))
-            Assert.Equal({"Emissione non riuscita."}, messaggi.ToArray())
-        Finally
-            B064_DispositivoCustomCashKeeper.TERMINATE_DEVICE()
-            _ClassCashKeeper = Nothing
-            Environment.SetEnvironmentVariable("CKEEPERLIBV2_LOG", Nothing)
-        End Try
+        Dim messaggi = SchermoCashKeeper(Sub(form)
+                                             form._btnIncassa.PerformClick()
+                                             dopoIncasso = form._lbl_02000_VALORE.Text
+                                             totaleBanconote = form._lblTotBanconote.Text
+                                             form._btnEmetti.PerformClick()
+                                             dopoEmissione = form._lbl_02000_VALORE.Text
+                                             form._btnEmetti.PerformClick()
+                                         End Sub, "20", "20", "20")
+        Assert.Equal({"Emissione non riuscita."}, messaggi.ToArray())
         Assert.Equal("1", dopoIncasso)
         Assert.Equal(GestioneMatematica.stdFRM(20), totaleBanconote)
         Assert.Equal("0", dopoEmissione)
-        Dim comandi = File.ReadAllLines(registro).Select(Function(r) r.Substring(r.IndexOf(" "c) + 1)).ToArray()
+        Dim comandi = File.ReadAllLines(Path.Combine(_dati, "ckeeper.log")).Select(Function(r) r.Substring(r.IndexOf(" "c) + 1)).ToArray()
         Assert.Equal({"Connect 127.0.0.1:8001", "Totalize 2000", "Pay 2000", "Pay 2000", "Disconnect"}, comandi)
     End Sub
 
