@@ -264,9 +264,7 @@ namespace NormeNo
             }
             else
             {
-                byte[] content = WriteWholeContentOfMifareCard(smartCardDescriptor, infos, isMadCard);
-
-                return content;
+                return WriteWholeContentOfMifareCard(smartCardDescriptor, infos, isMadCard);
             }
         }
 

@@ -727,10 +727,10 @@ namespace NormeNo
         public void InternalAuthenticate()
         {
             byte[] sendbuff = new byte[6] { 0xFF, 0x88, 0x00, 0x06, 0x60, 0x00 };
-            byte[] receivebuff = new byte[24];
+            byte[] receivebuff;
             int r_len = SendCommand(sendbuff, out receivebuff);
             byte[] statusBytes = new byte[2] { receivebuff[r_len - 2], receivebuff[r_len - 1] };
-            string errorMessage = string.Empty;
+            string errorMessage;
             if (CheckStatusBytes(statusBytes, out errorMessage) == Status.Error)
             {
                 throw new MadCardException("Internal authentication failed: " + errorMessage);
@@ -745,10 +745,10 @@ namespace NormeNo
         {
             int block = sectorIndex * 4 + sectorBlockIndex;
             byte[] sendbuff = new byte[10] { 0xFF, 0x86, 0x00, 0x00, 0x05, 0x01, 0x00, (byte)block, 0x60, 0x00 };
-            byte[] receivebuff = new byte[24];
+            byte[] receivebuff;
             int r_len = SendCommand(sendbuff, out receivebuff);
             byte[] statusBytes = new byte[2] { receivebuff[r_len - 2], receivebuff[r_len - 1] };
-            string errorMessage = string.Empty;
+            string errorMessage;
             if (CheckStatusBytes(statusBytes, out errorMessage) == Status.Error)
             {
                 throw new MadCardException(string.Format("Internal authentication of block {0} of sector {1} failed: {2}",
@@ -769,10 +769,10 @@ namespace NormeNo
             sendbuff[3] = 0x60;
             sendbuff[4] = (byte)psc.Length;
             Array.Copy(psc, 0, sendbuff, 5, psc.Length);
-            byte[] receivebuff = new byte[24];
+            byte[] receivebuff;
             int r_len = SendCommand(sendbuff, out receivebuff);
             byte[] statusBytes = new byte[2] { receivebuff[r_len - 2], receivebuff[r_len - 1] };
-            string errorMessage = string.Empty;
+            string errorMessage;
             if (CheckStatusBytes(statusBytes, out errorMessage) == Status.Error)
             {
                 throw new MadCardException("PSC loading failed: " + errorMessage);
@@ -783,10 +783,10 @@ namespace NormeNo
         {
             int block = sectorIndex * 4 + sectorBlockIndex;
             byte[] sendbuff = new byte[5] { 0xFF, 0xB0, 0x00, (byte)block, 0x00 };
-            byte[] receivebuff = new byte[24];
+            byte[] receivebuff;
             int r_len = SendCommand(sendbuff, out receivebuff);
             byte[] statusBytes = new byte[2] { receivebuff[r_len - 2], receivebuff[r_len - 1] };
-            string errorMessage = string.Empty;
+            string errorMessage;
             if (CheckStatusBytes(statusBytes, out errorMessage) == Status.Error)
             {
                 throw new MadCardException(string.Format("Block {0} of sector {1} reading failed: {2}",
@@ -812,10 +812,10 @@ namespace NormeNo
             sendbuff[3] = (byte)block;
             sendbuff[4] = 0x10;
             Array.Copy(data, 0, sendbuff, 5, 16);
-            byte[] receivebuff = new byte[24];
+            byte[] receivebuff;
             int r_len = SendCommand(sendbuff, out receivebuff);
             byte[] statusBytes = new byte[2] { receivebuff[r_len - 2], receivebuff[r_len - 1] };
-            string errorMessage = string.Empty;
+            string errorMessage;
             if (CheckStatusBytes(statusBytes, out errorMessage) == Status.Error)
             {
                 throw new MadCardException(string.Format("Block {0} of sector {1} writing failed: {2}",

@@ -603,7 +603,7 @@ namespace NormeNo
         #region SLE4442 members
         private void InitializeSLE4442Context()
         {
-            uint ver = 0;
+            uint ver;
             int mCardRes = SmartCardStuff.MCardInitialize(_hSContext, _readerState[0].RdrName, out _hMContext, out ver);
             if (mCardRes != 0)
             {

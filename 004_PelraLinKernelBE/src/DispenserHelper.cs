@@ -35,9 +35,7 @@ namespace PelraLin.Kernel.BE
             // A digit such as "3" converts to 3. Any other non-letter character makes
             // Convert.ToInt32 throw FormatException. The cast never checks that the number is a
             // defined ProtocolMachineTypes member.
-            ProtocolMachineTypes machineType = (ProtocolMachineTypes)Convert.ToInt32(machineTypeStr, CultureInfo.InvariantCulture);
-
-            return machineType;
+            return (ProtocolMachineTypes)Convert.ToInt32(machineTypeStr, CultureInfo.InvariantCulture);
         }
 
         /// <summary>

@@ -385,8 +385,7 @@ namespace PelraLin.Kernel.BE
             lock (_mapCelsiusFahrenheit)         
             {
 
-                Int32 rc = (Int32)_mapCelsiusFahrenheit[celsius];
-                return rc;
+                return _mapCelsiusFahrenheit[celsius];
 
             }
         }
@@ -400,8 +399,7 @@ namespace PelraLin.Kernel.BE
             lock (_mapFahrenheitCelsius)
             {
 
-                Int32 rc = (Int32)_mapFahrenheitCelsius[fahrenheit];
-                return rc;
+                return _mapFahrenheitCelsius[fahrenheit];
 
             }
         }

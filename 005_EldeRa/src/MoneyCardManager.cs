@@ -1596,7 +1596,7 @@ namespace EldeRa
                 {
                     dsSettings.SystemSettings.AddSystemSettingsRow("CardsCounter", "1");
                 }
-                int cardID = 0;
+                int cardID;
                 int.TryParse(dsSettings.SystemSettings[0].SystemSettingValue, NumberStyles.Integer, CultureInfo.InvariantCulture, out cardID);
                 cardID++;
                 // The incremented value is saved before the card is written. A later failure while
