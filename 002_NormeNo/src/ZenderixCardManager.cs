@@ -1333,7 +1333,7 @@ namespace NormeNo
             blockToWrite[9] = 0xFF;
             for (int i = 0; i < newPsc.Length; i++)
             {
-                blockToWrite[10 + i] = (byte)(0xFF - (int)newPsc[i]);
+                blockToWrite[10 + i] = (byte)(0xFF - newPsc[i]);
             }
             return blockToWrite;
         }
