@@ -310,11 +310,11 @@ namespace EldeRa
             // report userID 0 and a non-system user.
             if (!String.IsNullOrEmpty(userCode))
             {
-                SecurityDS.UsersRow daUpd = this.GetUsersRow(userCode);
-                if (daUpd != null)
+                SecurityDS.UsersRow userRow = this.GetUsersRow(userCode);
+                if (userRow != null)
                 {
-                    userID = daUpd.UserID;
-                    isUserSystem = daUpd.SystemUser;
+                    userID = userRow.UserID;
+                    isUserSystem = userRow.SystemUser;
                 }
             }
             String tableCode = this.GetCardStringFieldValue("TableCode");
@@ -851,8 +851,8 @@ namespace EldeRa
             infoContainer["ExpirationOnces"] = "0";
             infoContainer["MaximalAllowedFieldName"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatDecimalFieldValue(0.0M);
 
-            SecurityDS.UsersRow daUpd = this.GetUsersRow(userID);
-            string userCode = (daUpd != null ? daUpd.UserCode : string.Empty);
+            SecurityDS.UsersRow userRow = this.GetUsersRow(userID);
+            string userCode = (userRow != null ? userRow.UserCode : string.Empty);
             // A user code, when the user exists, takes precedence over the table name. Only one of
             // the two is written to the card.
             if (!String.IsNullOrEmpty(userCode))
@@ -972,11 +972,11 @@ namespace EldeRa
             infoContainer["CardNumber"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatIntegerFieldValue(cardID);
             infoContainer["ExpirationDate"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatDateFieldValue(expirationDate);
             infoContainer["LastUpdateDate"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatDateFieldValue(DateTime.Now);
-            SecurityDS.UsersRow daUpd = this.GetUsersRow(userID);
-            infoContainer["UserCode"] = daUpd != null ? daUpd.UserCode : String.Empty;
+            SecurityDS.UsersRow userRow = this.GetUsersRow(userID);
+            infoContainer["UserCode"] = userRow != null ? userRow.UserCode : String.Empty;
             // The user's password is stored in Base64 and decoded to raw bytes for the binary card
             // field. When the user is not found, the empty string decodes to an empty array.
-            infoContainer["HashPassword"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatBinaryFieldValue(Convert.FromBase64String(daUpd != null ? daUpd.UserPassword : String.Empty));
+            infoContainer["HashPassword"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatBinaryFieldValue(Convert.FromBase64String(userRow != null ? userRow.UserPassword : String.Empty));
 
             this._cardWrapperBase.WriteWholeContentOfCard(cardDescriptor, infoContainer, isMadCard);
 
@@ -1056,10 +1056,10 @@ namespace EldeRa
             infoContainer["CardNumber"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatIntegerFieldValue(cardID);
             infoContainer["ExpirationDate"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatDateFieldValue(expirationDate);
             infoContainer["LastUpdateDate"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatDateFieldValue(DateTime.Now);
-            SecurityDS.UsersRow daUpd = this.GetUsersRow(userID);
-            infoContainer["UserCode"] = daUpd != null ? daUpd.UserCode : String.Empty;
+            SecurityDS.UsersRow userRow = this.GetUsersRow(userID);
+            infoContainer["UserCode"] = userRow != null ? userRow.UserCode : String.Empty;
             // This is the same Base64 decoding as for service cards.
-            infoContainer["HashPassword"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatBinaryFieldValue(Convert.FromBase64String(daUpd != null ? daUpd.UserPassword : String.Empty));
+            infoContainer["HashPassword"] = SmartCardDescriptor.SmartCardFieldDescriptor.FormatBinaryFieldValue(Convert.FromBase64String(userRow != null ? userRow.UserPassword : String.Empty));
 
             this._cardWrapperBase.WriteWholeContentOfCard(cardDescriptor, infoContainer, isMadCard);
 
