@@ -197,9 +197,9 @@ namespace NormeNo
                 }
             }
             
-            SmartCardAdvancedInsertedEventArgs adsme =  new SmartCardAdvancedInsertedEventArgs(
+            SmartCardAdvancedInsertedEventArgs advancedEventArgs =  new SmartCardAdvancedInsertedEventArgs(
                 isMadCard, isPelraLinCard, isVirginCard, isPscValidated, cardContent, validation, cardDescriptor);
-            OnSmartCardAdvancedInserted(adsme);
+            OnSmartCardAdvancedInserted(advancedEventArgs);
         }
 
         #endregion

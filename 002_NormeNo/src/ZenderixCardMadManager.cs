@@ -794,9 +794,9 @@ namespace NormeNo
             }
             // Trim to len = 0x10 (16)
             r_len -= 2;
-            byte[] goodbuf = new byte[r_len];
-            Array.Copy(receivebuff, goodbuf, r_len);
-            return goodbuf;
+            byte[] blockData = new byte[r_len];
+            Array.Copy(receivebuff, blockData, r_len);
+            return blockData;
         }
 
         /// <summary>

@@ -487,15 +487,15 @@ namespace EldeRa.DataLayer.Master.SqlClient
                 // its condition is appended to WHERE.
                 string stm = "SELECT Wines.*";
                 string stmFrom = " FROM Wines";
-                string stmWHere = " WHERE 1=1";
+                string stmWhere = " WHERE 1=1";
 
                 if (!string.IsNullOrEmpty(labelName))
                 {
-                    stmWHere += " AND Wines.LabelName LIKE @labelName";
+                    stmWhere += " AND Wines.LabelName LIKE @labelName";
                 }
                 if (!string.IsNullOrEmpty(barcode))
                 {
-                    stmWHere += " AND Wines.BarCode LIKE @barcode";
+                    stmWhere += " AND Wines.BarCode LIKE @barcode";
                 }
                 if (!string.IsNullOrEmpty(producer))
                 {
@@ -503,25 +503,25 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     // join, so wines without a matching producer drop out only while this filter
                     // is used.
                     stmFrom += " INNER JOIN Producers ON Wines.ProducerID = Producers.ProducerID";
-                    stmWHere += " AND Producers.ProducerName LIKE @producer";
+                    stmWhere += " AND Producers.ProducerName LIKE @producer";
                 }
                 if (!string.IsNullOrEmpty(supplier))
                 {
                     stmFrom += " INNER JOIN Suppliers ON Wines.SupplierID = Suppliers.SupplierID";
-                    stmWHere += " AND Suppliers.SupplierName LIKE @supplier";
+                    stmWhere += " AND Suppliers.SupplierName LIKE @supplier";
                 }
                 if (yearOfWine != 0)
                 {
-                    stmWHere += " AND Wines.YearOfWine = @yearOfWine";
+                    stmWhere += " AND Wines.YearOfWine = @yearOfWine";
                 }
                 if (bottleVolume != 0)
                 {
-                    stmWHere += " AND Wines.BottleVolume = @bottleVolume";
+                    stmWhere += " AND Wines.BottleVolume = @bottleVolume";
                 }
 
 
                 // Only Wines.* is selected, so the joined columns never reach ds.Wines.
-                using (SqlDataAdapter da = new SqlDataAdapter(stm + stmFrom + stmWHere, Connection as SqlConnection))
+                using (SqlDataAdapter da = new SqlDataAdapter(stm + stmFrom + stmWhere, Connection as SqlConnection))
                 {
                     da.SelectCommand.Transaction = Transaction as SqlTransaction;
                     if (!string.IsNullOrEmpty(labelName))
