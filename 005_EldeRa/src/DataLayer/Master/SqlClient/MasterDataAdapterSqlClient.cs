@@ -1098,12 +1098,12 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
                     // A typed identity column may be read-only. The flag is lifted only long
                     // enough to store the database id, then restored.
-                    bool ff = (e.Row as MasterDS.ProducersRow).Table.ProducerIDColumn.ReadOnly;
-                    if (ff) 
+                    bool wasReadOnly = (e.Row as MasterDS.ProducersRow).Table.ProducerIDColumn.ReadOnly;
+                    if (wasReadOnly) 
                         (e.Row as MasterDS.ProducersRow).Table.ProducerIDColumn.ReadOnly = false;
                     int id = Convert.ToInt32(selectMaxIdentity.ExecuteScalar());
                     (e.Row as MasterDS.ProducersRow).ProducerID = id;
-                    if (ff) 
+                    if (wasReadOnly) 
                         (e.Row as MasterDS.ProducersRow).Table.ProducerIDColumn.ReadOnly = true;
                 }
             }
@@ -1224,9 +1224,9 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlTransaction tr = e.Command.Transaction;
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
 
-                    bool f = (e.Row as MasterDS.SuppliersRow).Table.SupplierIDColumn.ReadOnly;
+                    bool wasReadOnly = (e.Row as MasterDS.SuppliersRow).Table.SupplierIDColumn.ReadOnly;
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.SuppliersRow).Table.SupplierIDColumn.ReadOnly = false;
 
                     int id = Convert.ToInt32(selectMaxIdentity.ExecuteScalar());
@@ -1234,7 +1234,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     (e.Row as MasterDS.SuppliersRow).SupplierID = id;
 
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.SuppliersRow).Table.SupplierIDColumn.ReadOnly = true;
                 }
             }
@@ -1361,9 +1361,9 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlTransaction tr = e.Command.Transaction;
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
 
-                    bool f = (e.Row as MasterDS.WinesRow).Table.WineIDColumn.ReadOnly;
+                    bool wasReadOnly = (e.Row as MasterDS.WinesRow).Table.WineIDColumn.ReadOnly;
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.WinesRow).Table.WineIDColumn.ReadOnly = false;
 
                     int id = Convert.ToInt32(selectMaxIdentity.ExecuteScalar());
@@ -1371,7 +1371,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     (e.Row as MasterDS.WinesRow).WineID = id;
 
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.WinesRow).Table.WineIDColumn.ReadOnly = true;
 
                 }
@@ -1490,9 +1490,9 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlTransaction tr = e.Command.Transaction;
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
 
-                    bool f = (e.Row as MasterDS.CustomersRow).Table.CustomerIDColumn.ReadOnly;
+                    bool wasReadOnly = (e.Row as MasterDS.CustomersRow).Table.CustomerIDColumn.ReadOnly;
 
-                    if (f) 
+                    if (wasReadOnly) 
                         (e.Row as MasterDS.CustomersRow).Table.CustomerIDColumn.ReadOnly = false; 
                     
                     int id = Convert.ToInt32(selectMaxIdentity.ExecuteScalar());
@@ -1500,7 +1500,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     (e.Row as MasterDS.CustomersRow).CustomerID = id;
 
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.CustomersRow).Table.CustomerIDColumn.ReadOnly = true;
 
                 }
@@ -1593,9 +1593,9 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlTransaction tr = e.Command.Transaction;
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
 
-                    bool f = (e.Row as MasterDS.WineTypologiesRow).Table.WineTypologyIDColumn.ReadOnly;
+                    bool wasReadOnly = (e.Row as MasterDS.WineTypologiesRow).Table.WineTypologyIDColumn.ReadOnly;
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.WineTypologiesRow).Table.WineTypologyIDColumn.ReadOnly = false;
 
                     int id = Convert.ToInt32(selectMaxIdentity.ExecuteScalar());
@@ -1661,9 +1661,9 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlTransaction tr = e.Command.Transaction;
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
 
-                    bool f = (e.Row as MasterDS.WineSubTypologiesRow).Table.WineSubTypologyIDColumn.ReadOnly;
+                    bool wasReadOnly = (e.Row as MasterDS.WineSubTypologiesRow).Table.WineSubTypologyIDColumn.ReadOnly;
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.WineSubTypologiesRow).Table.WineSubTypologyIDColumn.ReadOnly = false;
 
                     int id = Convert.ToInt32(selectMaxIdentity.ExecuteScalar());
@@ -1836,9 +1836,9 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlTransaction tr = e.Command.Transaction;
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
 
-                    bool f = (e.Row as MasterDS.DensityTypologiesRow).Table.DensityTypologyIDColumn.ReadOnly;
+                    bool wasReadOnly = (e.Row as MasterDS.DensityTypologiesRow).Table.DensityTypologyIDColumn.ReadOnly;
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.DensityTypologiesRow).Table.DensityTypologyIDColumn.ReadOnly = false;
 
                     int id = Convert.ToInt32(selectMaxIdentity.ExecuteScalar());
@@ -1846,7 +1846,7 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     (e.Row as MasterDS.DensityTypologiesRow).DensityTypologyID = id;
 
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.DensityTypologiesRow).Table.DensityTypologyIDColumn.ReadOnly = true;
                 }
             }
@@ -2014,9 +2014,9 @@ namespace EldeRa.DataLayer.Master.SqlClient
                     SqlTransaction tr = e.Command.Transaction;
                     SqlCommand selectMaxIdentity = new SqlCommand("select @@IDENTITY", cn, tr);
 
-                    bool f = (e.Row as MasterDS.BottleTypologiesRow).Table.BottleTypologyIDColumn.ReadOnly;
+                    bool wasReadOnly = (e.Row as MasterDS.BottleTypologiesRow).Table.BottleTypologyIDColumn.ReadOnly;
 
-                    if (f)
+                    if (wasReadOnly)
                         (e.Row as MasterDS.BottleTypologiesRow).Table.BottleTypologyIDColumn.ReadOnly = false;
 
                     
