@@ -174,7 +174,7 @@ namespace NormeNo
 
                 // The trailer is never read from the card, so MadInfo's general-purpose byte
                 // helpers only ever see zeros here.
-                byte[] trailerBlock = new byte[16];
+                byte[] trailerBlock = new byte[MadInfo.BlockLength];
                 MadInfo madInfo = null;
                 try
                 {
@@ -837,30 +837,30 @@ namespace NormeNo
             LoadKey(Psc);
             InternalAuthenticate();
 
-            byte[] buff = new byte[16];
+            byte[] trailerBlock = new byte[MadInfo.BlockLength];
 
             // A three-byte code is repeated as for DoublePsc. Otherwise the first six bytes are
             // used, and fewer than six bytes throws.
             if (newPsc.Length == 3)
             { //RFID card
-                Array.Copy(newPsc, 0, buff, 0, 3);
-                Array.Copy(newPsc, 0, buff, 3, 3);
+                Array.Copy(newPsc, 0, trailerBlock, 0, 3);
+                Array.Copy(newPsc, 0, trailerBlock, 3, 3);
             }
             else
             { //chip card
-                Array.Copy(newPsc, 0, buff, 0, 6);
+                Array.Copy(newPsc, 0, trailerBlock, 0, 6);
             }
 
-            buff[6] = 0xFF;
-            buff[7] = 0x07;
-            buff[8] = 0x80;
-            buff[9] = 0xFF;
+            trailerBlock[6] = 0xFF;
+            trailerBlock[7] = 0x07;
+            trailerBlock[8] = 0x80;
+            trailerBlock[9] = 0xFF;
 
             // Bytes 10 onward hold the complement of each code byte, for example 0x12 becomes
             // 0xED. A six-byte code fills bytes 10 to 15.
             for (int i = 0; i < newPsc.Length; i++)
             {
-                buff[10 + i] = (byte)(0xFF - newPsc[i]);
+                trailerBlock[10 + i] = (byte)(0xFF - newPsc[i]);
             }
 
             int[] sectorIndexes = _madInfo.DataSectorIndexes;
@@ -868,7 +868,7 @@ namespace NormeNo
             for (int i = 0; i < sectorIndexes.Length; i++)
             {
                 InternalAuthenticate(sectorIndexes[i], 3);
-                WriteBlock(sectorIndexes[i], 3, buff);
+                WriteBlock(sectorIndexes[i], 3, trailerBlock);
             }
 
             Psc = DoublePsc(newPsc);
