@@ -689,14 +689,14 @@ Public Class SatispayOnlineSDK
                     If (toCheck <> HttpStatusCode.OK AndAlso toCheck <> HttpStatusCode.NoContent) Then
                         'If not Ok...
                         Dim myResponseStream As IO.Stream = CType(CType(ex, WebException).Response, HttpWebResponse).GetResponseStream
-                        Dim DerError(1023) As Byte
+                        Dim buffer(1023) As Byte
                         ' The stream is read in 1024-byte chunks until it ends, so strError holds
                         ' the whole body.
                         Dim bodyBytes As New IO.MemoryStream
-                        Dim byteswrote As Integer = myResponseStream.Read(DerError, 0, DerError.Length)
+                        Dim byteswrote As Integer = myResponseStream.Read(buffer, 0, buffer.Length)
                         Do While byteswrote > 0
-                            bodyBytes.Write(DerError, 0, byteswrote)
-                            byteswrote = myResponseStream.Read(DerError, 0, DerError.Length)
+                            bodyBytes.Write(buffer, 0, byteswrote)
+                            byteswrote = myResponseStream.Read(buffer, 0, buffer.Length)
                         Loop
                         myResponseStream.Close()
                         Dim strError As String = System.Text.Encoding.UTF8.GetString(bodyBytes.ToArray)

@@ -49,26 +49,26 @@ Partial Public Class V007_CommonKeypadPWD
 
 
         Try
-            Dim temp As String
+            Dim cursoreMostrato As String
             Dim spaces As String = "           "
-            temp = ""
+            cursoreMostrato = ""
             ' The blinking cursor is appended only while there is room for another digit. At full
             ' length it disappears.
-            If Len(_stringaPWD) < _lunghezzaMassima Then temp = _cursore
+            If Len(_stringaPWD) < _lunghezzaMassima Then cursoreMostrato = _cursore
             ' Showing the entry needs both this form's flag and the global setting. If the global
             ' setting is off, the flag has no visible effect.
             If _vediTutto And _VG_TASTIERINOPWD_SeeAll Then
-                _lblDisplay.Text = spaces & _stringaPWD & temp
+                _lblDisplay.Text = spaces & _stringaPWD & cursoreMostrato
             ElseIf _vediUltimaCifra And _VG_TASTIERINOPWD_LastChar Then
                 If Len(_stringaPWD) > 0 Then
                     ' Every digit but the last is masked. For example, "1234" shows as "***4"
                     ' followed by the cursor.
-                    _lblDisplay.Text = spaces & New String("*"c, Len(_stringaPWD) - 1) & Mid(_stringaPWD, Len(_stringaPWD), 1) & temp
+                    _lblDisplay.Text = spaces & New String("*"c, Len(_stringaPWD) - 1) & Mid(_stringaPWD, Len(_stringaPWD), 1) & cursoreMostrato
                 Else
-                    _lblDisplay.Text = spaces & "" & temp
+                    _lblDisplay.Text = spaces & "" & cursoreMostrato
                 End If
             Else
-                _lblDisplay.Text = spaces & New String("*"c, Len(_stringaPWD)) & temp
+                _lblDisplay.Text = spaces & New String("*"c, Len(_stringaPWD)) & cursoreMostrato
             End If
 
         Catch ex As Exception

@@ -352,29 +352,29 @@ Partial Public Class V025_CommonDataSelector
             ' it out of the Retail namespace makes it fall through every branch: the dialog still
             ' closes, but no date is handed back. A Nothing caller makes GetType throw, so the
             ' error is reported and the form stays open.
-            Dim temp As String = _chiamante.GetType.ToString
-            If temp = "Retail.A180_MapTouch" Then
+            Dim tipoChiamante As String = _chiamante.GetType.ToString
+            If tipoChiamante = "Retail.A180_MapTouch" Then
                 CType(_chiamante, A180_MapTouch).DATA_ATTUALE = Me.VALORE
-            ElseIf temp = "Retail.A183_MapTouch_Prenotazioni" Then
+            ElseIf tipoChiamante = "Retail.A183_MapTouch_Prenotazioni" Then
                 CType(_chiamante, A183_MapTouch_Prenotazioni).DATA_PRENOTAZIONE = Me.VALORE
-            ElseIf temp = "Retail.A184_GestioneAsporto" Then
+            ElseIf tipoChiamante = "Retail.A184_GestioneAsporto" Then
                 CType(_chiamante, A184_GestioneAsporto).DATA_PRENOTAZIONE = Me.VALORE
-            ElseIf temp = "Retail.B026_MenuAnagrafica" Then
+            ElseIf tipoChiamante = "Retail.B026_MenuAnagrafica" Then
                 CType(_chiamante, B026_MenuAnagrafica).ImpostaDataDaRemoto(Me.VALORE)
-            ElseIf temp = "Retail.Z030_SELRILIA_Console" Then
+            ElseIf tipoChiamante = "Retail.Z030_SELRILIA_Console" Then
                 CType(_chiamante, Z030_SELRILIA_Console).SELRILIA_BufferDataRicevuta = Me.VALORE
                 ' The received flag is raised after the date has been stored.
                 CType(_chiamante, Z030_SELRILIA_Console)._SELRILIA_BufferRicevuto = True
-            ElseIf temp = "Retail.Z034_SELRILIA_Stampe" Then
+            ElseIf tipoChiamante = "Retail.Z034_SELRILIA_Stampe" Then
                 CType(_chiamante, Z034_SELRILIA_Stampe).RiceviDataDaRemoto(Me.VALORE)
-            ElseIf temp = "Retail.Z130_EXCELSIOR_Console" Then
+            ElseIf tipoChiamante = "Retail.Z130_EXCELSIOR_Console" Then
                 CType(_chiamante, Z130_EXCELSIOR_Console).EXCELSIOR_BufferDataRicevuta = Me.VALORE
-            ElseIf temp = "Retail.A048_Promozioni" Then
+            ElseIf tipoChiamante = "Retail.A048_Promozioni" Then
                 ' The date is stored first, then the received flag is raised.
                 CType(_chiamante, A048_Promozioni)._BufferData = Me.VALORE : CType(_chiamante, A048_Promozioni)._BufferRicevuto = True
-            ElseIf temp = "Retail.B040_DispositivoAzzurra" Then
+            ElseIf tipoChiamante = "Retail.B040_DispositivoAzzurra" Then
                 CType(_chiamante, B040_DispositivoAzzurra)._BufferData = Me.VALORE : CType(_chiamante, B040_DispositivoAzzurra)._BufferRicevuto = True
-            ElseIf temp = "Retail.A192_New_Ordini_Info_Ordini" Then
+            ElseIf tipoChiamante = "Retail.A192_New_Ordini_Info_Ordini" Then
                 CType(_chiamante, A192_New_Ordini_Info_Ordini).dataConsegna = Me.VALORE
             End If
             ' Reached only if the hand-back above did not throw, so a failed hand-back leaves the

@@ -110,10 +110,10 @@ Partial Public Class Z030_SELRILIA_Console
                             ' ALIVA set to 0, so any manual price on those rows is lost on
                             ' each refresh.
                             If (Mid(Me._ImpegniOggettiQueen(i)("ID_OBJ"), 1, 3) <> "ACC" And Mid(Me._ImpegniOggettiQueen(i)("ID_OBJ"), 1, 3) <> "AC2") Then
-                                Dim benParameter As Decimal
-                                benParameter = MAPPA_GET_PRICE_OBJ(Me._SELRILIA_ACTUAL_MAP, ._ImpegniOggettiQueen(i)("ID_OBJ"), ._ImpegniOggettiQueen(i)("DAL"), ._ImpegniOggettiQueen(i)("AL"))
+                                Dim prezzoOggetto As Decimal
+                                prezzoOggetto = MAPPA_GET_PRICE_OBJ(Me._SELRILIA_ACTUAL_MAP, ._ImpegniOggettiQueen(i)("ID_OBJ"), ._ImpegniOggettiQueen(i)("DAL"), ._ImpegniOggettiQueen(i)("AL"))
 
-                                ._ImpegniOggettiQueen(i)("TOTALE") = benParameter
+                                ._ImpegniOggettiQueen(i)("TOTALE") = prezzoOggetto
                                 Me._ImpegniOggettiQueen(i)("ALIVA") = 0
 
                             End If
@@ -411,13 +411,13 @@ Partial Public Class Z030_SELRILIA_Console
 
 
                 ' colleghi conto con cliente
-                Dim test_idConto As Integer
+                Dim idContoCollegato As Integer
                 ' The booking is pushed to the till only when its linked bill is the one open
                 ' there; -1 means no link. The parent must be an A010_Principale or the cast
                 ' throws.
-                test_idConto = LINK_GET_IDCONTO(._ImpegniQueen.ID)
-                If test_idConto > -1 Then
-                    If test_idConto = CType(Me.Parent, A010_Principale).A012_Scontrino1.idContoAttuale Then
+                idContoCollegato = LINK_GET_IDCONTO(._ImpegniQueen.ID)
+                If idContoCollegato > -1 Then
+                    If idContoCollegato = CType(Me.Parent, A010_Principale).A012_Scontrino1.idContoAttuale Then
                         INTERFACCIA_IMPEGNO_TO_SCONTRINO_SYNC(._ImpegniQueen.ID, False)
                     End If
                 End If
@@ -463,18 +463,18 @@ Partial Public Class Z030_SELRILIA_Console
                 If Not Msg.Question("Eliminare?", True, 0) Then Exit Sub
 
                 ' testa collegamento
-                Dim test_idConto As Integer
+                Dim idContoCollegato As Integer
                 ' The linked bill is switched to the generic customer and cancelled, and the
                 ' link is reset, before the transaction opens. A later rollback does not
                 ' restore them.
-                test_idConto = LINK_GET_IDCONTO(._ImpegniQueen.ID)
-                If test_idConto > -1 Then
+                idContoCollegato = LINK_GET_IDCONTO(._ImpegniQueen.ID)
+                If idContoCollegato > -1 Then
 
                     Dim A012 As A012_Scontrino
                     A012 = CType(Me.Parent, A010_Principale).A012_Scontrino1
 
 
-                    A012.CaricaDatiContoAttivo(test_idConto)
+                    A012.CaricaDatiContoAttivo(idContoCollegato)
                     A012.SetClienteGenerico(False, False)
 
                     A012.CTRLREMOTO_CancellaConto(True)
@@ -609,18 +609,18 @@ Partial Public Class Z030_SELRILIA_Console
                     f.Dispose()
                 End With
                 f = Nothing
-                Dim tmp As String
-                tmp = c.Text.Trim
-                If tmp = "" Then Exit Sub
+                Dim nomeDigitato As String
+                nomeDigitato = c.Text.Trim
+                If nomeDigitato = "" Then Exit Sub
                 ' The check ignores case: typed "abc" matches a stored "TMPABC" and nothing
                 ' changes.
-                If "TMP" & tmp.ToUpper = Me._ImpegniQueen("CODCLIENTE").ToString.ToUpper Then Exit Sub
+                If "TMP" & nomeDigitato.ToUpper = Me._ImpegniQueen("CODCLIENTE").ToString.ToUpper Then Exit Sub
 
-                Dim test As String
-                test = IMPEGNI_GET_CODE_CLIENTE_GENERICO(tmp.ToUpper)
+                Dim codiceCliente As String
+                codiceCliente = IMPEGNI_GET_CODE_CLIENTE_GENERICO(nomeDigitato.ToUpper)
                 ' An empty result from the lookup leaves the current customer unchanged.
-                If test <> "" Then
-                    Me._ImpegniQueen("CODCLIENTE") = test
+                If codiceCliente <> "" Then
+                    Me._ImpegniQueen("CODCLIENTE") = codiceCliente
                     Me.SELRILIA_IMPEGNI_AGGIORNA_DATI()
                     If Me._ImpegniQueen.ID.Trim <> "" Then
                         JOLLY_INSERISCI_Click(Nothing, Nothing)

@@ -505,13 +505,13 @@ Public Class Z032_SELRILIA_Prezzi
                 Next
             End If
 
-            Dim nomeTBella As String = "Z1_SELRILIA_PREZZI"
+            Dim nomeTabella As String = "Z1_SELRILIA_PREZZI"
             Using DB As New SqlConnection(CNS(0))
                 DB.Open()
                 ' The table is emptied and rewritten whole: 7 x 5 x 5 = 175 rows on every save,
                 ' zeros included.
-                ExecCMD(DB, Nothing, "TRUNCATE TABLE " & nomeTBella & ";", 0)
-                INSERT_BULK(DB, rData, 4, nomeTBella)
+                ExecCMD(DB, Nothing, "TRUNCATE TABLE " & nomeTabella & ";", 0)
+                INSERT_BULK(DB, rData, 4, nomeTabella)
                 DB.Close()
             End Using
         Catch ex As System.Exception

@@ -395,10 +395,10 @@ Partial Public Class Z130_EXCELSIOR_Console
             ' A blank booking id leaves the receipt untouched.
             If IDImp.Trim = "" Then Exit Sub
 
-            Dim iMPEGNOQueen As Queen = Nothing
-            iMPEGNOQueen = New Queen(Me._ImpegniTableName, IDImp)
+            Dim impegnoQueen As Queen = Nothing
+            impegnoQueen = New Queen(Me._ImpegniTableName, IDImp)
             Dim impegnoOGGETTI As Queen() = Nothing
-            Queen.FormatMatrixBridge2("IDIMPEGNO", iMPEGNOQueen.ID, Me._ImpegniOggettiTableName, "", impegnoOGGETTI)
+            Queen.FormatMatrixBridge2("IDIMPEGNO", impegnoQueen.ID, Me._ImpegniOggettiTableName, "", impegnoOGGETTI)
 
             Dim IDCONTO As Integer
             'Verifico se esiste un collegamento impegno

@@ -312,7 +312,7 @@ Public Class eCorrispettivo
         Return ris
     End Function
     Private Function DecimalValidator(ByVal input As String, delimiter As Char, decimals As Integer, Lun As Byte, Optional formatter As String = "") As String
-        Dim ris, temp As String
+        Dim ris, valoreFormattato As String
         Try
             If input.Length > Lun Then
                 Throw New Exception("Valore troppo grande per il valore decimal: " & input)
@@ -336,30 +336,30 @@ Public Class eCorrispettivo
                 Case 8
                     If input.Substring(input.Length - 9, 1) <> delimiter Then Throw New Exception("Errore nella struttura del valore decimal: " & input)
             End Select
-            temp = String.Empty
+            valoreFormattato = String.Empty
             ' Only "#.00" rewrites the value. With the default "" the input is returned unchanged,
             ' which is what every caller in this class passes.
             Select Case formatter
                 Case "#.00"
-                    temp = RimuoviZeriNonSignificativi(input, 2, "."c)
+                    valoreFormattato = RimuoviZeriNonSignificativi(input, 2, "."c)
                 Case Else
-                    temp = input
+                    valoreFormattato = input
             End Select
             Select Case decimals
                 Case 2
-                    If Not IsValid(temp, _VG_ADE_dictOfRegex.Item("Amount2DecimalType")) Then
+                    If Not IsValid(valoreFormattato, _VG_ADE_dictOfRegex.Item("Amount2DecimalType")) Then
                         Throw New Exception("Errore nella formattazione del valore decimal: " & input)
                     End If
                 Case -8
-                    If Not IsValid(temp, _VG_ADE_dictOfRegex.Item("Amount8DecimalType")) Then
+                    If Not IsValid(valoreFormattato, _VG_ADE_dictOfRegex.Item("Amount8DecimalType")) Then
                         Throw New Exception("Errore nella formattazione del valore decimal: " & input)
                     End If
                 Case 8
-                    If Not IsValid(temp, _VG_ADE_dictOfRegex.Item("QuantitaType")) Then
+                    If Not IsValid(valoreFormattato, _VG_ADE_dictOfRegex.Item("QuantitaType")) Then
                         Throw New Exception("Errore nella formattazione del valore decimal: " & input)
                     End If
             End Select
-            ris = temp
+            ris = valoreFormattato
         Catch ex As Exception
             Throw ex
         End Try
