@@ -551,7 +551,7 @@ Public Class X010_RicercaGeneralizzata
         Try
             Dim newColum As System.Windows.Forms.DataGridViewTextBoxColumn
             newColum = New DataGridViewTextBoxColumn
-            With CType(newColum, DataGridViewTextBoxColumn)
+            With newColum
                 .HeaderText = intestazione
                 .DataPropertyName = aliasDB
                 ' Name equals the field alias so columns can be found by field name.

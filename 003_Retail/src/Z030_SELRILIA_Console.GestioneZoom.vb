@@ -866,8 +866,8 @@ Partial Public Class Z030_SELRILIA_Console
 
                 ' Calcolo dimensioni Rect
                 '------------------------------------
-                Dim ModW As Decimal = CDec(CDec(.Width) / CDec(_pcbZOOM.Width))
-                Dim ModH As Decimal = CDec(CDec(.Height) / CDec(_pcbZOOM.Height))
+                Dim ModW As Decimal = CDec(.Width) / CDec(_pcbZOOM.Width)
+                Dim ModH As Decimal = CDec(.Height) / CDec(_pcbZOOM.Height)
 
                 ' Inverse of the minimap paint, so the clicked point becomes the center of the
                 ' blue rectangle. Example: minimap 200, view 800, zoom 2 and X = 150 give -(150 -

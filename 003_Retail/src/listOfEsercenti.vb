@@ -355,7 +355,7 @@ Public NotInheritable Class listOfEsercenti
 
             ' An @esito of 0 means the procedure could not load the settings. These defaults must
             ' stay identical to the ones in the Catch block below.
-            If CByte(CType(ParBuilder(1), SqlParameter).Value) = 0 Then
+            If CByte(ParBuilder(1).Value) = 0 Then
                 '
                 ' ERRORE NEL RECUPERO IMPOSTAZIONI
                 '                
@@ -434,8 +434,8 @@ Public NotInheritable Class listOfEsercenti
 
             ' The output parameter values can still be read after the connection has been closed
             ' by the Using block.
-            _VG_ADE_serviceType = CType(ParBuilder(0), SqlParameter).Value
-            _VG_ADE_servicePostazioneEnabled = CType(ParBuilder(3), SqlParameter).Value
+            _VG_ADE_serviceType = ParBuilder(0).Value
+            _VG_ADE_servicePostazioneEnabled = ParBuilder(3).Value
 
         Catch ex As Exception
             '
