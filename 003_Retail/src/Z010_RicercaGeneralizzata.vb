@@ -1113,7 +1113,6 @@ Public Class Z010_RicercaGeneralizzata
 
                             Case _Enumerazioni.ValueCallerToReturned.Confezione
                                 If _modToOpen = _Enumerazioni.ModalityQuery.ArticoloForm Then
-                                    rsCmb = New _Strutture.ConfezioneQuantita
                                     rsCmb = GetQuantitaForConfezioneByCode(_codeItemSelected)
                                     CType(._chiamante, A030_ArticoliAnagrafica).Confezione = rsCmb
                                 ElseIf _modToOpen = _Enumerazioni.ModalityQuery.ListiniForm Then
@@ -1924,7 +1923,6 @@ Label_CloseForm:
 
         Try
             'inizializzo vettore popolato dalla base dati
-            ArticoloEdicola = Nothing
             ArticoloEdicola = New _Strutture.Articolo_Edicola
 
             'creo connessione se non esisteva
@@ -2388,7 +2386,6 @@ Label_CloseForm:
             conn.Open()
 
             'inizializzo vettore da restituire
-            op = Nothing
             op = New _Strutture.Operatore
 
             'preparo comando
@@ -2487,7 +2484,6 @@ Label_CloseForm:
             conn.Open()
 
             'inizializzo vettore da restituire
-            cl = Nothing
             cl = New _Strutture.Cliente
 
             'preparo comando
@@ -2594,7 +2590,6 @@ Label_CloseForm:
             conn.ConnectionString = GestioneDB.CNS(0)
             conn.Open()
 
-            emo = Nothing
             emo = New _Strutture.EmittenteBuoniPasto
 
             'preparo comando
@@ -2664,7 +2659,6 @@ Label_CloseForm:
             conn.Open()
 
             'inizializzo vettore da restituire
-            tur = Nothing
             tur = New _Strutture.Turno
 
             'preparo comando
@@ -2714,7 +2708,6 @@ Label_CloseForm:
             conn.Open()
 
             'inizializzo vettore da restituire
-            art = Nothing
             art = New _Strutture.Article
 
             'preparo comando
@@ -2771,7 +2764,6 @@ Label_CloseForm:
             conn.Open()
 
             'inizializzo vettore da restituire
-            val = Nothing
             val = New _Strutture.Valute
 
             'preparo comando

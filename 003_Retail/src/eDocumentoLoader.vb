@@ -791,7 +791,7 @@ Public Class eDocumentoLoader
             End If
 
             ' One row per matched DDT-line pair, with that line's reference text.
-            Dim tDDT_RIF As New DataTable("TEMP_DDT_RIFERIMENTI")
+            Dim tDDT_RIF As DataTable
             tDDT_RIF = tDDT.Clone
 
             tDDT_RIF.Columns.Add("RIFERIMENTONUMERO", GetType(String))
@@ -810,10 +810,10 @@ Public Class eDocumentoLoader
                 Next
             Next
 
-            Dim tFinal As New DataTable("TEMP_LINEE")
+            Dim tFinal As DataTable
             tFinal = tLinee.Clone
 
-            Dim tClean As New DataTable("T2")
+            Dim tClean As DataTable
             tClean = tFinal.Clone
 
             ' Each line is copied once for every DDT row that names its number. A line named by

@@ -662,8 +662,7 @@ Public NotInheritable Class textBoxCustomPlus
     Public Property BELNEZA_Segno() As Boolean
 
         Get
-            Dim segno As Boolean = Me._ConsentiSegno
-            Return segno
+            Return Me._ConsentiSegno
         End Get
 
         Set(ByVal value As Boolean)
@@ -682,8 +681,7 @@ Public NotInheritable Class textBoxCustomPlus
     Public Property BELNEZA_RossoSeNegativo() As Boolean
 
         Get
-            Dim testoRosso As Boolean = Me._NegRosso
-            Return testoRosso
+            Return Me._NegRosso
         End Get
 
         Set(ByVal value As Boolean)
@@ -702,8 +700,7 @@ Public NotInheritable Class textBoxCustomPlus
     Public Property BELNEZA_ConvalidaTestoEditato() As Boolean
 
         Get
-            Dim convalida As Boolean = Me._convalidaTestoEditato
-            Return convalida
+            Return Me._convalidaTestoEditato
         End Get
 
         Set(ByVal value As Boolean)
@@ -723,8 +720,7 @@ Public NotInheritable Class textBoxCustomPlus
     Public Property BELNEZA_AllineaTestoEditatoaDX() As Boolean
 
         Get
-            Dim allineaADX As Boolean = Me._allineaTestoEditatoaDX
-            Return allineaADX
+            Return Me._allineaTestoEditatoaDX
         End Get
 
         Set(ByVal value As Boolean)
