@@ -555,9 +555,9 @@ Public Class Z010_RicercaGeneralizzata
 
 
     Private Sub _txtRadice_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtRadice.KeyPress
-        ' Chr(13) is Enter. Marking it handled keeps the single-line TextBox from processing the
+        ' Enter comes as ControlChars.Cr. Marking it handled keeps the single-line TextBox from processing the
         ' key, and the search runs exactly as from the button.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             bnQuery_Click(Me._bnQuery, New System.EventArgs)
         End If
