@@ -143,7 +143,7 @@ Public Class V006_CommonKeypad
             End With
 
             _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 374, 362)
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
 

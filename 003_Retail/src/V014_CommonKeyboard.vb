@@ -105,7 +105,7 @@ Public Class V014_CommonKeyboard
             'carica i testi: bottoni e label
             CaricaTesti()
 
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             '** Memorizzo massimaLunghezza possibile dell'input text

@@ -62,7 +62,7 @@ Public Class V021_CommonTimeSelector2
             CaricaImmagini()
             CaricaTesti()
 
-            If Libreria_Impostazioni._VG_errMode = 144 Or Libreria_Impostazioni._VG_errMode = 800 Then
+            If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Or Libreria_Impostazioni._VG_errMode = enErrorMode.eM_ControlloScaling Then
             Else
             End If
 

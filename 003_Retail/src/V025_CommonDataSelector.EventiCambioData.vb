@@ -103,7 +103,7 @@ Partial Public Class V025_CommonDataSelector
             _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 512, 366 + 12)
             CaricaImmagini()
             CaricaTesti()
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             '*** CONFIGURAZIONE SPECIALE FORM

@@ -59,7 +59,7 @@ Public Class X000_TEST
             'Carico i testi
             CaricaTesti()
 
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
         Catch ex As Exception

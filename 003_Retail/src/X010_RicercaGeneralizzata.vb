@@ -134,7 +134,7 @@ Public Class X010_RicercaGeneralizzata
                                                         FTW_W, FTW_H)
             CaricaImmagini()
             CaricaTesti()
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
                 'ancora non utilizzata poichè non appena si termina la stesura si pulirà questo sistema di log inserendo MyBase
             End If
 

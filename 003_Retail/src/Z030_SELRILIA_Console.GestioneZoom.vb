@@ -647,7 +647,7 @@ Partial Public Class Z030_SELRILIA_Console
             '************************************************************
 
             'COMPATIBILITA
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
                 ' With _VG_errMode 144 the button adds one to _PE._offsetAdjustCompatibility
                 ' instead of zooming, and the minimap shows the value as "Ofs".
@@ -796,7 +796,7 @@ Partial Public Class Z030_SELRILIA_Console
             e.Graphics.DrawString("x" & _PE.ZOOM, Font, System.Drawing.Brushes.White, PointText.X, PointText.Y)
 
             ' modifica dell'offset di compatibilita'
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
 
                 PointText = New Point(5, 25)
                 e.Graphics.DrawString("Ofs " & _PE._offsetAdjustCompatibility, Font, System.Drawing.Brushes.Black, PointText.X - 1, PointText.Y - 1)

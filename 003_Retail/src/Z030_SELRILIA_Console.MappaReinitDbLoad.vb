@@ -27,7 +27,7 @@ Partial Public Class Z030_SELRILIA_Console
         Try
 
             Me.Visible = True
-            Me._chkSinglePlanning.Visible = (Libreria_Impostazioni._VG_errMode <> 0)
+            Me._chkSinglePlanning.Visible = (Libreria_Impostazioni._VG_errMode <> enErrorMode.eM_Release)
 
             ' Everything in this block runs once per control. Later calls only reload the map,
             ' reselect the mode and restart the timer if it is needed.
@@ -63,7 +63,7 @@ Partial Public Class Z030_SELRILIA_Console
                 Me._lbl_EGE_INIT.Text = ""
                 Me._lbl_EGE_INIT.Visible = False
 
-                If Libreria_Impostazioni._VG_errMode = 144 Then
+                If Libreria_Impostazioni._VG_errMode = enErrorMode.eM_Debug Then
                     Me._btnPcbZOOMPiu.Text = "+O"
                     Me._btnPcbZOOMP.Text = "-O"
                 End If

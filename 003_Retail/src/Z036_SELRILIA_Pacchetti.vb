@@ -124,7 +124,7 @@ Public Class Z036_SELRILIA_Pacchetti
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
 
             ' ********************************************************************************

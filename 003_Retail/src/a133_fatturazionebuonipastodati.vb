@@ -69,7 +69,7 @@ Public Class A133_FatturazioneBuoniPastoDati
             Call CaricaImmagini()
             ' Carica i testi utilizzando la localizzazione desiderata
             Call CaricaTesti()
-            If _VG_errMode = 144 Then
+            If _VG_errMode = enErrorMode.eM_Debug Then
             End If
             _codScontrino = codscontrino
             _codEmittente = codemittente
