@@ -130,12 +130,12 @@ Partial Public Class ReportViewer
                     decimale = Decimal.Parse(Testo)
                     ' The "0" before the point keeps one integer digit, so ".5" becomes "0.5000"
                     ' rather than ".5000".
-                    result = Format(decimale, "###0.0000").ToString
+                    result = Format(decimale, "###0.0000")
                 Else
                     ' In VB, Nothing compares equal to "", so null input is also formatted as
                     ' zero.
                     If Testo = "" Then
-                        result = Format(0, "###0.0000").ToString
+                        result = Format(0, "###0.0000")
                     Else
                         'Non Fare Nulla
                     End If
@@ -144,10 +144,10 @@ Partial Public Class ReportViewer
                 If IsNumeric(Testo) = True Then
                     Dim decimale As Decimal
                     decimale = Decimal.Parse(Testo)
-                    result = Format(decimale, "###0.00").ToString
+                    result = Format(decimale, "###0.00")
                 Else
                     If Testo = "" Then
-                        result = Format(0, "###0.00").ToString
+                        result = Format(0, "###0.00")
                     Else
                         'Non Fare Nulla
                     End If
