@@ -9,55 +9,55 @@ Partial Public Class Z130_EXCELSIOR_Console
     Private Sub LINK_INSERT_IDRIGA(idimpegno As String, idimpegnooggetto As String, idriga As Integer)
         ' Each link helper opens its own connection outside any transaction. Errors are shown to
         ' the user and not rethrown, so the caller carries on.
-        Dim d As New SqlConnection
+        Dim cn As New SqlConnection
         Try
-            d.ConnectionString = GestioneDB.CNS(0)
-            d.Open()
+            cn.ConnectionString = GestioneDB.CNS(0)
+            cn.Open()
             Dim p(2) As SqlParameter
             p(0) = GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             p(2) = GetPar__IN("@IDRIGA", idriga, SqlDbType.Int, 0)
 
-            GestioneDB.EseguiSPInTransazione(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", p, 0)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_INSERT_IDRIGA", p, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            GestioneDB.KillConn(d)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub LINK_SET_SYNC_IDRIGA(idimpegno As String, idimpegnooggetto As String, idriga As Integer)
-        Dim d As New SqlConnection
+        Dim cn As New SqlConnection
         Try
-            d.ConnectionString = GestioneDB.CNS(0)
-            d.Open()
+            cn.ConnectionString = GestioneDB.CNS(0)
+            cn.Open()
             Dim p(2) As SqlParameter
             p(0) = GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             p(1) = GetPar__IN("@IDIMPEGNOOGGETTO", idimpegnooggetto, SqlDbType.NVarChar, 16)
             p(2) = GetPar__IN("@IDRIGA", idriga, SqlDbType.Int, 0)
 
-            GestioneDB.EseguiSPInTransazione(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_SET_SYNC_IDRIGA", p, 0)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_SET_SYNC_IDRIGA", p, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            GestioneDB.KillConn(d)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
     Private Sub LINK_DELETE_UNSYNC(idconto As Integer, idimpegno As String)
-        Dim d As New SqlConnection
+        Dim cn As New SqlConnection
         Try
-            d.ConnectionString = GestioneDB.CNS(0)
-            d.Open()
+            cn.ConnectionString = GestioneDB.CNS(0)
+            cn.Open()
             Dim p(2) As SqlParameter
             p(0) = GetPar__IN("@IDCONTO", idconto, SqlDbType.Int, 0)
             p(1) = GetPar__IN("@IDIMPEGNO", idimpegno, SqlDbType.NVarChar, 16)
             ' The delete is limited to rows of this workstation.
             p(2) = GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
 
-            GestioneDB.EseguiSPInTransazione(d, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_DELETE_UNSYNC", p, 0)
+            GestioneDB.EseguiSPInTransazione(cn, Nothing, "Z5_BELMEVEL_LINK_IMPEGNI_OGGETTI_CONTI_DELETE_UNSYNC", p, 0)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            GestioneDB.KillConn(d)
+            GestioneDB.KillConn(cn)
         End Try
     End Sub
 
@@ -195,32 +195,32 @@ Partial Public Class Z130_EXCELSIOR_Console
             'controllo dati
             If Not CONTROLLO_DATI() Then Exit Sub
 
-            Dim d As New SqlConnection
-            Dim t As SqlTransaction = Nothing
+            Dim cn As New SqlConnection
+            Dim tr As SqlTransaction = Nothing
             Dim idconto As Integer
             Try
-                d.ConnectionString = GestioneDB.CNS(0)
-                d.Open()
-                t = d.BeginTransaction(IsolationLevel.ReadUncommitted)
+                cn.ConnectionString = GestioneDB.CNS(0)
+                cn.Open()
+                tr = cn.BeginTransaction(IsolationLevel.ReadUncommitted)
 
                 ' A new booking must be inserted first so that it has an ID. That ID is then
                 ' written into every item before SyncMatrix saves them.
                 If _ImpegniQueen.ID.Trim = "" Then
-                    _ImpegniQueen.Insert_DB(d, t)
-                    Queen.UpdateFieldMatrix(_ImpegniOggettiQueen, "IDIMPEGNO", _ImpegniQueen.ID, d, t)
+                    _ImpegniQueen.Insert_DB(cn, tr)
+                    Queen.UpdateFieldMatrix(_ImpegniOggettiQueen, "IDIMPEGNO", _ImpegniQueen.ID, cn, tr)
                 Else
-                    _ImpegniQueen.Update_DB(d, t)
+                    _ImpegniQueen.Update_DB(cn, tr)
                 End If
-                Queen.SyncMatrix(_ImpegniOggettiQueen, d, t)
+                Queen.SyncMatrix(_ImpegniOggettiQueen, cn, tr)
 
-                t.Commit()
+                tr.Commit()
             Catch ex As Exception
                 ' The rollback undoes both the booking and the item writes. The rethrow skips the
                 ' reset below, so the form keeps the user's edits.
-                t.Rollback()
+                tr.Rollback()
                 Throw ex
             Finally
-                GestioneDB.KillConn(d)
+                GestioneDB.KillConn(cn)
             End Try
 
             ' The bill lookup runs after the commit on a separate connection. A value of -1 or
@@ -270,12 +270,12 @@ Partial Public Class Z130_EXCELSIOR_Console
 
             LINK_RESET(_ImpegniQueen.ID)
 
-            Dim d As New SqlConnection
-            Dim t As SqlTransaction = Nothing
+            Dim cn As New SqlConnection
+            Dim tr As SqlTransaction = Nothing
             Try
-                d.ConnectionString = GestioneDB.CNS(0)
-                d.Open()
-                t = d.BeginTransaction(IsolationLevel.ReadUncommitted)
+                cn.ConnectionString = GestioneDB.CNS(0)
+                cn.Open()
+                tr = cn.BeginTransaction(IsolationLevel.ReadUncommitted)
 
                 ' All items are flagged deleted, including ones already flagged, so the sync below
                 ' treats every one of them as a removal.
@@ -288,21 +288,21 @@ Partial Public Class Z130_EXCELSIOR_Console
                 ' A booking that was never saved is inserted and then deleted in the same
                 ' transaction, so its items get an IDIMPEGNO before they are removed.
                 If _ImpegniQueen.ID.Trim = "" Then
-                    _ImpegniQueen.Insert_DB(d, t)
-                    Queen.UpdateFieldMatrix(_ImpegniOggettiQueen, "IDIMPEGNO", _ImpegniQueen.ID, d, t)
+                    _ImpegniQueen.Insert_DB(cn, tr)
+                    Queen.UpdateFieldMatrix(_ImpegniOggettiQueen, "IDIMPEGNO", _ImpegniQueen.ID, cn, tr)
                 Else
-                    _ImpegniQueen.Update_DB(d, t)
+                    _ImpegniQueen.Update_DB(cn, tr)
                 End If
-                Queen.SyncMatrix(_ImpegniOggettiQueen, d, t)
+                Queen.SyncMatrix(_ImpegniOggettiQueen, cn, tr)
                 ' The booking row is deleted only after its items are synced, and inside the same
                 ' transaction.
-                _ImpegniQueen.Delete_DB(d, t)
-                t.Commit()
+                _ImpegniQueen.Delete_DB(cn, tr)
+                tr.Commit()
             Catch ex As Exception
-                t.Rollback()
+                tr.Rollback()
                 Throw ex
             Finally
-                GestioneDB.KillConn(d)
+                GestioneDB.KillConn(cn)
             End Try
 
 
