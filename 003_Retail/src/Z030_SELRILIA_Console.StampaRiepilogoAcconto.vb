@@ -563,7 +563,7 @@ Partial Public Class Z030_SELRILIA_Console
 
                 ' A customer code starting with TMP is passed as True. A False result makes the
                 ' caller return before any row is saved.
-                retValue = .CTRLREMOTO_Acconto(IDImp, IIf(Mid(codCliente, 1, 3) = "TMP", True, False))
+                retValue = .CTRLREMOTO_Acconto(IDImp, Mid(codCliente, 1, 3) = "TMP")
 
             End With
 

@@ -365,7 +365,7 @@ Public Class ZalvonorExportVendite
 
                 Using cmd As SqlClient.SqlCommand = New SqlClient.SqlCommand(qry, cn)
                     cn.Open()
-                    TargetDbOK = IIf(IsNothing(cmd.ExecuteScalar()), False, True)
+                    TargetDbOK = Not IsNothing(cmd.ExecuteScalar())
                 End Using
 
             End Using

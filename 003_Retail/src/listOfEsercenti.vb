@@ -109,7 +109,7 @@ Public NotInheritable Class listOfEsercenti
                     ' An empty result set gives Nothing and so False. A first column holding NULL
                     ' returns DBNull, which is not Nothing, so it still counts as True. A query or
                     ' connection error also gives False.
-                    Return IIf(IsNothing(Cmd.ExecuteScalar), False, True)
+                    Return Not IsNothing(Cmd.ExecuteScalar)
                 End Using
             End Using
         Catch ex As Exception

@@ -70,7 +70,7 @@ Public NotInheritable Class listsOFVendingMachine
                                     GestioneDB.FillDataTableBySPInTransazione(connectionDBTOUCHSLAVE, Nothing, "SP_VENDING_MACHINES_LIST_OF_MASTER_SLAVE", Pars, digit)
 
                                     'se ha degli slave
-                                    ._IS_MASTER = CBool(IIf(._IDTOUCH > 0, True, False))
+                                    ._IS_MASTER = ._IDTOUCH > 0
                                     ' A row is a master only when IDTOUCH > 0. For 0 or below,
                                     ' the slave rows are read but not copied.
                                     If ._IS_MASTER Then
@@ -133,7 +133,7 @@ Public NotInheritable Class listsOFVendingMachine
 
                 ' ExecuteScalar gives Nothing only when the query returns no rows. A NULL
                 ' first cell comes back as DBNull.Value and so counts as True.
-                Return CBool(IIf(IsNothing(comando.ExecuteScalar) = True, False, True))
+                Return Not IsNothing(comando.ExecuteScalar)
 
             End Using
 
