@@ -663,38 +663,38 @@ Public NotInheritable Class Plancia
                                 IfG.NFIS_FREEROW(Replace(Replace("  EMITTENTE :", "§", ""), "ç", ""), 2)
                                 ' 
                                 With objEsercente
-                                    Dim tmpDA As String = ""
+                                    Dim rigaEmittente As String = ""
                                     '
                                     If ._DA_denominazione.Trim <> String.Empty Then
-                                        tmpDA = ._DA_denominazione.Trim
+                                        rigaEmittente = ._DA_denominazione.Trim
                                     Else
-                                        tmpDA = ._DA_cognome.Trim & " - " & ._DA_nome.Trim
+                                        rigaEmittente = ._DA_cognome.Trim & " - " & ._DA_nome.Trim
                                     End If
-                                    If tmpDA <> "" Then
-                                        IfG.NFIS_FREEROW(Replace(Replace(tmpDA, "§", ""), "ç", ""), 8)
+                                    If rigaEmittente <> "" Then
+                                        IfG.NFIS_FREEROW(Replace(Replace(rigaEmittente, "§", ""), "ç", ""), 8)
                                     End If
                                     ' indirizzo standard
-                                    tmpDA = ._DA_indirizzo & " n. " & ._DA_numCivico
-                                    If tmpDA <> "" Then
-                                        IfG.NFIS_FREEROW(Replace(Replace(tmpDA, "§", ""), "ç", ""), 8)
+                                    rigaEmittente = ._DA_indirizzo & " n. " & ._DA_numCivico
+                                    If rigaEmittente <> "" Then
+                                        IfG.NFIS_FREEROW(Replace(Replace(rigaEmittente, "§", ""), "ç", ""), 8)
                                     End If
                                     ' comune cap provincia
-                                    tmpDA = ._DA_cap & " " & ._DA_comune & "(" & ._DA_prov & ")"
-                                    If tmpDA <> "" Then
-                                        IfG.NFIS_FREEROW(Replace(Replace(tmpDA, "§", ""), "ç", ""), 8)
+                                    rigaEmittente = ._DA_cap & " " & ._DA_comune & "(" & ._DA_prov & ")"
+                                    If rigaEmittente <> "" Then
+                                        IfG.NFIS_FREEROW(Replace(Replace(rigaEmittente, "§", ""), "ç", ""), 8)
                                     End If
                                     ' PARTITA IVA
                                     If ._DA_codice.Trim <> "" Then
-                                        tmpDA = "P.Iva  " & ._DA_codice.ToUpper
-                                        If tmpDA <> "" Then
-                                            IfG.NFIS_FREEROW(Replace(Replace(tmpDA, "§", ""), "ç", ""), 8)
+                                        rigaEmittente = "P.Iva  " & ._DA_codice.ToUpper
+                                        If rigaEmittente <> "" Then
+                                            IfG.NFIS_FREEROW(Replace(Replace(rigaEmittente, "§", ""), "ç", ""), 8)
                                         End If
                                     End If
                                     ' CODICE FISCALE
                                     If ._DA_cFiscale.Trim <> "" Then
-                                        tmpDA = "C.Fis. " & ._DA_cFiscale
-                                        If tmpDA <> "" Then
-                                            IfG.NFIS_FREEROW(Replace(Replace(tmpDA, "§", ""), "ç", ""), 8)
+                                        rigaEmittente = "C.Fis. " & ._DA_cFiscale
+                                        If rigaEmittente <> "" Then
+                                            IfG.NFIS_FREEROW(Replace(Replace(rigaEmittente, "§", ""), "ç", ""), 8)
                                         End If
                                     End If
                                     '

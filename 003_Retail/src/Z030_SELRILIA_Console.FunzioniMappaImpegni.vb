@@ -600,11 +600,11 @@ DO_ONE_EXIT:
         ' QUESTA FUNZIONE RESTITUISCE LO SCONTO ECONOMICO RICHIESTO SU UN TOTALE PER LA CONVENZIONE INDICATA
         Dim _result As Decimal = 0
         Try
-            Dim tmpQueen As New Queen("Z1_SELRILIA_CONVENZIONI", idConvenzione)
+            Dim convenzioneQueen As New Queen("Z1_SELRILIA_CONVENZIONI", idConvenzione)
             ' TIPOVARIAZIONE 1 means a percentage. Any other value, including 0, is treated as a
             ' fixed amount.
-            Dim TIPO_VARIAZIONE As Integer = tmpQueen("TIPOVARIAZIONE")
-            Dim VARIAZIONE As Decimal = tmpQueen("VARIAZIONE")
+            Dim TIPO_VARIAZIONE As Integer = convenzioneQueen("TIPOVARIAZIONE")
+            Dim VARIAZIONE As Decimal = convenzioneQueen("VARIAZIONE")
 
             Select Case TIPO_VARIAZIONE
                 Case 1 'Variazione percentuale

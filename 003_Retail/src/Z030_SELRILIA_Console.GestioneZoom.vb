@@ -408,8 +408,8 @@ Partial Public Class Z030_SELRILIA_Console
 
                 Case EGE_MouseMode.NEW_DragAndDrop
 
-                    Dim Xtmp As Integer = 0
-                    Dim Ytmp As Integer = 0
+                    Dim restoX As Integer = 0
+                    Dim restoY As Integer = 0
 
                     ' -1 means no sprite is being dragged. In that case only the on-top marker is
                     ' cleared.
@@ -417,37 +417,37 @@ Partial Public Class Z030_SELRILIA_Console
 
                         ' Prendo l'errore da X
                         '--------------------------------------------------------------------------------
-                        Xtmp = 0
+                        restoX = 0
                         ' Mod keeps the sign of its left operand, so a sprite left of _OFS_X gives
                         ' a negative remainder. That remainder always takes the first branch below
                         ' and moves the sprite right. A cell width of zero throws here, and the
                         ' Catch logs it.
-                        Xtmp = (_PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.X - _OFS_X) Mod _CAS_W
+                        restoX = (_PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.X - _OFS_X) Mod _CAS_W
 
-                        Select Case Xtmp
+                        Select Case restoX
                             Case 0
                             ' Snap to the nearest grid line. Example: _OFS_X = 10, _CAS_W = 40 and
                             ' X = 75 give remainder 25, which is not under 20, so X becomes 90 =
                             ' 10 + 2 * 40. _CAS_W / 2 is a floating division, so an odd width
                             ' compares against e.g. 20.5.
                             Case Is < _CAS_W / 2
-                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.X -= Xtmp
+                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.X -= restoX
                             Case Else
-                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.X += (_CAS_W - Xtmp)
+                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.X += (_CAS_W - restoX)
                         End Select
 
                         ' Prendo l'errore da Y
                         '--------------------------------------------------------------------------------
-                        Ytmp = 0
+                        restoY = 0
                         ' Same rule as X, using _OFS_Y and _CAS_H.
-                        Ytmp = (_PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.Y - _OFS_Y) Mod _CAS_H
+                        restoY = (_PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.Y - _OFS_Y) Mod _CAS_H
 
-                        Select Case Ytmp
+                        Select Case restoY
                             Case 0
                             Case Is < _CAS_H / 2
-                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.Y -= Ytmp
+                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.Y -= restoY
                             Case Else
-                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.Y += (_CAS_H - Ytmp)
+                                _PE._MIEISPRITES(_EGE_spriteToMove)._Posizione.Y += (_CAS_H - restoY)
                         End Select
 
                     End If
@@ -468,14 +468,14 @@ Partial Public Class Z030_SELRILIA_Console
 
                 Case EGE_MouseMode.NEW_Rinomina
 
-                    Dim tmpID_SPRITE As Integer
-                    tmpID_SPRITE = _PE.IDENTIFICA_SpritePlus(_EGE_mouseStartDown.X, _EGE_mouseStartDown.Y)
+                    Dim idSprite As Integer
+                    idSprite = _PE.IDENTIFICA_SpritePlus(_EGE_mouseStartDown.X, _EGE_mouseStartDown.Y)
 
                     ' No sprite under the mouse-down point. Exit Try still reaches the flag reset
                     ' at the end.
-                    If tmpID_SPRITE < 0 Then Exit Try
+                    If idSprite < 0 Then Exit Try
 
-                    With _PE._MIEISPRITES(tmpID_SPRITE)
+                    With _PE._MIEISPRITES(idSprite)
 
                         Select Case ._ID_OBJ_TYPE
 
@@ -749,8 +749,8 @@ Partial Public Class Z030_SELRILIA_Console
 
         Try
 
-            Dim tmpW As Decimal
-            Dim tmpH As Decimal
+            Dim larghezzaRett As Decimal
+            Dim altezzaRett As Decimal
 
             ' Modificatori usati per non tenere conto dalla forma dell'oggetto Spritehandler (generalmente 4/3)
             '------------------------------------
@@ -760,16 +760,16 @@ Partial Public Class Z030_SELRILIA_Console
             Dim ModZoomW As Decimal = CDec(_pcbZOOM.Width / _PE.Width)
             Dim ModZoomH As Decimal = CDec(_pcbZOOM.Height / _PE.Height)
 
-            Dim tmpN_X As Decimal
-            Dim tmpN_Y As Decimal
+            Dim xRett As Decimal
+            Dim yRett As Decimal
 
             ' Calcolo dimensioni Rect
             '------------------------------------
-            tmpW = (ModW / _PE.ZOOM)
-            tmpH = (ModH / _PE.ZOOM)
+            larghezzaRett = (ModW / _PE.ZOOM)
+            altezzaRett = (ModH / _PE.ZOOM)
 
-            tmpN_X = (ModW / 2 - tmpW / 2) - (_PE.SCROLL_X / _PE.ZOOM) * ModZoomW
-            tmpN_Y = (ModH / 2 - tmpH / 2) - (_PE.SCROLL_Y / _PE.ZOOM) * ModZoomH
+            xRett = (ModW / 2 - larghezzaRett / 2) - (_PE.SCROLL_X / _PE.ZOOM) * ModZoomW
+            yRett = (ModH / 2 - altezzaRett / 2) - (_PE.SCROLL_Y / _PE.ZOOM) * ModZoomH
 
             ' Draw Cartesian
             '------------------------------------
@@ -782,7 +782,7 @@ Partial Public Class Z030_SELRILIA_Console
             e.Graphics.DrawLine(Pens.Black, CInt(ModW / 2) + 0, 0, CInt(ModW / 2), ModH - 1)
             e.Graphics.DrawRectangle(Pens.Black, 0, 0, ModW - 1, ModH - 1)
 
-            e.Graphics.DrawRectangle(Pens.Blue, tmpN_X, tmpN_Y, tmpW - 1, tmpH - 1)
+            e.Graphics.DrawRectangle(Pens.Blue, xRett, yRett, larghezzaRett - 1, altezzaRett - 1)
 
             Using Font As New System.Drawing.Font("ArialNarrow", 12, System.Drawing.FontStyle.Regular)
             Dim PointText As Point = New Point(5, 5)

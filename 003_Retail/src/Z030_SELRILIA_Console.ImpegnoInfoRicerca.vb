@@ -457,10 +457,10 @@ Partial Public Class Z030_SELRILIA_Console
                                 ' trailing empty entry that the loop stops before. For example,
                                 ' "A-B-" gives {"A","B",""} and rows are made only for A and B. An
                                 ' empty list gives {""} and no rows.
-                                Dim tmp_array_including() As String = array_ON_LINE_PACK.Split("-")
-                                For i As Integer = 0 To UBound(tmp_array_including) - 1
+                                Dim idOggetti() As String = array_ON_LINE_PACK.Split("-")
+                                For i As Integer = 0 To UBound(idOggetti) - 1
 
-                                    Dim id_obj As String = tmp_array_including(i)
+                                    Dim id_obj As String = idOggetti(i)
 
                                     ' Each reserved map item gets its own row with quantity 1, the
                                     ' booking's dates and status, and a price for the current map

@@ -209,37 +209,37 @@ Public Class Z032_SELRILIA_Prezzi
                 Next
             Next
 
-            Dim tmpDT As System.Data.DataTable = Nothing
-            tmpDT = PREZZI_GET_DT()
+            Dim dtPrezzi As System.Data.DataTable = Nothing
+            dtPrezzi = PREZZI_GET_DT()
 
-            If Not IsNothing(tmpDT) Then
-                Dim tmpObjType As Integer = 0
-                For Each dr As DataRow In tmpDT.Rows
-                    tmpObjType = 0
+            If Not IsNothing(dtPrezzi) Then
+                Dim indiceTipoOggetto As Integer = 0
+                For Each dr As DataRow In dtPrezzi.Rows
+                    indiceTipoOggetto = 0
 
                     ' Database type ids 1..4 and -501..-503 map to matrix indexes 0..6.
                     ' PREZZI_SAVE_MATRIX maps them back, so both lists must change together.
                     Select Case dr("ID_OBJ_TYPE")
                         Case 1
-                            tmpObjType = 0
+                            indiceTipoOggetto = 0
                         Case 2
-                            tmpObjType = 1
+                            indiceTipoOggetto = 1
                         Case 3
-                            tmpObjType = 2
+                            indiceTipoOggetto = 2
                         Case 4
-                            tmpObjType = 3
+                            indiceTipoOggetto = 3
                         Case -501
-                            tmpObjType = 4
+                            indiceTipoOggetto = 4
                         Case -502
-                            tmpObjType = 5
+                            indiceTipoOggetto = 5
                         Case -503
-                            tmpObjType = 6
+                            indiceTipoOggetto = 6
                     End Select
 
                     ' Seasons are stored as -2..2, so adding 2 gives the index: -2 is BASSA
                     ' STAGIONE and 2 is ALTA STAGIONE. A sector or season out of range throws, and
                     ' the rest of the load is skipped, display included.
-                    _MATRICE_Prezzi(tmpObjType, dr("IDSETTORE"), dr("IDSTAGIONE") + 2) = dr("PREZZO")
+                    _MATRICE_Prezzi(indiceTipoOggetto, dr("IDSETTORE"), dr("IDSTAGIONE") + 2) = dr("PREZZO")
                 Next
             End If
 
@@ -294,42 +294,42 @@ Public Class Z032_SELRILIA_Prezzi
                         Case 0, 1, 2, 3, 4
                             ' This is the inverse of the display mapping: column 2 (SETTORE 4)
                             ' gives sector index 3.
-                            Dim tmpXarr As Object = (5 - e.ColumnIndex)
-                            Dim tmpYarr As Object = (e.RowIndex)
+                            Dim indiceSettore As Object = (5 - e.ColumnIndex)
+                            Dim indiceStagione As Object = (e.RowIndex)
 
-                            Dim valoreCorrente As Object = _MATRICE_Prezzi(_objTypeInModifica - 1, tmpXarr, tmpYarr)
+                            Dim valoreCorrente As Object = _MATRICE_Prezzi(_objTypeInModifica - 1, indiceSettore, indiceStagione)
 
-                            Dim tmpsttg As String = ""
+                            Dim nomeStagione As String = ""
 
-                            Select Case tmpYarr
+                            Select Case indiceStagione
                                 Case 0
-                                    tmpsttg = "BASSA STAGIONE"
+                                    nomeStagione = "BASSA STAGIONE"
                                 Case 1
-                                    tmpsttg = "MEDIO BASSA STAGIONE"
+                                    nomeStagione = "MEDIO BASSA STAGIONE"
                                 Case 2
-                                    tmpsttg = "MEDIA STAGIONE"
+                                    nomeStagione = "MEDIA STAGIONE"
                                 Case 3
-                                    tmpsttg = "MEDIO ALTA STAGIONE"
+                                    nomeStagione = "MEDIO ALTA STAGIONE"
                                 Case 4
-                                    tmpsttg = "ALTA STAGIONE"
+                                    nomeStagione = "ALTA STAGIONE"
                             End Select
 
-                            Dim tmpsttr As String = ""
+                            Dim nomeSettore As String = ""
 
-                            Select Case tmpXarr
+                            Select Case indiceSettore
                                 Case 0
-                                    tmpsttr = "SETTORE 1"
+                                    nomeSettore = "SETTORE 1"
                                 Case 1
-                                    tmpsttr = "SETTORE 2"
+                                    nomeSettore = "SETTORE 2"
                                 Case 2
-                                    tmpsttr = "SETTORE 3"
+                                    nomeSettore = "SETTORE 3"
                                 Case 3
-                                    tmpsttr = "SETTORE 4"
+                                    nomeSettore = "SETTORE 4"
                                 Case 4
-                                    tmpsttr = "SETTORE 5"
+                                    nomeSettore = "SETTORE 5"
                             End Select
 
-                            Dim descrizione As String = "Prezzo " & _objTypeInModificaDescrizione & vbCrLf & tmpsttg & " / " & tmpsttr & ""
+                            Dim descrizione As String = "Prezzo " & _objTypeInModificaDescrizione & vbCrLf & nomeStagione & " / " & nomeSettore & ""
 
                             ' The buffers are reset before each dialog so that a value or cancel
                             ' flag from an earlier entry is not reused.
@@ -341,7 +341,7 @@ Public Class Z032_SELRILIA_Prezzi
                             _tastNum = Nothing
 
                             If Not _bufferAnnulloTastierino Then
-                                _MATRICE_Prezzi(_objTypeInModifica - 1, tmpXarr, tmpYarr) = _bufferTastierino
+                                _MATRICE_Prezzi(_objTypeInModifica - 1, indiceSettore, indiceStagione) = _bufferTastierino
                             End If
                     End Select
             End Select
@@ -438,23 +438,23 @@ Public Class Z032_SELRILIA_Prezzi
     ''' </summary>
     Private Function PREZZI_GET_DT() As System.Data.DataTable
         Dim _rstDT As New Data.DataTable("PREZZI")
-        Dim tmpCnn As New System.Data.SqlClient.SqlConnection
+        Dim cn As New System.Data.SqlClient.SqlConnection
         Try
-            With tmpCnn
+            With cn
                 .ConnectionString = CNS(0)
                 .Open()
 
-                Dim tmpSP As String
-                Dim tmpPar() As System.Data.SqlClient.SqlParameter = Nothing
+                Dim procedura As String
+                Dim parametri() As System.Data.SqlClient.SqlParameter = Nothing
 
-                tmpSP = "Z1_SELRILIA_PREZZI_SELECT"
-                FillDataTableBySPInTransazione(tmpCnn, Nothing, tmpSP, tmpPar, _rstDT)
+                procedura = "Z1_SELRILIA_PREZZI_SELECT"
+                FillDataTableBySPInTransazione(cn, Nothing, procedura, parametri, _rstDT)
             End With
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            KillConn(tmpCnn)
+            KillConn(cn)
         End Try
 
         Return _rstDT
@@ -466,40 +466,40 @@ Public Class Z032_SELRILIA_Prezzi
             ' Four unnamed columns, filled by position: object type id, sector index, season
             ' (-2..2), price.
             Dim rData As New DataTable()
-            Dim hsPs As Integer = 1
+            Dim numeroColonna As Integer = 1
 
-            While hsPs <= 4
+            While numeroColonna <= 4
                 rData.Columns.Add(New DataColumn())
 
-                hsPs += 1
+                numeroColonna += 1
             End While
 
             If Not IsNothing(_MATRICE_Prezzi) Then
                 For i = 0 To 6
                     For k = 0 To 4
                         For j = 0 To 4
-                            Dim tmpObjTypeSave As Integer = 0
+                            Dim idTipoOggetto As Integer = 0
 
                             Select Case i
                                 Case 0
-                                    tmpObjTypeSave = 1
+                                    idTipoOggetto = 1
                                 Case 1
-                                    tmpObjTypeSave = 2
+                                    idTipoOggetto = 2
                                 Case 2
-                                    tmpObjTypeSave = 3
+                                    idTipoOggetto = 3
                                 Case 3
-                                    tmpObjTypeSave = 4
+                                    idTipoOggetto = 4
                                 Case 4
-                                    tmpObjTypeSave = -501
+                                    idTipoOggetto = -501
                                 Case 5
-                                    tmpObjTypeSave = -502
+                                    idTipoOggetto = -502
                                 Case 6
-                                    tmpObjTypeSave = -503
+                                    idTipoOggetto = -503
                             End Select
 
                             ' Season index 0..4 goes back to -2..2, the inverse of the +2 applied
                             ' on load.
-                            rData.Rows.Add(tmpObjTypeSave, k, (j - 2), _MATRICE_Prezzi(i, k, j))
+                            rData.Rows.Add(idTipoOggetto, k, (j - 2), _MATRICE_Prezzi(i, k, j))
                         Next
                     Next
                 Next
