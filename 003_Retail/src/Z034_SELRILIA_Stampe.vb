@@ -824,7 +824,7 @@ Public Class Z034_SELRILIA_Stampe
         ' Both branches of IIf are always evaluated, so _chiamante must be a Z030_SELRILIA_Console
         ' even when HIDE_HAND is True, or DirectCast throws. The map id is passed as is when
         ' HIDE_HAND is False and negated when it is True.
-        Dim largheDataTable As DataTable = MAPPA_GET_DT(IIf(Not DirectCast(_chiamante, Z030_SELRILIA_Console).HIDE_HAND, DirectCast(_chiamante, Z030_SELRILIA_Console)._SELRILIA_ACTUAL_MAP, -DirectCast(_chiamante, Z030_SELRILIA_Console)._SELRILIA_ACTUAL_MAP), dataInizio, dataFine, dataInizio, AppParameters.Postazione)
+        Dim dtMappa As DataTable = MAPPA_GET_DT(IIf(Not DirectCast(_chiamante, Z030_SELRILIA_Console).HIDE_HAND, DirectCast(_chiamante, Z030_SELRILIA_Console)._SELRILIA_ACTUAL_MAP, -DirectCast(_chiamante, Z030_SELRILIA_Console)._SELRILIA_ACTUAL_MAP), dataInizio, dataFine, dataInizio, AppParameters.Postazione)
 
         ' VB upper bounds are inclusive, so this holds 63 by 35 cells. The first index is the
         ' horizontal position, with 0 as the letter label column. The second index is the printed
@@ -887,9 +887,9 @@ Public Class Z034_SELRILIA_Stampe
         Next
 
 
-        If Not IsNothing(largheDataTable) Then
+        If Not IsNothing(dtMappa) Then
 
-            For Each drn As DataRow In largheDataTable.Rows
+            For Each drn As DataRow In dtMappa.Rows
 
                 If drn("POS_X") > 0 AndAlso drn("POS_Y") > 5 AndAlso drn("POS_X") <= 62 AndAlso drn("POS_Y") <= 39 Then
 

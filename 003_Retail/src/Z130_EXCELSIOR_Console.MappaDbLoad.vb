@@ -147,7 +147,7 @@ Partial Public Class Z130_EXCELSIOR_Console
     Private Sub MAPPA_DB_LOAD(ByVal ID_MAPPA As Integer)
 
         Try
-            Dim x As String
+            Dim nomeBottone As String
 
             Dim ridx As Integer
 
@@ -164,8 +164,8 @@ Partial Public Class Z130_EXCELSIOR_Console
                 ' Pads the index to three digits: 7 gives "BTN00" & "7" = "BTN007", and 50 gives
                 ' "BTN0" & "50" = "BTN050". The form must have controls BTN001..BTN050 for the
                 ' cast to work.
-                x = Mid$("BTN000", 1, 6 - Len(ridx.ToString)) & Trim(ridx.ToString)
-                With DirectCast(Me.Controls.Item(x), Button)
+                nomeBottone = Mid$("BTN000", 1, 6 - Len(ridx.ToString)) & Trim(ridx.ToString)
+                With DirectCast(Me.Controls.Item(nomeBottone), Button)
                     .Visible = False
                     .Text = ""
                     .BackgroundImage = Nothing
