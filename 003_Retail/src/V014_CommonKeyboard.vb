@@ -132,10 +132,6 @@ Public Class V014_CommonKeyboard
     Private Sub CaricaImmagini()
         Try
 
-            Dim frm As Form = Me
-
-
-            frm = Nothing
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
@@ -144,10 +140,6 @@ Public Class V014_CommonKeyboard
     Private Sub CaricaTesti()
         Try
 
-            Dim frm As Form = Me
-
-
-            frm = Nothing
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try

@@ -120,10 +120,9 @@ Partial Public Class Z130_EXCELSIOR_Console
                 ' Values 1 to 50 index _PE directly, so _PE must reach index 50.
                 Select Case value
                     Case 1 To 50
-                        Dim g As Integer = value
-                        Select Case Me._PE(g)._ID_OBJ_TYPE
+                        Select Case Me._PE(value)._ID_OBJ_TYPE
                             Case 501, 502, 503, 504, 505
-                                Me._lbl_Excelsior_INFO_N.Text = Me._PE(g)._Testo_2
+                                Me._lbl_Excelsior_INFO_N.Text = Me._PE(value)._Testo_2
                             Case Else
                                 Me._lbl_Excelsior_INFO_N.Text = ""
                         End Select
@@ -139,9 +138,8 @@ Partial Public Class Z130_EXCELSIOR_Console
             ' buttons from being set.
             Try
                 If value > 0 And value < 51 Then
-                    Dim g As Integer = value
 
-                    Select Case Me._PE(g)._ID_OBJ_TYPE
+                    Select Case Me._PE(value)._ID_OBJ_TYPE
                         Case 501, 502, 503, 504, 505
                         Case Else
                             ' Objects that are not types 501-505 leave every action control
@@ -151,8 +149,8 @@ Partial Public Class Z130_EXCELSIOR_Console
 
                     ' A non-blank _Testo_5 is the booking on this object. Paid bookings show only
                     ' the PAGATO label, and unpaid ones show the AlConto button instead.
-                    If Me._PE(g)._Testo_5.Trim <> "" Then
-                        Me._EXCELSIOR_ImpegnoSelezionatoHome = Me._PE(g)._Testo_5
+                    If Me._PE(value)._Testo_5.Trim <> "" Then
+                        Me._EXCELSIOR_ImpegnoSelezionatoHome = Me._PE(value)._Testo_5
                         If IMPEGNI_GET_PAGATO(Me._EXCELSIOR_ImpegnoSelezionatoHome) = True Then
                             Me._lbl_Excelsior_PAGATO_N.Visible = True
                         Else
@@ -160,7 +158,7 @@ Partial Public Class Z130_EXCELSIOR_Console
                         End If
 
                         ' Occupa is offered only when the object's texture is 3.
-                        Select Case Me._PE(g)._ID_OBJ_TEXTURE
+                        Select Case Me._PE(value)._ID_OBJ_TEXTURE
                             Case 3
                                 Me._btn_Excelsior_Occupa_N.Visible = True
                         End Select
