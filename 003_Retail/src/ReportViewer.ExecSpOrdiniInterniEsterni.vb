@@ -380,24 +380,24 @@ Partial Public Class ReportViewer
             ' skipped without error.
             If GetDiskFileName() = "" Then Exit Sub
 
-            Dim _exox As CrystalDecisions.Shared.ExportOptions
-            Dim dliskfileDestinationOptions As CrystalDecisions.Shared.DiskFileDestinationOptions
+            Dim opzioniExport As CrystalDecisions.Shared.ExportOptions
+            Dim diskFileDestinationOptions As CrystalDecisions.Shared.DiskFileDestinationOptions
             Dim pdfrtfwordformatoptions As CrystalDecisions.Shared.PdfRtfWordFormatOptions
 
-            _exox = New CrystalDecisions.Shared.ExportOptions
-            dliskfileDestinationOptions = New CrystalDecisions.Shared.DiskFileDestinationOptions
+            opzioniExport = New CrystalDecisions.Shared.ExportOptions
+            diskFileDestinationOptions = New CrystalDecisions.Shared.DiskFileDestinationOptions
             pdfrtfwordformatoptions = New CrystalDecisions.Shared.PdfRtfWordFormatOptions
 
 
             ' The name is built a second time, and ".pdf" is always appended. For example,
             ' directory "C:\Reports\" and name "Ordini" give "C:\Reports\Ordini.pdf".
-            dliskfileDestinationOptions.DiskFileName = GetDiskFileName() & ".pdf"
+            diskFileDestinationOptions.DiskFileName = GetDiskFileName() & ".pdf"
 
-            With _exox
+            With opzioniExport
                 ' A disk-file destination needs DiskFileDestinationOptions. That is why both are
                 ' assigned together.
                 .ExportDestinationType = ExportDestinationType.DiskFile
-                .DestinationOptions = dliskfileDestinationOptions
+                .DestinationOptions = diskFileDestinationOptions
                 .ExportFormatOptions = pdfrtfwordformatoptions
                 .ExportFormatType = ExportFormatType.PortableDocFormat
 
@@ -406,7 +406,7 @@ Partial Public Class ReportViewer
 
             ' This exports the report as it stands, with the parameters set by the procedures
             ' above, such as "granTotale".
-            _report.Export(_exox)
+            _report.Export(opzioniExport)
 
         Catch ex As Exception
             Throw ex

@@ -336,8 +336,8 @@ Public Class SatispayOnlineSDK
             'expand metadata
             If (metadata IsNot Nothing) Then
                 If (metadata.Count > 0) Then
-                    Dim mtk = JObject.FromObject(metadata)
-                    toPost.Add("metadata", mtk)
+                    Dim metadataJson = JObject.FromObject(metadata)
+                    toPost.Add("metadata", metadataJson)
                 End If
             End If
 
@@ -389,8 +389,8 @@ Public Class SatispayOnlineSDK
             'expand metadata
             If (metadata IsNot Nothing) Then
                 If (metadata.Count > 0) Then
-                    Dim mtk = JObject.FromObject(metadata)
-                    pars.Add("metadata", mtk)
+                    Dim metadataJson = JObject.FromObject(metadata)
+                    pars.Add("metadata", metadataJson)
                 End If
             End If
 
@@ -501,8 +501,8 @@ Public Class SatispayOnlineSDK
             'expand metadata
             If (metadata IsNot Nothing) Then
                 If (metadata.Count > 0) Then
-                    Dim mtk = JObject.FromObject(metadata)
-                    toPost.Add("metadata", mtk)
+                    Dim metadataJson = JObject.FromObject(metadata)
+                    toPost.Add("metadata", metadataJson)
                 End If
             End If
 
@@ -605,8 +605,8 @@ Public Class SatispayOnlineSDK
 
             Dim data As New JObject
             'expand metadata 
-            Dim mtk = JObject.FromObject(metadata)
-            data.Add("metadata", mtk)
+            Dim metadataJson = JObject.FromObject(metadata)
+            data.Add("metadata", metadataJson)
             Dim ret As Object
             ret = SendRESTCommand(IdempotencyToken, data.ToString, SPDefinitions.SATISPAY_ONLINE_REFUNDS + "/" + id, "PUT")
             If (ret.RequestStatus) Then

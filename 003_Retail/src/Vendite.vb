@@ -203,9 +203,9 @@ Public Class RigaVendita
             ' The value has the form "dl|pv|code". For example "ABC|1234|567" gives Dl "ABC", Pv
             ' "1234", and "567" at width 12. With fewer than three parts, words(2) throws
             ' IndexOutOfRangeException.
-            Dim IDTNsplitted As String = RTrim(value)
+            Dim idtnSenzaSpazi As String = RTrim(value)
 
-            Dim words As String() = IDTNsplitted.Split(New Char() {"|"c})
+            Dim words As String() = idtnSenzaSpazi.Split(New Char() {"|"c})
             ' Rejects rows that belong to a different distributor or point of sale from the
             ' configured ones.
             If Not Me._dlSettings = words(0) Then Throw New Exception("Dl del prodotto: " & value & " non presente nella Tabella SETTINGS")

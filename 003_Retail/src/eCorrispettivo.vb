@@ -265,8 +265,8 @@ Public Class eCorrispettivo
         Try
             ' The file is written without a byte-order mark and overwrites any existing file.
             ' pathXML is joined directly to the name, so it must end with a path separator.
-            Dim us8 As UTF8Encoding = New UTF8Encoding(False) 'senza BOM
-            Using sw As New StreamWriter(pathXML & _nomeFile, False, us8)
+            Dim utf8SenzaBom As UTF8Encoding = New UTF8Encoding(False) 'senza BOM
+            Using sw As New StreamWriter(pathXML & _nomeFile, False, utf8SenzaBom)
                 sw.Write(docXml)
             End Using
             Return True

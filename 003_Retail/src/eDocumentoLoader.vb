@@ -1082,9 +1082,9 @@ Public Class eDocumentoLoader
             ' GetField then returns Nothing, the next line throws, and the catch returns an empty
             ' string.
             Dim fi As Reflection.FieldInfo = EnumConstant.GetType().GetField(EnumConstant.ToString())
-            Dim aattr As System.ComponentModel.DescriptionAttribute() = DirectCast(fi.GetCustomAttributes(GetType(System.ComponentModel.DescriptionAttribute), False), System.ComponentModel.DescriptionAttribute())
-            If aattr.Length > 0 Then
-                result = aattr(0).Description
+            Dim attributi As System.ComponentModel.DescriptionAttribute() = DirectCast(fi.GetCustomAttributes(GetType(System.ComponentModel.DescriptionAttribute), False), System.ComponentModel.DescriptionAttribute())
+            If attributi.Length > 0 Then
+                result = attributi(0).Description
             Else
                 result = EnumConstant.ToString()
             End If
