@@ -430,7 +430,7 @@ Partial Public Class ReportViewer
             ' Load. If no case above matched, nothing was loaded by this call, and this line and
             ' the ones after it act on _report as it already was. Any exception lands in the Catch
             ' below.
-            _report.SetDataSource(_dsRefTeg)
+            _report.SetDataSource(_dsReport)
             ' The viewer shares the same ReportDocument, so the logon, parameters and procedure
             ' steps below apply to what it displays.
             crptViewer.ReportSource = _report

@@ -5,7 +5,7 @@ Partial Public Class ReportViewer
 #Region "Fill report"
     ''' <summary>
     ''' Loads the rows for the report chosen in _reportToView into the matching table of
-    ''' _dsRefTeg, over one connection shared by every adapter in the chosen case. Each table name
+    ''' _dsReport, over one connection shared by every adapter in the chosen case. Each table name
     ''' passed to tables.Item must match the dataset table the report is bound to. A report value
     ''' with no Case, or with an empty Case, leaves the dataset as it was.
     ''' </summary>
@@ -19,19 +19,19 @@ Partial Public Class ReportViewer
         ' already open connection open after Fill, so cases with two fills do not reopen it. The
         ' Finally block closes it.
         cn.Open()
-        Dim tables As System.Data.DataTableCollection = _dsRefTeg.Tables
+        Dim tables As System.Data.DataTableCollection = _dsReport.Tables
         ' Stored procedure results may not satisfy the keys or non-null columns declared in the
         ' typed dataset. With constraints off, Fill does not throw ConstraintException for such
         ' rows. Nothing in this method turns them back on.
-        _dsRefTeg.EnforceConstraints = False
+        _dsReport.EnforceConstraints = False
         Try
             Select Case _reportToView
                 Case _Enumerazioni.Report.LISTAARTICOLICONFEZIONIINDATA, _Enumerazioni.Report.LISTAARTICOLICONFEZIONIINDATAALLAZIENDE
-                    Dim dispatcherTableAdapters As New MIVODORDataSetTableAdapters.SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATETableAdapter
-                    dispatcherTableAdapters.Connection = cn
+                    Dim Aggregated_VENDITA_ARTICOLICONFEZIONI_TableAdapter As New MIVODORDataSetTableAdapters.SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATETableAdapter
+                    Aggregated_VENDITA_ARTICOLICONFEZIONI_TableAdapter.Connection = cn
                     ' One call serves both the per-shop and the all-shops variant. The split and
                     ' ordering come only from the two flags, not from the report value.
-                    dispatcherTableAdapters.Fill(tables.Item("SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE"), _suddividi_vendite, _ordinaVenditePerMaxQtaVenduta)
+                    Aggregated_VENDITA_ARTICOLICONFEZIONI_TableAdapter.Fill(tables.Item("SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE"), _suddividi_vendite, _ordinaVenditePerMaxQtaVenduta)
 
                 Case _Enumerazioni.Report.LISTAGIACENZEINDATA, _Enumerazioni.Report.LISTAGIACENZEINDATAALLAZIENDE
                     ' The two branches fill different tables, so the stock report must read

@@ -91,7 +91,7 @@ Partial Public Class ReportViewer
 
     Private _report As ReportDocument
 
-    Private _dsRefTeg As MIVODORDataSet
+    Private _dsReport As MIVODORDataSet
     Private _conn As SqlConnection
     Private _bufferTableNames() As String
     Private _bufferTableNames_ALL() As String
@@ -713,7 +713,7 @@ Partial Public Class ReportViewer
         _pwd = AppParameters.Password
 
         _report = New ReportDocument
-        _dsRefTeg = New MIVODORDataSet
+        _dsReport = New MIVODORDataSet
         _ragioneSociale = AppParameters.Proprietario
         ' Azienda starts empty here; a value set through the Azienda property after construction
         ' replaces it.
