@@ -181,12 +181,12 @@ Public Shared Function SafePay_LogIn(ByVal userName As String) As Integer
     Dim ris As Integer = -1
     Try
         ' The login timestamp is local time in yyyyMMddHHmmss form.
-        Dim Wkk As String = Format(Now, "yyyyMMddHHmmss")
+        Dim orarioLogin As String = Format(Now, "yyyyMMddHHmmss")
         If (SIMULA) Then
             ris = 0
             Return ris
         End If
-        ris = CCC_LogIn(userName, Wkk)
+        ris = CCC_LogIn(userName, orarioLogin)
     Catch ex As Exception
         Throw ex
     End Try
@@ -448,65 +448,65 @@ Public Shared Function SafePay_EMETTI_Controllato( _
         End If
         Dim Amount As Int32 = 0
         Dim bankNoteStr As String = ""
-        Dim TT As Integer = 0
+        Dim pezzi As Integer = 0
         Dim bankNoteAndBalanceStr As String = New String(Chr(0), 1024 + 512)
         bankNoteAndBalanceStr = ""
         Dim pref As String = ""
         bankNoteStr = "1"
-        TT = moneta001
+        pezzi = moneta001
         ' Counts of zero or below are left out of the string.
-        If (TT > 0) Then
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "2"
-        TT = moneta002
-        If (TT > 0) Then
+        pezzi = moneta002
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "5"
-        TT = moneta005
-        If (TT > 0) Then
+        pezzi = moneta005
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "10"
-        TT = moneta010
-        If (TT > 0) Then
+        pezzi = moneta010
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "20"
-        TT = moneta020
-        If (TT > 0) Then
+        pezzi = moneta020
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "50"
-        TT = moneta050
-        If (TT > 0) Then
+        pezzi = moneta050
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "100"
-        TT = moneta100
-        If (TT > 0) Then
+        pezzi = moneta100
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "200"
-        TT = moneta200
-        If (TT > 0) Then
+        pezzi = moneta200
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         ' The semicolon separates coins from notes and is used only when at least one coin entry
@@ -516,52 +516,52 @@ Public Shared Function SafePay_EMETTI_Controllato( _
         ' Note keys are in cents, so banconota005 is written as 500. This matches the coin keys
         ' and the layout SafePay_GetCashCount returns.
         bankNoteStr = "500"
-        TT = banconota005
-        If (TT > 0) Then
+        pezzi = banconota005
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "1000"
-        TT = banconota010
-        If (TT > 0) Then
+        pezzi = banconota010
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "2000"
-        TT = banconota020
-        If (TT > 0) Then
+        pezzi = banconota020
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "5000"
-        TT = banconota050
-        If (TT > 0) Then
+        pezzi = banconota050
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "10000"
-        TT = banconota100
-        If (TT > 0) Then
+        pezzi = banconota100
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "20000"
-        TT = banconota200
-        If (TT > 0) Then
+        pezzi = banconota200
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         bankNoteStr = "50000"
-        TT = banconota500
-        If (TT > 0) Then
+        pezzi = banconota500
+        If (pezzi > 0) Then
             bankNoteAndBalanceStr = bankNoteAndBalanceStr & pref & _
-             bankNoteStr & ":" & TT.ToString()
+             bankNoteStr & ":" & pezzi.ToString()
             pref = ","
         End If
         ' With no positive count there is nothing to dispense, and the device is not called.
@@ -669,31 +669,31 @@ Public Shared Function SafePay_EmptyStatus(ByRef STATUS() As Byte) As _
 End Function
 Public Shared Function SafePay_TOTALbyString(ByVal stringa As String) As Integer
     Dim ris As Integer = 0
-    Dim vri As String()
-    Dim wsk As String
+    Dim valori As String()
+    Dim elenco As String
     Dim i As Integer
     Try
         ' Colons and the coin/note semicolon all become commas, so the string splits into one flat
         ' list.
-        wsk = Replace(stringa, ":", ",")
-        wsk = Replace(wsk, ";", ",")
+        elenco = Replace(stringa, ":", ",")
+        elenco = Replace(elenco, ";", ",")
         ' Empty or Nothing input totals 0.
-        If (IsNothing(wsk) = True OrElse wsk = "") Then
+        If (IsNothing(elenco) = True OrElse elenco = "") Then
             Return ris
         End If
 
         ' A leading separator would give an empty first token, so it is dropped.
-        If (Mid(wsk, 1, 1) = ",") Then
-            wsk = Mid(wsk, 2)
+        If (Mid(elenco, 1, 1) = ",") Then
+            elenco = Mid(elenco, 2)
         End If
 
-        vri = Split(wsk, ",")
-        For i = 0 To UBound(vri) Step 2
+        valori = Split(elenco, ",")
+        For i = 0 To UBound(valori) Step 2
             ' Tokens pair up as value then count, and each product is added in cents. Example:
             ' "50:2,200:1;1000:3" gives 100 + 200 + 3000 = 3300. An odd number of tokens or an
             ' empty token, such as one left by a trailing comma, throws. A total beyond Integer
             ' range throws on CInt.
-            ris = CInt(ris + CDbl(vri(i)) * CDbl(vri(i + 1)))
+            ris = CInt(ris + CDbl(valori(i)) * CDbl(valori(i + 1)))
         Next
     Catch ex As Exception
         Throw ex

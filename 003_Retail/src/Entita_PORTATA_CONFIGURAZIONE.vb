@@ -276,7 +276,7 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         '**************************************************************************************
         'Metodo     : GetMatriceEntita
         '**************************************************************************************
-        Dim Temp() As Entita_PORTATA_CONFIGURAZIONE = Nothing
+        Dim matrice() As Entita_PORTATA_CONFIGURAZIONE = Nothing
         Try
             ' Always searches with an empty filter and search mode 1. Only the mode, day, date and
             ' course arguments narrow the result.
@@ -284,15 +284,15 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
             ' Returns Nothing rather than an empty array when no setting matches, so callers must
             ' test for Nothing.
             If ArrayRow.Length = 0 Then Exit Function
-            ReDim Temp(ArrayRow.Length - 1)
+            ReDim matrice(ArrayRow.Length - 1)
             Dim indice As Integer = 0
             Dim curr As DataRow = Nothing
             For Each curr In ArrayRow
                 ' Created with "#" so SYNC starts True. The fields below are written directly
                 ' rather than through the properties, because every property setter resets SYNC to
                 ' False.
-                Temp(indice) = New Entita_PORTATA_CONFIGURAZIONE("#")	'entra in #MODALITAAPERTO
-                With Temp(indice)          'Istruzioni eseguite SENZA USCIRE da #MODALITAAPERTO
+                matrice(indice) = New Entita_PORTATA_CONFIGURAZIONE("#")	'entra in #MODALITAAPERTO
+                With matrice(indice)          'Istruzioni eseguite SENZA USCIRE da #MODALITAAPERTO
                     ._ID = curr.Item("ID")
                     ._KAZI = curr.Item("KAZI")
                     ._MODE = curr.Item("MODE")
@@ -310,7 +310,7 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         Catch ex As Exception
             Throw ex
         End Try
-        Return Temp
+        Return matrice
     End Function
 
     Public Shared Function GetDataTableEntita(ByVal filtro As String, ByVal ricercaPer As Integer, ByVal parMODE As Byte, ByVal parNELGIORNO As Byte, ByVal parINDATA As Date, ByVal parIDPORTATA As String) As DataTable

@@ -1260,16 +1260,16 @@ Public Class FIS_PRT100F
                         And (start < Len(stringaLavoro)))
             start = start + 1
         End While
-        Dim appo As String
+        Dim linea As String
 
         If (Mid(stringaLavoro, start, 1) = vbCr) Then
-            appo = Mid(stringaLavoro, 1, start - 1)
+            linea = Mid(stringaLavoro, 1, start - 1)
         Else
-            appo = Mid(stringaLavoro, 1, start)
+            linea = Mid(stringaLavoro, 1, start)
         End If
 
         stringaLavoro = Mid(stringaLavoro, start + 1, Len(stringaLavoro))
-        Return appo
+        Return linea
     End Function
 
 

@@ -131,12 +131,12 @@ Public Class FIS_RCH_MULTISERVIZIO
     '-------------------------------------------------------------------------------------------------------------------------------------------------
 
     Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
-        Dim test As Integer = 0
+        Dim esito As Integer = 0
         Try
         Catch ex As Exception
             Throw ex
         End Try
-        Return test
+        Return esito
     End Function
 
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
@@ -811,7 +811,7 @@ Public Class FIS_RCH_MULTISERVIZIO
         End Try
     End Sub
     Public Sub NFIS_FREEROW(ByVal stringa As String, Optional ByVal opzioni As Integer = 0) Implements InterfacciaGenerale.NFIS_FREEROW
-        Dim STRINGA__ As String
+        Dim riga As String
         Try
             Select Case _PERCORSO
                 Case "SPOT"
@@ -819,12 +819,12 @@ Public Class FIS_RCH_MULTISERVIZIO
                     ' Lines are padded or cut to 32 unless the global flag is set. In that case
                     ' text goes out as given, so a 40-dash line is sent at full length.
                     If Not _VG_REGISTRATORI_DITRON_disabilitaRidimensionamento30 Then
-                        STRINGA__ = UniformaStringa(stringa, 32, True)
+                        riga = UniformaStringa(stringa, 32, True)
                     Else
-                        STRINGA__ = stringa
+                        riga = stringa
                     End If
 
-                    SEND_CMD("=" & Chr(34) & "/(" & STRINGA__ & ")")
+                    SEND_CMD("=" & Chr(34) & "/(" & riga & ")")
 
             End Select
         Catch ex As Exception
@@ -1178,7 +1178,7 @@ Public Class FIS_RCH_MULTISERVIZIO
     'ROUTINE PER LA FUNZIONE DI NUMERAZIONE SCONTRINO
     '-------------------------------------------------------------------------------------------------------------------------------------------------
     Public Function NEXT_NSCONTRINO() As String Implements InterfacciaGenerale.NEXT_NSCONTRINO
-        Dim test As String = ""
+        Dim nScontrino As String = ""
         Dim risposta As Object
         Try
             Try
@@ -1190,15 +1190,15 @@ Public Class FIS_RCH_MULTISERVIZIO
                     ' plus one, so "0041" there gives "42". A short or non-numeric reply is caught
                     ' and yields an empty string. No COM_OPEN is done here, so the link must
                     ' already be open.
-                    test = (CInt(Mid(risposta.ToString, 16, 4)) + 1).ToString
+                    nScontrino = (CInt(Mid(risposta.ToString, 16, 4)) + 1).ToString
                 End If
             Catch ex As Exception
-                test = ""
+                nScontrino = ""
             End Try
         Catch ex As Exception
             Throw ex
         End Try
-        Return test
+        Return nScontrino
     End Function
 
 
@@ -1377,13 +1377,13 @@ Public Class FIS_RCH_MULTISERVIZIO
     Private Function RemoveBlankFromRightToLeft(ByVal stringa As String, ByVal start As Integer, ByVal blankToRemove As Integer) As String
         If start > Len(stringa) Then start = Len(stringa)
         Dim pos As Integer = start
-        Dim structRiogdin As String = stringa
+        Dim stringaLavoro As String = stringa
         ' Walks left from start, clamped to the length, and deletes up to blankToRemove spaces
         ' while keeping other characters. "A B C" with start 5 and one blank gives "A BC".
         Do Until start = 0
             If blankToRemove > 0 And pos > 0 Then
-                If Mid(structRiogdin, pos, 1) = " " Then
-                    structRiogdin = rimuoviCarattere(structRiogdin, pos)
+                If Mid(stringaLavoro, pos, 1) = " " Then
+                    stringaLavoro = rimuoviCarattere(stringaLavoro, pos)
                     blankToRemove -= 1
                 End If
                 pos -= 1
@@ -1391,7 +1391,7 @@ Public Class FIS_RCH_MULTISERVIZIO
                 start = 0
             End If
         Loop
-        Dim retur As String = structRiogdin
+        Dim retur As String = stringaLavoro
         Return retur
     End Function
 

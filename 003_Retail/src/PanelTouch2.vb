@@ -760,10 +760,10 @@ Public Class PanelTouch2
 
     Private Sub PAINT_Strigliatura(ByRef e As PaintEventArgs, ByVal P As Pen, ByVal X As Integer, ByVal Y As Integer, ByVal W As Integer, ByVal H As Integer)
         Try
-            Dim tmp As New Rectangle(X, Y, W, H)
+            Dim cella As New Rectangle(X, Y, W, H)
             ' The clip keeps the diagonal lines inside the cell rectangle. ResetClip below must
             ' run, or everything painted afterwards in this paint pass would be clipped too.
-            e.Graphics.SetClip(tmp)
+            e.Graphics.SetClip(cella)
             Dim pBlack As Pen = Pens.Black
             Dim pWhite As Pen = Pens.White
             ' Diagonals start on the left edge and end on the top edge. To cover the rectangle
