@@ -112,7 +112,6 @@ Public Shared Function SafePay_ProtocolSelect() As Integer
         ElseIf (Libreria_Impostazioni._VG_SafePay_cha = "tcp") Then
             Connection = "pro:" + Libreria_Impostazioni._VG_SafePay_pro + ";cha:tcp;addr:" + Libreria_Impostazioni._VG_SafePay_addr + ";port:" + Libreria_Impostazioni._VG_SafePay_port + ";reentrant:" + Libreria_Impostazioni._VG_SafePay_reentrant
         End If
-        Dim wke = Connection
         ris = CCC_ProtocolSelect(Connection)
     Catch ex As Exception
         Throw ex
@@ -134,7 +133,6 @@ Public Shared Function SafePay_ProtocolStart() As Integer
                 Minor = CShort(Mid(Libreria_Impostazioni._VG_SafePay_version, 3, 1))
             Case Else
         End Select
-        Dim Wkk = "Version: 2." & CStr(Minor)
         ' Hex then CInt reads the device code's hex digits as a decimal number, so &H202 comes
         ' back as 202. If the code's hex form contains A to F, CInt throws, and that includes
         ' every negative code.
@@ -449,8 +447,7 @@ Public Shared Function SafePay_EMETTI_Controllato( _
         Dim Amount As Int32 = 0
         Dim bankNoteStr As String = ""
         Dim pezzi As Integer = 0
-        Dim bankNoteAndBalanceStr As String = New String(Chr(0), 1024 + 512)
-        bankNoteAndBalanceStr = ""
+        Dim bankNoteAndBalanceStr As String = ""
         Dim pref As String = ""
         bankNoteStr = "1"
         pezzi = moneta001

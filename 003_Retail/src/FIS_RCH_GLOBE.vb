@@ -994,8 +994,6 @@ Public Class FIS_RCH_GLOBE
             out = Replace(out, "TOTALE", "TOT.  ")
             out = Replace(out, "totale", "TOT.  ")
 
-            out = out
-
         Catch ex As System.Exception
             Throw ex
         End Try
@@ -1045,8 +1043,6 @@ Public Class FIS_RCH_GLOBE
                 out = out + Space(lun - Len(str))
 
             End If
-
-            out = out
 
         Catch ex As System.Exception
             Throw ex

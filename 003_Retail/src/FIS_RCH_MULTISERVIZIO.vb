@@ -1218,7 +1218,6 @@ Public Class FIS_RCH_MULTISERVIZIO
     '-------------------------------------------------------------------------------------------------------------------------------------------------
     Private Sub RispondiAEvento(ByVal o As Object, ByVal e As Microsoft.PointOfService.DirectIOEventArgs) Handles MySerialTest.DirectIOEvent
         Try
-            Dim debug As String = ""
         Catch ex As Exception
             Throw ex
         End Try
@@ -1226,7 +1225,6 @@ Public Class FIS_RCH_MULTISERVIZIO
 
     Private Sub RispondiAEventoStatusUpdate(ByVal o As Object, ByVal e As Microsoft.PointOfService.StatusUpdateEventArgs) Handles MySerialTest.StatusUpdateEvent
         Try
-            Dim debug As String = ""
         Catch ex As Exception
             Throw ex
         End Try
@@ -1246,7 +1244,6 @@ Public Class FIS_RCH_MULTISERVIZIO
 
     Private Sub RispondiATimeOutEvent(ByVal Messaggio As String) Handles MySerialTest.TimeOutEvent
         Try
-            Dim debug As String = ""
         Catch ex As Exception
             Throw ex
         End Try
@@ -1316,8 +1313,6 @@ Public Class FIS_RCH_MULTISERVIZIO
             STRUNI = Replace(STRUNI, "TOTALE", "TOT.  ")
             STRUNI = Replace(STRUNI, "totale", "TOT.  ")
 
-            STRUNI = STRUNI
-
         Catch ex As Exception
             Throw ex
         End Try
@@ -1367,7 +1362,6 @@ Public Class FIS_RCH_MULTISERVIZIO
                     STRUNI = STRUNI & Space(lun - Len(STRUNI))
                 End If
             End If
-            STRUNI = STRUNI
         Catch ex As Exception
             Throw ex
         End Try
@@ -1391,8 +1385,7 @@ Public Class FIS_RCH_MULTISERVIZIO
                 start = 0
             End If
         Loop
-        Dim retur As String = stringaLavoro
-        Return retur
+        Return stringaLavoro
     End Function
 
     Private Function rimuoviCarattere(ByVal stringa As String, ByVal posizione As Integer) As String

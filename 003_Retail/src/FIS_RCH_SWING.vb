@@ -806,7 +806,6 @@ Public Class FIS_RCH_SWING
             ' through here, including display messages and labels such as "Sconto su totale".
             stringaArrivo = Replace(stringaArrivo, "TOTALE", "TOT.  ")
             stringaArrivo = Replace(stringaArrivo, "totale", "TOT.  ")
-            stringaArrivo = stringaArrivo
         Catch ex As Exception
             Throw ex
         End Try
@@ -850,7 +849,6 @@ Public Class FIS_RCH_SWING
                 End If
 
             End If
-            stringaArrivo = stringaArrivo
         Catch ex As Exception
             Throw ex
         End Try
