@@ -93,10 +93,10 @@ Public Class DISPOSITIVO_MifareForMe
 
     Private Sub _SerialPort_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles _SerialPort.DataReceived
         Try
-            Dim mystring As String
-            mystring = Me._SerialPort.ReadExisting()
+            Dim nuoviDati As String
+            nuoviDati = Me._SerialPort.ReadExisting()
 
-            Me._datiRicevuti = Me._datiRicevuti & mystring
+            Me._datiRicevuti = Me._datiRicevuti & nuoviDati
 
             ' Only one frame is consumed per event. A second complete frame already in the buffer
             ' waits for the next DataReceived.

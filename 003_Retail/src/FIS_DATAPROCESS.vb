@@ -301,7 +301,7 @@ Public Class FIS_DATAPROCESS
 
     Public Sub DOC_OPEN(ByVal denominazione As String, ByVal indirizzo As String, ByVal cap As String, ByVal codiceFiscale As String, _
                         ByVal partitaIva As String, ByVal numeroFattura As Integer, ByVal provenienza As String) Implements InterfacciaGenerale.DOC_OPEN
-        Dim d As String = Now.Date
+        Dim dataFattura As String = Now.Date
 
         Try
             Call COM_OPEN()
@@ -310,7 +310,7 @@ Public Class FIS_DATAPROCESS
                 ListaComandi.WriteLine("" & UniformaStringa("FATTURA", 32) & cs3)
                 ListaComandi.WriteLine("")
                 ListaComandi.WriteLine("" & UniformaStringa("NUMERO : " & numeroFattura, 32) & cs3)
-                ListaComandi.WriteLine("" & UniformaStringa("DEL :    " & d, 32) & cs3)
+                ListaComandi.WriteLine("" & UniformaStringa("DEL :    " & dataFattura, 32) & cs3)
                 ListaComandi.WriteLine("")
                 ListaComandi.WriteLine("" & UniformaStringa("DESTINATARIO :", 32) & cs3)
                 ListaComandi.WriteLine("" & UniformaStringa(Trim(denominazione), 32) & cs3)
@@ -390,15 +390,15 @@ Public Class FIS_DATAPROCESS
 
     Public Sub DOC_CLOSE() Implements InterfacciaGenerale.DOC_CLOSE
         Try
-            Dim d As String
-            Dim o As String
+            Dim dataFattura As String
+            Dim oraFattura As String
             Dim dr() As DataRow
             Dim riga As DataRow
             Dim strtot As String
 
             Dim data As Date = Now
-            d = data.Date
-            o = Now.Hour & ":" & Now.Minute
+            dataFattura = data.Date
+            oraFattura = Now.Hour & ":" & Now.Minute
 
             With ListaComandi
                 .WriteLine("" & UniformaStringa("----------------------------------------", 32) & cS3)
@@ -415,7 +415,7 @@ Public Class FIS_DATAPROCESS
                 .WriteLine("" & strtot & cS3)
 
                 .WriteLine("")
-                .WriteLine("" & UniformaStringa(d & "  " & o, 32) & cS3)
+                .WriteLine("" & UniformaStringa(dataFattura & "  " & oraFattura, 32) & cS3)
                 .WriteLine("")
                 .WriteLine("")
             End With

@@ -1338,30 +1338,30 @@ Public Class FIS_EPSONFPMATE : Implements InterfacciaGenerale
     Sub DISP_LOAD2R(ByVal primaRiga As String, ByVal secondaRiga As String) Implements InterfacciaGenerale.DISP_LOAD2R
         Dim stringaCompleta1 As String
         Dim stringaCompleta2 As String
-        Dim lavoro As Integer
+        Dim lunghezza As Integer
         Try
             stringaCompleta1 = ""
             stringaCompleta2 = ""
             Select Case _DISPLAYSIZE
                 Case 20
                     'riga 1
-                    lavoro = Len(primaRiga)
-                    If lavoro >= 20 Then
+                    lunghezza = Len(primaRiga)
+                    If lunghezza >= 20 Then
                         stringaCompleta1 = Mid(primaRiga, 1, 20)
                     Else
                         stringaCompleta1 = primaRiga & Space(20 - Len(primaRiga))
                     End If
                     'riga 2
-                    lavoro = Len(secondaRiga)
-                    If lavoro >= 20 Then
+                    lunghezza = Len(secondaRiga)
+                    If lunghezza >= 20 Then
                         stringaCompleta2 = Mid(secondaRiga, 1, 20)
                     Else
                         stringaCompleta2 = secondaRiga & Space(20 - Len(secondaRiga))
                     End If
                 Case 16
                     'riga 1
-                    lavoro = Len(primaRiga)
-                    If lavoro >= 16 Then
+                    lunghezza = Len(primaRiga)
+                    If lunghezza >= 16 Then
                         stringaCompleta1 = Mid(primaRiga, 1, 16)
                     Else
                         stringaCompleta1 = primaRiga & Space(16 - Len(primaRiga))

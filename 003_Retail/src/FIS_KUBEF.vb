@@ -450,12 +450,12 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
                 ' Reached only when a VAT or tax code is present. Here and in DOC_CLOSE,
                 ' _TABSCOPARLANTE must be a table with a "RIGA" column; each row prints as one
                 ' 32-character line.
-                Dim TabDRww() As DataRow = _TABSCOPARLANTE.Select()
-                If TabDRww.Length > 0 Then
-                    Dim TABDR As DataRow
-                    For Each TABDR In TabDRww
+                Dim righe() As DataRow = _TABSCOPARLANTE.Select()
+                If righe.Length > 0 Then
+                    Dim riga As DataRow
+                    For Each riga In righe
 
-                        nCmd = "30101" + "32" + UniformaStringa(TABDR("RIGA"), 32, True)
+                        nCmd = "30101" + "32" + UniformaStringa(riga("RIGA"), 32, True)
                         iRes = VbCEFWriteDebug(nCmd, SysError)
 
                     Next
@@ -553,8 +553,8 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' </summary>
     Public Sub DOC_OPEN(ByVal denominazione As String, ByVal indirizzo As String, ByVal cap As String, ByVal codiceFiscale As String, ByVal partitaIva As String, ByVal numeroFattura As Integer, ByVal provenienza As String) Implements InterfacciaGenerale.DOC_OPEN
         Try
-            Dim STressData As String = ""
-            STressData = Now.Date()
+            Dim dataFattura As String = ""
+            dataFattura = Now.Date()
 
             Me.COM_OPEN()
             Dim CMD As String = ""
@@ -576,7 +576,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
             CMD = "4003132" + UniformaStringa("NUMERO : " + _VG_ADE_NumDocAttuale, 32, True)
             iRes = VbCEFWriteDebug(CMD, SysError)
 
-            CMD = "4003132" + UniformaStringa("DEL :    " + STressData, 32, True)
+            CMD = "4003132" + UniformaStringa("DEL :    " + dataFattura, 32, True)
             iRes = VbCEFWriteDebug(CMD, SysError)
 
             CMD = "4003132" + UniformaStringa("", 32, True)
@@ -696,10 +696,10 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     Public Sub DOC_CLOSE() Implements InterfacciaGenerale.DOC_CLOSE
         Try
 
-            Dim STressData As String = ""
-            Dim STressOra As String = ""
-            STressData = Now.Date()
-            STressOra = Now.Hour() & ":" & Now.Minute()
+            Dim dataFattura As String = ""
+            Dim oraFattura As String = ""
+            dataFattura = Now.Date()
+            oraFattura = Now.Hour() & ":" & Now.Minute()
 
             Dim STRINGA As String = ""
 
@@ -711,14 +711,14 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
             iRes = VbCEFWriteDebug(CMD, SysError)
 
 
-            Dim TabDRww() As DataRow = _TABSCOPARLANTE.Select()
+            Dim righe() As DataRow = _TABSCOPARLANTE.Select()
 
-            If TabDRww.Length > 0 Then
+            If righe.Length > 0 Then
 
-                Dim TABDR As DataRow
-                For Each TABDR In TabDRww
+                Dim riga As DataRow
+                For Each riga In righe
 
-                    CMD = "4003132" + UniformaStringa(TABDR("RIGA"), 32, True)
+                    CMD = "4003132" + UniformaStringa(riga("RIGA"), 32, True)
                     iRes = VbCEFWriteDebug(CMD, SysError)
 
                 Next
@@ -736,7 +736,7 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
             iRes = VbCEFWriteDebug(CMD, SysError)
             CMD = "4003132" + UniformaStringa("", 32, True)
             iRes = VbCEFWriteDebug(CMD, SysError)
-            CMD = "4003132" + UniformaStringa(STressData + "  " + STressOra, 32, True)
+            CMD = "4003132" + UniformaStringa(dataFattura + "  " + oraFattura, 32, True)
             iRes = VbCEFWriteDebug(CMD, SysError)
             CMD = "4003132" + UniformaStringa("", 32, True)
             iRes = VbCEFWriteDebug(CMD, SysError)

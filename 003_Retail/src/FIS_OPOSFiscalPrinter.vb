@@ -808,14 +808,14 @@ Public Class FIS_OPOSFiscalPrinter
             riga2 = ""
             ' Each row is forced to exactly 20 characters so the second row starts at position 21
             ' of the combined string that DISP_LOAD splits.
-            Dim lm As Integer = Len(primaRiga)
-            If lm >= 20 Then
+            Dim lunghezza As Integer = Len(primaRiga)
+            If lunghezza >= 20 Then
                 riga1 = Mid(primaRiga, 1, 20)
             Else
                 riga1 = primaRiga & Space(20 - Len(primaRiga))
             End If
-            lm = Len(secondaRiga)
-            If lm >= 20 Then
+            lunghezza = Len(secondaRiga)
+            If lunghezza >= 20 Then
                 riga2 = Mid(secondaRiga, 1, 20)
             Else
                 riga2 = secondaRiga & Space(20 - Len(secondaRiga))
@@ -985,15 +985,15 @@ Public Class FIS_OPOSFiscalPrinter
     Private Function RemoveBlankFromRightToLeft(ByVal stringa As String, ByVal start As Integer, ByVal blankToRemove As Integer) As String
         If start > Len(stringa) Then start = Len(stringa)
         Dim i As Integer = start
-        Dim s As String = stringa
+        Dim stringaLavoro As String = stringa
         Do While (blankToRemove > 0 And i > 0)
-            If Mid(s, i, 1) = " " Then
-                s = rimuoviCarattere(s, i)
+            If Mid(stringaLavoro, i, 1) = " " Then
+                stringaLavoro = rimuoviCarattere(stringaLavoro, i)
                 blankToRemove = blankToRemove - 1
             End If
             i = i - 1
         Loop
-        Return s
+        Return stringaLavoro
     End Function
 
     ''' <summary>

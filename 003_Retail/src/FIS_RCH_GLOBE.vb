@@ -158,13 +158,13 @@ Public Class FIS_RCH_GLOBE
         Try
             ' Built from day, month, year, minute, second, millisecond and the per-instance
             ' counter. The counter goes up on every open and wraps from 999999 back to 1.
-            Dim STRTMP As String = "[" & Now.Day & "-" & Now.Month & "-" & Now.Year & "-" & Now.Minute & "-" & Now.Second & "-" & Now.Millisecond & "-" & contatoreScontrini & "]"
+            Dim marcaOraria As String = "[" & Now.Day & "-" & Now.Month & "-" & Now.Year & "-" & Now.Minute & "-" & Now.Second & "-" & Now.Millisecond & "-" & contatoreScontrini & "]"
             contatoreScontrini += 1
             If contatoreScontrini = 1000000 Then
                 contatoreScontrini = 1
             End If
 
-            NOME_FILE = "Scontrino_" & STRTMP & ".txt"
+            NOME_FILE = "Scontrino_" & marcaOraria & ".txt"
 
             ' _PERCORSO is joined to the name without a separator, so it must end with one. The
             ' writer is opened in append mode, so if a file with the same name exists, the new
@@ -435,14 +435,14 @@ Public Class FIS_RCH_GLOBE
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa("----------------------------------------", 32, True) + ")")
 
             'Sconto/Maggiorazione 
-            Dim DD() As DataRow
+            Dim righe() As DataRow
             Dim riga As DataRow
             ' _TABSCOPARLANTE must be set before closing, and its rows must have a RIGA column.
             ' Each row is printed as one 32-column line.
-            DD = _TABSCOPARLANTE.Select()
+            righe = _TABSCOPARLANTE.Select()
 
-            If DD.Length > 0 Then
-                For Each riga In DD
+            If righe.Length > 0 Then
+                For Each riga In righe
                     Me.ListaComandi.WriteLine("=""/(" + UniformaStringa(CStr(riga("RIGA")), 32, True) + ")")
                 Next
             End If

@@ -904,7 +904,7 @@ Public NotInheritable Class GestioneDB
         Dim xrow As Integer
         Dim columnName As String
         Dim result(combinationCount - 1) As System.Data.DataTable
-        Dim boolWork1 As Boolean
+        Dim columnFound As Boolean
         Dim stringWork1 As String
         Dim rowWorkTable As System.Data.DataRow
         Dim rowWorkTableSelection() As System.Data.DataRow
@@ -1010,8 +1010,8 @@ Public NotInheritable Class GestioneDB
                 ' Equal column counts plus every name of dtbl_a existing in dtbl_b give the same
                 ' set of column names in both tables, in any order.
                 columnName = dtbl_a.Columns(xcol).ColumnName
-                boolWork1 = dtbl_b.Columns.Contains(columnName)
-                If boolWork1 = False Then
+                columnFound = dtbl_b.Columns.Contains(columnName)
+                If columnFound = False Then
                     esito = False
                     If debug = True Then
                         isBothEqual.AppendLine("decision:  " & esito.ToString & "!")
