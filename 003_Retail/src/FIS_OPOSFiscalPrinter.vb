@@ -800,7 +800,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' </summary>
     ''' <param name="primaRiga">Stringa da caricare sul display</param>
     Public Sub DISP_LOAD2R(ByVal primaRiga As String, ByVal secondaRiga As String) Implements InterfacciaGenerale.DISP_LOAD2R
-        Dim DaVisu As String
         Dim riga1 As String
         Dim riga2 As String
         Try
