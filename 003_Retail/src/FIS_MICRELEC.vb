@@ -418,17 +418,17 @@ Public Class FIS_MICRELEC
             End If
 
             'Stampa dei pagamenti
-            If CDec(_PAGTICKET) > 0 Then
+            If _PAGTICKET > 0 Then
                 ' Payment lines follow in ticket, cash, credit order. Each is written only when
                 ' above zero, so a receipt with all three at zero gets no payment line at all.
                 ListaComandi.WriteLine("5/3/" & Replace(stdFRM(_PAGTICKET), ",", ".") & "//1.000000/Ticket/")
             End If
 
-            If CDec(_PAGCONTANTE) > 0 Then
+            If _PAGCONTANTE > 0 Then
                 ListaComandi.WriteLine("5/1/" & Replace(stdFRM(_PAGCONTANTE), ",", ".") & "//1.000000/Contanti/")
             End If
 
-            If CDec(_PAGCREDITO) > 0 Then
+            If _PAGCREDITO > 0 Then
                 ListaComandi.WriteLine("5/2/" & Replace(stdFRM(_PAGCREDITO), ",", ".") & "//1.000000/C.N.R./")
             End If
 
@@ -607,15 +607,15 @@ Public Class FIS_MICRELEC
             End If
 
             'Stampa dei pagamenti
-            If CDec(_PAGTICKET) > 0 Then
+            If _PAGTICKET > 0 Then
                 ListaComandi.WriteLine("5/3/" & Replace(stdFRM(_PAGTICKET), ",", ".") & "//1.000000/Ticket/")
             End If
 
-            If CDec(_PAGCONTANTE) > 0 Then
+            If _PAGCONTANTE > 0 Then
                 ListaComandi.WriteLine("5/1/" & Replace(stdFRM(_PAGCONTANTE), ",", ".") & "//1.000000/Contanti/")
             End If
 
-            If CDec(_PAGCREDITO) > 0 Then
+            If _PAGCREDITO > 0 Then
                 ListaComandi.WriteLine("5/2/" & Replace(stdFRM(_PAGCREDITO), ",", ".") & "//1.000000/C.N.R./")
             End If
 

@@ -9,7 +9,7 @@ Public Module OLD_FUNCTION
     Public Function AddParameter(ByVal pCmd As SqlClient.SqlCommand, ByVal pName As String, ByVal pDirection As ParameterDirection, ByVal pValue As Object, ByVal pType As SqlDbType, Optional ByVal pLength As Integer = 0) As SqlClient.SqlParameter
         Dim aNewParam As New SqlClient.SqlParameter()
 
-        With CType(aNewParam, SqlClient.SqlParameter)
+        With aNewParam
             .ParameterName = pName
             .SqlDbType = pType
             .Size = pLength
@@ -29,7 +29,7 @@ Public Module OLD_FUNCTION
     Public Function AddParameterDEC(ByVal pCmd As SqlClient.SqlCommand, ByVal pName As String, ByVal pDirection As ParameterDirection, ByVal pValue As Object, ByVal pType As SqlDbType, ByVal precision As Byte, ByVal scale As Byte) As SqlClient.SqlParameter
         Dim aNewParam As New SqlClient.SqlParameter()
 
-        With CType(aNewParam, SqlClient.SqlParameter)
+        With aNewParam
             .ParameterName = pName
             .SqlDbType = pType
             .Precision = precision
