@@ -370,8 +370,8 @@ Public Class NFI_STAMPANTE_SISTEMA
                     ' The size field is three characters read with CInt. Non-numeric
                     ' characters there make CInt throw, and the exception is rethrown to the
                     ' caller.
-                    Dim dim1 As Integer = CInt(Mid(stringa, stringa.IndexOf("ↄF1") + 4, 3))
-                    GRP_GEST.ADD_TESTO(stampa, New Font("DejaVu Sans Mono DH", dim1, FontStyle.Bold), StringAlignment.Center)
+                    Dim dimensioneCarattere As Integer = CInt(Mid(stringa, stringa.IndexOf("ↄF1") + 4, 3))
+                    GRP_GEST.ADD_TESTO(stampa, New Font("DejaVu Sans Mono DH", dimensioneCarattere, FontStyle.Bold), StringAlignment.Center)
                     Exit Sub
             End Select
 
