@@ -13,9 +13,8 @@ Partial Public Class C001_VendingMachine_Anagrafica
     ''' coordinates GetCellDisplayRectangle returns.
     ''' </summary>
     Private Sub gestioneMiniGriglie(ByVal grigliaContenitore As DataGridView, ByVal grigliaContenuta As DataGridView)
-        Dim _Rettangolo As New Rectangle
+        Dim _Rettangolo As Rectangle
         Try
-            _Rettangolo = New Rectangle
             grigliaContenitore.Controls.Add(grigliaContenuta)
 
             ' The host grid needs a current cell and row. Without them this throws, and the
@@ -30,7 +29,6 @@ Partial Public Class C001_VendingMachine_Anagrafica
             ' This runs even on failure, so the lookup never opens with a row already selected.
             ' Otherwise the grid would select its first row by default.
             grigliaContenuta.ClearSelection()
-            _Rettangolo = New Rectangle
         End Try
     End Sub
     ''' <summary>
