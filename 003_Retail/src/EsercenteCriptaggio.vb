@@ -58,9 +58,9 @@ Public NotInheritable Class EsercenteCriptaggio
             Crypto.Key = System.Text.Encoding.ASCII.GetBytes(_key)
             Crypto.IV = System.Text.Encoding.ASCII.GetBytes(_iv)
             'Crea un'istanza del cryptoTransform per decrittografare.
-            Dim utf8Encoder As Byte() = Convert.FromBase64String(S)
+            Dim datiCriptati As Byte() = Convert.FromBase64String(S)
             Dim DecrTransform As System.Security.Cryptography.ICryptoTransform = Crypto.CreateDecryptor()
-            Dim Decr As Byte() = DecrTransform.TransformFinalBlock(utf8Encoder, 0, utf8Encoder.Length)
+            Dim Decr As Byte() = DecrTransform.TransformFinalBlock(datiCriptati, 0, datiCriptati.Length)
             OutByte = Decr
             strRet = System.Text.Encoding.UTF8.GetString(Decr)
         Catch ex As Exception

@@ -325,7 +325,7 @@ Public Class FIS_RCH_GLOBE
 
     Public Sub DOC_OPEN(ByVal denominazione As String, ByVal indirizzo As String, ByVal cap As String, ByVal codiceFiscale As String, ByVal partitaIva As String, ByVal numeroFattura As Integer, ByVal provenienza As String) Implements InterfacciaGenerale.DOC_OPEN
         Dim dataFattura As String = CStr(Now.Date)
-        Dim strAuxPI As String
+        Dim idFiscale As String
         Try
 
             COM_OPEN()
@@ -338,10 +338,10 @@ Public Class FIS_RCH_GLOBE
             ' stampa il simbolo con il totale
             Me.ListaComandi.WriteLine("=F/*5/$" + uniformaValoreGlobe(_TOTALESCONTRINO) + "/&0/]1")
 
-            strAuxPI = partitaIva
+            idFiscale = partitaIva
             ' The partita IVA takes precedence, and the codice fiscale is used only when no
             ' partita IVA is given.
-            If strAuxPI = "" Then strAuxPI = codiceFiscale
+            If idFiscale = "" Then idFiscale = codiceFiscale
 
             ' cuore documento
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa("FATTURA", 32, True) + ")")
@@ -353,7 +353,7 @@ Public Class FIS_RCH_GLOBE
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa(Trim(denominazione), 32, True) + ")")
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa(Trim(indirizzo), 32, True) + ")")
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa(Trim(cap), 32, True) + ")")
-            Me.ListaComandi.WriteLine("=""/(" + UniformaStringa(Trim(strAuxPI), 32, True) + ")")
+            Me.ListaComandi.WriteLine("=""/(" + UniformaStringa(Trim(idFiscale), 32, True) + ")")
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa("", 32, True) + ")")
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa("", 32, True) + ")")
             Me.ListaComandi.WriteLine("=""/(" + UniformaStringa("DESCRIZIONE DEI BENI E SERVIZI", 32, True) + ")")

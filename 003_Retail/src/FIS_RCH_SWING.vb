@@ -320,16 +320,16 @@ Public Class FIS_RCH_SWING
     Public Sub DOC_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements Retail.InterfacciaGenerale.DOC_ADDSCOMAG
         Try
             Dim stringaScrittura As String
-            Dim descrApp As String
+            Dim descrizione As String
             If variazione < 0 Then
                 ' SCONTO
-                If suTotale Then descrApp = "Sconto su totale" Else descrApp = "Sconto"
-                stringaScrittura = UniformaStringa(descrApp, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
+                If suTotale Then descrizione = "Sconto su totale" Else descrizione = "Sconto"
+                stringaScrittura = UniformaStringa(descrizione, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
                 ListaComandi.WriteLine("=" & Chr(34) & "/(" & stringaScrittura & ")")
             ElseIf variazione > 0 Then
                 ' MAGGIORAZIONE
-                If suTotale Then descrApp = "Maggiorazione su totale" Else descrApp = "Maggiorazione"
-                stringaScrittura = UniformaStringa(descrApp, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
+                If suTotale Then descrizione = "Maggiorazione su totale" Else descrizione = "Maggiorazione"
+                stringaScrittura = UniformaStringa(descrizione, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
                 ListaComandi.WriteLine("=" & Chr(34) & "/(" & stringaScrittura & ")")
             End If
         Catch ex As Exception
@@ -404,16 +404,16 @@ Public Class FIS_RCH_SWING
     Public Sub NFIS_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements Retail.InterfacciaGenerale.NFIS_ADDSCOMAG
         Try
             Dim stringaScrittura As String
-            Dim descrApp As String
+            Dim descrizione As String
             If variazione < 0 Then
                 ' SCONTO
-                If suTotale Then descrApp = "Sconto su totale" Else descrApp = "Sconto"
-                stringaScrittura = UniformaStringa(descrApp, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
+                If suTotale Then descrizione = "Sconto su totale" Else descrizione = "Sconto"
+                stringaScrittura = UniformaStringa(descrizione, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
                 ListaComandi.WriteLine("=" & Chr(34) & "/(" & stringaScrittura & ")")
             ElseIf variazione > 0 Then
                 ' MAGGIORAZIONE
-                If suTotale Then descrApp = "Maggiorazione su totale" Else descrApp = "Maggiorazione"
-                stringaScrittura = UniformaStringa(descrApp, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
+                If suTotale Then descrizione = "Maggiorazione su totale" Else descrizione = "Maggiorazione"
+                stringaScrittura = UniformaStringa(descrizione, 22, True) & UniformaStringa(Format(GestioneMatematica.stdRND(variazione), "0.00"), 10, False)
                 ListaComandi.WriteLine("=" & Chr(34) & "/(" & stringaScrittura & ")")
             End If
         Catch ex As Exception
@@ -563,16 +563,16 @@ Public Class FIS_RCH_SWING
     Public Sub NFIS_ADDSCOMAGPROS(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements Retail.InterfacciaGenerale.NFIS_ADDSCOMAGPROS
         Try
             Dim stringaScrittura As String
-            Dim descrApp As String
+            Dim descrizione As String
             If variazione < 0 Then
                 ' SCONTO
-                If suTotale Then descrApp = "Sconto su totale" Else descrApp = "Sconto"
-                stringaScrittura = UniformaStringa(descrApp, 22, True) & UniformaStringa(GestioneMatematica.stdFRM(variazione), 10, False)
+                If suTotale Then descrizione = "Sconto su totale" Else descrizione = "Sconto"
+                stringaScrittura = UniformaStringa(descrizione, 22, True) & UniformaStringa(GestioneMatematica.stdFRM(variazione), 10, False)
                 Me.NFIS_FREEROW(stringaScrittura)
             ElseIf variazione > 0 Then
                 ' MAGGIORAZIONE
-                If suTotale Then descrApp = "Maggiorazione su tot." Else descrApp = "Maggiorazione"
-                stringaScrittura = UniformaStringa(descrApp, 22, True) & UniformaStringa(GestioneMatematica.stdFRM(variazione), 10, False)
+                If suTotale Then descrizione = "Maggiorazione su tot." Else descrizione = "Maggiorazione"
+                stringaScrittura = UniformaStringa(descrizione, 22, True) & UniformaStringa(GestioneMatematica.stdFRM(variazione), 10, False)
                 Me.NFIS_FREEROW(stringaScrittura)
 
             End If
@@ -820,14 +820,14 @@ Public Class FIS_RCH_SWING
         Do Until Mid(stringaLavoro, start, 1) = Chr(13) Or start >= Len(stringaLavoro)
             start += 1
         Loop
-        Dim stringaApp As String = ""
+        Dim linea As String = ""
         If Mid(stringaLavoro, start, 1) = Chr(13) Then
-            stringaApp = Mid(stringaLavoro, 1, start - 1)
+            linea = Mid(stringaLavoro, 1, start - 1)
         Else
-            stringaApp = Mid(stringaLavoro, 1, start)
+            linea = Mid(stringaLavoro, 1, start)
         End If
         stringaLavoro = Mid(stringaLavoro, start + 1, Len(stringaLavoro))
-        Return stringaApp
+        Return linea
     End Function
 
     Private Function CentraStringa(ByVal str As String, ByVal lun As Integer) As String
