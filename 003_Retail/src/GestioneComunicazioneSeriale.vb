@@ -47,8 +47,7 @@ Public Module GestioneComunicazioneSeriale
             End With
 
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
         End Try
 
     End Sub
@@ -82,8 +81,7 @@ Public Module GestioneComunicazioneSeriale
             End With
 
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
         End Try
 
     End Sub
@@ -133,8 +131,7 @@ Public Module GestioneComunicazioneSeriale
             End SyncLock
 
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
         End Try
 
     End Sub
@@ -166,8 +163,7 @@ Public Module GestioneComunicazioneSeriale
 
             _comunicatore.Write(lista, 0, size)
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
         End Try
 
     End Sub
@@ -256,15 +252,12 @@ Public Module GestioneComunicazioneSeriale
 
                 End While
 
-                Dim pac As Integer = .ReadBufferSize
-
                 .Close()
 
             End With
 
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
 
         End Try
 

@@ -18,8 +18,7 @@ Public Module GestioneMatematica
 
         Catch ex As Exception
 
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
 
         End Try
 
@@ -39,8 +38,7 @@ Public Module GestioneMatematica
 
         Catch ex As Exception
 
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
 
         End Try
 
@@ -61,8 +59,7 @@ Public Module GestioneMatematica
 
         Catch ex As Exception
 
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
 
         End Try
 
@@ -86,8 +83,7 @@ Public Module GestioneMatematica
             Next
 
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
         End Try
 
     End Function

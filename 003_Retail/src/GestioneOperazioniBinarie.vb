@@ -30,8 +30,7 @@ Public Module GestioneOperazioniBinarie
             Next
 
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
         End Try
 
     End Function
@@ -62,8 +61,7 @@ Public Module GestioneOperazioniBinarie
             End If
 
         Catch ex As Exception
-            Dim eccezione As Exception = ex
-            Throw eccezione
+            Throw ex
         End Try
 
     End Function
