@@ -380,23 +380,23 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
             Dim nCmd As String = ""
 
             '**********************PAGAMENTO GLOBALE*********************
-            Dim STringa As String = ""
+            Dim importo As String = ""
             Dim ContiTotaliPagamenti As Decimal = 0
 
             iRes = 0 : SysError = 0
             If _PAGTICKET > 0 Then
-                STringa = UniformaPrezzo(_PAGTICKET)
+                importo = UniformaPrezzo(_PAGTICKET)
                 ' The label is part of the command as written, without padding, so its length
                 ' moves the position of the amount.
-                nCmd = "300511" + "BUONO PASTO" + STringa
+                nCmd = "300511" + "BUONO PASTO" + importo
                 iRes = VbCEFWriteDebug(nCmd, SysError)
 
 
             End If
 
             If _PAGCREDITO > 0 Then
-                STringa = UniformaPrezzo(_PAGCREDITO)
-                nCmd = "300518" + "CORR. NON RISCOSSO" + STringa
+                importo = UniformaPrezzo(_PAGCREDITO)
+                nCmd = "300518" + "CORR. NON RISCOSSO" + importo
                 iRes = VbCEFWriteDebug(nCmd, SysError)
 
 
@@ -409,18 +409,18 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
                 Select Case _FORMAPAGAMENTO_DESCRIZIONE.ToUpper.Trim
 
                     Case "CARTA DI CREDITO", "CARTA DI PAGAMENTO"
-                        STringa = UniformaPrezzo(_PAGCONTANTE)
-                        nCmd = "300615" + "PAG.ELETTRONICO" + STringa
+                        importo = UniformaPrezzo(_PAGCONTANTE)
+                        nCmd = "300615" + "PAG.ELETTRONICO" + importo
                         iRes = VbCEFWriteDebug(nCmd, SysError)
 
                     Case "BANCOMAT"
-                        STringa = UniformaPrezzo(_PAGCONTANTE)
-                        nCmd = "300608" + "BANCOMAT" + STringa
+                        importo = UniformaPrezzo(_PAGCONTANTE)
+                        nCmd = "300608" + "BANCOMAT" + importo
                         iRes = VbCEFWriteDebug(nCmd, SysError)
 
                     Case Else
-                        STringa = UniformaPrezzo(_PAGCONTANTE)
-                        nCmd = "300408" + "CONTANTE" + STringa
+                        importo = UniformaPrezzo(_PAGCONTANTE)
+                        nCmd = "300408" + "CONTANTE" + importo
                         iRes = VbCEFWriteDebug(nCmd, SysError)
 
 

@@ -165,14 +165,14 @@ Public Class FIS_MICRELEC
     End Sub
 
     Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
-        Dim RisultATO As Integer = 0
+        Dim risultato As Integer = 0
         Try
 
 
         Catch ex As Exception
             Throw ex
         End Try
-        Return RisultATO
+        Return risultato
     End Function
 
     ''' <summary>
@@ -1484,7 +1484,7 @@ Public Class FIS_MICRELEC
 
     Public Function NEXT_NSCONTRINO() As String Implements InterfacciaGenerale.NEXT_NSCONTRINO
 
-        Dim RisultATO As String = ""
+        Dim risultato As String = ""
 
         Try
 
@@ -1492,13 +1492,13 @@ Public Class FIS_MICRELEC
             Throw ex
         End Try
 
-        Return RisultATO
+        Return risultato
 
     End Function
 
     Public Function FIS_ANNULLO(ByVal numeroChiusuraFiscale As String, ByVal numeroScontrinoFiscale As String, ByVal dataScontrinoFiscale As Date, ByVal serialeStampanteFiscale As String) As Integer Implements InterfacciaGenerale.FIS_ANNULLO
 
-        Dim RisultATO As Integer = -1
+        Dim risultato As Integer = -1
 
         Try
 
@@ -1506,7 +1506,7 @@ Public Class FIS_MICRELEC
             Throw ex
         End Try
 
-        Return RisultATO
+        Return risultato
 
     End Function
 

@@ -1204,12 +1204,12 @@ Public Class FIS_PRT100F
 #End Region
 
     Public Function NEXT_NSCONTRINO() As String Implements InterfacciaGenerale.NEXT_NSCONTRINO
-        Dim nSContrino As String = ""
+        Dim nScontrino As String = ""
         Try
         Catch ex As Exception
             Throw ex
         End Try
-        Return nSContrino
+        Return nScontrino
     End Function
 
 

@@ -1389,19 +1389,19 @@ Public Class FIS_RCH_MULTISERVIZIO
     End Function
 
     Private Function rimuoviCarattere(ByVal stringa As String, ByVal posizione As Integer) As String
-        Dim rImossa As String = stringa
+        Dim rimossa As String = stringa
         Dim pos As Integer = posizione
         ' A position outside 1 to Len returns the string unchanged.
         If pos >= 1 AndAlso pos <= Len(stringa) Then
             If pos = 1 Then
-                rImossa = Mid(stringa, 2, Len(stringa) - 1)
+                rimossa = Mid(stringa, 2, Len(stringa) - 1)
             ElseIf pos = Len(stringa) Then
-                rImossa = Mid(stringa, 1, Len(stringa) - 1)
+                rimossa = Mid(stringa, 1, Len(stringa) - 1)
             Else
-                rImossa = Mid(stringa, 1, posizione - 1) & Mid(stringa, posizione + 1, Len(stringa) - posizione)
+                rimossa = Mid(stringa, 1, posizione - 1) & Mid(stringa, posizione + 1, Len(stringa) - posizione)
             End If
         End If
-        Return rImossa
+        Return rimossa
     End Function
 
     Private Function uniformaValoreGlobe(ByVal numero As Decimal) As String
