@@ -46,8 +46,6 @@ Partial Public Class C001_VendingMachine_Anagrafica
             connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
-            Dim _Uguale As Boolean
-            Dim _articolo As String
             Dim parameters() As SqlParameter
 
             ReDim parameters(2)
@@ -80,8 +78,6 @@ Partial Public Class C001_VendingMachine_Anagrafica
             connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
-            Dim _Uguale As Boolean
-            Dim _articolo As String
             Dim parameters() As SqlParameter
 
             ReDim parameters(2)
@@ -110,8 +106,6 @@ Partial Public Class C001_VendingMachine_Anagrafica
             connLocal.ConnectionString = GestioneDB.CNS(0)
             connLocal.Open()
 
-            Dim _Uguale As Boolean
-            Dim _articolo As String
             Dim parameters() As SqlParameter
 
             ReDim parameters(2)

@@ -381,7 +381,6 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
 
             '**********************PAGAMENTO GLOBALE*********************
             Dim importo As String = ""
-            Dim ContiTotaliPagamenti As Decimal = 0
 
             iRes = 0 : SysError = 0
             If _PAGTICKET > 0 Then
@@ -701,7 +700,6 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
             dataFattura = Now.Date()
             oraFattura = Now.Hour() & ":" & Now.Minute()
 
-            Dim STRINGA As String = ""
 
             Dim CMD As String = ""
             Dim iRes As Integer = 0
@@ -1209,7 +1207,6 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
 
     Public Sub NFIS_CLOSECMDA(ByVal codaComanda As String) Implements InterfacciaGenerale.NFIS_CLOSECMDA
         Try
-            Dim STRINGA As String = ""
             Dim CMD As String = ""
             Dim iRes As Integer = 0
             Dim SysError As Integer = 0

@@ -1279,7 +1279,6 @@ Public Class FIS_MICRELEC
     Public Sub NFIS_CLOSECMDA(ByVal codaComanda As String) Implements InterfacciaGenerale.NFIS_CLOSECMDA
         Try
 
-            Dim stringaC As String = ""
 
             Select Case _RULLO
                 Case Is >= 80

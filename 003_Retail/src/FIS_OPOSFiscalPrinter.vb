@@ -212,8 +212,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' </summary>
     Public Sub FIS_OPEN(ByVal ANNULLORESO As String, ByVal numeroChiusuraFiscale As String, ByVal numeroScontrinoFiscale As String, ByVal dataScontrinoFiscale As Date, ByVal serialeStampanteFiscale As String) Implements InterfacciaGenerale.FIS_OPEN
         Dim intestazioneintestazionePersonalizzata As String
-        Dim vettoreIntestazione() As String
-        Dim iIntestaz As Integer
         Try
             COM_OPEN()
             intestazioneintestazionePersonalizzata = ""
@@ -251,7 +249,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' <param name="rigaMultipla">Se true riscrvio 2 righe con quantita e prezzo (default TRUE)</param>
     Public Sub FIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal barcode As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, _
                           ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.FIS_ADDART
-        Dim Retour As Integer = 0
         Try
             ' Negative quantities print nothing. Exactly 1 prints the unit price unrounded. Any
             ' other quantity, 0 included, appends " X " and the quantity to the description and
@@ -275,7 +272,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' <param name="variazione">Importo variazione</param>
     ''' <param name="suTotale">Se true sconta il totale, se false sconta l'ultima riga</param>
     Public Sub FIS_ADDSCOMAG(ByVal variazione As Decimal, ByVal suTotale As Boolean, Optional ByVal Reparto As Integer = -1) Implements InterfacciaGenerale.FIS_ADDSCOMAG
-        Dim Retour As Integer = 0
         Try
             ' The sign picks the operation: a negative amount is a discount sent as its absolute
             ' value, a positive one a surcharge, and zero prints nothing. suTotale chooses a
@@ -303,7 +299,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' Chiudi scontrino fiscale
     ''' </summary>
     Public Sub FIS_CLOSE(ByVal numeroOrdinazione As Integer, ByVal righeAggiuntive As String, ByVal descrizioneOrdinazione As String) Implements InterfacciaGenerale.FIS_CLOSE
-        Dim Retour As Integer = 0
         Try
             ' se un valore contrario non zero   
             If _PAGTICKET > 0D Then
@@ -335,8 +330,6 @@ Public Class FIS_OPOSFiscalPrinter
     Public Sub DOC_OPEN(ByVal denominazione As String, ByVal indirizzo As String, ByVal cap As String, ByVal codiceFiscale As String, ByVal partitaIva As String, ByVal numeroFattura As Integer, ByVal provenienza As String) Implements InterfacciaGenerale.DOC_OPEN
         ' CStr on a date with no time part gives only the date, in the current culture's format.
         Dim Oggi As String = CStr(Now.Date)
-        Dim Retour As Integer = 0
-        Dim TestoDaStampare As String
         Dim partitaIvaCodiceFiscale As String
         Try
             COM_OPEN()
@@ -372,9 +365,7 @@ Public Class FIS_OPOSFiscalPrinter
     End Sub
 
     Public Sub DOC_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIVA As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.DOC_ADDART
-        Dim Retour As Integer = 0
         Dim Riga As String
-        Dim TestoDaStampare As String
         Try
             ' UNIFORMO RULLO
             Riga = UniformaStringa(quantita.ToString & " X " & GestioneMatematica.stdRND(prezzo).ToString, LEN_NONFISCROW, True)
@@ -475,7 +466,6 @@ Public Class FIS_OPOSFiscalPrinter
     Public Sub NFIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, _
                            ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.NFIS_ADDART
         Dim Riga As String
-        Dim TestoDaStampare As String
         Try
 
             ' UNIFORMO RULLO
@@ -646,7 +636,6 @@ Public Class FIS_OPOSFiscalPrinter
 
     Public Sub NFIS_ADDARTPROS(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.NFIS_ADDARTPROS
         Dim Riga As String
-        Dim TestoDaStampare As String
         Try
             ' Both amounts go through stdFRM, where the receipt and invoice layouts use stdRND and
             ' Format.
@@ -848,7 +837,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' Elabora report di xReport
     ''' </summary>
     Public Sub FUNZ_RPTX() Implements InterfacciaGenerale.FUNZ_RPTX
-        Dim Retour As Integer = 0
         Try
             ' Like FUNZ_RPTZ and FUNZ_OPENCASS, this uses OPOS_OBJ directly and needs the device
             ' opened first.
@@ -862,7 +850,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' Elabora report di zReport
     ''' </summary>
     Public Sub FUNZ_RPTZ() Implements InterfacciaGenerale.FUNZ_RPTZ
-        Dim Retour As Integer = 0
         Try
             OPOS_OBJ.PrintZReport()
         Catch ex As Exception
@@ -871,7 +858,6 @@ Public Class FIS_OPOSFiscalPrinter
     End Sub
 
     Public Sub FUNZ_OPENCASS() Implements InterfacciaGenerale.FUNZ_OPENCASS
-        Dim Retour As Integer = 0
         Try
             OPOS_OBJ.DirectIO(DIRECTIO_FPTR_DRAWER_OPEN, 0, "")
         Catch ex As Exception
@@ -880,7 +866,6 @@ Public Class FIS_OPOSFiscalPrinter
     End Sub
 
     Public Sub FUNZ_CUT(Optional ByVal taglioCompleto As Boolean = False) Implements InterfacciaGenerale.FUNZ_CUT
-        Dim Retour As Integer = 0
         Try
         Catch ex As Exception
             Throw ex
@@ -940,7 +925,6 @@ Public Class FIS_OPOSFiscalPrinter
     ''' </summary>
     Private Function UniformaStringa(ByVal str As String, ByVal lun As Integer, Optional ByVal allSin As Boolean = True) As String
         Dim aString As String = ""
-        Dim spazi As Integer
         Try
             If Len(str) >= lun Then
                 aString = Mid(str, 1, lun)

@@ -987,7 +987,6 @@ Public Class FIS_PRT100F
         Try
 
 
-            Dim RIGA As String = ""
 
 
             Select Case _RULLO

@@ -217,7 +217,6 @@ Public Class FIS_RCH_GLOBE
 
     Public Sub FIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal barcode As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, _
                             ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.FIS_ADDART
-        Dim strRiga As String
 
         Try
 
@@ -976,7 +975,6 @@ Public Class FIS_RCH_GLOBE
     Private Function UniformaStringa(ByVal str As String, ByVal lun As Integer, Optional ByVal allSin As Boolean = True) As String
         Dim out As String = ""
         Dim pointStr, pointOut, i As Integer
-        Dim blankToRemove As Integer
 
         Try
             If Len(str) >= lun Then
@@ -1028,7 +1026,6 @@ Public Class FIS_RCH_GLOBE
     Private Function CentraStringa(ByVal str As String, ByVal lun As Integer) As String
         Dim out As String = ""
         Dim spaziDavanti, pointStr, pointOut, i As Integer
-        Dim blankToRemove As Integer
 
         Try
             If Len(str) >= lun Then

@@ -1016,7 +1016,6 @@ Public Class FIS_RCH_MULTISERVIZIO
     End Sub
     Public Sub NFIS_CLOSECMDA(ByVal codaComanda As String) Implements InterfacciaGenerale.NFIS_CLOSECMDA
         Dim righePresenti As String()
-        Dim STRINGA As String = ""
         Dim cont As Integer
 
 

@@ -645,7 +645,6 @@ Public Class FIS_RCH_SWING
     End Sub
 
     Public Sub NFIS_CLOSECMDA(ByVal codaComanda As String) Implements Retail.InterfacciaGenerale.NFIS_CLOSECMDA
-        Dim stringaScrittura As String = ""
         Try
             'Scrittura dati
             ListaComandi.WriteLine("=" & Chr(34) & "/(" & UniformaStringa("", 32, True) & ")")

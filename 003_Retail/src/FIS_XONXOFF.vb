@@ -1281,7 +1281,6 @@ Public Class FIS_XONXOFF
 
         Try
 
-            Dim stringaDaStampare As String = ""
             Dim arrayStringheCoda() As String
             Dim i As Integer
 

@@ -450,8 +450,7 @@ Public Class PanelTouch2
                     testoFormat.LineAlignment = StringAlignment.Center
 
                     Dim fontStringa As Font = FontTesto()
-                    Dim Z As Integer = 0
-                    Z = PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
+                    PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
                     PaintScriviStringa(pe, Me.TESTO, fontStringa, Brushes.Black, layoutRettangolo_testoF, testoFormat, True, Brushes.White)
                     fontStringa.Dispose()
                     testoFormat.Dispose()
@@ -470,8 +469,7 @@ Public Class PanelTouch2
                     testoFormat.LineAlignment = StringAlignment.Center
 
                     Dim fontStringa As Font = FontTesto()
-                    Dim Z As Integer = 0
-                    Z = PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
+                    PaintAutoAdattamentoFont(pe, _testo, fontStringa, layoutRettangolo_testoF, testoFormat)
                     PaintScriviStringa(pe, Me.TESTO, fontStringa, Brushes.Black, layoutRettangolo_testoF, testoFormat, True, Brushes.White)
                     fontStringa.Dispose()
                     testoFormat.Dispose()

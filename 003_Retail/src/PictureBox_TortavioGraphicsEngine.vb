@@ -426,11 +426,7 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
                 Dim tRect As New Rectangle(PuntoDiPartenza, _TestoSize)
                 Using G As Graphics = graphics.FromImage(TEXTURE)
                     G.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-                    Dim x As Integer = 0
-                    Dim y As Integer = 0
-                    Dim i As Integer = 1
                     Dim ForeColor As Color = Color.Black 'colore del bordo
-                    Dim BackColor As Color = Color.White
 
                     G.DrawString(testo, FONT_TESTO, New SolidBrush(ForeColor), 0, 0)
                 End Using
@@ -1330,8 +1326,6 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
 
                 If _livelloTestiSpritesOffOn AndAlso Not IsNothing(_MIEISPRITES) Then
                     'MODO PER OCCHIELLO E POI TESTO'
-                    Dim COLOR1 As Color = Color.White
-                    Dim COLOR3 As Color = Color.Black
                     For i As Integer = 0 To UBound(_MIEISPRITES)
                         If Not IsNothing(_MIEISPRITES(i)) AndAlso i <> _SPRITE_ON_TOP Then
                             ' The label shows _Testo_2, or _Testo_1 when _Testo_2 is blank.
@@ -1387,7 +1381,6 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
                     Dim _trasformazioni As Matrix
                     _trasformazioni = Matrix.Transformation2D(_centro_trasformazioni, _rotation, _scaling, _rotationCenter, _rotation, _translation)
 
-                    Dim COLOR_BLUE As Color = Color.Blue
 
                     Dim texture_int_pos_x As Integer
                     Dim texture_int_pos_y As Integer
@@ -1663,7 +1656,6 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
         Dim RETVAL As Direct3D.Texture = Nothing
         Try
             If IsNothing(_MIEISPRITES) Then Exit Try
-            Dim PenBorder As Pen = Pens.DarkGray
             Dim _Bitmap As New Bitmap(W, H)
             Dim g As Graphics = graphics.FromImage(_Bitmap)
             Dim FONT_SPRITES_textures As New System.Drawing.Font("ArialNarrow", 8, FontStyle.Regular)
@@ -1767,7 +1759,6 @@ Partial Public Class PictureBox_TortavioGraphicsEngine
             Dim _EmptyBitmap As New Bitmap(W, H, Imaging.PixelFormat.Format32bppArgb)
             Dim x As Integer = 0
             Dim y As Integer = 0
-            Dim xaddresses As Integer = 0
             Dim yaddresses As Integer = 0
             Dim myBitmapData As Imaging.BitmapData = _EmptyBitmap.LockBits(New Rectangle(0, 0, _EmptyBitmap.Width, _EmptyBitmap.Height), Imaging.ImageLockMode.ReadWrite, Imaging.PixelFormat.Format32bppArgb)
             Dim stride As Integer = myBitmapData.Stride
