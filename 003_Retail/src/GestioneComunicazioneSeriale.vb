@@ -117,8 +117,6 @@ Public Module GestioneComunicazioneSeriale
             Dim attesa As Stopwatch = Stopwatch.StartNew()
             While stringaDati <> _datiRicevuti And controlloRisposta = True
 
-                Dim risp As String = _datiRicevuti
-
                 If attesa.ElapsedMilliseconds > 10000 Then
                     Throw New TimeoutException()
                 End If

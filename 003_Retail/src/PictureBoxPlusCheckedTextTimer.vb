@@ -172,8 +172,7 @@ Public Class PictureBoxPlusCheckedTextTimer
             Dim stringaDaScrivere As String = IIf(Me.Checked, _testoCHECKED, _testo)
 
             If _autoSizeFont Then
-                Dim numLoop As Integer = 0
-                numLoop = PaintAutoAdattamentoFont(pe, stringaDaScrivere, fontStato, RettangoloStringaF, FormatStringa)
+                PaintAutoAdattamentoFont(pe, stringaDaScrivere, fontStato, RettangoloStringaF, FormatStringa)
             End If
 
             If Not IsNothing(_markColor) Then
