@@ -14,7 +14,7 @@ Public Class FIS_RCH_MULTISERVIZIO
     'VARIABILI LOCALI PER GESTIONE OPOS
     '-------------------------------------------------------------------------------------------------------------------------------------------------
 
-    Friend WithEvents MySerialTest As New Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter
+    Friend WithEvents stampanteRCH As New Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter
 
 
     ''' <summary>
@@ -142,7 +142,7 @@ Public Class FIS_RCH_MULTISERVIZIO
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Try
 
-            MySerialTest.FormMode = True
+            stampanteRCH.FormMode = True
 
             REM Caso della Stampante LAN
             Dim IpAddress As String = "192.168.1.10"
@@ -188,52 +188,52 @@ Public Class FIS_RCH_MULTISERVIZIO
             ' affect this choice.
             Select Case array(0)
                 Case "IGLOBE"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_IGLOBE
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_IGLOBE
                 Case "ISWING"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_ISWING
-                    MySerialTest.BypassCTS = True 'Deve essere sempre TRUE altrimenti lo scarico della comanda rallenta la cassa PC
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_ISWING
+                    stampanteRCH.BypassCTS = True 'Deve essere sempre TRUE altrimenti lo scarico della comanda rallenta la cassa PC
                 Case "SWING"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_SWING
-                    MySerialTest.BypassCTS = True 'Deve essere sempre TRUE altrimenti lo scarico della comanda rallenta la cassa PC
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_SWING
+                    stampanteRCH.BypassCTS = True 'Deve essere sempre TRUE altrimenti lo scarico della comanda rallenta la cassa PC
                 Case "FLEA"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_FLEA
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_FLEA
                 Case "GLOBE"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_GLOBE
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_GLOBE
                 Case "TILL"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_TILL
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_TILL
                 Case "ONDA"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_ONDA
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_ONDA
                 Case "PRINTF"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_PRINTF
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_PRINTF
                 Case "SPOT"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_NONFISCALE_SPOT
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_NONFISCALE_SPOT
                 Case "OVER"
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_OVER
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_OVER
                 Case Else
                     'Non gestito, eventualità non possibile per via del monitor appositamente realizzato
-                    MySerialTest.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_GLOBE
+                    stampanteRCH.ECRModels = Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.UNIMODELLO_FISCALE_GLOBE
             End Select
 
 
             If _LANPARTY = False Then
-                MySerialTest.IsServer = False
-                MySerialTest.IsLAN = False
+                stampanteRCH.IsServer = False
+                stampanteRCH.IsLAN = False
                 ' Numbers below 51 are opened as COMn. 51 and above switch to USB mode, where the
                 ' number itself is not used.
                 If _PORTA < 51 Then
-                    MySerialTest.USBComMode = False
-                    MySerialTest.ECRPortCOM = "COM" & _PORTA.ToString
-                    MySerialTest.Open()
+                    stampanteRCH.USBComMode = False
+                    stampanteRCH.ECRPortCOM = "COM" & _PORTA.ToString
+                    stampanteRCH.Open()
                 Else
-                    MySerialTest.USBComMode = True
-                    MySerialTest.Open()
+                    stampanteRCH.USBComMode = True
+                    stampanteRCH.Open()
                 End If
             Else
                 REM CASO STAMPANTE DI RETE 
-                MySerialTest.USBComMode = False
-                MySerialTest.IsServer = False
-                MySerialTest.IsLAN = True
-                Call MySerialTest.OpenIP(IpAddress, IPPort.ToString)
+                stampanteRCH.USBComMode = False
+                stampanteRCH.IsServer = False
+                stampanteRCH.IsLAN = True
+                Call stampanteRCH.OpenIP(IpAddress, IPPort.ToString)
 
 
                 'Attendi risposta da LAN
@@ -257,7 +257,7 @@ Public Class FIS_RCH_MULTISERVIZIO
         Try
             If _LANPARTY Then
                 'REM CASO STAMPANTE LAN
-                Call MySerialTest.Close()
+                Call stampanteRCH.Close()
                 ' Clearing the flag makes the next COM_OPEN wait for a fresh socket event instead
                 ' of seeing a stale one.
                 _LANPARTY_CONNECTED = False
@@ -1215,21 +1215,21 @@ Public Class FIS_RCH_MULTISERVIZIO
     '-------------------------------------------------------------------------------------------------------------------------------------------------
     'ROUTINE PER ASCOLTO RICEZIONE EVENTO DIRECTIO, STATUS UPDATE E ERRORE DA PARTE DEL REGISTRATORE
     '-------------------------------------------------------------------------------------------------------------------------------------------------
-    Private Sub RispondiAEvento(ByVal o As Object, ByVal e As Microsoft.PointOfService.DirectIOEventArgs) Handles MySerialTest.DirectIOEvent
+    Private Sub RispondiAEvento(ByVal o As Object, ByVal e As Microsoft.PointOfService.DirectIOEventArgs) Handles stampanteRCH.DirectIOEvent
         Try
         Catch ex As Exception
             Throw ex
         End Try
     End Sub
 
-    Private Sub RispondiAEventoStatusUpdate(ByVal o As Object, ByVal e As Microsoft.PointOfService.StatusUpdateEventArgs) Handles MySerialTest.StatusUpdateEvent
+    Private Sub RispondiAEventoStatusUpdate(ByVal o As Object, ByVal e As Microsoft.PointOfService.StatusUpdateEventArgs) Handles stampanteRCH.StatusUpdateEvent
         Try
         Catch ex As Exception
             Throw ex
         End Try
     End Sub
 
-    Private Sub RispondiAErrorEvent(ByVal o As Object, ByVal e As Microsoft.PointOfService.DeviceErrorEventArgs) Handles MySerialTest.ErrorEvent
+    Private Sub RispondiAErrorEvent(ByVal o As Object, ByVal e As Microsoft.PointOfService.DeviceErrorEventArgs) Handles stampanteRCH.ErrorEvent
         Dim debug As String = ""
         Dim debug2 As String = ""
         Try
@@ -1241,14 +1241,14 @@ Public Class FIS_RCH_MULTISERVIZIO
         End Try
     End Sub
 
-    Private Sub RispondiATimeOutEvent(ByVal Messaggio As String) Handles MySerialTest.TimeOutEvent
+    Private Sub RispondiATimeOutEvent(ByVal Messaggio As String) Handles stampanteRCH.TimeOutEvent
         Try
         Catch ex As Exception
             Throw ex
         End Try
     End Sub
 
-    Private Sub RispondiALANSocketEvent(ByVal Messaggio As String) Handles MySerialTest.LANSocketEvent
+    Private Sub RispondiALANSocketEvent(ByVal Messaggio As String) Handles stampanteRCH.LANSocketEvent
         Try
             ' This is the only place that sets the flag COM_OPEN waits for; COM_CLOSE clears it.
             _LANPARTY_CONNECTED = True
@@ -1277,7 +1277,7 @@ Public Class FIS_RCH_MULTISERVIZIO
 
                 ' Every command goes through DirectIO with command and data both 0. The reply
                 ' object is handed back to the caller, and any device exception is rethrown.
-                IOUserData = Me.MySerialTest.DirectIO(0, 0, stringaComando)
+                IOUserData = Me.stampanteRCH.DirectIO(0, 0, stringaComando)
 
                 BUFFER_RISPOSTAREGISTRATORE = IOUserData.Object
 
