@@ -11,7 +11,7 @@ Public NotInheritable Class Msg
         Try
             If suono Then F_Media.MessageBeep(F_Media.MessageBeepType.Error)
             ' True when the viewer is closed with OK (1)
-            Return MSGOK(messaggio, Libreria_Impostazioni._LG_intestazioneErrore, 3, opzioniAggiuntive) = 1
+            Return MSGOK(messaggio, Libreria_Impostazioni._LG_intestazioneErrore, 3, opzioniAggiuntive) = DialogResult.OK
         Catch ex As Exception
             Throw ex
         End Try
@@ -24,7 +24,7 @@ Public NotInheritable Class Msg
         Try
             If suono Then F_Media.MessageBeep(F_Media.MessageBeepType.Question)
             If informazioniAggiuntive <> "" Then messaggio &= vbCrLf & vbCrLf & informazioniAggiuntive
-            If MSGYN(messaggio, intestazione, 2, opzioniAggiuntive) = 1 Then Return DialogResult.Yes
+            If MSGYN(messaggio, intestazione, 2, opzioniAggiuntive) = DialogResult.OK Then Return DialogResult.Yes
             Return DialogResult.No
         Catch ex As Exception
             Throw ex
@@ -44,7 +44,7 @@ Public NotInheritable Class Msg
             If suono Then F_Media.MessageBeep(F_Media.MessageBeepType.Question)
             ' ShowDialog returns a DialogResult, and only the value 1 (OK) counts as yes. Cancel,
             ' closing the window or any other result gives False.
-            If MSGYN(messaggio, Libreria_Impostazioni._LG_intestazioneRichiesta, 2, opzioniAggiuntive) = 1 Then
+            If MSGYN(messaggio, Libreria_Impostazioni._LG_intestazioneRichiesta, 2, opzioniAggiuntive) = DialogResult.OK Then
                 indietro = True
             End If
         Catch ex As Exception
