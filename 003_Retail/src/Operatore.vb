@@ -263,7 +263,7 @@ Public NotInheritable Class Operatore
             prm(2) = GestioneDB.GetPar_OUT("@CODOPERATORE", "", SqlDbType.NChar, 16)
             prm(3) = GestioneDB.GetPar_OUT("@CODTIPOLOGIAOPERATORE", "", SqlDbType.NChar, 16)
             prm(4) = GestioneDB.GetPar_OUT("@CODAZIENDA", "", SqlDbType.NChar, 16)
-            prm(5) = GestioneDB.GetPar_OUT("@LOGGATO", CInt(0), SqlDbType.Bit, 0)
+            prm(5) = GestioneDB.GetPar_OUT("@LOGGATO", 0, SqlDbType.Bit, 0)
 
             GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_LOGIN_UTENTE", prm, 0)
 
