@@ -140,17 +140,17 @@ Public Class DISPOSITIVO_MifareForMe
             If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Me._SerialPort.IsOpen AndAlso Me._SerialPort.BytesToRead > 0 Then _SerialPort_DataReceived(Me._SerialPort, Nothing)
             ' Nothing stands for an empty queue. Each tick removes the oldest code first, so codes
             ' are raised in arrival order.
-            Dim i As String = Nothing
+            Dim codice As String = Nothing
             Dim trovato As Boolean = False
             SyncLock Me._lockEventi
                 If Not IsNothing(Me._matriceEventi) Then
-                    i = Me._matriceEventi(0)
+                    codice = Me._matriceEventi(0)
                     rimuoviElementoMatriceStringhe(Me._matriceEventi, 0)
                     trovato = True
                 End If
             End SyncLock
             If trovato Then
-                RaiseEvent cartaAggiunta(i)
+                RaiseEvent cartaAggiunta(codice)
             End If
         Catch ex As Exception
             Throw ex
