@@ -1043,30 +1043,30 @@ Public Class FIS_DITRON
     End Sub
 
     Public Sub DISP_LOAD2R(ByVal primaRiga As String, ByVal secondaRiga As String) Implements InterfacciaGenerale.DISP_LOAD2R
-        Dim stringa1 As String
-        Dim stringa2 As String
+        Dim riga1 As String
+        Dim riga2 As String
         Dim lunghezza As Integer
         Try
-            stringa1 = ""
-            stringa2 = ""
+            riga1 = ""
+            riga2 = ""
 
             ' Each row is padded or cut to 16 characters separately, so the second row always
             ' starts on the second display line whatever the first row's length.
             lunghezza = Len(primaRiga)
             If lunghezza >= 16 Then
-                stringa1 = Mid(primaRiga, 1, 16)
+                riga1 = Mid(primaRiga, 1, 16)
             Else
-                stringa1 = primaRiga & Space(16 - (Len(primaRiga)))
+                riga1 = primaRiga & Space(16 - (Len(primaRiga)))
             End If
 
             lunghezza = Len(secondaRiga)
             If lunghezza >= 16 Then
-                stringa2 = Mid(secondaRiga, 1, 16)
+                riga2 = Mid(secondaRiga, 1, 16)
             Else
-                stringa2 = secondaRiga & Space(16 - (Len(secondaRiga)))
+                riga2 = secondaRiga & Space(16 - (Len(secondaRiga)))
             End If
 
-            DISP_LOAD(stringa1 & stringa2)
+            DISP_LOAD(riga1 & riga2)
         Catch ex As Exception
             Throw ex
         End Try
@@ -1216,23 +1216,23 @@ Public Class FIS_DITRON
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function UniformaStringa(ByVal str As String, ByVal lun As Integer, Optional ByVal allSin As Boolean = True) As String
-        Dim stringa1 As String = ""
+        Dim risultato As String = ""
         Try
             ' The result is always exactly lun characters. Longer input is cut off, and shorter
             ' input is padded on the right (allSin True) or on the left.
             If Len(str) >= lun Then
-                stringa1 = Mid(str, 1, lun)
+                risultato = Mid(str, 1, lun)
             Else
                 If allSin = True Then
-                    stringa1 = str & Space(lun - Len(str))
+                    risultato = str & Space(lun - Len(str))
                 Else
-                    stringa1 = Space(lun - Len(str)) & str
+                    risultato = Space(lun - Len(str)) & str
                 End If
             End If
             ' SCNC swaps each character for exactly one other character, so the padded length
             ' still holds after cleaning.
-            SCNC(stringa1)
-            UniformaStringa = stringa1
+            SCNC(risultato)
+            UniformaStringa = risultato
         Catch ex As Exception
             Throw ex
         End Try
@@ -1270,25 +1270,25 @@ Public Class FIS_DITRON
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function CentraStringa(ByVal str As String, ByVal lun As Integer) As String
-        Dim stringa1 As String = ""
+        Dim risultato As String = ""
         Try
             If Len(str) >= lun Then
-                stringa1 = Mid(str, 1, lun)
+                risultato = Mid(str, 1, lun)
             Else
-                Dim lunght As Integer
+                Dim numSpaziSx As Integer
                 If Len(str) = 0 Then
-                    stringa1 = Space(lun)
+                    risultato = Space(lun)
                 Else
                     ' The division gives a Double that is rounded to even when stored in the
                     ' Integer. Example with lun 30: a 5-character string gives 12.5, which becomes
                     ' 12 spaces on the left and 13 on the right; a 7-character string gives 11.5,
                     ' which becomes 12 on the left and 11 on the right.
-                    lunght = (lun - Len(str)) / 2
-                    stringa1 = Space(lunght) & str
-                    stringa1 = stringa1 & Space(lun - Len(stringa1))
+                    numSpaziSx = (lun - Len(str)) / 2
+                    risultato = Space(numSpaziSx) & str
+                    risultato = risultato & Space(lun - Len(risultato))
                 End If
             End If
-            CentraStringa = stringa1
+            CentraStringa = risultato
         Catch ex As Exception
             Throw ex
         End Try

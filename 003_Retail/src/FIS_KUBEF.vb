@@ -1263,32 +1263,32 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
     ''' </summary>
     Public Sub DISP_LOAD2R(ByVal primaRiga As String, ByVal secondaRiga As String) Implements InterfacciaGenerale.DISP_LOAD2R
         Try
-            Dim STRINGA1 As String = ""
-            Dim STRINGA2 As String = ""
+            Dim riga1 As String = ""
+            Dim riga2 As String = ""
 
             'riga1
             Dim LSTR As Integer = 0
 
-            STRINGA1 = ""
+            riga1 = ""
             LSTR = Len(primaRiga)
             If LSTR >= 20 Then
-                STRINGA1 = Mid(primaRiga, 1, 20)
+                riga1 = Mid(primaRiga, 1, 20)
             Else
-                STRINGA1 = primaRiga + Space(20 - Len(primaRiga))
+                riga1 = primaRiga + Space(20 - Len(primaRiga))
             End If
 
             'riga2
             Dim L2STR As Integer = 0
 
-            STRINGA2 = ""
+            riga2 = ""
             L2STR = Len(secondaRiga)
             If L2STR >= 20 Then
-                STRINGA2 = Mid(secondaRiga, 1, 20)
+                riga2 = Mid(secondaRiga, 1, 20)
             Else
-                STRINGA2 = secondaRiga + Space(20 - Len(secondaRiga))
+                riga2 = secondaRiga + Space(20 - Len(secondaRiga))
             End If
 
-            Call DISP_LOAD(STRINGA1 + STRINGA2)
+            Call DISP_LOAD(riga1 + riga2)
         Catch ex As Exception
             Throw ex
         End Try
@@ -1296,15 +1296,15 @@ ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, B
 
     Public Sub DISP_LOADTOTRES() Implements InterfacciaGenerale.DISP_LOADTOTRES
         Try
-            Dim STRINGA1 As String = ""
-            Dim STRINGA2 As String = ""
-            STRINGA1 = ""
-            STRINGA2 = ""
+            Dim riga1 As String = ""
+            Dim riga2 As String = ""
+            riga1 = ""
+            riga2 = ""
             ' A 10-character label plus a right-aligned 10-character amount gives 20 per row, the
             ' same layout as DISP_LOAD2R.
-            STRINGA1 = "TOTALE:   " + UniformaStringa(stdFRM(_TOTALESCONTRINO), 10, False)
-            STRINGA2 = "RESTO:    " + UniformaStringa(stdFRM(_RESTOCALCOLATO), 10, False)
-            Call DISP_LOAD(STRINGA1 + STRINGA2)
+            riga1 = "TOTALE:   " + UniformaStringa(stdFRM(_TOTALESCONTRINO), 10, False)
+            riga2 = "RESTO:    " + UniformaStringa(stdFRM(_RESTOCALCOLATO), 10, False)
+            Call DISP_LOAD(riga1 + riga2)
         Catch ex As Exception
             Throw ex
         End Try

@@ -1074,22 +1074,22 @@ Public Class FIS_RCH_MULTISERVIZIO
         End Try
     End Sub
     Public Sub DISP_LOAD2R(ByVal primaRiga As String, ByVal secondaRiga As String) Implements InterfacciaGenerale.DISP_LOAD2R
-        Dim STRINGA1 As String
-        Dim STRINGA2 As String
+        Dim riga1 As String
+        Dim riga2 As String
         Dim lPrimaRiga As Integer
         Dim lSecondaRiga As Integer
         Try
-            STRINGA1 = ""
-            STRINGA2 = ""
+            riga1 = ""
+            riga2 = ""
             lPrimaRiga = Len(primaRiga)
             lSecondaRiga = Len(secondaRiga)
             ' Each row is forced to 16 characters on a 16-column display and to 20 otherwise, so
             ' each row lands on its own display row.
             Dim larghezzaRiga As Integer = If(_DISPLAYSIZE = 16, 16, 20)
-            If lPrimaRiga >= larghezzaRiga Then STRINGA1 = Mid(primaRiga, 1, larghezzaRiga) Else STRINGA1 = primaRiga & Space(larghezzaRiga - Len(primaRiga))
+            If lPrimaRiga >= larghezzaRiga Then riga1 = Mid(primaRiga, 1, larghezzaRiga) Else riga1 = primaRiga & Space(larghezzaRiga - Len(primaRiga))
 
-            If lSecondaRiga >= larghezzaRiga Then STRINGA2 = Mid(secondaRiga, 1, larghezzaRiga) Else STRINGA2 = secondaRiga & Space(larghezzaRiga - Len(secondaRiga))
-            DISP_LOAD(STRINGA1 & STRINGA2)
+            If lSecondaRiga >= larghezzaRiga Then riga2 = Mid(secondaRiga, 1, larghezzaRiga) Else riga2 = secondaRiga & Space(larghezzaRiga - Len(secondaRiga))
+            DISP_LOAD(riga1 & riga2)
         Catch ex As Exception
             Throw ex
         End Try
