@@ -90,7 +90,6 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             ' A click on the header row has RowIndex -1 and does not select an order.
             If e.RowIndex = -1 Then Exit Sub
 
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             selezioneOrdine(dgv)
@@ -119,7 +118,6 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
 
             If e.KeyData <> Keys.Enter Then Exit Sub
 
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             selezioneOrdine(dgv)

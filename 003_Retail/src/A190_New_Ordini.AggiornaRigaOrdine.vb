@@ -403,7 +403,6 @@ frmAssociaBc._przAcquisto, False)
 
         Try
 
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             'se il tipo ordine è di DISMISSIONI UNIVOCHE accodo direttamente 
@@ -443,7 +442,6 @@ frmAssociaBc._przAcquisto, False)
 
         Try
 
-            dgv = New DataGridView
 
             dgv = CType(sender, DataGridView)
 

@@ -614,7 +614,6 @@ Partial Public Class A190_New_Ordini
                 Exit Sub
             End If
 
-            _dgvRiga = New DataGridView
             _dgvRiga = CType(sender, DataGridView)
 
             If e.ColumnIndex = _dgvRiga.Columns("IsMultiFornitore").Index Then

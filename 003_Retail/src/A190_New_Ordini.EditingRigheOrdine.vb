@@ -171,7 +171,6 @@ Partial Public Class A190_New_Ordini
     Private Sub CellbeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles _dgv_righeMAXI.CellBeginEdit, _dgv_righe.CellBeginEdit
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             ' Tells CellEndEdit that this end-edit follows a real begin-edit on a body row.
@@ -211,7 +210,6 @@ Partial Public Class A190_New_Ordini
 
         Try
 
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             ' The handler is detached while the save and its confirmation dialogs run, and the

@@ -20,7 +20,6 @@ Partial Public Class A190_New_Ordini
         _dgv_unita.Visible = False
         _dgv_clienti.Visible = False
         Try
-            tempGriglia = New DataGridView
             tempGriglia = DirectCast(sender, DataGridView)
             Select Case tempGriglia.Name
                 Case "_dgv_fornitori"
@@ -181,7 +180,6 @@ _dgv_clienti.CellMouseClick
         If e.RowIndex = -1 Then Exit Sub
         Dim miniGriglia As DataGridView = Nothing
         Try
-            miniGriglia = New DataGridView
             miniGriglia = DirectCast(sender, DataGridView)
             Select Case miniGriglia.Name
                 Case "_dgv_clienti"
@@ -259,7 +257,6 @@ _dgv_ListaXDescrizione.CellMouseClick, _dgv_ListaXCodiceFornitore.CellMouseClick
         If e.RowIndex = -1 Then Exit Sub
         Dim miniListaRicerca As DataGridView = Nothing
         Try
-            miniListaRicerca = New DataGridView
             miniListaRicerca = DirectCast(sender, DataGridView)
 
             insertProdottoInOrdine(CStr(miniListaRicerca.Item("CODICE", miniListaRicerca.CurrentCell.RowIndex).Value), _
@@ -290,7 +287,6 @@ _dgv_ListaXCodiceFornitore.KeyDown
         Dim miniListaRicerca As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then
-                miniListaRicerca = New DataGridView
                 miniListaRicerca = DirectCast(sender, DataGridView)
 
                 insertProdottoInOrdine(CStr(miniListaRicerca.Item("CODICE", miniListaRicerca.CurrentCell.RowIndex).Value), _

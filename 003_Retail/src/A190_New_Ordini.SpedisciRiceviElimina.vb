@@ -286,7 +286,6 @@ Partial Public Class A190_New_Ordini
     Private Sub _dgv_righe_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _dgv_righeMAXI.MouseDoubleClick, _dgv_righe.MouseDoubleClick
         Dim _dgv As DataGridView = Nothing
         Try
-            _dgv = New DataGridView()
             _dgv = CType(sender, DataGridView)
             Dim _hti As DataGridView.HitTestInfo = _dgv.HitTest(e.X, e.Y)
 

@@ -173,7 +173,6 @@ Partial Public Class A191_New_Ordini_Operazioni
 
         Try
 
-            g = New DataGridView
             g = DirectCast(sender, DataGridView)
 
             ' Reads the hidden "ID" column by name, so both grids need a column named "ID". With

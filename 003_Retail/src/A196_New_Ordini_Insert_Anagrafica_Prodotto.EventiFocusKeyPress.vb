@@ -425,7 +425,6 @@ esciControllo:
         Dim DgvTmp As DataGridView = Nothing
 
         Try
-            DgvTmp = New DataGridView
 
             DgvTmp = CType(sender, DataGridView)
             Dim hti As DataGridView.HitTestInfo

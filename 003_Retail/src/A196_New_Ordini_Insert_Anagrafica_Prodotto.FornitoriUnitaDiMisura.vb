@@ -20,7 +20,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
         Dim datagrd As DataGridView = Nothing
         Try
-            datagrd = New DataGridView
             datagrd = sender
             _codCategoria = datagrd.Item("CODCATEGORIA", datagrd.CurrentCell.RowIndex).Value
             _cmb_Categoria.Text = datagrd.Item("DENOMINAZIONE", datagrd.CurrentCell.RowIndex).Value
@@ -70,7 +69,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Dim datagrd As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then
-                datagrd = New DataGridView
                 datagrd = sender
                 _codCategoria = datagrd.Item("CODCATEGORIA", datagrd.CurrentCell.RowIndex).Value
                 _cmb_Categoria.Text = datagrd.Item("DENOMINAZIONE", datagrd.CurrentCell.RowIndex).Value
@@ -263,7 +261,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Dim datagrdModelli As DataGridView = Nothing
 
         Try
-            datagrdModelli = New DataGridView
             datagrdModelli = _dgv_ListaFornitori
 
             ' Down arrow with the grid already shown moves focus into it on the first row instead
@@ -323,7 +320,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Dim datagrd As DataGridView = Nothing
 
         Try
-            datagrd = New DataGridView
             datagrd = sender
             _codFornitore = datagrd.Item("CODFORNITORE", datagrd.CurrentCell.RowIndex).Value
             _cmbFornitori.Text = datagrd.Item("DENOMINAZIONE", datagrd.CurrentCell.RowIndex).Value
@@ -344,7 +340,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Dim datagrd As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then
-                datagrd = New DataGridView
                 datagrd = sender
                 _codFornitore = datagrd.Item("CODFORNITORE", datagrd.CurrentCell.RowIndex).Value
                 _cmbFornitori.Text = datagrd.Item("DENOMINAZIONE", datagrd.CurrentCell.RowIndex).Value
@@ -651,7 +646,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Dim datagrd As DataGridView = Nothing
 
         Try
-            datagrd = New DataGridView
             datagrd = sender
 
             If datagrd.Name = "_dgv_unita" Then

@@ -503,7 +503,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         With cn
 
             Try
-                gridRicerca = New DataGridView
                 gridRicerca = _dgv_ListaXDescrizione
                 ' The grid can stay visible after a search with no matches, so row 0 is checked
                 ' here.

@@ -10,7 +10,6 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
         Dim dgv As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then
-                dgv = New DataGridView
                 dgv = sender
                 If dgv.Name = "_dgv_unita" Then
                     ' ID is converted to Byte, so a value outside 0-255 or a missing current cell

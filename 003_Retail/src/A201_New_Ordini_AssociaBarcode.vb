@@ -685,7 +685,6 @@ Public Class A201_New_Ordini_AssociaBarcode
 
         Try
 
-            cellaLV = New DataGridView
             cellaLV = DirectCast(sender, DataGridView)
 
             ' The public fields are set before AssociaBc runs, so they already hold the picked row
@@ -727,7 +726,6 @@ Public Class A201_New_Ordini_AssociaBarcode
             ' Finally block does nothing for them.
             If e.KeyData = Keys.Return Then
 
-                cellaLV = New DataGridView
                 cellaLV = DirectCast(sender, DataGridView)
 
                 _codiceProdotto = cellaLV.Item("CODICE", cellaLV.CurrentCell.RowIndex).Value

@@ -420,7 +420,6 @@ Public Class A201_New_Ordini_ScaricoProdotti
     Private Sub CellbeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles _dgv_righe.CellBeginEdit
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = DirectCast(sender, DataGridView)
 
             _editRigaCorpoOrdine = True
@@ -441,7 +440,6 @@ Public Class A201_New_Ordini_ScaricoProdotti
     Private Sub CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles _dgv_righe.CellEndEdit
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = DirectCast(sender, DataGridView)
             ' The handler is detached for the whole call and re-attached in Finally, so nothing
             ' done here re-enters it while it runs.
@@ -788,7 +786,6 @@ Public Class A201_New_Ordini_ScaricoProdotti
         Dim dgv As DataGridView = Nothing
 
         Try
-            dgv = New DataGridView
             dgv = DirectCast(sender, DataGridView)
 
             If e.KeyData = Keys.Enter Then
@@ -821,7 +818,6 @@ Public Class A201_New_Ordini_ScaricoProdotti
     Private Sub _dgv_righe_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles _dgv_righe.CellContentClick
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = DirectCast(sender, DataGridView)
 
             ' RowIndex -1 is the header row, which has no button to toggle.

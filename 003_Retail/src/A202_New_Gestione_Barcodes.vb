@@ -760,7 +760,6 @@ Public Class A202_New_Gestione_Barcodes
         Dim myDataGridView As DataGridView = Nothing
 
         Try
-            myDataGridView = New DataGridView
 
             myDataGridView = CType(sender, DataGridView)
 
@@ -800,7 +799,6 @@ Public Class A202_New_Gestione_Barcodes
 
         Try
             If e.KeyData = Keys.Return Then
-                myDataGridView = New DataGridView
                 myDataGridView = CType(sender, DataGridView)
 
                 _codiceProdotto = CType(myDataGridView.Item("CODICE", myDataGridView.CurrentCell.RowIndex).Value, String).Trim
@@ -1078,7 +1076,6 @@ Public Class A202_New_Gestione_Barcodes
         Dim myDataGridView As DataGridView = Nothing
 
         Try
-            myDataGridView = New DataGridView
             myDataGridView = CType(sender, DataGridView)
 
             Dim rowIndex As System.Windows.Forms.DataGridView.HitTestInfo = myDataGridView.HitTest(e.X, e.Y)

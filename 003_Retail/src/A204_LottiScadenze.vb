@@ -392,7 +392,6 @@ Public Class A204_LottiScadenze
     Private Sub _dgw_elenco_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles _dgw_elenco.KeyDown
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = DirectCast(sender, DataGridView)
             If e.KeyData = Keys.Enter Then
 
@@ -421,7 +420,6 @@ Public Class A204_LottiScadenze
     Private Sub _dgw_elenco_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles _dgw_elenco.CellContentClick
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = DirectCast(sender, DataGridView)
             ' The header row has index -1 and must not raise the event; `And` evaluates both
             ' sides.

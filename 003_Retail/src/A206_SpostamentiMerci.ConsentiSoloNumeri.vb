@@ -249,7 +249,6 @@ Partial Public Class A206_SpostamentiMerci
     Private Sub CellbeginEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles _dgv_righe.CellBeginEdit
         Dim g As DataGridView = Nothing
         Try
-            g = New DataGridView
             g = CType(sender, DataGridView)
 
             ' The quantity, RIGO and RIGOVENDITA values are recorded before editing starts, so
@@ -272,7 +271,6 @@ Partial Public Class A206_SpostamentiMerci
         Dim g As DataGridView = Nothing
 
         Try
-            g = New DataGridView
             g = CType(sender, DataGridView)
             ' The handler is detached while the row is saved and the cells are rewritten, so that
             ' this work does not re-enter it. Finally attaches it again on every exit, including

@@ -162,7 +162,6 @@ Partial Public Class A206_SpostamentiMerci
     Private Sub _dgv_righe_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgv_righe.CellMouseClick
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
             ' Both pop-ups close on every click, even when the checks below leave early.
             Me._dgv_unita.Visible = False
@@ -200,7 +199,6 @@ Partial Public Class A206_SpostamentiMerci
     Private Sub _dgv_righe_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgv_righe.KeyDown
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             If e.KeyData = Keys.Enter Then
@@ -231,7 +229,6 @@ Partial Public Class A206_SpostamentiMerci
     Private Sub _dgv_righe_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgv_righe.CellContentClick
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
             If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewButtonColumn = True And e.RowIndex <> -1 Then
                 If eliminaRiga(CLng(dgv.Item("IDRIGA", dgv.CurrentCell.RowIndex).Value)) = False Then Msg.Err("Errore nell'eliminazione della riga.", True, 0)
@@ -254,7 +251,6 @@ Partial Public Class A206_SpostamentiMerci
 
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             Select Case dgv.Name
@@ -516,7 +512,6 @@ Partial Public Class A206_SpostamentiMerci
         End If
         Dim dgv As DataGridView = Nothing
         Try
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
             ' PREZZO is converted to Decimal; a null or non-numeric price raises a cast error,
             ' which the Catch reports.
@@ -542,7 +537,6 @@ Partial Public Class A206_SpostamentiMerci
             ' Only Enter picks a row; other keys keep their normal grid behaviour, such as the
             ' arrows.
             If e.KeyData = Keys.Enter Then
-                dgv = New DataGridView
                 dgv = CType(sender, DataGridView)
                 insertProdotto(CType(dgv.Item("CODICE", dgv.CurrentCell.RowIndex).Value, String), CType(dgv.Item("CODICEFORNITORE", dgv.CurrentCell.RowIndex).Value, String), CType(dgv.Item("DESCRIZIONE", dgv.CurrentCell.RowIndex).Value, String), CType(dgv.Item("PREZZO", dgv.CurrentCell.RowIndex).Value, Decimal))
             End If

@@ -19,7 +19,6 @@ Partial Public Class A206_SpostamentiMerci
     Private Sub findProdottoInGriglia(ByVal IDRIGA As Long)
         Dim dgv_documenti As DataGridView = Nothing
         Try
-            dgv_documenti = New DataGridView
             dgv_documenti = _dgv_righe
 
             Dim count As Integer = 0

@@ -287,7 +287,6 @@ Partial Public Class A207_ResoFornitore
     Private Sub _dgv_Prodotti_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_Prodotti.CellMouseUp
         Dim grida As DataGridView = Nothing
         Try
-            grida = New DataGridView
             grida = CType(sender, DataGridView)
             ' Both mini grids are hidden first, so at most one is open at a time.
             _dgv_unita.Visible = False
@@ -346,7 +345,6 @@ Partial Public Class A207_ResoFornitore
         ' Header clicks are ignored before the Try, so the mini grid stays open.
         If e.RowIndex = -1 Then Exit Sub
         Try
-            grida = New DataGridView
             grida = CType(sender, DataGridView)
 
             Select Case grida.Name
@@ -401,7 +399,6 @@ Partial Public Class A207_ResoFornitore
         If e.RowIndex = -1 Then Exit Sub
         Dim griglia As DataGridView = Nothing
         Try
-            griglia = New DataGridView
             griglia = CType(sender, DataGridView)
 
             insertProdotto(griglia.Item("CODICE", griglia.CurrentCell.RowIndex).Value, griglia.Item("CODICEFORNITORE", griglia.CurrentCell.RowIndex).Value, CDec(griglia.Item("PREZZO", griglia.CurrentCell.RowIndex).Value), False)
@@ -428,7 +425,6 @@ Partial Public Class A207_ResoFornitore
         Try
             ' Only Enter inserts the current row. Other keys keep their normal grid navigation.
             If e.KeyData = Keys.Enter Then
-                griglia = New DataGridView
                 griglia = CType(sender, DataGridView)
                 insertProdotto(griglia.Item("CODICE", griglia.CurrentCell.RowIndex).Value, griglia.Item("CODICEFORNITORE", griglia.CurrentCell.RowIndex).Value, CDec(griglia.Item("PREZZO", griglia.CurrentCell.RowIndex).Value), False)
                 If chkLastFocus.Checked Then If _buttonPressedOnCellGridForFocus <> -1 Then _lastNameControlFocus.Focus()

@@ -79,7 +79,6 @@ Partial Public Class A207_ResoFornitore
 
         Try
             Dim countRows As Integer
-            dgvDaRicercare = New DataGridView
             dgvDaRicercare = _dgv_Prodotti
             countRows = 0
             countRows = dgvDaRicercare.RowCount
@@ -340,7 +339,6 @@ Partial Public Class A207_ResoFornitore
         Dim dgvAbilitato As DataGridView = Nothing
 
         Try
-            dgvAbilitato = New DataGridView
             dgvAbilitato = CType(sender, DataGridView)
 
             Dim hti As DataGridView.HitTestInfo

@@ -269,7 +269,6 @@ Partial Public Class A207_ResoFornitore
 
         Try
 
-            grid = New DataGridView
             grid = CType(sender, DataGridView)
 
             Me._editRigaCorpoOrdine = True
@@ -291,7 +290,6 @@ Partial Public Class A207_ResoFornitore
         Dim grid As DataGridView = Nothing
         Try
 
-            grid = New DataGridView
             grid = CType(sender, DataGridView)
 
             ' The handler is detached while this method writes into the grid and re-attached in

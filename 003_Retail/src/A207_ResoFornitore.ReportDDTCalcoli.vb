@@ -656,7 +656,6 @@ Partial Public Class A207_ResoFornitore
 
         Try
 
-            _grigliaNumDoc = New DataGridView
             _grigliaNumDoc = CType(sender, DataGridView)
 
             ' The number is read by the column name set in formattagrigliaHoles, so that name must
@@ -685,7 +684,6 @@ Partial Public Class A207_ResoFornitore
         Try
 
             If e.KeyData = Keys.Enter Then
-                _grigliaNumDocKey = New DataGridView
                 _grigliaNumDocKey = CType(sender, DataGridView)
 
                 _txtNumeroDoc.Text = _grigliaNumDocKey("NUMDOC", _grigliaNumDocKey.CurrentCell.RowIndex).Value

@@ -993,7 +993,6 @@ Public Class A208_GestioneCassetto
                 Exit Sub
             End If
 
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             ' Notes are typed with the keyboard only; the keypad is for amounts.
@@ -1072,7 +1071,6 @@ Public Class A208_GestioneCassetto
         Try
             _editRiga = True
 
-            _dgv = New DataGridView
             _dgv = CType(sender, DataGridView)
 
             ' The handler is detached while the loop rewrites cells and reattached in Finally, so
@@ -1174,7 +1172,6 @@ Public Class A208_GestioneCassetto
                 Exit Sub
             End If
 
-            dgv = New DataGridView
             dgv = CType(sender, DataGridView)
 
             If dgv.Columns(e.ColumnIndex).DataPropertyName = "desc" Then
@@ -1231,7 +1228,6 @@ Public Class A208_GestioneCassetto
         Try
             _editRiga = True
 
-            _dgv = New DataGridView
             _dgv = CType(sender, DataGridView)
 
             ' Detached and reattached in Finally for the same reason as in
