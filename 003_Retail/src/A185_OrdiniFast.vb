@@ -203,11 +203,11 @@ Public Class A185_OrdiniFast
             Dim pulsante3 As Button
             Dim pulsante4 As Button
             Dim i As Integer
-            Dim X1, X2, X3, X4 As Integer
+            Dim xRiga1, xRiga2, xRiga3, xRiga4 As Integer
 
             GetAllFornitori()
 
-            X1 = 20 : X2 = 20 : X3 = 20 : X4 = 20
+            xRiga1 = 20 : xRiga2 = 20 : xRiga3 = 20 : xRiga4 = 20
 
             ' With no suppliers returned, the array stays Nothing and no buttons are added.
             If arrayPulsanti Is Nothing Then
@@ -217,7 +217,7 @@ Public Class A185_OrdiniFast
                     If i <= 3 Then
                         pulsante = New Button
                         pulsante.Size = New Size(110, 50)
-                        pulsante.Location = New Point(X1, 20)
+                        pulsante.Location = New Point(xRiga1, 20)
                         ' The button Name carries the supplier id, which pulsanteClick converts to
                         ' Int64, so the id must be numeric.
                         pulsante.Name = arrayPulsanti(i).id
@@ -227,11 +227,11 @@ Public Class A185_OrdiniFast
                         pulsante.BackgroundImage = F_Media.GetImg(arrayPulsanti(i).immagine)
                         Controls.Add(pulsante)
                         AddHandler pulsante.Click, AddressOf Me.pulsanteClick
-                        X1 = X1 + 110
+                        xRiga1 = xRiga1 + 110
                     ElseIf i > 3 And i <= 8 Then
                         pulsante2 = New Button
                         pulsante2.Size = New Size(110, 50)
-                        pulsante2.Location = New Point(X2, 72)
+                        pulsante2.Location = New Point(xRiga2, 72)
                         pulsante2.Name = arrayPulsanti(i).id
                         pulsante2.Text = arrayPulsanti(i).nomePulsante
                         pulsante2.TextAlign = ContentAlignment.BottomCenter
@@ -239,11 +239,11 @@ Public Class A185_OrdiniFast
                         pulsante2.BackgroundImage = F_Media.GetImg(arrayPulsanti(i).immagine)
                         Controls.Add(pulsante2)
                         AddHandler pulsante2.Click, AddressOf Me.pulsanteClick
-                        X2 = X2 + 110
+                        xRiga2 = xRiga2 + 110
                     ElseIf i > 8 And i <= 13 Then
                         pulsante3 = New Button
                         pulsante3.Size = New Size(110, 50)
-                        pulsante3.Location = New Point(X3, 124)
+                        pulsante3.Location = New Point(xRiga3, 124)
                         pulsante3.Name = arrayPulsanti(i).id
                         pulsante3.Text = arrayPulsanti(i).nomePulsante
                         pulsante3.TextAlign = ContentAlignment.BottomCenter
@@ -251,11 +251,11 @@ Public Class A185_OrdiniFast
                         pulsante3.BackgroundImage = F_Media.GetImg(arrayPulsanti(i).immagine)
                         Controls.Add(pulsante3)
                         AddHandler pulsante3.Click, AddressOf Me.pulsanteClick
-                        X3 = X3 + 110
+                        xRiga3 = xRiga3 + 110
                     ElseIf i > 13 And i <= 18 Then
                         pulsante4 = New Button
                         pulsante4.Size = New Size(110, 50)
-                        pulsante4.Location = New Point(X4, 176)
+                        pulsante4.Location = New Point(xRiga4, 176)
                         pulsante4.Name = arrayPulsanti(i).id
                         pulsante4.Text = arrayPulsanti(i).nomePulsante
                         pulsante4.TextAlign = ContentAlignment.BottomCenter
@@ -263,7 +263,7 @@ Public Class A185_OrdiniFast
                         pulsante4.BackgroundImage = F_Media.GetImg(arrayPulsanti(i).immagine)
                         Controls.Add(pulsante4)
                         AddHandler pulsante4.Click, AddressOf Me.pulsanteClick
-                        X4 = X4 + 110
+                        xRiga4 = xRiga4 + 110
                     End If
                 Next
             End If

@@ -1303,14 +1303,14 @@ Public Class A187_MultiAz_NoteCredito
             End With
             With rptParameters(21)
                 .NomeCampo = "AziendaR4"
-                Dim temp As String = ""
+                Dim codiciFiscali As String = ""
                 If AppParameters.ProprietarioPIVA <> "" Then
-                    temp = "P.Iva" + AppParameters.ProprietarioPIVA + " "
+                    codiciFiscali = "P.Iva" + AppParameters.ProprietarioPIVA + " "
                 End If
                 If AppParameters.ProprietarioCFIS <> "" Then
-                    temp = temp + "C.Fisc" + AppParameters.ProprietarioCFIS + " "
+                    codiciFiscali = codiciFiscali + "C.Fisc" + AppParameters.ProprietarioCFIS + " "
                 End If
-                .Valore = temp
+                .Valore = codiciFiscali
             End With
             With rptParameters(22)
                 .NomeCampo = "ScontoSuTotale"

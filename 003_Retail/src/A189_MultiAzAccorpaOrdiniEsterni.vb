@@ -161,11 +161,11 @@ Public Class A189_MultiAzAccorpaOrdiniEsterni
                     codordine = ""
                     numAz = ""
                     ' Each entry is expected as "code##number". An entry without "##" makes
-                    ' temp(1) fail, and the remaining entries are not added.
-                    Dim temp() As String = Split(codiciOrdini(i), "##")
-                    For Each a As String In temp
-                        codordine = RTrim(temp(0))
-                        numAz = RTrim(temp(1))
+                    ' parti(1) fail, and the remaining entries are not added.
+                    Dim parti() As String = Split(codiciOrdini(i), "##")
+                    For Each a As String In parti
+                        codordine = RTrim(parti(0))
+                        numAz = RTrim(parti(1))
                     Next
                     ' The visible column shows the number, while the zero-width second column
                     ' holds the order code that ACCORPA returns.

@@ -15,30 +15,30 @@ Partial Public Class A190_New_Ordini
                                                                                                                   _dgv_numero.CellMouseUp, _
                                                                                                                   _dgv_righeMAXI.CellMouseUp, _
                                                                                                                   _dgv_righe.CellMouseUp
-        Dim tempGriglia As DataGridView = Nothing
+        Dim griglia As DataGridView = Nothing
         ' Any click on a main grid first closes the unit and customer pickers.
         _dgv_unita.Visible = False
         _dgv_clienti.Visible = False
         Try
-            tempGriglia = DirectCast(sender, DataGridView)
-            Select Case tempGriglia.Name
+            griglia = DirectCast(sender, DataGridView)
+            Select Case griglia.Name
                 Case "_dgv_fornitori"
                     ' RowIndex -1 is a click on the column header, which selects all suppliers as
                     ' "TUTTI".
                     If e.RowIndex = -1 Then
                         _codFornitore = "TUTTI"
-                        tempGriglia.ColumnHeadersDefaultCellStyle.BackColor = Color.LemonChiffon
-                        tempGriglia.FirstDisplayedScrollingRowIndex = 0 'non riusciva a scrollare correttamente in caso di selezione TUTTI
+                        griglia.ColumnHeadersDefaultCellStyle.BackColor = Color.LemonChiffon
+                        griglia.FirstDisplayedScrollingRowIndex = 0 'non riusciva a scrollare correttamente in caso di selezione TUTTI
                         'colora le righe del fornitore normali
-                        decoloraRowsGrid(tempGriglia, Color.DarkGray, -1)
+                        decoloraRowsGrid(griglia, Color.DarkGray, -1)
 
                     Else
-                        _codFornitore = CStr(tempGriglia.Item("CODFORNITORE", tempGriglia.CurrentCell.RowIndex).Value)
-                        tempGriglia.ColumnHeadersDefaultCellStyle.BackColor = Color.DarkGray
+                        _codFornitore = CStr(griglia.Item("CODFORNITORE", griglia.CurrentCell.RowIndex).Value)
+                        griglia.ColumnHeadersDefaultCellStyle.BackColor = Color.DarkGray
                         ''descolora gli fornitori precedentemente selezionati
-                        decoloraRowsGrid(tempGriglia, Color.DarkGray, -1)
+                        decoloraRowsGrid(griglia, Color.DarkGray, -1)
                         'colora le righe del fornitore selezionato
-                        coloraRigheGriglia(tempGriglia, Color.LemonChiffon, tempGriglia.CurrentCell.RowIndex)
+                        coloraRigheGriglia(griglia, Color.LemonChiffon, griglia.CurrentCell.RowIndex)
                     End If
                     'valora la variabili globali che vengono usate nelle query di riempimento tabelle
                     _codOrdine = ""
@@ -67,12 +67,12 @@ Partial Public Class A190_New_Ordini
                     If e.RowIndex = -1 Then Exit Sub
                     _codOrdine = ""
                     ' CByte throws for an ID outside 0 to 255. The Catch below reports the error.
-                    _tipoOrdine = CByte(tempGriglia.Item("ID", tempGriglia.CurrentCell.RowIndex).Value)
+                    _tipoOrdine = CByte(griglia.Item("ID", griglia.CurrentCell.RowIndex).Value)
                     riempiGrigliaNumeroOrdine()
                     setImpostazionivarie()
                     riempiGrigliaRigheOrdine()
-                    decoloraRowsGrid(tempGriglia, Color.DarkGray, -1)
-                    coloraRigheGriglia(tempGriglia, Color.LemonChiffon, tempGriglia.CurrentCell.RowIndex)
+                    decoloraRowsGrid(griglia, Color.DarkGray, -1)
+                    coloraRigheGriglia(griglia, Color.LemonChiffon, griglia.CurrentCell.RowIndex)
                     impostaLayoutGrigliaProdotti()
                     If Not _codFornitore = "TUTTI" And abilitaPulsanteImportExport() And Not _tipoOrdine = 3 Then
                         _bn_ImportExport.Visible = True
@@ -87,9 +87,9 @@ Partial Public Class A190_New_Ordini
                     ' Choosing an order also switches the supplier, so the supplier and type grids
                     ' below are recoloured to match. _codOrdine is set before
                     ' riempiGrigliaTipoOrdine so that procedure receives this order.
-                    _codOrdine = CStr(tempGriglia.Item("CODORDINE", tempGriglia.CurrentCell.RowIndex).Value)
-                    _codFornitore = CStr(tempGriglia.Item("CODFORNITORE", tempGriglia.CurrentCell.RowIndex).Value)
-                    _numeroOrdine = CLng(tempGriglia.Item("NUMEROORDINE", tempGriglia.CurrentCell.RowIndex).Value)
+                    _codOrdine = CStr(griglia.Item("CODORDINE", griglia.CurrentCell.RowIndex).Value)
+                    _codFornitore = CStr(griglia.Item("CODFORNITORE", griglia.CurrentCell.RowIndex).Value)
+                    _numeroOrdine = CLng(griglia.Item("NUMEROORDINE", griglia.CurrentCell.RowIndex).Value)
                     ' The order number grid is not refilled here, so the list the user clicked
                     ' stays as it was.
                     riempiGrigliaTipoOrdine()
@@ -125,8 +125,8 @@ Partial Public Class A190_New_Ordini
                         End If
                     Next
 
-                    decoloraRowsGrid(tempGriglia, Color.DarkGray, -1)
-                    coloraRigheGriglia(tempGriglia, Color.LemonChiffon, tempGriglia.CurrentCell.RowIndex)
+                    decoloraRowsGrid(griglia, Color.DarkGray, -1)
+                    coloraRigheGriglia(griglia, Color.LemonChiffon, griglia.CurrentCell.RowIndex)
                     impostaLayoutGrigliaProdotti()
                     If Not _codFornitore = "TUTTI" And abilitaPulsanteImportExport() And Not _tipoOrdine = 3 Then
                         _bn_ImportExport.Visible = True
@@ -142,21 +142,21 @@ Partial Public Class A190_New_Ordini
                     If _tipoOrdine = 3 Then Exit Sub
                     ' Button columns, the header row, and a line-edit lock set through
                     ' _editRigaCorpoOrdine all block the pickers.
-                    If e.ColumnIndex = -1 OrElse TypeOf tempGriglia.Columns(e.ColumnIndex) Is DataGridViewButtonColumn OrElse e.RowIndex = -1 OrElse _editRigaCorpoOrdine = True Then
+                    If e.ColumnIndex = -1 OrElse TypeOf griglia.Columns(e.ColumnIndex) Is DataGridViewButtonColumn OrElse e.RowIndex = -1 OrElse _editRigaCorpoOrdine = True Then
                         Exit Sub
                     End If
                     ' The column comes from CurrentCell, not from e.ColumnIndex.
-                    Select Case tempGriglia.Columns(tempGriglia.CurrentCell.ColumnIndex).DataPropertyName
+                    Select Case griglia.Columns(griglia.CurrentCell.ColumnIndex).DataPropertyName
                         Case "udm"
                             ' "SI" in any letter case locks the unit column instead of opening the
                             ' picker. Nothing in this handler makes the column editable again.
                             If Libreria_Impostazioni._VG_BLOCCA_CAMBIO_UMR_ORDINI.ToUpper = "SI" Then
-                                tempGriglia.Columns(tempGriglia.CurrentCell.ColumnIndex).ReadOnly = True
+                                griglia.Columns(griglia.CurrentCell.ColumnIndex).ReadOnly = True
                             Else
-                                gestioneMiniGriglie(tempGriglia, _dgv_unita)
+                                gestioneMiniGriglie(griglia, _dgv_unita)
                             End If
                         Case "Cliente"
-                            gestioneMiniGriglie(tempGriglia, _dgv_clienti)
+                            gestioneMiniGriglie(griglia, _dgv_clienti)
                     End Select
             End Select
         Catch ex As Exception
@@ -164,8 +164,8 @@ Partial Public Class A190_New_Ordini
             ' partly updated.
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
         Finally
-            If Not IsNothing(tempGriglia) Then
-                tempGriglia = Nothing
+            If Not IsNothing(griglia) Then
+                griglia = Nothing
             End If
         End Try
     End Sub

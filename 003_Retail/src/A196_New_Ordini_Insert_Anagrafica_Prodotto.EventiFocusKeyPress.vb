@@ -422,22 +422,22 @@ esciControllo:
     ''' Double-clicking a barcode row in either list removes it.
     ''' </summary>
     Private Sub _dgv_MultiBcSingolo_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _dgv_MultiBcSingolo.MouseDoubleClick, _dgv_MultiBcConfezione.MouseDoubleClick
-        Dim DgvTmp As DataGridView = Nothing
+        Dim griglia As DataGridView = Nothing
 
         Try
 
-            DgvTmp = CType(sender, DataGridView)
+            griglia = CType(sender, DataGridView)
             Dim hti As DataGridView.HitTestInfo
-            hti = DgvTmp.HitTest(e.X, e.Y)
+            hti = griglia.HitTest(e.X, e.Y)
             ' A hit with RowIndex -1 is a header or empty area, so nothing is removed.
             If hti.RowIndex = -1 Then Exit Sub
             If hti.Type = DataGridViewHitTestType.Cell Then
-                DgvTmp.Rows.RemoveAt(hti.RowIndex)
+                griglia.Rows.RemoveAt(hti.RowIndex)
             End If
 
             ' The list is hidden once empty, matching the rule applied on LostFocus.
-            If DgvTmp.Rows.Count = 0 Then
-                DgvTmp.Visible = False
+            If griglia.Rows.Count = 0 Then
+                griglia.Visible = False
             End If
 
             SelectNextControl(CType(sender, Control), True, True, False, True)
@@ -445,8 +445,8 @@ esciControllo:
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            If IsNothing(DgvTmp) = False Then
-                DgvTmp = Nothing
+            If IsNothing(griglia) = False Then
+                griglia = Nothing
             End If
         End Try
     End Sub

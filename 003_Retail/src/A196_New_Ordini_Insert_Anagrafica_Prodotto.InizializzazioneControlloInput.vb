@@ -244,11 +244,11 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
     ''' </summary>
     Private Function IsNothingOrIsDBNull(ByVal obj As Object) As Boolean
 
-        Dim isIsDbell As Boolean = False
+        Dim ritorno As Boolean = False
 
         Try
 
-            isIsDbell = IsNothing(obj) Or IsDBNull(obj)
+            ritorno = IsNothing(obj) Or IsDBNull(obj)
 
         Catch ex As Exception
 
@@ -256,7 +256,7 @@ Partial Public Class A196_New_Ordini_Insert_Anagrafica_Prodotto
 
         End Try
 
-        Return isIsDbell
+        Return ritorno
 
     End Function
 

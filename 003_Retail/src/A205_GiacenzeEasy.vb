@@ -37,8 +37,8 @@ Public Class A205_GiacenzeEasy
                 .Width = 728
                 .Height = 528
 
-                Dim dd As Decimal = 8.25
-                .Font = New Font(.Font.FontFamily, Convert.ToSingle(dd), .Font.Style)
+                Dim dimensioneFont As Decimal = 8.25
+                .Font = New Font(.Font.FontFamily, Convert.ToSingle(dimensioneFont), .Font.Style)
                 If Not IsNothing(_contenitoreMDI) Then
                     .Location = New Point(0, 0)
                 Else

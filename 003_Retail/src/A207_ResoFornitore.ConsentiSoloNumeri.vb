@@ -285,24 +285,24 @@ Partial Public Class A207_ResoFornitore
 #Region "Contextual Menu codice dgv_Prodotti"
 
     Private Sub _dgv_Prodotti_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_Prodotti.CellMouseUp
-        Dim grida As DataGridView = Nothing
+        Dim griglia As DataGridView = Nothing
         Try
-            grida = CType(sender, DataGridView)
+            griglia = CType(sender, DataGridView)
             ' Both mini grids are hidden first, so at most one is open at a time.
             _dgv_unita.Visible = False
             _dgv_RifOrdine.Visible = False
 
-            Select Case grida.Name
+            Select Case griglia.Name
                 Case "_dgv_Prodotti"
 
                     ' Ignores the header row, and does nothing while a row is being edited.
                     If e.RowIndex = -1 Or _editRigaCorpoOrdine Then Exit Sub
                     ' The column is matched by its DataPropertyName, not by its header text.
-                    Select Case grida.Columns(grida.CurrentCell.ColumnIndex).DataPropertyName
+                    Select Case griglia.Columns(griglia.CurrentCell.ColumnIndex).DataPropertyName
                         Case "UDMR"
-                            gestioneMiniGriglie(grida, _dgv_unita)
+                            gestioneMiniGriglie(griglia, _dgv_unita)
                         Case "NOTE"
-                            gestioneMiniGriglie(grida, _dgv_RifOrdine)
+                            gestioneMiniGriglie(griglia, _dgv_RifOrdine)
                             ' The order list is filled for the product of the clicked row.
                             riempiGrigliaRifOrdine(_dgv_Prodotti.Item("CODPRODOTTO", _dgv_Prodotti.CurrentCell.RowIndex).Value)
                     End Select
@@ -311,8 +311,8 @@ Partial Public Class A207_ResoFornitore
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", , _VG_errMode), True)
         Finally
-            If Not IsNothing(grida) Then
-                grida = Nothing
+            If Not IsNothing(griglia) Then
+                griglia = Nothing
             End If
         End Try
     End Sub
@@ -340,24 +340,24 @@ Partial Public Class A207_ResoFornitore
     End Sub
 
     Private Sub _miniGriglie_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _dgv_RifOrdine.CellMouseClick, _dgv_unita.CellMouseClick
-        Dim grida As DataGridView = Nothing
+        Dim griglia As DataGridView = Nothing
         Dim riferimento As String
         ' Header clicks are ignored before the Try, so the mini grid stays open.
         If e.RowIndex = -1 Then Exit Sub
         Try
-            grida = CType(sender, DataGridView)
+            griglia = CType(sender, DataGridView)
 
-            Select Case grida.Name
+            Select Case griglia.Name
                 Case "_dgv_RifOrdine"
                     'aggiorno la colonna riferimento
-                    riferimento = "Riferimento Ordine N°  " & CLng(grida.Item("NUMORDINE", grida.CurrentCell.RowIndex).Value) & "   del " & CStr(grida.Item("DATA", grida.CurrentCell.RowIndex).Value.trim)
+                    riferimento = "Riferimento Ordine N°  " & CLng(griglia.Item("NUMORDINE", griglia.CurrentCell.RowIndex).Value) & "   del " & CStr(griglia.Item("DATA", griglia.CurrentCell.RowIndex).Value.trim)
 
                     If aggiornaRiga(_dgv_Prodotti.Item("IDRIGA", _dgv_Prodotti.CurrentCell.RowIndex).Value, _dgv_Prodotti.Item("QTA", _dgv_Prodotti.CurrentCell.RowIndex).Value, _
-                                    grida.Item("PRZ_ACQ", grida.CurrentCell.RowIndex).Value, riferimento) Then
+                                    griglia.Item("PRZ_ACQ", griglia.CurrentCell.RowIndex).Value, riferimento) Then
                         _dgv_Prodotti.CurrentCell.Value = riferimento
                         ' IMPONIBILE takes the form-level _totaleRiga in this branch.
                         _dgv_Prodotti.Item("IMPONIBILE", _dgv_Prodotti.CurrentCell.RowIndex).Value = _totaleRiga
-                        _dgv_Prodotti.Item("PRZ_ACQ", _dgv_Prodotti.CurrentCell.RowIndex).Value = CDec(grida.Item("PRZ_ACQ", grida.CurrentCell.RowIndex).Value)
+                        _dgv_Prodotti.Item("PRZ_ACQ", _dgv_Prodotti.CurrentCell.RowIndex).Value = CDec(griglia.Item("PRZ_ACQ", griglia.CurrentCell.RowIndex).Value)
 
                         If _buttonPressedOnCellGridForFocus <> -1 Then _lastNameControlFocus.Focus()
                         coloraRigaGrigliaModificata(_dgv_Prodotti, _dgv_Prodotti.CurrentCell.RowIndex, _dgv_Prodotti.CurrentCell.ColumnIndex)
@@ -369,9 +369,9 @@ Partial Public Class A207_ResoFornitore
                     _totaleRiga = 0
                     ' Picking the unit already shown changes nothing. The Exit Sub still passes
                     ' through Finally, so the mini grid is hidden.
-                    If _dgv_Prodotti.CurrentCell.Value = CStr(grida.Item("VALORE", grida.CurrentCell.RowIndex).Value) Then Exit Sub
-                    If aggiornaUnitaRiga(_dgv_Prodotti.Item("IDRIGA", _dgv_Prodotti.CurrentCell.RowIndex).Value, grida.Item("ID", grida.CurrentCell.RowIndex).Value, _totaleRiga) Then
-                        _dgv_Prodotti.CurrentCell.Value = CStr(grida.Item("VALORE", grida.CurrentCell.RowIndex).Value.trim)
+                    If _dgv_Prodotti.CurrentCell.Value = CStr(griglia.Item("VALORE", griglia.CurrentCell.RowIndex).Value) Then Exit Sub
+                    If aggiornaUnitaRiga(_dgv_Prodotti.Item("IDRIGA", _dgv_Prodotti.CurrentCell.RowIndex).Value, griglia.Item("ID", griglia.CurrentCell.RowIndex).Value, _totaleRiga) Then
+                        _dgv_Prodotti.CurrentCell.Value = CStr(griglia.Item("VALORE", griglia.CurrentCell.RowIndex).Value.trim)
                         _dgv_Prodotti.Item("IMPONIBILE", _dgv_Prodotti.CurrentCell.RowIndex).Value = _totaleRiga
                         coloraRigaGrigliaModificata(_dgv_Prodotti, _dgv_Prodotti.CurrentCell.RowIndex, _dgv_Prodotti.CurrentCell.ColumnIndex)
                     End If
@@ -383,9 +383,9 @@ Partial Public Class A207_ResoFornitore
         Finally
             ' The mini grid is hidden after every row click, whether the update succeeded, failed
             ' or threw.
-            If Not IsNothing(grida) Then
-                grida.Visible = False
-                grida = Nothing
+            If Not IsNothing(griglia) Then
+                griglia.Visible = False
+                griglia = Nothing
             End If
         End Try
     End Sub

@@ -104,16 +104,16 @@ Partial Public Class A207_ResoFornitore
             _arrayParReport(20).Valore = AppParameters.ProprietarioCAP & " " & AppParameters.ProprietarioCitta & "(" & AppParameters.ProprietarioProvincia & ")"
 
             _arrayParReport(21).NomeCampo = "AziendaR4"
-            Dim stringaTMP As String = ""
+            Dim codiciFiscali As String = ""
             If AppParameters.ProprietarioPIVA <> "" Then
                 ' Each part ends with a space, and the label runs straight into the number. When
                 ' both codes are empty, the line is an empty string.
-                stringaTMP = "P.Iva" & AppParameters.ProprietarioPIVA & " "
+                codiciFiscali = "P.Iva" & AppParameters.ProprietarioPIVA & " "
             End If
             If AppParameters.ProprietarioCFIS <> "" Then
-                stringaTMP = stringaTMP & "C.Fisc" & AppParameters.ProprietarioCFIS & " "
+                codiciFiscali = codiciFiscali & "C.Fisc" & AppParameters.ProprietarioCFIS & " "
             End If
-            _arrayParReport(21).Valore = stringaTMP
+            _arrayParReport(21).Valore = codiciFiscali
 
 
             '**********************Sconto totale****************************(Vendita diretta)

@@ -436,7 +436,7 @@ Partial Public Class A207_ResoFornitore
 
     Private Function regDocPossibile() As Boolean
         Dim conn As SqlConnection = New SqlClient.SqlConnection
-        Dim VL_bTest As Boolean = False
+        Dim esito As Boolean = False
 
         Try
 
@@ -454,7 +454,7 @@ Partial Public Class A207_ResoFornitore
             GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", ParArr)
 
             ' The result stays False unless the procedure succeeds and returns True in @esito.
-            VL_bTest = ParArr(4).Value
+            esito = ParArr(4).Value
 
 
         Catch ex As Exception
@@ -463,7 +463,7 @@ Partial Public Class A207_ResoFornitore
             GestioneDB.killConn(conn)
         End Try
 
-        Return VL_bTest
+        Return esito
 
     End Function
 
