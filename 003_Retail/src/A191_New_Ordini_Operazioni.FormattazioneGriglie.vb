@@ -105,8 +105,8 @@ Partial Public Class A191_New_Ordini_Operazioni
 
             End With
 
-            Dim whatsTheGs As New DataGridViewTextBoxColumn
-            With whatsTheGs
+            Dim wstgsCol As New DataGridViewTextBoxColumn
+            With wstgsCol
                 .Visible = True
                 .HeaderText = ""
                 .DataPropertyName = "wstgs"
@@ -146,7 +146,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             Me._dgv_export.Columns.Add(nomeCol)
             Me._dgv_export.Columns.Add(tipoCol)
             Me._dgv_export.Columns.Add(evento)
-            Me._dgv_export.Columns.Add(whatsTheGs)
+            Me._dgv_export.Columns.Add(wstgsCol)
             Me._dgv_export.Columns.Add(idCol)
 
             ' Sorting is disabled in every grid. The save loops read cells by row index and column
@@ -188,8 +188,8 @@ Partial Public Class A191_New_Ordini_Operazioni
                 .ValueType = GetType(String)
             End With
 
-            Dim onlyYourself As New DataGridViewCheckBoxColumn
-            With onlyYourself
+            Dim onlyItself As New DataGridViewCheckBoxColumn
+            With onlyItself
                 .Visible = True
                 .HeaderText = "Generazione Separata"
                 .DataPropertyName = "ONLYITSELF"
@@ -237,7 +237,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             End With
 
             Me._dgvListaPostazioni.Columns.Add(denominazioneCol)
-            Me._dgvListaPostazioni.Columns.Add(onlyYourself)
+            Me._dgvListaPostazioni.Columns.Add(onlyItself)
             Me._dgvListaPostazioni.Columns.Add(onlySendForBase)
             Me._dgvListaPostazioni.Columns.Add(codiceCol)
 

@@ -528,11 +528,11 @@ Partial Public Class A200_New_Ordini_OrdiniOld
     End Sub
 
     Private Sub formattagrigliaLista()
-        Dim colombascellatri As DataGridViewTextBoxColumn
-        Dim colombascellabis As DataGridViewTextBoxColumn
-        Dim colombascella As DataGridViewTextBoxColumn
-        Dim colombadata As DataGridViewTextBoxColumn
-        Dim colombanum As DataGridViewTextBoxColumn
+        Dim colonnaCodFornitore As DataGridViewTextBoxColumn
+        Dim colonnaCodOrdine As DataGridViewTextBoxColumn
+        Dim colonnaFornitore As DataGridViewTextBoxColumn
+        Dim colonnaData As DataGridViewTextBoxColumn
+        Dim colonnaNumero As DataGridViewTextBoxColumn
 
         Try
             With _dgv_Lista
@@ -544,8 +544,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             End With
 
             ' Setting Colonna Componente
-            colombanum = New DataGridViewTextBoxColumn
-            With colombanum
+            colonnaNumero = New DataGridViewTextBoxColumn
+            With colonnaNumero
                 .Visible = True
                 .HeaderText = "Nunero"
                 .DataPropertyName = "NUMEROORDINE"
@@ -558,8 +558,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            colombascella = New DataGridViewTextBoxColumn
-            With colombascella
+            colonnaFornitore = New DataGridViewTextBoxColumn
+            With colonnaFornitore
                 .Visible = True
                 .HeaderText = "Tutti i Fornitori"
                 .DataPropertyName = "DENOMINAZIONEFORNITORE"
@@ -572,8 +572,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            colombadata = New DataGridViewTextBoxColumn
-            With colombadata
+            colonnaData = New DataGridViewTextBoxColumn
+            With colonnaData
                 .Visible = True
                 .HeaderText = "Data"
                 .DataPropertyName = "DATA"
@@ -586,8 +586,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            colombascellabis = New DataGridViewTextBoxColumn
-            With colombascellabis
+            colonnaCodOrdine = New DataGridViewTextBoxColumn
+            With colonnaCodOrdine
                 .Visible = False
                 .HeaderText = ""
                 .DataPropertyName = "CODORDINE"
@@ -601,8 +601,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            colombascellatri = New DataGridViewTextBoxColumn
-            With colombascellatri
+            colonnaCodFornitore = New DataGridViewTextBoxColumn
+            With colonnaCodFornitore
                 .Visible = False
                 .HeaderText = ""
                 .DataPropertyName = "CODFORNITORE"
@@ -617,11 +617,11 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            _dgv_Lista.Columns.Add(colombanum)
-            _dgv_Lista.Columns.Add(colombascella)
-            _dgv_Lista.Columns.Add(colombadata)
-            _dgv_Lista.Columns.Add(colombascellabis)
-            _dgv_Lista.Columns.Add(colombascellatri)
+            _dgv_Lista.Columns.Add(colonnaNumero)
+            _dgv_Lista.Columns.Add(colonnaFornitore)
+            _dgv_Lista.Columns.Add(colonnaData)
+            _dgv_Lista.Columns.Add(colonnaCodOrdine)
+            _dgv_Lista.Columns.Add(colonnaCodFornitore)
 
             ' Sorting is disabled on every column.
             For Each col As DataGridViewColumn In _dgv_Lista.Columns
@@ -635,15 +635,15 @@ Partial Public Class A200_New_Ordini_OrdiniOld
     End Sub
 
     Private Sub formattagrigliaRighe()
-        Dim colonnabisvettorenascosta As DataGridViewTextBoxColumn
+        Dim colonnaCliente As DataGridViewTextBoxColumn
 
-        Dim colombadengoriginale As DataGridViewTextBoxColumn
+        Dim colonnaCodArticolo As DataGridViewTextBoxColumn
 
-        Dim ColombaQTA As DataGridViewTextBoxColumn
-        Dim colombacodice As DataGridViewTextBoxColumn
-        Dim Colombadenominazione As DataGridViewTextBoxColumn
-        Dim ColombaUdm As DataGridViewTextBoxColumn
-        Dim ColonnaBis As DataGridViewTextBoxColumn
+        Dim colonnaQta As DataGridViewTextBoxColumn
+        Dim colonnaCodice As DataGridViewTextBoxColumn
+        Dim colonnaDenominazione As DataGridViewTextBoxColumn
+        Dim colonnaUdm As DataGridViewTextBoxColumn
+        Dim colonnaDenCliente As DataGridViewTextBoxColumn
 
         Try
             With _dgv_righe
@@ -658,8 +658,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
             End With
 
             ' Setting Colonna Componente
-            colombacodice = New DataGridViewTextBoxColumn
-            With colombacodice
+            colonnaCodice = New DataGridViewTextBoxColumn
+            With colonnaCodice
                 .Visible = True
                 .HeaderText = "Codice"
                 .DataPropertyName = "CODFORNITORE"
@@ -673,8 +673,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            Colombadenominazione = New DataGridViewTextBoxColumn
-            With Colombadenominazione
+            colonnaDenominazione = New DataGridViewTextBoxColumn
+            With colonnaDenominazione
                 .Visible = True
                 .HeaderText = "Denominazione"
                 .DataPropertyName = "DENOMINAZIONE"
@@ -687,8 +687,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            ColombaQTA = New DataGridViewTextBoxColumn
-            With ColombaQTA
+            colonnaQta = New DataGridViewTextBoxColumn
+            With colonnaQta
                 .Visible = True
                 .HeaderText = "Qta"
                 .DataPropertyName = "QUANTITA"
@@ -703,8 +703,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .DefaultCellStyle.Format = "0.#########"
             End With
 
-            ColombaUdm = New DataGridViewTextBoxColumn
-            With ColombaUdm
+            colonnaUdm = New DataGridViewTextBoxColumn
+            With colonnaUdm
                 .Visible = True
                 .HeaderText = "Unità"
                 .DataPropertyName = "UNITA"
@@ -717,8 +717,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            ColonnaBis = New DataGridViewTextBoxColumn
-            With ColonnaBis
+            colonnaDenCliente = New DataGridViewTextBoxColumn
+            With colonnaDenCliente
                 .Visible = True
                 .HeaderText = "Cliente"
                 .DataPropertyName = "DENCLIENTE"
@@ -731,8 +731,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            colonnabisvettorenascosta = New DataGridViewTextBoxColumn
-            With colonnabisvettorenascosta
+            colonnaCliente = New DataGridViewTextBoxColumn
+            With colonnaCliente
                 .Visible = False
                 .HeaderText = ""
                 .DataPropertyName = "CLIENTE"
@@ -747,8 +747,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            colombadengoriginale = New DataGridViewTextBoxColumn
-            With colombadengoriginale
+            colonnaCodArticolo = New DataGridViewTextBoxColumn
+            With colonnaCodArticolo
                 .Visible = False
                 .HeaderText = ""
                 .DataPropertyName = "CODARTICOLO"
@@ -761,13 +761,13 @@ Partial Public Class A200_New_Ordini_OrdiniOld
                 .ValueType = GetType(System.String)
             End With
 
-            _dgv_righe.Columns.Add(colombacodice)
-            _dgv_righe.Columns.Add(Colombadenominazione)
-            _dgv_righe.Columns.Add(ColombaQTA)
-            _dgv_righe.Columns.Add(ColombaUdm)
-            _dgv_righe.Columns.Add(ColonnaBis)
-            _dgv_righe.Columns.Add(colonnabisvettorenascosta)
-            _dgv_righe.Columns.Add(colombadengoriginale)
+            _dgv_righe.Columns.Add(colonnaCodice)
+            _dgv_righe.Columns.Add(colonnaDenominazione)
+            _dgv_righe.Columns.Add(colonnaQta)
+            _dgv_righe.Columns.Add(colonnaUdm)
+            _dgv_righe.Columns.Add(colonnaDenCliente)
+            _dgv_righe.Columns.Add(colonnaCliente)
+            _dgv_righe.Columns.Add(colonnaCodArticolo)
 
             For Each col As DataGridViewColumn In _dgv_righe.Columns
                 col.SortMode = DataGridViewColumnSortMode.NotSortable
