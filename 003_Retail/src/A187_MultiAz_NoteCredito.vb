@@ -1234,7 +1234,7 @@ Public Class A187_MultiAz_NoteCredito
             With rptParameters(7)
                 .NomeCampo = "DataDocumento"
                 ' The parts are not zero-padded. Day 5, month 3 at 9:05 gives "5/3/<year> 9:5".
-                .Valore = CStr(sDataDoc.Day & "/" & sDataDoc.Month & "/" & sDataDoc.Year & " " & sOraDoc.Hour & ":" & sOraDoc.Minute)
+                .Valore = sDataDoc.Day & "/" & sDataDoc.Month & "/" & sDataDoc.Year & " " & sOraDoc.Hour & ":" & sOraDoc.Minute
             End With
 
             ' momentaneamente a blanc

@@ -42,7 +42,7 @@ Public Class A188_MultiAzAccorpaOrdiniRicevuti
             End If
 
             ' The last two values repeat the Width and Height set above.
-            Me._CLSrescaleForm = New RidimensionamentoForm(CType(Me, Control), 1024, 768, _VG_SCALING_titoloHeightFTW + Me._offsetMDIY, _VG_SCALING_bordoWidthFTW + Me._offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 316, 306)
+            Me._CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + Me._offsetMDIY, _VG_SCALING_bordoWidthFTW + Me._offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 316, 306)
 
             Me.CaricaImmagini()
             Me.CaricaTesti()

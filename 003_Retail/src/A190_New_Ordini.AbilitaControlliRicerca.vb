@@ -158,10 +158,10 @@ Partial Public Class A190_New_Ordini
         Try
             griglia(ncol, nRiga).Style = New DataGridViewCellStyle(griglia(ncol, nRiga).Style)
             If backcolor Then
-                griglia(ncol, nRiga).Style.BackColor = System.Drawing.Color.FromArgb(CType(CType(red, Integer), Byte), CType(CType(green, Integer), Byte), CType(CType(blue, Integer), Byte))
+                griglia(ncol, nRiga).Style.BackColor = System.Drawing.Color.FromArgb(red, green, blue)
             Else
                 griglia(ncol, nRiga).Style.Font = New System.Drawing.Font(carattere, altezza, bold)
-                griglia(ncol, nRiga).Style.ForeColor = System.Drawing.Color.FromArgb(CType(CType(red, Integer), Byte), CType(CType(green, Integer), Byte), CType(CType(blue, Integer), Byte))
+                griglia(ncol, nRiga).Style.ForeColor = System.Drawing.Color.FromArgb(red, green, blue)
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -422,7 +422,7 @@ Partial Public Class A190_New_Ordini
                         If (CLng(_dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("VANTAGGIOSO").Value) = 1) Then
                             _dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style)
                             _dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style.Font = New System.Drawing.Font("Tahoma", 10, FontStyle.Bold)
-                            _dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Integer), Byte), CType(CType(128, Integer), Byte), CType(CType(128, Integer), Byte))
+                            _dgv_ListaXCodiceFornitore.Rows(_row.Index).Cells("PREZZO").Style.ForeColor = System.Drawing.Color.FromArgb(255, 128, 128)
                         End If
                     Next
                 Else
@@ -485,7 +485,7 @@ Partial Public Class A190_New_Ordini
                         If (CLng(_dgv_ListaXDescrizione.Rows(_row.Index).Cells("VANTAGGIOSO").Value) = 1) Then
                             _dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style = New DataGridViewCellStyle(_dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style)
                             _dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style.Font = New System.Drawing.Font("Tahoma", 10, FontStyle.Bold)
-                            _dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Integer), Byte), CType(CType(128, Integer), Byte), CType(CType(128, Integer), Byte))
+                            _dgv_ListaXDescrizione.Rows(_row.Index).Cells("PREZZO").Style.ForeColor = System.Drawing.Color.FromArgb(255, 128, 128)
                         End If
                     Next
                 Else

@@ -62,7 +62,7 @@ Public Class A193_New_Ordini_Note
             End With
 
             Me._CLSrescaleForm = New Retail.RidimensionamentoForm( _
-                CType(Me, Control), _
+                Me, _
                 1024, _
                 768, _
                 _VG_SCALING_titoloHeightFTW + _offsetMDIY, _

@@ -64,7 +64,7 @@ Public Class A194_New_Ordini_Bugs
 
             ' Scales from a 1024x768 design screen. The last two values repeat the 909x535 size
             ' set above, and the two must be kept the same.
-            _CLSrescaleForm = New RidimensionamentoForm(CType(Me, Control), _
+            _CLSrescaleForm = New RidimensionamentoForm(Me, _
                             1024, 768, _
                             _VG_SCALING_titoloHeightFTW + _offsetMDIY, _
                             _VG_SCALING_bordoWidthFTW + _offsetMDIX, _

@@ -799,7 +799,7 @@ Public Class A198_New_Ordini_Controllo_Easy
             ' _qtaArrivata now holds the server's quantity, so the difference follows that figure
             ' rather than the typed one. Example: the server returns 8 against a requested 10 with
             ' two quantity decimals, so the difference is -2.
-            _dgv_righe.Item("differenza", _dgv_righe.CurrentCell.RowIndex).Value = Math.Round(CDec(_qtaArrivata) - CDec(_dgv_righe.Item("qtaRic", _dgv_righe.CurrentCell.RowIndex).Value), _decimaliQta, MidpointRounding.AwayFromZero)
+            _dgv_righe.Item("differenza", _dgv_righe.CurrentCell.RowIndex).Value = Math.Round(_qtaArrivata - CDec(_dgv_righe.Item("qtaRic", _dgv_righe.CurrentCell.RowIndex).Value), _decimaliQta, MidpointRounding.AwayFromZero)
 
             If _chkAutomatico.Checked And Not _bn_annullaUltimaAzione.Visible Then
                 _bn_annullaUltimaAzione.Visible = True

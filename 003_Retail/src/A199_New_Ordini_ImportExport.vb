@@ -1300,7 +1300,7 @@ Public Class A199_New_Ordini_ImportExport
                         End If
 
                      Case 1
-                        If Path.GetExtension(_fileSelezionato) = CStr(".txt") Then
+                        If Path.GetExtension(_fileSelezionato) = ".txt" Then
                            If _forMultiaz = True Then
                               With TABELLARIGHE
                                  .Columns.Add("CODICE", GetType(String))
@@ -1350,7 +1350,7 @@ Public Class A199_New_Ordini_ImportExport
                                  Loop While Not line Is Nothing
                               End If
                            End Using
-                        ElseIf Path.GetExtension(_fileSelezionato) = CStr(".csv") Then
+                        ElseIf Path.GetExtension(_fileSelezionato) = ".csv" Then
                            TABELLARIGHE.Columns.Add("CODICE", GetType(String))
                            TABELLARIGHE.Columns.Add("QTARICHIESTA", GetType(Decimal))
                            TABELLARIGHE.Columns.Add("UDM", GetType(String))

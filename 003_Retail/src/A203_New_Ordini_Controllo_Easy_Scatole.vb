@@ -721,7 +721,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
 
             Dim params(6) As SqlClient.SqlParameter
             params(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
-            params(1) = GestioneDB.GetPar__IN("@codContenitore", CType(_txt_codicescatola, TextBox).Text.Trim, SqlDbType.VarChar, 400)
+            params(1) = GestioneDB.GetPar__IN("@codContenitore", _txt_codicescatola.Text.Trim, SqlDbType.VarChar, 400)
             params(2) = GestioneDB.GetPar__IN("@decimali", _decimaliPrz, SqlDbType.Int, 0)
             params(3) = GestioneDB.GetPar__IN("@decimaliQta", _decimaliQta, SqlDbType.Int, 0)
             params(4) = GestioneDB.GetPar_OUT("@msg", String.Empty, SqlDbType.VarChar, 400)
@@ -763,12 +763,12 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
     Private Sub _bnInserisci_Click(sender As Object, e As EventArgs) Handles _bnInserisci.Click
 
         Try
-            If CType(_txt_codicescatola, TextBox).Text.Trim = String.Empty Then Exit Sub
+            If _txt_codicescatola.Text.Trim = String.Empty Then Exit Sub
 
             InserisciContenitore()
             ' Taken from the textbox after the insert, so the reload below reads exactly the code
             ' the procedure just received.
-            _codContenitore = CType(_txt_codicescatola, TextBox).Text.Trim
+            _codContenitore = _txt_codicescatola.Text.Trim
             selezionaContenitore()
 
             If _codContenitore <> String.Empty Then
@@ -797,9 +797,9 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
 
             Dim parametriSP(3) As SqlClient.SqlParameter
             parametriSP(0) = GestioneDB.GetPar__IN("@codOrdine", _codOrdine, SqlDbType.NChar, 16)
-            parametriSP(1) = GestioneDB.GetPar__IN("@codContenitore", CType(_txt_codicescatola, TextBox).Text.Trim, SqlDbType.VarChar, 400)
-            parametriSP(2) = GestioneDB.GetParDecimal__IN("@qtaContenitoreArt", CDec(CType(_txt_qtArt, TextBox).Text), 18, 9, 0)
-            parametriSP(3) = GestioneDB.GetParDecimal__IN("@qtaContenitoreConf", CDec(CType(_txt_qtaConf, TextBox).Text), 18, 9, 0)
+            parametriSP(1) = GestioneDB.GetPar__IN("@codContenitore", _txt_codicescatola.Text.Trim, SqlDbType.VarChar, 400)
+            parametriSP(2) = GestioneDB.GetParDecimal__IN("@qtaContenitoreArt", CDec(_txt_qtArt.Text), 18, 9, 0)
+            parametriSP(3) = GestioneDB.GetParDecimal__IN("@qtaContenitoreConf", CDec(_txt_qtaConf.Text), 18, 9, 0)
 
             GestioneDB.EseguiSPInTransazione(SQLnewConnection,
                                                           Nothing,
@@ -807,7 +807,7 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
                                                           parametriSP,
                                                           0)
 
-            CType(_bnInserisci, Button).Text = "INSERISCI"
+            _bnInserisci.Text = "INSERISCI"
         Catch ex As Exception
             Throw ex
         Finally
@@ -945,24 +945,24 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
             '###########################################################
             _nArt = CDec(parametriSP(1).Value)
             _nConf = CDec(parametriSP(2).Value)
-            CType(_txt_codicescatola, TextBox).Text = _codContenitore
-            CType(_txt_qtaConf, TextBox).Text = Format(_nConf, "0.#########")
-            CType(_txt_qtArt, TextBox).Text = Format(_nArt, "0.#########")
+            _txt_codicescatola.Text = _codContenitore
+            _txt_qtaConf.Text = Format(_nConf, "0.#########")
+            _txt_qtArt.Text = Format(_nArt, "0.#########")
 
             ' The sum outputs come from the second (@tipo 1) call. They are order-wide totals, not
             ' per-box ones.
-            CType(_txt_art, TextBox).Text = Format(CType(parametriSPC(5).Value, Decimal), "0.#########") ' somma qta art cod ordine
-            CType(_txt_conf, TextBox).Text = Format(CType(parametriSPC(6).Value, Decimal), "0.#########") ' somma qta conf cod ordine
+            _txt_art.Text = Format(CType(parametriSPC(5).Value, Decimal), "0.#########") ' somma qta art cod ordine
+            _txt_conf.Text = Format(CType(parametriSPC(6).Value, Decimal), "0.#########") ' somma qta conf cod ordine
 
 
             ' Switches the screen to update mode: the button reads AGGIORNA and the box code is
             ' locked. svuotaControlli reverses both.
-            CType(_bnInserisci, Button).Text = "AGGIORNA"
+            _bnInserisci.Text = "AGGIORNA"
             _txt_codicescatola.ReadOnly = True
             '- deseleziono il corrente
 
-            CType(Me._dgw_Articoli_Passati, DataGridView).ClearSelection()
-            CType(Me._dgw_Conf_Passate, DataGridView).ClearSelection()
+            Me._dgw_Articoli_Passati.ClearSelection()
+            Me._dgw_Conf_Passate.ClearSelection()
 
         Catch ex As Exception
             Throw ex

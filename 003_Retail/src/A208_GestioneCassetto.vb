@@ -57,8 +57,8 @@ Public Class A208_GestioneCassetto
                 'legge e setta successivamente, non faccio altro che rendere idipendente il comportamento
                 'dallo stato in cui si trova l'utente.
 
-                .Width = CInt(435)
-                .Height = CInt(652)
+                .Width = 435
+                .Height = 652
 
                 ' reimposto dimensione relativa del font
                 Dim newFontSize As Decimal
@@ -72,7 +72,7 @@ Public Class A208_GestioneCassetto
                 If Not IsNothing(_contenitoreMDI) Then
                     .Location = New System.Drawing.Point(0, 0)
                 Else
-                    .Location = New System.Drawing.Point(CInt(250), CInt(55))
+                    .Location = New System.Drawing.Point(250, 55)
                 End If
 
                 'appartenenza a contenitore MDI
@@ -88,11 +88,11 @@ Public Class A208_GestioneCassetto
             End With
 
             ' The base size 435 x 652 matches the size set above.
-            Me._CLSrescaleForm = New RidimensionamentoForm(CType(Me, Control), _
+            Me._CLSrescaleForm = New RidimensionamentoForm(Me, _
                                                  1024, _
                                                  768, _
-                                                 CDec(_VG_SCALING_titoloHeightFTW) + (_offsetMDIY), _
-                                                 CDec(_VG_SCALING_bordoWidthFTW) + (_offsetMDIX), _
+                                                 _VG_SCALING_titoloHeightFTW + (_offsetMDIY), _
+                                                 _VG_SCALING_bordoWidthFTW + (_offsetMDIX), _
                                                  _VG_SCALING_bordoHeightFTW, _
                                                  _VG_SCALING_offsetFonts, _
                                                  _VG_SCALING_antisbordo, _
