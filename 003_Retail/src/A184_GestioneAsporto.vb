@@ -595,7 +595,6 @@ Public Class A184_GestioneAsporto
             ' working if the visible columns move.
             Dim NUMEROCONTO As Long = _dgvAsporto.Rows(e.RowIndex).Cells("Column0").Value
             Dim ID As Long = _dgvAsporto.Rows(e.RowIndex).Cells("Column9").Value
-            Dim columnIndex = e.ColumnIndex
 
             Select Case e.ColumnIndex
 

@@ -916,11 +916,10 @@ Public Class A185_OrdiniFast
 
     Public Function CreateFileXlsxOrdByCodOrdine() As Int16
 
-        Dim NomeFile As String = ""
         CreateFileXlsxOrdByCodOrdine = 1
 
         Try
-            Dim dtTABELLA As New DataTable("TABELLA")
+            Dim dtTABELLA As DataTable
             dtTABELLA = RecuperaDatiFileXlsx()
 
             Dim tableRowsQta() As DataRow
@@ -937,8 +936,6 @@ Public Class A185_OrdiniFast
                 ' The first row holds the column names of the table returned for the distributor.
                 ws.InsertDataTable(dtTABELLA, "A1", True)
 
-                Dim cs As CellStyle = Nothing
-                Dim pattern As FillPatternStyle = Nothing
 
                 If Not System.IO.Directory.Exists(dir) Then
                     System.IO.Directory.CreateDirectory(dir)

@@ -201,7 +201,7 @@ Partial Public Class A190_New_Ordini
 
     Private Sub exportOrdini()
         Try
-            Dim dt As New DataTable("TAB")
+            Dim dt As DataTable
             dt = getSettaggiForExportAutomatico()
             ' Export runs only when the supplier has exactly one settings row. With zero or
             ' several rows nothing happens and no message is shown.

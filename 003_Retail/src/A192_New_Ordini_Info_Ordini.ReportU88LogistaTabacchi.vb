@@ -293,7 +293,7 @@ Partial Public Class A192_New_Ordini_Info_Ordini
 
         Try
 
-            Dim TBLDati As New DataTable("TABELLA")
+            Dim TBLDati As DataTable
             TBLDati = RecuperaDatiFileXlsx()
             ' When the procedure returns no rows, no branch returns, so the function ends with the
             ' default False and no file is written.

@@ -178,7 +178,6 @@ Public Class A193_New_Ordini_Note
     Private Sub riempicontrolli()
         Dim conn As New System.Data.SqlClient.SqlConnection
         Dim reader As SqlClient.SqlDataReader = Nothing
-        Dim dt As New DataTable("TABELLA")
         Try
 
             Dim params() As System.Data.SqlClient.SqlParameter

@@ -1357,7 +1357,6 @@ Public Class A198_New_Ordini_Controllo_Easy
     ''' </summary>
     Private Sub _bn_annullaUltimaAzione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bn_annullaUltimaAzione.Click
         Try
-            Dim idrigaannullata As Long = _ultimoIdRiga
             '**************************
 
             Select Case _ultimoIdRiga

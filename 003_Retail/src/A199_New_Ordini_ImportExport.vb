@@ -1134,7 +1134,7 @@ Public Class A199_New_Ordini_ImportExport
                   Msg.Err("Errore nel reperimento della lista File in WSTGS!", True, 0)
                   Continue For
                End If
-               Dim dtordini As New DataTable("data")
+               Dim dtordini As DataTable
                dtordini = GetDataTableByXmlString(jsonOrdini, "data")
                If Not IsNothing(dtordini) Then
                   For Each rigaOrd As DataRow In dtordini.Rows

@@ -103,8 +103,6 @@ Public Class A203_New_Ordini_Controllo_Easy_Scatole
     Private Sub CaricaImmagini()
         'carica immagini sui bottoni
         Try
-            Dim oform As Form = Me
-            oform = Nothing
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try

@@ -107,8 +107,6 @@ Partial Public Class A206_SpostamentiMerci
 
     Private Sub CaricaImmagini()
         Try
-            Dim c As A206_SpostamentiMerci = Me
-            c = Nothing
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

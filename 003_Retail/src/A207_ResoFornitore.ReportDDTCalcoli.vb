@@ -592,7 +592,6 @@ Partial Public Class A207_ResoFornitore
     Private Sub ManualDropDown()
 
         Dim _conn As New SqlClient.SqlConnection
-        Dim _rs As SqlClient.SqlDataReader = Nothing
 
         Try
 

@@ -376,7 +376,6 @@ Public Class A208_GestioneCassetto
             Dim viewerReport As NuovaReportViewer
             ' Nine entries, indexes 0 to 8; adding a report parameter means enlarging this array.
             Dim myParameters(8) As _Strutture.ParametroReport
-            Dim myParIndex As Short = 0
 
             myParameters(0).NomeCampo = "TotCassettoPrecedente"
             myParameters(0).Valore = _txt_totCassettoPrecedente.Text.ToString
