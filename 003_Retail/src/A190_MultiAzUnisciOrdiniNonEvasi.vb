@@ -389,8 +389,8 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .DefaultCellStyle.ForeColor = Color.Black
                 .RowHeadersVisible = False
             End With
-            Dim colONe As New DataGridViewTextBoxColumn
-            With colONe
+            Dim colIdRiga As New DataGridViewTextBoxColumn
+            With colIdRiga
                 .Visible = False
                 .HeaderText = "IDRIGA"
                 .DataPropertyName = "IDRIGA"
@@ -541,7 +541,7 @@ Public Class A190_MultiAzUnisciOrdiniNonEvasi
                 .DefaultCellStyle.Format = "0.#########"
             End With
             ' aggiunta delle colonne alla griglia
-            _dgv_lista.Columns.Add(colONe)
+            _dgv_lista.Columns.Add(colIdRiga)
             _dgv_lista.Columns.Add(colCodaz)
             _dgv_lista.Columns.Add(colCodProdotto)
             _dgv_lista.Columns.Add(colCodice)

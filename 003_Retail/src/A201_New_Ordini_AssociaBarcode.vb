@@ -681,20 +681,20 @@ Public Class A201_New_Ordini_AssociaBarcode
 
         ' A click on the column header gives RowIndex -1 and must not pick a product.
         If e.RowIndex = -1 Then Return
-        Dim cellaLV As DataGridView = Nothing
+        Dim listaRicerca As DataGridView = Nothing
 
         Try
 
-            cellaLV = DirectCast(sender, DataGridView)
+            listaRicerca = DirectCast(sender, DataGridView)
 
             ' The public fields are set before AssociaBc runs, so they already hold the picked row
             ' even if the insert then fails. The column names must match the Name values in both
             ' formattagriglia methods. That match lets one handler serve both grids.
-            _codiceProdotto = cellaLV.Item("CODICE", cellaLV.CurrentCell.RowIndex).Value
+            _codiceProdotto = listaRicerca.Item("CODICE", listaRicerca.CurrentCell.RowIndex).Value
             ' The cell value is converted to Decimal. A DBNull in PREZZO throws here, before any
             ' insert.
-            _przAcquisto = cellaLV.Item("PREZZO", cellaLV.CurrentCell.RowIndex).Value
-            _codiceProdottoFornitore = cellaLV.Item("CODICEFORNITORE", cellaLV.CurrentCell.RowIndex).Value
+            _przAcquisto = listaRicerca.Item("PREZZO", listaRicerca.CurrentCell.RowIndex).Value
+            _codiceProdottoFornitore = listaRicerca.Item("CODICEFORNITORE", listaRicerca.CurrentCell.RowIndex).Value
 
             AssociaBc()
 
@@ -708,9 +708,9 @@ Public Class A201_New_Ordini_AssociaBarcode
         Finally
             ' This also runs after a successful Close. On failure it hides the grid and empties
             ' both tables and both search boxes, so the user has to type the search again.
-            If Not IsNothing(cellaLV) Then
-                cellaLV.Visible = False
-                cellaLV = Nothing
+            If Not IsNothing(listaRicerca) Then
+                listaRicerca.Visible = False
+                listaRicerca = Nothing
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCADESC.Rows.Clear))
                 BeginInvoke(New MethodInvoker(AddressOf TABELLARICERCACOD.Rows.Clear))
 
@@ -720,17 +720,17 @@ Public Class A201_New_Ordini_AssociaBarcode
         End Try
     End Sub
     Private Sub _dgv_ListeRicerca_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgv_ListaXCodiceFornitore.KeyDown, _dgv_ListaXDescrizione.KeyDown
-        Dim cellaLV As DataGridView = Nothing
+        Dim listaRicerca As DataGridView = Nothing
         Try
             ' Only Return picks a row. Other keys keep the grid's normal navigation, and the
             ' Finally block does nothing for them.
             If e.KeyData = Keys.Return Then
 
-                cellaLV = DirectCast(sender, DataGridView)
+                listaRicerca = DirectCast(sender, DataGridView)
 
-                _codiceProdotto = cellaLV.Item("CODICE", cellaLV.CurrentCell.RowIndex).Value
-                _przAcquisto = cellaLV.Item("PREZZO", cellaLV.CurrentCell.RowIndex).Value
-                _codiceProdottoFornitore = cellaLV.Item("CODICEFORNITORE", cellaLV.CurrentCell.RowIndex).Value
+                _codiceProdotto = listaRicerca.Item("CODICE", listaRicerca.CurrentCell.RowIndex).Value
+                _przAcquisto = listaRicerca.Item("PREZZO", listaRicerca.CurrentCell.RowIndex).Value
+                _codiceProdottoFornitore = listaRicerca.Item("CODICEFORNITORE", listaRicerca.CurrentCell.RowIndex).Value
 
                 AssociaBc()
 
@@ -744,9 +744,9 @@ Public Class A201_New_Ordini_AssociaBarcode
             If e.KeyData = Keys.Return Then
                 _txt_descrizione.Text = ""
                 _txt_codice.Text = ""
-                If Not IsNothing(cellaLV) Then
-                    cellaLV.Visible = False
-                    cellaLV = Nothing
+                If Not IsNothing(listaRicerca) Then
+                    listaRicerca.Visible = False
+                    listaRicerca = Nothing
                     TABELLARICERCADESC.Rows.Clear()
                     TABELLARICERCACOD.Rows.Clear()
 

@@ -306,8 +306,8 @@ Public Class A204_LottiScadenze
 
                 ' UseColumnTextForButtonValue shows the fixed text on every row whatever the bound
                 ' value.
-                Dim colonnabuttonSindaci As New DataGridViewButtonColumn
-                With colonnabuttonSindaci
+                Dim colonnaButton_Anagrafica As New DataGridViewButtonColumn
+                With colonnaButton_Anagrafica
                     .HeaderText = ""
                     .Text = " Anagrafica "
                     .DataPropertyName = "btnAnagrafica"
@@ -342,7 +342,7 @@ Public Class A204_LottiScadenze
                 _dgw_elenco.Columns.Add(colonnaTextbox_SCADENZA)
                 _dgw_elenco.Columns.Add(colonnaTextbox_GIACENZA)
 
-                _dgw_elenco.Columns.Add(colonnabuttonSindaci)
+                _dgw_elenco.Columns.Add(colonnaButton_Anagrafica)
                 _dgw_elenco.Columns.Add(colonnaINTERNO)
 
             End With
