@@ -191,10 +191,10 @@ Partial Public Class A187_MultiAzOrdiniRicevuti
             Dim codCliente As String = CStr(dgv("CODCLIENTE", dgv.CurrentCell.RowIndex).Value)
             Dim numOrdine As Integer = CInt(dgv("NUMEROORDINE", dgv.CurrentCell.RowIndex).Value)
 
-            Dim nRinforzato As Short = 0
-            Dim cliente As _Strutture.Cliente = GetClienteByCodeForDocumentistica(codCliente, nRinforzato)
+            Dim returnValue As Short = 0
+            Dim cliente As _Strutture.Cliente = GetClienteByCodeForDocumentistica(codCliente, returnValue)
 
-            Select Case nRinforzato
+            Select Case returnValue
 
                 ' -1 from GetClienteByCodeForDocumentistica means the customer did not load, so
                 ' the detail grid is not filled.

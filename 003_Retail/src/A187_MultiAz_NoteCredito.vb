@@ -428,10 +428,10 @@ Public Class A187_MultiAz_NoteCredito
                 GetClienteByCodeForDocumentistica.nomebreve = rd("NOMEBREVE")
                 GetClienteByCodeForDocumentistica.codfisc = rd("CODICEFISCALE")
                 GetClienteByCodeForDocumentistica.mail = rd("INDIRIZZOMAIL")
-                Dim dcx As _Strutture.Comune = GetFullComuneByCode(CStr(rd("CODICECOMUNE")), errCode)
-                GetClienteByCodeForDocumentistica.nomecomune = dcx.Descrizione
-                GetClienteByCodeForDocumentistica.prov = dcx.Provincia
-                GetClienteByCodeForDocumentistica.cap = dcx.CAP
+                Dim comune As _Strutture.Comune = GetFullComuneByCode(CStr(rd("CODICECOMUNE")), errCode)
+                GetClienteByCodeForDocumentistica.nomecomune = comune.Descrizione
+                GetClienteByCodeForDocumentistica.prov = comune.Provincia
+                GetClienteByCodeForDocumentistica.cap = comune.CAP
                 GetClienteByCodeForDocumentistica.piva = rd("PIVA")
                 GetClienteByCodeForDocumentistica.TipologiaPagamento = ""
                 GetClienteByCodeForDocumentistica.via = CStr(rd("VIA"))
