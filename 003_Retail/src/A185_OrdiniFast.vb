@@ -329,7 +329,7 @@ Public Class A185_OrdiniFast
             ' A second click while a job runs starts nothing. The progress box and the cancel
             ' caption are set either way.
             If Not _bgw_creaOrdine.IsBusy Then
-                _bgw_creaOrdine.RunWorkerAsync(CType(CType(sender, System.Windows.Forms.Button).Name.ToString, System.Int64))
+                _bgw_creaOrdine.RunWorkerAsync(CType(CType(sender, System.Windows.Forms.Button).Name, System.Int64))
             End If
 
             GroupBox1.Visible = True

@@ -378,13 +378,13 @@ Public Class A208_GestioneCassetto
             Dim myParameters(8) As _Strutture.ParametroReport
 
             myParameters(0).NomeCampo = "TotCassettoPrecedente"
-            myParameters(0).Valore = _txt_totCassettoPrecedente.Text.ToString
+            myParameters(0).Valore = _txt_totCassettoPrecedente.Text
 
             myParameters(1).NomeCampo = "TotVenduto"
-            myParameters(1).Valore = _txt_totaleVendutoCalcolato.Text.ToString
+            myParameters(1).Valore = _txt_totaleVendutoCalcolato.Text
 
             myParameters(2).NomeCampo = "TotAttuale"
-            myParameters(2).Valore = _txtTotCassettoAttuale.Text.ToString
+            myParameters(2).Valore = _txtTotCassettoAttuale.Text
 
             myParameters(3).NomeCampo = "Data"
             ' Built as day/month/year without leading zeros, independent of the picker's display
@@ -392,13 +392,13 @@ Public Class A208_GestioneCassetto
             myParameters(3).Valore = _dtp_DataDoc.Value.Day.ToString & "/" + _dtp_DataDoc.Value.Month.ToString & "/" + _dtp_DataDoc.Value.Year.ToString
 
             myParameters(4).NomeCampo = "TotConteggiato"
-            myParameters(4).Valore = _txt_TotConteggiati.Text.ToString
+            myParameters(4).Valore = _txt_TotConteggiati.Text
 
             myParameters(5).NomeCampo = "TotPrelevati"
-            myParameters(5).Valore = _txt_TotPrelevati.Text.ToString
+            myParameters(5).Valore = _txt_TotPrelevati.Text
 
             myParameters(6).NomeCampo = "TotDifferenza"
-            myParameters(6).Valore = _txt_differenza.Text.ToString
+            myParameters(6).Valore = _txt_differenza.Text
 
             Dim dataset As New DataSet("SETDATI_2")
             Dim postazione As String = String.Empty
