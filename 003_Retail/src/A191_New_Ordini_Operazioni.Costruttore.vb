@@ -220,7 +220,7 @@ Partial Public Class A191_New_Ordini_Operazioni
             dbconnectionGroup.Open()
             ' No transaction and no parameters are passed; the stored procedure returns the code
             ' in column 0 and the name in column 1.
-            GestioneDB.FillReaderBySPInTransazione(dbconnectionGroup, DirectCast(Nothing, SqlTransaction), "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, dbreaderGroup)
+            GestioneDB.FillReaderBySPInTransazione(dbconnectionGroup, Nothing, "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", Nothing, dbreaderGroup)
             ' eseguo la query sul database
             While dbreaderGroup.Read()
                 ' Column 0 (the code) goes into the last slot of _listaFornitori, and column 1,
