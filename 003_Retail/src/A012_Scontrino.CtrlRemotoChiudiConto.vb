@@ -223,9 +223,9 @@ Partial Public Class A012_Scontrino
             ' being compared. This happens even if the keypad is later cancelled.
             _matriceConti(_idCA).RestTicket = 0
 
-            Dim RR As New Decimal
+            Dim prezzoRestTicket As New Decimal
 
-            Dim IDRiga As Long = GetIDArticoloRestRestTicket(RR)
+            Dim IDRiga As Long = GetIDArticoloRestRestTicket(prezzoRestTicket)
             If IDRiga > -1 Then DelRecordInScontrino(IDRiga)
 
             Me.FillConto(_idCA, False)

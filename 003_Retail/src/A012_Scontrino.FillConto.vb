@@ -254,10 +254,10 @@ Partial Public Class A012_Scontrino
                 ' 948, 949, 950, so the variation ends at -0.50. The loop stops once the variation
                 ' is no longer negative. Convert.ToInt32 throws OverflowException past Int32
                 ' cents, and that error reaches the outer Catch.
-                Dim OBJsTUPIDO As Integer = Convert.ToInt32((TOTCONTO + _matriceConti(_idCA).VARSUTOTAssoluta + _matriceConti(_idCA).VARCLIAssoluta - _matriceConti(_idCA).totaleBuoni) * 100)
-                While OBJsTUPIDO Mod 5 > 0 AndAlso _matriceConti(_idCA).VARCLIAssoluta < 0
+                Dim centesimiDaPagare As Integer = Convert.ToInt32((TOTCONTO + _matriceConti(_idCA).VARSUTOTAssoluta + _matriceConti(_idCA).VARCLIAssoluta - _matriceConti(_idCA).totaleBuoni) * 100)
+                While centesimiDaPagare Mod 5 > 0 AndAlso _matriceConti(_idCA).VARCLIAssoluta < 0
                     _matriceConti(_idCA).VARCLIAssoluta += 0.01
-                    OBJsTUPIDO = Convert.ToInt32((TOTCONTO + _matriceConti(_idCA).VARSUTOTAssoluta + _matriceConti(_idCA).VARCLIAssoluta - _matriceConti(_idCA).totaleBuoni) * 100)
+                    centesimiDaPagare = Convert.ToInt32((TOTCONTO + _matriceConti(_idCA).VARSUTOTAssoluta + _matriceConti(_idCA).VARCLIAssoluta - _matriceConti(_idCA).totaleBuoni) * 100)
                 End While
             End If
 

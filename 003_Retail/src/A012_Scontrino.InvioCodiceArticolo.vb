@@ -444,7 +444,7 @@ Partial Public Class A012_Scontrino
 
                     Dim TOTDaArticoliEsentiVariazione As Decimal = 0
                     Dim TOTDaArticoliEsentiVariazione_FIDELITY As Decimal = 0
-                    Dim AppoggioEsce As Int16 = 0
+                    Dim erroreFidelity As Int16 = 0
 
                     ' With an empty receipt, both totals stay 0 and no abort check is made.
                     If _tbScontrino.Rows.Count > 0 Then
@@ -453,9 +453,9 @@ Partial Public Class A012_Scontrino
                         VentilazioneVariazioneSuTotale(_matriceConti(_idCA).VARSUTOTAssoluta, _matriceConti(_idCA).VARCLIAssoluta, _VG_vendita_variazioneArticoliEsenti_DINAMICO(_matriceConti(_idCA).codiceCliente), False)
 
                         ' #SCONTO_DINAMICO
-                        calcoloTotaleForFidelity(_txtCodArticolo.Text.ToUpper, TOTDaArticoliEsentiVariazione, TOTDaArticoliEsentiVariazione_FIDELITY, AppoggioEsce)
+                        calcoloTotaleForFidelity(_txtCodArticolo.Text.ToUpper, TOTDaArticoliEsentiVariazione, TOTDaArticoliEsentiVariazione_FIDELITY, erroreFidelity)
                         ' A non-zero result from calcoloTotaleForFidelity aborts the badge.
-                        If AppoggioEsce <> 0 Then
+                        If erroreFidelity <> 0 Then
                             _txtCodArticolo.Text = ""
                             Exit Sub
                         End If
@@ -516,7 +516,7 @@ Partial Public Class A012_Scontrino
                     ' is not checked here. The variation is stored with its sign flipped.
                     If _codiceFidelityPassata <> "" Then
                         ' #SCONTO_DINAMICO
-                        calcoloTotaleForFidelity(_txtCodArticolo.Text.ToUpper, TOTDaArticoliEsentiVariazione, TOTDaArticoliEsentiVariazione_FIDELITY, AppoggioEsce)
+                        calcoloTotaleForFidelity(_txtCodArticolo.Text.ToUpper, TOTDaArticoliEsentiVariazione, TOTDaArticoliEsentiVariazione_FIDELITY, erroreFidelity)
                         _matriceConti(_idCA).VARDaFidelity = -TOTDaArticoliEsentiVariazione
                         _matriceConti(_idCA).TOTDaFidelity = TOTDaArticoliEsentiVariazione_FIDELITY
 
@@ -551,8 +551,8 @@ Partial Public Class A012_Scontrino
                 'Codice Specifico Scontrino
 
                 If _VG_LYBRO_Attiva = True Then
-                    Dim appoggio As String = Mid(_txtCodArticolo.Text, 2)
-                    Select Case appoggio
+                    Dim codiceDigitato As String = Mid(_txtCodArticolo.Text, 2)
+                    Select Case codiceDigitato
                         Case _VG_LYBRO_CodiceArticoloIva00,
                              _VG_LYBRO_CodiceArticoloIva00Art74,
                              _VG_LYBRO_CodiceArticoloIva04,
@@ -602,10 +602,10 @@ Partial Public Class A012_Scontrino
 
                     Dim QtyItem As Decimal = 0
                     Dim prefissoEAN128 As String = ""
-                    Dim Appo As Object = ZALVONOR_InterpreteGS1_128(_txtCodArticolo.Text.Trim, QtyItem, prefissoEAN128)
+                    Dim codiceGS1 As Object = ZALVONOR_InterpreteGS1_128(_txtCodArticolo.Text.Trim, QtyItem, prefissoEAN128)
 
-                    If Appo <> "" Then
-                        _txtCodArticolo.Text = " " & Appo
+                    If codiceGS1 <> "" Then
+                        _txtCodArticolo.Text = " " & codiceGS1
                         _triggerCodiceEsatto = True
 
                         _txtCodArticolo_KeyPress(Me, New KeyPressEventArgs(ChrW(Keys.Enter)))

@@ -298,8 +298,8 @@ check_erogazione2:
                                 Select Case TOTCONTO
                                     Case Is > 0 ' ALLORA EMISSIONE
                                         Try
-                                            Dim temp As Decimal = TOTCONTO * 100
-                                            Dim qty As Integer = temp
+                                            Dim totaleInCentesimi As Decimal = TOTCONTO * 100
+                                            Dim qty As Integer = totaleInCentesimi
 
                                             ' Fields are positional: "#C#1#1#<cents>#", then
                                             ' second screen, X, Y, accept button, partial
@@ -448,8 +448,8 @@ check_erogazione3:
 
                                             End If
 
-                                            Dim temp As Decimal = -TOTCONTO * 100
-                                            Dim qty As Integer = temp
+                                            Dim totaleInCentesimi As Decimal = -TOTCONTO * 100
+                                            Dim qty As Integer = totaleInCentesimi
 
 check_erogazione4:
 
@@ -609,9 +609,9 @@ check_erogazione4:
                             If Not IO.Directory.Exists(_VG_CASHMATIC_path) Then IO.Directory.CreateDirectory(_VG_CASHMATIC_path)
 
                             ' Each failed round of deletions waits about two seconds and starts
-                            ' over. After w retries the exception is rethrown, and the outer
-                            ' handler stops the closing. With w = 3 there are up to four attempts.
-                            Dim w As Integer = _VG_CASHMATIC_delayBeforeRead
+                            ' over. After tentativiRimasti retries the exception is rethrown, and the outer
+                            ' handler stops the closing. With tentativiRimasti = 3 there are up to four attempts.
+                            Dim tentativiRimasti As Integer = _VG_CASHMATIC_delayBeforeRead
 
 reread:
                             Try
@@ -624,7 +624,7 @@ reread:
                                 If IO.File.Exists(_VG_CASHMATIC_path & "nonerogato.txt") Then IO.File.Delete(_VG_CASHMATIC_path & "nonerogato.txt")
                                 If IO.File.Exists(_VG_CASHMATIC_path & "annulla.txt") Then IO.File.Delete(_VG_CASHMATIC_path & "annulla.txt")
                             Catch EEEE As Exception
-                                If w = 0 Then
+                                If tentativiRimasti = 0 Then
                                     Throw EEEE
                                 Else
                                     Dim Xnow As Date = Now
@@ -632,7 +632,7 @@ reread:
                                     Do While DateDiff(DateInterval.Second, Xnow, Now) < 2
 
                                     Loop
-                                    w -= 1
+                                    tentativiRimasti -= 1
                                     GoTo reread
                                 End If
                             End Try
@@ -938,12 +938,12 @@ gocontinue:
                     End If
                 End If
 
-                ' ss is the state after the switch, and the two pictures show it.
+                ' statoAttach is the state after the switch, and the two pictures show it.
                 If DBG_COMMON.INFOSEC_GetAttachState(AppParameters.Postazione) Then
-                    Dim ss As Boolean = DBG_COMMON.INFOSEC_SwitchAttachDetach(AppParameters.Postazione)
+                    Dim statoAttach As Boolean = DBG_COMMON.INFOSEC_SwitchAttachDetach(AppParameters.Postazione)
 
-                    _picCliente_OFF.Visible = Not ss
-                    _picCliente_ON.Visible = ss
+                    _picCliente_OFF.Visible = Not statoAttach
+                    _picCliente_ON.Visible = statoAttach
                 End If
 
                 If Not (_codiceFidelityPassata = "") And _okCardForSell Then

@@ -139,13 +139,13 @@ Partial Public Class A012_Scontrino
                 vError = False
                 ' A new keyboard is built on each pass, but it edits the same txtD, so its text
                 ' carries over between passes.
-                Dim Rk3 As New V014_CommonKeyboard(_chiamante, Nothing, 0, 0, descrizioneProposta, "", txtD, 0)
-                With Rk3
+                Dim tastiera As New V014_CommonKeyboard(_chiamante, Nothing, 0, 0, descrizioneProposta, "", txtD, 0)
+                With tastiera
                     .specialModePIVANumericControl = False
                     .ShowDialog()
                     .Dispose()
                 End With
-                Rk3 = Nothing
+                tastiera = Nothing
 
                 '------------
                 '-<<->->->->->-

@@ -129,7 +129,7 @@ Partial Public Class A012_Scontrino
     End Sub
     Private Function VerificaBarcodeOperatorePresente(ByVal barcode As String) As Boolean
 
-        Dim resutl As Boolean = False
+        Dim risultato As Boolean = False
         Dim Conn As New SqlClient.SqlConnection
         Try
 
@@ -145,19 +145,19 @@ Partial Public Class A012_Scontrino
             EseguiSPInTransazione(Conn, Trans, "SP_ISPRESENT_BARCODE_OPERATORE", PARAMETERS)
 
             ' The result is False whenever the connection or the procedure fails.
-            resutl = PARAMETERS(1).Value
+            risultato = PARAMETERS(1).Value
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, String.Empty, String.Empty, _VG_errMode))
         Finally
             KillConn(Conn)
         End Try
-        Return resutl
+        Return risultato
 
     End Function
     Private Function SODEXOcheckIsUsedToday(ByVal codiceFidelity As String) As Boolean
 
-        Dim resutl As Boolean = False
+        Dim risultato As Boolean = False
         Dim Conn As New SqlClient.SqlConnection
         Try
 
@@ -172,14 +172,14 @@ Partial Public Class A012_Scontrino
 
             ' Any failure leaves the result False, which the caller cannot tell apart from "not
             ' used today".
-            resutl = PARAMETERS(1).Value
+            risultato = PARAMETERS(1).Value
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, String.Empty, String.Empty, _VG_errMode))
         Finally
             KillConn(Conn)
         End Try
-        Return resutl
+        Return risultato
 
     End Function
 

@@ -48,19 +48,19 @@ Partial Public Class A012_Scontrino
                         '#################################################################################
                     ElseIf vTipo = -1 Then
                         '#################################################################################
-                        Dim aad As A010_Principale = CType(Me.ParentForm, A010_Principale)
-                        aad.SELRILIA_REFRESH()
+                        Dim formPrincipale As A010_Principale = CType(Me.ParentForm, A010_Principale)
+                        formPrincipale.SELRILIA_REFRESH()
                         '#################################################################################
                     ElseIf vTipo = 0 Then
                         '#################################################################################
-                        Dim aad As A010_Principale = CType(Me.ParentForm, A010_Principale)
+                        Dim formPrincipale As A010_Principale = CType(Me.ParentForm, A010_Principale)
                         ' Item 3 equal to 1 passes True. Any other value passes False. A
                         ' non-numeric value throws.
                         Select Case Long.Parse(vRow.Item(3).ToString)
                             Case 1
-                                aad.SELRILIA_HIDE_HAND(True)
+                                formPrincipale.SELRILIA_HIDE_HAND(True)
                             Case Else
-                                aad.SELRILIA_HIDE_HAND(False)
+                                formPrincipale.SELRILIA_HIDE_HAND(False)
                         End Select
                         '#################################################################################
                     ElseIf vTipo = 1 Then
@@ -178,7 +178,7 @@ Partial Public Class A012_Scontrino
                         '#################################################################################
                     ElseIf vTipo = 7 Then
                         '#################################################################################                  
-                        Dim itTmp As Long = _idCA '14/03/2012
+                        Dim idContoPrecedente As Long = _idCA '14/03/2012
                         ' Switches the active account to the one in item 3, closes it, then
                         ' reloads the account that was active before. The same save, switch and
                         ' restore pattern is used by types 10 to 20.
@@ -196,7 +196,7 @@ Partial Public Class A012_Scontrino
                             ProceduraChiusuraContoConUnAltroUtentePALMARE(userDeleghe, True, False)
                         End If
 
-                        CaricaDatiContoAttivo(CInt(itTmp))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '#################################################################################
                     ElseIf vTipo = 8 Then
                         '#################################################################################
@@ -254,7 +254,7 @@ Partial Public Class A012_Scontrino
 
                     ElseIf vTipo = 14 Then
                         '#################################################################################
-                        Dim itTmp As Long = _idCA '14/03/2012
+                        Dim idContoPrecedente As Long = _idCA '14/03/2012
                         CaricaDatiContoAttivo(CInt(Long.Parse(CStr(vRow.Item(3)))))
 
                         Dim userDeleghe As String = vRow.Item(5).ToString()
@@ -265,23 +265,23 @@ Partial Public Class A012_Scontrino
                             ProceduraChiusuraContoConUnAltroUtentePALMARE(userDeleghe, True, True)
                         End If
 
-                        CaricaDatiContoAttivo(CInt(itTmp))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '#################################################################################
 
                     ElseIf vTipo = 15 Then
                         '######################################################################################################
-                        Dim itTmp As Long = _idCA
+                        Dim idContoPrecedente As Long = _idCA
                         CaricaDatiContoAttivo(CInt(Long.Parse(CStr(vRow.Item(3)))))
 
                         Dim userProven As String = vRow.Item(4).ToString()
 
                         GestioneChiusuraDelContoPALMARE(True, userProven)
 
-                        CaricaDatiContoAttivo(CInt(itTmp))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '################################################################################
                     ElseIf vTipo = 16 Then
                         '################################################################################
-                        Dim itTmp As Long = _idCA
+                        Dim idContoPrecedente As Long = _idCA
                         CaricaDatiContoAttivo(CInt(Long.Parse(CStr(vRow.Item(3)))))
 
                         Dim userProven As String = vRow.Item(4).ToString()
@@ -292,12 +292,12 @@ Partial Public Class A012_Scontrino
 
                         GestioneChiusuraDelContoPALMARE(True, userProven)
 
-                        CaricaDatiContoAttivo(CInt(itTmp))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '################################################################################
 
                     ElseIf vTipo = 17 Then
                         '################################################################################
-                        Dim itTmp As Long = _idCA
+                        Dim idContoPrecedente As Long = _idCA
                         CaricaDatiContoAttivo(CInt(Long.Parse(CStr(vRow.Item(3)))))
 
                         ' Set before the card code is submitted through the article box. The Enter
@@ -312,7 +312,7 @@ Partial Public Class A012_Scontrino
 
                         GestioneChiusuraDelContoPALMARE(True, "")
 
-                        CaricaDatiContoAttivo(CInt(itTmp))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '################################################################################
                     ElseIf vTipo = 18 Then
                         '################################################################################
@@ -333,7 +333,7 @@ Partial Public Class A012_Scontrino
 
                         End If
 
-                        Dim itTmp As Long = _idCA
+                        Dim idContoPrecedente As Long = _idCA
                         CaricaDatiContoAttivo(CInt(Long.Parse(CStr(vRow.Item(3)))))
 
                         Dim prodotto As String = vRow.Item(4).ToString.Trim
@@ -427,7 +427,7 @@ Partial Public Class A012_Scontrino
 
                         End If
 
-                        CaricaDatiContoAttivo(CInt(itTmp))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '################################################################################ 
 
                     ElseIf vTipo = 50 Then
