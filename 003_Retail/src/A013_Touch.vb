@@ -337,7 +337,7 @@ Public Class A013_Touch
                 Dim numeroGruppo As Byte
                 Dim nomeGruppo, coloreGruppo As String
                 Dim impostazioni As Integer
-                Dim xy As Boolean
+                Dim viewOnTablet As Boolean
                 For Each rigaDT As DataRow In Me._DT_GruppiTouch.Rows
 
                     ' If no row is flagged the default stays 0. If several are flagged, the last
@@ -352,12 +352,12 @@ Public Class A013_Touch
                     coloreGruppo = rigaDT(3).ToString
                     ' Column 4 goes through the string and is converted to Boolean by VB rules.
                     ' "True", "False" and numeric text are accepted; other text throws.
-                    xy = rigaDT(4).ToString
+                    viewOnTablet = rigaDT(4).ToString
                     impostazioni = rigaDT(5)
 
                     Me._matriceGruppi(numeroGruppo) = nomeGruppo
                     Me._matriceGruppiColori(numeroGruppo) = coloreGruppo
-                    Me._matriceGruppiViewOnTablet(numeroGruppo) = xy
+                    Me._matriceGruppiViewOnTablet(numeroGruppo) = viewOnTablet
                     Me._matriceGruppiImpostazioni(numeroGruppo) = impostazioni
 
                 Next

@@ -547,23 +547,23 @@ Public Class A016_EdicolaBoundleTouch
     ''' </summary>
     Public Sub Add(ByVal codArticolo As String)
         Try
-            Dim tmpArticolo As New _Strutture.Articolo_Edicola
+            Dim articolo As _Strutture.Articolo_Edicola
             Dim errCode As Short = 0
-            tmpArticolo = GetArticolo_EdicolaFromCode(codArticolo, errCode)
+            articolo = GetArticolo_EdicolaFromCode(codArticolo, errCode)
             If errCode Then
                 Msg.Err(Localizzazione._DG("88880505"), True, 0)
                 Exit Sub
             End If
             ' An unknown article code is ignored without a message.
-            If Not tmpArticolo.CodiceArticolo = Nothing Then
-                Dim presente As Boolean = CheckIsPresent(tmpArticolo.CodiceArticolo, errCode)
+            If Not articolo.CodiceArticolo = Nothing Then
+                Dim presente As Boolean = CheckIsPresent(articolo.CodiceArticolo, errCode)
                 If errCode Then
                     Msg.Err(Localizzazione._DG("88880505"), True, 0)
                     Exit Sub
                 End If
                 ' An article already in the bundle is not inserted again and no message is shown.
                 If Not presente Then
-                    InsertArticoliBounded(tmpArticolo.CodiceArticolo, errCode)
+                    InsertArticoliBounded(articolo.CodiceArticolo, errCode)
                     If errCode Then
                         Msg.Err(Localizzazione._DG("88880505"), True, 0)
                         Exit Sub

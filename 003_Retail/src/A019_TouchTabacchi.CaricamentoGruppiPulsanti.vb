@@ -313,10 +313,10 @@ Partial Public Class A019_TouchTabacchi
                 .A8_TESTO = _matriceGruppi(gruppoAssociato)
                 .A9_TESTOCHECKED = _matriceGruppi(gruppoAssociato)
                 .Checked = (_gruppoVisualizzato = gruppoAssociato)
-                Dim appoggio As String = _matriceGruppiColori(gruppoAssociato)
+                Dim coloreGruppo As String = _matriceGruppiColori(gruppoAssociato)
                 ' "--------" is the placeholder that CaricaMatriceGruppiTouch puts in unused
                 ' slots. It and a blank value both mean "no mark colour".
-                If appoggio.Trim = "" OrElse appoggio = "--------" Then
+                If coloreGruppo.Trim = "" OrElse coloreGruppo = "--------" Then
                     .T8_MARK_COLOR = Nothing
                 Else
                     .T8_MARK_COLOR = HexToColor(_matriceGruppiColori(gruppoAssociato))

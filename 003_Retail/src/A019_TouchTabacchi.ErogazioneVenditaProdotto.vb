@@ -209,9 +209,9 @@ Partial Public Class A019_TouchTabacchi
             If codProdotto.Trim = "" Then Exit Try
 
             'SE NEL TOUCH è SELEZIONATO UN COD. NON VALIDO EROGO COMUNQUE
-            Dim MAXVEND_TMP As Integer = _QTA
+            Dim quantitaDaVendere As Integer = _QTA
 
-            ' The quantity was copied into MAXVEND_TMP before RESET_QTA, so the loop count does
+            ' The quantity was copied into quantitaDaVendere before RESET_QTA, so the loop count does
             ' not depend on what RESET_QTA leaves in _QTA.
             Call RESET_QTA(Nothing, Nothing)
             Dim NO_MOTOR As Boolean = False
@@ -220,7 +220,7 @@ Partial Public Class A019_TouchTabacchi
                 ' The first figure is milliseconds since the previous step. The second is whole
                 ' seconds since the procedure started.
                 debugSTR = " (1) - EXEC TIME  " & (Environment.TickCount - (StartTick)).ToString & " / " & DateDiff(DateInterval.Second, startTime, Now)
-                debugSTR = UniformaStringa(debugSTR, 50, True) & " Recupero motori associati all'articolo: " & codProdotto & " X " & MAXVEND_TMP & vbCrLf
+                debugSTR = UniformaStringa(debugSTR, 50, True) & " Recupero motori associati all'articolo: " & codProdotto & " X " & quantitaDaVendere & vbCrLf
                 _lsbDEBUG.Items.Add(debugSTR)
                 Me.Refresh()
                 debugSTR_TICK += debugSTR
@@ -298,7 +298,7 @@ Partial Public Class A019_TouchTabacchi
 
             ' Each pass registers one unit, including units sold without dispensing after the
             ' cashier agreed. The count returned is therefore sold units, not dispensed units.
-            For i As Integer = 1 To MAXVEND_TMP
+            For i As Integer = 1 To quantitaDaVendere
                 If Not NO_MOTOR Then
                     Do While True
 

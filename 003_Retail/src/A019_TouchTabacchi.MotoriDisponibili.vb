@@ -19,20 +19,20 @@ Partial Public Class A019_TouchTabacchi
         Try
 
 
-            Dim ipenoGmv As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP
+            Dim ipGmv As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP
             Dim ipenoGmv_2 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_2
             Dim ipenoGmv_3 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_3
             Dim ipenoGmv_4 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_4
-            Dim ipeno2d As String = Libreria_Impostazioni._VG_IXVEREN_DEVICE_IP
+            Dim ipIxveren As String = Libreria_Impostazioni._VG_IXVEREN_DEVICE_IP
 
             ' Remote mode swaps all five addresses for their _REMOTE settings before any device is
             ' queried.
             If REMOTE = True Then
-                ipenoGmv = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_REMOTE
+                ipGmv = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_REMOTE
                 ipenoGmv_2 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_2_REMOTE
                 ipenoGmv_3 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_3_REMOTE
                 ipenoGmv_4 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_4_REMOTE
-                ipeno2d = Libreria_Impostazioni._VG_IXVEREN_DEVICE_IP_REMOTE
+                ipIxveren = Libreria_Impostazioni._VG_IXVEREN_DEVICE_IP_REMOTE
 
 
 
@@ -46,11 +46,11 @@ Partial Public Class A019_TouchTabacchi
                 Try
                     ' A blank address means the device is not configured and is skipped. A Nothing
                     ' address throws on Trim, which this device's Catch only logs.
-                    If IP_1 AndAlso ipenoGmv.Trim <> "" Then
+                    If IP_1 AndAlso ipGmv.Trim <> "" Then
                         ' The first device that answers supplies the list object itself. Later
                         ' devices are appended to it. If device 1 fails, device 2's result becomes
                         ' the list through the Else branch.
-                        READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv, soloNonVuoti, 0)
+                        READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipGmv, soloNonVuoti, 0)
                     End If
 
                 Catch ex As Exception
@@ -109,12 +109,12 @@ Partial Public Class A019_TouchTabacchi
 
                     ' IP_5 selects the IXVEREN dispenser, which is queried through a different
                     ' library from the four GMV controllers.
-                    If IP_5 AndAlso ipeno2d.Trim <> "" Then
+                    If IP_5 AndAlso ipIxveren.Trim <> "" Then
 
                         If Not IsNothing(READYMotors) Then
-                            READYMotors.AddRange(IXVEREN_Lib_byTortavio.GET_MOTORS(ipeno2d, soloNonVuoti, 4000))
+                            READYMotors.AddRange(IXVEREN_Lib_byTortavio.GET_MOTORS(ipIxveren, soloNonVuoti, 4000))
                         Else
-                            READYMotors = IXVEREN_Lib_byTortavio.GET_MOTORS(ipeno2d, soloNonVuoti, 4000)
+                            READYMotors = IXVEREN_Lib_byTortavio.GET_MOTORS(ipIxveren, soloNonVuoti, 4000)
                         End If
 
                     End If
@@ -130,8 +130,8 @@ Partial Public Class A019_TouchTabacchi
             Else
                 READYMotors_REMOTE = Nothing
                 Try
-                    If IP_1 AndAlso ipenoGmv.Trim <> "" Then
-                        READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv, soloNonVuoti, 0)
+                    If IP_1 AndAlso ipGmv.Trim <> "" Then
+                        READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipGmv, soloNonVuoti, 0)
                     End If
 
                 Catch ex As Exception
@@ -183,12 +183,12 @@ Partial Public Class A019_TouchTabacchi
                 Try
 
 
-                    If IP_5 AndAlso ipeno2d.Trim <> "" Then
+                    If IP_5 AndAlso ipIxveren.Trim <> "" Then
 
                         If Not IsNothing(READYMotors_REMOTE) Then
-                            READYMotors_REMOTE.AddRange(IXVEREN_Lib_byTortavio.GET_MOTORS(ipeno2d, soloNonVuoti, 4000))
+                            READYMotors_REMOTE.AddRange(IXVEREN_Lib_byTortavio.GET_MOTORS(ipIxveren, soloNonVuoti, 4000))
                         Else
-                            READYMotors_REMOTE = IXVEREN_Lib_byTortavio.GET_MOTORS(ipeno2d, soloNonVuoti, 4000)
+                            READYMotors_REMOTE = IXVEREN_Lib_byTortavio.GET_MOTORS(ipIxveren, soloNonVuoti, 4000)
                         End If
 
                     End If
