@@ -136,7 +136,7 @@ Partial Public Class A012_Scontrino
 
         '***GESTIONE PER BYPASS SISTEMI DI CASSA***
 
-        If _codiceFidelityPassata = "" OrElse _tipologiaFidelity <> 1 Then
+        If _codiceFidelityPassata = "" OrElse _tipologiaFidelity <> _Enumerazioni.FidelityType.Carta_Sconti_30 Then
 
             'SafePay_IN
             Try

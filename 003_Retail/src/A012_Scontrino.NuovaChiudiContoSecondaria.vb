@@ -81,7 +81,7 @@ Partial Public Class A012_Scontrino
             End Try
 
             ' SafePay is skipped only when a fidelity card was passed and its type is 1.
-            If _codiceFidelityPassata = "" OrElse _tipologiaFidelity <> 1 Then
+            If _codiceFidelityPassata = "" OrElse _tipologiaFidelity <> _Enumerazioni.FidelityType.Carta_Sconti_30 Then
 
                 Try
                     ' Mid is 1-based, so the code is compared from its ninth character on. A

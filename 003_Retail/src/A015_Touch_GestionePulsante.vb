@@ -786,7 +786,7 @@ Public Class A015_Touch_GestionePulsante
 
     Private Sub _txtRicerca_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtRicerca.KeyPress
         Try
-            If e.KeyChar = ChrW(13) Then
+            If e.KeyChar = ChrW(Keys.Enter) Then
                 ' Enter picks a product only when the filter leaves exactly one row. With zero
                 ' rows or several rows it does nothing, and the operator must click a row.
                 If _dgvRicerca.Rows.Count = 1 Then
