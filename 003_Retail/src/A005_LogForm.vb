@@ -488,7 +488,7 @@ fine:
                 Else
                     If Libreria_Impostazioni._VG_TRACCIA_INGRESSI_OPERATORI.ToUpper = "SI" Then
                         ' A failed scan records the scanned text in place of a user name.
-                        Operatore.TRACE_LOGIN(String.Empty, AppParameters.Postazione, AppParameters.Azienda, Now, False, , _logTramiteBc, _txtBarcode.Text.ToString)
+                        Operatore.TRACE_LOGIN(String.Empty, AppParameters.Postazione, AppParameters.Azienda, Now, False, , _logTramiteBc, _txtBarcode.Text)
                         _logTramiteBc = False
                     End If
                     Msg.Info(Localizzazione._DG("00010501"), True)

@@ -266,7 +266,7 @@ Partial Public Class A023_Operatori
     Dim Ok As Boolean = False
     Try
       ' String.Equals compares case-sensitively and ordinally. Two empty boxes count as matching.
-      If _txtPwd.Text.ToString.Equals(_txtConfermaPwd.Text.ToString) Then
+      If _txtPwd.Text.Equals(_txtConfermaPwd.Text) Then
         Ok = True
         Return Ok
       Else

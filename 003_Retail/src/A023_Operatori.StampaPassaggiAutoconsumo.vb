@@ -266,7 +266,7 @@ Partial Public Class A023_Operatori
                 .CommandText = "SP_REPORT_PASSAGGI_OPERATORI"
                 .CommandType = CommandType.StoredProcedure
                 .Parameters.Clear()
-                OLD_FUNCTION.AddParameter(cmd, "@datainizio", ParameterDirection.Input, CType(dataIni, Date), SqlDbType.SmallDateTime)
+                OLD_FUNCTION.AddParameter(cmd, "@datainizio", ParameterDirection.Input, dataIni, SqlDbType.SmallDateTime)
                 OLD_FUNCTION.AddParameter(cmd, "@datafine", ParameterDirection.Input, dataFin, SqlDbType.SmallDateTime)
                 OLD_FUNCTION.AddParameter(cmd, "@codOperatore", ParameterDirection.Input, _txtCodOperatore.Text, SqlDbType.NChar)
                 OLD_FUNCTION.AddParameter(cmd, "@xGiorni", ParameterDirection.Input, _rb_giornaliero.Checked, SqlDbType.Bit)
