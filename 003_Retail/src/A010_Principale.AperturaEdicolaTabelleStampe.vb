@@ -144,7 +144,7 @@ Partial Public Class A010_Principale
                 Exit Sub
             End If
             If Not Msg.Question("Ripristinare importazione dati I20?", True, 0) Then Exit Sub
-            Dim ELENCO_DL As New DataTable
+            Dim ELENCO_DL As DataTable
             ' get_Dl shows its own errors and still returns its table, so a failed read arrives
             ' here with no rows and falls through to the "Settaggi DL non Presenti" branch.
             ELENCO_DL = Me.get_Dl()

@@ -919,7 +919,7 @@ Public Class A020_SituazioneArticoli
 
     Private Function GetArticoloFromCode(ByVal code As String) As _Strutture.Article
         Dim frmArticolo As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General, "")
-        Dim articolo As New _Strutture.Article
+        Dim articolo As _Strutture.Article
 
         articolo = frmArticolo.GetArticoloFromCode(code)
         frmArticolo = Nothing
@@ -1901,7 +1901,7 @@ Public Class A020_SituazioneArticoli
         Try
             Dim nomeprodotto As SqlParameter = Nothing
             Dim przVenProdotto As SqlParameter = Nothing
-            Dim cmd As New SqlCommand
+            Dim cmd As SqlCommand
             cmd = conn.CreateCommand
 
             For Each r As DataRow In dt.Rows
