@@ -490,7 +490,7 @@ Partial Public Class A012_Scontrino
         ' a failed call also yields True.
         Dim cmd As SqlClient.SqlCommand = Nothing
         '
-        Dim p1 As SqlClient.SqlParameter
+        Dim parRisultato As SqlClient.SqlParameter
         Dim bAcquisizioneSensoriParante As Boolean = True
         '
         Try
@@ -510,11 +510,11 @@ Partial Public Class A012_Scontrino
             End With
             'Creo i parametri di output
             AddParameter(cmd, "@barcode", ParameterDirection.Input, barcodeFidelity, SqlDbType.NChar, 16)
-            p1 = AddParameter(cmd, "@result", ParameterDirection.Output, True, SqlDbType.Bit, 0)
+            parRisultato = AddParameter(cmd, "@result", ParameterDirection.Output, True, SqlDbType.Bit, 0)
             cmd.ExecuteNonQuery()
             '
-            If Not IsDBNull(p1.Value) Then
-                bAcquisizioneSensoriParante = p1.Value
+            If Not IsDBNull(parRisultato.Value) Then
+                bAcquisizioneSensoriParante = parRisultato.Value
             End If
             '
         Catch ex As Exception

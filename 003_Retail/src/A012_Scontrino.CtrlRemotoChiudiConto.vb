@@ -246,26 +246,26 @@ Partial Public Class A012_Scontrino
                 ' A zero entry adds nothing. The bill is still refilled below.
                 If _bufferTastierino > 0 Then
 
-                    Dim dd As Decimal = 0
+                    Dim prezzoTicket As Decimal = 0
 
                     ' If the ticket covers the whole bill, the bill is zeroed and the excess is
                     ' kept as RestTicket. For example, a total of 12.50 with a ticket of 15.00
-                    ' gives dd = -12.50 and RestTicket = 2.50. Otherwise the full ticket is
-                    ' deducted: a total of 20.00 with a ticket of 15.00 gives dd = -15.00 and
+                    ' gives prezzoTicket = -12.50 and RestTicket = 2.50. Otherwise the full ticket is
+                    ' deducted: a total of 20.00 with a ticket of 15.00 gives prezzoTicket = -15.00 and
                     ' RestTicket = 0.
                     If (_bufferTastierino - TOTCONTO) >= 0 Then
 
-                        dd = -TOTCONTO : _matriceConti(_idCA).RestTicket = _bufferTastierino - TOTCONTO
+                        prezzoTicket = -TOTCONTO : _matriceConti(_idCA).RestTicket = _bufferTastierino - TOTCONTO
 
                     Else
 
-                        dd = -_bufferTastierino : _matriceConti(_idCA).RestTicket = 0
+                        prezzoTicket = -_bufferTastierino : _matriceConti(_idCA).RestTicket = 0
 
                     End If
 
-                    ' No row is added when TOTCONTO is zero or negative, because dd is then zero
+                    ' No row is added when TOTCONTO is zero or negative, because prezzoTicket is then zero
                     ' or positive. With a zero total the whole entry goes to RestTicket.
-                    If dd < 0 Then
+                    If prezzoTicket < 0 Then
 
                         ' The flag is held true only while the ticket article is added, and is
                         ' cleared straight after.
@@ -277,7 +277,7 @@ Partial Public Class A012_Scontrino
 
                         ' The price is set after the add, so it applies to the ticket article that
                         ' was just inserted.
-                        ImpostaPrezzoArticoloCorrente(dd)
+                        ImpostaPrezzoArticoloCorrente(prezzoTicket)
 
                     End If
 
@@ -683,7 +683,7 @@ Partial Public Class A012_Scontrino
     Private Function GestioneNumeroMaxScontriniNotForResale() As Integer
 
         Dim cmdSQL As SqlClient.SqlCommand = Nothing
-        Dim pr1 As SqlClient.SqlParameter = New SqlClient.SqlParameter
+        Dim parEsito As SqlClient.SqlParameter = New SqlClient.SqlParameter
         Dim numeroScontrini As Integer = -1
         Try
             ' This uses the class field _conn, unlike CambiaOperatoreScontrino, and releases it in
@@ -698,12 +698,12 @@ Partial Public Class A012_Scontrino
                 .CommandType = CommandType.StoredProcedure
 
                 'aggiunta parametri necessari
-                pr1 = OLD_FUNCTION.AddParameter(cmdSQL, "@esito", ParameterDirection.Output, 0, SqlDbType.Int, 0)
+                parEsito = OLD_FUNCTION.AddParameter(cmdSQL, "@esito", ParameterDirection.Output, 0, SqlDbType.Int, 0)
 
                 cmdSQL.ExecuteNonQuery()
 
                 ' A DBNull output leaves the count at -1.
-                If Not IsDBNull(pr1.Value) Then numeroScontrini = CInt(pr1.Value)
+                If Not IsDBNull(parEsito.Value) Then numeroScontrini = CInt(parEsito.Value)
 
             End With
         Catch ex As Exception

@@ -103,7 +103,7 @@ Partial Public Class A012_Scontrino
                             TOTCONTO = TOTCONTO + GestioneMatematica.stdRND(Decimal.Parse(arrOj(5)) * Decimal.Parse(arrOj(6))) + Decimal.Parse(arrOj(7))
                         End If
 
-                        Dim tempEsaustivita As Boolean = CType(arrOj(14), Boolean)
+                        Dim esaustivita As Boolean = CType(arrOj(14), Boolean)
                         Dim trattaAsNumeroPezzi As Byte = 0
                         ' Column 15 is compared with the quantity. If it is 0, the first case
                         ' matches, and it also wins when quantity is 0. If it equals the quantity,
@@ -123,14 +123,14 @@ Partial Public Class A012_Scontrino
                                 checkInserimento = False
                         End Select
 
-                        AddRigaDTScontrino(curProdotto, tempEsaustivita, trattaAsNumeroPezzi)
+                        AddRigaDTScontrino(curProdotto, esaustivita, trattaAsNumeroPezzi)
 
                         ' Rows with zero or negative quantity add no pieces. An esaustivita row
                         ' counts as one piece whatever its quantity. Example: 2.5 kg loose plus 3
                         ' units gives " 4 PEZZI" when the first row is esaustivita and " 5.5
                         ' PEZZI" otherwise.
                         If curProdotto.Quantita > 0 Then
-                            If tempEsaustivita Then
+                            If esaustivita Then
                                 quantitaPezzi += 1
                             Else
                                 quantitaPezzi += curProdotto.Quantita

@@ -385,27 +385,27 @@ Partial Public Class A012_Scontrino
 
                                     Dim cashInteger As Integer = Convert.ToInt32(TOTCONTO * 100)
 
-                                    Dim stringaTemp As String
+                                    Dim comandoCashlogy As String
                                     ' The fields are positional, and their order must match what
                                     ' the device expects. Each permission adds a "1#" or "0#".
-                                    stringaTemp = "#C#"
-                                    stringaTemp &= "1#" 'Operazione
-                                    stringaTemp &= "1#" 'AutoClosingEnabled
-                                    stringaTemp &= cashInteger.ToString & "#" 'totToPay
-                                    stringaTemp &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_SEESECONDSCREEN, "1#", "0#") 'SEESECONDSCREEN
-                                    stringaTemp &= _VG_CASHLOGY_FLAG_secondScreenPosX & "#" 'secondScreenPos(x)
-                                    stringaTemp &= _VG_CASHLOGY_FLAG_secondScreenPosY & "#" 'secondScreenPos(y)
-                                    stringaTemp &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_ACCEPTBUTTON, "1#", "0#") 'Permesso: ACCEPTBUTTON
-                                    stringaTemp &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_PARTIALCHARGING, "1#", "0#") 'Permesso: PARTIALCHARGING
-                                    stringaTemp &= IIf(Operatore._permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") 'Permesso: SCREENONTOP
-                                    stringaTemp &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_INTRODUCECENTSMANUALLY, "1#", "0#") 'Permesso: INTRODUCECENTSMANUALLY
-                                    stringaTemp &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_MANUALDEPOSITBUTTON, "1#", "0#") 'Permesso: MANUALDEPOSITBUTTON
+                                    comandoCashlogy = "#C#"
+                                    comandoCashlogy &= "1#" 'Operazione
+                                    comandoCashlogy &= "1#" 'AutoClosingEnabled
+                                    comandoCashlogy &= cashInteger.ToString & "#" 'totToPay
+                                    comandoCashlogy &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_SEESECONDSCREEN, "1#", "0#") 'SEESECONDSCREEN
+                                    comandoCashlogy &= _VG_CASHLOGY_FLAG_secondScreenPosX & "#" 'secondScreenPos(x)
+                                    comandoCashlogy &= _VG_CASHLOGY_FLAG_secondScreenPosY & "#" 'secondScreenPos(y)
+                                    comandoCashlogy &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_ACCEPTBUTTON, "1#", "0#") 'Permesso: ACCEPTBUTTON
+                                    comandoCashlogy &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_PARTIALCHARGING, "1#", "0#") 'Permesso: PARTIALCHARGING
+                                    comandoCashlogy &= IIf(Operatore._permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") 'Permesso: SCREENONTOP
+                                    comandoCashlogy &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_INTRODUCECENTSMANUALLY, "1#", "0#") 'Permesso: INTRODUCECENTSMANUALLY
+                                    comandoCashlogy &= IIf(Operatore._permessi.CASHLOGY_CAMBIO_MANUALDEPOSITBUTTON, "1#", "0#") 'Permesso: MANUALDEPOSITBUTTON
 
                                     Dim stringaRisposta As String
                                     If Not _VG_CASHLOGY_SocketAlwaysOn Then
-                                        stringaRisposta = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, stringaTemp, 5)
+                                        stringaRisposta = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoCashlogy, 5)
                                     Else
-                                        stringaRisposta = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, stringaTemp)
+                                        stringaRisposta = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoCashlogy)
                                     End If
 
                                     Select Case stringaRisposta.Split("#"c)(1)

@@ -236,21 +236,21 @@ check_erogazione2:
 
                                     ' Payout command: 7.50 with screen-on-top off gives
                                     ' "#P#750#0#1#0#".
-                                    Dim tempCMDPayout As String = "#P#" & qtyInt.ToString & "#" & IIf(_permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") & "1#0#"
-                                    Dim TempRetPay As String = ""
+                                    Dim comandoPayout As String = "#P#" & qtyInt.ToString & "#" & IIf(_permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") & "1#0#"
+                                    Dim rispostaPayout As String = ""
 
                                     ' Sends either over a one-off connection per command (last
                                     ' argument 5) or through the shared client that stays open.
                                     If Not _VG_CASHLOGY_SocketAlwaysOn Then
-                                        TempRetPay = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDPayout, 5)
+                                        rispostaPayout = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoPayout, 5)
                                     Else
-                                        TempRetPay = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDPayout)
+                                        rispostaPayout = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoPayout)
                                     End If
 
                                     ' Field 1 of the reply is the status. A reply with no second
                                     ' field raises an exception, which the Catch below treats as a
                                     ' failed payout and stops the closing.
-                                    Select Case TempRetPay.Split("#")(1)
+                                    Select Case rispostaPayout.Split("#")(1)
                                         Case "0"
 
                                         ' A level warning still counts as success, and the closing
@@ -265,7 +265,7 @@ check_erogazione2:
                                             ' 750 requested and 500 reported, 250 is left and the
                                             ' operator is asked to retry for 2.50 €. At zero or
                                             ' less, the closing goes on without asking.
-                                            qtyInt -= CInt(TempRetPay.Split("#")(2))
+                                            qtyInt -= CInt(rispostaPayout.Split("#")(2))
 
                                             If qtyInt > 0 Then
                                                 If Msg.Question("Emissione non riuscita per " & stdFRM(qtyInt / 100) & "€" & vbCrLf & " Tentare l'erogazione?") Then
@@ -280,8 +280,8 @@ check_erogazione2:
                                         ' Any other status stops the closing without saving.
                                         Case Else
 
-                                            GestioneErrori.TraceMsg(_VG_errRoot, "Emissione con CASHLOGY non riuscita. Codice: " & TempRetPay)
-                                            Msg.Info("Emissione con CASHLOGY non riuscita. Codice: " & TempRetPay)
+                                            GestioneErrori.TraceMsg(_VG_errRoot, "Emissione con CASHLOGY non riuscita. Codice: " & rispostaPayout)
+                                            Msg.Info("Emissione con CASHLOGY non riuscita. Codice: " & rispostaPayout)
                                             Exit Sub
 
                                     End Select
@@ -306,31 +306,31 @@ check_erogazione2:
                                             ' charging, screen on top, manual cents and manual
                                             ' deposit, each ended by '#'. Keep this order when
                                             ' adding flags.
-                                            Dim tempCMDAddCash As String = "#C#"
-                                            tempCMDAddCash &= "1#" 'quantità
-                                            tempCMDAddCash &= "1#" 'operazione CALCOLO 
+                                            Dim comandoAddCash As String = "#C#"
+                                            comandoAddCash &= "1#" 'quantità
+                                            comandoAddCash &= "1#" 'operazione CALCOLO 
 
-                                            tempCMDAddCash &= qty.ToString & "#"
+                                            comandoAddCash &= qty.ToString & "#"
 
-                                            If _permessi.CASHLOGY_CAMBIO_SEESECONDSCREEN Then tempCMDAddCash &= "1#" Else tempCMDAddCash &= "0#"
-                                            tempCMDAddCash &= _VG_CASHLOGY_FLAG_secondScreenPosX & "#"
-                                            tempCMDAddCash &= _VG_CASHLOGY_FLAG_secondScreenPosY & "#"
-                                            If _permessi.CASHLOGY_CAMBIO_ACCEPTBUTTON Then tempCMDAddCash &= "1#" Else tempCMDAddCash &= "0#"
-                                            If _permessi.CASHLOGY_CAMBIO_PARTIALCHARGING Then tempCMDAddCash &= "1#" Else tempCMDAddCash &= "0#"
+                                            If _permessi.CASHLOGY_CAMBIO_SEESECONDSCREEN Then comandoAddCash &= "1#" Else comandoAddCash &= "0#"
+                                            comandoAddCash &= _VG_CASHLOGY_FLAG_secondScreenPosX & "#"
+                                            comandoAddCash &= _VG_CASHLOGY_FLAG_secondScreenPosY & "#"
+                                            If _permessi.CASHLOGY_CAMBIO_ACCEPTBUTTON Then comandoAddCash &= "1#" Else comandoAddCash &= "0#"
+                                            If _permessi.CASHLOGY_CAMBIO_PARTIALCHARGING Then comandoAddCash &= "1#" Else comandoAddCash &= "0#"
 
-                                            If _permessi.CASHLOGY_ABILITA_SCREENONTOP Then tempCMDAddCash &= "1#" Else tempCMDAddCash &= "0#"
+                                            If _permessi.CASHLOGY_ABILITA_SCREENONTOP Then comandoAddCash &= "1#" Else comandoAddCash &= "0#"
 
-                                            If _permessi.CASHLOGY_CAMBIO_INTRODUCECENTSMANUALLY Then tempCMDAddCash &= "1#" Else tempCMDAddCash &= "0#"
-                                            If _permessi.CASHLOGY_CAMBIO_MANUALDEPOSITBUTTON Then tempCMDAddCash &= "1#" Else tempCMDAddCash &= "0#"
+                                            If _permessi.CASHLOGY_CAMBIO_INTRODUCECENTSMANUALLY Then comandoAddCash &= "1#" Else comandoAddCash &= "0#"
+                                            If _permessi.CASHLOGY_CAMBIO_MANUALDEPOSITBUTTON Then comandoAddCash &= "1#" Else comandoAddCash &= "0#"
 
-                                            Dim TempRetAdd As String = ""
+                                            Dim rispostaCashlogy As String = ""
                                             If Not _VG_CASHLOGY_SocketAlwaysOn Then
-                                                TempRetAdd = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDAddCash, 5)
+                                                rispostaCashlogy = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoAddCash, 5)
                                             Else
-                                                TempRetAdd = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDAddCash)
+                                                rispostaCashlogy = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoAddCash)
                                             End If
 
-                                            Select Case TempRetAdd.Split("#")(1)
+                                            Select Case rispostaCashlogy.Split("#")(1)
                                                 Case "0"
                                                     ' Inserted cash is field 2 plus field 4, in cents.
                                                     ' 2000 and 50 on a 12.50 bill give contanteConto
@@ -340,7 +340,7 @@ check_erogazione2:
                                                     If _VG_CASHLOGY_GetTotalInserted AndAlso TOTCONTO > 0 Then
 
                                                         ''BISOGNA VERIFICARE IL RESTO E ACCREDITARLO
-                                                        Dim TotaleInserito As Decimal = CInt(TempRetAdd.Split("#")(2)) + CInt(TempRetAdd.Split("#")(4))
+                                                        Dim TotaleInserito As Decimal = CInt(rispostaCashlogy.Split("#")(2)) + CInt(rispostaCashlogy.Split("#")(4))
 
                                                         Dim ContoFinale As Decimal = TotaleInserito / 100
                                                         _matriceConti(_idCA).restoConto = ContoFinale - TOTCONTO
@@ -355,7 +355,7 @@ check_erogazione2:
                                                     If _VG_CASHLOGY_GetTotalInserted AndAlso TOTCONTO > 0 Then
 
                                                         ''BISOGNA VERIFICARE IL RESTO E ACCREDITARLO
-                                                        Dim TotaleInserito As Decimal = CInt(TempRetAdd.Split("#")(2)) + CInt(TempRetAdd.Split("#")(4))
+                                                        Dim TotaleInserito As Decimal = CInt(rispostaCashlogy.Split("#")(2)) + CInt(rispostaCashlogy.Split("#")(4))
 
                                                         Dim ContoFinale As Decimal = TotaleInserito / 100
                                                         _matriceConti(_idCA).restoConto = ContoFinale - TOTCONTO
@@ -370,13 +370,13 @@ check_erogazione2:
                                                 Case "ER:GENERIC"
 
                                                     'CONTO CORRENTE
-                                                    Dim Inserito As Integer = CInt(TempRetAdd.Split("#")(2)) + CInt(TempRetAdd.Split("#")(4))
+                                                    Dim Inserito As Integer = CInt(rispostaCashlogy.Split("#")(2)) + CInt(rispostaCashlogy.Split("#")(4))
 
                                                     'CALCOLO DEL RESTO
                                                     Dim ResDaErogare As Integer = Inserito - qty
 
                                                     'CALCOLO COSA è GIA STATO ROGATO DAL DISPOSITIVO
-                                                    Dim Erogato As Integer = CInt(TempRetAdd.Split("#")(3)) + CInt(TempRetAdd.Split("#")(5))
+                                                    Dim Erogato As Integer = CInt(rispostaCashlogy.Split("#")(3)) + CInt(rispostaCashlogy.Split("#")(5))
 
                                                     'CALCOLO RESTO ROGATO
                                                     Dim restoRestante As Integer = ResDaErogare - Erogato
@@ -385,18 +385,18 @@ check_erogazione2:
                                                     ' goes on.
                                                     If restoRestante > 0 Then
                                                         If Msg.Question("Resto non erogato per " & stdFRM(restoRestante / 100) & "€" & vbCrLf & " Tentare l'erogazione?") Then
-' This is the retry target. TempRetAdd now holds the payout reply, and its field 2 is subtracted
+' This is the retry target. rispostaCashlogy now holds the payout reply, and its field 2 is subtracted
 ' as for the first payout.
 check_erogazione3:
-                                                            Dim tempCMDPayoutCash As String = "#P#" & restoRestante.ToString & "#" & IIf(_permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") & "1#0#"
+                                                            Dim comandoPayoutCash As String = "#P#" & restoRestante.ToString & "#" & IIf(_permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") & "1#0#"
 
                                                             If Not _VG_CASHLOGY_SocketAlwaysOn Then
-                                                                TempRetAdd = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDPayoutCash, 5)
+                                                                rispostaCashlogy = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoPayoutCash, 5)
                                                             Else
-                                                                TempRetAdd = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDPayoutCash)
+                                                                rispostaCashlogy = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoPayoutCash)
                                                             End If
 
-                                                            Select Case TempRetAdd.Split("#")(1)
+                                                            Select Case rispostaCashlogy.Split("#")(1)
                                                                 Case "0"
 
                                                                 Case "WR:LEVEL"
@@ -404,7 +404,7 @@ check_erogazione3:
                                                                         Msg.Info("Controllare livelli dispositivo CASHLOGY.")
                                                                     End If
                                                                 Case "ER:GENERIC"
-                                                                    restoRestante -= CInt(TempRetAdd.Split("#")(2))
+                                                                    restoRestante -= CInt(rispostaCashlogy.Split("#")(2))
 
                                                                     If restoRestante > 0 Then
                                                                         If Msg.Question("Resto non erogato per " & stdFRM(restoRestante / 100) & "€" & vbCrLf & " Tentare l'erogazione?") Then
@@ -414,7 +414,7 @@ check_erogazione3:
                                                                         End If
                                                                     End If
                                                                 Case Else
-                                                                    Msg.Info("Emissione con CASHLOGY non riuscita. Codice: " & TempRetAdd)
+                                                                    Msg.Info("Emissione con CASHLOGY non riuscita. Codice: " & rispostaCashlogy)
                                                                     Exit Sub
                                                             End Select
                                                         Else
@@ -425,7 +425,7 @@ check_erogazione3:
                                                 ' Any other status of the add-cash command stops the
                                                 ' closing without saving.
                                                 Case Else
-                                                    Msg.Info("Transazione con CASHLOGY non riuscita. Codice: " & TempRetAdd)
+                                                    Msg.Info("Transazione con CASHLOGY non riuscita. Codice: " & rispostaCashlogy)
                                                     Exit Sub
                                             End Select
                                         Catch ex As Exception
@@ -453,14 +453,14 @@ check_erogazione3:
 
 check_erogazione4:
 
-                                            Dim tempCMDPayoutCash As String = "#P#" & qty.ToString & "#" & IIf(_permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") & "1#0#"
-                                            Dim TempRetAdd = ""
+                                            Dim comandoPayoutCash As String = "#P#" & qty.ToString & "#" & IIf(_permessi.CASHLOGY_ABILITA_SCREENONTOP, "1#", "0#") & "1#0#"
+                                            Dim rispostaCashlogy = ""
                                             If Not _VG_CASHLOGY_SocketAlwaysOn Then
-                                                TempRetAdd = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDPayoutCash, 5)
+                                                rispostaCashlogy = Cls_SocketTCPClient.INVIA_Indipendente(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoPayoutCash, 5)
                                             Else
-                                                TempRetAdd = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, tempCMDPayoutCash)
+                                                rispostaCashlogy = _VG_CASHLOGY_SocketTCPClient.INVIA(_VG_CASHLOGY_serverIP, _VG_CASHLOGY_serverPort, comandoPayoutCash)
                                             End If
-                                            Select Case TempRetAdd.Split("#")(1)
+                                            Select Case rispostaCashlogy.Split("#")(1)
                                                 Case "0"
 
                                                 Case "WR:LEVEL"
@@ -468,7 +468,7 @@ check_erogazione4:
                                                         Msg.Info("Controllare livelli dispositivo CASHLOGY.")
                                                     End If
                                                 Case "ER:GENERIC"
-                                                    qty -= CInt(TempRetAdd.Split("#")(2))
+                                                    qty -= CInt(rispostaCashlogy.Split("#")(2))
 
                                                     If qty > 0 Then
                                                         If Msg.Question("Emissione non riuscita per " & stdFRM(qty / 100) & "€" & vbCrLf & " Tentare l'erogazione?") Then
@@ -478,7 +478,7 @@ check_erogazione4:
                                                         End If
                                                     End If
                                                 Case Else
-                                                    Msg.Info("Emissione con CASHLOGY non riuscita. Codice: " & TempRetAdd)
+                                                    Msg.Info("Emissione con CASHLOGY non riuscita. Codice: " & rispostaCashlogy)
                                                     Exit Sub
                                             End Select
                                         Catch ex As Exception

@@ -424,8 +424,8 @@ Partial Public Class A012_Scontrino
 
             If _VG_SCONTRINO_RESTTICKET_Attiva Then
                 'controlla se l'ho cancellata dallo scontrino e contemporaneamente devo riportare il restticket a 0
-                Dim d As Decimal = 0
-                Dim IDArticoloRestticket As Long = GetIDArticoloRestRestTicket(d)
+                Dim prezzoRestTicket As Decimal = 0
+                Dim IDArticoloRestticket As Long = GetIDArticoloRestRestTicket(prezzoRestTicket)
                 ' Deleting the rest ticket line also zeroes the ticket amount kept on the open
                 ' account.
                 If IDArticoloRestticket = IDRiga Then

@@ -36,12 +36,12 @@ Partial Public Class A012_Scontrino
 
                             ' Read before loading account 1, while _idCA still names the account
                             ' that was closed remotely, so the message names that account.
-                            Dim des1 As String = REG_getDescrizioneConto(_idCA, False, False)
+                            Dim descrizioneConto As String = REG_getDescrizioneConto(_idCA, False, False)
                             Dim postTimbrante As String = CStr(vRow.Item(8))
 
                             CaricaDatiContoAttivo(1)
 
-                            _txtArticoliNumber.Text = "Il conto " & des1 & " è stato chiuso dalla postazione " & Z010_RicercaGeneralizzata.GetFullPostazioneByCode(postTimbrante).denominazione
+                            _txtArticoliNumber.Text = "Il conto " & descrizioneConto & " è stato chiuso dalla postazione " & Z010_RicercaGeneralizzata.GetFullPostazioneByCode(postTimbrante).denominazione
                         End If
 
 
