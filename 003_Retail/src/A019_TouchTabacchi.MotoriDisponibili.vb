@@ -20,18 +20,18 @@ Partial Public Class A019_TouchTabacchi
 
 
             Dim ipGmv As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP
-            Dim ipenoGmv_2 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_2
-            Dim ipenoGmv_3 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_3
-            Dim ipenoGmv_4 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_4
+            Dim ipGmv_2 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_2
+            Dim ipGmv_3 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_3
+            Dim ipGmv_4 As String = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_4
             Dim ipIxveren As String = Libreria_Impostazioni._VG_IXVEREN_DEVICE_IP
 
             ' Remote mode swaps all five addresses for their _REMOTE settings before any device is
             ' queried.
             If REMOTE = True Then
                 ipGmv = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_REMOTE
-                ipenoGmv_2 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_2_REMOTE
-                ipenoGmv_3 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_3_REMOTE
-                ipenoGmv_4 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_4_REMOTE
+                ipGmv_2 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_2_REMOTE
+                ipGmv_3 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_3_REMOTE
+                ipGmv_4 = Libreria_Impostazioni._VG_GMVENDING_DEVICE_IP_4_REMOTE
                 ipIxveren = Libreria_Impostazioni._VG_IXVEREN_DEVICE_IP_REMOTE
 
 
@@ -62,14 +62,14 @@ Partial Public Class A019_TouchTabacchi
                 End Try
 
                 Try
-                    If IP_2 AndAlso ipenoGmv_2.Trim <> "" Then
+                    If IP_2 AndAlso ipGmv_2.Trim <> "" Then
                         If Not IsNothing(READYMotors) Then
                             ' Each device gets its own third argument (0, 1000, 2000, 3000, 4000),
                             ' the base of its range, so motor numbers from different devices stay
                             ' apart in the merged list.
-                            READYMotors.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_2, soloNonVuoti, 1000))
+                            READYMotors.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipGmv_2, soloNonVuoti, 1000))
                         Else
-                            READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_2, soloNonVuoti, 1000)
+                            READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipGmv_2, soloNonVuoti, 1000)
                         End If
                     End If
 
@@ -79,11 +79,11 @@ Partial Public Class A019_TouchTabacchi
 
                 End Try
                 Try
-                    If IP_3 AndAlso ipenoGmv_3.Trim <> "" Then
+                    If IP_3 AndAlso ipGmv_3.Trim <> "" Then
                         If Not IsNothing(READYMotors) Then
-                            READYMotors.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_3, soloNonVuoti, 2000))
+                            READYMotors.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipGmv_3, soloNonVuoti, 2000))
                         Else
-                            READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_3, soloNonVuoti, 2000)
+                            READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipGmv_3, soloNonVuoti, 2000)
                         End If
                     End If
                 Catch ex As Exception
@@ -92,11 +92,11 @@ Partial Public Class A019_TouchTabacchi
 
                 End Try
                 Try
-                    If IP_4 AndAlso ipenoGmv_4.Trim <> "" Then
+                    If IP_4 AndAlso ipGmv_4.Trim <> "" Then
                         If Not IsNothing(READYMotors) Then
-                            READYMotors.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_4, soloNonVuoti, 3000))
+                            READYMotors.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipGmv_4, soloNonVuoti, 3000))
                         Else
-                            READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_4, soloNonVuoti, 3000)
+                            READYMotors = GMV_Lib_byTortavio.GET_MOTORS(ipGmv_4, soloNonVuoti, 3000)
                         End If
                     End If
                 Catch ex As Exception
@@ -141,11 +141,11 @@ Partial Public Class A019_TouchTabacchi
                 End Try
 
                 Try
-                    If IP_2 AndAlso ipenoGmv_2.Trim <> "" Then
+                    If IP_2 AndAlso ipGmv_2.Trim <> "" Then
                         If Not IsNothing(READYMotors_REMOTE) Then
-                            READYMotors_REMOTE.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_2, soloNonVuoti, 1000))
+                            READYMotors_REMOTE.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipGmv_2, soloNonVuoti, 1000))
                         Else
-                            READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_2, soloNonVuoti, 1000)
+                            READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipGmv_2, soloNonVuoti, 1000)
                         End If
                     End If
 
@@ -155,11 +155,11 @@ Partial Public Class A019_TouchTabacchi
 
                 End Try
                 Try
-                    If IP_3 AndAlso ipenoGmv_3.Trim <> "" Then
+                    If IP_3 AndAlso ipGmv_3.Trim <> "" Then
                         If Not IsNothing(READYMotors_REMOTE) Then
-                            READYMotors_REMOTE.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_3, soloNonVuoti, 2000))
+                            READYMotors_REMOTE.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipGmv_3, soloNonVuoti, 2000))
                         Else
-                            READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_3, soloNonVuoti, 2000)
+                            READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipGmv_3, soloNonVuoti, 2000)
                         End If
                     End If
                 Catch ex As Exception
@@ -168,11 +168,11 @@ Partial Public Class A019_TouchTabacchi
 
                 End Try
                 Try
-                    If IP_4 AndAlso ipenoGmv_4.Trim <> "" Then
+                    If IP_4 AndAlso ipGmv_4.Trim <> "" Then
                         If Not IsNothing(READYMotors_REMOTE) Then
-                            READYMotors_REMOTE.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_4, soloNonVuoti, 3000))
+                            READYMotors_REMOTE.AddRange(GMV_Lib_byTortavio.GET_MOTORS(ipGmv_4, soloNonVuoti, 3000))
                         Else
-                            READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipenoGmv_4, soloNonVuoti, 3000)
+                            READYMotors_REMOTE = GMV_Lib_byTortavio.GET_MOTORS(ipGmv_4, soloNonVuoti, 3000)
                         End If
                     End If
                 Catch ex As Exception
