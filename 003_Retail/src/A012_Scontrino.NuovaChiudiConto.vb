@@ -775,7 +775,7 @@ Partial Public Class A012_Scontrino
 
                     'CERCO I FILE RESIDUALI E LI CANCELLO
 
-                    Dim _vg_libertaObbligata As Integer = _VG_CASHMATIC_delayBeforeRead
+                    Dim tentativiRimasti As Integer = _VG_CASHMATIC_delayBeforeRead
 
                     ' Leftover result files from an earlier run are deleted so they are not read
                     ' as this run's outcome. Each IO failure waits about two seconds and retries,
@@ -794,7 +794,7 @@ Partial Public Class A012_Scontrino
 
                         Catch ex As Exception
 
-                            If _vg_libertaObbligata = 0 Then Throw ex
+                            If tentativiRimasti = 0 Then Throw ex
 
                             Dim myDurata As DateTime = Now
 
@@ -803,7 +803,7 @@ Partial Public Class A012_Scontrino
                             Do
                             Loop While DateDiff(DateInterval.Second, myDurata, Now) < 2
 
-                            _vg_libertaObbligata -= 1
+                            tentativiRimasti -= 1
 
                         End Try
 
