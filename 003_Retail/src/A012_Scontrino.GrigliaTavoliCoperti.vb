@@ -192,8 +192,6 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
                                     'aggiorno il prezzo di vendita
                                     Dim codiceArt As String = _gridDataNEW.Rows(e.RowIndex).Cells("Column1").Value
-                                    Dim codLst As String = _codListinoOpzionato
-                                    Dim newPrz As Decimal = nuovoPrezzo
                                     Dim inizpfin As Integer = 0
                                     ' The first argument depends on the code prefix and on the
                                     ' setting. A "1A" code with setting 2 gives 6, and with
@@ -209,7 +207,7 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
                                     ' In quick-edit mode the price list entry for
                                     ' _codListinoOpzionato changes as well as this bill line. In
                                     ' sale mode only the line changes.
-                                    ModificaPrezziListino(inizpfin, False, "", "", "", codiceArt, codiceArt, codLst, 0, newPrz, 0)
+                                    ModificaPrezziListino(inizpfin, False, "", "", "", codiceArt, codiceArt, _codListinoOpzionato, 0, nuovoPrezzo, 0)
 
                                     'aggiorno il prezzo del carrello
                                     WriteNewPrezzo(numeroID, nuovoPrezzo)

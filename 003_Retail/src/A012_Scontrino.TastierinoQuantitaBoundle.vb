@@ -227,12 +227,11 @@ Partial Public Class A012_Scontrino
             If (numero_riga < 0) Then
                 Exit Sub
             Else
-                Dim INDEX As Integer = numero_riga
                 Dim tbCopy As DataRowCollection = Me._tbScontrino.Rows
 
-                Dim idRigaArticolo As Long = tbCopy(INDEX)("IDRIGA")
-                Dim codiceProdotto As String = tbCopy(INDEX)("CODARTICOLO")
-                Dim descProdottoCorrente As String = tbCopy(INDEX)("DESCRIZIONE")
+                Dim idRigaArticolo As Long = tbCopy(numero_riga)("IDRIGA")
+                Dim codiceProdotto As String = tbCopy(numero_riga)("CODARTICOLO")
+                Dim descProdottoCorrente As String = tbCopy(numero_riga)("DESCRIZIONE")
 
                 ' Beach and hotel products have no variant choice here.
                 If (SELRILIA_IS_PRODOTTO_SPIAGGIA(codiceProdotto) = True) Then
