@@ -202,7 +202,7 @@ Public Class A015_Touch_GestionePulsante
 
     Private Sub VisualizzaInformazioniPulsante()
         Try
-            Dim forma_appoggio As Byte = 0
+            Dim formaPulsante As Byte = 0
             Select Case _MODE
                 Case 0
                     _txtTesto.Text = _pulsante.testo
@@ -215,12 +215,12 @@ Public Class A015_Touch_GestionePulsante
                     End If
                     _picImmagine.BackgroundImage = F_Media.GetImg(_pulsante.pathImmagine)
 
-                    forma_appoggio = _pulsante.forma
+                    formaPulsante = _pulsante.forma
 
-                    Dim FONT_Name_appoggio As String = _pulsante.FONT_Name
+                    Dim nomeFont As String = _pulsante.FONT_Name
                     ' The stored font name is matched against the three configured touch fonts.
                     ' Any other name, including an empty one, falls back to Font 1.
-                    Select Case (FONT_Name_appoggio)
+                    Select Case (nomeFont)
                         Case _VG_TOUCH_FONT01_NAME : _rdbFont1.Checked = True
                         Case _VG_TOUCH_FONT02_NAME : _rdbFont2.Checked = True
                         Case _VG_TOUCH_FONT03_NAME : _rdbFont3.Checked = True
@@ -244,10 +244,10 @@ Public Class A015_Touch_GestionePulsante
                     End If
                     _picImmagine.BackgroundImage = F_Media.GetImg(_pulsante2.pathImmagine)
 
-                    forma_appoggio = _pulsante2.forma
+                    formaPulsante = _pulsante2.forma
 
-                    Dim FONT_Name_appoggio As String = _pulsante2.FONT_Name
-                    Select Case (FONT_Name_appoggio)
+                    Dim nomeFont As String = _pulsante2.FONT_Name
+                    Select Case (nomeFont)
                         Case _VG_TOUCH_FONT01_NAME : _rdbFont1.Checked = True
                         Case _VG_TOUCH_FONT02_NAME : _rdbFont2.Checked = True
                         Case _VG_TOUCH_FONT03_NAME : _rdbFont3.Checked = True
@@ -303,7 +303,7 @@ Public Class A015_Touch_GestionePulsante
 
             ' A shape value outside 0-8 leaves every shape unchecked. Only the selected shape gets
             ' its E image, and all others keep the D image set just above.
-            Select Case forma_appoggio
+            Select Case formaPulsante
                 Case 0 : _ckbF00.Checked = True : _ckbF00.BackgroundImage = _picE00.BackgroundImage
                 Case 1 : _ckbF01.Checked = True : _ckbF01.BackgroundImage = _picE01.BackgroundImage
                 Case 2 : _ckbF02.Checked = True : _ckbF02.BackgroundImage = _picE02.BackgroundImage

@@ -32,18 +32,18 @@ Public Class A016_EdicolaBoundleTouch
     ' In base al nome della tabella passata, formatta il datagrid
     Private Sub FormattaGriglia(ByVal mappingName As String)
         Try
-            Dim appoStileGriglia As New DataGridTableStyle
-            With appoStileGriglia
+            Dim stileGriglia As New DataGridTableStyle
+            With stileGriglia
                 ' nome della tabella di riferimento
                 .MappingName = mappingName
             End With
 
             ' The shared style is applied to the table style before the columns are added.
-            Call GestioneColoriApplicativo.StileGrigliaGeneralizzato(appoStileGriglia)
+            Call GestioneColoriApplicativo.StileGrigliaGeneralizzato(stileGriglia)
 
             ' SELEZ
-            Dim appoCol01 As New DataGridTextBoxColumn
-            With appoCol01
+            Dim colCodice As New DataGridTextBoxColumn
+            With colCodice
                 ' Width 0 hides the column, but CODICE stays in the table because the row tap
                 ' reads it to know which article to remove.
                 .Width = 0
@@ -51,31 +51,31 @@ Public Class A016_EdicolaBoundleTouch
                 .MappingName = "CODICE"
                 .ReadOnly = True
             End With
-            appoStileGriglia.GridColumnStyles.Add(appoCol01)
+            stileGriglia.GridColumnStyles.Add(colCodice)
 
-            Dim appoCol02 As New DataGridTextBoxColumn
-            With appoCol02
+            Dim colTitolo As New DataGridTextBoxColumn
+            With colTitolo
                 .Width = 260
                 .HeaderText = Localizzazione._DG(MSGPREFX & "0502")
                 .MappingName = "TITOLO"
                 .ReadOnly = True
             End With
-            appoStileGriglia.GridColumnStyles.Add(appoCol02)
+            stileGriglia.GridColumnStyles.Add(colTitolo)
 
-            Dim appoCol03 As New DataGridTextBoxColumn
-            With appoCol03
+            Dim colSottotitolo As New DataGridTextBoxColumn
+            With colSottotitolo
                 .Width = 200
                 .HeaderText = Localizzazione._DG(MSGPREFX & "0503")
                 .MappingName = "SOTTOTITOLO"
                 .ReadOnly = True
             End With
-            appoStileGriglia.GridColumnStyles.Add(appoCol03)
+            stileGriglia.GridColumnStyles.Add(colSottotitolo)
 
             ' IMPOSTO LO STILE DI DEFAULT
             With Me._mainGrid
                 ' Cleared so this is the only table style the grid holds.
                 .TableStyles.Clear()
-                .TableStyles.Add(appoStileGriglia)
+                .TableStyles.Add(stileGriglia)
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
