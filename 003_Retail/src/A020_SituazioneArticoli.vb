@@ -961,7 +961,7 @@ Public Class A020_SituazioneArticoli
 
     Private Function returnCodProdottoByEan(ByVal e As KeyEventArgs, ByVal ean As String) As String
         Dim cmd As SqlCommand = Nothing
-        Dim SPpARAM As New SqlParameter
+        Dim parCodArticolo As New SqlParameter
         Dim ReturnCodProdotto As String = ""
 
         Try
@@ -978,11 +978,11 @@ Public Class A020_SituazioneArticoli
                     .CommandText = "SP_SELECT_CODARTICOLO_BY_BARCODES"
                     AddParameter(cmd, "@codeBarcode", ParameterDirection.Input, ean.Trim, SqlDbType.NVarChar)
                     AddParameter(cmd, "@denFornitore", ParameterDirection.Input, "", SqlDbType.NVarChar)
-                    SPpARAM = AddParameter(cmd, "@codArticolo", ParameterDirection.Output, "", SqlDbType.NChar, 16)
+                    parCodArticolo = AddParameter(cmd, "@codArticolo", ParameterDirection.Output, "", SqlDbType.NChar, 16)
                     .ExecuteNonQuery()
                     ' A DBNull output means no product has this barcode, and the result stays "".
-                    If SPpARAM.Value.GetType.ToString <> "System.DBNull" Then
-                        ReturnCodProdotto = SPpARAM.Value.ToString
+                    If parCodArticolo.Value.GetType.ToString <> "System.DBNull" Then
+                        ReturnCodProdotto = parCodArticolo.Value.ToString
                     End If
                 End With
 
