@@ -90,7 +90,7 @@ Partial Public Class A010_Principale
 
                         End Select
                     Catch ex As Exception
-                        DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function ESECUZIONE_AGGIORNAMENTI_PENDENTI():  SCR: Errore nell'inserimento del record avente ID: " & currRow("ID").ToString & " " & ex.Message.ToString)
+                        DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function ESECUZIONE_AGGIORNAMENTI_PENDENTI():  SCR: Errore nell'inserimento del record avente ID: " & currRow("ID").ToString & " " & ex.Message)
                     End Try
                 Next
             End If
@@ -98,7 +98,7 @@ Partial Public Class A010_Principale
             pars.result = -500
 
         Catch ex As Exception
-            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "ESECUZIONE_AGGIORNAMENTI_PENDENTI(): " & ex.Message.ToString)
+            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "ESECUZIONE_AGGIORNAMENTI_PENDENTI(): " & ex.Message)
 
             pars.result = -990
         End Try

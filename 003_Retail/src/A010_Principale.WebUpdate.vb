@@ -66,7 +66,7 @@ Partial Public Class A010_Principale
             _WEBUPDATE_FirstTime = False
 
         Catch ex As Exception
-            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Public Sub _Loop(): " & ex.Message.ToString)
+            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Public Sub _Loop(): " & ex.Message)
             WEBUPDATE_FINALIZZA()
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
@@ -82,7 +82,7 @@ Partial Public Class A010_Principale
         Catch ex As Exception
             _timerWEBUPDATE.Enabled = False
             _pcbWEBUPDATE.BackgroundImage = F_Media.GetImg(_VG_mainRoot & "\IMMAGINI\WEB UPDATE ICON\" & "EXP_RED.png")
-            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Public Sub WEBUPDATE_FINALIZZA(): " & ex.Message.ToString)
+            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Public Sub WEBUPDATE_FINALIZZA(): " & ex.Message)
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub
@@ -164,7 +164,7 @@ Partial Public Class A010_Principale
                 End If
             Next
         Catch ex As Exception
-            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "CONTROLLO_AGGIORNAMENTO_WEB(): " & ex.Message.ToString)
+            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "CONTROLLO_AGGIORNAMENTO_WEB(): " & ex.Message)
             result = -990
         End Try
 
@@ -231,7 +231,7 @@ Partial Public Class A010_Principale
                                                                                  CDec(_arrin("PREZZOACQ")), _
                                                                                  CBool(_arrin("USA_PREZZOACQ")))
                                             Catch ex As Exception
-                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  INS: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _arrin("ID").ToString & " " & ex.Message.ToString)
+                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  INS: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _arrin("ID").ToString & " " & ex.Message)
                                             End Try
                                         Next
                                     End If
@@ -264,7 +264,7 @@ Partial Public Class A010_Principale
                                                                                  0, _
                                                                                  False)
                                             Catch ex As Exception
-                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  AGG: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _aggin("ID").ToString & " " & ex.Message.ToString)
+                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  AGG: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _aggin("ID").ToString & " " & ex.Message)
                                             End Try
                                         Next
                                     End If
@@ -297,7 +297,7 @@ Partial Public Class A010_Principale
                                                                                  0, _
                                                                                  False)
                                             Catch ex As Exception
-                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  SCR: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _scrin("ID").ToString & " " & ex.Message.ToString)
+                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  SCR: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _scrin("ID").ToString & " " & ex.Message)
                                             End Try
                                         Next
                                     End If
@@ -310,7 +310,7 @@ Partial Public Class A010_Principale
 
                             CONTROLLO_AGGIORNAMENTO_LOCALE = True
                         Catch ex As Exception
-                            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE(): " & ex.Message.ToString)
+                            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE(): " & ex.Message)
                             'INVECE DI _VG_BDB_CFG_RetryUpd_NT_StartOnError_MSG_MSL RINOMINO CON L'ERRORE
                             Try
                                 Dim newname As String = Mid(F_Files.EstraiNome(files(i)), 1, Len(F_Files.EstraiNome(files(i))) - 4) & "_" & F_Data.GetDataStandard(Now, 3) & ".err"
@@ -323,7 +323,7 @@ Partial Public Class A010_Principale
                 End If
             End If
         Catch ex As Exception
-            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "CONTROLLO_AGGIORNAMENTO_LOCALE(): " & ex.Message.ToString)
+            DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "CONTROLLO_AGGIORNAMENTO_LOCALE(): " & ex.Message)
             CONTROLLO_AGGIORNAMENTO_LOCALE = False
         End Try
     End Function
