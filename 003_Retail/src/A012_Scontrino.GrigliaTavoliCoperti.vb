@@ -99,11 +99,11 @@ Partial Public Class A012_Scontrino
                         ' untouched.
                         If _bufferTastierino <= 0 Then Exit Sub
 
-                        Dim vecchia As Decimal = 0
+                        Dim vecchiaQuantita As Decimal = 0
                         Dim codArti As String = ""
                         Dim descrScontr As String = ""
                         Dim IDRigaMax As Long = -1
-                        GetQuantitaComanda_byRiga(numeroID, vecchia, codArti, descrScontr, IDRigaMax)
+                        GetQuantitaComanda_byRiga(numeroID, vecchiaQuantita, codArti, descrScontr, IDRigaMax)
 
                         ' The order slip is printed before the stock update and the refresh. It
                         ' uses the line's code and text as read back from the database.
@@ -247,15 +247,15 @@ NESSUN_AGGIORNAMENTO_PRODOTTO:
 
                     If uscita <> uscitaPresente Then 'CAMBIO USCITA!
 
-                        Dim vecchiaq As Decimal = 0
+                        Dim vecchiaQuantita As Decimal = 0
                         Dim codArti As String = ""
                         Dim descrScontr As String = ""
                         Dim IDRigaMax As Long = -1
-                        GetQuantitaComanda_byRiga(numeroID, vecchiaq, codArti, descrScontr, IDRigaMax)
+                        GetQuantitaComanda_byRiga(numeroID, vecchiaQuantita, codArti, descrScontr, IDRigaMax)
                         ' The course-change notice is printed only for lines that still have a
                         ' quantity. The description is rewritten either way.
-                        If vecchiaq > 0 Then
-                            STAMPA_MSG_USCITA_CAMBIATA(GetDescrizioneVisualizzata(descrScontr, False), codArti, vecchiaq, IDRigaMax, CStr(uscitaPresente), CStr(uscita), Operatore._nome)
+                        If vecchiaQuantita > 0 Then
+                            STAMPA_MSG_USCITA_CAMBIATA(GetDescrizioneVisualizzata(descrScontr, False), codArti, vecchiaQuantita, IDRigaMax, CStr(uscitaPresente), CStr(uscita), Operatore._nome)
                         End If
 
                         ' The course number lives in the first character of the description, so it

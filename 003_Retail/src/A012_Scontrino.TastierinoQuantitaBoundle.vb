@@ -227,11 +227,11 @@ Partial Public Class A012_Scontrino
             If (numero_riga < 0) Then
                 Exit Sub
             Else
-                Dim tbCopy As DataRowCollection = Me._tbScontrino.Rows
+                Dim righeScontrino As DataRowCollection = Me._tbScontrino.Rows
 
-                Dim idRigaArticolo As Long = tbCopy(numero_riga)("IDRIGA")
-                Dim codiceProdotto As String = tbCopy(numero_riga)("CODARTICOLO")
-                Dim descProdottoCorrente As String = tbCopy(numero_riga)("DESCRIZIONE")
+                Dim idRigaArticolo As Long = righeScontrino(numero_riga)("IDRIGA")
+                Dim codiceProdotto As String = righeScontrino(numero_riga)("CODARTICOLO")
+                Dim descProdottoCorrente As String = righeScontrino(numero_riga)("DESCRIZIONE")
 
                 ' Beach and hotel products have no variant choice here.
                 If (SELRILIA_IS_PRODOTTO_SPIAGGIA(codiceProdotto) = True) Then

@@ -214,23 +214,23 @@ Partial Public Class A012_Scontrino
 
                     ElseIf vTipo = 10 Then
                         '#################################################################################
-                        Dim oldIDconto As Long = _idCA
+                        Dim idContoPrecedente As Long = _idCA
                         UnisciTavolo_REMOTA(Long.Parse(CStr(vRow.Item(3))), Long.Parse(CStr(vRow.Item(4))))
-                        CaricaDatiContoAttivo(CInt(oldIDconto))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '#################################################################################
 
                     ElseIf vTipo = 11 Then
                         '#################################################################################
-                        Dim oldIDconto As Long = _idCA
+                        Dim idContoPrecedente As Long = _idCA
                         SpostaTavolo_REMOTA(Long.Parse(CStr(vRow.Item(3))), Long.Parse(CStr(vRow.Item(4))))
-                        CaricaDatiContoAttivo(CInt(oldIDconto))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '#################################################################################
                     ElseIf vTipo = 12 Then
                         '#################################################################################
-                        Dim oldIDconto As Long = _idCA
+                        Dim idContoPrecedente As Long = _idCA
                         CaricaDatiContoAttivo(CInt(Long.Parse(CStr(vRow.Item(3)))))
                         CTRLREMOTO_ApplicaMenuFISSO(CStr(vRow.Item(4)))
-                        CaricaDatiContoAttivo(CInt(oldIDconto))
+                        CaricaDatiContoAttivo(CInt(idContoPrecedente))
                         '#################################################################################
                     ElseIf vTipo = 13 Then
                         '################################################################################# 
