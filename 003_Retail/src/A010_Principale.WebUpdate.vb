@@ -204,84 +204,84 @@ Partial Public Class A010_Principale
 
                             Select Case tipoARR.ToUpper
                                 Case _WEBUPDATE_prefxFileINSERT.ToUpper
-                                    Dim _arrarr As DataRow() = dt.Select("", "DATA_INSERIMENTO ASC")
-                                    If _arrarr.Length > 0 Then
-                                        Dim _arrin As DataRow = Nothing
-                                        For Each _arrin In _arrarr
+                                    Dim righeInserimento As DataRow() = dt.Select("", "DATA_INSERIMENTO ASC")
+                                    If righeInserimento.Length > 0 Then
+                                        Dim rigaInserimento As DataRow = Nothing
+                                        For Each rigaInserimento In righeInserimento
                                             Try
-                                                Dim _arrinDATA As DateTime = _arrin("DATA_INSERIMENTO")
-                                                If _arrinDATA = Nothing Then Throw New Exception("Estrazione data dal record ID (" & _arrin("ID").ToString & ") non riuscita")
+                                                Dim dataInserimento As DateTime = rigaInserimento("DATA_INSERIMENTO")
+                                                If dataInserimento = Nothing Then Throw New Exception("Estrazione data dal record ID (" & rigaInserimento("ID").ToString & ") non riuscita")
                                                 DB_AGGTAB2016_INS_AGG_SCR_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, _
-                                                                                 _arrinDATA, _
+                                                                                 dataInserimento, _
                                                                                  "INS", _
                                                                                  fileNM, _
-                                                                                 CLng(_arrin("ID").ToString), _
+                                                                                 CLng(rigaInserimento("ID").ToString), _
                                                                                  False, _
                                                                                  Now, _
                                                                                  0, _
-                                                                                 _arrin("AAMS").ToString, _
-                                                                                 _arrin("DENOMINAZIONE").ToString, _
-                                                                                 Decimal.Parse(_arrin("PREZZO")), _
-                                                                                 Decimal.Parse(_arrin("PESO")), _
-                                                                                 _arrin("BARCODE_ARTICOLO").ToString, _
-                                                                                 _arrin("BARCODE_CONFEZIONE").ToString, _
-                                                                                 Decimal.Parse(_arrin("ARTICOLI_IN_CONFEZIONE")), _
+                                                                                 rigaInserimento("AAMS").ToString, _
+                                                                                 rigaInserimento("DENOMINAZIONE").ToString, _
+                                                                                 Decimal.Parse(rigaInserimento("PREZZO")), _
+                                                                                 Decimal.Parse(rigaInserimento("PESO")), _
+                                                                                 rigaInserimento("BARCODE_ARTICOLO").ToString, _
+                                                                                 rigaInserimento("BARCODE_CONFEZIONE").ToString, _
+                                                                                 Decimal.Parse(rigaInserimento("ARTICOLI_IN_CONFEZIONE")), _
                                                                                  "", _
-                                                                                 CInt(_arrin("ID_GRUPPO")), _
-                                                                                 CDec(_arrin("PREZZOACQ")), _
-                                                                                 CBool(_arrin("USA_PREZZOACQ")))
+                                                                                 CInt(rigaInserimento("ID_GRUPPO")), _
+                                                                                 CDec(rigaInserimento("PREZZOACQ")), _
+                                                                                 CBool(rigaInserimento("USA_PREZZOACQ")))
                                             Catch ex As Exception
-                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  INS: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _arrin("ID").ToString & " " & ex.Message)
+                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  INS: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & rigaInserimento("ID").ToString & " " & ex.Message)
                                             End Try
                                         Next
                                     End If
 
                                 Case _WEBUPDATE_prefxFileUPDATE.ToUpper
-                                    Dim _arragg As DataRow() = dt.Select("", "DATA_AGGIORNAMENTO ASC")
-                                    If _arragg.Length > 0 Then
-                                        Dim _aggin As DataRow = Nothing
-                                        For Each _aggin In _arragg
+                                    Dim righeAggiornamento As DataRow() = dt.Select("", "DATA_AGGIORNAMENTO ASC")
+                                    If righeAggiornamento.Length > 0 Then
+                                        Dim rigaAggiornamento As DataRow = Nothing
+                                        For Each rigaAggiornamento In righeAggiornamento
                                             Try
-                                                Dim _aggDATA As DateTime = _aggin("DATA_AGGIORNAMENTO")
-                                                If _aggDATA = Nothing Then Throw New Exception("Estrazione data dal record ID (" & _aggin("ID").ToString & ") non riuscita")
+                                                Dim dataAggiornamento As DateTime = rigaAggiornamento("DATA_AGGIORNAMENTO")
+                                                If dataAggiornamento = Nothing Then Throw New Exception("Estrazione data dal record ID (" & rigaAggiornamento("ID").ToString & ") non riuscita")
                                                 DB_AGGTAB2016_INS_AGG_SCR_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, _
-                                                                                 _aggDATA, _
+                                                                                 dataAggiornamento, _
                                                                                  "AGG", _
                                                                                  fileNM, _
-                                                                                 CLng(_aggin("ID").ToString), _
+                                                                                 CLng(rigaAggiornamento("ID").ToString), _
                                                                                  False, _
                                                                                  Now, _
                                                                                  0, _
-                                                                                 _aggin("AAMS").ToString, _
-                                                                                 _aggin("DENOMINAZIONE").ToString, _
-                                                                                 Decimal.Parse(_aggin("PREZZO")), _
+                                                                                 rigaAggiornamento("AAMS").ToString, _
+                                                                                 rigaAggiornamento("DENOMINAZIONE").ToString, _
+                                                                                 Decimal.Parse(rigaAggiornamento("PREZZO")), _
                                                                                  0, _
                                                                                  "", _
                                                                                  "", _
                                                                                  0, _
                                                                                  "", _
-                                                                                 CInt(_aggin("ID_GRUPPO")), _
+                                                                                 CInt(rigaAggiornamento("ID_GRUPPO")), _
                                                                                  0, _
                                                                                  False)
                                             Catch ex As Exception
-                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  AGG: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _aggin("ID").ToString & " " & ex.Message)
+                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  AGG: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & rigaAggiornamento("ID").ToString & " " & ex.Message)
                                             End Try
                                         Next
                                     End If
 
                                 Case _WEBUPDATE_prefxFileSCRIPT.ToUpper
-                                    Dim _arrscr As DataRow() = dt.Select("", "DATA_INSERIMENTO ASC")
-                                    If _arrscr.Length > 0 Then
-                                        Dim _scrin As DataRow = Nothing
-                                        For Each _scrin In _arrscr
+                                    Dim righeScript As DataRow() = dt.Select("", "DATA_INSERIMENTO ASC")
+                                    If righeScript.Length > 0 Then
+                                        Dim rigaScript As DataRow = Nothing
+                                        For Each rigaScript In righeScript
                                             Try
-                                                Dim _scrDATA As DateTime = _scrin("DATA_INSERIMENTO")
-                                                If _scrDATA = Nothing Then Throw New Exception("Estrazione data dal record ID (" & _scrin("ID").ToString & ") non riuscita")
+                                                Dim dataScript As DateTime = rigaScript("DATA_INSERIMENTO")
+                                                If dataScript = Nothing Then Throw New Exception("Estrazione data dal record ID (" & rigaScript("ID").ToString & ") non riuscita")
                                                 DB_AGGTAB2016_INS_AGG_SCR_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, _
-                                                                                 _scrDATA, _
+                                                                                 dataScript, _
                                                                                  "SCR", _
                                                                                  fileNM, _
-                                                                                 CLng(_scrin("ID").ToString), _
+                                                                                 CLng(rigaScript("ID").ToString), _
                                                                                  False, _
                                                                                  Now, _
                                                                                  0, _
@@ -292,12 +292,12 @@ Partial Public Class A010_Principale
                                                                                  "", _
                                                                                  "", _
                                                                                  0, _
-                                                                                 _scrin("SCRIPT").ToString, _
+                                                                                 rigaScript("SCRIPT").ToString, _
                                                                                  0, _
                                                                                  0, _
                                                                                  False)
                                             Catch ex As Exception
-                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  SCR: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & _scrin("ID").ToString & " " & ex.Message)
+                                                DB_PULSE_INSERT(_WEBUPDATE_IDENTIFICATIVO_CHIAMANTE, 8000, "Private Function CONTROLLO_AGGIORNAMENTO_LOCALE():  SCR: Errore nell'inserimento del record del FILE: " & fileNM & " avente ID: " & rigaScript("ID").ToString & " " & ex.Message)
                                             End Try
                                         Next
                                     End If
