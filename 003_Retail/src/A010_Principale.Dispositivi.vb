@@ -379,7 +379,6 @@ Partial Public Class A010_Principale
     Private Function instanziaClasseImpronteBiometriche() As Integer
         ' Returns 0 on success, -1 when _VG_NEUROTEC_stato is off, and 100 after tracing a
         ' failure.
-        Dim func As Integer = 0
 
         Try
             'se la gestione finger gest non è stata attivata allora non vado avanti
@@ -397,7 +396,7 @@ Partial Public Class A010_Principale
             Return 100
         End Try
 
-        Return func
+        Return 0
     End Function
 
 
