@@ -1488,9 +1488,8 @@ Public Class A043_EmittentiBuoniPasto
             End With
 
 
-            Dim elencoBudgetCollection As New DataGridViewTextBoxColumn
-            Dim _VIEW_CUTE_CUTE_ELENCO_BUDGET_DESCRIZIONE As DataGridViewTextBoxColumn = elencoBudgetCollection
-            With _VIEW_CUTE_CUTE_ELENCO_BUDGET_DESCRIZIONE
+            Dim DESCRIZIONE_COMUNE As New DataGridViewTextBoxColumn
+            With DESCRIZIONE_COMUNE
                 'Visibilità
                 .Visible = True
                 'HeaderText: il testo nell'intestazione della colonna
@@ -1514,9 +1513,8 @@ Public Class A043_EmittentiBuoniPasto
                 .ValueType = GetType(String)
             End With
 
-            Dim closeCapCollection As New DataGridViewTextBoxColumn
-            Dim __VIEW_CUTE_CUTE_ELENCO_BUDGET_CAP As DataGridViewTextBoxColumn = closeCapCollection
-            With __VIEW_CUTE_CUTE_ELENCO_BUDGET_CAP
+            Dim CAP_COMUNE As New DataGridViewTextBoxColumn
+            With CAP_COMUNE
                 'Visibilità
                 .Visible = True
                 'HeaderText: il testo nell'intestazione della colonna
@@ -1540,9 +1538,8 @@ Public Class A043_EmittentiBuoniPasto
                 .ValueType = GetType(String)
             End With
 
-            Dim closeBudgetCollection As New DataGridViewTextBoxColumn
-            Dim __VIEW_CUTE_CUTE_ELENCO_BUDGET_COD As DataGridViewTextBoxColumn = closeBudgetCollection
-            With __VIEW_CUTE_CUTE_ELENCO_BUDGET_COD
+            Dim COD_COMUNE As New DataGridViewTextBoxColumn
+            With COD_COMUNE
                 'Visibilità
                 .Visible = False
                 'HeaderText: il testo nell'intestazione della colonna
@@ -1566,9 +1563,8 @@ Public Class A043_EmittentiBuoniPasto
                 .ValueType = GetType(String)
             End With
 
-            Dim clientiStandardCollection As New DataGridViewTextBoxColumn
-            Dim __VIEW_CUTE_CUTE_ELENCO_BUDGET_IDRIGA As DataGridViewTextBoxColumn = clientiStandardCollection
-            With __VIEW_CUTE_CUTE_ELENCO_BUDGET_IDRIGA
+            Dim IDRIGA As New DataGridViewTextBoxColumn
+            With IDRIGA
                 'Visibilità
                 .Visible = False
                 'HeaderText: il testo nell'intestazione della colonna
@@ -1593,10 +1589,10 @@ Public Class A043_EmittentiBuoniPasto
             End With
 
             'Aggiungo le colonne alla collection dell'oggetto GRID
-            _dgv_ListaComuni.Columns.Add(_VIEW_CUTE_CUTE_ELENCO_BUDGET_DESCRIZIONE)
-            _dgv_ListaComuni.Columns.Add(__VIEW_CUTE_CUTE_ELENCO_BUDGET_CAP)
-            _dgv_ListaComuni.Columns.Add(__VIEW_CUTE_CUTE_ELENCO_BUDGET_COD)
-            _dgv_ListaComuni.Columns.Add(__VIEW_CUTE_CUTE_ELENCO_BUDGET_IDRIGA)
+            _dgv_ListaComuni.Columns.Add(DESCRIZIONE_COMUNE)
+            _dgv_ListaComuni.Columns.Add(CAP_COMUNE)
+            _dgv_ListaComuni.Columns.Add(COD_COMUNE)
+            _dgv_ListaComuni.Columns.Add(IDRIGA)
             'imposto in modalità non ordinabili tutte le colonne della griglia
             For Each c As DataGridViewColumn In _dgv_ListaComuni.Columns
                 c.SortMode = DataGridViewColumnSortMode.NotSortable
@@ -1683,48 +1679,46 @@ Public Class A043_EmittentiBuoniPasto
         If e.RowIndex = -1 Then
             Exit Sub
         End If
-        Dim pippo As DataGridView = Nothing
+        Dim grigliaComuni As DataGridView = Nothing
         Try
-            pippo = New DataGridView
-            pippo = CType(sender, DataGridView)
+            grigliaComuni = CType(sender, DataGridView)
             ' Picking a row stores its code, so the save reuses this town instead of creating one.
             ' The grid is then hidden and the table emptied.
-            _codComune = CStr(pippo.Item("CODICE", pippo.CurrentCell.RowIndex).Value)
-            _txt_comune.Text = CStr(pippo.Item("DESCRIZIONE", pippo.CurrentCell.RowIndex).Value)
-            _txt_cap.Text = CStr(pippo.Item("CAP", pippo.CurrentCell.RowIndex).Value)
-            _txt_Prov.Text = CStr(pippo.Item("PROV", pippo.CurrentCell.RowIndex).Value)
+            _codComune = CStr(grigliaComuni.Item("CODICE", grigliaComuni.CurrentCell.RowIndex).Value)
+            _txt_comune.Text = CStr(grigliaComuni.Item("DESCRIZIONE", grigliaComuni.CurrentCell.RowIndex).Value)
+            _txt_cap.Text = CStr(grigliaComuni.Item("CAP", grigliaComuni.CurrentCell.RowIndex).Value)
+            _txt_Prov.Text = CStr(grigliaComuni.Item("PROV", grigliaComuni.CurrentCell.RowIndex).Value)
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
 
-            If Not IsNothing(pippo) Then
-                pippo.Visible = False
-                pippo = Nothing
+            If Not IsNothing(grigliaComuni) Then
+                grigliaComuni.Visible = False
+                grigliaComuni = Nothing
                 BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI.Rows.Clear))
             End If
         End Try
     End Sub
     Private Sub _dgv_ListaComuniKeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaComuni.KeyDown
 
-        Dim pippo As DataGridView = Nothing
+        Dim grigliaComuni As DataGridView = Nothing
         Try
             ' Enter copies the current row the same way a mouse click does.
             If e.KeyData = Keys.Enter Then
-                pippo = New DataGridView
-                pippo = CType(sender, DataGridView)
-                _codComune = CStr(pippo.Item("CODICE", pippo.CurrentCell.RowIndex).Value)
-                _txt_comune.Text = CStr(pippo.Item("DESCRIZIONE", pippo.CurrentCell.RowIndex).Value)
-                _txt_cap.Text = CStr(pippo.Item("CAP", pippo.CurrentCell.RowIndex).Value)
-                _txt_Prov.Text = CStr(pippo.Item("PROV", pippo.CurrentCell.RowIndex).Value)
+                grigliaComuni = CType(sender, DataGridView)
+                _codComune = CStr(grigliaComuni.Item("CODICE", grigliaComuni.CurrentCell.RowIndex).Value)
+                _txt_comune.Text = CStr(grigliaComuni.Item("DESCRIZIONE", grigliaComuni.CurrentCell.RowIndex).Value)
+                _txt_cap.Text = CStr(grigliaComuni.Item("CAP", grigliaComuni.CurrentCell.RowIndex).Value)
+                _txt_Prov.Text = CStr(grigliaComuni.Item("PROV", grigliaComuni.CurrentCell.RowIndex).Value)
             End If
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
 
             If e.KeyData = Keys.Enter Then
-                If Not IsNothing(pippo) Then
-                    pippo.Visible = False
-                    pippo = Nothing
+                If Not IsNothing(grigliaComuni) Then
+                    grigliaComuni.Visible = False
+                    grigliaComuni = Nothing
                     TABELLACOMUNI.Rows.Clear()
                 End If
             End If
