@@ -222,7 +222,7 @@ Partial Public Class A027_Confezioni
     Private Sub generazioneReport()
 
         Try
-            Dim suddetto As NuovaReportViewer
+            Dim visualizzatore As NuovaReportViewer
             ' Upper bound 4 means five entries, indexes 0 to 4.
             Dim listaParametri(4) As _Strutture.ParametroReport
             ' titolo
@@ -246,11 +246,11 @@ Partial Public Class A027_Confezioni
             ' CStr uses the current culture for the decimal separator.
             listaParametri(4).Valore = CStr(giacenza)
 
-            suddetto = New NuovaReportViewer
+            visualizzatore = New NuovaReportViewer
             ' The template is loaded from a fixed absolute path, so that file must exist on every
             ' machine that opens the report.
-            suddetto.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\REPORT_MOVIMENTI_ANAGRAFICA.rpt", listaParametri, dsRep, String.Empty)
-            suddetto.Show(Me)
+            visualizzatore.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\REPORT_MOVIMENTI_ANAGRAFICA.rpt", listaParametri, dsRep, String.Empty)
+            visualizzatore.Show(Me)
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try

@@ -899,22 +899,22 @@ Public Class A045_AnagraficheVarianti
 
                 Case 102
 
-                    Dim __currCodiceArtiacolo As String = IIf(IsDBNull(valore("CODARTICOLO")), "", valore("CODARTICOLO"))
-                    Dim __denominazArtiacolo As String = IIf(IsDBNull(valore("DENOMINAZIONE")), "", valore("DENOMINAZIONE"))
+                    Dim __currCodiceArticolo As String = IIf(IsDBNull(valore("CODARTICOLO")), "", valore("CODARTICOLO"))
+                    Dim __denominazArticolo As String = IIf(IsDBNull(valore("DENOMINAZIONE")), "", valore("DENOMINAZIONE"))
                     Dim __codiceArtFor As String = IIf(IsDBNull(valore("CODARTFOR")), "", valore("CODARTFOR"))
-                    If __currCodiceArtiacolo.Trim = "" Then
+                    If __currCodiceArticolo.Trim = "" Then
                         Exit Sub
                     Else
                         ' An article whose trimmed code is already in the grid is ignored without
                         ' any message.
                         For riga As Integer = 0 To _dgvArticoliAssociati.Rows.Count - 1
-                            Dim __codGrigliaArtiacoloAS As String = _dgvArticoliAssociati.Rows(riga).Cells("ColCodArticoloAssociato").Value
-                            If __codGrigliaArtiacoloAS.Trim = __currCodiceArtiacolo.Trim Then
+                            Dim __codGrigliaArticoloAS As String = _dgvArticoliAssociati.Rows(riga).Cells("ColCodArticoloAssociato").Value
+                            If __codGrigliaArticoloAS.Trim = __currCodiceArticolo.Trim Then
                                 Exit Sub
                             End If
                         Next
                         ' aggiungo l'articolo e lo associo alla variante selezionata
-                        _dgvArticoliAssociati.Rows.Add(__currCodiceArtiacolo, __denominazArtiacolo, __codiceArtFor, "<-")
+                        _dgvArticoliAssociati.Rows.Add(__currCodiceArticolo, __denominazArticolo, __codiceArtFor, "<-")
                         With _dgvArticoliAssociati.Rows(_dgvArticoliAssociati.Rows.Count - 1).Cells("ColFUNC").Style
                             .BackColor = Color.Silver
                             .SelectionBackColor = Color.Silver
@@ -925,7 +925,7 @@ Public Class A045_AnagraficheVarianti
                         ' ProceduraAggiornamentoInserimento saves the variant and links every row.
                         Dim __currCodiceVariante As String = _dgvVarianti.Rows(_rowIndexRigaPerRicerca).Cells("ColCODICE").Value
                         If __currCodiceVariante.Trim <> "" Then
-                            DB_VARIANTI_ASSOCIA(__currCodiceVariante, __currCodiceArtiacolo, 0, "")
+                            DB_VARIANTI_ASSOCIA(__currCodiceVariante, __currCodiceArticolo, 0, "")
                         End If
                     End If
             End Select

@@ -122,7 +122,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
             Dati_Stampa_bolla.Tables.Add(DT_BOLLA)
 
-            Dim F55 As New NuovaReportViewer
+            Dim visualizzatore As New NuovaReportViewer
             Dim PathRPT As String = ""
             Dim PathPDFFileDaSalvare As String = ""
 
@@ -138,8 +138,8 @@ Partial Public Class A052_EdicolaDistribuzione
                 PathPDFFileDaSalvare = "C:\PROGETTI_RETAIL\MASTER\Reports\Effettivi\EDICOLA\BOLLE_RESE\BR-" & Trim(codevasione) & "-" & Format(Data_Ora_Evasione.Year, "00") & Format(Data_Ora_Evasione.Month, "00") & Format(Data_Ora_Evasione.Day, "00") & ".pdf"
             End If
 
-            F55.VisualizzaReport(PathRPT, parameters, Dati_Stampa_bolla, PathPDFFileDaSalvare)
-            F55.ShowDialog(Me)
+            visualizzatore.VisualizzaReport(PathRPT, parameters, Dati_Stampa_bolla, PathPDFFileDaSalvare)
+            visualizzatore.ShowDialog(Me)
 
         Catch Err As Exception
             Msg.Err(GestioneErrori.TraceErr(Err, _VG_errRoot), True)
@@ -630,7 +630,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Dati_Stampa_bolla.Tables.Add(DT_BOLLA)
 
 
-            Dim F55 As New NuovaReportViewer
+            Dim visualizzatore As New NuovaReportViewer
             Dim PathRPT As String = ""
             Dim PathPDFFileDaSalvare As String = ""
 
@@ -641,8 +641,8 @@ Partial Public Class A052_EdicolaDistribuzione
             PathPDFFileDaSalvare = "C:\PROGETTI_RETAIL\MASTER\Reports\Effettivi\EDICOLA\BOLLE_RESE\BR-" & Trim("XXX") & "-" & Format(Data_Ora_Evasione.Year, "00") & Format(Data_Ora_Evasione.Month, "00") & Format(Data_Ora_Evasione.Day, "00") & ".pdf"
 
 
-            F55.VisualizzaReport(PathRPT, parameters, Dati_Stampa_bolla, PathPDFFileDaSalvare)
-            F55.ShowDialog(Me)
+            visualizzatore.VisualizzaReport(PathRPT, parameters, Dati_Stampa_bolla, PathPDFFileDaSalvare)
+            visualizzatore.ShowDialog(Me)
 
 
         Catch Err As Exception

@@ -345,54 +345,54 @@ Public Class A055_EdicolaBundleDati
     ''' _numGiorni and _dataFine.
     ''' </summary>
     Private Sub AggiornaForm()
-        Dim opa As Color = System.Drawing.SystemColors.ControlDarkDark
+        Dim darkGray As Color = System.Drawing.SystemColors.ControlDarkDark
         ' FromArgb takes alpha first: opaque, then red 255, green 255, blue 192.
-        Dim yello As Color = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Dim yellow As Color = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Dim green As Color = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Dim red As Color = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
 
         With Me
 
             If ._lunSel Then
-                ._lblLun.BackColor = yello
+                ._lblLun.BackColor = yellow
             Else
-                ._lblLun.BackColor = opa
+                ._lblLun.BackColor = darkGray
             End If
 
             If ._marSel Then
-                ._lblMar.BackColor = yello
+                ._lblMar.BackColor = yellow
             Else
-                ._lblMar.BackColor = opa
+                ._lblMar.BackColor = darkGray
             End If
 
             If ._merSel Then
-                ._lblMer.BackColor = yello
+                ._lblMer.BackColor = yellow
             Else
-                ._lblMer.BackColor = opa
+                ._lblMer.BackColor = darkGray
             End If
 
             If ._gioSel Then
-                ._lblGio.BackColor = yello
+                ._lblGio.BackColor = yellow
             Else
-                ._lblGio.BackColor = opa
+                ._lblGio.BackColor = darkGray
             End If
 
             If ._venSel Then
-                ._lblVen.BackColor = yello
+                ._lblVen.BackColor = yellow
             Else
-                ._lblVen.BackColor = opa
+                ._lblVen.BackColor = darkGray
             End If
 
             If ._sabSel Then
-                ._lblSab.BackColor = yello
+                ._lblSab.BackColor = yellow
             Else
-                ._lblSab.BackColor = opa
+                ._lblSab.BackColor = darkGray
             End If
 
             If ._domSel Then
                 ._lblDom.BackColor = red
             Else
-                ._lblDom.BackColor = opa
+                ._lblDom.BackColor = darkGray
             End If
 
             Me._txtGiorni.Text = Me._numGiorni.ToString
@@ -403,23 +403,23 @@ Public Class A055_EdicolaBundleDati
             Select Case Me._modalitaFine
                 Case 1
                     ._lblPermanente.BackColor = green
-                    ._lblPerGiorni.BackColor = opa
-                    ._lblFinoAl.BackColor = opa
+                    ._lblPerGiorni.BackColor = darkGray
+                    ._lblFinoAl.BackColor = darkGray
                     ._btnMeno.Enabled = False
                     ._btnPiu.Enabled = False
                     ._txtGiorni.Enabled = False
                     ._dtpDataFine.Enabled = False
                 Case 2
-                    ._lblPermanente.BackColor = opa
+                    ._lblPermanente.BackColor = darkGray
                     ._lblPerGiorni.BackColor = green
-                    ._lblFinoAl.BackColor = opa
+                    ._lblFinoAl.BackColor = darkGray
                     ._btnMeno.Enabled = True
                     ._btnPiu.Enabled = True
                     ._txtGiorni.Enabled = True
                     ._dtpDataFine.Enabled = False
                 Case 3
-                    ._lblPermanente.BackColor = opa
-                    ._lblPerGiorni.BackColor = opa
+                    ._lblPermanente.BackColor = darkGray
+                    ._lblPerGiorni.BackColor = darkGray
                     ._lblFinoAl.BackColor = green
                     ._btnMeno.Enabled = False
                     ._btnPiu.Enabled = False
