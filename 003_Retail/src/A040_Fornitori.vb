@@ -77,7 +77,7 @@ Public Class A040_Fornitori
                 If Not IsNothing(._contenitoreMDI) Then .MdiParent = ._contenitoreMDI Else ._offsetMDIX = 0 : ._offsetMDIY = 0
             End With
             ' create classes for rescaling form (call it as last instruction on the New)
-            Me._CLSrescaleForm = New RidimensionamentoForm(CType(Me, System.Windows.Forms.Control), _
+            Me._CLSrescaleForm = New RidimensionamentoForm(Me, _
                                                            1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _
                                                            _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _
                                                            _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 570, 605)
@@ -503,7 +503,7 @@ Public Class A040_Fornitori
             ' The search dialog is modal and owned by this form.
             Using nfric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", _
                                        _Enumerazioni.ValueCallerToReturned.Fornitore, _Enumerazioni.ModalityQuery.FornitoriForm, "")
-                nfric.ShowDialog(CType(Me, System.Windows.Forms.IWin32Window))
+                nfric.ShowDialog(Me)
             End Using
 
         Catch ex As Exception

@@ -243,18 +243,18 @@ Partial Public Class A041_Clienti
                     AddParameter(cmd, "@key", ParameterDirection.Input, AppParameters.Radice.ToUpper, SqlDbType.NChar, 3)
                     AddParameter(cmd, "@keyaz", ParameterDirection.Input, AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
                     AddParameter(cmd, "@code", ParameterDirection.Input, codiceFidelity, SqlDbType.NChar, 16)
-                    AddParameter(cmd, "@variazione", ParameterDirection.Input, CType(variazione, Decimal), SqlDbType.Decimal, 0)
-                    AddParameter(cmd, "@variazioneInEuro", ParameterDirection.Input, CType(variazioneInEuro, Boolean), SqlDbType.Bit, 0)
-                    AddParameter(cmd, "@tipoOperazione", ParameterDirection.Input, CType(tipoOperazione, Integer), SqlDbType.TinyInt, 0)
+                    AddParameter(cmd, "@variazione", ParameterDirection.Input, variazione, SqlDbType.Decimal, 0)
+                    AddParameter(cmd, "@variazioneInEuro", ParameterDirection.Input, variazioneInEuro, SqlDbType.Bit, 0)
+                    AddParameter(cmd, "@tipoOperazione", ParameterDirection.Input, tipoOperazione, SqlDbType.TinyInt, 0)
                     AddParameter(cmd, "@codScontrino", ParameterDirection.Input, codiceScontrino, SqlDbType.NChar, 16)
-                    AddParameter(cmd, "@mode", ParameterDirection.Input, CType(mode, Boolean), SqlDbType.Bit, 0)
+                    AddParameter(cmd, "@mode", ParameterDirection.Input, mode, SqlDbType.Bit, 0)
                     AddParameter(cmd, "@codAzienda", ParameterDirection.Input, AppParameters.Azienda.ToUpper, SqlDbType.NChar, 16)
-                    esito = AddParameter(cmd, "@esito", ParameterDirection.Output, CType(0, Integer), SqlDbType.Int, 0)
+                    esito = AddParameter(cmd, "@esito", ParameterDirection.Output, 0, SqlDbType.Int, 0)
                     ' The balance comes back as a float and is converted to Decimal below. A null
                     ' value gives a balance of 0, not the previous one.
                     nuovoValoreCorrente = AddParameter(cmd, "@nuovoValoreCorrente", ParameterDirection.Output, CType(0, Single), SqlDbType.Float, 0)
                     residuo = AddParameter(cmd, "@residuo", ParameterDirection.Output, CType(0, Single), SqlDbType.Float, 0)
-                    scattiBonus = AddParameter(cmd, "@scattiBonus", ParameterDirection.Output, CType(0, Integer), SqlDbType.Int, 0)
+                    scattiBonus = AddParameter(cmd, "@scattiBonus", ParameterDirection.Output, 0, SqlDbType.Int, 0)
                     .Parameters.Add("@utente", Data.SqlDbType.NChar, 16).Value = Operatore._codice
                     .Parameters.Add("@codPostazione", Data.SqlDbType.NChar, 10).Value = AppParameters.Postazione
 

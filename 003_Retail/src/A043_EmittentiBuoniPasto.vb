@@ -55,7 +55,7 @@ Public Class A043_EmittentiBuoniPasto
             End With
 
             ' Ridimensiona il form
-            _CLSrescaleForm = New RidimensionamentoForm(CType(Me, Windows.Forms.Control), New Decimal(1024), New Decimal(768), (_VG_SCALING_titoloHeightFTW + _offsetMDIY), (_VG_SCALING_bordoWidthFTW + _offsetMDIX), _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 585, 634)
+            _CLSrescaleForm = New RidimensionamentoForm(Me, New Decimal(1024), New Decimal(768), (_VG_SCALING_titoloHeightFTW + _offsetMDIY), (_VG_SCALING_bordoWidthFTW + _offsetMDIX), _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 585, 634)
 
             'Carica Immagini e Testi
             CaricaImmagini()
@@ -1023,7 +1023,7 @@ Public Class A043_EmittentiBuoniPasto
 
             ' Invoca form di ricerca generalizzata 
             Dim frm As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "EMITTENTIBUONIPASTO", _Enumerazioni.ValueCallerToReturned.EmittenteBuoniPasto, _Enumerazioni.ModalityQuery.EmittentiBuoniPastoForm, "")
-            frm.ShowDialog(CType(Me, Windows.Forms.IWin32Window))
+            frm.ShowDialog(Me)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

@@ -347,9 +347,9 @@ Public Class A055_EdicolaBundleDati
     Private Sub AggiornaForm()
         Dim darkGray As Color = System.Drawing.SystemColors.ControlDarkDark
         ' FromArgb takes alpha first: opaque, then red 255, green 255, blue 192.
-        Dim yellow As Color = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Dim green As Color = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Dim red As Color = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Dim yellow As Color = System.Drawing.Color.FromArgb(255, 255, 255, 192)
+        Dim green As Color = System.Drawing.Color.FromArgb(255, 192, 255, 192)
+        Dim red As Color = System.Drawing.Color.FromArgb(255, 255, 192, 192)
 
         With Me
 

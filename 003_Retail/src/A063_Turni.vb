@@ -78,7 +78,7 @@ Public Class A063_Turni
 
             With Me
                 ' The last two arguments repeat the 506 x 353 size set above.
-                ._CLSrescaleForm = New RidimensionamentoForm(CType(Me, Control), 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 506, 353)
+                ._CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 506, 353)
             End With
 
             CaricaImmagini()

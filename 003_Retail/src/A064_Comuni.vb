@@ -56,7 +56,7 @@ Public Class A064_Comuni
             End With
 
             '======== RESCALATURE SCHERMATA
-            Me._CLSrescaleForm = New RidimensionamentoForm(CType(Me, Control), New System.Decimal(1024), New System.Decimal(768),
+            Me._CLSrescaleForm = New RidimensionamentoForm(Me, New System.Decimal(1024), New System.Decimal(768),
                 Retail.Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + Me._offsetMDIY, Retail.Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + Me._offsetMDIX, Retail.Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, Retail.Libreria_Impostazioni._VG_SCALING_offsetFonts, Retail.Libreria_Impostazioni._VG_SCALING_antisbordo, _
                 New System.Decimal(509), New System.Decimal(155))
 
@@ -525,7 +525,7 @@ Public Class A064_Comuni
             If _txtDescrizione.Text.Length > 0 And Not _txtDescrizione.Text.Equals("") Then
 
                 ReDim myPar(0)
-                myPar(0) = GestioneDB.GetPar__IN("@prefx", CStr(_txtDescrizione.Text), SqlDbType.VarChar, 50)
+                myPar(0) = GestioneDB.GetPar__IN("@prefx", _txtDescrizione.Text, SqlDbType.VarChar, 50)
 
                 GestioneDB.FillDataTableBySPInTransazione(objConnection, Nothing, "SP_NEW_SELECT_COMUNE_BY_PREFISSO", myPar, TABELLA)
 
