@@ -155,7 +155,7 @@ Public Class A028_ConfezioniQuantita
                 ' still closes the connection, which is opened before this check.
                 If Not _qtaConfezione = Double.Parse(_txtQtaConfezione.Text) Then
 
-                    If Msg.Question(_DG("88880545") & Chr(13) & Chr(10) & _DG("88880546")) Then
+                    If Msg.Question(_DG("88880545") & vbCrLf & _DG("88880546")) Then
                         command = _conn.CreateCommand
                         With command
                             If _isConfTemp Then

@@ -276,7 +276,7 @@ Partial Public Class A030_ArticoliAnagrafica
                 Dim errorCode As Int16 = 0
                 ' Only Enter triggers the lookup. Handled stops the carriage return from reaching
                 ' the text box.
-                If e.KeyChar = ChrW(13) Then
+                If e.KeyChar = ControlChars.Cr Then
                     e.Handled = True
                     ' This call fills _codArticoloByBarcode and _codConfezioneByBarcode, which the
                     ' branches below read, so it must come first. errorCode is reused by every
@@ -394,7 +394,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
             Dim errorCode As Int16 = 0
             ' Unlike the barcode field, this handler runs even when an article is already loaded.
-            If e.KeyChar = ChrW(13) Then
+            If e.KeyChar = ControlChars.Cr Then
                 e.Handled = True
                 Dim validCodForn As _Enumerazioni.ValueCallerToReturned = CheckTypeCodiceFornitore(_txtCodFornitore.Text, errorCode)
                 Select Case errorCode

@@ -105,7 +105,7 @@ Public Class A034_Marche
             ' The unsaved-input warning applies only while the button shows the 00420520 caption.
             ' Answering no cancels the close.
             If Me._bnInserisce.Text = _DG("00420520") And CheckSomeTextIsNotEmpty() Then
-                If Not Msg.Question(_DG("88880516") & Chr(13) & Chr(10) & _DG("88880517"), True) Then
+                If Not Msg.Question(_DG("88880516") & vbCrLf & _DG("88880517"), True) Then
                     e.Cancel = True
                 End If
             End If
@@ -130,7 +130,7 @@ Public Class A034_Marche
     Private Sub bnAnnulla_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnAnnulla.Click
         Try
             If CheckSomeTextIsNotEmpty() Then
-                If Msg.Question(_DG("88880514") & Chr(13) & Chr(10) & _DG("88880515"), True) Then
+                If Msg.Question(_DG("88880514") & vbCrLf & _DG("88880515"), True) Then
                     Clear(_txtDenominazione)
                     ' bottoni
                     _bnInserisce.Text = _DG("00420512")
@@ -205,7 +205,7 @@ Public Class A034_Marche
         Try
             ' verifica stringa vuota 
             If _txtCodMarca.Text.Equals("") Then
-                Msg.Info(_DG("00420501") & Chr(13) & Chr(10) & _DG("00420502"), True)
+                Msg.Info(_DG("00420501") & vbCrLf & _DG("00420502"), True)
                 Clear(_txtDenominazione, False)
                 ' When a code is present, control falls off the end and the function returns
                 ' False, so the delete goes ahead. It also returns False after an exception.

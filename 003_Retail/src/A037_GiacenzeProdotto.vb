@@ -1315,11 +1315,11 @@ Public Class A037_GiacenzeProdotto
         ' The Standard edition never opens reorder parameters. Other editions need at least one of
         ' the listed modules.
         If Guardian._Versione = Guardian.Versioni.Standard Then
-            Msg.Info(_DG("88880602") & Chr(13) & Chr(10) & _DG("88880603") & Chr(13) & Chr(10) & _DG("88880604"), True, 0)
+            Msg.Info(_DG("88880602") & vbCrLf & _DG("88880603") & vbCrLf & _DG("88880604"), True, 0)
             Exit Sub
         Else
             If Not Guardian._Mod_TABACCHI And Not Guardian._Mod_BAR And Not Guardian._Mod_RISTORANTE And Not Guardian._Mod_BEAUTY And Not Guardian._Mod_PLAYA And Not Guardian._Mod_MULTIAZIENDA Then
-                Msg.Info(_DG("88880602") & Chr(13) & Chr(10) & _DG("88880603") & Chr(13) & Chr(10) & _DG("88880604"), True, 0)
+                Msg.Info(_DG("88880602") & vbCrLf & _DG("88880603") & vbCrLf & _DG("88880604"), True, 0)
                 Exit Sub
             End If
         End If

@@ -1255,7 +1255,7 @@ EH:
         Try
             ' Enter (character 13) ends a barcode scan. The box is cleared before the lookup
             ' result is checked, so an unknown code also leaves it empty for the next scan.
-            If e.KeyChar = Chr(13) Then
+            If e.KeyChar = ControlChars.Cr Then
                 If _txtElenco.Text.Trim <> "" Then
                     Dim codice As String = GET_CODPRODOTTO_BYBARCODE(_txtElenco.Text.Trim)
                     _txtElenco.Text = ""

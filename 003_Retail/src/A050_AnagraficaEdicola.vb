@@ -611,7 +611,7 @@ Public Class A050_AnagraficaEdicola
             Dim _Lunghezza As Long
             Dim barcode As String
 
-            If e.KeyChar = Chr(13) Then 'controllo pressione invio
+            If e.KeyChar = ControlChars.Cr Then 'controllo pressione invio
                 e.Handled = True
                 barcode = _txtCodiceABarre.Text.Trim()
                 ' The length is taken from the trimmed text, so leading or trailing spaces from
