@@ -604,9 +604,9 @@ Public Class A025_ContoSuddiviso
             _BUFFERCodiceCliente = ""
 
             If Operatore._permessi.VENDITA_VENDITAACLIENTI Then
-                Dim FVF As New B015_SelezioneCliente(Me, Nothing, 0, 0, _TOTALEConto <= 100 And Guardian._Mod_RISTORANTE And Not _VG_SCONTRINO_RicercaClienteSemprePerDenominazione, "")
-                FVF.ShowDialog(Me)
-                FVF.Dispose()
+                Dim frmSelezioneCliente As New B015_SelezioneCliente(Me, Nothing, 0, 0, _TOTALEConto <= 100 And Guardian._Mod_RISTORANTE And Not _VG_SCONTRINO_RicercaClienteSemprePerDenominazione, "")
+                frmSelezioneCliente.ShowDialog(Me)
+                frmSelezioneCliente.Dispose()
 
                 refCodiceCliente = _BUFFERCodiceCliente
             Else

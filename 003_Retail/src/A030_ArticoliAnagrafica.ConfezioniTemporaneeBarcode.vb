@@ -216,11 +216,11 @@ Partial Public Class A030_ArticoliAnagrafica
     End Function
 
     Private Function GetArticoloFromCode(ByVal code As String, ByRef errCode As Int16) As _Strutture.Article
-        Dim _z_form As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General, "")
+        Dim ricercaGeneralizzata As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General, "")
         Dim retArticolo As New _Strutture.Article
         ' errCode is not written here, so callers see the value they passed in.
-        retArticolo = _z_form.GetArticoloFromCode(code)
-        _z_form = Nothing
+        retArticolo = ricercaGeneralizzata.GetArticoloFromCode(code)
+        ricercaGeneralizzata = Nothing
         Return retArticolo
     End Function
 

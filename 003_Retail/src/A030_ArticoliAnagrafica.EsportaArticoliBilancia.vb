@@ -424,19 +424,19 @@ Partial Public Class A030_ArticoliAnagrafica
             '---------------------------------------------------------------------------------------------------------------------
             'Lettura Articoli
             '---------------------------------------------------------------------------------------------------------------------
-            Dim tA As DataTable = Nothing
+            Dim tabellaArticoli As DataTable = Nothing
             Dim _returnCodeArticle As String = ""
-            If Not IsNothing(tA) Then
-                tA.Dispose()
-                tA = Nothing
+            If Not IsNothing(tabellaArticoli) Then
+                tabellaArticoli.Dispose()
+                tabellaArticoli = Nothing
             End If
             ' This call always returns a DataTable, empty if the query failed, so the file below
             ' is still overwritten and the batch still runs even when no rows were read.
-            tA = EXPORT_ARTICOLI_BILANCIA_SELECT(soloArticolo)
+            tabellaArticoli = EXPORT_ARTICOLI_BILANCIA_SELECT(soloArticolo)
             '---------------------------------------------------------------------------------------------------------------------
-            If Not IsNothing(tA) Then
+            If Not IsNothing(tabellaArticoli) Then
 
-                For Each r As DataRow In tA.Rows
+                For Each r As DataRow In tabellaArticoli.Rows
 
                     'CREA RIGA EAN ARTICOLO
                     '---------------------------------

@@ -320,11 +320,11 @@ Public Class A032_ArticoliComposti
 
                     Me.SincronizzaMatriceConGriglia()
 
-                    Dim articoloTemp As New _Strutture.ArticoloCompostoFiglio
+                    Dim figlioVuoto As New _Strutture.ArticoloCompostoFiglio
                     ' Relies on a new child having a Nothing code, so the setter takes its
                     ' clearing branch: child fields emptied, grid row unselected, button back to
                     ' insert mode.
-                    Me.ArticoloCompostoFiglioGiaPresente = articoloTemp
+                    Me.ArticoloCompostoFiglioGiaPresente = figlioVuoto
 
                 End If
 

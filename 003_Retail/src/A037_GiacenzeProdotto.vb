@@ -502,7 +502,7 @@ Public Class A037_GiacenzeProdotto
     'Si occupa della query di ricerca delle confezioni
     Private Sub GetArticoloConfezioniCollegate(ByVal codiceProdotto As String)
         Dim conn As New SqlConnection
-        Dim signals As New DataTable("RISULTATI")
+        Dim prodottiCollegati As New DataTable("RISULTATI")
         Dim lsvi As ListViewItem
         ' The list is cleared before the query, so a failed query leaves it empty.
         _lsvElementiCollegati.Items.Clear() ' svuoto la lista dei risultati
@@ -514,12 +514,12 @@ Public Class A037_GiacenzeProdotto
             Dim p(0) As SqlParameter
             p(0) = GestioneDB.GetPar__IN("@codeProduct", codiceProdotto, SqlDbType.NChar, 16)
 
-            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_SELECT_PRODOTTI_COLLEGATI", p, signals)
+            GestioneDB.FillDataTableBySPInTransazione(conn, Nothing, "SP_SELECT_PRODOTTI_COLLEGATI", p, prodottiCollegati)
 
-            Dim dr() As DataRow = signals.Select()
+            Dim dr() As DataRow = prodottiCollegati.Select()
 
             'scorro i risultati...
-            For Each r As DataRow In signals.Rows
+            For Each r As DataRow In prodottiCollegati.Rows
                 lsvi = New ListViewItem
                 ' The columns are code, the fixed text "F.U." in the zero-width middle column, and
                 ' the name.
@@ -530,7 +530,7 @@ Public Class A037_GiacenzeProdotto
             Next
 
             ' pulizia oggetti
-            signals.Dispose()
+            prodottiCollegati.Dispose()
 
         Catch ex As Exception
             ' tracciamento errore
@@ -1236,11 +1236,11 @@ Public Class A037_GiacenzeProdotto
                 ' one. Prices are not saved on this path.
                 If UpdateGiacenzaWithDate(_codiceProdotto, newGiac, _isConfezione, _dataRettifica) <> 0 Then Exit Sub
             Else
-                Dim giacenzaProdottoTemp As Double
-                giacenzaProdottoTemp = IIf(_isConfezione, GetGiacenzaConfezioni(_codiceProdotto), GetGiacenzaArticolo(_codiceProdotto))
+                Dim giacenzaAttuale As Double
+                giacenzaAttuale = IIf(_isConfezione, GetGiacenzaConfezioni(_codiceProdotto), GetGiacenzaArticolo(_codiceProdotto))
                 ' The stock is written only when the item count or the loose quantity differs from
                 ' what is stored. Prices are always sent afterwards through aggiornaPrezzi.
-                If Not (newGiac = giacenzaProdottoTemp) Or Not (newGiacSfuso = GetGiacenzaSfusoProdotto(_codiceArticolo)) Then
+                If Not (newGiac = giacenzaAttuale) Or Not (newGiacSfuso = GetGiacenzaSfusoProdotto(_codiceArticolo)) Then
                     If SetGiacenzaWithoutDate(_codiceProdotto, newGiac, newGiacSfuso, _isConfezione) <> 0 Then Exit Sub
                 End If
                 aggiornaPrezzi()
@@ -1639,7 +1639,7 @@ Public Class A037_GiacenzeProdotto
             ' --------------------------------------------------------------------------------
             ' Imposta gli estremi (MDIPARENT, OFFFSET, DIMENSIONI ORIG, LUNGHEZZE/ALTEZZE
             ' --------------------------------------------------------------------------------
-            Dim td As Decimal = 8.25
+            Dim dimensioneFont As Decimal = 8.25
             _contenitoreMDI = contenitoreMDI
             _offsetMDIX = offsetMDIX
             _offsetMDIY = offsetMDIY
@@ -1647,7 +1647,7 @@ Public Class A037_GiacenzeProdotto
                 ' The fixed size matches the base size passed to RidimensionamentoForm below.
                 .Width = 669
                 .Height = 479
-                .Font = New Font(.Font.FontFamily, Convert.ToSingle(td), .Font.Style)
+                .Font = New Font(.Font.FontFamily, Convert.ToSingle(dimensioneFont), .Font.Style)
                 ' --------------------------------------------------------------------------------
                 ' Adattamenti per il form
                 ' --------------------------------------------------------------------------------

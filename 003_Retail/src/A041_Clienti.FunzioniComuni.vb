@@ -390,13 +390,13 @@ Partial Public Class A041_Clienti
             _NEWADD_cmbCondizione.Items.Add("")
 
             Dim vals As Object = [Enum].GetValues(GetType(AdE.CondizioniPagamentoType))
-            Dim _tmpDesc As String
+            Dim descrizione As String
 
             For Each item As String In vals
                 ' The combo holds descriptions, not enum values. initialValue must equal a
                 ' description exactly to be selected; otherwise the combo stays blank.
-                _tmpDesc = GetEnumDescriptionAttribute([Enum].Parse(GetType(AdE.CondizioniPagamentoType), item))
-                _NEWADD_cmbCondizione.Items.Add(_tmpDesc)
+                descrizione = GetEnumDescriptionAttribute([Enum].Parse(GetType(AdE.CondizioniPagamentoType), item))
+                _NEWADD_cmbCondizione.Items.Add(descrizione)
             Next
 
             If _NEWADD_cmbCondizione.Items.Contains(initialValue) Then _NEWADD_cmbCondizione.Text = initialValue
@@ -412,11 +412,11 @@ Partial Public Class A041_Clienti
             _NEWADD_cmbModalita.Items.Add("")
 
             Dim vals As Object = [Enum].GetValues(GetType(AdE.ModalitaPagamentoType))
-            Dim _tmpDesc As String
+            Dim descrizione As String
 
             For Each item As String In vals
-                _tmpDesc = GetEnumDescriptionAttribute([Enum].Parse(GetType(AdE.ModalitaPagamentoType), item))
-                _NEWADD_cmbModalita.Items.Add(_tmpDesc)
+                descrizione = GetEnumDescriptionAttribute([Enum].Parse(GetType(AdE.ModalitaPagamentoType), item))
+                _NEWADD_cmbModalita.Items.Add(descrizione)
             Next
 
             If _NEWADD_cmbModalita.Items.Contains(initialValue) Then _NEWADD_cmbModalita.Text = initialValue

@@ -78,9 +78,9 @@ Public Class A058_EdicolaSmartEDI
             With Me
                 .Width = LARGHEZZA
                 .Height = ALTEZZA
-                Dim lSingle As Decimal
-                lSingle = 8.25
-                .Font = New Font(.Font.FontFamily, Convert.ToSingle(lSingle), .Font.Style)
+                Dim dimensioneFont As Decimal
+                dimensioneFont = 8.25
+                .Font = New Font(.Font.FontFamily, Convert.ToSingle(dimensioneFont), .Font.Style)
 
                 ' Inside an MDI container the form sits at the top-left of the client area.
                 ' Without one, the MDI offsets are forced to 0 below, so the rescaler adds only

@@ -344,13 +344,13 @@ Partial Public Class A080_DispositiviStampa
 							_rdbFlusso01.Checked = True
 						End If
 
-						Dim strTmp As String = _Dtr("PERCORSO").ToString
-						_TxtPercorso.Text = strTmp
+						Dim percorso As String = _Dtr("PERCORSO").ToString
+						_TxtPercorso.Text = percorso
 						' One PERCORSO value fills the path box, the subtype combo and the system
 						' printer combo. Which of them the user sees depends on the model, set by
 						' the visibility pass below.
-						_cmbSottotipoMisuratore.Text = strTmp
-						_cmbStampantiDiSistema.Text = strTmp
+						_cmbSottotipoMisuratore.Text = percorso
+						_cmbStampantiDiSistema.Text = percorso
 
 						'29/01/2013
 						Select Case _Dtr("BAUD").ToString		'nn_registratore
