@@ -217,7 +217,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
     Private Function GetArticoloFromCode(ByVal code As String, ByRef errCode As Int16) As _Strutture.Article
         Dim ricercaGeneralizzata As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General, "")
-        Dim retArticolo As New _Strutture.Article
+        Dim retArticolo As _Strutture.Article
         ' errCode is not written here, so callers see the value they passed in.
         retArticolo = ricercaGeneralizzata.GetArticoloFromCode(code)
         ricercaGeneralizzata = Nothing

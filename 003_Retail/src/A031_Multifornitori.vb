@@ -552,7 +552,6 @@ Public Class A031_Multifornitori
     Private Sub CellbeginEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles _dgvConfezioni.CellBeginEdit, _dgvArticoli.CellBeginEdit
         Dim griglia As DataGridView = Nothing
         Try
-            griglia = New DataGridView
             griglia = DirectCast(sender, DataGridView)
             _editRigaCorpo = True
             _przAcq = CDec(griglia.Item("PREZZOACQ", e.RowIndex).Value)
@@ -577,7 +576,6 @@ Public Class A031_Multifornitori
     Private Sub CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles _dgvConfezioni.CellEndEdit, _dgvArticoli.CellEndEdit
         Dim griglia As DataGridView = Nothing
         Try
-            griglia = New DataGridView
             griglia = DirectCast(sender, DataGridView)
             ' The handler stays detached until Finally reattaches it. Any path out of this method
             ' must keep that pairing, or the grid stops saving edits or saves them twice.
@@ -1055,7 +1053,6 @@ Public Class A031_Multifornitori
     Private Sub _dgvArticoli_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvArticoli.KeyDown
         Dim griglia As DataGridView = Nothing
         Try
-            griglia = New DataGridView
             griglia = DirectCast(sender, DataGridView)
             If e.KeyData = Keys.Enter Then
                 If griglia.Columns(griglia.CurrentCell.ColumnIndex).DataPropertyName = "btnElimina" Then
@@ -1080,7 +1077,6 @@ Public Class A031_Multifornitori
     Private Sub _dgv_righe_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvArticoli.CellContentClick
         Dim griglia As DataGridView = Nothing
         Try
-            griglia = New DataGridView
             griglia = DirectCast(sender, DataGridView)
             If TypeOf griglia.Columns(e.ColumnIndex) Is DataGridViewButtonColumn And e.RowIndex <> -1 Then
                 If deleteFornitoreAlternativo(CStr(griglia.Item("CODFORNITORE", griglia.CurrentCell.RowIndex).Value)) Then
@@ -1508,7 +1504,6 @@ Public Class A031_Multifornitori
         If e.RowIndex = -1 Then Exit Sub
         Dim griglia As DataGridView = Nothing
         Try
-            griglia = New DataGridView
             griglia = DirectCast(sender, DataGridView)
             _codArticolo = CStr(griglia.Item("CODICE", griglia.CurrentCell.RowIndex).Value)
             If griglia.Name = "_dgv_ListaXDescrizione" Then
@@ -1542,7 +1537,6 @@ Public Class A031_Multifornitori
         Dim griglia As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then
-                griglia = New DataGridView
                 griglia = DirectCast(sender, DataGridView)
                 _codArticolo = CStr(griglia.Item("CODICE", griglia.CurrentCell.RowIndex).Value)
                 If griglia.Name = "_dgv_ListaXDescrizione" Then

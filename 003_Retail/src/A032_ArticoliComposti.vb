@@ -295,7 +295,7 @@ Public Class A032_ArticoliComposti
             With New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "", _Enumerazioni.ValueCallerToReturned.Settore, _
                                                   _Enumerazioni.ModalityQuery.General, "")
 
-                Dim struttura As New _Strutture.ArticoloCompostoPadre
+                Dim struttura As _Strutture.ArticoloCompostoPadre
                 struttura = .GetFullArticoloCompostoPadreByCode(value)
 
                 If Not IsNothing(struttura) Then

@@ -786,7 +786,6 @@ Public Class A040_Fornitori
 
 
         Try
-            gridview = New DataGridView
             gridview = Me._dgv_ListaComuni
 
 
@@ -842,7 +841,6 @@ Public Class A040_Fornitori
         Dim gridview As DataGridView = Nothing
 
         Try
-            gridview = New DataGridView
             gridview = CType(sender, DataGridView)
             _codComune = gridview.Item("CODICE", gridview.CurrentCell.RowIndex).Value
             _txt_comune.Text = gridview.Item("DESCRIZIONE", gridview.CurrentCell.RowIndex).Value
@@ -864,7 +862,6 @@ Public Class A040_Fornitori
         Dim gridview As DataGridView = Nothing
         Try
             If e.KeyData = Keys.Enter Then
-                gridview = New DataGridView
                 gridview = CType(sender, DataGridView)
                 _codComune = gridview.Item("CODICE", gridview.CurrentCell.RowIndex).Value
                 _txt_comune.Text = gridview.Item("DESCRIZIONE", gridview.CurrentCell.RowIndex).Value

@@ -20,7 +20,6 @@ Partial Public Class A041_Clienti
 
         Try
 
-            DGW_Copy = New DataGridView
             DGW_Copy = DGW
 
             ' When the grid is already showing, this only moves focus to the first cell and does
@@ -134,7 +133,6 @@ Partial Public Class A041_Clienti
 
         Try
 
-            dgViewCopy = New DataGridView
             dgViewCopy = CType(sender, DataGridView)
 
             ' Values are read from the current cell's row, not from e.RowIndex. The result set
@@ -172,7 +170,6 @@ Partial Public Class A041_Clienti
 
         Try
 
-            dgViewCopy = New DataGridView
             dgViewCopy = CType(sender, DataGridView)
 
             _codComune_STABILE = dgViewCopy.Item("CODICE", dgViewCopy.CurrentCell.RowIndex).Value
@@ -207,7 +204,6 @@ Partial Public Class A041_Clienti
 
             If e.KeyData = Keys.Enter Then
 
-                dgViewCopy = New DataGridView
                 dgViewCopy = CType(sender, DataGridView)
 
                 _codComune = dgViewCopy.Item("CODICE", dgViewCopy.CurrentCell.RowIndex).Value
@@ -245,7 +241,6 @@ Partial Public Class A041_Clienti
 
             If e.KeyData = Keys.Enter Then
 
-                dgViewCopy = New DataGridView
                 dgViewCopy = CType(sender, DataGridView)
 
                 _codComune_STABILE = dgViewCopy.Item("CODICE", dgViewCopy.CurrentCell.RowIndex).Value
@@ -641,7 +636,6 @@ Partial Public Class A041_Clienti
     Private Function getFirstFreeBarcodeFidelity() As String
 
         Dim counter As Integer = 1
-        Dim barcodeToReturn As String = ""
 
         ' The candidate barcode is the type prefix, then the counter padded to five digits, then a
         ' trailing 0. With prefix DPY, counter 7 gives DPY000070; with prefix PAY, counter 123
@@ -656,9 +650,7 @@ Partial Public Class A041_Clienti
 
         ' Padding works only up to 99999. At 100000 the length passed to Mid goes negative, and
         ' Mid raises an ArgumentException that nothing here catches.
-        barcodeToReturn = Me.getPrefxByTipoFidelity & Mid("00000", 1, 5 - Len(counter.ToString)) & counter.ToString & "0"
-
-        Return barcodeToReturn
+        Return Me.getPrefxByTipoFidelity & Mid("00000", 1, 5 - Len(counter.ToString)) & counter.ToString & "0"
 
     End Function
 

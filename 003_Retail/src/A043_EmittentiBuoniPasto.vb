@@ -1623,7 +1623,6 @@ Public Class A043_EmittentiBuoniPasto
         Dim griglia As DataGridView = Nothing
         Dim _conn As New SqlClient.SqlConnection
         Try
-            griglia = New DataGridView
             griglia = _dgv_ListaComuni
 
             ' With the grid shown, Down selects the first row and moves focus there without

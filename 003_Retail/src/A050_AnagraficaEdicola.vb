@@ -580,7 +580,6 @@ Public Class A050_AnagraficaEdicola
     ''' result is always 8 characters.
     ''' </summary>
     Function getDataPubblicazione() As String
-        Dim result As String
         Dim valore As String = _dtpData.Value.Year.ToString
         Dim dato As String
 
@@ -592,9 +591,7 @@ Public Class A050_AnagraficaEdicola
         If dato.Length < 2 Then dato = "0" + dato
         valore &= dato
 
-        result = valore
-
-        Return result
+        Return valore
     End Function
 
 
@@ -685,7 +682,7 @@ Public Class A050_AnagraficaEdicola
     Private Function GetArticoloFromCode(ByVal code As String, ByRef errCode As Short) As _Strutture.Articolo_Edicola
 
         Dim ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General, "")
-        Dim articolo As New _Strutture.Articolo_Edicola()
+        Dim articolo As _Strutture.Articolo_Edicola
         articolo = ricerca.GetArticolo_EdicolaFromCode(code)
         ricerca = Nothing
         Return articolo

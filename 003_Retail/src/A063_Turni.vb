@@ -786,7 +786,6 @@ Public Class A063_Turni
         Dim dgvMiniGrid As DataGridView = Nothing
         Try
 
-            dgvMiniGrid = New DataGridView
             dgvMiniGrid = DirectCast(sender, DataGridView)
 
             Select Case dgvMiniGrid.Name

@@ -407,7 +407,6 @@ Public Class A064_Comuni
         Dim objGrid As DataGridView = Nothing
 
         Try
-            objGrid = New DataGridView
             objGrid = CType(sender, DataGridView)
 
             _txtDescrizione.Text = CStr(objGrid.Item("DESCRIZIONE", objGrid.CurrentCell.RowIndex).Value)
@@ -439,7 +438,6 @@ Public Class A064_Comuni
         Try
             If e.KeyData = Keys.Return Then
 
-                objGrid = New DataGridView
                 objGrid = CType(sender, DataGridView)
 
                 _txtDescrizione.Text = CStr(objGrid.Item("DESCRIZIONE", objGrid.CurrentCell.RowIndex).Value)
