@@ -129,18 +129,18 @@ Partial Public Class A041_Clienti
 
         If e.RowIndex = -1 Then Exit Sub
 
-        Dim dgViewCopy As DataGridView = Nothing
+        Dim grigliaComuni As DataGridView = Nothing
 
         Try
 
-            dgViewCopy = CType(sender, DataGridView)
+            grigliaComuni = CType(sender, DataGridView)
 
             ' Values are read from the current cell's row, not from e.RowIndex. The result set
             ' must carry the CODICE, DESCRIZIONE, CAP and PROV columns.
-            _codComune = dgViewCopy.Item("CODICE", dgViewCopy.CurrentCell.RowIndex).Value
-            _txt_comune.Text = dgViewCopy.Item("DESCRIZIONE", dgViewCopy.CurrentCell.RowIndex).Value
-            _txt_cap.Text = dgViewCopy.Item("CAP", dgViewCopy.CurrentCell.RowIndex).Value
-            _txt_prov.Text = dgViewCopy.Item("PROV", dgViewCopy.CurrentCell.RowIndex).Value
+            _codComune = grigliaComuni.Item("CODICE", grigliaComuni.CurrentCell.RowIndex).Value
+            _txt_comune.Text = grigliaComuni.Item("DESCRIZIONE", grigliaComuni.CurrentCell.RowIndex).Value
+            _txt_cap.Text = grigliaComuni.Item("CAP", grigliaComuni.CurrentCell.RowIndex).Value
+            _txt_prov.Text = grigliaComuni.Item("PROV", grigliaComuni.CurrentCell.RowIndex).Value
 
 
         Catch ex As Exception
@@ -148,9 +148,9 @@ Partial Public Class A041_Clienti
 
         Finally
 
-            If Not IsNothing(dgViewCopy) Then
-                dgViewCopy.Visible = False
-                dgViewCopy = Nothing
+            If Not IsNothing(grigliaComuni) Then
+                grigliaComuni.Visible = False
+                grigliaComuni = Nothing
 
                 ' After a pick, the list is hidden and its table emptied, so the next lookup
                 ' starts from nothing.
@@ -166,16 +166,16 @@ Partial Public Class A041_Clienti
 
         If e.RowIndex = -1 Then Exit Sub
 
-        Dim dgViewCopy As DataGridView = Nothing
+        Dim grigliaComuni As DataGridView = Nothing
 
         Try
 
-            dgViewCopy = CType(sender, DataGridView)
+            grigliaComuni = CType(sender, DataGridView)
 
-            _codComune_STABILE = dgViewCopy.Item("CODICE", dgViewCopy.CurrentCell.RowIndex).Value
-            _STAORG_txt_comune.Text = dgViewCopy.Item("DESCRIZIONE", dgViewCopy.CurrentCell.RowIndex).Value
-            _STAORG_txt_cap.Text = dgViewCopy.Item("CAP", dgViewCopy.CurrentCell.RowIndex).Value
-            _STAORG_txt_prov.Text = dgViewCopy.Item("PROV", dgViewCopy.CurrentCell.RowIndex).Value
+            _codComune_STABILE = grigliaComuni.Item("CODICE", grigliaComuni.CurrentCell.RowIndex).Value
+            _STAORG_txt_comune.Text = grigliaComuni.Item("DESCRIZIONE", grigliaComuni.CurrentCell.RowIndex).Value
+            _STAORG_txt_cap.Text = grigliaComuni.Item("CAP", grigliaComuni.CurrentCell.RowIndex).Value
+            _STAORG_txt_prov.Text = grigliaComuni.Item("PROV", grigliaComuni.CurrentCell.RowIndex).Value
 
 
         Catch ex As Exception
@@ -183,9 +183,9 @@ Partial Public Class A041_Clienti
 
         Finally
 
-            If Not IsNothing(dgViewCopy) Then
-                dgViewCopy.Visible = False
-                dgViewCopy = Nothing
+            If Not IsNothing(grigliaComuni) Then
+                grigliaComuni.Visible = False
+                grigliaComuni = Nothing
 
                 BeginInvoke(New MethodInvoker(AddressOf TABELLACOMUNI_STABILE.Rows.Clear))
 
@@ -198,18 +198,18 @@ Partial Public Class A041_Clienti
 
     Private Sub _dgv_ListaComuni_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _dgv_ListaComuni.KeyDown
 
-        Dim dgViewCopy As DataGridView = Nothing
+        Dim grigliaComuni As DataGridView = Nothing
 
         Try
 
             If e.KeyData = Keys.Enter Then
 
-                dgViewCopy = CType(sender, DataGridView)
+                grigliaComuni = CType(sender, DataGridView)
 
-                _codComune = dgViewCopy.Item("CODICE", dgViewCopy.CurrentCell.RowIndex).Value
-                _txt_comune.Text = dgViewCopy.Item("DESCRIZIONE", dgViewCopy.CurrentCell.RowIndex).Value
-                _txt_cap.Text = dgViewCopy.Item("CAP", dgViewCopy.CurrentCell.RowIndex).Value
-                _txt_prov.Text = dgViewCopy.Item("PROV", dgViewCopy.CurrentCell.RowIndex).Value
+                _codComune = grigliaComuni.Item("CODICE", grigliaComuni.CurrentCell.RowIndex).Value
+                _txt_comune.Text = grigliaComuni.Item("DESCRIZIONE", grigliaComuni.CurrentCell.RowIndex).Value
+                _txt_cap.Text = grigliaComuni.Item("CAP", grigliaComuni.CurrentCell.RowIndex).Value
+                _txt_prov.Text = grigliaComuni.Item("PROV", grigliaComuni.CurrentCell.RowIndex).Value
 
             End If
 
@@ -220,9 +220,9 @@ Partial Public Class A041_Clienti
 
             ' Only Enter closes the list; other keys leave it open for arrow navigation.
             If e.KeyData = Keys.Enter Then
-                If Not IsNothing(dgViewCopy) Then
-                    dgViewCopy.Visible = False
-                    dgViewCopy = Nothing
+                If Not IsNothing(grigliaComuni) Then
+                    grigliaComuni.Visible = False
+                    grigliaComuni = Nothing
 
                     TABELLACOMUNI_ANA.Rows.Clear()
 
@@ -235,18 +235,18 @@ Partial Public Class A041_Clienti
 
     Private Sub _STAORG_dgv_ListaComuni_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _STAORG_dgv_ListaComuni.KeyDown
 
-        Dim dgViewCopy As DataGridView = Nothing
+        Dim grigliaComuni As DataGridView = Nothing
 
         Try
 
             If e.KeyData = Keys.Enter Then
 
-                dgViewCopy = CType(sender, DataGridView)
+                grigliaComuni = CType(sender, DataGridView)
 
-                _codComune_STABILE = dgViewCopy.Item("CODICE", dgViewCopy.CurrentCell.RowIndex).Value
-                _STAORG_txt_comune.Text = dgViewCopy.Item("DESCRIZIONE", dgViewCopy.CurrentCell.RowIndex).Value
-                _STAORG_txt_cap.Text = dgViewCopy.Item("CAP", dgViewCopy.CurrentCell.RowIndex).Value
-                _STAORG_txt_prov.Text = dgViewCopy.Item("PROV", dgViewCopy.CurrentCell.RowIndex).Value
+                _codComune_STABILE = grigliaComuni.Item("CODICE", grigliaComuni.CurrentCell.RowIndex).Value
+                _STAORG_txt_comune.Text = grigliaComuni.Item("DESCRIZIONE", grigliaComuni.CurrentCell.RowIndex).Value
+                _STAORG_txt_cap.Text = grigliaComuni.Item("CAP", grigliaComuni.CurrentCell.RowIndex).Value
+                _STAORG_txt_prov.Text = grigliaComuni.Item("PROV", grigliaComuni.CurrentCell.RowIndex).Value
 
             End If
 
@@ -256,9 +256,9 @@ Partial Public Class A041_Clienti
         Finally
 
             If e.KeyData = Keys.Enter Then
-                If Not IsNothing(dgViewCopy) Then
-                    dgViewCopy.Visible = False
-                    dgViewCopy = Nothing
+                If Not IsNothing(grigliaComuni) Then
+                    grigliaComuni.Visible = False
+                    grigliaComuni = Nothing
 
                     TABELLACOMUNI_STABILE.Rows.Clear()
 
