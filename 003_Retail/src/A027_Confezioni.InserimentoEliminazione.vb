@@ -101,15 +101,15 @@ Partial Public Class A027_Confezioni
                         _codeIdTemporaneo = _iCount
                         CType(_chiamante, A030_ArticoliAnagrafica).CodiceIdTemporaneoConfezioni = _codeIdTemporaneo
                     End If
-                    ' _codeTemp holds the @pProgId output that InsertConfezione read after its
+                    ' _codiceNuovaConfezione holds the @pProgId output that InsertConfezione read after its
                     ' insert.
-                    CType(_chiamante, A030_ArticoliAnagrafica).AddNewRowOnListConfezioni(_codeTemp, _denTemp, _txtQtaInConfezione.Text, True)
+                    CType(_chiamante, A030_ArticoliAnagrafica).AddNewRowOnListConfezioni(_codiceNuovaConfezione, _denominazioneConfezione, _txtQtaInConfezione.Text, True)
                 ElseIf _bnInserisce.Text = Localizzazione._DG("00170538") Then
                     'qui svolgo 2 lavori c'è modifica ma non da db dalla lista temporanea in memoria.
                     'elimino il precedente temporaneo
                     CType(_chiamante, A030_ArticoliAnagrafica).DeleteRowOnListConfezioni(_previousCode)
                     'poi aggiungo la nuova riga in lista valorizzata nel frattempo 
-                    CType(_chiamante, A030_ArticoliAnagrafica).AddNewRowOnListConfezioni(_codeTemp, _denTemp, _txtQtaInConfezione.Text, True)
+                    CType(_chiamante, A030_ArticoliAnagrafica).AddNewRowOnListConfezioni(_codiceNuovaConfezione, _denominazioneConfezione, _txtQtaInConfezione.Text, True)
                 End If
                 ' The form goes back to Insert mode with no current code, so the next entry starts
                 ' as a new packaging.
@@ -148,7 +148,7 @@ Partial Public Class A027_Confezioni
                 cTrans.Commit()
                 ' This runs after Commit. An exception from here on is reported by the Catch
                 ' below, and the update stays saved.
-                CType(_chiamante, A030_ArticoliAnagrafica).UpdateRowOnListConfezioni(_codeConfezione, _denTemp, Integer.Parse(_txtQtaInConfezione.Text))
+                CType(_chiamante, A030_ArticoliAnagrafica).UpdateRowOnListConfezioni(_codeConfezione, _denominazioneConfezione, Integer.Parse(_txtQtaInConfezione.Text))
                 _modConfezioni = _Enumerazioni.ModalityConfezioni.Insert
                 _codeConfezione = ""
                 'richiamo l'evento load perche non voglio che chiude la maschera, vince la correttezza, anche un loop Go-look
@@ -198,10 +198,10 @@ Partial Public Class A027_Confezioni
                 AddParameter(cmd, "@code", ParameterDirection.Input, _codeConfezione, SqlDbType.NChar, 16)
                 ' The description is "CONF. " plus the trimmed name, a localized separator and the
                 ' trimmed quantity. Name "BOX" and quantity "12" give "CONF. BOX", then the
-                ' separator text, then "12". _denTemp is reused afterwards for the caller's list
+                ' separator text, then "12". _denominazioneConfezione is reused afterwards for the caller's list
                 ' row.
-                _denTemp = "CONF. " + _txtConfezione.Text.Trim + Localizzazione._DG("00170544") + _txtQtaInConfezione.Text.Trim
-                AddParameter(cmd, "@denominazione", ParameterDirection.Input, _denTemp, SqlDbType.VarChar, 200)
+                _denominazioneConfezione = "CONF. " + _txtConfezione.Text.Trim + Localizzazione._DG("00170544") + _txtQtaInConfezione.Text.Trim
+                AddParameter(cmd, "@denominazione", ParameterDirection.Input, _denominazioneConfezione, SqlDbType.VarChar, 200)
                 'check codice fornitore
                 If GetIsAlreadyPresent(cConn, trans, _codeConfezione, _txtCodConfFornitore.Text, GetCodFornitore(_conn, _txtFornitore.Text, trans), _Enumerazioni.ModalityIsPresent.CodArtFornitore, errCode) Then
                     If Not IsNothing(trans) Then trans.Rollback()
@@ -390,8 +390,8 @@ Partial Public Class A027_Confezioni
                 '---------------------------------------------------------------------------------------
                 'qui in fase di inserimento temporaneo la variabile  _codeConfezione deve rimanere empty
                 AddParameter(cmd, "@codId", ParameterDirection.Input, _codeIdTemporaneo, SqlDbType.Int)
-                _denTemp = "CONF. " + _txtConfezione.Text.Trim + Localizzazione._DG("00170545") + _txtQtaInConfezione.Text.Trim
-                AddParameter(cmd, "@denominazione", ParameterDirection.Input, _denTemp, SqlDbType.NVarChar, 200)
+                _denominazioneConfezione = "CONF. " + _txtConfezione.Text.Trim + Localizzazione._DG("00170545") + _txtQtaInConfezione.Text.Trim
+                AddParameter(cmd, "@denominazione", ParameterDirection.Input, _denominazioneConfezione, SqlDbType.NVarChar, 200)
                 'check codice fornitore
                 If GetIsAlreadyPresent(cConn, trans, "", _txtCodConfFornitore.Text, GetCodFornitore(_conn, _txtFornitore.Text, trans), _Enumerazioni.ModalityIsPresent.CodArtFornitore, errCode) Then
                     If Not IsNothing(trans) Then trans.Rollback()
@@ -458,7 +458,7 @@ Partial Public Class A027_Confezioni
                 If .ExecuteNonQuery > 0 Then
                     ' The output value is available only after ExecuteNonQuery. It becomes the
                     ' temporary code used for the caller's list row.
-                    _codeTemp = parCode.Value
+                    _codiceNuovaConfezione = parCode.Value
                 Else
                     Msg.Err(Localizzazione._DG("88880503"), True)
                 End If

@@ -111,7 +111,7 @@ Partial Public Class A027_Confezioni
 
                         AddParameter(cmd, "@codProdotto", ParameterDirection.Input, codArticolo, SqlDbType.NChar, 16)
                         AddParameter(cmd, "@codartfornitore", ParameterDirection.Input, item, SqlDbType.NChar, 16)
-                        AddParameter(cmd, "@denConfezione", ParameterDirection.Input, _denTemp, SqlDbType.NVarChar, 200)
+                        AddParameter(cmd, "@denConfezione", ParameterDirection.Input, _denominazioneConfezione, SqlDbType.NVarChar, 200)
                         AddParameter(cmd, "@codFornitore", ParameterDirection.Input, codFornitore, SqlDbType.NChar, 16)
                 End Select
 

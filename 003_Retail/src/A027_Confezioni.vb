@@ -109,8 +109,8 @@ Partial Public Class A027_Confezioni
     Private _prezzoOldAcquisto As Double
     Private _prezzoOldVendita As Double
 
-    Private _denTemp As String
-    Private _codeTemp As String
+    Private _denominazioneConfezione As String
+    Private _codiceNuovaConfezione As String
 
     Private _previousCode As String
 

@@ -35,7 +35,7 @@ Partial Public Class A052_EdicolaDistribuzione
                 For Each oItem In _lsvProdotti.SelectedItems
                     ' On the first visible row, Up scrolls by one while the bar value is above 1.
                     ' Otherwise focus returns to the search box with the caret moved to the end.
-                    If _idKp = 0 Then
+                    If _indiceRigaSelezionata = 0 Then
                         If _vsbProdotti.Value > 1 Then
                             _vsbProdotti.Value -= 1
                             _lsvProdotti.Items(0).Selected = True
@@ -51,7 +51,7 @@ Partial Public Class A052_EdicolaDistribuzione
                     ' On the last visible row, Down scrolls by one. The check keeps Value + 1
                     ' within Maximum - LargeChange + 1, the highest value a user can reach on a
                     ' ScrollBar.
-                    If _idKp = _righeRichieste - 1 Then
+                    If _indiceRigaSelezionata = _righeRichieste - 1 Then
                         If _vsbProdotti.Value <= (_vsbProdotti.Maximum - _vsbProdotti.LargeChange) Then
                             _vsbProdotti.Value += 1
                             _lsvProdotti.Items(_righeRichieste - 1).Selected = True
@@ -67,7 +67,7 @@ Partial Public Class A052_EdicolaDistribuzione
     Private Sub _lsvProdotti_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles _lsvProdotti.LostFocus
         Try
             'Azzera il riferimento di selezione corrente
-            _idKp = -1
+            _indiceRigaSelezionata = -1
             Dim oItem As ListViewItem
             _lsvProdotti.SelectedIndices.Clear()
             For Each oItem In _lsvProdotti.Items

@@ -117,7 +117,7 @@ Partial Public Class A052_EdicolaDistribuzione
     Dim _vsbStato As Boolean = False
 
     'gestione apertura popup scontrino
-    Dim _idKp As Integer = 0
+    Dim _indiceRigaSelezionata As Integer = 0
 
     'variabile per la gestione da lista
     Dim _selezioneDaLista As Boolean = False

@@ -394,8 +394,8 @@ Partial Public Class A052_EdicolaDistribuzione
     Private Sub _lsvProdotti_KeyDown( ByVal sender As Object,  ByVal e As KeyEventArgs ) Handles _lsvProdotti.KeyDown
         Try
             ' This remembers the last selected row at the time of the key press, or -1 if none.
-            _idKp = -1 : For Each riga As ListViewItem In _lsvProdotti.SelectedItems
-                _idKp = riga.Index
+            _indiceRigaSelezionata = -1 : For Each riga As ListViewItem In _lsvProdotti.SelectedItems
+                _indiceRigaSelezionata = riga.Index
             Next
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
