@@ -316,14 +316,14 @@ Partial Public Class A030_ArticoliAnagrafica
     ''' The leading empty item lets the user pick no value. Only the first column of each row is
     ''' used. On an error the combo keeps whatever was added before the failure.
     ''' </summary>
-    Private Sub LoadCombo(ByVal c As System.Windows.Forms.ComboBox, ByVal tb As System.Data.DataTable)
+    Private Sub LoadCombo(ByVal combo As System.Windows.Forms.ComboBox, ByVal tabella As System.Data.DataTable)
         Dim row As System.Data.DataRow
         Try
-            c.Items.Clear()
-            c.Items.Add("")
-            For Each row In tb.Rows
+            combo.Items.Clear()
+            combo.Items.Add("")
+            For Each row In tabella.Rows
                 If Not IsNothing(row(0).ToString()) Then
-                    c.Items.Add(row(0).ToString())
+                    combo.Items.Add(row(0).ToString())
                 End If
             Next
         Catch ex As Exception

@@ -250,14 +250,14 @@ Public Class A040_Fornitori
         End Try
     End Function
 
-    Private Sub LoadCombo(ByVal c As ComboBox, ByVal tb As DataTable)
+    Private Sub LoadCombo(ByVal combo As ComboBox, ByVal tabella As DataTable)
         Dim r As DataRow
         Try
-            c.Items.Clear()
-            c.Items.Add("")
-            For Each r In tb.Rows
+            combo.Items.Clear()
+            combo.Items.Add("")
+            For Each r In tabella.Rows
                 If Not IsNothing(r.Item(0).ToString) Then
-                    c.Items.Add(r.Item(0).ToString)
+                    combo.Items.Add(r.Item(0).ToString)
                 End If
             Next
 

@@ -590,10 +590,10 @@ Public Class A058_EdicolaSmartEDI
         End Try
     End Sub
 
-    Private Function FindExt(ByVal bk As String) As Boolean
+    Private Function FindExt(ByVal nomeFile As String) As Boolean
         ' Path.GetExtension keeps the case of the name, so files whose extension is in upper case
         ' do not match the lowercased type and are skipped.
-        If System.IO.Path.GetExtension(bk) = "." & _TIPOFILE.ToLower Then
+        If System.IO.Path.GetExtension(nomeFile) = "." & _TIPOFILE.ToLower Then
             Return True
         End If
         Return False
