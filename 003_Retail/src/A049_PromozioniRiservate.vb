@@ -261,56 +261,56 @@ Public Class A049_PromozioniRiservate
                     DENOMINAZIONECLIENTE = MYROW.Item("DENOMINAZIONE").trim
 
                     'SESSO (se rispetta i criteri altrimenti no Assegnazione gruppo)
-                    Dim f01 As Integer = If(_rdbSESSO_NF.Checked = False AndAlso (Not (_rdbSESSO_M.Checked AndAlso MYROW.Item("SESSO").ToString.Trim = "M")), 0, 1)
-                    ' f01 is 1 with no sex filter, or with men selected and SESSO "M". f02 is 1
+                    Dim passaSessoM As Integer = If(_rdbSESSO_NF.Checked = False AndAlso (Not (_rdbSESSO_M.Checked AndAlso MYROW.Item("SESSO").ToString.Trim = "M")), 0, 1)
+                    ' passaSessoM is 1 with no sex filter, or with men selected and SESSO "M". passaSessoF is 1
                     ' with women selected and SESSO "F". SESSO is trimmed but compared
                     ' case-sensitively.
-                    Dim f02 As Integer = If(Not (_rdbSESSO_F.Checked AndAlso MYROW.Item("SESSO").ToString.Trim = "F"), 0, 1)
+                    Dim passaSessoF As Integer = If(Not (_rdbSESSO_F.Checked AndAlso MYROW.Item("SESSO").ToString.Trim = "F"), 0, 1)
                     ' A row passes the sex step when either flag is 1. Whenever a sex option is
                     ' chosen, any other SESSO value is skipped.
-                    If f01 = 0 And f02 = 0 Then Continue For
+                    If passaSessoM = 0 And passaSessoF = 0 Then Continue For
 
                     'ETA (se rispetta i criteri altrimenti no Assegnazione gruppo)
                     If _rdbETA_NF.Checked = False AndAlso IsDBNull(MYROW.Item("ETA")) Then Continue For
-                    Dim e01 As Integer = If(_rdbETA_NF.Checked = False AndAlso (Not (_rdbETA_MaggioreUgualeA.Checked) OrElse CInt(MYROW.Item("ETA")) < CInt(_lblETA_MaggioreUgualeA.Text)), 0, 1)
-                    ' e02 is 1 only with the at-most option checked and ETA not above the bound,
+                    Dim passaEtaMinima As Integer = If(_rdbETA_NF.Checked = False AndAlso (Not (_rdbETA_MaggioreUgualeA.Checked) OrElse CInt(MYROW.Item("ETA")) < CInt(_lblETA_MaggioreUgualeA.Text)), 0, 1)
+                    ' passaEtaMassima is 1 only with the at-most option checked and ETA not above the bound,
                     ' so a bound of 18 keeps ages up to 18. OrElse short-circuits, so CInt never
                     ' reads the empty label of an unchecked option.
-                    Dim e02 As Integer = If(Not (_rdbETA_MinoreUgualeA.Checked) OrElse CInt(MYROW.Item("ETA")) > CInt(_lblETA_MinoreUgualeA.Text), 0, 1)
-                    ' ecomplex is 1 when no age filter is set, when the at-least test passes (ETA
+                    Dim passaEtaMassima As Integer = If(Not (_rdbETA_MinoreUgualeA.Checked) OrElse CInt(MYROW.Item("ETA")) > CInt(_lblETA_MinoreUgualeA.Text), 0, 1)
+                    ' passaEtaMinimaOMassima is 1 when no age filter is set, when the at-least test passes (ETA
                     ' at or above its bound, e.g. 18 keeps 18 and up) or when the at-most test
                     ' passes. ETA is read with CInt only once an option other than any-age is
                     ' checked. A row with a DBNull ETA is skipped before that point, so it does
                     ' not match any age filter.
-                    Dim ecomplex As Integer = e01 Or e02
+                    Dim passaEtaMinimaOMassima As Integer = passaEtaMinima Or passaEtaMassima
                     ' The between test is inclusive at both ends. With bounds 18 and 90, ages 18
                     ' and 90 pass and 17 and 91 are skipped. The bounds are not reordered, so a
                     ' lower bound above the upper one lets no row through.
-                    Dim e03 As Integer = If(_rdbETA_CompresaTraE.Checked AndAlso Not (CInt(MYROW.Item("ETA")) < CInt(_lblETA_CompresaTra.Text) OrElse CInt(MYROW.Item("ETA")) > CInt(_lblETA_E.Text)), 1, 0)
-                    If ecomplex = 0 And e03 = 0 Then Continue For
+                    Dim passaEtaTra As Integer = If(_rdbETA_CompresaTraE.Checked AndAlso Not (CInt(MYROW.Item("ETA")) < CInt(_lblETA_CompresaTra.Text) OrElse CInt(MYROW.Item("ETA")) > CInt(_lblETA_E.Text)), 1, 0)
+                    If passaEtaMinimaOMassima = 0 And passaEtaTra = 0 Then Continue For
 
                     'LAVORO (se rispetta i criteri altrimenti no Assegnazione gruppo)
-                    Dim w01 As Integer = If(_rdbLAVORO_NF.Checked = False AndAlso (Not (_rdbLAVORO_SoloPer.Checked AndAlso MYROW.Item("PROFESSIONE").ToString.ToUpper.Trim = _cmb_Professione.Text.ToUpper.Trim)), 0, 1)
+                    Dim passaLavoro As Integer = If(_rdbLAVORO_NF.Checked = False AndAlso (Not (_rdbLAVORO_SoloPer.Checked AndAlso MYROW.Item("PROFESSIONE").ToString.ToUpper.Trim = _cmb_Professione.Text.ToUpper.Trim)), 0, 1)
                     ' The profession match is trimmed and case-insensitive against the combo text.
                     ' The blank first item is rejected by CONTROLLO_DATI when a profession is
                     ' required.
-                    If w01 = 0 Then Continue For
+                    If passaLavoro = 0 Then Continue For
 
                     'CITTA (se rispetta i criteri altrimenti no Assegnazione gruppo)
-                    Dim c01 As Integer = If(_rdbCITTA_NF.Checked = False AndAlso (Not (_rdbCITTA_CAP.Checked AndAlso MYROW.Item("CAP").ToString.Trim = _txtCITTA_CAP.Text.Trim)), 0, 1)
+                    Dim passaCitta As Integer = If(_rdbCITTA_NF.Checked = False AndAlso (Not (_rdbCITTA_CAP.Checked AndAlso MYROW.Item("CAP").ToString.Trim = _txtCITTA_CAP.Text.Trim)), 0, 1)
                     ' The CAP match is trimmed and exact. The text box accepts at most 5
                     ' characters.
-                    If c01 = 0 Then Continue For
+                    If passaCitta = 0 Then Continue For
 
                     'TIPO DI CLIENTE (se rispetta i criteri altrimenti no Assegnazione gruppo)
-                    Dim t01 As Integer = If(_rdbTIPOLOGIA_NF.Checked = False AndAlso (Not (_rdbTIPOLOGIA_Specifica.Checked AndAlso MYROW.Item("TIPOLOGIA").ToString.ToUpper.Trim = _lblTIPOLOGIA.Text.ToUpper.Trim)), 0, 1)
+                    Dim passaTipologia As Integer = If(_rdbTIPOLOGIA_NF.Checked = False AndAlso (Not (_rdbTIPOLOGIA_Specifica.Checked AndAlso MYROW.Item("TIPOLOGIA").ToString.ToUpper.Trim = _lblTIPOLOGIA.Text.ToUpper.Trim)), 0, 1)
                     ' The type match uses the name shown in _lblTIPOLOGIA, not IDTipologia, so it
                     ' relies on the TIPOLOGIA column holding that same name, compared
                     ' case-insensitively. A passing row gets IDPromozione through
                     ' PROMOZIONI_CLIENTI_INSERT_UPDATE, which replaces any promotion the customer
                     ' already has. Each call opens its own connection and catches its own errors,
                     ' so one failing customer does not stop the loop and nothing is rolled back.
-                    If t01 = 0 Then Continue For
+                    If passaTipologia = 0 Then Continue For
 
                     'assegna la promozione
                     PROMOZIONI_CLIENTI_INSERT_UPDATE(IDPromozione, IDCLIENTE)
