@@ -410,15 +410,15 @@ Public Class A037_GiacenzeProdotto
     End Function
 
     Private Function GetConfezioneForMultilistinoByCode(ByVal code As String, ByRef listinoDefault As String) As _Strutture.Confezione
-        Dim c As SqlConnection = Nothing
+        Dim conn As SqlConnection = Nothing
         Dim conf As _Strutture.Confezione = Nothing
         Dim p As SqlParameter = Nothing
 
         Try
-            If IsNothing(c) Then c = New SqlConnection
-            c.ConnectionString = GestioneDB.CNS(0)
-            c.Open()
-            Dim cm As SqlCommand = c.CreateCommand
+            If IsNothing(conn) Then conn = New SqlConnection
+            conn.ConnectionString = GestioneDB.CNS(0)
+            conn.Open()
+            Dim cm As SqlCommand = conn.CreateCommand
             With cm
                 .CommandText = "SP_SELECT_CONFEZIONE_FOR_MULTILISTINO"
                 .CommandType = CommandType.StoredProcedure
@@ -446,7 +446,7 @@ Public Class A037_GiacenzeProdotto
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
-            KillConn(c)
+            KillConn(conn)
         End Try
         Return (conf)
     End Function
@@ -454,19 +454,19 @@ Public Class A037_GiacenzeProdotto
     'Restituisce un articolo da codice
     Public Function GetArticoloFromCode(ByVal code As String) As _Strutture.Article
         ' The search form is created only to use its data access methods. It is never shown.
-        Dim f As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General, "")
+        Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General, "")
         Dim art As _Strutture.Article = Nothing
-        art = f.GetArticoloFromCode(code)
+        art = ricerca.GetArticoloFromCode(code)
         'Reperisce il listino corretto se in multilistino
         Dim listini As _Strutture.Article = Nothing
         ' _lDefault is filled ByRef here for articles, just as the pack query fills it for packs.
-        listini = f.GetArticoloForMultilistinoByCode(code, _lDefault)
+        listini = ricerca.GetArticoloForMultilistinoByCode(code, _lDefault)
         art.PrezzoL1 = listini.PrezzoL1
         art.PrezzoL2 = listini.PrezzoL2
         art.PrezzoL3 = listini.PrezzoL3
         art.PrezzoL4 = listini.PrezzoL4
         art.PrezzoL5 = listini.PrezzoL5
-        f = Nothing
+        ricerca = Nothing
         Return (art)
     End Function
 
@@ -544,7 +544,7 @@ Public Class A037_GiacenzeProdotto
     Public Function GetGiacenzaArticolo(ByVal code As String) As Double
         ' definizione oggetti di connessione
         Dim cm As SqlCommand = Nothing
-        Dim l As Double = 0.0 'articolo base 
+        Dim giacenza As Double = 0.0 'articolo base 
 
         Try
             ' definizione connessione ad alto livello
@@ -560,7 +560,7 @@ Public Class A037_GiacenzeProdotto
                 Dim p As SqlParameter = AddParameter(cm, "@qta", ParameterDirection.Output, 0.0, SqlDbType.Float, 8)
                 .ExecuteNonQuery()
                 ' The count comes back as Double; the setter stores it in a Decimal field.
-                l = Double.Parse(p.Value.ToString)
+                giacenza = Double.Parse(p.Value.ToString)
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -568,12 +568,12 @@ Public Class A037_GiacenzeProdotto
             KillConn(_conn)
         End Try
 
-        Return (l)
+        Return (giacenza)
     End Function
     ''' <summary>Restituisce la quantità sfusa del prodotto</summary>
     Public Function GetGiacenzaSfusoProdotto(ByVal codiceProdotto As String) As Decimal
         ' definizione oggetti di connessione
-        Dim sf As Decimal = Nothing
+        Dim quantitaSfusa As Decimal = Nothing
         Dim cm As SqlCommand = Nothing
 
         Try
@@ -594,7 +594,7 @@ Public Class A037_GiacenzeProdotto
                 Dim g As Decimal = Decimal.Parse(giacenza.Value.ToString())
                 ' The procedure returns three stock values, but only the loose quantity in UDMA is
                 ' used here.
-                sf = Decimal.Parse(giacenzaSfuso.Value.ToString())
+                quantitaSfusa = Decimal.Parse(giacenzaSfuso.Value.ToString())
                 Dim gc As Decimal = Decimal.Parse(giacenzaInConfezioni.Value.ToString())
             End With
         Catch ex As Exception
@@ -602,7 +602,7 @@ Public Class A037_GiacenzeProdotto
         Finally
             KillConn(_conn)
         End Try
-        Return (sf)
+        Return (quantitaSfusa)
     End Function
     ''' <summary>Restituisce la quantità in Pezzi dello sfuso in primo valore di input in UDMA</summary>
     ''' <param name="codeProduct"> codice articolo </param>
@@ -680,7 +680,7 @@ Public Class A037_GiacenzeProdotto
     Private Function GetTotaleArticoliInConfezioni(ByVal code As String) As Double
         ' definizione oggetti di connessione
         Dim cm As SqlCommand = Nothing
-        Dim l As Double = 0.0 'articolo base 
+        Dim totaleArticoli As Double = 0.0 'articolo base 
 
         Try
             ' definizione connessione ad alto livello
@@ -695,7 +695,7 @@ Public Class A037_GiacenzeProdotto
                 AddParameter(cm, "@code", ParameterDirection.Input, code, SqlDbType.NChar, 16)
                 Dim p As SqlParameter = AddParameter(cm, "@qta", ParameterDirection.Output, 0.0, SqlDbType.Float, 8)
                 .ExecuteNonQuery()
-                l = Double.Parse(p.Value.ToString)
+                totaleArticoli = Double.Parse(p.Value.ToString)
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
@@ -703,13 +703,13 @@ Public Class A037_GiacenzeProdotto
             KillConn(_conn)
         End Try
 
-        Return (l)
+        Return (totaleArticoli)
     End Function
 
     Public Function GetGiacenzaConfezioni(ByVal code As String) As Double
         ' definizione oggetti di connessione
         Dim cm As SqlCommand = Nothing
-        Dim l As Double = 0.0 'articolo base 
+        Dim giacenza As Double = 0.0 'articolo base 
 
         Try
             ' definizione connessione ad alto livello
@@ -724,14 +724,14 @@ Public Class A037_GiacenzeProdotto
                 AddParameter(cm, "@code", ParameterDirection.Input, code, SqlDbType.NChar, 16)
                 Dim p As SqlParameter = AddParameter(cm, "@qta", ParameterDirection.Output, 0.0, SqlDbType.Float, 8)
                 .ExecuteNonQuery()
-                l = Double.Parse(p.Value.ToString())
+                giacenza = Double.Parse(p.Value.ToString())
             End With
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         Finally
             KillConn(_conn)
         End Try
-        Return (l)
+        Return (giacenza)
     End Function
 
     Private Function GetUdmAcquisto(ByVal code As String) As String
