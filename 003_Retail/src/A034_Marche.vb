@@ -222,10 +222,10 @@ Public Class A034_Marche
                 If ctl.GetType().ToString().Equals("System.Windows.Forms.TextBox") Or _
                    ctl.GetType().ToString().Equals("System.Windows.Forms.ComboBox") Then
                     If ctl.Text = "" Then
-                        Dim ss As String = ctl.Name
+                        Dim nomeControllo As String = ctl.Name
                         ' Only _txtDenominazione is mandatory. Other empty boxes, including the
                         ' code, are let through.
-                        Select Case ss
+                        Select Case nomeControllo
                             Case "_txtDenominazione"
                                 Msg.Info(_DG("00420504") & _DG("00420505"), True)
                                 Clear(ctl, False)

@@ -315,8 +315,8 @@ Public Class A040_Fornitori
                     For Each b As Windows.Forms.Control In c.Controls
                         If b.GetType.ToString.Equals("System.Windows.Forms.TextBox") Or b.GetType.ToString.Equals("System.Windows.Forms.ComboBox") Then
                             If b.Text = "" Then
-                                Dim s As String = b.Name
-                                Select Case s
+                                Dim nomeControllo As String = b.Name
+                                Select Case nomeControllo
                                     Case "_txtDenominazione"
                                         Msg.Info(Localizzazione._DG(MSGPREFX & "0504"), True, 0) ' Inserire una Denominazione
                                         Clear(b, False)

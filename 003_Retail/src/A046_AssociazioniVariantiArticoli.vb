@@ -448,13 +448,13 @@ Public Class A046_AssociazioniVariantiArticoli
     End Sub
     Private Sub RicercaVarianteDaAssociareAdArticolo(ByVal codArticolo As String)
         Try
-            Dim l(0) As System.Data.SqlClient.SqlParameter
-            l(0) = GestioneDB.GetPar__IN("@codArticolo", codArticolo, SqlDbType.NChar, 16)
+            Dim parametri(0) As System.Data.SqlClient.SqlParameter
+            parametri(0) = GestioneDB.GetPar__IN("@codArticolo", codArticolo, SqlDbType.NChar, 16)
             If IsNothing(_frmRicerca) Then
                 ' An empty article code means the request came from the clipboard header. Mode 104
                 ' then puts the chosen variant into the clipboard instead of linking it.
                 _ricercaMODE = IIf(codArticolo = "", 104, 103)
-                _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 103, 1, l, Nothing, True, False)
+                _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 103, 1, parametri, Nothing, True, False)
                 _frmRicerca.ShowDialog(Me)
             Else
                 _frmRicerca.Close()
@@ -821,12 +821,12 @@ Public Class A046_AssociazioniVariantiArticoli
     End Sub
     Private Sub _btnPASTEsuTuttoIlGruppoTouch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnPASTEsuTuttoIlGruppoTouch.Click
         Try
-            Dim l(0) As System.Data.SqlClient.SqlParameter
+            Dim parametri(0) As System.Data.SqlClient.SqlParameter
             ' The touch-group search is filtered by the current station, sent as NChar(10).
-            l(0) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
+            parametri(0) = GestioneDB.GetPar__IN("@codPostazione", AppParameters.Postazione, SqlDbType.NChar, 10)
             If IsNothing(_frmRicerca) Then
                 _ricercaMODE = 125
-                _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 125, 1, l, Nothing, True, False)
+                _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 125, 1, parametri, Nothing, True, False)
                 _frmRicerca.ShowDialog(Me)
             Else
                 _frmRicerca.Close()

@@ -291,11 +291,11 @@ Public Class A055_EdicolaBundleDati
         Try
             ' A comma is rejected here so a decimal value never reaches Integer.Parse.
             If IsNumeric(Me._txtGiorni.Text) And Not Me._txtGiorni.Text.Contains(",") Then
-                Dim rt As Integer = Integer.Parse(Me._txtGiorni.Text)
+                Dim giorni As Integer = Integer.Parse(Me._txtGiorni.Text)
                 ' Accepts 0 to 365; anything else restores the text held on GotFocus.
-                If rt >= 0 And rt < 366 Then
-                    Me._txtGiorni.Text = rt.ToString
-                    Me._numGiorni = rt
+                If giorni >= 0 And giorni < 366 Then
+                    Me._txtGiorni.Text = giorni.ToString
+                    Me._numGiorni = giorni
                 Else
                     Me._txtGiorni.Text = Me._buffer
                 End If
@@ -674,18 +674,18 @@ Public Class A055_EdicolaBundleDati
     ''' day comes from Date.Now or the picker.
     ''' </summary>
     Private Function GetDataFine() As Date
-        Dim rt As Date = Nothing
+        Dim dataFine As Date = Nothing
         Select Case Me._modalitaFine
             Case 1
-                rt = Date.Now
+                dataFine = Date.Now
                 Exit Select
             Case 2
-                rt = DateAdd(DateInterval.Day, Me._numGiorni, Date.Now)
+                dataFine = DateAdd(DateInterval.Day, Me._numGiorni, Date.Now)
                 Exit Select
             Case 3
-                rt = Me._dtpDataFine.Value
+                dataFine = Me._dtpDataFine.Value
                 Exit Select
         End Select
-        Return rt
+        Return dataFine
     End Function
 End Class
