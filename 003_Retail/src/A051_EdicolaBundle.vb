@@ -67,10 +67,10 @@ Public Class A051_EdicolaBundle
             Me, _
             CDec(1024), _
             CDec(768), _
-            CDec(Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + Me._offsetMDIY), _
-            CDec(Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + Me._offsetMDIX), _
-            CDec(Libreria_Impostazioni._VG_SCALING_bordoHeightFTW), _
-            CDec(Libreria_Impostazioni._VG_SCALING_offsetFonts), _
+            Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + Me._offsetMDIY, _
+            Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + Me._offsetMDIX, _
+            Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, _
+            Libreria_Impostazioni._VG_SCALING_offsetFonts, _
             CDec(Libreria_Impostazioni._VG_SCALING_antisbordo), _
             CDec(674), _
             CDec(528))
