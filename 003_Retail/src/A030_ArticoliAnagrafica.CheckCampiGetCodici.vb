@@ -12,8 +12,8 @@ Partial Public Class A030_ArticoliAnagrafica
         Dim cmd As SqlCommand = Nothing
         Dim pConn As SqlConnection = Nothing
         Dim oScartaConfezioni As New _Strutture.ScartaConfezioni()
-        Dim prmvalue As SqlParameter = Nothing
-        Dim prmvalue2 As SqlParameter = Nothing
+        Dim parLivelloGiacenza As SqlParameter = Nothing
+        Dim parConfDaScartare As SqlParameter = Nothing
         Try
             If IsNothing(pConn) Then pConn = New SqlClient.SqlConnection
             pConn.ConnectionString = GestioneDB.CNS
@@ -29,13 +29,13 @@ Partial Public Class A030_ArticoliAnagrafica
             AddParameter(cmd, "@code", ParameterDirection.Input, codiceArticolo, SqlDbType.NChar, 16)
             ' Both outputs are SQL float and are read with CDbl. A NULL output makes CDbl throw,
             ' which lands in the Catch and sets errCode.
-            prmvalue = AddParameter(cmd, "@livelloGiacenza", ParameterDirection.Output, 0D, SqlDbType.Float)
-            prmvalue2 = AddParameter(cmd, "@nConfDaScartare", ParameterDirection.Output, 0D, SqlDbType.Float)
+            parLivelloGiacenza = AddParameter(cmd, "@livelloGiacenza", ParameterDirection.Output, 0D, SqlDbType.Float)
+            parConfDaScartare = AddParameter(cmd, "@nConfDaScartare", ParameterDirection.Output, 0D, SqlDbType.Float)
 
             cmd.ExecuteNonQuery()
             oScartaConfezioni.CodArticolo = codiceArticolo
-            oScartaConfezioni.LivelloGiacenza = CDbl(prmvalue.Value)
-            oScartaConfezioni.nConf = CDbl(prmvalue2.Value)
+            oScartaConfezioni.LivelloGiacenza = CDbl(parLivelloGiacenza.Value)
+            oScartaConfezioni.nConf = CDbl(parConfDaScartare.Value)
 
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)

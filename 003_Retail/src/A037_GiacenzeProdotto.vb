@@ -242,13 +242,13 @@ Public Class A037_GiacenzeProdotto
                         ' dated adjustment. The starting stock and loose quantity are handed to
                         ' the caller, which must be an A020_SituazioneArticoli; any other caller
                         ' makes the cast throw, and the outer Catch reports it.
-                        Dim f1 As A020_SituazioneArticoli
-                        f1 = CType(_chiamante, A020_SituazioneArticoli)
+                        Dim situazioneArticoli As A020_SituazioneArticoli
+                        situazioneArticoli = CType(_chiamante, A020_SituazioneArticoli)
 
-                        f1._giacIniziale_ = _giacenzaProdotto
-                        f1._giacSfusoIniziale_ = _giacenzaSfusoArticoloUDMA
+                        situazioneArticoli._giacIniziale_ = _giacenzaProdotto
+                        situazioneArticoli._giacSfusoIniziale_ = _giacenzaSfusoArticoloUDMA
 
-                        f1 = Nothing
+                        situazioneArticoli = Nothing
 
                     End If
 
@@ -1254,10 +1254,10 @@ Public Class A037_GiacenzeProdotto
 
                 ' Same conditions as in the property setter: only a caller of type
                 ' A020_SituazioneArticoli can receive the inventory update.
-                Dim f1 As A020_SituazioneArticoli
-                f1 = CType(_chiamante, A020_SituazioneArticoli)
-                f1.aggiornaInventario(False, _codiceProdotto, newGiac, newGiacSfuso, _UDMAProdotto)
-                f1 = Nothing
+                Dim situazioneArticoli As A020_SituazioneArticoli
+                situazioneArticoli = CType(_chiamante, A020_SituazioneArticoli)
+                situazioneArticoli.aggiornaInventario(False, _codiceProdotto, newGiac, newGiacSfuso, _UDMAProdotto)
+                situazioneArticoli = Nothing
 
             End If
 

@@ -71,8 +71,8 @@ Public Class A053_EdicolaImportazioniRalretor
                 ' These sizes are repeated as the last two arguments of RidimensionamentoForm.
                 ' Change both together.
                 .Height = 610
-                Dim _f As Decimal = CDec(8.25)
-                .Font = New System.Drawing.Font(.Font.FontFamily, _f, .Font.Style)
+                Dim dimensioneFont As Decimal = CDec(8.25)
+                .Font = New System.Drawing.Font(.Font.FontFamily, dimensioneFont, .Font.Style)
                 .Location = New Point(0, 0)
                 ' Devo bypassare il controllo del parent qui perche' altrimenti viene sballato tutto il ridimensionamento
                 If Not IsNothing(Me._contenitoreMDI) Then

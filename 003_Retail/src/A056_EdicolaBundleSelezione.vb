@@ -180,28 +180,28 @@ Public Class A056_EdicolaBundleSelezione
 		Dim retVal As Short = 0
 		Try
 			Dim HT As DataGrid.HitTestInfo
-			Dim righe As Int32
+			Dim riga As Int32
 
 			HT = Me._gridData.HitTest(e.X, e.Y)
-			righe = HT.Row
+			riga = HT.Row
 
 			' Clicks on headers or outside the cells give column -1 and are ignored.
 			If HT.Column = -1 Then Return
 
-			Dim tblCustomers As New DataTable
+			Dim tabellaBundle As New DataTable
 
 			' Only a DataTable source records a code; any other source leaves the dialog open.
 			If Me._gridData.DataSource.GetType.ToString.Equals("System.Data.DataTable") Then
-				tblCustomers = DirectCast(Me._gridData.DataSource, DataTable)
+				tabellaBundle = DirectCast(Me._gridData.DataSource, DataTable)
 
 				' Row -1 or past the last row selects nothing and leaves the dialog open.
-				If Not (righe > -1 And righe < tblCustomers.DefaultView.Count) Then Return
+				If Not (riga > -1 And riga < tabellaBundle.DefaultView.Count) Then Return
 
-				_codBoundle = tblCustomers.DefaultView(righe)("CODICE").ToString
+				_codBoundle = tabellaBundle.DefaultView(riga)("CODICE").ToString
 				Me.Close()
 			End If
 
-			tblCustomers.Dispose()
+			tabellaBundle.Dispose()
 
 		Catch ex As Exception
 			Call Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot), True)
