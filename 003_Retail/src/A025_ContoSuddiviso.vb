@@ -339,7 +339,7 @@ Public Class A025_ContoSuddiviso
         Try
             Dim valore
             Dim messaggio As String
-            Dim VKB As V014_CommonKeyboard
+            Dim tastiera As V014_CommonKeyboard
 
             refPIVA = ""
             refCFIS = ""
@@ -351,13 +351,13 @@ Public Class A025_ContoSuddiviso
             messaggio = "Inserire Partita IVA o Codice Fiscale..."
             Dim resetta As Boolean = False
             Do
-                VKB = New V014_CommonKeyboard(Me.ParentForm, Nothing, 0, 0, valore, messaggio, buffer, 16)
-                With VKB
+                tastiera = New V014_CommonKeyboard(Me.ParentForm, Nothing, 0, 0, valore, messaggio, buffer, 16)
+                With tastiera
                     .specialModePIVANumericControl = True
                     .ShowDialog()
                     .Dispose()
                 End With
-                VKB = Nothing
+                tastiera = Nothing
                 ' Length decides the kind of code. 11 numeric characters is a partita IVA, and 16
                 ' is a codice fiscale. Empty ends the prompt with nothing stored. Any other length
                 ' shows a message and reopens the keyboard with the typed text kept.
@@ -403,12 +403,12 @@ Public Class A025_ContoSuddiviso
                 messaggio = "Inserire Codice Fiscale..."
                 resetta = False
                 Do
-                    VKB = New V014_CommonKeyboard(Me.ParentForm, Nothing, 0, 0, valore, messaggio, buffer, 16)
-                    With VKB
+                    tastiera = New V014_CommonKeyboard(Me.ParentForm, Nothing, 0, 0, valore, messaggio, buffer, 16)
+                    With tastiera
                         .ShowDialog()
                         .Dispose()
                     End With
-                    VKB = Nothing
+                    tastiera = Nothing
                     Select Case buffer.Text.Length
                         Case 0
                             resetta = False
@@ -432,13 +432,13 @@ Public Class A025_ContoSuddiviso
                 messaggio = "Inserire Partita IVA..."
                 resetta = False
                 Do
-                    VKB = New V014_CommonKeyboard(Me.ParentForm, Nothing, 0, 0, valore, messaggio, buffer, 11)
-                    With VKB
+                    tastiera = New V014_CommonKeyboard(Me.ParentForm, Nothing, 0, 0, valore, messaggio, buffer, 11)
+                    With tastiera
                         .specialModePIVANumericControl = True
                         .ShowDialog()
                         .Dispose()
                     End With
-                    VKB = Nothing
+                    tastiera = Nothing
                     Select Case buffer.Text.Length
                         Case 0
                             resetta = False

@@ -166,13 +166,13 @@ Public Class A046_AssociazioniVariantiArticoli
     Private Sub CaricaDGV_ARTICOLIVARIANTI(Optional ByVal restorePosition As Boolean = False)
         Try
             Dim DT As System.Data.DataTable = DB_VARIANTI_SELECT_DGW(AppParameters.Postazione, _txtFiltro.Text)
-            Dim FSDRI As Integer = -1
+            Dim primaRigaVisibile As Integer = -1
             Dim CODICEARTSELECTED As String = ""
 
             ' The scroll position and selected article are captured before Rows.Clear, which
             ' discards both.
             If restorePosition Then
-                FSDRI = _dgvARTICOLIVARIANTI.FirstDisplayedScrollingRowIndex
+                primaRigaVisibile = _dgvARTICOLIVARIANTI.FirstDisplayedScrollingRowIndex
                 If _dgvARTICOLIVARIANTI.SelectedRows.Count > 0 Then
                     CODICEARTSELECTED = _dgvARTICOLIVARIANTI.SelectedRows(0).Cells("ColCODICEARTICOLO").Value.ToString.Trim()
                 End If
@@ -233,8 +233,8 @@ Public Class A046_AssociazioniVariantiArticoli
                 _dgvARTICOLIVARIANTI.ResumeLayout()
             End If
 
-            If restorePosition And FSDRI > -1 Then
-                If _dgvARTICOLIVARIANTI.Rows.Count > 0 Then _dgvARTICOLIVARIANTI.FirstDisplayedScrollingRowIndex = Math.Min(FSDRI, _dgvARTICOLIVARIANTI.Rows.Count - 1)
+            If restorePosition And primaRigaVisibile > -1 Then
+                If _dgvARTICOLIVARIANTI.Rows.Count > 0 Then _dgvARTICOLIVARIANTI.FirstDisplayedScrollingRowIndex = Math.Min(primaRigaVisibile, _dgvARTICOLIVARIANTI.Rows.Count - 1)
                 For r As Integer = 0 To _dgvARTICOLIVARIANTI.Rows.Count - 1
                     ' This selects the first row of the previously selected article's group. Its
                     ' code was trimmed when captured, so the comparison is trimmed too.
@@ -576,8 +576,8 @@ Public Class A046_AssociazioniVariantiArticoli
 
     Private Sub RefreshCLIPBOARD(Optional ByVal restorePosition As Boolean = False)
         Try
-            Dim FSDRI As Integer = -1
-            If restorePosition Then FSDRI = _dgvCLIPBOARD.FirstDisplayedScrollingRowIndex
+            Dim primaRigaVisibile As Integer = -1
+            If restorePosition Then primaRigaVisibile = _dgvCLIPBOARD.FirstDisplayedScrollingRowIndex
 
             _dgvCLIPBOARD.Rows.Clear()
 
@@ -612,8 +612,8 @@ Public Class A046_AssociazioniVariantiArticoli
             End If
 
             With _dgvCLIPBOARD
-                If restorePosition And FSDRI > -1 Then
-                    .FirstDisplayedScrollingRowIndex = FSDRI
+                If restorePosition And primaRigaVisibile > -1 Then
+                    .FirstDisplayedScrollingRowIndex = primaRigaVisibile
                 End If
             End With
         Catch ex As Exception

@@ -488,9 +488,9 @@ Public Class A062_Valute
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles [_bnRicerca].Click
         Try
 
-            Dim Z010 As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VALUTE", _Enumerazioni.ValueCallerToReturned.Valute, _Enumerazioni.ModalityQuery.General, "")
-            Z010.ShowDialog(Me)
-            Z010.Dispose()
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VALUTE", _Enumerazioni.ValueCallerToReturned.Valute, _Enumerazioni.ModalityQuery.General, "")
+            ricerca.ShowDialog(Me)
+            ricerca.Dispose()
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True, 0)
