@@ -490,7 +490,7 @@ Public Class A215_AdE_Esito_Invii
     ''' the Note.
     ''' </summary>
     Private Function estraiInfoNS(message As String) As String
-        Dim temp As String = String.Empty
+        Dim info As String = String.Empty
         Try
 
             _EDocumentoDOM = New System.Xml.XmlDocument
@@ -509,18 +509,18 @@ Public Class A215_AdE_Esito_Invii
                     If lstErrore.HasChildNodes Then
                         For Each errore As System.Xml.XmlNode In lstErrore.ChildNodes
                             If errore.Name = "Errore" Then
-                                For Each descrizione As System.Xml.XmlNode In errore.ChildNodes
+                                For Each campo As System.Xml.XmlNode In errore.ChildNodes
                                     ' Elements with no content, such as <Codice/>, have no child
                                     ' nodes and are skipped.
-                                    If descrizione.HasChildNodes Then
-                                        If descrizione.Name = "Codice" Then
-                                            temp &= descrizione.Name & ": " & descrizione.InnerText & vbCrLf
+                                    If campo.HasChildNodes Then
+                                        If campo.Name = "Codice" Then
+                                            info &= campo.Name & ": " & campo.InnerText & vbCrLf
                                         End If
-                                        If descrizione.Name = "Descrizione" Then
-                                            temp &= descrizione.Name & ": " & descrizione.InnerText & vbCrLf
+                                        If campo.Name = "Descrizione" Then
+                                            info &= campo.Name & ": " & campo.InnerText & vbCrLf
                                         End If
-                                        If descrizione.Name = "Suggerimento" Then
-                                            temp &= descrizione.Name & ": " & descrizione.InnerText & vbCrLf
+                                        If campo.Name = "Suggerimento" Then
+                                            info &= campo.Name & ": " & campo.InnerText & vbCrLf
                                         End If
                                     End If
                                 Next
@@ -532,49 +532,49 @@ Public Class A215_AdE_Esito_Invii
 
             ' Only the first Note element in the document is shown.
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//Note")) Then
-                temp &= "Note: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Note").InnerText & vbCrLf
+                info &= "Note: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Note").InnerText & vbCrLf
             End If
 
         Catch ex As Exception
-            temp = String.Empty
+            info = String.Empty
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
             ' The DOM is dropped after each parse, so every selection starts from a fresh
             ' document.
             _EDocumentoDOM = Nothing
         End Try
-        Return temp
+        Return info
     End Function
 
     ''' <summary>
     ''' Lists the reception and availability dates, the first Descrizione and the Note.
     ''' </summary>
     Private Function estraiInfoMC(message As String) As String
-        Dim temp As String = String.Empty
+        Dim info As String = String.Empty
         Try
             _EDocumentoDOM = New System.Xml.XmlDocument
             _EDocumentoDOM.XmlResolver = Nothing
             _EDocumentoDOM.LoadXml(message)
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraRicezione")) Then
-                temp &= "DataOraRicezione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraRicezione").InnerText & vbCrLf
+                info &= "DataOraRicezione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraRicezione").InnerText & vbCrLf
             End If
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//DataMessaADisposizione")) Then
-                temp &= "DataMessaADisposizione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataMessaADisposizione").InnerText & vbCrLf
+                info &= "DataMessaADisposizione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataMessaADisposizione").InnerText & vbCrLf
             End If
             ' This takes the first Descrizione anywhere in the document, at any depth.
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//Descrizione")) Then
-                temp &= "Descrizione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Descrizione").InnerText & vbCrLf
+                info &= "Descrizione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Descrizione").InnerText & vbCrLf
             End If
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//Note")) Then
-                temp &= "Note: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Note").InnerText & vbCrLf
+                info &= "Note: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Note").InnerText & vbCrLf
             End If
         Catch ex As Exception
-            temp = String.Empty
+            info = String.Empty
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
             _EDocumentoDOM = Nothing
         End Try
-        Return temp
+        Return info
     End Function
 
     ''' <summary>
@@ -582,44 +582,44 @@ Public Class A215_AdE_Esito_Invii
     ''' Destinatario, then the Note.
     ''' </summary>
     Private Function estraiInfoRC(message As String) As String
-        Dim temp As String = String.Empty
+        Dim info As String = String.Empty
         Try
             _EDocumentoDOM = New System.Xml.XmlDocument
             _EDocumentoDOM.XmlResolver = Nothing
             _EDocumentoDOM.LoadXml(message)
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraRicezione")) Then
-                temp &= "DataOraRicezione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraRicezione").InnerText & vbCrLf
+                info &= "DataOraRicezione: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraRicezione").InnerText & vbCrLf
             End If
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraConsegna")) Then
-                temp &= "DataOraConsegna: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraConsegna").InnerText & vbCrLf
+                info &= "DataOraConsegna: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//DataOraConsegna").InnerText & vbCrLf
             End If
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//Destinatario")) Then
                 ' For each Destinatario, only its direct Codice and Descrizione children are
                 ' written, one per line.
-                Dim listaErrori As System.Xml.XmlNodeList = _EDocumentoDOM.DocumentElement.SelectNodes("//Destinatario")
-                For Each lstErrore As System.Xml.XmlNode In listaErrori
-                    If lstErrore.HasChildNodes Then
-                        For Each descrizione As System.Xml.XmlNode In lstErrore.ChildNodes
-                            If descrizione.Name = "Codice" Then
-                                temp &= descrizione.Name & ": " & descrizione.InnerText & vbCrLf
+                Dim listaDestinatari As System.Xml.XmlNodeList = _EDocumentoDOM.DocumentElement.SelectNodes("//Destinatario")
+                For Each destinatario As System.Xml.XmlNode In listaDestinatari
+                    If destinatario.HasChildNodes Then
+                        For Each campo As System.Xml.XmlNode In destinatario.ChildNodes
+                            If campo.Name = "Codice" Then
+                                info &= campo.Name & ": " & campo.InnerText & vbCrLf
                             End If
-                            If descrizione.Name = "Descrizione" Then
-                                temp &= descrizione.Name & ": " & descrizione.InnerText & vbCrLf
+                            If campo.Name = "Descrizione" Then
+                                info &= campo.Name & ": " & campo.InnerText & vbCrLf
                             End If
                         Next
                     End If
                 Next
             End If
             If Not IsNothing(_EDocumentoDOM.DocumentElement.SelectSingleNode("//Note")) Then
-                temp &= "Note: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Note").InnerText & vbCrLf
+                info &= "Note: " & _EDocumentoDOM.DocumentElement.SelectSingleNode("//Note").InnerText & vbCrLf
             End If
         Catch ex As Exception
-            temp = String.Empty
+            info = String.Empty
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
             _EDocumentoDOM = Nothing
         End Try
-        Return temp
+        Return info
     End Function
 #End Region
 
