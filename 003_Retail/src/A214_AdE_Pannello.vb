@@ -162,12 +162,12 @@ Public Class A214_AdE_Pannello
 
             '_____________________________________________________________________________
 
-            Dim x As Date = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
+            Dim oggi As Date = New Date(Now.Year, Now.Month, Now.Day, 0, 0, 0)
             ' The start of the range is midnight one month back. For example, on 15 March it is 15
             ' February 00:00, and on 31 March AddMonths clamps to the last day of February. The
             ' handlers are attached only in Load, so these assignments do not trigger a reload.
-            _dtp_DataDocDALLA.Value = x.AddMonths(-1).Date
-            _dtp_OraDocDALLA.Value = x.AddMonths(-1).Date
+            _dtp_DataDocDALLA.Value = oggi.AddMonths(-1).Date
+            _dtp_OraDocDALLA.Value = oggi.AddMonths(-1).Date
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)

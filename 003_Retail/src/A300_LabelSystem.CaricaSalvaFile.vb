@@ -107,14 +107,14 @@ Partial Public Class A300_LabelSystem
     ''' box, each after a 12-character key.
     ''' </summary>
     Private Sub caricaStringaSuMatrice(ByVal stringa As String)
-        Dim tmp() As casellaDinamica
+        Dim matriceCaselle() As casellaDinamica
         Dim arr() As String
         Dim ii As Integer
         Dim passo As Integer
         Dim jj As Integer
-        Dim tmpcasella As casellaDinamica
+        Dim casella As casellaDinamica
         Try
-            tmp = Nothing
+            matriceCaselle = Nothing
             ' The text is split on CR alone, so every line after the first still begins with the
             ' LF of the CR LF pair that save writes; the loop below strips it.
             arr = stringa.Split(CChar(Chr(13)))
@@ -168,39 +168,39 @@ Partial Public Class A300_LabelSystem
                 passo = 16
                 Do While ii <= UBound(arr) - passo
                     '
-                    tmpcasella.X = Integer.Parse(Mid(arr(0 + ii), 13))
-                    tmpcasella.Y = Integer.Parse(Mid(arr(1 + ii), 13))
-                    tmpcasella.W = Integer.Parse(Mid(arr(2 + ii), 13))
-                    tmpcasella.H = Integer.Parse(Mid(arr(3 + ii), 13))
+                    casella.X = Integer.Parse(Mid(arr(0 + ii), 13))
+                    casella.Y = Integer.Parse(Mid(arr(1 + ii), 13))
+                    casella.W = Integer.Parse(Mid(arr(2 + ii), 13))
+                    casella.H = Integer.Parse(Mid(arr(3 + ii), 13))
                     '
-                    tmpcasella.FontName = Mid(arr(4 + ii), 13)
-                    tmpcasella.FontSize = Decimal.Parse(Mid(arr(5 + ii), 13))
-                    tmpcasella.FontBold = Boolean.Parse(Mid(arr(6 + ii), 13))
-                    tmpcasella.FontItalic = Boolean.Parse(Mid(arr(7 + ii), 13))
-                    tmpcasella.FontUnderline = Boolean.Parse(Mid(arr(8 + ii), 13))
+                    casella.FontName = Mid(arr(4 + ii), 13)
+                    casella.FontSize = Decimal.Parse(Mid(arr(5 + ii), 13))
+                    casella.FontBold = Boolean.Parse(Mid(arr(6 + ii), 13))
+                    casella.FontItalic = Boolean.Parse(Mid(arr(7 + ii), 13))
+                    casella.FontUnderline = Boolean.Parse(Mid(arr(8 + ii), 13))
                     '
-                    tmpcasella.TextColor = Color.FromArgb(Integer.Parse(Mid(arr(9 + ii), 13)))
-                    tmpcasella.Text = Mid(arr(10 + ii), 13)
-                    tmpcasella.StampaBordo = Boolean.Parse(Mid(arr(11 + ii), 13))
-                    tmpcasella.AggiungiAsterischi = Boolean.Parse(Mid(arr(12 + ii), 13))
-                    tmpcasella.FormatoNumeroStandard = Boolean.Parse(Mid(arr(13 + ii), 13))
+                    casella.TextColor = Color.FromArgb(Integer.Parse(Mid(arr(9 + ii), 13)))
+                    casella.Text = Mid(arr(10 + ii), 13)
+                    casella.StampaBordo = Boolean.Parse(Mid(arr(11 + ii), 13))
+                    casella.AggiungiAsterischi = Boolean.Parse(Mid(arr(12 + ii), 13))
+                    casella.FormatoNumeroStandard = Boolean.Parse(Mid(arr(13 + ii), 13))
                     '
-                    tmpcasella.CampoAssociato = Boolean.Parse(Mid(arr(14 + ii), 13))
+                    casella.CampoAssociato = Boolean.Parse(Mid(arr(14 + ii), 13))
                     ' The value is read through Decimal, so a value like "3.0" is accepted; CInt
                     ' rounds halves to even.
-                    tmpcasella.CampoIndice = CInt(Decimal.Parse(Mid(arr(15 + ii), 13)))
+                    casella.CampoIndice = CInt(Decimal.Parse(Mid(arr(15 + ii), 13)))
                     ' Field values are not stored in the file.
-                    tmpcasella.CampoMatriceValori = Nothing
+                    casella.CampoMatriceValori = Nothing
                     '
-                    aggiungiElementoMatriceCaselle(tmp)
-                    tmp(UBound(tmp)) = tmpcasella
+                    aggiungiElementoMatriceCaselle(matriceCaselle)
+                    matriceCaselle(UBound(matriceCaselle)) = casella
                     '
                     ii = ii + passo
                 Loop
             End If
             '
             ELIMINA_TUTTO()
-            _MATCAS = tmp
+            _MATCAS = matriceCaselle
             AGGIORNA_ASSOCIAZIONE_CAMPI_CASELLE()
             AGGIORNA_VISUALIZZAZIONE(False)
             '

@@ -615,13 +615,13 @@ Public Class B020_SelezioneVariante
 
                             Case Is > offset
 
-                                Dim c As String = Mid(DIVIDE(idx), 1, 16).Trim
+                                Dim codiceVarianteSeguente As String = Mid(DIVIDE(idx), 1, 16).Trim
                                 ' Characters 17-18 read as one signed number, so "+2" gives 2 and
                                 ' "-1" gives -1.
                                 Dim param As Integer = Mid(DIVIDE(idx), 17, 2).Trim
 
                                 If param > 0 Then
-                                    Dim modificatore As Decimal = Me.GetVariazionePositivaVariante(c, idx - 1)
+                                    Dim modificatore As Decimal = Me.GetVariazionePositivaVariante(codiceVarianteSeguente, idx - 1)
                                     ' Code, sign and count are kept, and only the five-digit
                                     ' amount is recomputed.
                                     Me._descrizioneProdotto = Me._descrizioneProdotto & "§" & Mid(DIVIDE(idx), 1, 18) + Format(Math.Round(modificatore * 100 * param, 0), "00000")
@@ -699,11 +699,11 @@ Public Class B020_SelezioneVariante
 
                         Case Is > offset
 
-                            Dim c As String = Mid(DIVIDE(idx), 1, 16).Trim
+                            Dim codiceVarianteSeguente As String = Mid(DIVIDE(idx), 1, 16).Trim
                             Dim param As Integer = Mid(DIVIDE(idx), 17, 2).Trim
 
                             If param > 0 Then
-                                Dim modificatore As Decimal = Me.GetVariazionePositivaVariante(c, idx - 1)
+                                Dim modificatore As Decimal = Me.GetVariazionePositivaVariante(codiceVarianteSeguente, idx - 1)
                                 Me._descrizioneProdotto = Me._descrizioneProdotto & "§" & Mid(DIVIDE(idx), 1, 18) + Format(Math.Round(modificatore * 100 * param, 0), "00000")
                             Else
                                 Me._descrizioneProdotto = Me._descrizioneProdotto & "§" & DIVIDE(idx)
@@ -913,11 +913,11 @@ Public Class B020_SelezioneVariante
         Try
             ' Takes the fifth character of the button name, so "_btnK" gives "K". Renaming a
             ' letter button changes the filter it applies.
-            Dim v As String = Mid(CType(sender, System.Windows.Forms.Button).Name, 5, 1)
+            Dim lettera As String = Mid(CType(sender, System.Windows.Forms.Button).Name, 5, 1)
 
             ' A single letter filters from and to itself.
-            Me._filtraDA = v
-            Me._filtraA = v
+            Me._filtraDA = lettera
+            Me._filtraA = lettera
 
             Me._tbVarianti.Rows.Clear()
             Me.FillGrid(Me._filtraDA, Me._filtraA)

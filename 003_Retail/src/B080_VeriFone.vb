@@ -715,10 +715,10 @@ Public Class B080_VeriFone
                     ' UTF-8 uses more than one byte for non-ASCII characters. A value longer than
                     ' size bytes throws IndexOutOfRangeException. A value of exactly size bytes
                     ' leaves no zero byte at the end.
-                    Dim tmp As Byte() = Encoding.UTF8.GetBytes(Value)
+                    Dim bytesValore As Byte() = Encoding.UTF8.GetBytes(Value)
 
-                    For idx = 0 To tmp.Length - 1
-                        Ret(idx) = tmp(idx)
+                    For idx = 0 To bytesValore.Length - 1
+                        Ret(idx) = bytesValore(idx)
                     Next
                 End If
             Catch ex As Exception

@@ -330,16 +330,16 @@ Public Class Bolla
             ' The quantity is sent as a sign plus at least six digits, for example 25 becomes
             ' "+000025" and -3 becomes "-000003". That fills the 7-character parameter only while
             ' the absolute value stays under 1000000.
-            Dim temp As Int32 = qta
-            Dim tempstr As String = ""
-            If temp < 0 Then
-                temp = temp * -1
-                tempstr = "-" + Format(temp, "000000")
+            Dim quantita As Int32 = qta
+            Dim fornito As String = ""
+            If quantita < 0 Then
+                quantita = quantita * -1
+                fornito = "-" + Format(quantita, "000000")
             Else
-                tempstr = "+" + Format(temp, "000000")
+                fornito = "+" + Format(quantita, "000000")
             End If
 
-            params(9) = GestioneDB.GetPar__IN("@fornito", tempstr, SqlDbType.NChar, 7)
+            params(9) = GestioneDB.GetPar__IN("@fornito", fornito, SqlDbType.NChar, 7)
             params(10) = GestioneDB.GetPar__IN("@idtitolo", CStr(codpubblicazione), SqlDbType.NChar, 12)
             params(11) = GestioneDB.GetPar__IN("@filler", "", SqlDbType.NChar, 8)
             params(12) = GestioneDB.GetPar__IN("@codazienda", Me._ART_KEYAZ, SqlDbType.NChar, 16)
@@ -474,16 +474,16 @@ Public Class Bolla
 
             ' Same sign-and-six-digit encoding as in Update_Barcodes_Testate, for example 0
             ' becomes "+000000".
-            Dim temp As Int32 = qta
-            Dim tempstr As String = ""
-            If temp < 0 Then
-                temp = temp * -1
-                tempstr = "-" + Format(temp, "000000")
+            Dim quantita As Int32 = qta
+            Dim fornito As String = ""
+            If quantita < 0 Then
+                quantita = quantita * -1
+                fornito = "-" + Format(quantita, "000000")
             Else
-                tempstr = "+" + Format(temp, "000000")
+                fornito = "+" + Format(quantita, "000000")
             End If
 
-            params(9) = GestioneDB.GetPar__IN("@fornito", tempstr, SqlDbType.NChar, 7)
+            params(9) = GestioneDB.GetPar__IN("@fornito", fornito, SqlDbType.NChar, 7)
             ' The publication code is a Long here, so it is sent without leading zeros and can be
             ' shorter than 12 characters.
             params(10) = GestioneDB.GetPar__IN("@idtitolo", CStr(codpubblicazione), SqlDbType.NChar, 12)
