@@ -502,18 +502,18 @@ Public Class B041_DispositivoSafePay
                                                                     IIf(index = 9, 1, 0), IIf(index = 10, 1, 0), IIf(index = 11, 1, 0),
                                                                     IIf(index = 12, 1, 0), IIf(index = 13, 1, 0), IIf(index = 14, 1, 0), 0)
                             _progressBar.Value = 1
-                            Dim tmp As Integer
+                            Dim valoreSuccessivo As Integer
                             Do
                                 ' The wait loop only advances while Value is above 0, so Value
                                 ' must be set to 1 before it starts. Left at 0, the loop would
                                 ' spin forever. Each piece waits 199 steps of at least 10 ms, so
                                 ' about 2 seconds or more, before the next payout.
                                 If _progressBar.Value > 0 And _progressBar.Value < _progressBar.Maximum Then
-                                    tmp = _progressBar.Value + 1
-                                    If tmp > _progressBar.Maximum Then
-                                        tmp = _progressBar.Maximum
+                                    valoreSuccessivo = _progressBar.Value + 1
+                                    If valoreSuccessivo > _progressBar.Maximum Then
+                                        valoreSuccessivo = _progressBar.Maximum
                                     End If
-                                    _progressBar.Value = tmp
+                                    _progressBar.Value = valoreSuccessivo
                                 End If
                                 _progressBar.Refresh()
                                 ' DoEvents keeps the form and its timers running during the wait,
@@ -557,7 +557,7 @@ Public Class B041_DispositivoSafePay
     ''' and index 5 a quantity of 2.
     ''' </summary>
     Public Sub CARICO_QUANTITATIVO_TAGLI(ByVal stringTOTAL As String)
-        Dim pippo As String
+        Dim elencoTagli As String
         Dim elements As String()
         Dim selectedDT As String
         Try
@@ -592,14 +592,14 @@ Public Class B041_DispositivoSafePay
             DettaglioDeposito(13).Descrizione = "200€"
             DettaglioDeposito(14).Descrizione = "500€"
 
-            pippo = stringTOTAL
-            pippo = Replace(pippo, ":", ",")
-            pippo = Replace(pippo, ";", ",")
+            elencoTagli = stringTOTAL
+            elencoTagli = Replace(elencoTagli, ":", ",")
+            elencoTagli = Replace(elencoTagli, ";", ",")
             ' A Nothing or empty string leaves the quantities unchanged. Quantities are never
             ' reset here, so a denomination missing from the string keeps its previous value.
-            If Not IsNothing(pippo) Then
-                If pippo <> "" Then
-                    elements = Split(pippo, ",")
+            If Not IsNothing(elencoTagli) Then
+                If elencoTagli <> "" Then
+                    elements = Split(elencoTagli, ",")
                     ' Elements are read two at a time, so an odd count makes elements(y + 1) out
                     ' of range and the exception is rethrown. Unknown denominations are skipped.
                     For y As Integer = 0 To UBound(elements) Step 2

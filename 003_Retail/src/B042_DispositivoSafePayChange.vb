@@ -150,7 +150,7 @@ Public Class B042_DispositivoSafePayChange
     End Sub
 
     Public Sub INIZIALIZZA()
-        Dim s As String = ""
+        Dim elencoTagli As String = ""
         Dim arrStr() As String
         Try
             ' Index i holds the same denomination in both arrays, in ascending cents from 1 to
@@ -192,17 +192,17 @@ Public Class B042_DispositivoSafePayChange
                 _btnEmetti.Visible = False
                 _btnTastierino.Visible = False
                 _btnCanc.Visible = False
-                s = _VISORE_TOTALE_STRING
+                elencoTagli = _VISORE_TOTALE_STRING
                 ' The totals string is read as pairs of cents value and count. ":", ";" and ","
                 ' are all treated as separators, so "1:10;200:3" becomes "1,10,200,3", meaning 10
                 ' pieces of 1 cent and 3 pieces of 200 cents.
-                s = Replace(s, ":", ",")
-                s = Replace(s, ";", ",")
+                elencoTagli = Replace(elencoTagli, ":", ",")
+                elencoTagli = Replace(elencoTagli, ";", ",")
                 ' A leading separator would make the first element empty and shift every pair by
                 ' one.
-                If Mid(s, 1, 1) = "," Then s = Mid(s, 2)
-                If Not IsNothing(s) AndAlso s <> "" Then
-                    arrStr = Split(s, ",")
+                If Mid(elencoTagli, 1, 1) = "," Then elencoTagli = Mid(elencoTagli, 2)
+                If Not IsNothing(elencoTagli) AndAlso elencoTagli <> "" Then
+                    arrStr = Split(elencoTagli, ",")
                     For i As Integer = 0 To UBound(arrStr) Step 2
                         ' Keys are matched as exact strings in cents. Unrecognised keys are
                         ' skipped, and their denominations keep a count of zero.
@@ -249,13 +249,13 @@ Public Class B042_DispositivoSafePayChange
             Else
                 ' In change mode the same string format supplies the device stock, which limits
                 ' each selection.
-                s = _VISORE_TOTALE_STRING
-                s = Replace(s, ":", ",")
-                s = Replace(s, ";", ",")
+                elencoTagli = _VISORE_TOTALE_STRING
+                elencoTagli = Replace(elencoTagli, ":", ",")
+                elencoTagli = Replace(elencoTagli, ";", ",")
 
-                If Mid(s, 1, 1) = "," Then s = Mid(s, 2)
-                If Not IsNothing(s) AndAlso s <> "" Then
-                    arrStr = Split(s, ",")
+                If Mid(elencoTagli, 1, 1) = "," Then elencoTagli = Mid(elencoTagli, 2)
+                If Not IsNothing(elencoTagli) AndAlso elencoTagli <> "" Then
+                    arrStr = Split(elencoTagli, ",")
                     For i As Integer = 0 To UBound(arrStr) Step 2
                         Select Case arrStr(i)
                             Case "1"

@@ -115,27 +115,27 @@ Partial Public Class B064_DispositivoCustomCashKeeper
         Try
             Dim f_Local As String = ""
             Dim ver_Local As String = ""
-            Dim pippo As String = ""
+            Dim versioniFirmware As String = ""
 
             _ClassCashKeeper.GetFirmWareVersion(CKeeperLibV2.LC_Logical_Devices.Coin_Validator, f_Local, ver_Local)
-            pippo = pippo & "Coins Validator: " & f_Local & " " & ver_Local & vbNewLine
+            versioniFirmware = versioniFirmware & "Coins Validator: " & f_Local & " " & ver_Local & vbNewLine
 
             ' Both values are cleared before each query so a device that leaves them unset shows
             ' blanks rather than the previous device's text.
             f_Local = ""
             ver_Local = ""
             _ClassCashKeeper.GetFirmWareVersion(CKeeperLibV2.LC_Logical_Devices.Coin_Refounder, f_Local, ver_Local)
-            pippo = pippo & "Coins Recycler: " & f_Local & " " & ver_Local & vbNewLine
+            versioniFirmware = versioniFirmware & "Coins Recycler: " & f_Local & " " & ver_Local & vbNewLine
 
             f_Local = ""
             ver_Local = ""
             _ClassCashKeeper.GetFirmWareVersion(CKeeperLibV2.LC_Logical_Devices.Bill_Refounder, f_Local, ver_Local)
-            pippo = pippo & "Bank Notes Recycler: " & f_Local & " " & ver_Local & vbNewLine
+            versioniFirmware = versioniFirmware & "Bank Notes Recycler: " & f_Local & " " & ver_Local & vbNewLine
 
             f_Local = ""
             ver_Local = ""
 
-            Msg.Info(pippo, True, 0)
+            Msg.Info(versioniFirmware, True, 0)
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try

@@ -176,17 +176,17 @@ Partial Public Class B064_DispositivoCustomCashKeeper
 
             ' All coins share the one low level from the device. Notes get a low level per
             ' denomination below.
-            Dim TmpMinimo As Integer = CType(Libreria_Impostazioni._ClassCashKeeper.CoinsLowLevel, Integer)
+            Dim livelloMinimoMonete As Integer = CType(Libreria_Impostazioni._ClassCashKeeper.CoinsLowLevel, Integer)
 
             AgglsbEventi("GET COIN LOW LEVEL")
 
-            _lbl_00002_MIN.Text = TmpMinimo
-            _lbl_00005_MIN.Text = TmpMinimo
-            _lbl_00010_MIN.Text = TmpMinimo
-            _lbl_00020_MIN.Text = TmpMinimo
-            _lbl_00050_MIN.Text = TmpMinimo
-            _lbl_00100_MIN.Text = TmpMinimo
-            _lbl_00200_MIN.Text = TmpMinimo
+            _lbl_00002_MIN.Text = livelloMinimoMonete
+            _lbl_00005_MIN.Text = livelloMinimoMonete
+            _lbl_00010_MIN.Text = livelloMinimoMonete
+            _lbl_00020_MIN.Text = livelloMinimoMonete
+            _lbl_00050_MIN.Text = livelloMinimoMonete
+            _lbl_00100_MIN.Text = livelloMinimoMonete
+            _lbl_00200_MIN.Text = livelloMinimoMonete
 
             Dim QntStr As String = ""
 
