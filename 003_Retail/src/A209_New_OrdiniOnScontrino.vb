@@ -61,7 +61,7 @@ Public Class A209_New_OrdiniOnScontrino
                 '*** End Preparazione Modale o MDI
             End With
             '*** Start Ridimensiona il Form
-            _CLSrescaleForm = New RidimensionamentoForm(CType(Me, System.Windows.Forms.Control), 1024, 768, Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + _offsetMDIY, Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + _offsetMDIX, Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, Libreria_Impostazioni._VG_SCALING_offsetFonts, Libreria_Impostazioni._VG_SCALING_antisbordo, 826, 639)
+            _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + _offsetMDIY, Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + _offsetMDIX, Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, Libreria_Impostazioni._VG_SCALING_offsetFonts, Libreria_Impostazioni._VG_SCALING_antisbordo, 826, 639)
             '*** End Ridimensionamento del Form 
             '*** Start Caricamento Icone
             CaricaImmagini()

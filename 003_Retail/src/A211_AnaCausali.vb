@@ -72,7 +72,7 @@ Public Class A211_AnaCausali
             End With
             '-------------------------------------------------------------------
 
-            _CLSrescaleForm = New RidimensionamentoForm(DirectCast(Me, System.Windows.Forms.Control) _
+            _CLSrescaleForm = New RidimensionamentoForm(Me _
             , 1024 _
             , 768 _
             , _VG_SCALING_titoloHeightFTW + Me._offsetMDIY _

@@ -77,7 +77,7 @@ Public Class B013_ImpostazioneResto
             End With
 
             ' RIDIMENSIONAMENTO
-            _CLSrescaleForm = New RidimensionamentoForm(CType(Me, Control), _
+            _CLSrescaleForm = New RidimensionamentoForm(Me, _
                             1024, _
                             768, _
                             _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _

@@ -116,7 +116,7 @@ Partial Public Class B061_DispositivoGloryCashEVO_Cambio
             With Me
                 ' The MDI offsets are added to the title height and border width. The form
                 ' therefore rescales inside the container's client area when it has an MDI parent.
-                _CLSrescaleForm = New RidimensionamentoForm(CType(Me, System.Windows.Forms.Control), 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, largForm, altForm)
+                _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, largForm, altForm)
             End With
             '\ Pri: rescale
 
