@@ -847,7 +847,7 @@ Public Class B019_Fidelity
             Case "_bnCarica"
                 resCarica = Me.movimentoFidelity(_codiceFidelity, Decimal.Parse(_txtRicarica.Text), False, TipoMovimentoFidelity.CaricoManuale, "", False)
                 If resCarica <> 0 Then
-                    Msg.Err(codificaErroreMovimentoFidelity(CInt(resCarica)), True, 0)
+                    Msg.Err(codificaErroreMovimentoFidelity(resCarica), True, 0)
                 Else
                     ' Reloads the card so the fields show the value after the movement.
                     Me.datiFidelity(_barcodeFidelity)
@@ -856,7 +856,7 @@ Public Class B019_Fidelity
             Case "_bnScarica"
                 resScarica = Me.movimentoFidelity(_codiceFidelity, Decimal.Parse(_txtRicarica.Text), False, TipoMovimentoFidelity.ScaricoManuale, "", False)
                 If resScarica <> 0 Then
-                    Msg.Err(codificaErroreMovimentoFidelity(CInt(resScarica)), True, 0)
+                    Msg.Err(codificaErroreMovimentoFidelity(resScarica), True, 0)
                 Else
                     Me.datiFidelity(_barcodeFidelity)
                 End If
@@ -870,7 +870,7 @@ Public Class B019_Fidelity
                 End If
                 resScaricaSconta = Me.movimentoFidelity(_codiceFidelity, Decimal.Parse(_txtRicarica.Text), False, TipoMovimentoFidelity.ScaricoManuale, "", False)
                 If resScaricaSconta <> 0 Then
-                    Msg.Err(codificaErroreMovimentoFidelity(CInt(resScaricaSconta)), True, 0)
+                    Msg.Err(codificaErroreMovimentoFidelity(resScaricaSconta), True, 0)
                 Else
                     ' The total is reduced before the reload so the preview is computed on the new
                     ' bill. For example, 50 - 10 = 40.

@@ -176,7 +176,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
 
             ' All coins share the one low level from the device. Notes get a low level per
             ' denomination below.
-            Dim livelloMinimoMonete As Integer = CType(Libreria_Impostazioni._ClassCashKeeper.CoinsLowLevel, Integer)
+            Dim livelloMinimoMonete As Integer = Libreria_Impostazioni._ClassCashKeeper.CoinsLowLevel
 
             AgglsbEventi("GET COIN LOW LEVEL")
 

@@ -19,7 +19,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             prm(0) = GestioneDB.GetPar__IN("@idRiga", idRiga, SqlDbType.Int, 0)
             prm(1) = GestioneDB.GetPar__IN("@serial", serial, SqlDbType.NVarChar, 100)
             prm(2) = GestioneDB.GetPar__IN("@mail", mail, SqlDbType.NVarChar, 1000)
-            prm(3) = GestioneDB.GetPar_OUT("@esito", CBool(False), SqlDbType.Bit, 0)
+            prm(3) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit, 0)
             GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_VENDING_MACHINES_SETTINGS_AM_UPDATE_RIGA", prm, 0)
             ' The cached values change only when @esito comes back true.
             ret = CBool(prm(3).Value)
@@ -201,7 +201,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             ' The port value is passed in the parameter named @skd.
             prm(2) = GestioneDB.GetPar__IN("@skd", porta, SqlDbType.Int, 0)
             prm(3) = GestioneDB.GetPar__IN("@mail", mail, SqlDbType.NVarChar, 1000)
-            prm(4) = GestioneDB.GetPar_OUT("@esito", CBool(False), SqlDbType.Bit, 0)
+            prm(4) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit, 0)
             GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_VENDING_MACHINES_SETTINGS_TECNOD_UPDATE_RIGA", prm, 0)
             ret = CBool(prm(4).Value)
 
@@ -344,7 +344,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
             prm(0) = GestioneDB.GetPar__IN("@idRiga", idRiga, SqlDbType.Int, 0)
             prm(1) = GestioneDB.GetPar__IN("@serial", serial, SqlDbType.NVarChar, 100)
             prm(2) = GestioneDB.GetPar__IN("@mail", mail, SqlDbType.NVarChar, 1000)
-            prm(3) = GestioneDB.GetPar_OUT("@esito", CBool(False), SqlDbType.Bit, 0)
+            prm(3) = GestioneDB.GetPar_OUT("@esito", False, SqlDbType.Bit, 0)
             GestioneDB.EseguiSPInTransazione(cn, Nothing, "SP_VENDING_MACHINES_SETTINGS_AUTOMATIKA_UPDATE_RIGA", prm, 0)
             ret = CBool(prm(3).Value)
 
