@@ -383,7 +383,7 @@ Public Class A210_Gestione_CassettiOperatori
                 Exit Sub
             End If
 
-            Dim T_Prospetto As New DataTable("T")
+            Dim T_Prospetto As DataTable
             T_Prospetto = _Cassetto.Report(_prospettoRidotto, posticipata)
             If T_Prospetto.Rows.Count > 0 Then
                 Plancia._StampaLibera(ListaRegistratoriForReport, T_Prospetto)
@@ -605,8 +605,8 @@ Public Class A210_Gestione_CassettiOperatori
 
     Private Function AssegnazionePosizioniTagli() As Boolean
         Try
-            Dim ElencoPositionBanconote As New SortedDictionary(Of Byte, Point)
-            Dim ElencoPositionMonete As New SortedDictionary(Of Byte, Point)
+            Dim ElencoPositionBanconote As SortedDictionary(Of Byte, Point)
+            Dim ElencoPositionMonete As SortedDictionary(Of Byte, Point)
             ElencoPositionBanconote = ElencoPosizioniBanconote()
             ElencoPositionMonete = ElencoPosizioniMonete()
             If ElencoPositionBanconote.Count = 0 OrElse ElencoPositionMonete.Count = 0 Then

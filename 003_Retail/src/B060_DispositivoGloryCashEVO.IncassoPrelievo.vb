@@ -230,7 +230,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
             TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "RefreshSalesTotal - Start: " & amount)
 
             '------------------------------------------------------
-            Dim res1 As New RefreshSalesTotalResponseType
+            Dim res1 As RefreshSalesTotalResponseType
             ' Unlike the other operations, this call is synchronous and blocks until the device
             ' answers.
             res1 = clsBrueBoxService.RefreshSalesTotalOperation(prm)

@@ -36,9 +36,9 @@ Partial Public Class B065_DispositivoCashDro
             Dim TOTCASBANCONOTE As Integer = 0
 
 
-            Dim jsonDec As New Models.RESP_ControlloLivelli_2_8
-            ' The instance created on the line above is replaced here. An empty response
-            ' deserialises to Nothing, so the access to data fails and the function returns False.
+            Dim jsonDec As Models.RESP_ControlloLivelli_2_8
+            ' An empty response deserialises to Nothing, so the access to data fails and the
+            ' function returns False.
             jsonDec = JsonConvert.DeserializeObject(Of Models.RESP_ControlloLivelli_2_8)(jsonResponse)
 
             ' Rows are processed in the order the reply lists them. Each row adds to the running

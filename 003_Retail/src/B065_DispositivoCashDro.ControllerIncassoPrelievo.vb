@@ -222,7 +222,7 @@ Partial Public Class B065_DispositivoCashDro
             jsonResponse = Cashdro.TrasferimentoAlCassetto_2_2_9(_VG_CashDro_IpAddress, _VG_CashDro_UID, _VG_CashDro_PWD, AppParameters.Postazione, Operatore._codice)
             _rtbOutput.Text = Cashdro.LastCmdExecDEBUG & "|" & Cashdro.LastWebReqDEBUG : _rtbOutput.Text &= vbNewLine & jsonResponse.Trim
 
-            Dim rispTrasferimentoAlCassetto_2_2_9 As New RESP_GENERIC_RESPONSE
+            Dim rispTrasferimentoAlCassetto_2_2_9 As RESP_GENERIC_RESPONSE
             rispTrasferimentoAlCassetto_2_2_9 = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
             'RICHIEDERE ACQUISIZIONE ID OPERAZIONE (2.3)
@@ -230,7 +230,7 @@ Partial Public Class B065_DispositivoCashDro
                 jsonResponse = Cashdro.AcquisizioneIdOperazione_2_3(_VG_CashDro_IpAddress, _VG_CashDro_UID, _VG_CashDro_PWD, AppParameters.Postazione, Operatore._codice, rispTrasferimentoAlCassetto_2_2_9.data)
                 _rtbOutput.Text = Cashdro.LastCmdExecDEBUG & "|" & Cashdro.LastWebReqDEBUG : _rtbOutput.Text &= vbNewLine & jsonResponse.Trim
 
-                Dim rispAcquisizioneIdOperazione As New RESP_GENERIC_RESPONSE
+                Dim rispAcquisizioneIdOperazione As RESP_GENERIC_RESPONSE
                 rispAcquisizioneIdOperazione = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
                 If rispAcquisizioneIdOperazione IsNot Nothing AndAlso rispAcquisizioneIdOperazione.code = 1 Then
@@ -292,7 +292,7 @@ Partial Public Class B065_DispositivoCashDro
             jsonResponse = Cashdro.Incasso_2_2_5(_VG_CashDro_IpAddress, _VG_CashDro_UID, _VG_CashDro_PWD, AppParameters.Postazione, Operatore._codice)
             _rtbOutput.Text = Cashdro.LastCmdExecDEBUG & "|" & Cashdro.LastWebReqDEBUG : _rtbOutput.Text &= vbNewLine & jsonResponse.Trim
 
-            Dim rispIncasso_2_2_5 As New RESP_GENERIC_RESPONSE
+            Dim rispIncasso_2_2_5 As RESP_GENERIC_RESPONSE
             rispIncasso_2_2_5 = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
             'RICHIEDERE ACQUISIZIONE ID OPERAZIONE (2.3)
@@ -300,7 +300,7 @@ Partial Public Class B065_DispositivoCashDro
                 jsonResponse = Cashdro.AcquisizioneIdOperazione_2_3(_VG_CashDro_IpAddress, _VG_CashDro_UID, _VG_CashDro_PWD, AppParameters.Postazione, Operatore._codice, rispIncasso_2_2_5.data)
                 _rtbOutput.Text = Cashdro.LastCmdExecDEBUG & "|" & Cashdro.LastWebReqDEBUG : _rtbOutput.Text &= vbNewLine & jsonResponse.Trim
 
-                Dim rispAcquisizioneIdOperazione As New RESP_GENERIC_RESPONSE
+                Dim rispAcquisizioneIdOperazione As RESP_GENERIC_RESPONSE
                 rispAcquisizioneIdOperazione = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
                 If rispAcquisizioneIdOperazione IsNot Nothing AndAlso rispAcquisizioneIdOperazione.code = 1 Then
@@ -408,7 +408,7 @@ Partial Public Class B065_DispositivoCashDro
                 jsonResponse = Cashdro.Pagamento_2_2_2(_VG_CashDro_IpAddress, _VG_CashDro_UID, _VG_CashDro_PWD, AppParameters.Postazione, Operatore._codice, "{""amount"":""" & 0 - _importoPagamentoErogazione & """}")
                 _rtbOutput.Text = Cashdro.LastCmdExecDEBUG & "|" & Cashdro.LastWebReqDEBUG : _rtbOutput.Text &= vbNewLine & jsonResponse.Trim
 
-                Dim rispPagamentoErogazione_2_2_2 As New RESP_GENERIC_RESPONSE
+                Dim rispPagamentoErogazione_2_2_2 As RESP_GENERIC_RESPONSE
                 rispPagamentoErogazione_2_2_2 = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
                 'RICHIEDERE ACQUISIZIONE ID OPERAZIONE (2.3)
@@ -416,7 +416,7 @@ Partial Public Class B065_DispositivoCashDro
                     jsonResponse = Cashdro.AcquisizioneIdOperazione_2_3(_VG_CashDro_IpAddress, _VG_CashDro_UID, _VG_CashDro_PWD, AppParameters.Postazione, Operatore._codice, rispPagamentoErogazione_2_2_2.data)
                     _rtbOutput.Text = Cashdro.LastCmdExecDEBUG & "|" & Cashdro.LastWebReqDEBUG : _rtbOutput.Text &= vbNewLine & jsonResponse.Trim
 
-                    Dim rispAcquisizioneIdOperazione As New RESP_GENERIC_RESPONSE
+                    Dim rispAcquisizioneIdOperazione As RESP_GENERIC_RESPONSE
                     rispAcquisizioneIdOperazione = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
                     If rispAcquisizioneIdOperazione IsNot Nothing AndAlso rispAcquisizioneIdOperazione.code = 1 Then
@@ -507,11 +507,11 @@ Partial Public Class B065_DispositivoCashDro
 
     Private Function INTERPRETE_StatoIdOperazione_2_4(ByVal jsonResponse As String) As RESP_StatoIdOperazione_2_4
 
-        Dim risposta As New RESP_StatoIdOperazione_2_4
+        Dim risposta As RESP_StatoIdOperazione_2_4
 
         Try
 
-            Dim rispStatoIdOperazione_2_4 As New RESP_GENERIC_RESPONSE
+            Dim rispStatoIdOperazione_2_4 As RESP_GENERIC_RESPONSE
             rispStatoIdOperazione_2_4 = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
             ' The envelope's data field is itself JSON text and is deserialized a second time. Any
@@ -529,11 +529,11 @@ Partial Public Class B065_DispositivoCashDro
 
     Private Function INTERPRETE_OperazioneInEsecuzione_2_15(ByVal jsonResponse As String) As RESP_OperazioneInEsecuzione_2_15
 
-        Dim risposta As New RESP_OperazioneInEsecuzione_2_15
+        Dim risposta As RESP_OperazioneInEsecuzione_2_15
 
         Try
 
-            Dim rispOperazioneInEsecuzione_2_4 As New RESP_GENERIC_RESPONSE
+            Dim rispOperazioneInEsecuzione_2_4 As RESP_GENERIC_RESPONSE
             rispOperazioneInEsecuzione_2_4 = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
             ' This uses the same two-stage parse, and returns Nothing on any failure, which ends

@@ -15,7 +15,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     ''' lookup does not stay open when another cell is clicked.
     ''' </summary>
     Private Sub _dgv_griglie_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgvLSRV.CellMouseUp, _dgvEVX.CellMouseUp, _dgvAM.CellMouseUp, _dgvTecnoD.CellMouseUp, _dgvAutoMatika.CellMouseUp
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         _dgv_clienti.Visible = False
         _dgv_operatori.Visible = False
@@ -103,7 +103,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 #Region "Liaison Server Retail"
 
     Private Sub CellbeginEditLSRV(sender As Object, e As DataGridViewCellCancelEventArgs) Handles _dgvLSRV.CellBeginEdit
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -124,7 +124,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     End Sub
 
     Private Sub CellEndEditLSRV(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvLSRV.CellEndEdit
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -249,7 +249,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     End Function
 
     Private Sub _dgvLSRV_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvLSRV.KeyDown
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -269,7 +269,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     End Sub
 
     Private Sub _dgvLSRV_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvLSRV.CellContentClick
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -290,7 +290,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 #Region "EVX"
 
     Private Sub CellbeginEditEVX(sender As Object, e As DataGridViewCellCancelEventArgs) Handles _dgvEVX.CellBeginEdit
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -309,7 +309,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     End Sub
 
     Private Sub CellEndEditEVX(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvEVX.CellEndEdit
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -389,7 +389,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     End Function
 
     Private Sub _dgvEVX_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgvEVX.KeyDown
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -405,7 +405,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     End Sub
 
     Private Sub _dgvEVX_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvEVX.CellContentClick
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -424,7 +424,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
 #Region "Auto Matika"
 
     Private Sub CellbeginEditAM(sender As Object, e As DataGridViewCellCancelEventArgs) Handles _dgvAM.CellBeginEdit
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
@@ -443,7 +443,7 @@ Partial Public Class C001_VendingMachine_Anagrafica
     End Sub
 
     Private Sub CellEndEditAM(sender As Object, e As DataGridViewCellEventArgs) Handles _dgvAM.CellEndEdit
-        Dim dgv As New DataGridView
+        Dim dgv As DataGridView
 
         Try
             dgv = CType(sender, DataGridView)
