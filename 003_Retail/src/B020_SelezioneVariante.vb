@@ -791,13 +791,13 @@ Public Class B020_SelezioneVariante
     End Sub
 
     Private Sub _btnKeyboard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _btnKeyboard.Click
-        Dim t3 As V014_CommonKeyboard
+        Dim tastiera As V014_CommonKeyboard
         Dim result As String
         Try
             ' The keyboard dialog receives the text box itself. What the box holds after the
             ' dialog closes decides whether a variant is created.
-            t3 = New V014_CommonKeyboard(Me._chiamante, Nothing, 0, 0, Me._txtInsertOnFly.Text, "", Me._txtInsertOnFly, 0)
-            With t3
+            tastiera = New V014_CommonKeyboard(Me._chiamante, Nothing, 0, 0, Me._txtInsertOnFly.Text, "", Me._txtInsertOnFly, 0)
+            With tastiera
                 .ShowDialog()
                 .Dispose()
             End With
@@ -817,7 +817,7 @@ Public Class B020_SelezioneVariante
 
                 Me._bnAnnulla.Focus()
             End If
-            t3 = Nothing
+            tastiera = Nothing
 
             Me._bnAnnulla.Focus()
 

@@ -225,9 +225,9 @@ Public Class B051_DispositivoCashMatic
                     End If
 
                     If System.IO.File.Exists(_VG_CASHMATIC_path & "saldato.txt") Then
-                        Dim importo2 As String = System.IO.File.ReadAllText(_VG_CASHMATIC_path & "saldato.txt")
-                        importo2 = DISPOSITIVO_CASHMATIC.Decode(importo2)
-                        _importoPagatoErogato = importo2
+                        Dim importoSaldato As String = System.IO.File.ReadAllText(_VG_CASHMATIC_path & "saldato.txt")
+                        importoSaldato = DISPOSITIVO_CASHMATIC.Decode(importoSaldato)
+                        _importoPagatoErogato = importoSaldato
                         _lblTotalePagatoErogato.Text = Format((CDec(_importoPagatoErogato) / 100), "0.00")
                     End If
 

@@ -71,14 +71,14 @@ Partial Public Class B060_DispositivoGloryCashEVO
                                         ' "_lblWarning_00050". If no such control is in
                                         ' _panINVENTARIO, CType gives Nothing and the Catch logs
                                         ' the error.
-                                        Dim o1 As String = Format(CType(fv.Trim, Integer), "00000")
-                                        CType(_panINVENTARIO.Controls("_lblWarning_" & o1), PictureBox).Visible = True
+                                        Dim taglioCinqueCifre As String = Format(CType(fv.Trim, Integer), "00000")
+                                        CType(_panINVENTARIO.Controls("_lblWarning_" & taglioCinqueCifre), PictureBox).Visible = True
                                 End Select
                             Case Else
                                 Select Case fv.Trim
                                     Case "1", "2", "5", "10", "20", "50", "100", "200", "500", "1000", "2000", "5000", "10000", "20000", "50000"
-                                        Dim o1 As String = Format(CType(fv.Trim, Integer), "00000")
-                                        CType(_panINVENTARIO.Controls("_lblWarning_" & o1), PictureBox).Visible = True
+                                        Dim taglioCinqueCifre As String = Format(CType(fv.Trim, Integer), "00000")
+                                        CType(_panINVENTARIO.Controls("_lblWarning_" & taglioCinqueCifre), PictureBox).Visible = True
                                 End Select
 
                         End Select
@@ -230,12 +230,12 @@ Partial Public Class B060_DispositivoGloryCashEVO
             TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "RefreshSalesTotal - Start: " & amount)
 
             '------------------------------------------------------
-            Dim res1 As RefreshSalesTotalResponseType
+            Dim esitoRefresh As RefreshSalesTotalResponseType
             ' Unlike the other operations, this call is synchronous and blocks until the device
             ' answers.
-            res1 = clsBrueBoxService.RefreshSalesTotalOperation(prm)
-            If res1.result <> FCC_SUCCESS Then
-                TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "RefreshSalesTotal - Refresh SalesTotal could not be achieved: " & res1.result)
+            esitoRefresh = clsBrueBoxService.RefreshSalesTotalOperation(prm)
+            If esitoRefresh.result <> FCC_SUCCESS Then
+                TraceApp(TraceEventType.Critical Or TraceEventType.Error Or TraceEventType.Warning Or TraceEventType.Information, 1, "RefreshSalesTotal - Refresh SalesTotal could not be achieved: " & esitoRefresh.result)
                 ' State 95 marks a failed total. State 55 below is reached only on success.
                 statoController = 95
                 Exit Sub

@@ -533,12 +533,12 @@ Partial Public Class B065_DispositivoCashDro
 
         Try
 
-            Dim rispOperazioneInEsecuzione_2_4 As RESP_GENERIC_RESPONSE
-            rispOperazioneInEsecuzione_2_4 = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
+            Dim rispOperazioneInEsecuzione_2_15 As RESP_GENERIC_RESPONSE
+            rispOperazioneInEsecuzione_2_15 = JsonConvert.DeserializeObject(Of RESP_GENERIC_RESPONSE)(jsonResponse)
 
             ' This uses the same two-stage parse, and returns Nothing on any failure, which ends
             ' the pending-operation loop.
-            risposta = JsonConvert.DeserializeObject(Of RESP_OperazioneInEsecuzione_2_15)(rispOperazioneInEsecuzione_2_4.data)
+            risposta = JsonConvert.DeserializeObject(Of RESP_OperazioneInEsecuzione_2_15)(rispOperazioneInEsecuzione_2_15.data)
 
         Catch ex As Exception
             risposta = Nothing
