@@ -255,7 +255,6 @@ Partial Public Class B060_DispositivoGloryCashEVO
     Private Sub FUNC_CashOut()
         Try
             '------------------------------------------------
-            Dim arr1 As New ArrayList
 
             Dim co() As String = {"1", "2", "5", "10", "20", "50", "100", "200", "500", "1000", "2000", "5000", "10000", "20000", "50000"}
             ' Upper bound 14 gives 15 slots, one for each entry of co, filled in the same order.
