@@ -465,10 +465,10 @@ Public Class A210_Gestione_CassettiOperatori
     End Sub
 
     Private Function ElencoPosizioniBanconote() As SortedDictionary(Of Byte, Point)
-        Dim ElencoAppo As New SortedDictionary(Of Byte, Point)
+        Dim elencoPosizioni As New SortedDictionary(Of Byte, Point)
 
         Try
-            With ElencoAppo
+            With elencoPosizioni
                 '1 rigo
                 .Add(0, New Point(0, 0))   'posizione 0
                 .Add(1, New Point(111, 0))   'posizione 1
@@ -487,19 +487,19 @@ Public Class A210_Gestione_CassettiOperatori
             End With
 
         Catch ex As Exception
-            If Not IsNothing(ElencoAppo) Then
-                ElencoAppo.Clear()
+            If Not IsNothing(elencoPosizioni) Then
+                elencoPosizioni.Clear()
             End If
             MessageBox.Show(ex.ToString)
         End Try
 
-        Return ElencoAppo
+        Return elencoPosizioni
     End Function
     Private Function ElencoPosizioniMonete() As SortedDictionary(Of Byte, Point)
-        Dim ElencoAppo As New SortedDictionary(Of Byte, Point)
+        Dim elencoPosizioni As New SortedDictionary(Of Byte, Point)
 
         Try
-            With ElencoAppo
+            With elencoPosizioni
                 '1 rigo
                 .Add(0, New Point(0, 0))   'posizione 0
                 .Add(1, New Point(70, 0))   'posizione 1
@@ -519,13 +519,13 @@ Public Class A210_Gestione_CassettiOperatori
             End With
 
         Catch ex As Exception
-            If Not IsNothing(ElencoAppo) Then
-                ElencoAppo.Clear()
+            If Not IsNothing(elencoPosizioni) Then
+                elencoPosizioni.Clear()
             End If
             MessageBox.Show(ex.ToString)
         End Try
 
-        Return ElencoAppo
+        Return elencoPosizioni
     End Function
 
     Private Function ElencoTagli(ByVal banconota As Boolean) As SortedDictionary(Of Byte, TaglioBanconota)

@@ -485,12 +485,12 @@ Public Class B040_DispositivoAzzurra
     ''' </summary>
     Private Function ByteToHex(ByVal valore As Byte) As String
         Dim strRisultato As String = New String("0"c, 2)
-        Dim strTemp As String
+        Dim esadecimale As String
 
         Try
-            strTemp = valore.ToString("X")
-            strTemp = New String("0"c, 2 - strTemp.Length) & strTemp
-            strRisultato = strTemp
+            esadecimale = valore.ToString("X")
+            esadecimale = New String("0"c, 2 - esadecimale.Length) & esadecimale
+            strRisultato = esadecimale
 
         Catch ex As Exception
 

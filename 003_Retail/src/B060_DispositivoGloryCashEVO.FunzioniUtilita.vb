@@ -208,18 +208,18 @@ Partial Public Class B060_DispositivoGloryCashEVO
 
             ' Print layout: a rule, the title, the print time, a rule, a blank line, the body
             ' lines, and a closing rule. Every line is sized to PrinterRowMax.
-            Dim StampaTemp As String()
-            StampaTemp = Nothing
-            GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
-            StampaTemp(UBound(StampaTemp)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
-            GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
-            StampaTemp(UBound(StampaTemp)) = GestioneStringhe.UniformaStringa("  " & titolo, _VG_GLORYCashEVO_PrinterRowMax, True)
-            GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
-            StampaTemp(UBound(StampaTemp)) = GestioneStringhe.UniformaStringa("  " & Now.ToString("dd/MM/yyyy HH:mm:ss"), _VG_GLORYCashEVO_PrinterRowMax, True)
-            GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
-            StampaTemp(UBound(StampaTemp)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
-            GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
-            StampaTemp(UBound(StampaTemp)) = New String(" ", _VG_GLORYCashEVO_PrinterRowMax)
+            Dim righeStampa As String()
+            righeStampa = Nothing
+            GestioneMatrici.aggiungiElementoMatriceStringhe(righeStampa)
+            righeStampa(UBound(righeStampa)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
+            GestioneMatrici.aggiungiElementoMatriceStringhe(righeStampa)
+            righeStampa(UBound(righeStampa)) = GestioneStringhe.UniformaStringa("  " & titolo, _VG_GLORYCashEVO_PrinterRowMax, True)
+            GestioneMatrici.aggiungiElementoMatriceStringhe(righeStampa)
+            righeStampa(UBound(righeStampa)) = GestioneStringhe.UniformaStringa("  " & Now.ToString("dd/MM/yyyy HH:mm:ss"), _VG_GLORYCashEVO_PrinterRowMax, True)
+            GestioneMatrici.aggiungiElementoMatriceStringhe(righeStampa)
+            righeStampa(UBound(righeStampa)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
+            GestioneMatrici.aggiungiElementoMatriceStringhe(righeStampa)
+            righeStampa(UBound(righeStampa)) = New String(" ", _VG_GLORYCashEVO_PrinterRowMax)
 
 
             'Body
@@ -228,15 +228,15 @@ Partial Public Class B060_DispositivoGloryCashEVO
             ' Split never returns Nothing. An empty body prints one blank line.
             If Not IsNothing(FatturaSplit) Then
                 For i = 0 To UBound(FatturaSplit)
-                    GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
-                    StampaTemp(UBound(StampaTemp)) = GestioneStringhe.UniformaStringa(FatturaSplit(i), _VG_GLORYCashEVO_PrinterRowMax, True)
+                    GestioneMatrici.aggiungiElementoMatriceStringhe(righeStampa)
+                    righeStampa(UBound(righeStampa)) = GestioneStringhe.UniformaStringa(FatturaSplit(i), _VG_GLORYCashEVO_PrinterRowMax, True)
                 Next
             End If
 
-            GestioneMatrici.aggiungiElementoMatriceStringhe(StampaTemp)
-            StampaTemp(UBound(StampaTemp)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
+            GestioneMatrici.aggiungiElementoMatriceStringhe(righeStampa)
+            righeStampa(UBound(righeStampa)) = New String("-", _VG_GLORYCashEVO_PrinterRowMax)
 
-            Using StampantePos As New StampanteSistema(_VG_GLORYCashEVO_PrinterName, _VG_GLORYCashEVO_PrinterFontName, _VG_GLORYCashEVO_PrinterFontSize, CType(_VG_GLORYCashEVO_PrinterFontStyle, System.Drawing.FontStyle), StampaTemp)
+            Using StampantePos As New StampanteSistema(_VG_GLORYCashEVO_PrinterName, _VG_GLORYCashEVO_PrinterFontName, _VG_GLORYCashEVO_PrinterFontSize, CType(_VG_GLORYCashEVO_PrinterFontStyle, System.Drawing.FontStyle), righeStampa)
                 StampantePos.Stampa()
             End Using
         Catch ex As Exception

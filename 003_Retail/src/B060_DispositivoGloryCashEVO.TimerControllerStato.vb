@@ -50,19 +50,19 @@ Partial Public Class B060_DispositivoGloryCashEVO
             ' Both the code and the URL must be set before the report is printed and the recovery
             ' screen is shown.
             If _errCode <> "" And _errURL <> "" Then
-                Dim _TmpSTRING As String = ""
-                _TmpSTRING = _TmpSTRING & "Deposito al momento dell'errore:§" & Format(_deposito, "#,##0.00") & " €§Codice errore:§" & _errCode
-                STAMPA_MATRICE("ERRORE DISPOSITIVO Glory", 0, _TmpSTRING)
+                Dim testoErrore As String = ""
+                testoErrore = testoErrore & "Deposito al momento dell'errore:§" & Format(_deposito, "#,##0.00") & " €§Codice errore:§" & _errCode
+                STAMPA_MATRICE("ERRORE DISPOSITIVO Glory", 0, testoErrore)
 
-                Dim _TmpErrorCode = _errCode
-                Dim _TmpErrorURL = _errURL
+                Dim codiceErrore = _errCode
+                Dim urlErrore = _errURL
                 ' Cleared before the modal recovery screen opens. An error posted while that
                 ' screen is open is then kept and handled on a later tick, instead of being wiped
                 ' afterwards.
                 _errCode = ""
                 _errURL = ""
                 _STATO_DI_ERRORE_GESTITO = True
-                ShowRecoveryScreen(_TmpErrorCode, _TmpErrorURL)
+                ShowRecoveryScreen(codiceErrore, urlErrore)
             End If
 
             Dim _IMPORTO As Decimal
@@ -257,8 +257,8 @@ Partial Public Class B060_DispositivoGloryCashEVO
                     _CAMBIO_50000 = 0
                     ' The dialog receives the current counts shown on the labels, so a stale
                     ' inventory display limits what can be offered.
-                    Dim FRMTEMPO As New B061_DispositivoGloryCashEVO_Cambio(Me, Nothing, 0, 0, importoDepositato, _lblCount_00001.Text, _lblCount_00002.Text, _lblCount_00005.Text, _lblCount_00010.Text, _lblCount_00020.Text, _lblCount_00050.Text, _lblCount_00100.Text, _lblCount_00200.Text, _lblCount_00500.Text, _lblCount_01000.Text, _lblCount_02000.Text, _lblCount_05000.Text, _lblCount_10000.Text, _lblCount_20000.Text, _lblCount_50000.Text)
-                    With FRMTEMPO
+                    Dim frmCambio As New B061_DispositivoGloryCashEVO_Cambio(Me, Nothing, 0, 0, importoDepositato, _lblCount_00001.Text, _lblCount_00002.Text, _lblCount_00005.Text, _lblCount_00010.Text, _lblCount_00020.Text, _lblCount_00050.Text, _lblCount_00100.Text, _lblCount_00200.Text, _lblCount_00500.Text, _lblCount_01000.Text, _lblCount_02000.Text, _lblCount_05000.Text, _lblCount_10000.Text, _lblCount_20000.Text, _lblCount_50000.Text)
+                    With frmCambio
                         .ShowDialog()
                     End With
                     If _CAMBIO_Confermato = True Then
@@ -300,8 +300,8 @@ Partial Public Class B060_DispositivoGloryCashEVO
                     _CAMBIO_10000 = 0
                     _CAMBIO_20000 = 0
                     _CAMBIO_50000 = 0
-                    Dim FRMTEMPO As New B061_DispositivoGloryCashEVO_Cambio(Me, Nothing, 0, 0, importoDepositato, _lblCount_00001.Text, _lblCount_00002.Text, _lblCount_00005.Text, _lblCount_00010.Text, _lblCount_00020.Text, _lblCount_00050.Text, _lblCount_00100.Text, _lblCount_00200.Text, _lblCount_00500.Text, _lblCount_01000.Text, _lblCount_02000.Text, _lblCount_05000.Text, _lblCount_10000.Text, _lblCount_20000.Text, _lblCount_50000.Text)
-                    With FRMTEMPO
+                    Dim frmCambio As New B061_DispositivoGloryCashEVO_Cambio(Me, Nothing, 0, 0, importoDepositato, _lblCount_00001.Text, _lblCount_00002.Text, _lblCount_00005.Text, _lblCount_00010.Text, _lblCount_00020.Text, _lblCount_00050.Text, _lblCount_00100.Text, _lblCount_00200.Text, _lblCount_00500.Text, _lblCount_01000.Text, _lblCount_02000.Text, _lblCount_05000.Text, _lblCount_10000.Text, _lblCount_20000.Text, _lblCount_50000.Text)
+                    With frmCambio
                         .ShowDialog()
                     End With
                     If _CAMBIO_Confermato = True Then

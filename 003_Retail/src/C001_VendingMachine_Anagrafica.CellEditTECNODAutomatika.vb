@@ -469,32 +469,32 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 Exit Sub
             End If
 
-            Dim percorrso As String = String.Empty
+            Dim percorso As String = String.Empty
 
             Select Case _tipo
                 Case 1
-                    percorrso = "C:\Progetti_Retail\BelnezaForLaserVideo\Install_BelnezaForLaserVideo.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForLaserVideo\Install_BelnezaForLaserVideo.bat"
                 Case 2
-                    percorrso = "C:\Progetti_Retail\BelnezaForEVX\Install_BelnezaForEVX.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForEVX\Install_BelnezaForEVX.bat"
                 Case 3
-                    percorrso = "C:\Progetti_Retail\BelnezaForAM\Install_BelnezaForAM.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForAM\Install_BelnezaForAM.bat"
                 Case 4
                     ' Brand 4 shares the AM connector folder with brand 3.
-                    percorrso = "C:\Progetti_Retail\BelnezaForAM\Install_BelnezaForTecnoD.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForAM\Install_BelnezaForTecnoD.bat"
                 Case 5
-                    percorrso = "C:\PROGETTI_RETAIL\BelnezaForAutomatika\Install_BelnezaForAutomatika.bat"
+                    percorso = "C:\PROGETTI_RETAIL\BelnezaForAutomatika\Install_BelnezaForAutomatika.bat"
             End Select
 
             ' If _tipo matches no case, no script path is set, and the missing-connector message
             ' is shown instead of starting a process.
-            If Not IO.File.Exists(percorrso) Then
+            If Not IO.File.Exists(percorso) Then
                 Msg.Info("Connettore non installato in questo PC.", True, 0)
                 Exit Sub
             End If
 
             Dim psi As New ProcessStartInfo
             psi.UseShellExecute = True
-            psi.FileName = percorrso
+            psi.FileName = percorso
             psi.WorkingDirectory = ""
             ' The "runas" verb needs UseShellExecute = True and asks Windows for elevation. If the
             ' user cancels the prompt, Process.Start throws, and the Catch block below reports it.
@@ -517,30 +517,30 @@ Partial Public Class C001_VendingMachine_Anagrafica
                 Exit Sub
             End If
 
-            Dim percorrso As String = String.Empty
+            Dim percorso As String = String.Empty
 
             Select Case _tipo
                 Case 1
-                    percorrso = "C:\Progetti_Retail\BelnezaForLaserVideo\Uninstal_BelnezaForLaserVideo.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForLaserVideo\Uninstal_BelnezaForLaserVideo.bat"
                 Case 2
-                    percorrso = "C:\Progetti_Retail\BelnezaForEVX\Uninstal_BelnezaForEVX.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForEVX\Uninstal_BelnezaForEVX.bat"
                 Case 3
-                    percorrso = "C:\Progetti_Retail\BelnezaForAM\Uninstal_BelnezaForAM.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForAM\Uninstal_BelnezaForAM.bat"
                 Case 4
                     ' Brand 4 uses the AM connector folder here as well.
-                    percorrso = "C:\Progetti_Retail\BelnezaForAM\Uninstal_BelnezaForTecnoD.bat"
+                    percorso = "C:\Progetti_Retail\BelnezaForAM\Uninstal_BelnezaForTecnoD.bat"
                 Case 5
-                    percorrso = "C:\PROGETTI_RETAIL\BelnezaForAutomatika\Uninstal_BelnezaForAutomatika.bat"
+                    percorso = "C:\PROGETTI_RETAIL\BelnezaForAutomatika\Uninstal_BelnezaForAutomatika.bat"
             End Select
 
-            If Not IO.File.Exists(percorrso) Then
+            If Not IO.File.Exists(percorso) Then
                 Msg.Info("Connettore non installato in questo PC.", True, 0)
                 Exit Sub
             End If
 
             Dim psi As New ProcessStartInfo
             psi.UseShellExecute = True
-            psi.FileName = percorrso
+            psi.FileName = percorso
             psi.WorkingDirectory = ""
             psi.Verb = "runas"
             Process.Start(psi)
