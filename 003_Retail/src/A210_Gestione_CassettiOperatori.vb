@@ -59,10 +59,10 @@ Public Class A210_Gestione_CassettiOperatori
             _CLSrescaleForm = New RidimensionamentoForm(Me, _
                                                      CType(1024, Decimal), _
                                                      CType(768, Decimal), _
-                                                     CType(_VG_SCALING_titoloHeightFTW + _offsetMDIY, Decimal), _
-                                                     CType(_VG_SCALING_bordoWidthFTW + _offsetMDIX, Decimal), _
-                                                     CType(_VG_SCALING_bordoHeightFTW, Decimal), _
-                                                     CType(_VG_SCALING_offsetFonts, Decimal), _
+                                                     _VG_SCALING_titoloHeightFTW + _offsetMDIY, _
+                                                     _VG_SCALING_bordoWidthFTW + _offsetMDIX, _
+                                                     _VG_SCALING_bordoHeightFTW, _
+                                                     _VG_SCALING_offsetFonts, _
                                                      CType(_VG_SCALING_antisbordo, Decimal), _
                                                      CType(LarghezzaForm, Decimal), _
                                                      CType(AltezzaForm, Decimal) _

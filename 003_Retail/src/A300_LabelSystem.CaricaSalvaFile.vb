@@ -391,7 +391,7 @@ Partial Public Class A300_LabelSystem
                             ' The first size whose name matches wins. If none matches,
                             ' _prtFormatoCarta is still updated but the document keeps its old
                             ' paper size.
-                            If CType(_docToPrint.DefaultPageSettings.PrinterSettings.PaperSizes(ii).PaperName.ToString, String) = valore.Item(0) Then
+                            If _docToPrint.DefaultPageSettings.PrinterSettings.PaperSizes(ii).PaperName.ToString = valore.Item(0) Then
                                 _docToPrint.DefaultPageSettings.PaperSize = _docToPrint.DefaultPageSettings.PrinterSettings.PaperSizes(ii)
                                 Exit For
                             End If

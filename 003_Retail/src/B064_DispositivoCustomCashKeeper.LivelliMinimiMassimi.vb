@@ -80,7 +80,7 @@ Partial Public Class B064_DispositivoCustomCashKeeper
             Dim iCont As Integer = 0
             ' The loop runs over the face values. QntCassetto must have at least as many entries.
             ' Blank quantities count as zero.
-            For iCont = CType(0, Integer) To UBound(ValoriCassetto)
+            For iCont = 0 To UBound(ValoriCassetto)
                 If (QntCassetto(iCont).Trim() <> "") Then
                     TotalCassettoRes = TotalCassettoRes + (CInt(QntCassetto(iCont)) * CInt(ValoriCassetto(iCont)))
                 End If
