@@ -503,42 +503,42 @@ Partial Public Class B061_DispositivoGloryCashEVO_Cambio
     End Sub
 
     ' Set del count per taglio
-    Private Sub SET_TAGLIO_BY_VALORE(ByVal taglio As Integer, ByVal V As Integer)
+    Private Sub SET_TAGLIO_BY_VALORE(ByVal taglio As Integer, ByVal quantita As Integer)
         Try
             ' The denomination is in cents and must be one of the fifteen listed values. Any other
-            ' value changes no count, but the totals are still recalculated. V is stored as given,
+            ' value changes no count, but the totals are still recalculated. quantita is stored as given,
             ' with no check here against the available count.
             Select Case taglio
                 Case 1
-                    _S00001 = V
+                    _S00001 = quantita
                 Case 2
-                    _S00002 = V
+                    _S00002 = quantita
                 Case 5
-                    _S00005 = V
+                    _S00005 = quantita
                 Case 10
-                    _S00010 = V
+                    _S00010 = quantita
                 Case 20
-                    _S00020 = V
+                    _S00020 = quantita
                 Case 50
-                    _S00050 = V
+                    _S00050 = quantita
                 Case 100
-                    _S00100 = V
+                    _S00100 = quantita
                 Case 200
-                    _S00200 = V
+                    _S00200 = quantita
                 Case 500
-                    _S00500 = V
+                    _S00500 = quantita
                 Case 1000
-                    _S01000 = V
+                    _S01000 = quantita
                 Case 2000
-                    _S02000 = V
+                    _S02000 = quantita
                 Case 5000
-                    _S05000 = V
+                    _S05000 = quantita
                 Case 10000
-                    _S10000 = V
+                    _S10000 = quantita
                 Case 20000
-                    _S20000 = V
+                    _S20000 = quantita
                 Case 50000
-                    _S50000 = V
+                    _S50000 = quantita
             End Select
 
             RICALCOLO_TOTALI_REFRESH()
