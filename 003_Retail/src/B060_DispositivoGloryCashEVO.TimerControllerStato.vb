@@ -362,9 +362,7 @@ Partial Public Class B060_DispositivoGloryCashEVO
     ' COMANDO - GET STATUS
     '###########################################################################
     Private Function FUNC_GetStatus() As Boolean
-        Dim Result As Boolean = False
-
-        Return Result
+        Return False
     End Function
 
     ''' <summary>
