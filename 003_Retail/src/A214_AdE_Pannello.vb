@@ -1180,7 +1180,7 @@ Public Class A214_AdE_Pannello
     ''' </summary>
     Private Sub _bnGeneraXML_Click(sender As Object, e As EventArgs) Handles _bnGeneraXML.Click
         Try
-            Dim esisteIvaEsigibleAllaRicezione As Boolean = False
+            Dim azzeraInvii As Boolean = False
 
             If _chkRigeneraSequenza.Checked Then
                 ' At least one entry must be False, meaning currently chosen. Released rows (True)
@@ -1201,7 +1201,7 @@ Public Class A214_AdE_Pannello
                             ' Only in Hosting mode is the user asked whether to prepare for
                             ' resending. The answer is passed to rigeneraXML as azzeraInvii and is
                             ' False otherwise.
-                            esisteIvaEsigibleAllaRicezione = Msg.Question("Preparare i documenti per il reinvio con il Servizio BELNEZACloud?")
+                            azzeraInvii = Msg.Question("Preparare i documenti per il reinvio con il Servizio BELNEZACloud?")
                         End If
 
                         For Each item In _listaDocDaRigenerare
@@ -1212,7 +1212,7 @@ Public Class A214_AdE_Pannello
                                 ' The first failure ends the whole batch. Documents already
                                 ' regenerated stay regenerated, the grid is not reloaded, and the
                                 ' Finally still clears the selection.
-                                If Not rigeneraXML(k("CODCLIENTE"), k("CODESERCENTE"), k("PROGRESSIVO_INVIO"), k("DOC_XML"), k("UNIVOCO"), esisteIvaEsigibleAllaRicezione, k("NOMEFILE")) Then
+                                If Not rigeneraXML(k("CODCLIENTE"), k("CODESERCENTE"), k("PROGRESSIVO_INVIO"), k("DOC_XML"), k("UNIVOCO"), azzeraInvii, k("NOMEFILE")) Then
                                     Exit Sub
                                 End If
                             Next
@@ -1264,7 +1264,7 @@ Public Class A214_AdE_Pannello
 
                 If Not _chkRigeneraSequenza.Checked Then
                     If Libreria_Impostazioni._VG_ADE_serviceType = Libreria_Impostazioni.enumServiceTypeADE.Service_Hosting Then
-                        esisteIvaEsigibleAllaRicezione = Msg.Question("Preparare il documento per il reinvio con il Servizio BELNEZACloud?")
+                        azzeraInvii = Msg.Question("Preparare il documento per il reinvio con il Servizio BELNEZACloud?")
                     End If
                 End If
 
@@ -1272,7 +1272,7 @@ Public Class A214_AdE_Pannello
                 If Not Msg.Question("Verrà rigenerato il documento selezionato, sovrascrivendo eventuali file XML già presenti,CONTINUARE?") Then Exit Sub
 
                 ' A False result stops here without the success message or a reload.
-                If Not rigeneraXML(k("CODCLIENTE"), CStr(k("CODESERCENTE")), CStr(k("PROGRESSIVO_INVIO")), CStr(k("DOC_XML")), CStr(k("UNIVOCO")), CBool(esisteIvaEsigibleAllaRicezione), CStr(k("NOMEFILE"))) Then Exit Sub
+                If Not rigeneraXML(k("CODCLIENTE"), CStr(k("CODESERCENTE")), CStr(k("PROGRESSIVO_INVIO")), CStr(k("DOC_XML")), CStr(k("UNIVOCO")), CBool(azzeraInvii), CStr(k("NOMEFILE"))) Then Exit Sub
 
             Next
 
