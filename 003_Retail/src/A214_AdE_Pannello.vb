@@ -1272,7 +1272,7 @@ Public Class A214_AdE_Pannello
                 If Not Msg.Question("Verrà rigenerato il documento selezionato, sovrascrivendo eventuali file XML già presenti,CONTINUARE?") Then Exit Sub
 
                 ' A False result stops here without the success message or a reload.
-                If Not rigeneraXML(k("CODCLIENTE"), CStr(k("CODESERCENTE")), CStr(k("PROGRESSIVO_INVIO")), CStr(k("DOC_XML")), CStr(k("UNIVOCO")), CBool(azzeraInvii), CStr(k("NOMEFILE"))) Then Exit Sub
+                If Not rigeneraXML(k("CODCLIENTE"), CStr(k("CODESERCENTE")), CStr(k("PROGRESSIVO_INVIO")), CStr(k("DOC_XML")), CStr(k("UNIVOCO")), azzeraInvii, CStr(k("NOMEFILE"))) Then Exit Sub
 
             Next
 

@@ -283,8 +283,8 @@ Public Class Bolla
             params(21) = GestioneDB.GetPar__IN("@codcategoria", Me._ART_CATEGORIA, SqlDbType.NChar, 16)
             params(22) = GestioneDB.GetPar__IN("@codgruppo", Me._ART_GRUPPO, SqlDbType.NChar, 16)
 
-            params(23) = GestioneDB.GetPar__IN("@prezzoacquisto", CDbl(przAcq), SqlDbType.Float, 0)
-            params(24) = GestioneDB.GetPar__IN("@prezzovendita", CDbl(przVen), SqlDbType.Float, 0)
+            params(23) = GestioneDB.GetPar__IN("@prezzoacquisto", przAcq, SqlDbType.Float, 0)
+            params(24) = GestioneDB.GetPar__IN("@prezzovendita", przVen, SqlDbType.Float, 0)
             params(25) = GestioneDB.GetPar__IN("@barcode", "", SqlDbType.NChar, 20)
             params(26) = GestioneDB.GetPar__IN("@venditaLibera", CBool(0), SqlDbType.Bit)
             params(27) = GestioneDB.GetPar__IN("@livelloGiacenza", 1, SqlDbType.Float, 0)
@@ -407,8 +407,8 @@ Public Class Bolla
             params(23) = GestioneDB.GetPar__IN("@codcategoria", Me._ART_CATEGORIA, SqlDbType.NChar, 16)
             params(24) = GestioneDB.GetPar__IN("@codgruppo", Me._ART_GRUPPO, SqlDbType.NChar, 16)
 
-            params(25) = GestioneDB.GetPar__IN("@prezzoacquisto", CDbl(przAcq), SqlDbType.Float, 0)
-            params(26) = GestioneDB.GetPar__IN("@prezzovendita", CDbl(przVen), SqlDbType.Float, 0)
+            params(25) = GestioneDB.GetPar__IN("@prezzoacquisto", przAcq, SqlDbType.Float, 0)
+            params(26) = GestioneDB.GetPar__IN("@prezzovendita", przVen, SqlDbType.Float, 0)
             params(27) = GestioneDB.GetPar__IN("@barcode", "", SqlDbType.NVarChar)
             params(28) = GestioneDB.GetPar__IN("@qtaSingoli", CDbl(qta), SqlDbType.Float, 0)
             params(29) = GestioneDB.GetPar__IN("@venditaLibera", CBool(0), SqlDbType.Bit)
