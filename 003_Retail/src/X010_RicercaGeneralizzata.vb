@@ -33,7 +33,7 @@ Public Class X010_RicercaGeneralizzata
     Private _INDICE_POSIZIONE_CLICCATA_PER_RIPRISTINO_SCROLL As Integer = -1
     Private _noTextChange As Boolean = False
     Private soloUnElemento As Boolean = False
-    Private _idKp As Integer = 0
+    Private _indiceRigaSelezionata As Integer = 0
     Private _selezioneDaLista As Boolean = False
     Private _frmTastieraGen As V014_CommonKeyboard = Nothing
     ''' <summary>
@@ -755,9 +755,9 @@ Public Class X010_RicercaGeneralizzata
         Try
             ' Records the selected row before the key is processed, so KeyUp can tell that Up was
             ' pressed on row 0 and hand focus back to the search box.
-            _idKp = -1
+            _indiceRigaSelezionata = -1
             For Each row As DataGridViewRow In _dgvRicerca.SelectedRows
-                _idKp = row.Index
+                _indiceRigaSelezionata = row.Index
             Next
             If e.KeyCode = Keys.Enter Then
                 ' Stops the grid from moving to the next row on Enter. The selection is taken in
@@ -815,9 +815,9 @@ Public Class X010_RicercaGeneralizzata
                 Next
             ElseIf e.KeyCode = Keys.Up Then
                 For Each row As DataGridViewRow In _dgvRicerca.SelectedRows
-                    ' _idKp holds the row selected before the key, so this returns to the box only
+                    ' _indiceRigaSelezionata holds the row selected before the key, so this returns to the box only
                     ' when Up was pressed on the first row.
-                    If _idKp = 0 Then
+                    If _indiceRigaSelezionata = 0 Then
                         _txtRicerca.Focus()
                         System.Windows.Forms.SendKeys.Send("{END}")
                     End If
@@ -830,7 +830,7 @@ Public Class X010_RicercaGeneralizzata
     Private Sub _dgvRicerca_LostFocus(sender As Object, e As EventArgs) Handles _dgvRicerca.LostFocus
         Try
             ' Drops any remembered row and selection once the grid loses focus.
-            _idKp = -1
+            _indiceRigaSelezionata = -1
             _dgvRicerca.ClearSelection()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
