@@ -536,7 +536,7 @@ Partial Public Class A300_LabelSystem
     Private Sub _txtElencoCUSTOM_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtElencoCUSTOM.KeyPress
         Try
             ' Pressing Enter inserts the typed value.
-            If e.KeyChar = Chr(13) Then
+            If e.KeyChar = ControlChars.Cr Then
                 _btnInserisciCUSTOM_Click(Nothing, Nothing)
             End If
         Catch ex As Exception
