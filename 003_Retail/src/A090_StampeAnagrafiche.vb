@@ -351,9 +351,9 @@ Public Class A090_StampeAnagrafiche
             ' filter radio, whose handler blanks _codiceTrovato and _descrizioneTrovata. Doing it
             ' after ShowDialog would wipe the value just found.
             _rbSettore.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "SETTORI", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "SETTORI", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codSettore = _codiceTrovato
             _txtSettore.Text = _descrizioneTrovata
@@ -366,9 +366,9 @@ Public Class A090_StampeAnagrafiche
     Private Sub _bnGruppo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnGruppo.Click
         Try
             _rbGruppo.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "GRUPPI", _Enumerazioni.ValueCallerToReturned.GruppoMerceologico, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "GRUPPI", _Enumerazioni.ValueCallerToReturned.GruppoMerceologico, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codGruppo = _codiceTrovato
             _txtGruppo.Text = _descrizioneTrovata
@@ -380,9 +380,9 @@ Public Class A090_StampeAnagrafiche
     Private Sub _bnCategoria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnCategoria.Click
         Try
             _rbCategoria.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CATEGORIE", _Enumerazioni.ValueCallerToReturned.Categoria, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CATEGORIE", _Enumerazioni.ValueCallerToReturned.Categoria, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codCategoria = _codiceTrovato
             _txtCategoria.Text = _descrizioneTrovata
@@ -396,9 +396,9 @@ Public Class A090_StampeAnagrafiche
             _rbProdotti.Checked = True
             Dim quale As String = "ARTICOLIFORNITORI"
 
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, quale, _Enumerazioni.ValueCallerToReturned.Articolo, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, quale, _Enumerazioni.ValueCallerToReturned.Articolo, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codProdotto = _codiceTrovato
             _txtProdotti.Text = _descrizioneTrovata
@@ -410,9 +410,9 @@ Public Class A090_StampeAnagrafiche
     Private Sub _bnFornitore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnFornitore.Click
         Try
             _rbFornitore.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", _Enumerazioni.ValueCallerToReturned.Fornitore, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", _Enumerazioni.ValueCallerToReturned.Fornitore, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codFornitore = _codiceTrovato
             _txtFornitore.Text = _descrizioneTrovata
@@ -424,9 +424,9 @@ Public Class A090_StampeAnagrafiche
     Private Sub _bnReparti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnReparti.Click
         Try
             _rbReparti.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "REPARTI", _Enumerazioni.ValueCallerToReturned.Reparti, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "REPARTI", _Enumerazioni.ValueCallerToReturned.Reparti, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codReparto = _codiceTrovato
             _txtReparti.Text = _descrizioneTrovata
@@ -438,9 +438,9 @@ Public Class A090_StampeAnagrafiche
     Private Sub _bnAliquoteIva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnAliquoteIva.Click
         Try
             _rbAliquoteIva.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ALIQUOTE", _Enumerazioni.ValueCallerToReturned.AliquotaIva, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ALIQUOTE", _Enumerazioni.ValueCallerToReturned.AliquotaIva, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codAliquotaIva = _codiceTrovato
             _txtAliquoteIva.Text = _descrizioneTrovata
@@ -452,9 +452,9 @@ Public Class A090_StampeAnagrafiche
     Private Sub _bnMarche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnMarche.Click
         Try
             _rbMarca.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _Enumerazioni.ValueCallerToReturned.Marca, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _Enumerazioni.ValueCallerToReturned.Marca, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codMarca = _codiceTrovato
             _txtMarche.Text = _descrizioneTrovata
@@ -466,9 +466,9 @@ Public Class A090_StampeAnagrafiche
     Private Sub _bnEdicola_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnEdicola.Click
         Try
             _rbEdicola.Checked = True
-            Dim st As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TESTATE", _Enumerazioni.ValueCallerToReturned.ArticoloEdicola, _Enumerazioni.ModalityQuery.StampeForm, "")
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TESTATE", _Enumerazioni.ValueCallerToReturned.ArticoloEdicola, _Enumerazioni.ModalityQuery.StampeForm, "")
 
-            st.ShowDialog(Me)
+            ricerca.ShowDialog(Me)
             ' Se ho trovato qualcosa in locale (ArtiColoCo, per esempio).
             If Not IsNothing(_codiceTrovato) Then _codMarca = _codiceTrovato
             _txtEdicola.Text = _descrizioneTrovata

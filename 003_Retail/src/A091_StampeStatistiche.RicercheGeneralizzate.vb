@@ -15,8 +15,8 @@ Partial Public Class A091_StampeStatistiche
             ' cleared first so a value from an earlier search is never read again.
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", _Enumerazioni.ValueCallerToReturned.TipologiePagamenti, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", _Enumerazioni.ValueCallerToReturned.TipologiePagamenti, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             ' An empty string passes this test. Only a search that sets the field to Nothing skips
             ' the update; otherwise the filter code and text are always overwritten.
             If Not IsNothing(_codiceTrovato) Then
@@ -37,8 +37,8 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TURNI", _Enumerazioni.ValueCallerToReturned.Turno, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TURNI", _Enumerazioni.ValueCallerToReturned.Turno, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codTurno = _codiceTrovato
@@ -52,8 +52,8 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI CON GENERICO", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI CON GENERICO", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codCliente = _codiceTrovato
@@ -71,8 +71,8 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TIPOLOGIECLIENTI", _Enumerazioni.ValueCallerToReturned.Tipologiacliente, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TIPOLOGIECLIENTI", _Enumerazioni.ValueCallerToReturned.Tipologiacliente, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codtipoCliente = _codiceTrovato
@@ -87,7 +87,7 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As Z010_RicercaGeneralizzata
+            Dim ricerca As Z010_RicercaGeneralizzata
             Dim queryCallerToUse As String = "FORNITORI"
             Dim valueCallerToReturn As _Enumerazioni.ValueCallerToReturned = _Enumerazioni.ValueCallerToReturned.Fornitore
 
@@ -101,9 +101,9 @@ Partial Public Class A091_StampeStatistiche
                 valueCallerToReturn = _Enumerazioni.ValueCallerToReturned.EmittenteBuoniPasto
             End If
 
-            a = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, queryCallerToUse, valueCallerToReturn, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, queryCallerToUse, valueCallerToReturn, _Enumerazioni.ModalityQuery.StatisticheForm, "")
 
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 ' Supplier filters also combine with the others in external orders mode, not just
                 ' in sales.
@@ -119,8 +119,8 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "OPERATORI", _Enumerazioni.ValueCallerToReturned.Operatore, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "OPERATORI", _Enumerazioni.ValueCallerToReturned.Operatore, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 ' The operator filter is kept alongside the others in sales, _rbCassetti and
                 ' _rbSpostamentiMerce modes.
@@ -137,8 +137,8 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "REPARTI", _Enumerazioni.ValueCallerToReturned.Reparti, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "REPARTI", _Enumerazioni.ValueCallerToReturned.Reparti, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codReparto = _codiceTrovato
@@ -152,8 +152,8 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ALIQUOTE", _Enumerazioni.ValueCallerToReturned.AliquotaIva, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ALIQUOTE", _Enumerazioni.ValueCallerToReturned.AliquotaIva, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codAliquotaIva = _codiceTrovato
@@ -167,8 +167,8 @@ Partial Public Class A091_StampeStatistiche
         Try
             _codiceTrovato = ""
             _descrizioneTrovata = ""
-            Dim a As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _Enumerazioni.ValueCallerToReturned.Marca, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            a.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _Enumerazioni.ValueCallerToReturned.Marca, _Enumerazioni.ModalityQuery.StatisticheForm, "")
+            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codMarca = _codiceTrovato

@@ -293,10 +293,10 @@ Partial Public Class A130_Documentistica
     Private Sub OpenAnaCliente()
         Try
             Dim frm As New A041_Clienti(Me, Nothing, 0, 0)
-            Dim frm2 As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
-            frm.Cliente = frm2.getfullclientebycode(_clienteCorrente.codice)
-            frm2.Dispose()
-            frm2 = Nothing
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
+            frm.Cliente = ricerca.getfullclientebycode(_clienteCorrente.codice)
+            ricerca.Dispose()
+            ricerca = Nothing
 
             frm.ShowDialog(Me)
             frm.Dispose()

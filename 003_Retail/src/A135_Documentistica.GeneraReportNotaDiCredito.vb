@@ -435,10 +435,10 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
     Private Sub OpenAnaCliente()
         Try
             Using ana As New A041_Clienti(Me, Nothing, 0D, 0D)
-                Dim ass As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
-                ana.Cliente = ass.getfullclientebycode(_codCliente)
-                ass.Dispose()
-                ass = Nothing
+                Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "CLIENTI", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.General, "")
+                ana.Cliente = ricerca.getfullclientebycode(_codCliente)
+                ricerca.Dispose()
+                ricerca = Nothing
                 ana.ShowDialog(Me)
             End Using
             Dim ris As Short = 0
