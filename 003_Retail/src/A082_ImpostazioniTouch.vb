@@ -67,7 +67,7 @@ Public Class A082_ImpostazioniTouch
 
             ' Scales from a 1024 x 768 reference. The MDI offsets are added to the title height
             ' and border width, so a hosted form is shifted by them.
-            _CLSrescaleForm = New RidimensionamentoForm(CType(Me, Windows.Forms.Control), New Decimal(1024), New Decimal(768),
+            _CLSrescaleForm = New RidimensionamentoForm(Me, New Decimal(1024), New Decimal(768),
                 CType(_VG_SCALING_titoloHeightFTW + _offsetMDIY, Decimal), CType(_VG_SCALING_bordoWidthFTW + _offsetMDIX, Decimal),
                 CType(_VG_SCALING_bordoHeightFTW, Decimal), _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, New Decimal(553), New Decimal(291))
 
@@ -156,7 +156,7 @@ Public Class A082_ImpostazioniTouch
 
     Private Sub Clear(ByVal startObject As Object, Optional ByVal clean As Boolean = True)
         If clean Then
-            OLD_FUNCTION.ClearInput(CType(Me, Windows.Forms.Form))
+            OLD_FUNCTION.ClearInput(Me)
 
             CaricaListaPostazioni()
 

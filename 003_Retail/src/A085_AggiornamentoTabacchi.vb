@@ -83,7 +83,7 @@ Public Class A085_AggiornamentoTabacchi
 
             ' The last two values, 836 and 501, must match the size set above. 1024 by 768 is the
             ' reference screen size.
-            _CLSrescaleForm = New RidimensionamentoForm(CType(Me, System.Windows.Forms.Control), 1024, 768, (_VG_SCALING_titoloHeightFTW + Me._offsetMDIY), (_VG_SCALING_bordoWidthFTW + Me._offsetMDIX), _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 836, 501)
+            _CLSrescaleForm = New RidimensionamentoForm(Me, 1024, 768, (_VG_SCALING_titoloHeightFTW + Me._offsetMDIY), (_VG_SCALING_bordoWidthFTW + Me._offsetMDIX), _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 836, 501)
 
             ' Caricamento immagini 
             CaricaImmagini()

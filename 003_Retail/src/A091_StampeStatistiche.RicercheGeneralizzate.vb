@@ -16,7 +16,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", _Enumerazioni.ValueCallerToReturned.TipologiePagamenti, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             ' An empty string passes this test. Only a search that sets the field to Nothing skips
             ' the update; otherwise the filter code and text are always overwritten.
             If Not IsNothing(_codiceTrovato) Then
@@ -38,7 +38,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TURNI", _Enumerazioni.ValueCallerToReturned.Turno, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codTurno = _codiceTrovato
@@ -53,7 +53,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI CON GENERICO", _Enumerazioni.ValueCallerToReturned.Cliente, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codCliente = _codiceTrovato
@@ -72,7 +72,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TIPOLOGIECLIENTI", _Enumerazioni.ValueCallerToReturned.Tipologiacliente, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codtipoCliente = _codiceTrovato
@@ -103,7 +103,7 @@ Partial Public Class A091_StampeStatistiche
 
             ricerca = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, queryCallerToUse, valueCallerToReturn, _Enumerazioni.ModalityQuery.StatisticheForm, "")
 
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 ' Supplier filters also combine with the others in external orders mode, not just
                 ' in sales.
@@ -120,7 +120,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "OPERATORI", _Enumerazioni.ValueCallerToReturned.Operatore, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 ' The operator filter is kept alongside the others in sales, _rbCassetti and
                 ' _rbSpostamentiMerce modes.
@@ -138,7 +138,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "REPARTI", _Enumerazioni.ValueCallerToReturned.Reparti, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codReparto = _codiceTrovato
@@ -153,7 +153,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ALIQUOTE", _Enumerazioni.ValueCallerToReturned.AliquotaIva, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codAliquotaIva = _codiceTrovato
@@ -168,7 +168,7 @@ Partial Public Class A091_StampeStatistiche
             _codiceTrovato = ""
             _descrizioneTrovata = ""
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _Enumerazioni.ValueCallerToReturned.Marca, _Enumerazioni.ModalityQuery.StatisticheForm, "")
-            ricerca.ShowDialog(CType(Me, System.Windows.Forms.Form))
+            ricerca.ShowDialog(Me)
             If Not IsNothing(_codiceTrovato) Then
                 If _rbVendite.Checked = False Then ResetFilters()
                 _codMarca = _codiceTrovato

@@ -113,7 +113,7 @@ Public Class A182_MapTouch_GestionePulsante
             '------------------------------------
             ' INIZIALIZZAZIONE OGGETTO PER RIDIMENSIONAMENTO FORM E CONTROLLI
             '------------------------------------
-            Me._CLSrescaleForm = New RidimensionamentoForm(CType(Me, Control), New Decimal(1024), New Decimal(768), _
+            Me._CLSrescaleForm = New RidimensionamentoForm(Me, New Decimal(1024), New Decimal(768), _
                                                            (Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + Me._offsetMDIY), _
                                                            (Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + Me._offsetMDIX), _
                                                            Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, Libreria_Impostazioni._VG_SCALING_offsetFonts, Libreria_Impostazioni._VG_SCALING_antisbordo, 557, 365)
