@@ -482,19 +482,19 @@ Partial Public Class A130_Documentistica
     ''' 26 is the rate code selected when no value is given.
     ''' </summary>
     Private Sub gestioneComboListaAliquote(Optional ByVal selectedValue As Integer = 26)
-        Dim d_ As New Dictionary(Of Integer, String)
+        Dim aliquote As New Dictionary(Of Integer, String)
         Try
             For Each dr As DataRow In ListaAliquote.Rows
                 ' A duplicate CODICE makes Add throw. The error is shown and the combo is not
                 ' rebound.
-                d_.Add(dr("CODICE"), dr("DENOMINAZIONE").trim())
+                aliquote.Add(dr("CODICE"), dr("DENOMINAZIONE").trim())
             Next
             With _cmbAliquota
                 ' "Key" and "Value" are the KeyValuePair properties of the dictionary entries
                 ' bound here.
                 .DisplayMember = "Value"
                 .ValueMember = "Key"
-                .DataSource = New BindingSource(d_, Nothing)
+                .DataSource = New BindingSource(aliquote, Nothing)
                 .SelectedValue = selectedValue
             End With
         Catch ex As Exception

@@ -219,17 +219,17 @@ Partial Public Class A130_Documentistica
             ''--------------------------------------------------------
 
             '' creo il dataset per  il report 
-            Dim datase As DataSet = New DataSet("SETDATI2")
+            Dim setDati As DataSet = New DataSet("SETDATI2")
             ' A DataTable can belong to only one DataSet, so Add throws if DettaglioLinee or
             ' _DatiRiepilogoDoc is already in one. That exception ends in the Catch and the method
             ' returns False.
-            datase.Tables.Add(DettaglioLinee)      'table  dettaglio linee 
-            datase.Tables.Add(_DatiRiepilogoDoc)      'table  Teste 
+            setDati.Tables.Add(DettaglioLinee)      'table  dettaglio linee 
+            setDati.Tables.Add(_DatiRiepilogoDoc)      'table  Teste 
 
             Dim viewer As New NuovaReportViewer()
             Dim NomeReport As String = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt" 'Request 288 16/12/2015
 
-            viewer.VisualizzaReport(NomeReport, arrayParameters, datase, _PathPdf)
+            viewer.VisualizzaReport(NomeReport, arrayParameters, setDati, _PathPdf)
             '++++++++++++++++++++++++++++++++++++
             If visualizzaPdf Then viewer.ShowDialog(Me)
             viewer.Dispose()
@@ -432,10 +432,10 @@ Partial Public Class A130_Documentistica
             ''--------------------------------------------------------
 
             '' creo il dataset per  il report 
-            Dim datase As DataSet = New DataSet("SETDATI2")
+            Dim setDati As DataSet = New DataSet("SETDATI2")
             ' Each table can sit in only one DataSet, and Add throws if it is already part of one.
-            datase.Tables.Add(DettaglioLinee)      'table  dettaglio linee 
-            datase.Tables.Add(_DatiRiepilogoDoc)      'table  Teste 
+            setDati.Tables.Add(DettaglioLinee)      'table  dettaglio linee 
+            setDati.Tables.Add(_DatiRiepilogoDoc)      'table  Teste 
 
 
 
@@ -448,7 +448,7 @@ Partial Public Class A130_Documentistica
 
             Dim viewer As New NuovaReportViewer()
 
-            viewer.VisualizzaReport(NomeReport, arrayParameters, datase, _PathPdf)
+            viewer.VisualizzaReport(NomeReport, arrayParameters, setDati, _PathPdf)
 
             '++++++++++++++++++++++++++++++++++++
             If visualizzaPdf Then viewer.ShowDialog(Me)

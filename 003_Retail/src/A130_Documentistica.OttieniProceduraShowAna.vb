@@ -252,15 +252,15 @@ Partial Public Class A130_Documentistica
                 _txtPEC.Text = _clienteCorrente.fax
 
                 Try
-                    Dim tmpCliente As New Entita_Cliente(_clienteCorrente.codice, True)
+                    Dim cliente As New Entita_Cliente(_clienteCorrente.codice, True)
 
                     Dim numeroVariazione As String = ""
                     ' Si usa il valore complessivo del conto
                     ' INCLUDENDO Ammortizzatori sociali e non scontati  2024-10-22
-                    tmpCliente.CalcolaVariazioneClienteSuValore(_totaleNonScontato, _variazione, numeroVariazione)
+                    cliente.CalcolaVariazioneClienteSuValore(_totaleNonScontato, _variazione, numeroVariazione)
                     _txtVariazione.Text = numeroVariazione
 
-                    tmpCliente = Nothing
+                    cliente = Nothing
                 Catch ex As Exception
                     Msg.Info(Localizzazione._DG("00230501"), True, 0)
                 End Try

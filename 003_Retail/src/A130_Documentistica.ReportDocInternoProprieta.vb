@@ -390,16 +390,16 @@ Partial Public Class A130_Documentistica
 
                     Dim i As Integer
                     Dim nameFileFromFolder As String
-                    Dim name2Found As String
+                    Dim nomeDaTrovare As String
 
-                    name2Found = GetNameDocToFound(valuesDoc)
+                    nomeDaTrovare = GetNameDocToFound(valuesDoc)
 
                     ' The loop does not stop at a match, so every file with the same name in the
                     ' folder is opened.
                     For i = 0 To files.Length - 1
                         nameFileFromFolder = OttieniNomeFile(files(i).ToString.Trim)
                         ' The comparison is exact and case-sensitive.
-                        If nameFileFromFolder.ToString.Trim.Equals(name2Found.Trim) Then
+                        If nameFileFromFolder.ToString.Trim.Equals(nomeDaTrovare.Trim) Then
                             '-- l'utente vede il pdf aperto dall’applicazione di default
                             System.Diagnostics.Process.Start(files(i).ToString)
                             isOk = True

@@ -33,24 +33,24 @@ Partial Public Class A131_FatturazioneDifferita
             _datiAziendaEmessa.AziendaR3 = _Esercente._DA_cap & " " & _Esercente._DA_comune & "(" & _Esercente._DA_prov & ") - " & _Esercente._DA_nazione
             ' AziendaR4 is a block of several lines. Each optional part after the VAT code starts
             ' with a line break, so with no VAT code the block begins with a blank line.
-            Dim c As String = ""
+            Dim aziendaR4 As String = ""
             If _Esercente._DA_codice <> "" Then
-                c = "P.IVA: " & _Esercente._DA_codice & " "
+                aziendaR4 = "P.IVA: " & _Esercente._DA_codice & " "
             End If
             If _Esercente._DA_cFiscale <> "" Then
-                c &= vbNewLine & "C.FISC: " & _Esercente._DA_cFiscale & " "
+                aziendaR4 &= vbNewLine & "C.FISC: " & _Esercente._DA_cFiscale & " "
             End If
 
             ' The bank name comes from the application parameters, while the IBAN comes from the
             ' merchant record.
             If AppParameters.ProprietarioBanca <> "" Then
-                c &= vbNewLine & "Banca: " & AppParameters.ProprietarioBanca.Trim
+                aziendaR4 &= vbNewLine & "Banca: " & AppParameters.ProprietarioBanca.Trim
             End If
             If _Esercente._DA_Iban.Trim <> "" Then
-                c &= vbNewLine & "Iban: " & _Esercente._DA_Iban.Trim
+                aziendaR4 &= vbNewLine & "Iban: " & _Esercente._DA_Iban.Trim
             End If
 
-            _datiAziendaEmessa.AziendaR4 = c
+            _datiAziendaEmessa.AziendaR4 = aziendaR4
 
             _datiAziendaEmessa.DestinatarioR2 = _Cliente.via
             _datiAziendaEmessa.DestinatarioR3 = _Cliente.nomecomune
@@ -416,8 +416,8 @@ Partial Public Class A131_FatturazioneDifferita
             End With
 
 
-            Dim COL8 As New DataGridViewTextBoxColumn
-            With COL8
+            Dim COLNumero As New DataGridViewTextBoxColumn
+            With COLNumero
                 .Visible = True
                 .HeaderText = "Numero"
                 .DataPropertyName = "NUMERO"
@@ -500,7 +500,7 @@ Partial Public Class A131_FatturazioneDifferita
 
             End With
 
-            _dgv_DDT.Columns.Add(COL8)
+            _dgv_DDT.Columns.Add(COLNumero)
             _dgv_DDT.Columns.Add(COLDatatestata)
             _dgv_DDT.Columns.Add(clmCheckRowEscludo)
             _dgv_DDT.Columns.Add(colbtnVisualizza)

@@ -382,7 +382,7 @@ Partial Public Class A131_FatturazioneDifferita
         RimuoviZeriNonSignificativi = stringaNumero
 
         Try
-            Dim last As Object
+            Dim ultimoCarattere As Object
 
             If stringaNumero.Trim.Length = 0 Then Exit Function
 
@@ -395,9 +395,9 @@ Partial Public Class A131_FatturazioneDifferita
                     Exit While
                 End If
 
-                last = Mid(RimuoviZeriNonSignificativi, Len(RimuoviZeriNonSignificativi), 1)
+                ultimoCarattere = Mid(RimuoviZeriNonSignificativi, Len(RimuoviZeriNonSignificativi), 1)
 
-                Select Case last
+                Select Case ultimoCarattere
 
                     Case separatore
 

@@ -293,12 +293,12 @@ Partial Public Class A131_FatturazioneDifferita
                 End If
             End If
 
-            Dim reportviewier As New NuovaReportViewer
-            reportviewier.VisualizzaReport(_pathReport, _parameters, _dataSet, _reportPathSave)
+            Dim viewer As New NuovaReportViewer
+            viewer.VisualizzaReport(_pathReport, _parameters, _dataSet, _reportPathSave)
             ' The viewer dialog opens only when _generaInSequenza is 0 or 1. Otherwise the report
             ' is produced without being shown.
-            If _generaInSequenza <= 1 Then reportviewier.ShowDialog(Me)
-            reportviewier.Dispose()
+            If _generaInSequenza <= 1 Then viewer.ShowDialog(Me)
+            viewer.Dispose()
 
             Return True
 

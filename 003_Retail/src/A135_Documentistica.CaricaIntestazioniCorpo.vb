@@ -37,14 +37,14 @@ Partial Public Class A135_Documentistica
                 _sezionale = _dgv_intestazioni.Rows(hti.RowIndex).Cells("SEZIONALE").Value
                 _tipoSezionale = CBool(_dgv_intestazioni.Rows(hti.RowIndex).Cells("TIPOSEZIONALE").Value)
 
-                Dim e1 As Short = 0
+                Dim ris As Short = 0
 
 
-                _clienteCorrente = GetClienteByCodeForDocumentistica(_codCliente, e1)
+                _clienteCorrente = GetClienteByCodeForDocumentistica(_codCliente, ris)
 
                 ' A lookup error of -1 leaves before the body is loaded. The document fields above
                 ' are already overwritten with the clicked row.
-                If e1 = -1 Then
+                If ris = -1 Then
                     Msg.Err(Localizzazione._DG("88880505"), True, 0)
                     Exit Sub
                 End If

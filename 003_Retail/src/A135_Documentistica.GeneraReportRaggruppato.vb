@@ -113,7 +113,7 @@ Partial Public Class A135_Documentistica
     ''' summary.
     ''' </summary>
     Private Function GetDatiDettaglioLineeDoc(ByVal codDocumento As String) As DataTable
-        Dim tmpLine As DataTable = New DataTable("ADE_FT_ORDINARIA_DETTAGLIO_LINEE")
+        Dim dettaglioLinee As DataTable = New DataTable("ADE_FT_ORDINARIA_DETTAGLIO_LINEE")
         Dim myConn As SqlConnection = New SqlConnection()
 
         Try
@@ -131,12 +131,12 @@ Partial Public Class A135_Documentistica
             sqlParam(5) = GestioneDB.GetPar__IN("@CodProdottoOnDescrizioneEnabled", Libreria_Impostazioni._VG_ADE_CodProdottoOnDescrizioneEnabled, SqlDbType.Bit, 0)
             sqlParam(6) = GestioneDB.GetPar__IN("@CodiceTipo", Libreria_Impostazioni._VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
 
-            Dim tmpTs As SqlTransaction = Nothing
-            GestioneDB.FillDataTableBySPInTransazione(myConn, tmpTs, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO", sqlParam, tmpLine)
+            Dim transazione As SqlTransaction = Nothing
+            GestioneDB.FillDataTableBySPInTransazione(myConn, transazione, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO", sqlParam, dettaglioLinee)
 
             ' Lines in the excluded group are filtered out by @codGruppoEscluso. A document
             ' holding only such products yields no rows and is treated as an error.
-            If tmpLine.Rows.Count = 0 Then Throw New Exception("Non sono presenti prodotti nel documento, controllare se i prodotti nel conto fanno parte del gruppo escluso.")
+            If dettaglioLinee.Rows.Count = 0 Then Throw New Exception("Non sono presenti prodotti nel documento, controllare se i prodotti nel conto fanno parte del gruppo escluso.")
 
         Catch ex As Exception
             Throw ex
@@ -144,7 +144,7 @@ Partial Public Class A135_Documentistica
             GestioneDB.KillConn(myConn)
         End Try
 
-        Return tmpLine
+        Return dettaglioLinee
 
     End Function
 
@@ -153,7 +153,7 @@ Partial Public Class A135_Documentistica
     ''' selected VAT rate.
     ''' </summary>
     Private Function GetDatiDettaglioLineeDocESTERA(ByVal codDocumento As String) As DataTable
-        Dim tmpLine As DataTable = New DataTable("ADE_FT_ORDINARIA_DETTAGLIO_LINEE")
+        Dim dettaglioLinee As DataTable = New DataTable("ADE_FT_ORDINARIA_DETTAGLIO_LINEE")
         Dim myConn As SqlConnection = New SqlConnection()
 
         Try
@@ -172,10 +172,10 @@ Partial Public Class A135_Documentistica
             sqlParam(6) = GestioneDB.GetPar__IN("@CodiceTipo", Libreria_Impostazioni._VG_ADE_CodiceTipoCodProdottoOnXml, SqlDbType.NVarChar, 35)
             sqlParam(7) = GestioneDB.GetPar__IN("@idAliquota", _cmbAliquota.SelectedValue, SqlDbType.Int, 0)
 
-            Dim tmpTs As SqlTransaction = Nothing
-            GestioneDB.FillDataTableBySPInTransazione(myConn, tmpTs, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO_ESTERE", sqlParam, tmpLine)
+            Dim transazione As SqlTransaction = Nothing
+            GestioneDB.FillDataTableBySPInTransazione(myConn, transazione, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO_ESTERE", sqlParam, dettaglioLinee)
 
-            If tmpLine.Rows.Count = 0 Then Throw New Exception("Non sono presenti prodotti nel documento, controllare se i prodotti nel conto fanno parte del gruppo escluso.")
+            If dettaglioLinee.Rows.Count = 0 Then Throw New Exception("Non sono presenti prodotti nel documento, controllare se i prodotti nel conto fanno parte del gruppo escluso.")
 
         Catch ex As Exception
             Throw ex
@@ -183,7 +183,7 @@ Partial Public Class A135_Documentistica
             GestioneDB.KillConn(myConn)
         End Try
 
-        Return tmpLine
+        Return dettaglioLinee
 
     End Function
 
@@ -192,7 +192,7 @@ Partial Public Class A135_Documentistica
     ''' table, so both fit in one DataSet.
     ''' </summary>
     Private Function GetDatiDettaglioLineeDocRaggruppate(ByVal codDocumento As String) As DataTable
-        Dim tmpLine As DataTable = New DataTable("FATTURADIFF_RAGGRUPPATA")
+        Dim dettaglioLinee As DataTable = New DataTable("FATTURADIFF_RAGGRUPPATA")
         Dim myConn As SqlConnection = New SqlConnection()
 
         Try
@@ -208,10 +208,10 @@ Partial Public Class A135_Documentistica
             Dim decimali As Integer = CInt(IIf(Libreria_Impostazioni._VG_PRECISIONEPREZZI_Attivo, 4, 2))
             sqlParam(2) = GestioneDB.GetPar__IN("@decimali", decimali, SqlDbType.TinyInt, 0)
 
-            Dim tmpTs As SqlTransaction = Nothing
-            GestioneDB.FillDataTableBySPInTransazione(myConn, tmpTs, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO_CUSTOM", sqlParam, tmpLine)
+            Dim transazione As SqlTransaction = Nothing
+            GestioneDB.FillDataTableBySPInTransazione(myConn, transazione, "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FROM_STORICO_CUSTOM", sqlParam, dettaglioLinee)
 
-            If tmpLine.Rows.Count = 0 Then Throw New Exception("Non sono presenti prodotti nel documento, controllare se i prodotti nel conto fanno parte del gruppo escluso.")
+            If dettaglioLinee.Rows.Count = 0 Then Throw New Exception("Non sono presenti prodotti nel documento, controllare se i prodotti nel conto fanno parte del gruppo escluso.")
 
         Catch ex As Exception
             Throw ex
@@ -219,7 +219,7 @@ Partial Public Class A135_Documentistica
             GestioneDB.KillConn(myConn)
         End Try
 
-        Return tmpLine
+        Return dettaglioLinee
 
     End Function
 

@@ -605,16 +605,16 @@ Partial Public Class A135_Documentistica
 
             End Select
 
-            Dim result2 As String = String.Empty
+            Dim valoreFormattato As String = String.Empty
 
             Select Case formatter
 
                 ' Normalization always uses "." as the separator, whatever delimiter was passed.
                 Case Is = "#.00"
-                    result2 = RimuoviZeriNonSignificativi(input, 2, ".")
+                    valoreFormattato = RimuoviZeriNonSignificativi(input, 2, ".")
 
                 Case Else
-                    result2 = input
+                    valoreFormattato = input
 
             End Select
 
@@ -622,23 +622,23 @@ Partial Public Class A135_Documentistica
             ' pattern. A missing dictionary key throws from the lookup.
             Select Case decimals
                 Case Is = 2
-                    If Not IsValid(result2, Libreria_Impostazioni._VG_ADE_dictOfRegex("Amount2DecimalType")) Then
+                    If Not IsValid(valoreFormattato, Libreria_Impostazioni._VG_ADE_dictOfRegex("Amount2DecimalType")) Then
                         Throw New Exception("Errore nella formattazione del valore decimal: " & input)
                     End If
 
                 Case Is = -8
-                    If Not IsValid(result2, Libreria_Impostazioni._VG_ADE_dictOfRegex("Amount8DecimalType")) Then
+                    If Not IsValid(valoreFormattato, Libreria_Impostazioni._VG_ADE_dictOfRegex("Amount8DecimalType")) Then
                         Throw New Exception("Errore nella formattazione del valore decimal: " & input)
                     End If
 
                 Case Is = 8
-                    If Not IsValid(result2, Libreria_Impostazioni._VG_ADE_dictOfRegex("QuantitaType")) Then
+                    If Not IsValid(valoreFormattato, Libreria_Impostazioni._VG_ADE_dictOfRegex("QuantitaType")) Then
                         Throw New Exception("Errore nella formattazione del valore decimal: " & input)
                     End If
 
             End Select
 
-            result = result2
+            result = valoreFormattato
 
         Catch ex As Exception
             Throw ex
