@@ -88,8 +88,8 @@ Public Class A132_FatturazioneBuoniPasto
     End Sub
     'Stili della data grid
     Private Sub FormattaGriglia()
-        Dim GCS As DataGridTextBoxColumn, GCS2 As DataGridTextBoxColumn
-        Dim GCS3 As DataGridTextBoxColumn, GTS As DataGridTableStyle
+        Dim GCSCodScontrino As DataGridTextBoxColumn, GCSCodEmittente As DataGridTextBoxColumn
+        Dim GTS As DataGridTableStyle
         Dim GCSTaglio As DataGridTextBoxColumn, GCSQtaIniziale As DataGridTextBoxColumn
         Dim GCSQtaDaFatturare As DataGridTextBoxColumn
         Dim GCSQtaEsclus As DataGridTextBoxColumn
@@ -104,24 +104,24 @@ Public Class A132_FatturazioneBuoniPasto
             End With
             ' Every column is read-only; quantities change only through the A133 dialog opened by
             ' clicking a row.
-            GCS = New DataGridTextBoxColumn
-            With GCS
+            GCSCodScontrino = New DataGridTextBoxColumn
+            With GCSCodScontrino
                 .MappingName = "CODSCONTRINO"
                 .HeaderText = Localizzazione._DG("00280501")
                 .Width = 150
                 .ReadOnly = True
             End With
-            GTS.GridColumnStyles.Add(GCS)
+            GTS.GridColumnStyles.Add(GCSCodScontrino)
             '
-            GCS2 = New DataGridTextBoxColumn
-            With GCS2
+            GCSCodEmittente = New DataGridTextBoxColumn
+            With GCSCodEmittente
                 .MappingName = "CODEMITTENTE"
                 .HeaderText = Localizzazione._DG("00280502")
                 ' Width 0 hides the issuer code while keeping the column in the style.
                 .Width = 0
                 .ReadOnly = True
             End With
-            GTS.GridColumnStyles.Add(GCS2)
+            GTS.GridColumnStyles.Add(GCSCodEmittente)
 
             GCSTaglio = New DataGridTextBoxColumn
             With GCSTaglio
