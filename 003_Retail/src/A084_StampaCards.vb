@@ -185,9 +185,9 @@ Partial Public Class A084_StampaCards
     ''' </summary>
     Private Sub _txtNumFidelity_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtNumFidelity.LostFocus
         Try
-            Dim x As Integer = Integer.Parse(_txtNumFidelity.Text)
-            If x > 0 Then
-                _etichetteDaStampare = x
+            Dim numeroEtichette As Integer = Integer.Parse(_txtNumFidelity.Text)
+            If numeroEtichette > 0 Then
+                _etichetteDaStampare = numeroEtichette
             End If
         Catch ex As Exception
 

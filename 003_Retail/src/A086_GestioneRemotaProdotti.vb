@@ -216,12 +216,12 @@ Public Class A086_GestioneRemotaProdotti
                 Return False
             End If
             'Aggiungo elemento vuoto
-            Dim el2 As New Gruppo
+            Dim gruppoVuoto As New Gruppo
             ' Id 0 marks "no group chosen". Both save handlers refuse to save while the selected
             ' group has id 0.
-            el2.id = 0
-            el2.descrizione = "Seleziona il Gruppo di Appartenenza...."
-            _emptyKey = el2
+            gruppoVuoto.id = 0
+            gruppoVuoto.descrizione = "Seleziona il Gruppo di Appartenenza...."
+            _emptyKey = gruppoVuoto
             ' The placeholder is added last, so it appears at the end of the list, after the real
             ' groups.
             dic.Add(_emptyKey, _emptyKey.descrizione)

@@ -28,12 +28,12 @@ Partial Public Class A091_StampeStatistiche
     Private Sub gestioneComboListaArchivi(selectedValue As ItemsListaArchivi)
 
         Try
-            Dim _listaArchivi1 As New Dictionary(Of ItemsListaArchivi, String)
+            Dim listaArchivi As New Dictionary(Of ItemsListaArchivi, String)
 
             For Each element As ItemsListaArchivi In [Enum].GetValues(GetType(ItemsListaArchivi))
                 ' The main archive is always listed; the others need the AUTOCONSUMO permission.
                 If Operatore._permessi.AUTOCONSUMO OrElse element = ItemsListaArchivi.P Then _
-                    _listaArchivi1.Add(element, (eDocumentoLoader.descrizioneEnumerazione(element)))
+                    listaArchivi.Add(element, (eDocumentoLoader.descrizioneEnumerazione(element)))
             Next
 
             With _cmbTipoArchivio
@@ -41,7 +41,7 @@ Partial Public Class A091_StampeStatistiche
                 ' shown text and "Key" the enum value.
                 .DisplayMember = "Value"
                 .ValueMember = "Key"
-                .DataSource = New BindingSource(_listaArchivi1, Nothing)
+                .DataSource = New BindingSource(listaArchivi, Nothing)
                 .SelectedValue = selectedValue
             End With
 

@@ -335,13 +335,13 @@ Partial Public Class A140_Impostazioni
     End Sub
 
     Private Sub _txt_immagine_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _txt_immagine.MouseClick
-        Dim tmp As String
+        Dim cartellaCorrente As String
 
         Try
 
             ' The path is cleared first, so cancelling the dialog leaves no image selected.
             _txt_immagine.Text = ""
-            tmp = Directory.GetCurrentDirectory
+            cartellaCorrente = Directory.GetCurrentDirectory
             With OpenFile
                 .Filter = "PNG(*.png)|*.png|BMP(.bmp)|*.bmp|JPEG(*.jpg)|*.jpg"
                 .InitialDirectory = "C:\PROGETTI_RETAIL\MASTER\IMMAGINI\Img_Ordini_Fast\"
@@ -356,7 +356,7 @@ Partial Public Class A140_Impostazioni
             ' Puts back the working directory saved above. The file dialog may change it, and the
             ' settings file is opened by the relative path "..\..\Configs\Impostazioni.xml". If
             ' ShowDialog throws, this line is skipped.
-            Directory.SetCurrentDirectory(tmp)
+            Directory.SetCurrentDirectory(cartellaCorrente)
 
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)

@@ -417,8 +417,8 @@ Partial Public Class A180_MapTouch
     ''' </summary>
     Private Sub _pbp_T02_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _pbp_T02.Click
         Try
-            Dim bool As Integer = 0
-            Dim contoSelezionato As MapTouch.PULSANTE = _CTRLTouch.GET_SELEZIONATO(bool)
+            Dim numeroSelezionati As Integer = 0
+            Dim contoSelezionato As MapTouch.PULSANTE = _CTRLTouch.GET_SELEZIONATO(numeroSelezionati)
             ' Nothing happens when no button is selected. States 2 and 3 pass their account number
             ' straight on, and every other state falls to the open-a-bill branch.
             If contoSelezionato.selezionato Then
@@ -461,15 +461,15 @@ Partial Public Class A180_MapTouch
 
     Private Sub _pbp_T03_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _pbp_T03.Click
         Try
-            Dim bool As Integer = 0
-            Dim contoSelezionato As MapTouch.PULSANTE = _CTRLTouch.GET_SELEZIONATO(bool)
+            Dim numeroSelezionati As Integer = 0
+            Dim contoSelezionato As MapTouch.PULSANTE = _CTRLTouch.GET_SELEZIONATO(numeroSelezionati)
 
             Me.SuspendLayout()
             ' contoSelezionato is passed even when no button is selected, with the same period
             ' bounds used by the procedures here.
-            Dim app As New A183_MapTouch_Prenotazioni(Me, Nothing, 0D, 0D, _gruppoVisualizzato, contoSelezionato, _prenotazioniDAL, _prenotazioniAL)
-            app.ShowDialog(Me)
-            app.Dispose()
+            Dim prenotazioni As New A183_MapTouch_Prenotazioni(Me, Nothing, 0D, 0D, _gruppoVisualizzato, contoSelezionato, _prenotazioniDAL, _prenotazioniAL)
+            prenotazioni.ShowDialog(Me)
+            prenotazioni.Dispose()
             Me.ResumeLayout()
             ' The reload runs however the dialog was closed, so changes made inside it show on the
             ' map.
