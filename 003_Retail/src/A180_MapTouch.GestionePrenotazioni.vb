@@ -423,7 +423,7 @@ Partial Public Class A180_MapTouch
             ' straight on, and every other state falls to the open-a-bill branch.
             If contoSelezionato.selezionato Then
                 'Tavolo rosso
-                If (contoSelezionato.statoTavolo = 3) Or (contoSelezionato.statoTavolo = 2) Then
+                If (contoSelezionato.statoTavolo = MapTouch.STATI_TAVOLO.RISTORATIVO_OCCUPATO_CONPRENOTAZIONE) Or (contoSelezionato.statoTavolo = MapTouch.STATI_TAVOLO.RISTORATIVO_OCCUPATO_STATICO) Then
                     ' Evento Selezione Conto.
                     RaiseEvent MAPTOUCH_Seleziona_Conto(contoSelezionato.numeroConto)
                     ' Evento Chiudi.

@@ -47,7 +47,7 @@ Partial Public Class A180_MapTouch
                 ' Tables in states 0 or 4 cannot be chosen as a source, so no pending move is
                 ' started.
                 Select Case SEL.statoTavolo
-                    Case 0, 4
+                    Case MapTouch.STATI_TAVOLO.NON_ASSEGNATO, MapTouch.STATI_TAVOLO.RISTORATIVO_INOCCUPAZIONE
                         Msg.Info("Tavolo vuoto")
                         Exit Sub
                     Case Else
@@ -238,10 +238,10 @@ Partial Public Class A180_MapTouch
             ' Only states outside 0, 1, 4 and 5 can be freed. The others are reported as already
             ' free.
             Select Case SEL.statoTavolo
-                Case 0, 4
+                Case MapTouch.STATI_TAVOLO.NON_ASSEGNATO, MapTouch.STATI_TAVOLO.RISTORATIVO_INOCCUPAZIONE
                     Msg.Info("Tavolo libero")
                     Exit Sub
-                Case 1, 5 'PRENO SU TAVOLO O PRENOTATO: IL TAVOLO E' SEMPRE LIBERO
+                Case MapTouch.STATI_TAVOLO.PRENOTATO, MapTouch.STATI_TAVOLO.INOCCUPAZIONE_CONPRENOTAZIONE 'PRENO SU TAVOLO O PRENOTATO: IL TAVOLO E' SEMPRE LIBERO
                     Msg.Info("Tavolo libero")
                     Exit Sub
                 Case Else
