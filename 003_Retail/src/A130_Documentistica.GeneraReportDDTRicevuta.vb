@@ -28,7 +28,6 @@ Partial Public Class A130_Documentistica
     ''' <remarks></remarks>
     ' ------------------------------------------------------------------------
     Private Function GeneraReportDDT(ByVal esercente As Esercente, cliente As _Strutture.Cliente, ByVal DettaglioLinee As DataTable, Optional visualizzaPdf As Boolean = True) As Boolean
-        '****************request 302 *******
         _PathPdf = String.Empty
         ' Formats detail and summary rows, fills the header parameters, renders the DDT template
         ' to _PathPdf and optionally shows it. arrayParameters(39) has 40 slots, indices 0 to 39,
@@ -130,7 +129,7 @@ Partial Public Class A130_Documentistica
             Dim stringaDati As String = ""
             ' With both codes set the text reads "P.Iva x  C.Fisc y " with two spaces between
             ' them. With neither set it is empty.
-            If esercente._DA_codice <> "" Then stringaDati = "P.Iva " & esercente._DA_codice & " " 'request 197
+            If esercente._DA_codice <> "" Then stringaDati = "P.Iva " & esercente._DA_codice & " "
             If esercente._DA_cFiscale <> "" Then stringaDati = stringaDati & " C.Fisc " & esercente._DA_cFiscale & " "
             arrayParameters(14).Valore = stringaDati
 
@@ -227,13 +226,12 @@ Partial Public Class A130_Documentistica
             setDati.Tables.Add(_DatiRiepilogoDoc)      'table  Teste 
 
             Dim viewer As New NuovaReportViewer()
-            Dim NomeReport As String = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt" 'Request 288 16/12/2015
+            Dim NomeReport As String = AppParameters.Path & "\Reports\Templates\DDT_EMESSI Templates\DDT_EMESSI.rpt"
 
             viewer.VisualizzaReport(NomeReport, arrayParameters, setDati, _PathPdf)
             '++++++++++++++++++++++++++++++++++++
             If visualizzaPdf Then viewer.ShowDialog(Me)
             viewer.Dispose()
-            '=============================fine request 302======================================================
 
 
             Return True
@@ -254,7 +252,6 @@ Partial Public Class A130_Documentistica
     ' ------------------------------------------------------------------------
 
     Private Function GeneraReportRICEVUTA(ByVal esercente As Esercente, cliente As _Strutture.Cliente, ByVal DettaglioLinee As DataTable, Optional visualizzaPdf As Boolean = True) As Boolean
-        '****************request 302 *******
         _PathPdf = String.Empty
         ' Same flow as the DDT with these differences: the number prints without the sezionale,
         ' the payment amount carries the total, the file name is timestamped, and a global
@@ -341,7 +338,7 @@ Partial Public Class A130_Documentistica
 
             arrayParameters(14).NomeCampo = "Cedente_DatiFiscali"
             Dim stringaDati As String = ""
-            If esercente._DA_codice <> "" Then stringaDati = "P.Iva " & esercente._DA_codice & " " 'request 197
+            If esercente._DA_codice <> "" Then stringaDati = "P.Iva " & esercente._DA_codice & " "
             If esercente._DA_cFiscale <> "" Then stringaDati = stringaDati & " C.Fisc " & esercente._DA_cFiscale & " "
             arrayParameters(14).Valore = stringaDati
 
@@ -442,7 +439,7 @@ Partial Public Class A130_Documentistica
 
             Dim NomeReport As String = String.Empty
 
-            NomeReport = AppParameters.Path & "\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI.rpt" 'Request 288 16/12/2015
+            NomeReport = AppParameters.Path & "\Reports\Templates\RICEVUTE_FISCALI Templates\RICEVUTE_FISCALI.rpt"
 
 
 
