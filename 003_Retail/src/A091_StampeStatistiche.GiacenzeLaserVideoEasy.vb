@@ -211,8 +211,7 @@ Partial Public Class A091_StampeStatistiche
 
         Try
 
-            Dim dtSetting As New DataTable("T")
-            dtSetting = Me.getSettingsLV()
+            Dim dtSetting As DataTable = Me.getSettingsLV()
 
             ' With no machines configured, the method returns silently and nothing is archived.
             If dtSetting.Rows.Count = 0 Then Return
@@ -417,8 +416,7 @@ Partial Public Class A091_StampeStatistiche
 
         Try
 
-            Dim dtSetting As New DataTable("T")
-            dtSetting = Me.getSettingsEVX()
+            Dim dtSetting As DataTable = Me.getSettingsEVX()
 
             ' With no machines configured, the method returns silently and nothing is archived.
             If dtSetting.Rows.Count = 0 Then Return

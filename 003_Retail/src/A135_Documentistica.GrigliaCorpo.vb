@@ -285,7 +285,6 @@ Partial Class A135_Documentistica
                 If CBool(_dgv_corpo.Rows(hti.RowIndex).Cells("ELIMINATO_LOGICO").Value) Then
 
                     Dim stile As New DataGridViewCellStyle
-                    stile = New DataGridViewCellStyle
                     stile.BackColor = Color.White
                     ' Replacing the row style also drops the gold colour of a previously saved
                     ' row.
@@ -295,7 +294,6 @@ Partial Class A135_Documentistica
                 Else
 
                     Dim stile As New DataGridViewCellStyle
-                    stile = New DataGridViewCellStyle
                     stile.BackColor = Color.Silver
                     _dgv_corpo.Rows(hti.RowIndex).DefaultCellStyle = stile
                     _dgv_corpo.Rows(hti.RowIndex).Cells("ELIMINATO_LOGICO").Value = True
@@ -534,7 +532,6 @@ Partial Class A135_Documentistica
         Dim rettangolo As New Rectangle
 
         Try
-            rettangolo = New Rectangle
             ' Adding the list as a child of the container makes its Location relative to the
             ' container. That matches the coordinates returned by GetCellDisplayRectangle.
             grigliaContenitore.Controls.Add(grigliaContenuta)

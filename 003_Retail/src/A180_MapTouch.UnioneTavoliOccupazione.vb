@@ -291,7 +291,7 @@ Partial Public Class A180_MapTouch
             sqlCommand.Parameters.AddWithValue("@ID", ID)
             sqlCommand.Parameters.AddWithValue("@CODPOSTAZIONE", postazione)
             sqlCommand.CommandType = CommandType.Text
-            Dim x As Integer = sqlCommand.ExecuteNonQuery
+            sqlCommand.ExecuteNonQuery()
         Catch ex As Exception
             Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
