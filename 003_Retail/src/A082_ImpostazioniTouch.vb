@@ -68,8 +68,8 @@ Public Class A082_ImpostazioniTouch
             ' Scales from a 1024 x 768 reference. The MDI offsets are added to the title height
             ' and border width, so a hosted form is shifted by them.
             _CLSrescaleForm = New RidimensionamentoForm(Me, New Decimal(1024), New Decimal(768),
-                CType(_VG_SCALING_titoloHeightFTW + _offsetMDIY, Decimal), CType(_VG_SCALING_bordoWidthFTW + _offsetMDIX, Decimal),
-                CType(_VG_SCALING_bordoHeightFTW, Decimal), _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, New Decimal(553), New Decimal(291))
+                _VG_SCALING_titoloHeightFTW + _offsetMDIY, _VG_SCALING_bordoWidthFTW + _offsetMDIX,
+                _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, New Decimal(553), New Decimal(291))
 
             CaricaImmagini()
             CaricaTesti()

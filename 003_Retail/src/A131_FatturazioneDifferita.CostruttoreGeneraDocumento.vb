@@ -244,7 +244,7 @@ Partial Public Class A131_FatturazioneDifferita
 
             ' Today at midnight, so that moving back one month gives a clean date as the default
             ' start of the period.
-            Dim dataRilevamento As New DateTime(CType(Now.Year, Integer), CType(Now.Month, Integer), CType(Now.Day, Integer), 0, 0, 0)
+            Dim dataRilevamento As New DateTime(Now.Year, Now.Month, Now.Day, 0, 0, 0)
             _dtpDalladata.Value = dataRilevamento.AddMonths(-1).Date
 
             ' eventi di avvio

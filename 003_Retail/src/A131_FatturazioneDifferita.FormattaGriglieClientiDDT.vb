@@ -542,7 +542,7 @@ Partial Public Class A131_FatturazioneDifferita
             pars(2) = GestioneDB.GetPar__IN("@dataFineRicerca", CType(_dtpAlladata.Value, Object), SqlDbType.SmallDateTime)
             ' True when invoices are selected and false for certificates. The same flag is passed
             ' as @tipo for the documents.
-            pars(3) = GestioneDB.GetPar__IN("@isForFt", CType(_rbFatture.Checked, Object), SqlDbType.Bit)
+            pars(3) = GestioneDB.GetPar__IN("@isForFt", _rbFatture.Checked, SqlDbType.Bit)
             pars(4) = GestioneDB.GetPar__IN("@codEsercente", _Esercente._codice, SqlDbType.NChar, 16)
             ' Nothing is passed as the transaction, so the query runs on the connection alone.
             GestioneDB.FillDataTableBySPInTransazione(cns, Nothing, "SP_NEW_FT_DIFFERITA_SELECT_CLIENTI", pars, TABELLACLIENTI)
@@ -583,7 +583,7 @@ Partial Public Class A131_FatturazioneDifferita
             pars(1) = GestioneDB.GetPar__IN("@dataInizioRicerca", CType(_dtpDalladata.Value, Object), SqlDbType.SmallDateTime)
             pars(2) = GestioneDB.GetPar__IN("@dataFineRicerca", CType(_dtpAlladata.Value, Object), SqlDbType.SmallDateTime)
             pars(3) = GestioneDB.GetPar__IN("@codcliente", _Cliente.codice, SqlDbType.NChar, 16)
-            pars(4) = GestioneDB.GetPar__IN("@tipo", CType(_rbFatture.Checked, Object), SqlDbType.Bit)
+            pars(4) = GestioneDB.GetPar__IN("@tipo", _rbFatture.Checked, SqlDbType.Bit)
             pars(5) = GestioneDB.GetPar__IN("@codEsercente", _Esercente._codice, SqlDbType.NChar, 16)
             GestioneDB.FillDataTableBySPInTransazione(cns, Nothing, "SP_NEW_FT_DIFFERITA_SELECT_DOC_FOR_CLIENTE", pars, TABELLADDT)
             _dgv_DDT.DataSource = Nothing : _dgv_DDT.DataSource = TABELLADDT

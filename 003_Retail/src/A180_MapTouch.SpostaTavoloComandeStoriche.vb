@@ -248,8 +248,8 @@ Partial Public Class A180_MapTouch
                     If Msg.Question("Liberare il tavolo?") Then
                         ' The reset handlers run before the account id is looked up to close the
                         ' booking.
-                        GeneraEvento_MAPTOUCH_Reset_Conto(CStr(SEL.label2))
-                        Dim dbConto As Long = Get_NumeroContoByNomeTavolo(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, CStr(SEL.label2))
+                        GeneraEvento_MAPTOUCH_Reset_Conto(SEL.label2)
+                        Dim dbConto As Long = Get_NumeroContoByNomeTavolo(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, SEL.label2)
                         Concludi_Prenotazione(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, dbConto)
                     End If
 
