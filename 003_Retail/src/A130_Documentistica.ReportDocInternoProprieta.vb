@@ -397,11 +397,11 @@ Partial Public Class A130_Documentistica
                     ' The loop does not stop at a match, so every file with the same name in the
                     ' folder is opened.
                     For i = 0 To files.Length - 1
-                        nameFileFromFolder = OttieniNomeFile(files(i).ToString.Trim)
+                        nameFileFromFolder = OttieniNomeFile(files(i).Trim)
                         ' The comparison is exact and case-sensitive.
-                        If nameFileFromFolder.ToString.Trim.Equals(nomeDaTrovare.Trim) Then
+                        If nameFileFromFolder.Trim.Equals(nomeDaTrovare.Trim) Then
                             '-- l'utente vede il pdf aperto dall’applicazione di default
-                            System.Diagnostics.Process.Start(files(i).ToString)
+                            System.Diagnostics.Process.Start(files(i))
                             isOk = True
                         End If
                     Next

@@ -524,7 +524,7 @@ Partial Public Class A135_Documentistica
 
         ' Only the checkbox caption is read here. The procedure receives _scontoEuro, so that
         ' field must already reflect the chosen discount type.
-        If Not Msg.Question("Si sta per Applicare lo sconto in " & _chk_tipoSconto.Text.ToString & " su tutti i prodotti del documento, CONTINUARE?") Then Exit Sub
+        If Not Msg.Question("Si sta per Applicare lo sconto in " & _chk_tipoSconto.Text & " su tutti i prodotti del documento, CONTINUARE?") Then Exit Sub
 
         Dim ConnOrig As New SqlConnection
 
