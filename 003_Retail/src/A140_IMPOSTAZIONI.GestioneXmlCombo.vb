@@ -222,19 +222,19 @@ Partial Public Class A140_Impostazioni
             ' permanent price list is False.
             If (_VG_CAMBIO_TURNO_AUTOMATICO <> "SI") And _VG_SCONTRINO_ListinoPermanente = False Then
                 _rb_listinoDiDefault.Checked = True
-                _rbCeccato = "_rb_listinoDiDefault"
+                _rbSelezionato = "_rb_listinoDiDefault"
 
             Else
 
                 If _VG_CAMBIO_TURNO_AUTOMATICO = "SI" Then
                     _rb_turniAutomatici.Checked = True
-                    _rbCeccato = "_rb_turniAutomatici"
+                    _rbSelezionato = "_rb_turniAutomatici"
                 End If
-                ' In this branch _rbCeccato follows the option that ends up checked.
+                ' In this branch _rbSelezionato follows the option that ends up checked.
 
                 If _VG_SCONTRINO_ListinoPermanente = True Then
                     _rbLiStinoPermanente.Checked = True
-                    _rbCeccato = "_rbLiStinoPermanente"
+                    _rbSelezionato = "_rbLiStinoPermanente"
                 End If
 
             End If

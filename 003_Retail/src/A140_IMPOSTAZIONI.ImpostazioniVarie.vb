@@ -268,11 +268,11 @@ Partial Public Class A140_Impostazioni
                 ' If validation throws, the Catch below reports it, and neither the revert nor the
                 ' flag changes run.
                 If Not ValidazioneOrari() Then
-                    ' Puts back the price-list option saved in _rbCeccato by the other two
+                    ' Puts back the price-list option saved in _rbSelezionato by the other two
                     ' handlers. Setting it to checked runs that option's own handler, which resets
-                    ' both globals. If _rbCeccato matches neither name, nothing is put back and
+                    ' both globals. If _rbSelezionato matches neither name, nothing is put back and
                     ' this option stays checked without changing the globals.
-                    Select Case _rbCeccato
+                    Select Case _rbSelezionato
                         Case "_rbLiStinoPermanente"
                             _rbLiStinoPermanente.Checked = True
 
@@ -299,7 +299,7 @@ Partial Public Class A140_Impostazioni
                 _VG_CAMBIO_TURNO_AUTOMATICO = "NO"
                 ' Saves this option's name so that a failed change to automatic shifts can put it
                 ' back.
-                _rbCeccato = CType(sender, RadioButton).Name
+                _rbSelezionato = CType(sender, RadioButton).Name
             End If
 
         Catch ex As Exception
@@ -315,7 +315,7 @@ Partial Public Class A140_Impostazioni
             If _rb_listinoDiDefault.Checked Then
                 _VG_SCONTRINO_ListinoPermanente = False
                 _VG_CAMBIO_TURNO_AUTOMATICO = "NO"
-                _rbCeccato = CType(sender, RadioButton).Name
+                _rbSelezionato = CType(sender, RadioButton).Name
             End If
 
         Catch ex As Exception

@@ -6,7 +6,7 @@ Partial Public Class A140_Impostazioni
 
     Dim _COD_documento As String = ""
     Dim _chiudi As Boolean = False
-    Dim _rbCeccato As String = ""
+    Dim _rbSelezionato As String = ""
     '---------------------------------------
     'Dati Impostazioni generali 
     Dim INRAG As String = ""
