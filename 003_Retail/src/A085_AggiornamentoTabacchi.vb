@@ -666,12 +666,12 @@ Public Class A085_AggiornamentoTabacchi
             ' so it holds every record of the file whatever is ticked.
             _dsReport.Tables.Add(GetDatiForStampa())
 
-            Dim F As New NuovaReportViewer
+            Dim viewer As New NuovaReportViewer
 
             ' The report template is loaded from this fixed absolute path on the local machine.
             Dim _percorso_report_Std = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Agg_Tabacchi.rpt"
-            F.VisualizzaReport(_percorso_report_Std, _arrParametriReport, _dsReport, "")
-            F.ShowDialog(Me)
+            viewer.VisualizzaReport(_percorso_report_Std, _arrParametriReport, _dsReport, "")
+            viewer.ShowDialog(Me)
             Exit Sub
 
 

@@ -360,24 +360,24 @@ Public Class A086_GestioneRemotaProdotti
     Private Sub DeleteFiles(ByVal file As String)
         ' Declared outside the Using block so that the Catch can still reach it and attempt a
         ' rollback.
-        Dim T As System.Data.SqlClient.SqlTransaction = Nothing
+        Dim trans As System.Data.SqlClient.SqlTransaction = Nothing
         Try
             Using CN As New System.Data.SqlClient.SqlConnection(GestioneDB.CNS(0))
                 CN.Open()
 
-                T = CN.BeginTransaction(IsolationLevel.ReadCommitted)
+                trans = CN.BeginTransaction(IsolationLevel.ReadCommitted)
 
                 Dim par(0) As SqlClient.SqlParameter
                 par(0) = GestioneDB.GetPar__IN("@FILE", file, SqlDbType.NVarChar, 200)
-                Call GestioneDB.EseguiSPInTransazione(CN, T, "SP_AGGTAB2016_MANAGE_FILES_DELETE", par, 0)
+                Call GestioneDB.EseguiSPInTransazione(CN, trans, "SP_AGGTAB2016_MANAGE_FILES_DELETE", par, 0)
 
-                T.Commit()
+                trans.Commit()
             End Using
         Catch ex As Exception
             ' Rollback is attempted only while the transaction is still attached to a connection.
             ' A transaction that was never started, or one no longer tied to a connection, is
             ' skipped.
-            If T IsNot Nothing AndAlso T.Connection IsNot Nothing Then T.Rollback()
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
         End Try
     End Sub

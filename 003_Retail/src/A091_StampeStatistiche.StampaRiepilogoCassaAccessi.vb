@@ -44,17 +44,17 @@ Partial Public Class A091_StampeStatistiche
     End Sub
 
     Private Function GetDatiForStampaVenditeXfascia(ByVal dataIni As DateTime, ByVal dataFin As DateTime) As DataTable
-        Dim s As SqlClient.SqlConnection = New SqlClient.SqlConnection
+        Dim conn As SqlClient.SqlConnection = New SqlClient.SqlConnection
         Dim cmd As SqlClient.SqlCommand = Nothing
         Dim dt As DataTable = New DataTable("RPT_VENDITEFASCIA")
         Dim da As SqlClient.SqlDataAdapter = Nothing
 
         Try
-            If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = GestioneDB.CNS(0)
-            s.Open()
+            If IsNothing(conn) Then conn = New SqlClient.SqlConnection
+            conn.ConnectionString = GestioneDB.CNS(0)
+            conn.Open()
 
-            cmd = s.CreateCommand
+            cmd = conn.CreateCommand
 
             With cmd
                 ' 0 means no timeout, so the form waits as long as the procedure runs.
@@ -87,7 +87,7 @@ Partial Public Class A091_StampeStatistiche
         Finally
             ' Runs on both success and failure, so the connection is handed back even when Fill
             ' throws.
-            GestioneDB.KillConn(s)
+            GestioneDB.KillConn(conn)
         End Try
         Return dt
 
@@ -151,12 +151,12 @@ Partial Public Class A091_StampeStatistiche
     End Sub
 
     Private Sub baseDati(ByVal dal As DateTime, ByVal al As DateTime)
-        Dim s As New SqlClient.SqlConnection
+        Dim conn As New SqlClient.SqlConnection
 
         Try
 
-            s.ConnectionString = GestioneDB.CNS(0)
-            s.Open()
+            conn.ConnectionString = GestioneDB.CNS(0)
+            conn.Open()
 
             Dim param(6) As SqlClient.SqlParameter
 
@@ -168,12 +168,12 @@ Partial Public Class A091_StampeStatistiche
             param(5) = GestioneDB.GetPar__IN("@type", _tipoArchivioSelezionato, SqlDbType.TinyInt, 0)
             param(6) = GestioneDB.GetPar__IN("@noVenditeWsMachines", escludiVenditeVendingMachineWithWs, SqlDbType.Bit, 0)
             ' Only the execution matters here, and no result set is read.
-            GestioneDB.EseguiSPInTransazione(s, Nothing, "SP_REPORT_RIEPILOGO_CASSA_BASEDATI", param, 0)
+            GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_REPORT_RIEPILOGO_CASSA_BASEDATI", param, 0)
 
         Catch ex As Exception
             Throw ex
         Finally
-            GestioneDB.KillConn(s)
+            GestioneDB.KillConn(conn)
         End Try
     End Sub
 
@@ -244,18 +244,18 @@ Partial Public Class A091_StampeStatistiche
     End Sub
 
     Private Function GetDatiForStampaReportScMagg(ByVal dataIni As DateTime, ByVal dataFin As DateTime) As DataTable
-        Dim s As SqlClient.SqlConnection = New SqlClient.SqlConnection
+        Dim conn As SqlClient.SqlConnection = New SqlClient.SqlConnection
         Dim cmd As SqlClient.SqlCommand = Nothing
         ' The table name follows the checkbox, matching the template chosen in ResiMaggiorazioni.
         Dim dt As DataTable = New DataTable(CStr(IIf(_chk_scMagDettagliata.Checked, "REPORT_SCONTI_MAGGIORAZIONI_DETTAGLIATA", "REPORT_SCONTI_MAGGIORAZIONI")))
         Dim da As SqlClient.SqlDataAdapter = Nothing
 
         Try
-            If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = GestioneDB.CNS(0)
-            s.Open()
+            If IsNothing(conn) Then conn = New SqlClient.SqlConnection
+            conn.ConnectionString = GestioneDB.CNS(0)
+            conn.Open()
 
-            cmd = s.CreateCommand
+            cmd = conn.CreateCommand
 
             With cmd
                 .CommandTimeout = 0
@@ -279,7 +279,7 @@ Partial Public Class A091_StampeStatistiche
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             Throw ex
         Finally
-            GestioneDB.KillConn(s)
+            GestioneDB.KillConn(conn)
         End Try
         Return dt
 
@@ -330,17 +330,17 @@ Partial Public Class A091_StampeStatistiche
     End Sub
 
     Private Function GetDatiForStampaReportProdottiNONMovimentati(ByRef azienda As SqlClient.SqlParameter, ByVal dataIni As DateTime, ByVal dataFin As DateTime) As DataTable
-        Dim s As SqlClient.SqlConnection = New SqlClient.SqlConnection
+        Dim conn As SqlClient.SqlConnection = New SqlClient.SqlConnection
         Dim cmd As SqlClient.SqlCommand = Nothing
         Dim dt As DataTable = New DataTable("REPORT_NON_MOVIMENTATI")
         Dim da As SqlClient.SqlDataAdapter = Nothing
 
         Try
-            If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = GestioneDB.CNS(0)
-            s.Open()
+            If IsNothing(conn) Then conn = New SqlClient.SqlConnection
+            conn.ConnectionString = GestioneDB.CNS(0)
+            conn.Open()
 
-            cmd = s.CreateCommand
+            cmd = conn.CreateCommand
 
             With cmd
                 .CommandTimeout = 0
@@ -363,7 +363,7 @@ Partial Public Class A091_StampeStatistiche
         Catch ex As Exception
             Throw ex
         Finally
-            GestioneDB.KillConn(s)
+            GestioneDB.KillConn(conn)
         End Try
         Return dt
 
@@ -419,17 +419,17 @@ Partial Public Class A091_StampeStatistiche
     ''' azienda is ByRef so the caller can read the output parameter once Fill has completed.
     ''' </summary>
     Private Function GetDatiForAccessiOperatori(ByRef azienda As SqlClient.SqlParameter, ByVal dataIni As DateTime, ByVal dataFin As DateTime) As DataTable
-        Dim s As SqlClient.SqlConnection = New SqlClient.SqlConnection
+        Dim conn As SqlClient.SqlConnection = New SqlClient.SqlConnection
         Dim cmd As SqlClient.SqlCommand = Nothing
         Dim dt As DataTable = New DataTable("REPORT_ACCESSI_OPERATORI")
         Dim da As SqlClient.SqlDataAdapter = Nothing
 
         Try
-            If IsNothing(s) Then s = New SqlClient.SqlConnection
-            s.ConnectionString = GestioneDB.CNS(0)
-            s.Open()
+            If IsNothing(conn) Then conn = New SqlClient.SqlConnection
+            conn.ConnectionString = GestioneDB.CNS(0)
+            conn.Open()
 
-            cmd = s.CreateCommand
+            cmd = conn.CreateCommand
 
             With cmd
                 .CommandTimeout = 0
@@ -455,7 +455,7 @@ Partial Public Class A091_StampeStatistiche
         Catch ex As Exception
             Throw ex
         Finally
-            GestioneDB.KillConn(s)
+            GestioneDB.KillConn(conn)
         End Try
         Return dt
     End Function

@@ -354,17 +354,17 @@ Partial Public Class A130_Documentistica
 
             NomeTemplateFileA4 = AppParameters.Path + "\Reports\Templates\FATTURE_EMESSE Templates\FATTURE_EMESSE_A4_doppie.rpt"
 
-            Dim r As New NuovaReportViewer
+            Dim viewer As New NuovaReportViewer
 
-            r.VisualizzaReport(NomeTemplateFileA4, ParamReport, dataSource, PathPdf)
+            viewer.VisualizzaReport(NomeTemplateFileA4, ParamReport, dataSource, PathPdf)
 
             '30/06/2016 se è una FATTURA IMMEDIATA allora non la visualizzo (passo agli altri controlli)
             '*E FONDAMENTALE QUESTO CONTROLLO 
             If _documentType <> _Enumerazioni.ValueDocumentType.FatturaImmediata Then
                 ' ShowDialog is modal, so the method returns only after the viewer is closed.
-                r.ShowDialog(Me)
+                viewer.ShowDialog(Me)
             End If
-            r.Dispose()
+            viewer.Dispose()
 
             Return True
 

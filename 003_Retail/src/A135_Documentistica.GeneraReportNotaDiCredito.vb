@@ -122,32 +122,32 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
             End If
             ' VB sizes arrays by upper bound, so (44) gives 45 slots, 0 to 44, and every one is
             ' filled below. A new report field needs this bound raised.
-            Dim particular As _Strutture.ParametroReport() = New _Strutture.ParametroReport(44) {}
+            Dim parametri As _Strutture.ParametroReport() = New _Strutture.ParametroReport(44) {}
 
-            particular(0).NomeCampo = "Cessionario_Denominazione"
+            parametri(0).NomeCampo = "Cessionario_Denominazione"
 
             If Not (cliente.denominazione.Trim() = String.Empty) Then
-                particular(0).Valore = cliente.denominazione.Trim()
+                parametri(0).Valore = cliente.denominazione.Trim()
             Else
-                particular(0).Valore = cliente.cognome.Trim() + " - " + cliente.nome.Trim()
+                parametri(0).Valore = cliente.cognome.Trim() + " - " + cliente.nome.Trim()
             End If
 
-            particular(1).NomeCampo = "Cessionario_Via"
-            particular(1).Valore = cliente.via + " n. " + cliente.ADE_NumeroCivico
+            parametri(1).NomeCampo = "Cessionario_Via"
+            parametri(1).Valore = cliente.via + " n. " + cliente.ADE_NumeroCivico
 
-            particular(2).NomeCampo = "Cessionario_Indirizzo"
-            particular(2).Valore = cliente.cap + " - " & cliente.nomecomune & " (" + cliente.prov + ") - " & cliente.ADE_Nazione
+            parametri(2).NomeCampo = "Cessionario_Indirizzo"
+            parametri(2).Valore = cliente.cap + " - " & cliente.nomecomune & " (" + cliente.prov + ") - " & cliente.ADE_Nazione
 
-            particular(3).NomeCampo = "Cessionario_PartitaIva"
-            particular(3).Valore = cliente.piva
+            parametri(3).NomeCampo = "Cessionario_PartitaIva"
+            parametri(3).Valore = cliente.piva
 
-            particular(4).NomeCampo = "Cessionario_CodiceFiscale"
-            particular(4).Valore = cliente.codfisc
+            parametri(4).NomeCampo = "Cessionario_CodiceFiscale"
+            parametri(4).Valore = cliente.codfisc
 
-            particular(5).NomeCampo = "Agente"
-            particular(5).Valore = Operatore._nome
+            parametri(5).NomeCampo = "Agente"
+            parametri(5).Valore = Operatore._nome
 
-            particular(6).NomeCampo = "NumeroDocumento"
+            parametri(6).NomeCampo = "NumeroDocumento"
             Dim NumeroDocu As String = String.Empty
             If Not ForFE Then
                 ' The sectional code is prefixed when _FE_TipoSezionale is True and suffixed
@@ -156,47 +156,47 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
             Else
                 NumeroDocu = _DatiGeneraliDoc.Numero
             End If
-            particular(6).Valore = NumeroDocu
+            parametri(6).Valore = NumeroDocu
 
-            particular(7).NomeCampo = "DataDocumento"
+            parametri(7).NomeCampo = "DataDocumento"
             If Not ForFE Then
                 ' The date is written as year-month-day, with the year padded to 4 digits and
                 ' month and day to 2.
-                particular(7).Valore = _DatiGeneraliDoc.Data.Year.ToString().PadLeft(4, "0"c) & "-" & _DatiGeneraliDoc.Data.Month.ToString().PadLeft(2, "0"c) & "-" & _DatiGeneraliDoc.Data.Day.ToString().PadLeft(2, "0"c)
+                parametri(7).Valore = _DatiGeneraliDoc.Data.Year.ToString().PadLeft(4, "0"c) & "-" & _DatiGeneraliDoc.Data.Month.ToString().PadLeft(2, "0"c) & "-" & _DatiGeneraliDoc.Data.Day.ToString().PadLeft(2, "0"c)
             Else
-                particular(7).Valore = _DatiGeneraliDoc.DataStr
+                parametri(7).Valore = _DatiGeneraliDoc.DataStr
             End If
 
 
-            particular(8).NomeCampo = "Causale"
-            particular(8).Valore = IIf(_DatiGeneraliDoc.Causale = String.Empty, String.Empty, _DatiGeneraliDoc.Causale)
+            parametri(8).NomeCampo = "Causale"
+            parametri(8).Valore = IIf(_DatiGeneraliDoc.Causale = String.Empty, String.Empty, _DatiGeneraliDoc.Causale)
 
 
-            particular(9).NomeCampo = "TotaleDocumento"
+            parametri(9).NomeCampo = "TotaleDocumento"
             If Not ForFE Then
-                particular(9).Valore = SPCV(_DatiGeneraliDoc.ImportoTotaleDocumento)
+                parametri(9).Valore = SPCV(_DatiGeneraliDoc.ImportoTotaleDocumento)
             Else
-                particular(9).Valore = _DatiGeneraliDoc.ImportoTotaleDocumento
+                parametri(9).Valore = _DatiGeneraliDoc.ImportoTotaleDocumento
             End If
 
-            particular(10).NomeCampo = "Vettori"
-            particular(10).Valore = ""
+            parametri(10).NomeCampo = "Vettori"
+            parametri(10).Valore = ""
 
-            particular(11).NomeCampo = "Cedente_Denominazione"
+            parametri(11).NomeCampo = "Cedente_Denominazione"
 
             If Not (esercente._DA_denominazione.Trim() = String.Empty) Then
-                particular(11).Valore = esercente._DA_denominazione.Trim()
+                parametri(11).Valore = esercente._DA_denominazione.Trim()
             Else
-                particular(11).Valore = esercente._DA_cognome.Trim() + " - " + esercente._DA_nome.Trim()
+                parametri(11).Valore = esercente._DA_cognome.Trim() + " - " + esercente._DA_nome.Trim()
             End If
 
-            particular(12).NomeCampo = "Cedente_Via"
-            particular(12).Valore = esercente._DA_indirizzo + " n. " + esercente._DA_numCivico
+            parametri(12).NomeCampo = "Cedente_Via"
+            parametri(12).Valore = esercente._DA_indirizzo + " n. " + esercente._DA_numCivico
 
-            particular(13).NomeCampo = "Cedente_Indirizzo"
-            particular(13).Valore = esercente._DA_cap + " " + esercente._DA_comune + "(" + esercente._DA_prov + ") - " + esercente._DA_nazione
+            parametri(13).NomeCampo = "Cedente_Indirizzo"
+            parametri(13).Valore = esercente._DA_cap + " " + esercente._DA_comune + "(" + esercente._DA_prov + ") - " + esercente._DA_nazione
 
-            particular(14).NomeCampo = "Cedente_DatiFiscali"
+            parametri(14).NomeCampo = "Cedente_DatiFiscali"
             Dim datiFiscali As String = ""
             If esercente._DA_codice <> "" Then
                 datiFiscali = "P.Iva " & esercente._DA_codice & " "
@@ -204,114 +204,114 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
             If esercente._DA_cFiscale <> "" Then
                 datiFiscali = datiFiscali & " C.Fisc. " & esercente._DA_cFiscale & " "
             End If
-            particular(14).Valore = datiFiscali
+            parametri(14).Valore = datiFiscali
 
-            particular(15).NomeCampo = "Note"
-            particular(15).Valore = _txt_note.Text.Trim()
+            parametri(15).NomeCampo = "Note"
+            parametri(15).Valore = _txt_note.Text.Trim()
 
-            particular(16).NomeCampo = "Destinazione"
-            particular(16).Valore = _txt_destinazione.Text.Trim()
+            parametri(16).NomeCampo = "Destinazione"
+            parametri(16).Valore = _txt_destinazione.Text.Trim()
 
-            particular(17).NomeCampo = "divisa"
-            particular(17).Valore = _DatiGeneraliDoc.Divisa
+            parametri(17).NomeCampo = "divisa"
+            parametri(17).Valore = _DatiGeneraliDoc.Divisa
 
-            particular(18).NomeCampo = "Arrotondamento"
+            parametri(18).NomeCampo = "Arrotondamento"
             If Not ForFE Then
-                particular(18).Valore = SPCV(_DatiGeneraliDoc.Arrotondamento)
+                parametri(18).Valore = SPCV(_DatiGeneraliDoc.Arrotondamento)
             Else
                 ' An empty rounding value is shown as "0,00", using a comma decimal separator.
-                particular(18).Valore = IIf(_DatiGeneraliDoc.Arrotondamento = String.Empty, "0,00", _DatiGeneraliDoc.Arrotondamento)
+                parametri(18).Valore = IIf(_DatiGeneraliDoc.Arrotondamento = String.Empty, "0,00", _DatiGeneraliDoc.Arrotondamento)
             End If
 
 
-            particular(19).NomeCampo = "RegimeFiscale"
-            particular(19).Valore = esercente._DA_regimeFiscale.ToString & " - " & eDocumentoLoader.descrizioneEnumerazione(esercente._DA_regimeFiscale)
+            parametri(19).NomeCampo = "RegimeFiscale"
+            parametri(19).Valore = esercente._DA_regimeFiscale.ToString & " - " & eDocumentoLoader.descrizioneEnumerazione(esercente._DA_regimeFiscale)
 
-            particular(20).NomeCampo = "CondizioniPagamento"
-            particular(20).Valore = _DatiPagamentoDoc.CondizioniPagamento.ToString & " - " & eDocumentoLoader.descrizioneEnumerazione(_DatiPagamentoDoc.CondizioniPagamento)
+            parametri(20).NomeCampo = "CondizioniPagamento"
+            parametri(20).Valore = _DatiPagamentoDoc.CondizioniPagamento.ToString & " - " & eDocumentoLoader.descrizioneEnumerazione(_DatiPagamentoDoc.CondizioniPagamento)
 
-            particular(21).NomeCampo = "ModalitaPagamento"
-            particular(21).Valore = _DatiPagamentoDoc.ModalitaPagamento.ToString & " - " & eDocumentoLoader.descrizioneEnumerazione(_DatiPagamentoDoc.ModalitaPagamento)
+            parametri(21).NomeCampo = "ModalitaPagamento"
+            parametri(21).Valore = _DatiPagamentoDoc.ModalitaPagamento.ToString & " - " & eDocumentoLoader.descrizioneEnumerazione(_DatiPagamentoDoc.ModalitaPagamento)
 
             If Not ForFE Then
-                particular(22).NomeCampo = "ImportoPagamento"
-                particular(22).Valore = SPCV(_DatiGeneraliDoc.ImportoPagamento)
+                parametri(22).NomeCampo = "ImportoPagamento"
+                parametri(22).Valore = SPCV(_DatiGeneraliDoc.ImportoPagamento)
 
-                particular(23).NomeCampo = "Cedente_DatiBancari"
-                particular(23).Valore = "Iban: "
+                parametri(23).NomeCampo = "Cedente_DatiBancari"
+                parametri(23).Valore = "Iban: "
             Else
-                particular(22).NomeCampo = "ImportoPagamento"
-                particular(22).Valore = _DatiPagamentoDoc.ImportoPagamento
+                parametri(22).NomeCampo = "ImportoPagamento"
+                parametri(22).Valore = _DatiPagamentoDoc.ImportoPagamento
 
-                particular(23).NomeCampo = "Cedente_DatiBancari"
-                particular(23).Valore = "Iban: "
+                parametri(23).NomeCampo = "Cedente_DatiBancari"
+                parametri(23).Valore = "Iban: "
             End If
 
 
-            particular(24).NomeCampo = "Cedente_telefono"
-            particular(24).Valore = esercente._DA_telefono
+            parametri(24).NomeCampo = "Cedente_telefono"
+            parametri(24).Valore = esercente._DA_telefono
 
-            particular(25).NomeCampo = "Cedente_mail"
-            particular(25).Valore = esercente._DA_mail
+            parametri(25).NomeCampo = "Cedente_mail"
+            parametri(25).Valore = esercente._DA_mail
 
-            particular(26).NomeCampo = "Cedente_fax"
-            particular(26).Valore = esercente._DA_fax
+            parametri(26).NomeCampo = "Cedente_fax"
+            parametri(26).Valore = esercente._DA_fax
 
-            particular(27).NomeCampo = "SO_indirizzo"
-            particular(27).Valore = esercente._SO_indirizzo
+            parametri(27).NomeCampo = "SO_indirizzo"
+            parametri(27).Valore = esercente._SO_indirizzo
 
-            particular(28).NomeCampo = "SO_comune"
-            particular(28).Valore = esercente._SO_comune
+            parametri(28).NomeCampo = "SO_comune"
+            parametri(28).Valore = esercente._SO_comune
 
-            particular(29).NomeCampo = "SO_cap"
-            particular(29).Valore = esercente._SO_cap
+            parametri(29).NomeCampo = "SO_cap"
+            parametri(29).Valore = esercente._SO_cap
 
-            particular(30).NomeCampo = "SO_prov"
-            particular(30).Valore = esercente._SO_prov
-
-
-            particular(31).NomeCampo = "SO_nazione"
-            particular(31).Valore = esercente._SO_nazione
-
-            particular(32).NomeCampo = "SO_numCivico"
-            particular(32).Valore = esercente._SO_numCivico
+            parametri(30).NomeCampo = "SO_prov"
+            parametri(30).Valore = esercente._SO_prov
 
 
-            particular(33).NomeCampo = "RF_codice"
-            particular(33).Valore = esercente._RF_codice
+            parametri(31).NomeCampo = "SO_nazione"
+            parametri(31).Valore = esercente._SO_nazione
 
-            particular(34).NomeCampo = "RF_cFiscale"
-            particular(34).Valore = esercente._RF_cFiscale
+            parametri(32).NomeCampo = "SO_numCivico"
+            parametri(32).Valore = esercente._SO_numCivico
 
-            particular(35).NomeCampo = "RF_denominazione"
-            particular(35).Valore = esercente._RF_denominazione
 
-            particular(36).NomeCampo = "RF_cognome"
-            particular(36).Valore = esercente._RF_cognome
+            parametri(33).NomeCampo = "RF_codice"
+            parametri(33).Valore = esercente._RF_codice
 
-            particular(37).NomeCampo = "RF_nome"
-            particular(37).Valore = esercente._RF_nome
+            parametri(34).NomeCampo = "RF_cFiscale"
+            parametri(34).Valore = esercente._RF_cFiscale
 
-            particular(38).NomeCampo = "VarazioneFin"
-            particular(38).Valore = ""
+            parametri(35).NomeCampo = "RF_denominazione"
+            parametri(35).Valore = esercente._RF_denominazione
 
-            particular(39).NomeCampo = "TipoDocumento"
-            particular(39).Valore = "Nota di Credito"
+            parametri(36).NomeCampo = "RF_cognome"
+            parametri(36).Valore = esercente._RF_cognome
 
-            particular(40).NomeCampo = "NumOrdAcq"
-            particular(40).Valore = String.Empty
+            parametri(37).NomeCampo = "RF_nome"
+            parametri(37).Valore = esercente._RF_nome
 
-            particular(41).NomeCampo = "CUP"
-            particular(41).Valore = String.Empty
+            parametri(38).NomeCampo = "VarazioneFin"
+            parametri(38).Valore = ""
 
-            particular(42).NomeCampo = "CIG"
-            particular(42).Valore = String.Empty
+            parametri(39).NomeCampo = "TipoDocumento"
+            parametri(39).Valore = "Nota di Credito"
 
-            particular(43).NomeCampo = "CodiceDestinatario"
-            particular(43).Valore = cliente.ADE_CodiceDestinatario
+            parametri(40).NomeCampo = "NumOrdAcq"
+            parametri(40).Valore = String.Empty
 
-            particular(44).NomeCampo = "PECDestinatario"
-            particular(44).Valore = cliente.fax
+            parametri(41).NomeCampo = "CUP"
+            parametri(41).Valore = String.Empty
+
+            parametri(42).NomeCampo = "CIG"
+            parametri(42).Valore = String.Empty
+
+            parametri(43).NomeCampo = "CodiceDestinatario"
+            parametri(43).Valore = cliente.ADE_CodiceDestinatario
+
+            parametri(44).NomeCampo = "PECDestinatario"
+            parametri(44).Valore = cliente.fax
 
 
             Dim ds As New DataSet("SETDATI2")
@@ -337,7 +337,7 @@ Partial Public Class A135_Documentistica : Inherits System.Windows.Forms.Form
 
             Using viewer As New NuovaReportViewer()
 
-                viewer.VisualizzaReport(PathReport, particular, ds, PathPdf)
+                viewer.VisualizzaReport(PathReport, parametri, ds, PathPdf)
 
                 ' The dialog is modal, so True is returned only after the viewer closes.
                 viewer.ShowDialog(Me)
