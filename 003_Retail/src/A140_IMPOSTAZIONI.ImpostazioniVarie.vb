@@ -18,8 +18,8 @@ Partial Public Class A140_Impostazioni
 
             ' The relative path resolves against the current working directory, not the
             ' executable's folder.
-            Dim sostituto As SostitutoHandlerXml = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
-            _COD_documento = sostituto.GetValue("//documentoDefault/text()")
+            Dim handlerXml As SostitutoHandlerXml = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
+            _COD_documento = handlerXml.GetValue("//documentoDefault/text()")
 
             PAR_external = Nothing
 
@@ -375,10 +375,10 @@ Partial Public Class A140_Impostazioni
     Private Sub _chk_Gunnebo_CheckedChanged(sender As Object, e As EventArgs) Handles _chk_Gunnebo.CheckedChanged
         Try
             If _chk_Gunnebo.Checked Then
-                Dim sostituto = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
+                Dim handlerXml = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
                 ' The file is written before the licence check. Without a licence it records the
                 ' box as enabled, while _VG_SafePay_state keeps its previous value.
-                sostituto.SetValue("//SafePay_state/text()", "1")
+                handlerXml.SetValue("//SafePay_state/text()", "1")
 
                 If Guardian._Mod_CashHandling Then
                     _VG_SafePay_state = True
@@ -387,8 +387,8 @@ Partial Public Class A140_Impostazioni
                 End If
 
             Else
-                Dim sostituto = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
-                sostituto.SetValue("//SafePay_state/text()", "0")
+                Dim handlerXml = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
+                handlerXml.SetValue("//SafePay_state/text()", "0")
                 _VG_SafePay_state = False
 
             End If
@@ -400,10 +400,10 @@ Partial Public Class A140_Impostazioni
     Private Sub _chk_MisterUp_CheckedChanged(sender As Object, e As EventArgs) Handles _chk_MisterUp.CheckedChanged
         Try
             If _chk_MisterUp.Checked Then
-                Dim sostituto = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
+                Dim handlerXml = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
                 ' This key is written as "True"/"False", while the other device's key uses
                 ' "1"/"0".
-                sostituto.SetValue("//MISTERUP_state/text()", Boolean.TrueString)
+                handlerXml.SetValue("//MISTERUP_state/text()", Boolean.TrueString)
 
                 If Guardian._Mod_CashHandling Then
                     _VG_MISTERUP_state = True
@@ -412,8 +412,8 @@ Partial Public Class A140_Impostazioni
                 End If
 
             Else
-                Dim sostituto = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
-                sostituto.SetValue("//MISTERUP_state/text()", Boolean.FalseString)
+                Dim handlerXml = New SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
+                handlerXml.SetValue("//MISTERUP_state/text()", Boolean.FalseString)
                 _VG_MISTERUP_state = False
             End If
         Catch ex As Exception
