@@ -20,7 +20,7 @@ export DISPLAY=":$(cat "$results/display")"
 # unloads a test domain; the program's own threads may then keep the process alive, so it is ended once its results are written
 run() {
   local xml=$1; shift
-  timeout 600 mono "$runner" "$@" -parallel none -noshadow -noappdomain -xml "$xml" &
+  timeout -k 10 600 mono "$runner" "$@" -parallel none -noshadow -noappdomain -xml "$xml" &
   local pid=$!
   while kill -0 $pid 2>/dev/null; do
     if [ -s "$xml" ]; then sleep 2; kill $pid 2>/dev/null || true; fi
