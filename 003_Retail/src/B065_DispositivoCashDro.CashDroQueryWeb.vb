@@ -483,11 +483,12 @@ Partial Public Class B065_DispositivoCashDro
 
             Try
 
-                System.Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf AcceptAllCertifications
-
                 Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
                 With request
                     .Credentials = CredentialCache.DefaultCredentials
+                    ' The machine's own certificate is accepted for this request only; the other
+                    ' HTTPS connections of the process keep the standard check.
+                    .ServerCertificateValidationCallback = AddressOf AcceptAllCertifications
                     Using response As WebResponse = .GetResponse()
                         If DirectCast(response, HttpWebResponse).StatusDescription = "OK" Then
                             Dim respStream As Stream = response.GetResponseStream()
@@ -502,13 +503,9 @@ Partial Public Class B065_DispositivoCashDro
                     End Using
                 End With
 
-                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
-
 
             Catch ex As Exception
                 responseString = "#ERR " & ex.Message
-            Finally
-                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
             End Try
 
 

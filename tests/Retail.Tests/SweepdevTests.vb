@@ -108,6 +108,39 @@ Public Class SweepdevTests
     End Sub
 
     ''' <summary>
+    ''' B065 from the main window's button (mode 1) while the process checks HTTPS certificates its
+    ''' own way (here the standard check, which refuses a self-signed certificate): the screen still
+    ''' reaches the machine behind its self-signed certificate and shows its levels, and the
+    ''' process's check is the same afterwards.
+    ''' </summary>
+    <Fact>
+    Public Sub CashDro_IlControlloDeiCertificatiDelProcessoRestaQuelloDiPrima()
+        _VG_CashDro_IpAddress = "127.0.0.1:" & Avvia("cashdro")
+        _VG_CashDro_UID = "admin"
+        _VG_CashDro_PWD = "segreta"
+        Operatore._permessi.CASHKEEPER_EMISSIONE = True
+        Dim controllo As Net.Security.RemoteCertificateValidationCallback = Function(s, c, ch, errori) errori = Net.Security.SslPolicyErrors.None
+        Dim diPrima = Net.ServicePointManager.ServerCertificateValidationCallback, dopo As Net.Security.RemoteCertificateValidationCallback = Nothing
+        Dim totale As String = "", messaggi As List(Of String)
+        Net.ServicePointManager.ServerCertificateValidationCallback = controllo
+        Try
+            messaggi = Esegui(Sub()
+                                  Using form As New B065_DispositivoCashDro(Nothing, Nothing, 0D, 0D, 1, 0)
+                                      form.Show()
+                                      totale = form._lblTotale.Text
+                                      form.Close()
+                                  End Using
+                              End Sub)
+            dopo = Net.ServicePointManager.ServerCertificateValidationCallback
+        Finally
+            Net.ServicePointManager.ServerCertificateValidationCallback = diPrima
+        End Try
+        Assert.Empty(messaggi)
+        Assert.Equal(Format(1894D, "#,##0.00"), totale)
+        Assert.Same(controllo, dopo)
+    End Sub
+
+    ''' <summary>
     ''' B068 from the main window's button (mode 1): the login carries the operator's number, a
     ''' withdrawal typed on the keypad is asked, followed until paid out and acknowledged; the
     ''' machine's state fills the coin levels.
