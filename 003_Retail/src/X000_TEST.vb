@@ -827,8 +827,8 @@ Public Class X000_TEST
     Private Function CallPostMethod(ByVal url As String, ByVal postData As String) As String
         Dim err As String = "#ERR 0"
         Try
-            If Not url.Contains("http://") Then
-                url = "http://" + url
+            If Not url.Contains("://") Then
+                url = "https://" + url
             End If
             Dim encoding As New System.Text.ASCIIEncoding()
             Dim byte1() As Byte = encoding.GetBytes(postData)

@@ -198,6 +198,40 @@ Public Class ServicesTests
     End Sub
 
     ''' <summary>
+    ''' The test screen's post (X000_TEST.CallPostMethod, as its test button calls it with an e-mail
+    ''' and password) to an address written without a scheme, and to one written with https://:
+    ''' each reaches the server as the opening of a TLS connection (a handshake record, 0x16).
+    ''' </summary>
+    <Fact>
+    Public Sub Test_IlPostDelloSchermoDiProvaApreUnaConnessioneTls()
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim porta As Integer = CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
+        Dim primi As New List(Of String)
+        Try
+            Esegui(Sub()
+                       Using form As New X000_TEST(Nothing, Nothing, 0D, 0D)
+                           Dim posta = GetType(X000_TEST).GetMethod("CallPostMethod", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                           For Each indirizzo As String In {"127.0.0.1:" & porta & "/selrilia/post", "https://127.0.0.1:" & porta & "/selrilia/post"}
+                               ' the first byte the server receives, read on its own thread while the post waits
+                               Dim primo = Threading.Tasks.Task.Run(Function()
+                                                                         If Not ascolto.Server.Poll(15000000, Net.Sockets.SelectMode.SelectRead) Then Return "nessuna connessione"
+                                                                         Using cliente = ascolto.AcceptTcpClient()
+                                                                             Return cliente.GetStream().ReadByte().ToString("x2")
+                                                                         End Using
+                                                                     End Function)
+                               posta.Invoke(form, {indirizzo, "email=utente@servizio-cloud.example&password=segreta"})
+                               primi.Add(primo.Result)
+                           Next
+                       End Using
+                   End Sub)
+        Finally
+            ascolto.Stop()
+        End Try
+        Assert.Equal({"16", "16"}, primi.ToArray())
+    End Sub
+
+    ''' <summary>
     ''' Job 24, the mail: with CHIUSURE_FISCALI_send_mail on, the fiscal close (C.F.) of the register
     ''' functions (B014, from the main window's register key) stores the closure, prints the simple
     ''' report and mails it, one line of the body per report row, to each recipient of the mail
