@@ -54,12 +54,14 @@ Partial Public Class A091_StampeStatistiche
         Try
             Dim selTipoArchivio As Object = (CType(sender, ComboBox)).SelectedValue
 
-            ' For T and D only the archive index is recorded here; _sequenzaRapida and the label
-            ' text keep their values.
+            ' For T and D the archive index is recorded and the archive attached; _sequenzaRapida
+            ' and the label text keep their values.
             If selTipoArchivio = ItemsListaArchivi.T Then
                 _tipoArchivioSelezionato = 2
+                gestioneStatiArchivi()
             ElseIf selTipoArchivio = ItemsListaArchivi.D Then
                 _tipoArchivioSelezionato = 1
+                gestioneStatiArchivi()
             ElseIf selTipoArchivio = ItemsListaArchivi.P Then
                 _tipoArchivioSelezionato = 0
                 _sequenzaRapida = 0
@@ -85,7 +87,9 @@ Partial Public Class A091_StampeStatistiche
                     End If
                     Return
                 Case 1, 2
-                    CollegamentoArchivi()
+                    ' An archive reached already keeps its state, so one attached here (state 2) is
+                    ' still detached when going back to the main archive.
+                    If _archivioDipendentiRaggiunto = 0 Then CollegamentoArchivi()
                     If _archivioDipendentiRaggiunto = 0 Then
                         ' Selecting the main archive re-enters the change handler, which resets
                         ' the click sequence and the label text.

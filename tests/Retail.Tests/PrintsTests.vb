@@ -369,4 +369,33 @@ Public Class PrintsTests
                End Sub)
         Assert.Equal("BAR CENTRALE", parametri("depositoAzienda"))
     End Sub
+
+    ''' <summary>
+    ''' Job 18, statistics (A091) with the employees' archive: "Tutti" picked in the archive list
+    ''' asks the server to attach the archive; not reached, the screen says so and goes back to the
+    ''' main archive. Reached, the label sequence picks the employees' archive and keeps it; one the
+    ''' server held attached already is left attached on leaving.
+    ''' </summary>
+    <Fact>
+    Public Sub Archivi_NonRaggiuntoTornaAlPrincipale_RaggiuntoResta()
+        Avvia({}, "SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":false}}")
+        Operatore._permessi.AUTOCONSUMO = True
+        Dim scelte As New List(Of String)
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Dim a091 As New A091_StampeStatistiche(Nothing, Nothing, 0, 0)
+                a091.Show()
+                a091._cmbTipoArchivio.SelectedIndex = 0
+                scelte.Add(a091._cmbTipoArchivio.Text)
+                ScriviRisposte("SP_INFOSEC_GET_STATO", "{""output"":{""@stato"":true}}")
+                Evento(a091._lblAnalizzaDalla, "OnClick", EventArgs.Empty)
+                Evento(a091._lblAlla, "OnClick", EventArgs.Empty)
+                Evento(a091._lblAzienda, "OnClick", EventArgs.Empty)
+                scelte.Add(a091._cmbTipoArchivio.Text)
+                a091._bnAnnulla.PerformClick()
+            End Sub)
+        Assert.Contains("non raggiungibile", messaggi.Single())
+        Assert.Equal({"Principale", "Consumo Dipendenti"}, scelte.ToArray())
+        Assert.Equal("true", Valore(Chiamate("SP_INFOSEC_ATTACH_DETACH").Single(), "@attach"))
+    End Sub
 End Class
