@@ -255,11 +255,10 @@ Partial Public Class A010_Principale
 
             If _VG_CashKeeper_Enable = True Then
                 If B064_DispositivoCustomCashKeeper.STARTUP_DEVICE() = False Then
-                    ' Declining leaves the constructor at once, so the dynamic panel,
-                    ' KICKSTART, the logout timer and web update are not set up. Accepting
-                    ' turns CashKeeper off for this session only.
+                    ' Declining closes the program through the outer catch. Accepting turns
+                    ' CashKeeper off for this session only.
                     If Msg.Question("Inizializzazione CashKeeper non riuscita, avviare comunque?", True, 0) = False Then
-                        Exit Sub
+                        Throw New Exception("Inizializzazione CashKeeper non riuscita")
                     Else
                         _VG_CashKeeper_Enable = False
                     End If
@@ -318,8 +317,8 @@ Partial Public Class A010_Principale
 
         Catch ex As Exception
             ' Every startup failure ends here: the error is traced and shown, then the program
-            ' closes. Exceptions thrown on purpose above (CASHLOGY, CashGuard, VNE, KICKSTART)
-            ' are therefore fatal by design.
+            ' closes. Exceptions thrown on purpose above (CASHLOGY, CashKeeper declined,
+            ' CashGuard, VNE, KICKSTART) are therefore fatal by design.
             Msg.Err(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
             Application.Exit()
             End
