@@ -138,7 +138,6 @@ Partial Public Class A027_Confezioni
 
                     AddHandler _txtPrezzoAcquisto.TextChanged, AddressOf Prezzo_TextChanged
                     AddHandler _txtPrezzoVendita.TextChanged, AddressOf Prezzo_TextChanged
-                    AddHandler _txtAliqMaggVendita.TextChanged, AddressOf ScontiMaggiorazioni_TextChanged
                 Case "_txtPrezzoAcquisto"
                     AddHandler _txtAliqScontoAcquisto.TextChanged, AddressOf ScontiMaggiorazioni_TextChanged
                     AddHandler _txtMaggAcquisto.TextChanged, AddressOf ScontiMaggiorazioni_TextChanged

@@ -324,6 +324,36 @@ Public Class ArticlesTests
     End Sub
 
     ''' <summary>
+    ''' A027 opened on the loaded pack: the sale surcharge rate, typed twice, is recalculated once
+    ''' per edit, so with the stock box emptied in between its second edit warns once of that box.
+    ''' </summary>
+    <Fact>
+    Public Sub Confezioni_LaMaggiorazioneDiVenditaSiRicalcolaUnaVoltaPerModifica()
+        Guardian._Mod_BAR = True
+        Installa()
+        ArticoloTrovato()
+        ScriviRisposte("SP_SELECT_CONFEZIONE_BYCODE_FROM_CONFEZIONI", Tabella("DENOMINAZIONE|CODCONFFORNITORE|SCONTO:float|MAGGIORAZIONE:float|ALIQSCONTO:float|ALIQMAGGIORAZIONE:float|PREZZOVENDITA:float|PREZZO:float|CODFORNITORE|QUANTITA|CODICEABARRE|CONFEZIONI|VALORESCMAGG:float|VALORESCMAGGVEN:float|ISDEFAULT:bit",
+                                                                                   """CONF. ACQUA X6"",""ART-0042-6"",0,0,0,0,2.7,1.2,""F0001"",""6"",""8001234567906"",""3"",0,0,true"),
+                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}")
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            AddressOf CercaPerBarcode,
+            Sub(a030)
+                a030._lstConfezione.SelectedIndex = 0
+                Evento(a030._lstConfezione, "OnDoubleClick", EventArgs.Empty)
+            End Sub},
+            Sub(f)
+                If TypeOf f Is A027_Confezioni Then
+                    Dim a027 As A027_Confezioni = CType(f, A027_Confezioni)
+                    a027._txtAliqMaggVendita.Text = "5"
+                    a027._txtGiacenza.Text = ""
+                    a027._txtAliqMaggVendita.Text = "10"
+                    a027.Close()
+                End If
+            End Sub)
+        Assert.Equal({Localizzazione._DG("00170521")}, messaggi)
+    End Sub
+
+    ''' <summary>
     ''' A030 (B01) with the packed article found: its stock button opens A038, whose pack row,
     ''' clicked, opens A028; the pack's new quantity, confirmed, is saved and the packs reloaded.
     ''' </summary>
