@@ -30,7 +30,7 @@ Partial Public Class A027_Confezioni
             ' Controlla l'esistenza di dati obbligatori
             If CheckIsEmpty() Then Exit Sub
 
-            If _txtQtaInConfezione.Text.Trim.Length > 16 Then
+            If _txtCodConfFornitore.Text.Trim.Length > 16 Then
                 Msg.Info("Codice Confezione Fornitore troppo lungo, eventuale inserimento o modifica annullati", True)
                 Exit Sub
             End If

@@ -354,6 +354,41 @@ Public Class ArticlesTests
     End Sub
 
     ''' <summary>
+    ''' A027 opened on the loaded pack: a supplier's pack code longer than its 16 characters is
+    ''' refused before the update, which would store it cut short.
+    ''' </summary>
+    <Fact>
+    Public Sub Confezioni_CodiceFornitoreTroppoLungoNonSiAggiorna()
+        Guardian._Mod_BAR = True
+        Installa()
+        ArticoloTrovato()
+        ScriviRisposte("SP_SELECT_CONFEZIONE_BYCODE_FROM_CONFEZIONI", Tabella("DENOMINAZIONE|CODCONFFORNITORE|SCONTO:float|MAGGIORAZIONE:float|ALIQSCONTO:float|ALIQMAGGIORAZIONE:float|PREZZOVENDITA:float|PREZZO:float|CODFORNITORE|QUANTITA|CODICEABARRE|CONFEZIONI|VALORESCMAGG:float|VALORESCMAGGVEN:float|ISDEFAULT:bit",
+                                                                                   """CONF. ACQUA X6"",""ART-0042-6"",0,0,0,0,2.7,1.2,""F0001"",""6"",""8001234567906"",""3"",0,0,true"),
+                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
+                       "SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
+                       "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
+                       "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
+                       "SP_UPDATE_CONFEZIONI", "{""rowsAffected"":1}")
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            AddressOf CercaPerBarcode,
+            Sub(a030)
+                a030._lstConfezione.SelectedIndex = 0
+                Evento(a030._lstConfezione, "OnDoubleClick", EventArgs.Empty)
+            End Sub},
+            Sub(f)
+                If TypeOf f Is A027_Confezioni Then
+                    Dim a027 As A027_Confezioni = CType(f, A027_Confezioni)
+                    a027._txtCodConfFornitore.Text = "ART-0042-6-PACKS6"
+                    a027._bnInserisce.PerformClick()
+                    a027._txtCodConfFornitore.Text = "ART-0042-6-PACKS"
+                    a027._bnInserisce.PerformClick()
+                End If
+            End Sub)
+        Assert.Equal({"Codice Confezione Fornitore troppo lungo, eventuale inserimento o modifica annullati"}, messaggi)
+        Assert.Equal("""ART-0042-6-PACKS""", Valore(Chiamate("SP_UPDATE_CONFEZIONI").Single(), "@codiceConfFornitore"))
+    End Sub
+
+    ''' <summary>
     ''' A030 (B01) with the packed article found: its stock button opens A038, whose pack row,
     ''' clicked, opens A028; the pack's new quantity, confirmed, is saved and the packs reloaded.
     ''' </summary>
