@@ -50,7 +50,7 @@ Partial Public Class A130_Documentistica
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot), True)
         Finally
-            rd.Close()
+            If rd IsNot Nothing Then rd.Close()
             rd = Nothing
             GestioneDB.KillConn(cn)
         End Try

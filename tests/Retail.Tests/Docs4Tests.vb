@@ -298,6 +298,28 @@ Public Class Docs4Tests
         Assert.Empty(Chiamate("SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO"))
     End Sub
 
+    ''' <summary>
+    ''' Jobs 5 and 16, the document made from the receipt (A130): when the reasons cannot be read
+    ''' from the database, opening the reasons' drop-down shows the error once and leaves the list
+    ''' with its blank entry; the screen goes on.
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentoDalConto_CausaliNonLette_ErroreMostrato()
+        AvviaServer("SP_CAUSALI_ON_DEMAND_SELECT", "{""error"":""causali non lette""}")
+        Dim voci As Integer = -1
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Using a130 As New A130_Documentistica(Nothing, Nothing, 0, 0, True)
+                    Evento(a130._cmbCausali, "OnDropDown", EventArgs.Empty)
+                    voci = a130._cmbCausali.Items.Count
+                End Using
+            End Sub)
+        Assert.Single(messaggi)
+        Assert.Contains("causali non lette", messaggi(0))
+        Assert.Equal(1, voci)
+        Assert.Single(Chiamate("SP_CAUSALI_ON_DEMAND_SELECT"))
+    End Sub
+
     ''' <summary>The default merchant E01 (SweepdocTests) with its seat in Rome, its electronic files written to the data folder.</summary>
     Private Function EsercenteConSede() As String
         Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
