@@ -299,6 +299,39 @@ Public Class Docs4Tests
     End Sub
 
     ''' <summary>
+    ''' Job 16, deferred invoicing (A131): when the invoice's insert records no row, the invoice's
+    ''' transaction is rolled back: no delivery note is marked with a document code and the
+    ''' electronic file is not confirmed for sending.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneDifferita_FatturaNonInserita_Annullata()
+        Installa()
+        AvviaServer(ClienteConDdt.Concat({"SP_ESERCENTE_CARICADATI", EsercenteConSede(),
+                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%"""),
+                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA|NUMERODDT|DATADDT",
+                        """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""",""12"",""2026-12-02"""),
+                    "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
+                    "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
+                    "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
+                    "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
+                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
+                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
+                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":0}"}).ToArray())
+        ProgrammaSulPercorso(Of A131_FatturazioneDifferita)(A010_Principale.StatiPanDin.DOCUMENTI, "H03", {
+            Sub(a131)
+                ClicCella(a131._dgv_Clienti, 0, a131._dgv_Clienti.Columns("DENOMINAZIONE").Index)
+                a131._bnRegistra.PerformClick()
+            End Sub})
+        Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
+        Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+        Assert.Empty(Chiamate("SP_UPDATE_DDT_EMESSI_FROM_CODFATTURA"))
+        Assert.Empty(Chiamate("SP_ADE_CONFERMA_INFO_FILE"))
+    End Sub
+
+    ''' <summary>
     ''' Jobs 5 and 16, the document made from the receipt (A130): when the reasons cannot be read
     ''' from the database, opening the reasons' drop-down shows the error once and leaves the list
     ''' with its blank entry; the screen goes on.
