@@ -470,6 +470,10 @@ Public Class A184_GestioneAsporto
 
             NUMEROCONTO = Insert_Prenotazione(AppParameters.Radice.ToUpper(), AppParameters.Azienda.ToUpper(), dataOra, _lblNomePrenotazione.Text, _lblCodiceClienteNoto.Text, statoPrenotazione)
 
+            ' -1 means no bill came back (Insert_Prenotazione has shown the error), so the form
+            ' stays open with its fields for another try.
+            If NUMEROCONTO = -1 Then Exit Sub
+
             ' Once the booking exists, the main form opens its bill, and also selects the customer
             ' when one was picked.
             CType(_chiamante, A010_Principale).A180_MapTouch1_MAPTOUCH_Reset_Conto(NUMEROCONTO)

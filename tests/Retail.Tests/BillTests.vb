@@ -549,6 +549,43 @@ Public Class BillTests
     End Sub
 
     ''' <summary>
+    ''' Job 7, a take-away (A184) whose booking the database refuses: the error is shown, the
+    ''' receipt keeps its bill and A184 stays open with the name, so the booking can be tried again.
+    ''' </summary>
+    <Fact>
+    Public Sub Asporto_InserimentoFallito_ContoTenutoEFinestraAperta()
+        ScriviRisposte("SP_MAP_ASPORTO_INSERT", "{""error"":""timeout""}")
+        Dim prima As Long = -2, dopo As Long = -2, aperta As Boolean, nome As String = Nothing
+        Programma(Function(principale, n)
+                      If n = 1 Then
+                          prima = principale.A012_Scontrino1.idContoAttuale
+                          Chiama(principale, "_pbp_X08_Click", Nothing, EventArgs.Empty)
+                          Return True
+                      End If
+                      dopo = principale.A012_Scontrino1.idContoAttuale
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A184_GestioneAsporto Then
+                          Dim a184 As A184_GestioneAsporto = CType(f, A184_GestioneAsporto)
+                          Chiama(a184, "_lblNomePrenotazione_Click", Nothing, EventArgs.Empty)
+                          a184._btnInserisci.PerformClick()
+                          aperta = a184.Visible AndAlso Not a184.IsDisposed
+                          nome = a184._lblNomePrenotazione.Text
+                          a184.Close()
+                      ElseIf TypeOf f Is V014_CommonKeyboard Then
+                          Chiama(f, "_keyboard_KeyClick", "VERDI")
+                          Chiama(f, "_keyboard_SpecialKeyClick", V013_CTRL_Keyboard.SPECIAL_KEYS.ENTER)
+                      End If
+                  End Sub)
+        Assert.Single(Chiamate("SP_MAP_ASPORTO_INSERT"))
+        Assert.Single(_messaggi)
+        Assert.Equal(prima, dopo)
+        Assert.True(aperta)
+        Assert.Equal("VERDI", nome)
+    End Sub
+
+    ''' <summary>
     ''' Job 7, merging three occupied tables on the map (A180's merge button): T1 (2 people) and
     ''' T2 (3 people) chosen before T3 (4 people) go into T3, whose occupation ends with all 9.
     ''' </summary>
