@@ -475,6 +475,37 @@ Public Class OrdiniTests
         Assert.Equal("""CAT02""", Valore(Chiamate("SP_NEW_ORDINI_SET_IMPOSTAZIONI_GENERALI_CAT_TABACCHI").Single(), "@codCategoria"))
     End Sub
 
+    ''' <summary>
+    ''' Job 15, operations on orders (A191's import/export settings): the setting clicked in the
+    ''' export list is updated, which clears the form; 'Elimina Settaggio' pressed then, with no
+    ''' setting clicked, deletes nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub OperazioniOrdini_SettaggioAggiornato_EliminaSenzaSceltaNonCancella()
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_IMPORT_EXPORT", Tabella("Fornitore|Locazione|Nome|Tipo|Evento|wstgs|ID:int", """PANIFICIO"",""/tmp/ordini"",""ordine"",""Esportazione"",""Pressione Pulsante Spedisci"",""0"",5"),
+                    "SP_NEW_ORDINI_SELECT_SETTAGGIO_IMPORT_EXPORT", Tabella("FORNITORE|CODFORNITORE|TIPO:int|ESTENSIONE:int|EVENTO:int|WSBELNEZA:bit", """PANIFICIO"",""F002"",0,0,1,false"),
+                    "SP_NEW_ORDINI_UPDATE_IMPORT_EXPORT", "{""output"":{""@msg"":""""}}")
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
+                      Schermo(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A191_New_Ordini_Operazioni Then
+                          Dim a191 As A191_New_Ordini_Operazioni = CType(f, A191_New_Ordini_Operazioni)
+                          a191.TabControl1.SelectedTab = a191.TabPage5
+                          a191._dgv_export.CurrentCell = a191._dgv_export.Rows(0).Cells("Fornitore")
+                          Chiama(a191, "_dgv_import_export_Click", a191._dgv_export, EventArgs.Empty)
+                          a191._bn_InsertImportExport.PerformClick()
+                          a191._bn_elimina.PerformClick()
+                          a191._bn_esci.PerformClick()
+                      End If
+                  End Sub)
+        Assert.Empty(_messaggi)
+        Assert.Equal("5", Valore(Chiamate("SP_NEW_ORDINI_UPDATE_IMPORT_EXPORT").Single(), "@id"))
+        Assert.Empty(Chiamate("SP_NEW_ORDINI_DELETE_SETTAGGIO_IMPORT_EXPORT"))
+    End Sub
+
     ''' <summary>The supplier's record and its town as SP_SELECT_FULL_FORNITORE_FROM_CODICE and its look-ups give them.</summary>
     Private Shared ReadOnly Fornitore As String() = {
         "SP_SELECT_FULL_FORNITORE_FROM_CODICE", "{""results"":[{""columns"":[" & String.Join(",", "DENOMINAZIONE VIA CODICECOMUNE TELEFONO CODICEPAGAMENTO FAX NUMEROCELLULARE INDIRIZZOMAIL CODICEFISCALE PIVA NOMEBREVE COGNOME NOME IBAN IBANDESC WEB".Split(" "c).Select(Function(c) """" & c & """")) &
