@@ -129,12 +129,12 @@ Partial Public Class A052_EdicolaDistribuzione
             ' A value of 1 prints the outgoing delivery note; any other value prints the return
             ' note.
             If tipobolla = 1 Then
-                PathRPT = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\EDICOLAtemplates\Bolla_in_uscita.rpt"
+                PathRPT = AppParameters.Path & "\Reports\Templates\EDICOLAtemplates\Bolla_in_uscita.rpt"
                 ' Month 3 and day 5 become 03 and 05 while the year keeps all four digits, so
                 ' printing the same delivery twice on one day gives the same file path.
                 PathPDFFileDaSalvare = "C:\PROGETTI_RETAIL\MASTER\Reports\Effettivi\EDICOLA\BOLLE_EVASE\BE-" & Trim(codevasione) & "-" & Format(Data_Ora_Evasione.Year, "00") & Format(Data_Ora_Evasione.Month, "00") & Format(Data_Ora_Evasione.Day, "00") & ".pdf"
             Else
-                PathRPT = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\EDICOLAtemplates\Bolla_di_resa.rpt"
+                PathRPT = AppParameters.Path & "\Reports\Templates\EDICOLAtemplates\Bolla_di_resa.rpt"
                 PathPDFFileDaSalvare = "C:\PROGETTI_RETAIL\MASTER\Reports\Effettivi\EDICOLA\BOLLE_RESE\BR-" & Trim(codevasione) & "-" & Format(Data_Ora_Evasione.Year, "00") & Format(Data_Ora_Evasione.Month, "00") & Format(Data_Ora_Evasione.Day, "00") & ".pdf"
             End If
 
@@ -635,7 +635,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Dim PathPDFFileDaSalvare As String = ""
 
 
-            PathRPT = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\EDICOLAtemplates\Bolla_di_resa.rpt"
+            PathRPT = AppParameters.Path & "\Reports\Templates\EDICOLAtemplates\Bolla_di_resa.rpt"
             ' The fixed XXX part gives every daily print the same file name for that day,
             ' whichever client is selected.
             PathPDFFileDaSalvare = "C:\PROGETTI_RETAIL\MASTER\Reports\Effettivi\EDICOLA\BOLLE_RESE\BR-" & Trim("XXX") & "-" & Format(Data_Ora_Evasione.Year, "00") & Format(Data_Ora_Evasione.Month, "00") & Format(Data_Ora_Evasione.Day, "00") & ".pdf"

@@ -475,7 +475,7 @@ Public Class A053_EdicolaImportazioniRalretor
 
             ' assegno la posizione del report
             Dim report As New NuovaReportViewer
-            Dim posizione_report As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\ReportLISTA_RALRETOR.rpt"
+            Dim posizione_report As String = AppParameters.Path & "\Reports\Templates\ReportTemplates\ReportLISTA_RALRETOR.rpt"
             Dim sottoreport As String = String.Empty
             report.VisualizzaReport(posizione_report, Nothing, set_dati, sottoreport)
             report.ShowDialog(Me)

@@ -561,15 +561,51 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
+    ''' Runs the action and returns the template of each report window (NuovaReportViewer) it shows,
+    ''' read by a thread of its own that watches the open windows meanwhile (Programma's timer closes
+    ''' the window within 150 ms of its showing).
+    ''' </summary>
+    Private Shared Function ModelliAperti(ByVal azione As Action) As List(Of String)
+        Dim letti As New List(Of String), viste As New HashSet(Of Form), fine As Boolean = False
+        Dim osservatore As New Threading.Thread(
+            Sub()
+                Do Until fine
+                    Try
+                        For Each f As NuovaReportViewer In Application.OpenForms.OfType(Of NuovaReportViewer)().ToArray()
+                            If viste.Add(f) Then letti.Add(CStr(CObj(f.crptViewer).ReportSource.FileName))
+                        Next
+                    Catch ex As InvalidOperationException
+                        ' (the list of open windows changed while read: read again)
+                    End Try
+                Loop
+            End Sub)
+        osservatore.Start()
+        Try
+            azione()
+        Finally
+            fine = True
+            osservatore.Join()
+        End Try
+        Return letti
+    End Function
+
+    ''' <summary>The file a template path names, read from the program's working folder as the program reads it.</summary>
+    Private Shared Function FileDelModello(ByVal modello As String) As String
+        Return Path.GetFullPath(modello.Replace("\"c, Path.DirectorySeparatorChar))
+    End Function
+
+    ''' <summary>
     ''' Job 14, newsstand distribution (A052, E03): a product found by its title cannot be added
     ''' before a customer is chosen; with the customer picked from the list (shown once its search
     ''' box has the focus) it is added with the quantity typed on the keypad, and the distribution,
-    ''' its delivery note shown, is saved under the code the procedure gives, in one transaction.
+    ''' its delivery note shown from the install's template, is saved under the code the procedure
+    ''' gives, in one transaction.
     ''' </summary>
     <Fact>
     Public Sub DistribuzioneEdicola_NuovaDistribuzioneSalvata()
         Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
         Dim lista As Boolean = False
+        Dim modelli As New List(Of String)
         Dim messaggi As String() = Percorso(Of A052_EdicolaDistribuzione)(A010_Principale.StatiPanDin.EDICOLA, "E03",
             Sub(a052)
                 a052._txtRicercaProdotto.Text = "SPORT"
@@ -578,7 +614,7 @@ Public Class AnagraficheTests
                 lista = a052._lstRicercaCliente.Visible
                 a052._lstRicercaCliente.SelectedIndex = 0
                 a052._btnAggiungi.PerformClick()
-                a052._btnInserisciDistribuzione.PerformClick()
+                modelli.AddRange(ModelliAperti(AddressOf a052._btnInserisciDistribuzione.PerformClick))
             End Sub,
             {"SP_SELECT_CLIENTI_FORSCONTRINO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""C0007"",""BAR CENTRALE""]]}]}",
              "SP_RALRETOR_SELECT_PRODOTTI_EDICOLA", "{""results"":[{""columns"":[""RIGA:int"",""CODINFORETE"",""BARCODE"",""BARCODEUSCITA"",""TITOLO"",""SOTTOTITOLO"",""CODARTICOLO"",""GIACENZA:float""]," &
@@ -591,6 +627,7 @@ Public Class AnagraficheTests
             tastierino:=New Queue(Of String)({"3"}))
         Assert.Equal({Localizzazione._DG("00240520"), Localizzazione._DG("00240527")}, messaggi) ' no customer; the confirmation after the note
         Assert.True(lista)
+        Assert.Equal({Path.Combine(_radice, "Reports", "Templates", "EDICOLAtemplates", "Bolla_in_uscita.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
         Dim riga As String = Chiamate("SP_RALRETOR_INSERT_DISTRIBUZIONI_SATELLITI").Single()
         Assert.Equal("""EV0001""", Valore(riga, "@CODEVASIONE").Trim())
         Assert.Equal("""C0007""", Valore(riga, "@CODCLIENTE").Trim())
@@ -624,6 +661,26 @@ Public Class AnagraficheTests
         Assert.Equal("""2026-12-01 00:00:00.000""", Valore(lista, "@data"))
         Assert.Equal(2, righe)
         Assert.Equal("2|15|14,500000000", totali) ' the sales total as the decimal(18,9) output reads
+    End Sub
+
+    ''' <summary>
+    ''' Job 14, newsstand imports (A053, E04): the preview of the listed day asks the list again and
+    ''' loads its template from the install's report templates, with no error box.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportazioniEdicola_AnteprimaColModelloDellInstallazione()
+        Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
+        Dim modelli As New List(Of String)
+        Dim messaggi As String() = Percorso(Of A053_EdicolaImportazioniRalretor)(A010_Principale.StatiPanDin.EDICOLA, "E04",
+            Sub(a053)
+                a053._bn_esegui.PerformClick()
+                modelli.AddRange(ModelliAperti(AddressOf a053._bnAnteprima.PerformClick))
+            End Sub,
+            {"SP_SELECT_LISTA_ARTICOLI_RALRETOR_IMPORTATI", "{""results"":[{""columns"":[""GIACENZAINIZIALE:float"",""GIACENZAATTUALE:float"",""titolo"",""sottotitolo"",""barcode"",""barcodeuscita"",""prezzovendita:float"",""datapubblicazione:datetime"",""permanenza""]," &
+                 """rows"":[[10,8,""SPORT"","""",""9771120000001"",""02"",2.5,""2026-12-01 00:00:00"",""7""]]}],""output"":{""@tot_testate"":1,""@tot_copie"":10,""@tot_vendite"":2.5}}"})
+        Assert.Empty(messaggi)
+        Assert.Equal({Path.Combine(_radice, "Reports", "Templates", "ReportTemplates", "ReportLISTA_RALRETOR.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
+        Assert.Equal(2, Chiamate("SP_SELECT_LISTA_ARTICOLI_RALRETOR_IMPORTATI").Length)
     End Sub
 
     ''' <summary>
