@@ -188,9 +188,8 @@ Partial Public Class A052_EdicolaDistribuzione
         Try
 
             ' Returns are written to the database first, then the unreturned copies are rung up on
-            ' the till.
-            Call InserisciResa()
-            Call EffettuaVenditeDeiNonResi()
+            ' the till, only when the return was saved (InserisciResa gives -1 when it was not).
+            If InserisciResa() <> -1 Then Call EffettuaVenditeDeiNonResi()
             ' Assigning the property to itself runs its setter again, repeating whatever it does
             ' when a client is selected.
             Me.clienteSelezionato = Me.clienteSelezionato
@@ -272,6 +271,7 @@ Partial Public Class A052_EdicolaDistribuzione
             End If
 
         Catch Err As Exception
+            newNumeroResa = -1
             Msg.Err(GestioneErrori.TraceErr(Err, _VG_errRoot), True)
 
         Finally

@@ -637,6 +637,46 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
+    ''' Job 14, newsstand returns (A052, E03): a return of 2 of the 10 copies of a delivery prints its
+    ''' return note from the install's template; the row update the procedure refuses rolls the return
+    ''' back with its error, and the 8 copies not returned are then not rung up on the till.
+    ''' </summary>
+    <Fact>
+    Public Sub DistribuzioneEdicola_ResaNonSalvataNonVaInCassa()
+        Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
+        Dim modelli As New List(Of String)
+        Dim messaggi As String() = Percorso(Of A052_EdicolaDistribuzione)(A010_Principale.StatiPanDin.EDICOLA, "E03",
+            Sub(a052)
+                a052._txtRicercaCliente.Focus()
+                a052._lstRicercaCliente.SelectedIndex = 0
+                a052._lsvDistribuzioniCliente.Items(0).Selected = True
+                a052._lsvDistribuzione.Items(0).Selected = True
+                Evento(a052._lsvDistribuzione, "OnClick", EventArgs.Empty)
+                modelli.AddRange(ModelliAperti(AddressOf a052._btnEffettuaResa.PerformClick))
+            End Sub,
+            {"SP_SELECT_CLIENTI_FORSCONTRINO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""C0007"",""BAR CENTRALE""]]}]}",
+             "SP_RALRETOR_SELECT_PRODOTTI_EDICOLA", "{""results"":[{""columns"":[""RIGA:int"",""CODINFORETE"",""BARCODE"",""BARCODEUSCITA"",""TITOLO"",""SOTTOTITOLO"",""CODARTICOLO"",""GIACENZA:float""],""rows"":[]}],""output"":{""@righe"":0}}",
+             "SP_RALRETOR_SELECT_DISTRIBUZIONI_SATELLITI", Tabella("CODEVASIONE|DATA:datetime", """EV0001"",""2026-12-01 00:00:00"""),
+             "SP_RALRETOR_SELECT_DETTAGLIO_DISTRIBUZIONI_SATELLITI", Tabella("CODEVASIONE|CODCLIENTE|DATA:datetime|CODINFORETE|CODARTICOLO|BARCODE|BARCODEUSCITA|TITOLO|SOTTOTITOLO|QTAFORNITA:float|QTARESA:float|QTAVENDUTA:float|RESAEFFETTUATA:bit|DATARESA:datetime|NUMERORESA:bigint",
+                                                                             """EV0001"",""C0007"",""2026-12-01 00:00:00"",""INF01"",""ED0001"",""9771120000001"",""02"",""SPORT"",""SETTIMANALE"",10,0,0,false,""2026-12-01 00:00:00"",0"),
+             "SP_REV_GIACENZE_PRODOTTI_GET_GIACENZE", "{""output"":{""@giacenza"":10,""@giacenzaSfuso"":0,""@giacenzaInConfezioni"":0}}",
+             "SP_RALRETOR_GET_PREZZO_ACQUISTO", "{""output"":{""@prezzo"":1.4}}",
+             "SP_RALRETOR_GET_PREZZO_VENDITA", "{""output"":{""@prezzo"":2}}",
+             "SP_SELECT_ANNOTAZIONI_CLIENTE_FROM_CODICE", "{""output"":{""@ANNOTAZIONI"":""""}}",
+             "SP_RALRETOR_GET_NEXT_NUMERO_RESA", "{""output"":{""@nextNumero"":3}}",
+             "SP_RALRETOR_UPDATE_DISTRIBUZIONI_SATELLITI", "{""error"":""Distribuzione bloccata da un'altra cassa.""}"},
+            tastierino:=New Queue(Of String)({"2"}))
+        Assert.Equal({Localizzazione._DG("00240526")}, messaggi)
+        Assert.Equal({Path.Combine(_radice, "Reports", "Templates", "EDICOLAtemplates", "Bolla_di_resa.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
+        Dim riga As String = Chiamate("SP_RALRETOR_UPDATE_DISTRIBUZIONI_SATELLITI").Single()
+        Assert.Equal("2.0", Valore(riga, "@QTARESA"))
+        Assert.Equal("8.0", Valore(riga, "@QTAVENDUTA"))
+        Assert.Single(Chiamate("rollback"))
+        Assert.Empty(Chiamate("commit"))
+        Assert.Empty(Chiamate("SP_CHECK_CODARTICOLO_EDICOLA")) ' the till's lookup of an article rung up
+    End Sub
+
+    ''' <summary>
     ''' Job 14, newsstand imports (A053, E04): with only the illustrated papers ticked the list of a
     ''' day is asked with filter 2; its rows fill the grid and the totals come from the procedure.
     ''' </summary>
