@@ -58,7 +58,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Dim fileReport As String = ""
             Dim logo As String = ""
 
-            fileReport = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\EDICOLAtemplates\situazione_fornito_reso.rpt"
+            fileReport = AppParameters.Path & "\Reports\Templates\EDICOLAtemplates\situazione_fornito_reso.rpt"
 
             myResp.VisualizzaReport(fileReport, params, ds, logo)
             myResp.ShowDialog(Me)
