@@ -21,12 +21,13 @@ Public Class AnagraficheTests
     ''' <summary>
     ''' Runs the program with the answers given, sets the panel, clicks the button carrying the code
     ''' and hands the screen of type T that opens, once 'pronto' (its first load, on a timer) holds,
-    ''' to 'azione'; each keypad gets the next entry of 'tastierino'. Returns the boxes shown from then on.
+    ''' to 'azione'; each keypad gets the next entry of 'tastierino', each report window's template
+    ''' path goes to 'modelli'. Returns the boxes shown from then on.
     ''' </summary>
     Private Overloads Function Percorso(Of T As Form)(ByVal pannello As A010_Principale.StatiPanDin, ByVal codice As String, ByVal azione As Action(Of T),
                                           ByVal risposte As String(), Optional ByVal altre As Action(Of Form) = Nothing,
                                           Optional ByVal impostazioni As String() = Nothing, Optional ByVal pronto As Func(Of T, Boolean) = Nothing,
-                                          Optional ByVal tastierino As Queue(Of String) = Nothing) As String()
+                                          Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal modelli As List(Of String) = Nothing) As String()
         Installa()
         ScriviRisposte(risposte)
         Dim prima As Integer = 0
@@ -41,7 +42,7 @@ Public Class AnagraficheTests
                 If pronto IsNot Nothing AndAlso Not pronto(schermo) Then Return True
                 azione(schermo)
                 Return False
-            End Function, altre, tastierino, impostazioni)
+            End Function, altre, tastierino, impostazioni, modelli:=modelli)
         Return messaggi.Skip(prima).ToArray()
     End Function
 
@@ -560,35 +561,6 @@ Public Class AnagraficheTests
         Assert.Single(Chiamate("commit"))
     End Sub
 
-    ''' <summary>
-    ''' Runs the action and returns the template of each report window (NuovaReportViewer) it shows,
-    ''' read by a thread of its own that watches the open windows meanwhile (Programma's timer closes
-    ''' the window within 150 ms of its showing).
-    ''' </summary>
-    Private Shared Function ModelliAperti(ByVal azione As Action) As List(Of String)
-        Dim letti As New List(Of String), viste As New HashSet(Of Form), fine As Boolean = False
-        Dim osservatore As New Threading.Thread(
-            Sub()
-                Do Until fine
-                    Try
-                        For Each f As NuovaReportViewer In Application.OpenForms.OfType(Of NuovaReportViewer)().ToArray()
-                            If viste.Add(f) Then letti.Add(CStr(CObj(f.crptViewer).ReportSource.FileName))
-                        Next
-                    Catch ex As InvalidOperationException
-                        ' (the list of open windows changed while read: read again)
-                    End Try
-                Loop
-            End Sub)
-        osservatore.Start()
-        Try
-            azione()
-        Finally
-            fine = True
-            osservatore.Join()
-        End Try
-        Return letti
-    End Function
-
     ''' <summary>The file a template path names, read from the program's working folder as the program reads it.</summary>
     Private Shared Function FileDelModello(ByVal modello As String) As String
         Return Path.GetFullPath(modello.Replace("\"c, Path.DirectorySeparatorChar))
@@ -614,7 +586,7 @@ Public Class AnagraficheTests
                 lista = a052._lstRicercaCliente.Visible
                 a052._lstRicercaCliente.SelectedIndex = 0
                 a052._btnAggiungi.PerformClick()
-                modelli.AddRange(ModelliAperti(AddressOf a052._btnInserisciDistribuzione.PerformClick))
+                a052._btnInserisciDistribuzione.PerformClick()
             End Sub,
             {"SP_SELECT_CLIENTI_FORSCONTRINO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""C0007"",""BAR CENTRALE""]]}]}",
              "SP_RALRETOR_SELECT_PRODOTTI_EDICOLA", "{""results"":[{""columns"":[""RIGA:int"",""CODINFORETE"",""BARCODE"",""BARCODEUSCITA"",""TITOLO"",""SOTTOTITOLO"",""CODARTICOLO"",""GIACENZA:float""]," &
@@ -624,7 +596,7 @@ Public Class AnagraficheTests
              "SP_RALRETOR_GET_PREZZO_VENDITA", "{""output"":{""@prezzo"":2}}",
              "SP_SELECT_ANNOTAZIONI_CLIENTE_FROM_CODICE", "{""output"":{""@ANNOTAZIONI"":""""}}",
              "SP_RALRETOR_AUTOINCID_DISTRIBUZIONI_SATELLITI", "{""output"":{""@code"":""EV0001""}}"},
-            tastierino:=New Queue(Of String)({"3"}))
+            tastierino:=New Queue(Of String)({"3"}), modelli:=modelli)
         Assert.Equal({Localizzazione._DG("00240520"), Localizzazione._DG("00240527")}, messaggi) ' no customer; the confirmation after the note
         Assert.True(lista)
         Assert.Equal({Path.Combine(_radice, "Reports", "Templates", "EDICOLAtemplates", "Bolla_in_uscita.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
@@ -652,7 +624,7 @@ Public Class AnagraficheTests
                 a052._lsvDistribuzioniCliente.Items(0).Selected = True
                 a052._lsvDistribuzione.Items(0).Selected = True
                 Evento(a052._lsvDistribuzione, "OnClick", EventArgs.Empty)
-                modelli.AddRange(ModelliAperti(AddressOf a052._btnEffettuaResa.PerformClick))
+                a052._btnEffettuaResa.PerformClick()
             End Sub,
             {"SP_SELECT_CLIENTI_FORSCONTRINO", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""C0007"",""BAR CENTRALE""]]}]}",
              "SP_RALRETOR_SELECT_PRODOTTI_EDICOLA", "{""results"":[{""columns"":[""RIGA:int"",""CODINFORETE"",""BARCODE"",""BARCODEUSCITA"",""TITOLO"",""SOTTOTITOLO"",""CODARTICOLO"",""GIACENZA:float""],""rows"":[]}],""output"":{""@righe"":0}}",
@@ -665,7 +637,7 @@ Public Class AnagraficheTests
              "SP_SELECT_ANNOTAZIONI_CLIENTE_FROM_CODICE", "{""output"":{""@ANNOTAZIONI"":""""}}",
              "SP_RALRETOR_GET_NEXT_NUMERO_RESA", "{""output"":{""@nextNumero"":3}}",
              "SP_RALRETOR_UPDATE_DISTRIBUZIONI_SATELLITI", "{""error"":""Distribuzione bloccata da un'altra cassa.""}"},
-            tastierino:=New Queue(Of String)({"2"}))
+            tastierino:=New Queue(Of String)({"2"}), modelli:=modelli)
         Assert.Equal({Localizzazione._DG("00240526")}, messaggi)
         Assert.Equal({Path.Combine(_radice, "Reports", "Templates", "EDICOLAtemplates", "Bolla_di_resa.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
         Dim riga As String = Chiamate("SP_RALRETOR_UPDATE_DISTRIBUZIONI_SATELLITI").Single()
@@ -714,10 +686,10 @@ Public Class AnagraficheTests
         Dim messaggi As String() = Percorso(Of A053_EdicolaImportazioniRalretor)(A010_Principale.StatiPanDin.EDICOLA, "E04",
             Sub(a053)
                 a053._bn_esegui.PerformClick()
-                modelli.AddRange(ModelliAperti(AddressOf a053._bnAnteprima.PerformClick))
+                a053._bnAnteprima.PerformClick()
             End Sub,
             {"SP_SELECT_LISTA_ARTICOLI_RALRETOR_IMPORTATI", "{""results"":[{""columns"":[""GIACENZAINIZIALE:float"",""GIACENZAATTUALE:float"",""titolo"",""sottotitolo"",""barcode"",""barcodeuscita"",""prezzovendita:float"",""datapubblicazione:datetime"",""permanenza""]," &
-                 """rows"":[[10,8,""SPORT"","""",""9771120000001"",""02"",2.5,""2026-12-01 00:00:00"",""7""]]}],""output"":{""@tot_testate"":1,""@tot_copie"":10,""@tot_vendite"":2.5}}"})
+                 """rows"":[[10,8,""SPORT"","""",""9771120000001"",""02"",2.5,""2026-12-01 00:00:00"",""7""]]}],""output"":{""@tot_testate"":1,""@tot_copie"":10,""@tot_vendite"":2.5}}"}, modelli:=modelli)
         Assert.Empty(messaggi)
         Assert.Equal({Path.Combine(_radice, "Reports", "Templates", "ReportTemplates", "ReportLISTA_RALRETOR.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
         Assert.Equal(2, Chiamate("SP_SELECT_LISTA_ARTICOLI_RALRETOR_IMPORTATI").Length)

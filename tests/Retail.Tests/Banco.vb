@@ -108,7 +108,7 @@ Public MustInherit Class Banco
     ''' box is read into _messaggi and answered by 'risposta' (OK when it gives Nothing; the licence's
     ''' refusal, which ends the process once answered, is left open); each keypad gets the next entry
     ''' of 'tastierino', each report window is closed (its parameters, name=value, added to
-    ''' 'rapporti'), each other window is handed once to 'altre', posted to it (with 'sbloccate', once
+    ''' 'rapporti', its template's path to 'modelli'), each other window is handed once to 'altre', posted to it (with 'sbloccate', once
     ''' no modal window blocks it: a box its Load shows answered first). Once the main window
     ''' shows (its licence timer, which refuses in 30 s and ends the process, stopped) with no modal
     ''' window open, 'passo' runs step by step (1, 2, ...), posted to it, until it returns False; then
@@ -118,7 +118,8 @@ Public MustInherit Class Banco
     Protected Function Programma(ByVal passo As Func(Of A010_Principale, Integer, Boolean), Optional ByVal altre As Action(Of Form) = Nothing,
                                  Optional ByVal tastierino As Queue(Of String) = Nothing, Optional ByVal impostazioni As String() = Nothing,
                                  Optional ByVal password As Func(Of String) = Nothing, Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing,
-                                 Optional ByVal rapporti As List(Of String) = Nothing, Optional ByVal secondi As Integer = 90, Optional ByVal sbloccate As Boolean = False) As List(Of String)
+                                 Optional ByVal rapporti As List(Of String) = Nothing, Optional ByVal secondi As Integer = 90, Optional ByVal sbloccate As Boolean = False,
+                                 Optional ByVal modelli As List(Of String) = Nothing) As List(Of String)
         Installa()
         If _server Is Nothing Then AvviaServer()
         Imposta(If(impostazioni, {}))
@@ -163,6 +164,7 @@ Public MustInherit Class Banco
                                             rapporti.Add(p.Key & "=" & CStr(p.Value))
                                         Next
                                     End If
+                                    If modelli IsNot Nothing Then modelli.Add(CStr(CObj(f.Controls(0)).ReportSource.FileName))
                                     f.Close()
                                 ElseIf altre IsNot Nothing AndAlso Not TypeOf f Is A010_Principale AndAlso (Not sbloccate OrElse f.Enabled) AndAlso visti.Add(f) Then
                                     Dim finestra As Form = f
