@@ -266,6 +266,33 @@ Public Class ArticlesTests
     End Sub
 
     ''' <summary>
+    ''' Runs A030 (B01) on the packed article found by its barcode and double-clicks its pack, whose
+    ''' A027 opens in update mode on the pack's answers (supplier F0001, ROSSI SRL, with those a save
+    ''' asks) and is handed to 'azione'. Returns the message boxes' texts shown from the route's click on.
+    ''' </summary>
+    Private Function SullaConfezioneCaricata(ByVal azione As Action(Of A027_Confezioni)) As String()
+        Guardian._Mod_BAR = True
+        Installa()
+        ArticoloTrovato()
+        ScriviRisposte("SP_SELECT_CONFEZIONE_BYCODE_FROM_CONFEZIONI", Tabella("DENOMINAZIONE|CODCONFFORNITORE|SCONTO:float|MAGGIORAZIONE:float|ALIQSCONTO:float|ALIQMAGGIORAZIONE:float|PREZZOVENDITA:float|PREZZO:float|CODFORNITORE|QUANTITA|CODICEABARRE|CONFEZIONI|VALORESCMAGG:float|VALORESCMAGGVEN:float|ISDEFAULT:bit",
+                                                                                   """CONF. ACQUA X6"",""ART-0042-6"",0,0,0,0,2.7,1.2,""F0001"",""6"",""8001234567906"",""3"",0,0,true"),
+                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
+                       "SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
+                       "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
+                       "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
+                       "SP_UPDATE_CONFEZIONI", "{""rowsAffected"":1}")
+        Return ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            AddressOf CercaPerBarcode,
+            Sub(a030)
+                a030._lstConfezione.SelectedIndex = 0
+                Evento(a030._lstConfezione, "OnDoubleClick", EventArgs.Empty)
+            End Sub},
+            Sub(f)
+                If TypeOf f Is A027_Confezioni Then azione(CType(f, A027_Confezioni))
+            End Sub)
+    End Function
+
+    ''' <summary>
     ''' A030 (B01) with an article found by its barcode: its suppliers' button opens A039, which
     ''' lists the article's other suppliers.
     ''' </summary>
@@ -297,25 +324,7 @@ Public Class ArticlesTests
     ''' </summary>
     <Fact>
     Public Sub Confezioni_LaConfezioneCaricataSiAggiorna()
-        Guardian._Mod_BAR = True
-        Installa()
-        ArticoloTrovato()
-        ScriviRisposte("SP_SELECT_CONFEZIONE_BYCODE_FROM_CONFEZIONI", Tabella("DENOMINAZIONE|CODCONFFORNITORE|SCONTO:float|MAGGIORAZIONE:float|ALIQSCONTO:float|ALIQMAGGIORAZIONE:float|PREZZOVENDITA:float|PREZZO:float|CODFORNITORE|QUANTITA|CODICEABARRE|CONFEZIONI|VALORESCMAGG:float|VALORESCMAGGVEN:float|ISDEFAULT:bit",
-                                                                                   """CONF. ACQUA X6"",""ART-0042-6"",0,0,0,0,2.7,1.2,""F0001"",""6"",""8001234567906"",""3"",0,0,true"),
-                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
-                       "SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
-                       "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
-                       "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
-                       "SP_UPDATE_CONFEZIONI", "{""rowsAffected"":1}")
-        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
-            AddressOf CercaPerBarcode,
-            Sub(a030)
-                a030._lstConfezione.SelectedIndex = 0
-                Evento(a030._lstConfezione, "OnDoubleClick", EventArgs.Empty)
-            End Sub},
-            Sub(f)
-                If TypeOf f Is A027_Confezioni Then CType(f, A027_Confezioni)._bnInserisce.PerformClick()
-            End Sub)
+        Dim messaggi As String() = SullaConfezioneCaricata(Sub(a027) a027._bnInserisce.PerformClick())
         Assert.Empty(messaggi)
         Dim aggiornamento As String = Chiamate("SP_UPDATE_CONFEZIONI").Single()
         Assert.Equal("""1B0000000007""", Valore(aggiornamento, "@code"))
@@ -329,26 +338,12 @@ Public Class ArticlesTests
     ''' </summary>
     <Fact>
     Public Sub Confezioni_LaMaggiorazioneDiVenditaSiRicalcolaUnaVoltaPerModifica()
-        Guardian._Mod_BAR = True
-        Installa()
-        ArticoloTrovato()
-        ScriviRisposte("SP_SELECT_CONFEZIONE_BYCODE_FROM_CONFEZIONI", Tabella("DENOMINAZIONE|CODCONFFORNITORE|SCONTO:float|MAGGIORAZIONE:float|ALIQSCONTO:float|ALIQMAGGIORAZIONE:float|PREZZOVENDITA:float|PREZZO:float|CODFORNITORE|QUANTITA|CODICEABARRE|CONFEZIONI|VALORESCMAGG:float|VALORESCMAGGVEN:float|ISDEFAULT:bit",
-                                                                                   """CONF. ACQUA X6"",""ART-0042-6"",0,0,0,0,2.7,1.2,""F0001"",""6"",""8001234567906"",""3"",0,0,true"),
-                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}")
-        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
-            AddressOf CercaPerBarcode,
-            Sub(a030)
-                a030._lstConfezione.SelectedIndex = 0
-                Evento(a030._lstConfezione, "OnDoubleClick", EventArgs.Empty)
-            End Sub},
-            Sub(f)
-                If TypeOf f Is A027_Confezioni Then
-                    Dim a027 As A027_Confezioni = CType(f, A027_Confezioni)
-                    a027._txtAliqMaggVendita.Text = "5"
-                    a027._txtGiacenza.Text = ""
-                    a027._txtAliqMaggVendita.Text = "10"
-                    a027.Close()
-                End If
+        Dim messaggi As String() = SullaConfezioneCaricata(
+            Sub(a027)
+                a027._txtAliqMaggVendita.Text = "5"
+                a027._txtGiacenza.Text = ""
+                a027._txtAliqMaggVendita.Text = "10"
+                a027.Close()
             End Sub)
         Assert.Equal({Localizzazione._DG("00170521")}, messaggi)
     End Sub
@@ -359,30 +354,12 @@ Public Class ArticlesTests
     ''' </summary>
     <Fact>
     Public Sub Confezioni_CodiceFornitoreTroppoLungoNonSiAggiorna()
-        Guardian._Mod_BAR = True
-        Installa()
-        ArticoloTrovato()
-        ScriviRisposte("SP_SELECT_CONFEZIONE_BYCODE_FROM_CONFEZIONI", Tabella("DENOMINAZIONE|CODCONFFORNITORE|SCONTO:float|MAGGIORAZIONE:float|ALIQSCONTO:float|ALIQMAGGIORAZIONE:float|PREZZOVENDITA:float|PREZZO:float|CODFORNITORE|QUANTITA|CODICEABARRE|CONFEZIONI|VALORESCMAGG:float|VALORESCMAGGVEN:float|ISDEFAULT:bit",
-                                                                                   """CONF. ACQUA X6"",""ART-0042-6"",0,0,0,0,2.7,1.2,""F0001"",""6"",""8001234567906"",""3"",0,0,true"),
-                       "SP_SELECT_FORNITORE_FROM_CODICE", "{""output"":{""@value"":""ROSSI SRL""}}",
-                       "SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
-                       "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
-                       "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
-                       "SP_UPDATE_CONFEZIONI", "{""rowsAffected"":1}")
-        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
-            AddressOf CercaPerBarcode,
-            Sub(a030)
-                a030._lstConfezione.SelectedIndex = 0
-                Evento(a030._lstConfezione, "OnDoubleClick", EventArgs.Empty)
-            End Sub},
-            Sub(f)
-                If TypeOf f Is A027_Confezioni Then
-                    Dim a027 As A027_Confezioni = CType(f, A027_Confezioni)
-                    a027._txtCodConfFornitore.Text = "ART-0042-6-PACKS6"
-                    a027._bnInserisce.PerformClick()
-                    a027._txtCodConfFornitore.Text = "ART-0042-6-PACKS"
-                    a027._bnInserisce.PerformClick()
-                End If
+        Dim messaggi As String() = SullaConfezioneCaricata(
+            Sub(a027)
+                a027._txtCodConfFornitore.Text = "ART-0042-6-PACKS6"
+                a027._bnInserisce.PerformClick()
+                a027._txtCodConfFornitore.Text = "ART-0042-6-PACKS"
+                a027._bnInserisce.PerformClick()
             End Sub)
         Assert.Equal({"Codice Confezione Fornitore troppo lungo, eventuale inserimento o modifica annullati"}, messaggi)
         Assert.Equal("""ART-0042-6-PACKS""", Valore(Chiamate("SP_UPDATE_CONFEZIONI").Single(), "@codiceConfFornitore"))

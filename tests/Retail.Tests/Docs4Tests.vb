@@ -306,18 +306,7 @@ Public Class Docs4Tests
     <Fact>
     Public Sub FatturazioneDifferita_FatturaNonInserita_Annullata()
         Installa()
-        AvviaServer(ClienteConDdt.Concat({"SP_ESERCENTE_CARICADATI", EsercenteConSede(),
-                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%"""),
-                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
-                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA|NUMERODDT|DATADDT",
-                        """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""",""12"",""2026-12-02"""),
-                    "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
-                    "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
-                    "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
-                    "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
-                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
-                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
-                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":0}"}).ToArray())
+        AvviaServer(RisposteFatturaDifferita("SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":0}"))
         ProgrammaSulPercorso(Of A131_FatturazioneDifferita)(A010_Principale.StatiPanDin.DOCUMENTI, "H03", {
             Sub(a131)
                 ClicCella(a131._dgv_Clienti, 0, a131._dgv_Clienti.Columns("DENOMINAZIONE").Index)
@@ -353,6 +342,24 @@ Public Class Docs4Tests
         Assert.Single(Chiamate("SP_CAUSALI_ON_DEMAND_SELECT"))
     End Sub
 
+    ''' <summary>
+    ''' The answers for invoicing the delivery note of the customer CLI001 (ClienteConDdt) from A131 for
+    ''' the merchant E01 with its seat, up to the invoice's insert; 'ultime' adds the insert's answer and any after it.
+    ''' </summary>
+    Private Function RisposteFatturaDifferita(ByVal ParamArray ultime As String()) As String()
+        Return ClienteConDdt.Concat({"SP_ESERCENTE_CARICADATI", EsercenteConSede(),
+                                     "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%"""),
+                                     "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
+                                     "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA|NUMERODDT|DATADDT",
+                                         """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""",""12"",""2026-12-02"""),
+                                     "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
+                                     "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
+                                     "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
+                                     "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
+                                     "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
+                                     "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}"}).Concat(ultime).ToArray()
+    End Function
+
     ''' <summary>The default merchant E01 (SweepdocTests) with its seat in Rome, its electronic files written to the data folder.</summary>
     Private Function EsercenteConSede() As String
         Dim esercente As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(SweepdocTests.Esercente("E01"))
@@ -384,18 +391,7 @@ Public Class Docs4Tests
     <Fact>
     Public Sub FatturazioneDifferita_FatturaDelDdtDelCliente()
         Installa()
-        AvviaServer(ClienteConDdt.Concat({"SP_ESERCENTE_CARICADATI", EsercenteConSede(),
-                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%"""),
-                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
-                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA|NUMERODDT|DATADDT",
-                        """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""",""12"",""2026-12-02"""),
-                    "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
-                    "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
-                    "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
-                    "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
-                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
-                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
-                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}"}).ToArray())
+        AvviaServer(RisposteFatturaDifferita("SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}"))
         Dim ddt As String = Nothing, totale As String = Nothing
         Dim messaggi As String() = ProgrammaSulPercorso(Of A131_FatturazioneDifferita)(A010_Principale.StatiPanDin.DOCUMENTI, "H03", {
             Sub(a131)
@@ -423,19 +419,8 @@ Public Class Docs4Tests
     <Fact>
     Public Sub FatturazioneDifferita_PagamentoNonRegistrato_FileElettronicoNonConfermato()
         Installa()
-        AvviaServer(ClienteConDdt.Concat({"SP_ESERCENTE_CARICADATI", EsercenteConSede(),
-                    "SP_ALIQUOTE_SELECT", Tabella("CODICE:int|DENOMINAZIONE", "26,""22%"""),
-                    "SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE", "{""output"":{""@nextId"":8}}",
-                    "SP_DOCUMENTI_VENDITA_DETTAGLIO_LINEE_FT_DIFFERITE_FROM_STORICO", Tabella("NUMEROLINEA|DESCRIZIONE|QUANTITA|PREZZOUNITARIO|VALSCMAG|PREZZOTOTALE|ALIQIVA|NATURA_IVA|NUMERODDT|DATADDT",
-                        """1"",""CAFFE IN GRANI"",""2.00"",""10.00000000"","""",""20.00000000"",""22.00"","""",""12"",""2026-12-02"""),
-                    "SP_ADE_AUTOINCID_PROG_INVIO", "{""output"":{""@PROGINVIO"":""00043""}}",
-                    "SP_ADE_INSERT_INFO_FILE", "{""output"":{""@univoco"":""UNI0000000000009""}}",
-                    "SP_ADE_CONFERMA_INFO_FILE", "{""output"":{""@errCode"":1}}",
-                    "SP_ADE_CHECK_CLIENTE", "{""output"":{""@result"":true}}",
-                    "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":true}}",
-                    "SP_SELECT_PROGID_FATTURE_EMESSE", "{""output"":{""@progid"":88}}",
-                    "SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}",
-                    "SP_NEW_DOCUMENTI_INSERT_PAGAMENTO", "{""error"":""pagamento non registrato""}"}).ToArray())
+        AvviaServer(RisposteFatturaDifferita("SP_INSERT_FATTURE_EMESSE", "{""rowsAffected"":1,""output"":{""@code"":""DOC0000000000088""}}",
+                                             "SP_NEW_DOCUMENTI_INSERT_PAGAMENTO", "{""error"":""pagamento non registrato""}"))
         ProgrammaSulPercorso(Of A131_FatturazioneDifferita)(A010_Principale.StatiPanDin.DOCUMENTI, "H03", {
             Sub(a131)
                 ClicCella(a131._dgv_Clienti, 0, a131._dgv_Clienti.Columns("DENOMINAZIONE").Index)

@@ -422,6 +422,18 @@ Public Class OrdiniTests
         Assert.Equal("true", Valore(legame, "@docCollegato"))
     End Sub
 
+    ''' <summary>Runs the program to A190 (H02) and its operations button, handing the A191 that opens to 'azione'.</summary>
+    Private Sub SulleOperazioniOrdini(ByVal azione As Action(Of A191_New_Ordini_Operazioni))
+        Programma(Function(principale, n)
+                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
+                      Schermo(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
+                      Return False
+                  End Function,
+                  Sub(f)
+                      If TypeOf f Is A191_New_Ordini_Operazioni Then azione(CType(f, A191_New_Ordini_Operazioni))
+                  End Sub)
+    End Sub
+
     ''' <summary>
     ''' Job 15, operations on orders (A191, from A190's operations button): the deleted order
     ''' clicked in its list is restored after the confirmation, by its code.
@@ -430,21 +442,14 @@ Public Class OrdiniTests
     Public Sub OperazioniOrdini_RipristinoOrdineEliminato()
         AvviaOrdini("SP_NEW_ORDINI_SELECT_ORDINI_ELIMINATI", "{""results"":[{""columns"":[""CODORDINE"",""numero:bigint"",""data"",""fornitore""],""rows"":[[""ORD0000000000009"",9,""01/12/2026"",""PANIFICIO""]]}]}",
                     "SP_NEW_ORDINI_RIPRISTINA_ORDINE_ELIMINATO", "{""output"":{""@msg"":""Ordine Ripristinato""}}")
-        Programma(Function(principale, n)
-                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
-                      Schermo(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
-                      Return False
-                  End Function,
-                  Sub(f)
-                      If TypeOf f Is A191_New_Ordini_Operazioni Then
-                          Dim a191 As A191_New_Ordini_Operazioni = CType(f, A191_New_Ordini_Operazioni)
-                          a191.TabControl1.SelectedTab = a191.TabPage1
-                          a191._dgv_listaNumeri.CurrentCell = a191._dgv_listaNumeri.Rows(0).Cells("numero")
-                          Chiama(a191, "_dgv_listaNumeri_CellMouseClick", a191._dgv_listaNumeri, New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
-                          a191._bn_RipristinaOrdineEliminato.PerformClick()
-                          a191._bn_esci.PerformClick()
-                      End If
-                  End Sub)
+        SulleOperazioniOrdini(
+            Sub(a191)
+                a191.TabControl1.SelectedTab = a191.TabPage1
+                a191._dgv_listaNumeri.CurrentCell = a191._dgv_listaNumeri.Rows(0).Cells("numero")
+                Chiama(a191, "_dgv_listaNumeri_CellMouseClick", a191._dgv_listaNumeri, New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                a191._bn_RipristinaOrdineEliminato.PerformClick()
+                a191._bn_esci.PerformClick()
+            End Sub)
         Assert.Equal({"Ripristinare L'ordine n° 9 ?" & vbCrLf & "(Attenzione verranno ripristinate anche eventuali righe eliminate singolarmente in Precedenza.)", "Ordine Ripristinato"}, _messaggi.ToArray())
         Assert.Equal("""ORD0000000000009""", Valore(Chiamate("SP_NEW_ORDINI_RIPRISTINA_ORDINE_ELIMINATO").Single(), "@codOrdine"))
     End Sub
@@ -457,20 +462,13 @@ Public Class OrdiniTests
     Public Sub OperazioniOrdini_CategoriaTabacchiSalvataColSuoCodice()
         AvviaOrdini("SP_NEW_ORDINI_SELECT_CATEGORIE", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CAT01"",""PANETTERIA""],[""CAT02"",""TABACCHI""]]}]}",
                     "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""LOGISTA""]]}]}")
-        Programma(Function(principale, n)
-                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
-                      Schermo(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
-                      Return False
-                  End Function,
-                  Sub(f)
-                      If TypeOf f Is A191_New_Ordini_Operazioni Then
-                          Dim a191 As A191_New_Ordini_Operazioni = CType(f, A191_New_Ordini_Operazioni)
-                          Evento(a191._cmb_CategoriaTabacchi, "OnDropDown", EventArgs.Empty)
-                          Evento(a191._cmb_FornitoreTabacchi, "OnDropDown", EventArgs.Empty)
-                          a191._cmb_CategoriaTabacchi.SelectedIndex = 1
-                          a191._bn_esci.PerformClick()
-                      End If
-                  End Sub)
+        SulleOperazioniOrdini(
+            Sub(a191)
+                Evento(a191._cmb_CategoriaTabacchi, "OnDropDown", EventArgs.Empty)
+                Evento(a191._cmb_FornitoreTabacchi, "OnDropDown", EventArgs.Empty)
+                a191._cmb_CategoriaTabacchi.SelectedIndex = 1
+                a191._bn_esci.PerformClick()
+            End Sub)
         Assert.Empty(_messaggi)
         Assert.Equal("""CAT02""", Valore(Chiamate("SP_NEW_ORDINI_SET_IMPOSTAZIONI_GENERALI_CAT_TABACCHI").Single(), "@codCategoria"))
     End Sub
@@ -485,22 +483,15 @@ Public Class OrdiniTests
         AvviaOrdini("SP_NEW_ORDINI_SELECT_IMPORT_EXPORT", Tabella("Fornitore|Locazione|Nome|Tipo|Evento|wstgs|ID:int", """PANIFICIO"",""/tmp/ordini"",""ordine"",""Esportazione"",""Pressione Pulsante Spedisci"",""0"",5"),
                     "SP_NEW_ORDINI_SELECT_SETTAGGIO_IMPORT_EXPORT", Tabella("FORNITORE|CODFORNITORE|TIPO:int|ESTENSIONE:int|EVENTO:int|WSBELNEZA:bit", """PANIFICIO"",""F002"",0,0,1,false"),
                     "SP_NEW_ORDINI_UPDATE_IMPORT_EXPORT", "{""output"":{""@msg"":""""}}")
-        Programma(Function(principale, n)
-                      Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
-                      Schermo(Of A190_New_Ordini)()._bn_azioniSuOrdini.PerformClick()
-                      Return False
-                  End Function,
-                  Sub(f)
-                      If TypeOf f Is A191_New_Ordini_Operazioni Then
-                          Dim a191 As A191_New_Ordini_Operazioni = CType(f, A191_New_Ordini_Operazioni)
-                          a191.TabControl1.SelectedTab = a191.TabPage5
-                          a191._dgv_export.CurrentCell = a191._dgv_export.Rows(0).Cells("Fornitore")
-                          Chiama(a191, "_dgv_import_export_Click", a191._dgv_export, EventArgs.Empty)
-                          a191._bn_InsertImportExport.PerformClick()
-                          a191._bn_elimina.PerformClick()
-                          a191._bn_esci.PerformClick()
-                      End If
-                  End Sub)
+        SulleOperazioniOrdini(
+            Sub(a191)
+                a191.TabControl1.SelectedTab = a191.TabPage5
+                a191._dgv_export.CurrentCell = a191._dgv_export.Rows(0).Cells("Fornitore")
+                Chiama(a191, "_dgv_import_export_Click", a191._dgv_export, EventArgs.Empty)
+                a191._bn_InsertImportExport.PerformClick()
+                a191._bn_elimina.PerformClick()
+                a191._bn_esci.PerformClick()
+            End Sub)
         Assert.Empty(_messaggi)
         Assert.Equal("5", Valore(Chiamate("SP_NEW_ORDINI_UPDATE_IMPORT_EXPORT").Single(), "@id"))
         Assert.Empty(Chiamate("SP_NEW_ORDINI_DELETE_SETTAGGIO_IMPORT_EXPORT"))
