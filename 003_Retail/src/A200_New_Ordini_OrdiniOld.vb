@@ -313,6 +313,8 @@ Partial Public Class A200_New_Ordini_OrdiniOld
 
             '3) FARE UNA INSERT PER GENERARE INTESTAZIONE ORDINE 
             creaIntestazione(ConnRead, transazione)
+            ' With no order created (its message shown) nothing is imported or committed.
+            If _codOrdine = String.Empty Then Exit Sub
 
             '4) ITERO SU TUTTE LE RIGHE PRENDENDOLE DA RIGHE OLD E CHIAMO LA SP ORDINARIA PER IMPORTARE PRODOTTI
             importOrdine(ConnRead, transazione)

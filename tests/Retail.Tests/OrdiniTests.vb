@@ -766,12 +766,11 @@ Public Class OrdiniTests
     End Sub
 
     ''' <summary>
-    ''' Job 15, old orders (A200, from A190's old-orders button, shown with its setting on): the
-    ''' old order in preparation clicked shows its lines and is imported as a new order for its
-    ''' supplier, its lines staged and brought in, in one committed transaction.
+    ''' A200 (from A190's old-orders button on the new order, shown with its setting on) with
+    ''' PANIFICIO's old order 5 and its line: the order clicked, its line shown, then, after
+    ''' 'prima', imported. Returns the line's name shown.
     ''' </summary>
-    <Fact>
-    Public Sub OrdiniVecchi_Importazione()
+    Private Function ImportaOrdineVecchio(Optional ByVal prima As Action = Nothing) As String
         AvviaOrdini("SP_NEW_ORDINI_ORDINI_OLD_SELECT_LISTA", "{""results"":[{""columns"":[""NUMEROORDINE:int"",""DENOMINAZIONEFORNITORE"",""DATA:datetime"",""CODORDINE"",""CODFORNITORE""]," &
                         """rows"":[[5,""PANIFICIO"",""2026-12-01 10:30:00"",""OLD0000000000005"",""F002""]]}]}",
                     "SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE", "{""results"":[{""columns"":[""CODFORNITORE"",""DENOMINAZIONE"",""QUANTITA:decimal(18,9)"",""UNITA"",""DENCLIENTE"",""CLIENTE"",""CODARTICOLO""]," &
@@ -785,10 +784,22 @@ Public Class OrdiniTests
                             a200._dgv_Lista.CurrentCell = a200._dgv_Lista.Rows(0).Cells("NUMEROORDINE")
                             Chiama(a200, "_dgv_Lista_CellMouseUp", a200._dgv_Lista, New DataGridViewCellMouseEventArgs(0, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                             articolo = CStr(a200._dgv_righe("DENOMINAZIONE", 0).Value)
+                            If prima IsNot Nothing Then prima()
                             a200._bn_importOrdine.PerformClick()
                             a200._bnEsci.PerformClick()
                         End If
                     End Sub, impostazioni:={"//NEW_ORDINI_I_Ordini_Old_visible", "SI"})
+        Return articolo
+    End Function
+
+    ''' <summary>
+    ''' Job 15, old orders (A200, from A190's old-orders button, shown with its setting on): the
+    ''' old order in preparation clicked shows its lines and is imported as a new order for its
+    ''' supplier, its lines staged and brought in, in one committed transaction.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniVecchi_Importazione()
+        Dim articolo As String = ImportaOrdineVecchio()
         Assert.Equal({"Importazione Ordine Effettuata!"}, _messaggi.ToArray())
         Assert.Equal("PANE 1KG", articolo)
         Assert.Equal("""OLD0000000000005""", Valore(Chiamate("SP_NEW_ORDINI_ORDINI_OLD_SELECT_RIGHE").Last(), "@codOrdine"))
@@ -805,6 +816,21 @@ Public Class OrdiniTests
         Assert.Contains(transazione & ",", ordine)
         Assert.Contains(transazione & ",", riga)
         Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, old orders (A200): when the new order's header is not created (its insert gives a
+    ''' false outcome) the import says so and stops: no line is staged or brought in, nothing is
+    ''' committed and no success is shown.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniVecchi_TestataNonCreata_NienteImportato()
+        ImportaOrdineVecchio(Sub() ScriviRisposte("SP_NEW_ORDINI_INSERT_ORDINE", "{""output"":{""@esito"":false}}"))
+        Assert.Equal({"Creazione Nuovo Ordine Non Riuscita!"}, _messaggi.ToArray())
+        Assert.Empty(Chiamate("SP_NEW_ORDINI_POPOLA_TABELLA_FOR_IMPORT"))
+        Assert.Empty(Chiamate("SP_NEW_ORDINI_IMPORT_INSERT_PRODOTTI_IN_ORDINE"))
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(Chiamate("SP_NEW_ORDINI_INSERT_ORDINE").Last(), """tran"":(\d+)").Groups(1).Value
+        Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
     End Sub
 
     ''' <summary>
