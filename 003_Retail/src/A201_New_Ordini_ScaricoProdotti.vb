@@ -1086,10 +1086,10 @@ Public Class A201_New_Ordini_ScaricoProdotti
     Private Sub _chkSelectALL_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _chkSelectALL.CheckedChanged
         Try
             For Each r As DataGridViewRow In _dgv_righe.Rows
-                CellbeginEdit(_dgv_righe, Nothing)
                 ' The current cell must move to this row because CellbeginEdit, CellEndEdit and
                 ' statoRiga all work on CurrentCell's row.
                 _dgv_righe.CurrentCell = _dgv_righe.Item("qtaVenduta", r.Index)
+                CellbeginEdit(_dgv_righe, Nothing)
 
                 ' Each row goes through the same begin/end edit path as a manual edit, so there is
                 ' one stored procedure call per row, even for rows already at the target quantity.

@@ -833,56 +833,27 @@ Public Class OrdiniTests
         Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
     End Sub
 
+    ''' <summary>The answers A190 and A201_New_Ordini_ScaricoProdotti need to receive PANIFICIO's order 11, its three lines arrived, and unload it, with those given.</summary>
+    Private Sub AvviaScarico(ParamArray altre As String())
+        AvviaOrdini({"SP_NEW_ORDINI_SELECT_TIPO_ORDINE@codOrdine=ORD0000000000011", "{""results"":[{""columns"":[""ID:tinyint"",""TIPO""],""rows"":[[2,""IN ARRIVO""]]}],""output"":{""@default"":2}}",
+                     "SP_NEW_ORDINI_SELECT_NUMERO_ORDINE_BY_FORNITORE", "{""results"":[{""columns"":[""CODORDINE"",""CODFORNITORE"",""NUMEROORDINE:int""],""rows"":[[""ORD0000000000011"",""F002"",11]]}]}",
+                     "SP_NEW_ORDINI_ABILITA_IMPORTEXPORT", "{""output"":{""@esito"":false}}",
+                     "SP_NEW_ORDINI_CHECK_ORDINE_EVASO", "{""output"":{""@result"":false,""@dataEvasione"":""""}}",
+                     "SP_SELECT_CLIENTI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CLI001"",""BAR SPORT""]]}]}",
+                     "SP_NEW_ORDINI_CHECK_CLIENTE_IN_ORDINE", "{""output"":{""@result"":1}}",
+                     "SP_NEW_ORDINI_SCARICHI_SELECT", "{""results"":[{""columns"":[""codProdottoFornitore"",""descrizione"",""qtaArr:decimal(18,9)"",""qtaVenduta:decimal(18,9)"",""udm"",""prezzo:decimal(18,9)"",""giacenza"",""kg:decimal(18,9)"",""univoco"",""codordine"",""codProdotto""]," &
+                         """rows"":[[""B77"",""PANE 1KG"",6,0,""PZ"",1.50,""4"",0,""31"",""ORD0000000000011"",""A001""],[""B78"",""FOCACCIA"",4,0,""PZ"",2,""0"",0,""32"",""ORD0000000000011"",""A002""]," &
+                         "[""B79"",""GRISSINI"",10,0,""PZ"",1,""0"",0,""33"",""ORD0000000000011"",""A003""]]}],""output"":{""@totaleKG"":0,""@qta"":0}}",
+                     "SP_NEW_ORDINI_SCARICHI_GEST_RIGA", "{""output"":{""@totaleKG"":0,""@qta"":6,""@esito"":true}}"}.Concat(altre).ToArray())
+    End Sub
+
     ''' <summary>
-    ''' Job 15, an arrived order unloaded into a sale (A201_New_Ordini_ScaricoProdotti, from A190's
-    ''' receive button with "generate sale" ticked): the order is received, the focus leaving the
-    ''' empty customer box asks nothing, the customer of the order chosen loads its lines, the first
-    ''' two clicked take each its own arrived quantity, and the unload rings them up on the main
-    ''' window's receipt for that customer, prints it and closes each order line with the receipt's
-    ''' code; A190 and the main window take clicks again.
+    ''' Runs the program to A190 (H02), receives PANIFICIO's order 11 with "generate sale" ticked,
+    ''' hands the A201_New_Ordini_ScaricoProdotti that opens to 'azione' and declines a second one;
+    ''' returns whether A190 and the main window take clicks then.
     ''' </summary>
-    <Fact>
-    Public Sub ScaricoInVendita_ScontrinoERigheChiuse()
-        Installa()
-        Guardian._HandycapProgramma = False
-        AvviaOrdini("SP_NEW_ORDINI_SELECT_TIPO_ORDINE@codOrdine=ORD0000000000011", "{""results"":[{""columns"":[""ID:tinyint"",""TIPO""],""rows"":[[2,""IN ARRIVO""]]}],""output"":{""@default"":2}}",
-                    "SP_NEW_ORDINI_SELECT_NUMERO_ORDINE_BY_FORNITORE", "{""results"":[{""columns"":[""CODORDINE"",""CODFORNITORE"",""NUMEROORDINE:int""],""rows"":[[""ORD0000000000011"",""F002"",11]]}]}",
-                    "SP_NEW_ORDINI_ABILITA_IMPORTEXPORT", "{""output"":{""@esito"":false}}",
-                    "SP_NEW_ORDINI_CHECK_ORDINE_EVASO", "{""output"":{""@result"":false,""@dataEvasione"":""""}}",
-                    "SP_SELECT_CLIENTI", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""CLI001"",""BAR SPORT""]]}]}",
-                    "SP_NEW_ORDINI_CHECK_CLIENTE_IN_ORDINE", "{""output"":{""@result"":1}}",
-                    "SP_NEW_ORDINI_SCARICHI_SELECT", "{""results"":[{""columns"":[""codProdottoFornitore"",""descrizione"",""qtaArr:decimal(18,9)"",""qtaVenduta:decimal(18,9)"",""udm"",""prezzo:decimal(18,9)"",""giacenza"",""kg:decimal(18,9)"",""univoco"",""codordine"",""codProdotto""]," &
-                        """rows"":[[""B77"",""PANE 1KG"",6,0,""PZ"",1.50,""4"",0,""31"",""ORD0000000000011"",""A001""],[""B78"",""FOCACCIA"",4,0,""PZ"",2,""0"",0,""32"",""ORD0000000000011"",""A002""]," &
-                        "[""B79"",""GRISSINI"",10,0,""PZ"",1,""0"",0,""33"",""ORD0000000000011"",""A003""]]}],""output"":{""@totaleKG"":0,""@qta"":0}}",
-                    "SP_NEW_ORDINI_SCARICHI_GEST_RIGA", "{""output"":{""@totaleKG"":0,""@qta"":6,""@esito"":true}}",
-                    "SP_NEW_ORDINI_SCARICHI_SELECT_BY_ORDINE_RICEVUTO", "{""results"":[{""columns"":[""CODPRODOTTO"",""QUANTITA:decimal(18,9)"",""UNIVOCO:bigint""],""rows"":[[""A001"",6,31]]}]}",
-                    "SP_NEW_ORDINI_SCARICHI_CHIUDI_RIGA", "{""output"":{""@esito"":true}}",
-                    "SP_GET_ARTICOLO_FOR_SCONTRINO", "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)""," &
-                        """VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""],""rows"":[[""A001"",""10"",""00000000000000000000PANE 1KG"",false,1.50,0,false,false,false]]}]}",
-                    "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
-                    "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
-                    "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
-                    "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
-                    "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
-                    "SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
-                    "SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}",
-                    "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
-                    "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
-                    "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}",
-                    "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Tabella("INORDINE:bit|NONINAUTOMATICO:bit|DENOMINAZIONE|COGNOME|NOME|VIA|CODICECOMUNE|TELEFONO|CODICEPAGAMENTO|FAX|NUMEROCELLULARE|INDIRIZZOMAIL|CODICEFISCALE|PIVA|NOMEBREVE|WEB|" &
-                        "SCONTO:decimal(18,2)|MAGGIORAZIONE:decimal(18,2)|ALIQSCONTO:decimal(18,2)|ALIQMAGGIORAZIONE:decimal(18,2)|TIPOLOGIECLIENTI|NOTE|DATADINASCITA|VARIAZIONESUESENTI:bit",
-                        "false,false,""BAR SPORT"","""","""",""VIA ROMA 1"",""H501"","""",""CON"","""","""","""","""",""01234567897"",""BAR"","""",0,0,0,0,""BAR"","""",null,false"),
-                    "SP_LEGGI_CONTO@idConto=4997", Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
-                        "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int", "1,""A001"",""10"",""100000000000000000000PANE 1KG"",false,6,1.50,0,false,null,null,null,1,""L1"",false,0,null,null,null").TrimEnd("}"c) &
-                        ",""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}")
-        Dim comandi As String = IO.Path.Combine(_radice, "FPMate", "Comandi") & IO.Path.DirectorySeparatorChar
-        ScriviRisposte("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Tabella("PORTA:int|MISURATORE:nvarchar(50)|BAUD:int|PARITA:nvarchar(5)|DATO:int|STOP:int|FLUSSO:int|PERCORSO:nvarchar(200)|RULLO:int|DISPLAYSIZE:int|DISPLAYRIGHE:int|" &
-                       "VARIAZIONESUTOT:decimal(18,2)|TOTALESCONTRINO:decimal(18,2)|PAGTICKET:decimal(18,2)|PAGCREDITO:decimal(18,2)|PAGCONTANTE:decimal(18,2)|RESTOTICKET:decimal(18,2)|SCONTRINOFINALE:bit|ANNULLORESO:nvarchar(50)|REPARTO:int|" &
-                       "DESCRIZIONE:nvarchar(1000)|PREZZO:decimal(18,2)|QUANTITA:decimal(18,3)|PRZQTA:decimal(18,2)|IVA:decimal(18,2)|VALORESCOMAG:decimal(18,2)|NONFISCALE:bit",
-                       "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,"""",1,""100000000000000000000PANE 1KG"",1.50,6,9.00,10,0,false").TrimEnd("}"c) &
-                       ",""output"":{""@ultimoScontrinoSet"":true}}")
-        Stampante()
-        Dim abilitate As Boolean() = Nothing, vociIntere As Boolean
+    Private Function RiceviConVendita(ByVal azione As Action(Of A201_New_Ordini_ScaricoProdotti)) As Boolean()
+        Dim abilitate As Boolean() = Nothing
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H02")
                       Dim a190 As A190_New_Ordini = Schermo(Of A190_New_Ordini)()
@@ -896,19 +867,63 @@ Public Class OrdiniTests
                       Return False
                   End Function,
                   Sub(f)
-                      If TypeOf f Is A201_New_Ordini_ScaricoProdotti Then
-                          Dim a201 As A201_New_Ordini_ScaricoProdotti = CType(f, A201_New_Ordini_ScaricoProdotti)
-                          vociIntere = a201._cmb_cliente.ItemHeight >= a201._cmb_cliente.Font.Height
-                          ' The focus leaves the customer box, as a click on a row does: no question
-                          a201._dgv_righe.Focus()
-                          a201._cmb_cliente.SelectedIndex = 1
-                          For r As Integer = 0 To 1
-                              a201._dgv_righe.CurrentCell = a201._dgv_righe.Rows(r).Cells("selezionato")
-                              Chiama(a201, "_dgv_righe_CellContentClick", a201._dgv_righe, New DataGridViewCellEventArgs(0, r))
-                          Next
-                          a201._bnScarico.PerformClick()
-                      End If
+                      If TypeOf f Is A201_New_Ordini_ScaricoProdotti Then azione(CType(f, A201_New_Ordini_ScaricoProdotti))
                   End Sub, impostazioni:={"//NEW_ORDINI_AbilitaVendita", "True"}, risposta:=Function(testo) If(testo.StartsWith("Si desidera generare"), DialogResult.Cancel, CType(Nothing, DialogResult?)))
+        Return abilitate
+    End Function
+
+    ''' <summary>
+    ''' Job 15, an arrived order unloaded into a sale (A201_New_Ordini_ScaricoProdotti, from A190's
+    ''' receive button with "generate sale" ticked): the order is received, the focus leaving the
+    ''' empty customer box asks nothing, the customer of the order chosen loads its lines, the first
+    ''' two clicked take each its own arrived quantity, and the unload rings them up on the main
+    ''' window's receipt for that customer, prints it and closes each order line with the receipt's
+    ''' code; A190 and the main window take clicks again.
+    ''' </summary>
+    <Fact>
+    Public Sub ScaricoInVendita_ScontrinoERigheChiuse()
+        Installa()
+        Guardian._HandycapProgramma = False
+        AvviaScarico("SP_NEW_ORDINI_SCARICHI_SELECT_BY_ORDINE_RICEVUTO", "{""results"":[{""columns"":[""CODPRODOTTO"",""QUANTITA:decimal(18,9)"",""UNIVOCO:bigint""],""rows"":[[""A001"",6,31]]}]}",
+                     "SP_NEW_ORDINI_SCARICHI_CHIUDI_RIGA", "{""output"":{""@esito"":true}}",
+                     "SP_GET_ARTICOLO_FOR_SCONTRINO", "{""results"":[{""columns"":[""CODARTICOLO:nchar(16)"",""GIACENZA:nvarchar(100)"",""DESCRIZIONE:nvarchar(200)"",""CONFEZIONE:bit"",""EURO:decimal(18,9)"",""VAR:decimal(18,9)""," &
+                         """VENDITALIBERA:bit"",""ISRALRETOR:bit"",""RICHIEDIQUANTITA:bit""],""rows"":[[""A001"",""10"",""00000000000000000000PANE 1KG"",false,1.50,0,false,false,false]]}]}",
+                     "SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO", "{""output"":{""@isInBoundle"":false}}",
+                     "SP_CHECK_CODARTICOLO_EDICOLA", "{""output"":{""@isNotEdicola"":true}}",
+                     "SP_SELECT_IS_IVAESENTE_BY_CODARTICOLO_BUONI_PASTO", "{""output"":{""@isEsente"":false}}",
+                     "SP_SCARTA_CONFEZIONI_BY_CODARTICOLO", "{""output"":{""@scartoAvvenuto"":false}}",
+                     "SP_SCRIVI_CONTO", "{""output"":{""@IDRiga"":1},""rowsAffected"":1}",
+                     "SP_LISTINI_GET_CORRENTE", "{""output"":{""@codice"":""L1""}}",
+                     "SP_GET_CODPAGAMENTO_DEFAULT", "{""output"":{""@CODPAGAMENTO"":""CON""}}",
+                     "SP_AUTOINCID_SCONTRINI", "{""output"":{""@code"":""RET0000000000042""}}",
+                     "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE", "{""output"":{""@value"":""CONTANTI""}}",
+                     "SP_REGISTRATORI_GET_INC_PROGRESSIVO", "{""output"":{""@contatoreStorico"":42,""@contatoreGiornaliero"":7}}",
+                     "SP_SELECT_FULL_CLIENTE_FROM_CODICE", Tabella("INORDINE:bit|NONINAUTOMATICO:bit|DENOMINAZIONE|COGNOME|NOME|VIA|CODICECOMUNE|TELEFONO|CODICEPAGAMENTO|FAX|NUMEROCELLULARE|INDIRIZZOMAIL|CODICEFISCALE|PIVA|NOMEBREVE|WEB|" &
+                         "SCONTO:decimal(18,2)|MAGGIORAZIONE:decimal(18,2)|ALIQSCONTO:decimal(18,2)|ALIQMAGGIORAZIONE:decimal(18,2)|TIPOLOGIECLIENTI|NOTE|DATADINASCITA|VARIAZIONESUESENTI:bit",
+                         "false,false,""BAR SPORT"","""","""",""VIA ROMA 1"",""H501"","""",""CON"","""","""","""","""",""01234567897"",""BAR"","""",0,0,0,0,""BAR"","""",null,false"),
+                     "SP_LEGGI_CONTO@idConto=4997", Tabella("ID:bigint|CODARTICOLO:nchar(16)|GIACENZA:nvarchar(100)|DESCRIZIONE:nvarchar(1000)|CONFEZIONE:bit|QUANTITA:decimal(18,9)|EURO:decimal(18,9)|VAR:decimal(18,9)|ISRALRETOR:bit|C9:int|C10:int|C11:int|" &
+                         "IDRIGA:bigint|CODLISTINO:nchar(2)|ESAUSTIVITA:bit|EROGATI:decimal(18,9)|C16:int|C17:int|C18:int", "1,""A001"",""10"",""100000000000000000000PANE 1KG"",false,6,1.50,0,false,null,null,null,1,""L1"",false,0,null,null,null").TrimEnd("}"c) &
+                         ",""output"":{""@acconto"":0,""@codCliente"":"""",""@nomeAcconto"":""""}}")
+        Dim comandi As String = IO.Path.Combine(_radice, "FPMate", "Comandi") & IO.Path.DirectorySeparatorChar
+        ScriviRisposte("SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO", Tabella("PORTA:int|MISURATORE:nvarchar(50)|BAUD:int|PARITA:nvarchar(5)|DATO:int|STOP:int|FLUSSO:int|PERCORSO:nvarchar(200)|RULLO:int|DISPLAYSIZE:int|DISPLAYRIGHE:int|" &
+                       "VARIAZIONESUTOT:decimal(18,2)|TOTALESCONTRINO:decimal(18,2)|PAGTICKET:decimal(18,2)|PAGCREDITO:decimal(18,2)|PAGCONTANTE:decimal(18,2)|RESTOTICKET:decimal(18,2)|SCONTRINOFINALE:bit|ANNULLORESO:nvarchar(50)|REPARTO:int|" &
+                       "DESCRIZIONE:nvarchar(1000)|PREZZO:decimal(18,2)|QUANTITA:decimal(18,3)|PRZQTA:decimal(18,2)|IVA:decimal(18,2)|VALORESCOMAG:decimal(18,2)|NONFISCALE:bit",
+                       "1,""EPSON FPMATE"",9600,""0"",8,1,0,""" & comandi.Replace("\", "\\") & """,0,20,2,0,9.00,0,0,9.00,0,true,"""",1,""100000000000000000000PANE 1KG"",1.50,6,9.00,10,0,false").TrimEnd("}"c) &
+                       ",""output"":{""@ultimoScontrinoSet"":true}}")
+        Stampante()
+        Dim vociIntere As Boolean
+        Dim abilitate As Boolean() = RiceviConVendita(
+            Sub(a201)
+                vociIntere = a201._cmb_cliente.ItemHeight >= a201._cmb_cliente.Font.Height
+                ' The focus leaves the customer box, as a click on a row does: no question
+                a201._dgv_righe.Focus()
+                a201._cmb_cliente.SelectedIndex = 1
+                For r As Integer = 0 To 1
+                    a201._dgv_righe.CurrentCell = a201._dgv_righe.Rows(r).Cells("selezionato")
+                    Chiama(a201, "_dgv_righe_CellContentClick", a201._dgv_righe, New DataGridViewCellEventArgs(0, r))
+                Next
+                a201._bnScarico.PerformClick()
+            End Sub)
         Assert.Equal(2, _messaggi.Count)
         ' the customer list's items are as high as the font the screen's size gave the box, so their names show
         Assert.True(vociIntere)
@@ -930,6 +945,25 @@ Public Class OrdiniTests
             Threading.Thread.Sleep(100)
         Next
         Assert.Contains("printRecItem|1|PANE 1KG|6,000|1,50", ricevuto)
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, the unload into a sale (A201_New_Ordini_ScaricoProdotti): "select all" gives each
+    ''' line its arrived quantity through the database; the line whose quantity it refuses keeps
+    ''' its own, 0, not the quantity of the line before it.
+    ''' </summary>
+    <Fact>
+    Public Sub ScaricoInVendita_SelezionaTutto_RigaRifiutataTieneLaSuaQuantita()
+        AvviaScarico("SP_NEW_ORDINI_SCARICHI_GEST_RIGA@univoco=32", "{""output"":{""@totaleKG"":0,""@qta"":6,""@esito"":false}}",
+                     "SP_NEW_ORDINI_SCARICHI_DELETE_RIGHE", "{""output"":{""@esito"":true}}")
+        Dim quantita As Decimal() = Nothing
+        RiceviConVendita(Sub(a201)
+                             a201._chkSelectALL.Checked = True
+                             quantita = a201._dgv_righe.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CDec(r.Cells("qtaVenduta").Value)).ToArray()
+                             a201._bnEsci.PerformClick()
+                         End Sub)
+        Assert.Equal({6D, 4D, 10D}, Chiamate("SP_NEW_ORDINI_SCARICHI_GEST_RIGA").Select(Function(c) CDec(Val(Valore(c, "@qtamodificata")))))
+        Assert.Equal({6D, 0D, 10D}, quantita)
     End Sub
 
 End Class
