@@ -359,7 +359,7 @@ Partial Public Class A207_ResoFornitore
                         _dgv_Prodotti.Item("IMPONIBILE", _dgv_Prodotti.CurrentCell.RowIndex).Value = _totaleRiga
                         _dgv_Prodotti.Item("PRZ_ACQ", _dgv_Prodotti.CurrentCell.RowIndex).Value = CDec(griglia.Item("PRZ_ACQ", griglia.CurrentCell.RowIndex).Value)
 
-                        If _buttonPressedOnCellGridForFocus <> -1 Then _lastNameControlFocus.Focus()
+                        If _buttonPressedOnCellGridForFocus <> -1 AndAlso Not IsNothing(_lastNameControlFocus) Then _lastNameControlFocus.Focus()
                         coloraRigaGrigliaModificata(_dgv_Prodotti, _dgv_Prodotti.CurrentCell.RowIndex, _dgv_Prodotti.CurrentCell.ColumnIndex)
                     End If
 

@@ -331,8 +331,8 @@ Partial Public Class A207_ResoFornitore
             AddHandler grid.CellEndEdit, AddressOf CellEndEdit
             If Not IsNothing(grid) Then grid = Nothing
             ' -1 turns off the return of focus; any other value sends focus back to the search box
-            ' that last had a key released.
-            If Me._buttonPressedOnCellGridForFocus <> -1 Then
+            ' that last had a key released, once one has.
+            If Me._buttonPressedOnCellGridForFocus <> -1 AndAlso Not IsNothing(Me._lastNameControlFocus) Then
                 Me._lastNameControlFocus.Focus()
             End If
         End Try
@@ -396,7 +396,7 @@ Partial Public Class A207_ResoFornitore
     Private Sub txtBox_PreviewKeyDown(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs)
         Try
             If Me._buttonPressedOnCellGridForFocus <> -1 Then
-                If e.KeyValue = Me._buttonPressedOnCellGridForFocus Then
+                If e.KeyValue = Me._buttonPressedOnCellGridForFocus AndAlso Not IsNothing(Me._lastNameControlFocus) Then
                     Me._lastNameControlFocus.Focus()
                 End If
             End If

@@ -28,9 +28,7 @@ Public Class OrdiniTests
                     "SP_NEW_ORDINI_SELECT_FORNITORI_FOR_LAYOUT", "{""results"":[{""columns"":[""CODICE"",""DENOMINAZIONE""],""rows"":[[""F001"",""BEVANDE SRL""],[""F002"",""PANIFICIO""]]}]}",
                     "SP_RESI_FORNITORE_INSERT_NEW_DOC", "{""output"":{""@MSG"":"""",""@CODDOCOUT"":""RES0000000000004""}}",
                     "SP_RESI_FORNITORE_INSERT_PRODOTTO", "{""output"":{""@MSG"":"""",""@IDRIGA"":31}}",
-                    "SP_RESI_FORNITORE_SELECT_RIGHE", "{""results"":[{""columns"":[""CODPRODFORNITORE"",""DENOMINAZIONE"",""QTA:decimal(18,9)"",""UDMR"",""PRZ_ACQ:decimal(18,9)"",""IVA"",""IMPONIBILE:decimal(18,9)""," &
-                        """GIACENZA:decimal(18,9)"",""NOTE"",""ELIMINATO_LOGICO:bit"",""CODPRODOTTO"",""IDRIGA:bigint"",""MODIFICATO:bit""],""rows"":[[""B77"",""ACQUA 1L"",1,""PZ"",0.30,""22"",0.30,12,"""",false,""A001"",31,true]]}]," &
-                        """output"":{""@TOTALEDOCUMENTO"":0.37,""@NUM"":4,""@FORNITORE"":""PANIFICIO"",""@NOTE"":"""",""@CODFORNITORE"":""F002"",""@STATOSTORICO"":false,""@CAUSALE"":"""",""@DENCAUSALE"":""""}}",
+                    "SP_RESI_FORNITORE_SELECT_RIGHE", RigheReso,
                     "SP_NEWDOCUMENTI_REG_DOCUMENTI_POSSIBILE", "{""output"":{""@esito"":false}}",
                     "SP_SELECT_FULL_FORNITORE_FROM_CODICE", "{""results"":[{""columns"":[" & String.Join(",", "DENOMINAZIONE VIA CODICECOMUNE TELEFONO CODICEPAGAMENTO FAX NUMEROCELLULARE INDIRIZZOMAIL CODICEFISCALE PIVA NOMEBREVE COGNOME NOME IBAN IBANDESC WEB".Split(" "c).Select(Function(c) """" & c & """")) &
                         "],""rows"":[[""PANIFICIO SRL"",""VIA ROMA 1"",""F205"","""","""","""","""","""","""",""01234567890"","""","""","""","""","""",""""]]}]}",
@@ -86,6 +84,48 @@ Public Class OrdiniTests
         Assert.Equal("4", Valore(registrato, "@NUMDOC"))
         Assert.Equal("""F002""", Valore(registrato, "@CODFORNITORE"))
         Assert.Equal("""MERCE SCADUTA""", Valore(registrato, "@NOTE"))
+    End Sub
+
+    ''' <summary>A207's rows of the return document 4 of PANIFICIO (F002), open: 1 PZ of ACQUA 1L (row 31) at 0.30.</summary>
+    Private Const RigheReso As String = "{""results"":[{""columns"":[""CODPRODFORNITORE"",""DENOMINAZIONE"",""QTA:decimal(18,9)"",""UDMR"",""PRZ_ACQ:decimal(18,9)"",""IVA"",""IMPONIBILE:decimal(18,9)""," &
+        """GIACENZA:decimal(18,9)"",""NOTE"",""ELIMINATO_LOGICO:bit"",""CODPRODOTTO"",""IDRIGA:bigint"",""MODIFICATO:bit""],""rows"":[[""B77"",""ACQUA 1L"",1,""PZ"",0.30,""22"",0.30,12,"""",false,""A001"",31,true]]}]," &
+        """output"":{""@TOTALEDOCUMENTO"":0.37,""@NUM"":4,""@FORNITORE"":""PANIFICIO"",""@DATA"":""2024-06-01 10:00:00"",""@NOTE"":"""",""@CODFORNITORE"":""F002"",""@STATOSTORICO"":false,""@CAUSALE"":"""",""@DENCAUSALE"":""""}}"
+
+    ''' <summary>
+    ''' Job 15, return to the supplier (A207): in the open return picked from the history, with no
+    ''' search box used yet, the row's quantity changed in the grid and confirmed with Enter shows
+    ''' the saved quantity and amount, and the order picked as the row's reference is saved, with
+    ''' no error shown.
+    ''' </summary>
+    <Fact>
+    Public Sub ResoFornitore_RigaDelloStoricoModificata()
+        AvviaServer("SP_SELECT_NEXT_ID_FOR_RESI_A_FORNITORE", "{""output"":{""@nextId"":5}}",
+                    "SP_RESI_FORNITORE_SELECT_STORICO", Tabella("TIPO|NUM|DATA|FORNITORE|CODDOC", """RESO"",4,""01/06/2024"",""PANIFICIO"",""RES0000000000004"""),
+                    "SP_RESI_FORNITORE_SELECT_RIGHE", RigheReso,
+                    "SP_RESI_FORNITORE_SELECT_LISTA_ORDINE", Tabella("NUMORDINE|DATA|PRZ_ACQ:decimal(18,9)|FORNITORE|CODORDINE", """12"",""03/05/2024"",0.28,""PANIFICIO"",""ORD0000000000012"""),
+                    "SP_RESI_FORNITORE_UPDATE_PRODOTTO", "{""output"":{""@MSG"":"""",""@IMPONIBILE"":0.90,""@TOTALEDOC"":1.10}}")
+        Dim qta As Object = Nothing, imponibile As Object = Nothing
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A207_ResoFornitore)(A010_Principale.StatiPanDin.DOCUMENTI, "H06", {
+            Sub(a207)
+                Evento(a207._cmbStorico, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, a207._cmbStorico.Width - 8, 8, 0))
+                a207._cmbStorico.SelectedIndex = 1
+                a207._cmbStorico.DroppedDown = False
+                a207._dgv_Prodotti.CurrentCell = a207._dgv_Prodotti("QTA", 0)
+                a207._dgv_Prodotti.BeginEdit(True)
+                a207._dgv_Prodotti.EditingControl.Text = "3"
+                Evento(a207._dgv_Prodotti.EditingControl, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Enter))
+                a207._dgv_Prodotti.EndEdit()
+                qta = a207._dgv_Prodotti("QTA", 0).Value
+                imponibile = a207._dgv_Prodotti("IMPONIBILE", 0).Value
+                ClicCella(a207._dgv_Prodotti, 0, a207._dgv_Prodotti.Columns("NOTE").Index)
+                ClicCella(a207._dgv_RifOrdine, 0, 0)
+            End Sub})
+        Assert.Equal({"Visualizzare solo gli ordini dell'anno 2024 ?" & vbCrLf & "Tale settaggio sarà valido solo per questo documento."}, messaggi)
+        Dim aggiornamenti As String() = Chiamate("SP_RESI_FORNITORE_UPDATE_PRODOTTO")
+        Assert.Equal("3.000000000", Valore(aggiornamenti(0), "@QTA"))
+        Assert.Equal(3D, CDec(qta))
+        Assert.Equal(0.9D, CDec(imponibile))
+        Assert.Equal("""Riferimento Ordine N°  12   del 03/05/2024""", Valore(aggiornamenti(1), "@NOTE"))
     End Sub
 
     ''' <summary>
