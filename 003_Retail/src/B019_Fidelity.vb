@@ -426,7 +426,7 @@ Public Class B019_Fidelity
                     _txtResiduoRossaFidelity.Text = Format(Decimal.Parse(CStr(dr("FIDOMASSIMO"))) - Decimal.Parse(CStr(dr("VALORECORRENTE"))) - importoEuroTotaleContoEffettivo, "0.000")
                     _txtValoreCorrente.Text = Format(Decimal.Parse(CStr(dr("VALORECORRENTE"))) + importoEuroTotaleContoEffettivo, "0.000")
 
-                    If Decimal.Parse(_txtValoreCorrente.Text) + importoEuroTotaleContoEffettivo > Decimal.Parse(CStr(dr("FIDOMASSIMO"))) Then
+                    If Decimal.Parse(_txtValoreCorrente.Text) > Decimal.Parse(CStr(dr("FIDOMASSIMO"))) Then
                         _okCardForSell = False
                     Else
                         _okCardForSell = True

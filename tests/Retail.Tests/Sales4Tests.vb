@@ -227,16 +227,15 @@ Public Class Sales4Tests
     End Sub
 
     ''' <summary>
-    ''' B019: a fidelity card read into the receipt's article box (PAY and six digits) while the bill
-    ''' holds 10.00 of goods. A card the database does not know is refused with its message; a known
-    ''' one has the bill's total with the card's discount worked out (9.00) and opens the fidelity
-    ''' window on it, which shows the card's new balance (50 - 9); charging it on the receipt hands
-    ''' the card and its customer (C01) back to the receipt.
+    ''' B019: fidelity cards read in turn into the receipt's article box (PAY and six digits) while the
+    ''' bill holds 10.00 of goods, which the card's discount brings to 9.00; the stand-in knows the
+    ''' last card only, as 'carta' (a row of SP_SELECT_DATI_FIDELITY_BYBARCODE: type, unit, current
+    ''' value, ..., limit). The fidelity window it opens goes to 'finestra' and is then charged on the
+    ''' receipt, which goes to 'letto' once the card is read.
     ''' </summary>
-    <Fact>
-    Public Sub Fidelity_CartaSconosciutaRifiutata_PoiAddebitata()
-        Dim nuovoValore As String = Nothing, cliente As String = Nothing, fidelity As String = Nothing
-        Dim messaggi As List(Of String) = Programma({
+    Private Function CarteFidelity(ByVal codici As String(), ByVal carta As String, ByVal finestra As Action(Of B019_Fidelity), ByVal letto As Action(Of A012_Scontrino)) As List(Of String)
+        Dim aperta As Boolean = False
+        Return Programma({
                 "SP_LEGGI_CONTO", Conto("", {"A002", "CAFFE", "1", "10.00"}),
                 "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", "{""output"":{""@esito"":0,""@totaleContoScontato"":9.00,""@scontoMaggiorazione"":1.00}}",
                 "SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO", "{""output"":{""@isScontoOk"":true}}",
@@ -245,28 +244,40 @@ Public Class Sales4Tests
                 "SELECT.ANACLIENTI", Tabella("VARIAZIONESUESENTI:bit", "false")},
             Function(principale, n)
                 Dim scontrino As A012_Scontrino = principale.A012_Scontrino1
-                Select Case n
-                    Case 1
-                        scontrino._txtCodArticolo.Text = "PAY000009"
-                        Evento(scontrino._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-                    Case 2
-                        ScriviRisposte("SP_SELECT_DATI_FIDELITY_BYBARCODE", Tabella("IDTIPOLOGIA:int|IDUNITA:int|VALORECORRENTE:decimal(18,3)|CODICEFIDELITY:nvarchar(16)|DENOMINAZIONECLIENTE:nvarchar(100)|CODICECLIENTE:nvarchar(16)|DESCRIZIONETIPOLOGIA:nvarchar(50)|DESCRIZIONEUNITA:nvarchar(50)|FIDOMASSIMO:decimal(18,3)|STAMPATAGLIANDO:bit|PUNTI:int|EURO:int",
-                                                                                    "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0"))
-                        scontrino._txtCodArticolo.Text = "PAY000001"
-                        Evento(scontrino._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-                        fidelity = scontrino.codiceFidelityPassata
-                        Return False
-                End Select
-                Return True
+                If n = codici.Length Then
+                    ScriviRisposte("SP_SELECT_DATI_FIDELITY_BYBARCODE", Tabella("IDTIPOLOGIA:int|IDUNITA:int|VALORECORRENTE:decimal(18,3)|CODICEFIDELITY:nvarchar(16)|DENOMINAZIONECLIENTE:nvarchar(100)|CODICECLIENTE:nvarchar(16)|DESCRIZIONETIPOLOGIA:nvarchar(50)|DESCRIZIONEUNITA:nvarchar(50)|FIDOMASSIMO:decimal(18,3)|STAMPATAGLIANDO:bit|PUNTI:int|EURO:int", carta))
+                End If
+                scontrino._txtCodArticolo.Text = codici(n - 1)
+                Evento(scontrino._txtCodArticolo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                If n < codici.Length Then Return True
+                letto(scontrino)
+                Return False
             End Function,
             Sub(f)
-                If TypeOf f Is B019_Fidelity AndAlso nuovoValore Is Nothing Then
+                If TypeOf f Is B019_Fidelity AndAlso Not aperta Then
+                    aperta = True
                     Dim b019 As B019_Fidelity = CType(f, B019_Fidelity)
-                    nuovoValore = b019._txtNuovoValore.Text
-                    cliente = b019._txtCliente.Text
+                    finestra(b019)
                     Posta(b019, AddressOf b019._bnAddebitaScontrino.PerformClick)
                 End If
             End Sub)
+    End Function
+
+    ''' <summary>
+    ''' B019: a card the database does not know is refused with its message; a known prepaid one has
+    ''' the bill's total with the card's discount worked out (9.00) and opens the fidelity window on
+    ''' it, which shows the card's new balance (50 - 9); charging it on the receipt hands the card and
+    ''' its customer (C01) back to the receipt.
+    ''' </summary>
+    <Fact>
+    Public Sub Fidelity_CartaSconosciutaRifiutata_PoiAddebitata()
+        Dim nuovoValore As String = Nothing, cliente As String = Nothing, fidelity As String = Nothing
+        Dim messaggi As List(Of String) = CarteFidelity({"PAY000009", "PAY000001"}, "1,1,50,""F01"",""ROSSI MARIO"",""C01"",""PREPAGATA"",""EURO"",0,false,0,0",
+            Sub(b019)
+                nuovoValore = b019._txtNuovoValore.Text
+                cliente = b019._txtCliente.Text
+            End Sub,
+            Sub(scontrino) fidelity = scontrino.codiceFidelityPassata)
 
         Assert.Equal({Localizzazione._DG("09050528")}, messaggi.ToArray())
         Assert.Equal("ROSSI MARIO", cliente)
@@ -277,6 +288,22 @@ Public Class Sales4Tests
         Assert.Contains("""value"":""PAY000009""", letture(0))
         Assert.All(letture.Skip(1), Sub(l) Assert.Contains("""value"":""PAY000001""", l))
         Assert.Contains("""name"":""@barcode"",""type"":""nvarchar(50)"",""out"":false,""value"":""PAY000001""", Chiamate("SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE").Last())
+    End Sub
+
+    ''' <summary>
+    ''' B019: a top-up card holding 30 of its limit of 45; the bill of 9.00 takes it to 39, within the
+    ''' limit, so the window shows 6 left and the receipt takes the card as good for the sale.
+    ''' </summary>
+    <Fact>
+    Public Sub Fidelity_CartaACaricoEntroIlFido_BuonaPerLaVendita()
+        Dim residuo As String = Nothing, buona As Boolean = False
+        Dim messaggi As List(Of String) = CarteFidelity({"PAY000001"}, "2,1,30,""F02"",""ROSSI MARIO"",""C01"",""A CARICO"",""EURO"",45,false,0,0",
+            Sub(b019) residuo = b019._txtResiduoRossaFidelity.Text,
+            Sub(scontrino) buona = scontrino.okCardForSell)
+
+        Assert.Empty(messaggi)
+        Assert.Equal(6D, Decimal.Parse(residuo))
+        Assert.True(buona)
     End Sub
 
 End Class
