@@ -34,6 +34,7 @@ Partial Public Class MIVODORDataSet
         "SP_READ_ORDINI_ESTERNI_IN_COMPILAZIONE",  _
         "SP_READ_ORDINI_ESTERNI_IN_EVASIONE",  _
         "SP_READ_ORDINI_ESTERNI_IN_SPEDIZIONE",  _
+        "SP_READ_ORDINI_INTERNI_DA_SALDARE",  _
         "SP_READ_ORDINI_INTERNI_IN_COMPILAZIONE",  _
         "SP_READ_ORDINI_INTERNI_IN_EVASIONE",  _
         "SP_READ_ORDINI_INTERNI_IN_SPEDIZIONE",  _
@@ -389,6 +390,20 @@ Namespace MIVODORDataSetTableAdapters
         Protected Overrides ReadOnly Property NomeProcedura() As String
             Get
                 Return "SP_READ_ORDINI_ESTERNI_IN_SPEDIZIONE"
+            End Get
+        End Property
+
+        Public Overridable Function Fill(ByVal dataTable As Global.System.Data.DataTable) As Integer
+            Return EseguiFill(dataTable)
+        End Function
+    End Class
+
+    Partial Public Class SP_READ_ORDINI_INTERNI_DA_SALDARETableAdapter
+        Inherits ProceduraTableAdapter
+
+        Protected Overrides ReadOnly Property NomeProcedura() As String
+            Get
+                Return "SP_READ_ORDINI_INTERNI_DA_SALDARE"
             End Get
         End Property
 

@@ -127,9 +127,9 @@ Partial Public Class ReportViewer
                     Aggregated_ORDINI_INTERNI_IN_EVASIONE_TableAdapter.Fill(tables.Item("SP_READ_ORDINI_INTERNI_IN_EVASIONE"))
 
                 Case _Enumerazioni.Report.STATISTICA_ORDINI_INTERNI_DA_SALDARE
-                    Dim Aggregated_ORDINI_INTERNI_DA_SALDARE_TableAdapter As New MIVODORDataSetTableAdapters.SP_READ_ORDINI_ESTERNI_DA_SALDARETableAdapter
+                    Dim Aggregated_ORDINI_INTERNI_DA_SALDARE_TableAdapter As New MIVODORDataSetTableAdapters.SP_READ_ORDINI_INTERNI_DA_SALDARETableAdapter
                     Aggregated_ORDINI_INTERNI_DA_SALDARE_TableAdapter.Connection = cn
-                    Aggregated_ORDINI_INTERNI_DA_SALDARE_TableAdapter.Fill(tables.Item("SP_READ_ORDINI_ESTERNI_DA_SALDARE"))
+                    Aggregated_ORDINI_INTERNI_DA_SALDARE_TableAdapter.Fill(tables.Item("SP_READ_ORDINI_INTERNI_DA_SALDARE"))
 
                 Case _Enumerazioni.Report.STATISTICA_ORDINI_INTERNI_IN_RICEZIONE
 

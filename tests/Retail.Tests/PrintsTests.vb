@@ -398,4 +398,31 @@ Public Class PrintsTests
         Assert.Equal({"Principale", "Consumo Dipendenti"}, scelte.ToArray())
         Assert.Equal("true", Valore(Chiamate("SP_INFOSEC_ATTACH_DETACH").Single(), "@attach"))
     End Sub
+
+    ''' <summary>
+    ''' Job 18, the report of the internal orders still to be settled: after the procedure that
+    ''' gathers them for the period and the company, the report window shows the internal orders
+    ''' the stand-in reads back, not the external ones.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniInterniDaSaldare_IlReportMostraGliOrdiniInterni()
+        Avvia({}, "SP_PRE_GET_ORDINI_INTERNI_DA_SALDARE", "{""output"":{""@totaleOrdini"":""12,50""}}",
+              "SP_READ_ORDINI_ESTERNI_DA_SALDARE", Tabella("CODORDINE", """ORE0000000000001"""),
+              "SP_READ_ORDINI_INTERNI_DA_SALDARE", Tabella("CODORDINE", """ORI0000000000007"""))
+        Dim rapporto As Object = Nothing
+        Dim messaggi As List(Of String) = Esegui(
+            Sub()
+                Dim viewer As New ReportViewer(_Enumerazioni.Report.STATISTICA_ORDINI_INTERNI_DA_SALDARE)
+                viewer.DataInizioVendita = New Date(2026, 3, 1)
+                viewer.DataFineVendita = New Date(2026, 3, 31)
+                viewer.Azienda = "001"
+                viewer.Show()
+                rapporto = viewer.crptViewer.ReportSource
+                viewer.Close()
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.EndsWith("\Ordini_interni_da_saldare.rpt", CStr(rapporto.FileName))
+        Dim ordini As String() = CType(rapporto.DataSource, DataSet).Tables.Cast(Of DataTable)().SelectMany(Function(t) t.Rows.Cast(Of DataRow)()).Select(Function(r) CStr(r("CODORDINE"))).ToArray()
+        Assert.Equal({"ORI0000000000007"}, ordini)
+    End Sub
 End Class
