@@ -1209,11 +1209,12 @@ Public NotInheritable Class GestioneDB
     ''' Inserimento query tramite Bulk
     ''' </summary>
     ''' <param name="colNumber">numero colonne compresso Campo di controllo quindi meno uno </param>
-    Public Shared Sub INSERT_BULK(ByRef conn As SqlConnection, dataTableToInsert As DataTable, colNumber As Integer, ByVal destinationTable As String)
+    Public Shared Sub INSERT_BULK(ByRef conn As SqlConnection, dataTableToInsert As DataTable, colNumber As Integer, ByVal destinationTable As String, Optional ByVal transazione As SqlTransaction = Nothing)
         Try
             ' The bulk copy runs on the connection exactly as passed, with default options and no
-            ' transaction of its own. Using disposes it even when WriteToServer fails.
-            Using bulkCopy As SqlBulkCopy = New SqlBulkCopy(conn)
+            ' transaction of its own: it writes inside the caller's transaction when one is given.
+            ' Using disposes it even when WriteToServer fails.
+            Using bulkCopy As SqlBulkCopy = New SqlBulkCopy(conn, SqlBulkCopyOptions.Default, transazione)
 
                 'qui associo la colonna associate mi riferisce a inserire tutte le colonne in ordine
 

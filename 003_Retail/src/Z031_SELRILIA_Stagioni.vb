@@ -511,7 +511,7 @@ Public Class Z031_SELRILIA_Stagioni
     End Function
     ''' <summary>
     ''' Replaces the whole table. It truncates it, then bulk-inserts one row for each day index from
-    ''' 0 to 365.
+    ''' 0 to 365, in one transaction: when the insert fails, the seasons saved before are kept.
     ''' </summary>
     Private Sub STAGIONI_SAVE_MATRIX()
         Try
@@ -529,8 +529,11 @@ Public Class Z031_SELRILIA_Stagioni
             Dim _tableName As String = "Z1_SELRILIA_STAGIONI"
             Using connection As New SqlConnection(GestioneDB.CNS)
                 connection.Open()
-                GestioneDB.ExecCMD(connection, Nothing, "TRUNCATE TABLE " & _tableName & ";")
-                GestioneDB.INSERT_BULK(connection, _dt, 2, _tableName)
+                Using transazione As SqlTransaction = connection.BeginTransaction()
+                    GestioneDB.ExecCMD(connection, transazione, "TRUNCATE TABLE " & _tableName & ";")
+                    GestioneDB.INSERT_BULK(connection, _dt, 2, _tableName, transazione)
+                    transazione.Commit()
+                End Using
                 connection.Close()
             End Using
         Catch ex As Exception

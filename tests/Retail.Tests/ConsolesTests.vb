@@ -403,6 +403,25 @@ Public Class ConsolesTests
     End Sub
 
     ''' <summary>
+    ''' What the seasons' and the prices' save leaves when the table refuses the rows written after
+    ''' emptying it (the stand-in answers SqlBulkCopy with an error): the error is shown (SqlBulkCopy's), no row is
+    ''' written and the emptying is rolled back, so the table keeps what it held.
+    ''' </summary>
+    Private Sub SvuotamentoAnnullato(ByVal tabella As String, ByVal messaggi As List(Of String))
+        Assert.Contains("Cannot access destination table '" & tabella & "'", messaggi.Single())
+        Assert.Empty(Chiamate("BULK." & tabella))
+        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(Chiamate("TRUNCATE." & tabella).Single(), """tran"":(\d+)").Groups(1).Value
+        Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
+    End Sub
+
+    ''' <summary>Z031, the seasons: closing when the days cannot be written keeps those saved before (see SvuotamentoAnnullato).</summary>
+    <Fact>
+    Public Sub Stagioni_ScritturaRifiutataTieneLeStagioni()
+        ScriviRisposte("SELECT.Z1_SELRILIA_STAGIONI", "{""error"":""Timeout scaduto""}")
+        SvuotamentoAnnullato("Z1_SELRILIA_STAGIONI", Console(Of Z031_SELRILIA_Stagioni)("_btnStagioni_Click", Sub(z) z._btnChiudi.PerformClick()))
+    End Sub
+
+    ''' <summary>
     ''' Job 17, the takings file (A214_AdE_Corrispettivi, X04 then H11, the main window's
     ''' OPEN_AdECorrispettivi): the preview reads the days with takings in the period shown (a month
     ''' back to today) and each day's VAT totals; with no folder chosen the file is refused; with one,
