@@ -509,9 +509,12 @@ Public Class Z032_SELRILIA_Prezzi
             Using DB As New SqlConnection(CNS(0))
                 DB.Open()
                 ' The table is emptied and rewritten whole: 7 x 5 x 5 = 175 rows on every save,
-                ' zeros included.
-                ExecCMD(DB, Nothing, "TRUNCATE TABLE " & nomeTabella & ";", 0)
-                INSERT_BULK(DB, rData, 4, nomeTabella)
+                ' zeros included, in one transaction, so a failed insert keeps the prices saved before.
+                Using TRN As SqlTransaction = DB.BeginTransaction()
+                    ExecCMD(DB, TRN, "TRUNCATE TABLE " & nomeTabella & ";", 0)
+                    INSERT_BULK(DB, rData, 4, nomeTabella, TRN)
+                    TRN.Commit()
+                End Using
                 DB.Close()
             End Using
         Catch ex As System.Exception

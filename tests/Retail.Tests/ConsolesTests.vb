@@ -421,6 +421,13 @@ Public Class ConsolesTests
         SvuotamentoAnnullato("Z1_SELRILIA_STAGIONI", Console(Of Z031_SELRILIA_Stagioni)("_btnStagioni_Click", Sub(z) z._btnChiudi.PerformClick()))
     End Sub
 
+    ''' <summary>Z032, the prices: closing when the prices cannot be written keeps those saved before (see SvuotamentoAnnullato).</summary>
+    <Fact>
+    Public Sub Prezzi_ScritturaRifiutataTieneIPrezzi()
+        ScriviRisposte("SELECT.Z1_SELRILIA_PREZZI", "{""error"":""Timeout scaduto""}")
+        SvuotamentoAnnullato("Z1_SELRILIA_PREZZI", Console(Of Z032_SELRILIA_Prezzi)("_btnPrezzi_Click", Sub(z) z._btnChiudi.PerformClick()))
+    End Sub
+
     ''' <summary>
     ''' Job 17, the takings file (A214_AdE_Corrispettivi, X04 then H11, the main window's
     ''' OPEN_AdECorrispettivi): the preview reads the days with takings in the period shown (a month
