@@ -208,11 +208,14 @@ Partial Public Class Z030_SELRILIA_Console
             Using CNT As New SqlClient.SqlConnection(GestioneDB.CNS(0))
 
                 CNT.Open()
-                ' The truncate runs before the bulk insert and outside any transaction, so if the
-                ' insert fails the table stays empty. When the matrix is Nothing, the table is
-                ' emptied and nothing is inserted.
-                GestioneDB.ExecCMD(CNT, Nothing, "TRUNCATE TABLE " & NT & ";", 0)
-                GestioneDB.INSERT_BULK(CNT, DTx_IMPEGNO, 3, NT)
+                ' The truncate and the bulk insert run in one transaction, so if the insert fails
+                ' the table keeps the sectors saved before. When the matrix is Nothing, the table
+                ' is emptied and nothing is inserted.
+                Using TRN As SqlClient.SqlTransaction = CNT.BeginTransaction()
+                    GestioneDB.ExecCMD(CNT, TRN, "TRUNCATE TABLE " & NT & ";", 0)
+                    GestioneDB.INSERT_BULK(CNT, DTx_IMPEGNO, 3, NT, TRN)
+                    TRN.Commit()
+                End Using
 
                 CNT.Close()
             End Using

@@ -41,7 +41,8 @@ Public Class ConsolesTests
     ''' <summary>
     ''' Runs the program (Banco.Programma) with the PLAYA module on and EXCELSIOR off and hands the
     ''' main window to 'apri'; each window of type T it opens is handed once to 'dialogo', the
-    ''' keypads get the entries of 'tastierino'. The run ends once both returned.
+    ''' keypads get the entries of 'tastierino'. The run ends once both returned (with no 'dialogo',
+    ''' once 'apri' returned).
     ''' Returns the message boxes' texts (each confirmed).
     ''' </summary>
     Private Overloads Function Programma(Of T As Form)(ByVal apri As Action(Of A010_Principale), ByVal dialogo As Action(Of T), Optional ByVal tastierino As Queue(Of String) = Nothing,
@@ -56,7 +57,7 @@ Public Class ConsolesTests
                     "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_INSERT", "{""output"":{""@DEFAULTVALUE"":false}}")
         Guardian._Mod_PLAYA = True
         Dim finito As Boolean = False
-        Return MyBase.Programma(ApriEAttendi(apri, Function() finito), Sub(f) If TypeOf f Is T Then dialogo(CType(f, T)) : finito = True,
+        Return MyBase.Programma(ApriEAttendi(apri, Function() finito OrElse dialogo Is Nothing), Sub(f) If TypeOf f Is T AndAlso dialogo IsNot Nothing Then dialogo(CType(f, T)) : finito = True,
                                 tastierino, {"//HIDCARDREADER_TIMESCAN", "500", "//EXCELSIOR_State", "False"}, rapporti:=rapporti, sbloccate:=True)
     End Function
 
@@ -426,6 +427,19 @@ Public Class ConsolesTests
     Public Sub Prezzi_ScritturaRifiutataTieneIPrezzi()
         ScriviRisposte("SELECT.Z1_SELRILIA_PREZZI", "{""error"":""Timeout scaduto""}")
         SvuotamentoAnnullato("Z1_SELRILIA_PREZZI", Console(Of Z032_SELRILIA_Prezzi)("_btnPrezzi_Click", Sub(z) z._btnChiudi.PerformClick()))
+    End Sub
+
+    ''' <summary>Z030's map editor, the sectors (saved as a sector button is left for another): when they cannot be written, those saved before are kept (see SvuotamentoAnnullato).</summary>
+    <Fact>
+    Public Sub Settori_ScritturaRifiutataTieneISettori()
+        ScriviRisposte("SELECT.Z1_SELRILIA_SETTORI", "{""error"":""Timeout scaduto""}")
+        SvuotamentoAnnullato("Z1_SELRILIA_SETTORI", Programma(Of Form)(Sub(principale)
+                                                                            principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                                                                            Dim console As Z030_SELRILIA_Console = principale._panSELRILIAConsole
+                                                                            console._btn_SELRILIA_Editor.PerformClick()
+                                                                            console._rdb_BUILDER_Settore_1.Checked = True
+                                                                            console._rdb_BUILDER_Settore_2.Checked = True
+                                                                        End Sub, Nothing))
     End Sub
 
     ''' <summary>
