@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Concurrent;
 using System.Collections.Generic;
+using System.Data.SqlClient;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
@@ -11,6 +12,8 @@ using System.Windows.Forms;
 using EldeRa;
 using EldeRa.BusinessLayer.Master;
 using EldeRa.BusinessLayer.Movements;
+using EldeRa.DataLayer;
+using EldeRa.DataLayer.Security;
 using NormeNo;
 using Newtonsoft.Json.Linq;
 using PelraLin.Kernel.BE;
@@ -373,6 +376,27 @@ namespace CSharp.Tests
 			Dictionary<string, JToken> caution = Inserted("AmountsMovements").Single();
 			Assert.Equal((int)AmountMovementReason.Deposit, (int)caution["Reason"]);
 			Assert.Equal(JTokenType.Null, caution["Note"].Type);
+		}
+
+		[Fact]
+		public void UpdateUsersThroughSqlClient_AnInsertTheServerRefuses_IsReported()
+		{
+			BrowseModeData();
+			Data("SELECT.USERS", @"{ ""results"": [ { ""columns"": [""UserID:int identity key"", ""UserCode:nvarchar(20)"", ""UserPassword:nvarchar(100)"", ""SystemUser:bit"", ""SWAccessLevelID:int""] } ] }");
+			Data("INSERT.USERS", @"{ ""error"": ""Violation of UNIQUE KEY constraint 'UQ_Users_UserCode'."" }");
+			using (SqlConnection connection = new SqlConnection(_cns))
+			using (SecurityDS ds = new SecurityDS())
+			{
+				connection.Open();
+				SecurityDS.UsersRow user = (SecurityDS.UsersRow)ds.Users.NewRow();
+				user.UserCode = "U005";
+				user.UserPassword = "";
+				user.SystemUser = false;
+				ds.Users.Rows.Add(user);
+				ExceptionDAL error = Assert.Throws<ExceptionDAL>(() => SecurityDataAdapter.Create(connection, null).UpdateUsers(ds));
+				Assert.Contains("UQ_Users_UserCode", error.Message);
+				Assert.Equal(System.Data.DataRowState.Added, user.RowState);
+			}
 		}
 	}
 }

@@ -251,11 +251,14 @@ namespace EldeRa.DataLayer.Security.MSJet
         }
 
         /// <summary>
-        /// Runs after each row is sent. For inserts it skips the adapter's own completion step,
-        /// accepts the row by hand, then reads the new autonumber into the row.
+        /// Runs after each row is sent. For a successful insert it skips the adapter's own
+        /// completion step, accepts the row by hand, then reads the new autonumber into the row.
         /// </summary>
         private void Users_RowUpdated(object sender, OleDbRowUpdatedEventArgs e)
         {
+            // Rows that failed or were already skipped are left untouched.
+            if (e.Status != UpdateStatus.Continue)
+                return;
             // Only inserts need the generated key; updates and deletes pass through unchanged.
             if (e.StatementType == StatementType.Insert)
             {
@@ -313,6 +316,9 @@ namespace EldeRa.DataLayer.Security.MSJet
         /// </summary>
         private void WorkActivities_RowUpdated(object sender, OleDbRowUpdatedEventArgs e)
         {
+            // Rows that failed or were already skipped are left untouched.
+            if (e.Status != UpdateStatus.Continue)
+                return;
             if (e.StatementType == StatementType.Insert)
             {
                 //Skip deleting new row added into WorkActivities table
@@ -370,6 +376,9 @@ namespace EldeRa.DataLayer.Security.MSJet
         /// </summary>
         private void SWAccessLevels_RowUpdated(object sender, OleDbRowUpdatedEventArgs e)
         {
+            // Rows that failed or were already skipped are left untouched.
+            if (e.Status != UpdateStatus.Continue)
+                return;
             if (e.StatementType == StatementType.Insert)
             {
                 //Skip deleting new row added into SWAccessLevels table

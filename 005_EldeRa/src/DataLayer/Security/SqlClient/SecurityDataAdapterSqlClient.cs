@@ -241,6 +241,9 @@ namespace EldeRa.DataLayer.Security.SqlClient
         /// <param name="e"></param>
         private void Users_RowUpdated(object sender, SqlRowUpdatedEventArgs e)
         {
+            // Only rows whose statement succeeded are handled. Errored or already skipped rows
+            // keep the status the adapter gave them.
+            if (e.Status != UpdateStatus.Continue) return;
             // Only inserts need handling; updated and deleted rows already carry their ids.
             if (e.StatementType == StatementType.Insert)
             {
@@ -306,6 +309,9 @@ namespace EldeRa.DataLayer.Security.SqlClient
         /// <param name="e"></param>
         private void WorkActivities_RowUpdated(object sender, SqlRowUpdatedEventArgs e)
         {
+            // Only rows whose statement succeeded are handled. Errored or already skipped rows
+            // keep the status the adapter gave them.
+            if (e.Status != UpdateStatus.Continue) return;
             // Same identity write-back as for users: skip and accept the inserted row, read
             // @@IDENTITY in the same transaction, and set WorkActivityID with the column briefly
             // unlocked.
@@ -367,6 +373,9 @@ namespace EldeRa.DataLayer.Security.SqlClient
         /// <param name="e"></param>
         private void SWAccessLevels_RowUpdated(object sender, SqlRowUpdatedEventArgs e)
         {
+            // Only rows whose statement succeeded are handled. Errored or already skipped rows
+            // keep the status the adapter gave them.
+            if (e.Status != UpdateStatus.Continue) return;
             // Same identity write-back as for users, storing the new value in SWAccessLevelID.
             if (e.StatementType == StatementType.Insert)
             {
