@@ -211,7 +211,7 @@ Partial Public Class Z030_SELRILIA_Console
                         ' AccomodationSum drives the agreement discount. Deposits, AC2 entries,
                         ' the package price and objects covered by the package are not in it.
                         If Not Mid(ImpegniObjMTRX(cntO)("ID_OBJ"), 1, 3) = "ACC" Then
-                            AccomodationSum += ImpegniObjMTRX(cntO)("TOTALE")
+                            AccomodationSum += OBJ_prz * OBJ_qta
                         End If
                         With CType(Me.Parent, A010_Principale).A012_Scontrino1
                             .ImpostaDescrizioneByIDRiga(Rigaida, OBJ_desc)

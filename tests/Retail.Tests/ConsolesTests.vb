@@ -231,6 +231,40 @@ Public Class ConsolesTests
     End Sub
 
     ''' <summary>
+    ''' Z030, a booking taken to its bill: found by the console's search (X010), then the console's
+    ''' exit button, which syncs it to the bill linked to it and goes to sales. With two loungers
+    ''' (12 each) and a 10% agreement, the agreement's discount line is 10% of both, -2.40.
+    ''' </summary>
+    <Fact>
+    Public Sub AlConto_ScontoConvenzioneSuDueSdraio()
+        Dim oggi As String = """" & Date.Today.ToString("yyyy-MM-dd") & """,""" & Date.Today.AddDays(1).ToString("yyyy-MM-dd") & """"
+        ScriviRisposte("Z1_SELRILIA_IMPEGNI_SELECT_FULL", Tabella("ID|DENOMINAZIONE|DALFRM|ALFRM", """3"",""Pren. cliente GEN"",""1"",""2"""),
+                       "SELECT.Z1_SELRILIA_IMPEGNI@ID=3", Record("DAL:datetime|AL:datetime|STATO:int|PAGATO:int|ACCONTO:int|NOTE|CODSCONTRINO|CODCLIENTE|DENOMINAZIONE|IDPACCHETTO|IDCONVENZIONE",
+                                                                 oggi & ",4,0,0,"""","""",""1LTAUA010"",""Pren. cliente GEN"","""",""7"""),
+                       "SELECT.columns@object_id=Z1_SELRILIA_IMPEGNI_OGGETTI", Campi("IDIMPEGNO", 231, "ID_OBJ", 231, "DAL", 61, "AL", 61, "STATO", 56, "QUANTITA", 106, "TOTALE", 106, "ALIVA", 106),
+                       "SELECT.Z1_SELRILIA_IMPEGNI_OGGETTI", Record("IDIMPEGNO|ID_OBJ|DAL:datetime|AL:datetime|STATO:int|QUANTITA:decimal|TOTALE:decimal|ALIVA:decimal", """3"",""GAM1""," & oggi & ",4,2,12,0"),
+                       "SELECT.columns@object_id=Z1_SELRILIA_CONVENZIONI", Campi("DENOMINAZIONE", 231, "NOTE", 231, "TIPOVARIAZIONE", 56, "VARIAZIONE", 106),
+                       "SELECT.Z1_SELRILIA_CONVENZIONI", Record("DENOMINAZIONE|NOTE|TIPOVARIAZIONE:int|VARIAZIONE:decimal(10,2)", """Residenti"","""",1,10"),
+                       "Z1_SELRILIA_PREZZI_GET", "{""output"":{""@PREZZO"":12}}", "Z1_SELRILIA_LINK_IMPEGNI_CONTI_GET_IDCONTO", "{""output"":{""@IDCONTO"":1}}",
+                       "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_GET_IDRIGA@IDIMPEGNOOGGETTO=GAM1", "{""output"":{""@IDRIGA"":11}}",
+                       "Z1_SELRILIA_LINK_IMPEGNI_OGGETTI_CONTI_GET_IDRIGA@IDIMPEGNOOGGETTO=CON", "{""output"":{""@IDRIGA"":12}}")
+        Dim messaggi As List(Of String) = Programma(Of X010_RicercaGeneralizzata)(
+            Sub(principale)
+                principale._pbp_X02_ClickPlus(principale._pbp_X02, EventArgs.Empty, False)
+                Dim console As Z030_SELRILIA_Console = principale._panSELRILIAConsole
+                Chiama(console, "_btn_SELRILIA_Ricerca_Click", console._btn_SELRILIA_Ricerca, EventArgs.Empty)
+                Evento(console._ppb_SelriliaExit, "OnClick", EventArgs.Empty)
+            End Sub,
+            Sub(ricerca)
+                ricerca._txtRicerca.Text = "Pren. cliente GEN"
+                Evento(ricerca._pcbCheck, "OnClick", EventArgs.Empty)
+            End Sub)
+        Assert.Empty(messaggi)
+        Dim prezzo = Function(riga As String) Valore(Chiamate("SP_UPDATE_PREUNI_RIGA").Last(Function(c) Valore(c, "@IDRiga") = riga), "@prezzounitario")
+        Assert.Equal({12D, -2.4D}, {prezzo("11"), prezzo("12")}.Select(Function(p) Decimal.Parse(p, Globalization.CultureInfo.InvariantCulture)))
+    End Sub
+
+    ''' <summary>
     ''' Job 23, the hotel's bookings (Z130 EXCELSIOR, X02 with EXCELSIOR on): three nights six months
     ''' ahead picked on the console's DAL and AL labels, rooms 101 and 102 (80 a night) booked and
     ''' saved into Z5_EXCELSIOR_IMPEGNI and Z5_EXCELSIOR_IMPEGNI_OGGETTI; the booking found again by
