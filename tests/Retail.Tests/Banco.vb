@@ -303,6 +303,11 @@ Public MustInherit Class Banco
         Return Text.RegularExpressions.Regex.Match(chiamata, """name"":""" & parametro & """,""type"":""[^""]*"",""out"":\w+,""value"":(""(?:[^""\\]|\\.)*""|[^,}]*)").Groups(1).Value
     End Function
 
+    ''' <summary>The transaction of a journal line, as the text ("tran":3) that the other lines of that transaction hold.</summary>
+    Protected Shared Function TransazioneDi(ByVal chiamata As String) As String
+        Return """tran"":" & Text.RegularExpressions.Regex.Match(chiamata, """tran"":(\d+)").Groups(1).Value
+    End Function
+
     ''' <summary>
     ''' Runs the action on a UI thread of its own; every 100 ms each message box is read and
     ''' answered with 'risposta', each keypad gets the next entry of 'tastierino' typed and

@@ -445,7 +445,7 @@ Public Class ConsolesTests
     Private Sub SvuotamentoAnnullato(ByVal tabella As String, ByVal messaggi As List(Of String))
         Assert.Contains("Cannot access destination table '" & tabella & "'", messaggi.Single())
         Assert.Empty(Chiamate("BULK." & tabella))
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(Chiamate("TRUNCATE." & tabella).Single(), """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(Chiamate("TRUNCATE." & tabella).Single())
         Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
     End Sub
 

@@ -291,7 +291,7 @@ Public Class Docs4Tests
                 If a130.Visible Then a130.Close()
             End Sub)
         Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(fattura)
         Assert.Contains(transazione & ",", Chiamate("SP_NEW_DOCUMENTI_INSERT_PAGAMENTO").Single())
         Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
         Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
@@ -313,7 +313,7 @@ Public Class Docs4Tests
                 a131._bnRegistra.PerformClick()
             End Sub})
         Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(fattura)
         Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
         Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
         Assert.Empty(Chiamate("SP_UPDATE_DDT_EMESSI_FROM_CODFATTURA"))
@@ -427,7 +427,7 @@ Public Class Docs4Tests
                 a131._bnRegistra.PerformClick()
             End Sub})
         Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(fattura)
         Assert.Contains(transazione & ",", Chiamate("SP_NEW_DOCUMENTI_INSERT_PAGAMENTO").Single())
         Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
         Assert.Empty(Chiamate("SP_ADE_CONFERMA_INFO_FILE"))

@@ -207,7 +207,7 @@ Public Class OrdiniTests
         Assert.Equal("""EM01""", Valore(buono, "@codeemittente"))
         Assert.Equal("""SCO0000000000009""", Valore(buono, "@codescontrino"))
         ' invoice and voucher rows in one transaction, which is committed
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(fattura)
         Assert.Contains(transazione & ",", buono)
         Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
     End Sub
@@ -255,7 +255,7 @@ Public Class OrdiniTests
                       End If
                   End Sub)
         Dim fattura As String = Chiamate("SP_INSERT_FATTURE_EMESSE").Single()
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(fattura, """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(fattura)
         Assert.Empty(Chiamate("SP_INSERT_SCONTRINI_BUONIPASTO_FATTUREEMESSE"))
         Assert.Contains(Chiamate("rollback"), Function(c) c.Contains(transazione & "}"))
         Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
@@ -407,7 +407,7 @@ Public Class OrdiniTests
         Dim temporanei As String() = Chiamate("SP_MULTIAZ__ACCORPA_ORDINI_CREA_TABELLA_TEMP")
         Assert.Equal({"""ORD0000000000005""", """ORD0000000000006"""}, temporanei.Select(Function(c) Valore(c, "@codordine")).ToArray())
         Dim accorpamento As String = Chiamate("SP_MULTIAZ_ACCORPA_ORDINI").Single()
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(accorpamento, """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(accorpamento)
         Assert.All(temporanei, Sub(c) Assert.Contains(transazione & ",", c))
         Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
         Assert.Equal(1, lotti)
@@ -852,7 +852,7 @@ Public Class OrdiniTests
         Assert.Equal("""ORD0000000000012""", Valore(riga, "@codOrdine"))
         Dim importazione As String = Chiamate("SP_NEW_ORDINI_IMPORT_INSERT_PRODOTTI_IN_ORDINE").Single()
         Assert.Equal("""ORD0000000000012""", Valore(importazione, "@codOrdine"))
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(importazione, """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(importazione)
         Assert.Contains(transazione & ",", ordine)
         Assert.Contains(transazione & ",", riga)
         Assert.Contains(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
@@ -869,7 +869,7 @@ Public Class OrdiniTests
         Assert.Equal({"Creazione Nuovo Ordine Non Riuscita!"}, _messaggi.ToArray())
         Assert.Empty(Chiamate("SP_NEW_ORDINI_POPOLA_TABELLA_FOR_IMPORT"))
         Assert.Empty(Chiamate("SP_NEW_ORDINI_IMPORT_INSERT_PRODOTTI_IN_ORDINE"))
-        Dim transazione As String = """tran"":" & Text.RegularExpressions.Regex.Match(Chiamate("SP_NEW_ORDINI_INSERT_ORDINE").Last(), """tran"":(\d+)").Groups(1).Value
+        Dim transazione As String = TransazioneDi(Chiamate("SP_NEW_ORDINI_INSERT_ORDINE").Last())
         Assert.DoesNotContain(Chiamate("commit"), Function(c) c.Contains(transazione & "}"))
     End Sub
 
