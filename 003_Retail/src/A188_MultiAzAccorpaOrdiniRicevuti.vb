@@ -204,6 +204,8 @@ Public Class A188_MultiAzAccorpaOrdiniRicevuti
                     GestioneDB.KillConn(connection)
                 End Try
 
+            Else
+                GestioneDB.KillConn(connection)
             End If
 
         Catch ex As Exception
