@@ -165,7 +165,7 @@ Public Class Queen
         End Try
     End Sub
 
-    Public Sub Get_DB(Optional ByRef conn As SqlClient.SqlConnection = Nothing, Optional ByRef tran As SqlClient.SqlTransaction = Nothing)
+    Public Sub Get_DB(Optional ByVal conn As SqlClient.SqlConnection = Nothing, Optional ByRef tran As SqlClient.SqlTransaction = Nothing)
         'Se l'ID è vuoto esco senza nulla da fare
         If _ID.Trim = "" Then
             Exit Sub

@@ -104,6 +104,25 @@ Public Class ConsolesTests
     End Sub
 
     ''' <summary>
+    ''' Queen's insert without a transaction, as Z035 and Z036 save: two conventions inserted in turn
+    ''' give back both connections each insert opens (its own and its read-back's), so the database
+    ''' sees two logins in all.
+    ''' </summary>
+    <Fact>
+    Public Sub Queen_InserimentiSenzaTransazione_ConnessioniRestituite()
+        AvviaServer("SELECT.columns", Campi("DENOMINAZIONE", 231), "SELECT.Z1_SELRILIA_CONVENZIONI", Record("DENOMINAZIONE", """Residenti"""),
+                    "Z0_QUEEN_RESERVED_SP_DEFAULT_ON_INSERT", "{""output"":{""@DEFAULTVALUE"":false}}")
+        Dim convenzione As New Queen("Z1_SELRILIA_CONVENZIONI")
+        For Each nome As String In {"Residenti", "Turisti"}
+            convenzione.ID = ""
+            convenzione("DENOMINAZIONE") = nome
+            convenzione.Insert_DB()
+        Next
+        Assert.Equal(2, Chiamate("INSERT.Z1_SELRILIA_CONVENZIONI").Length)
+        Assert.Equal(2, Chiamate("login").Length)
+    End Sub
+
+    ''' <summary>
     ''' Z036, the packages (the console's PACCHETTI button): one umbrella for two weeks, typed on
     ''' the keypads; a duration of 0 is refused, then the package is inserted in
     ''' Z1_SELRILIA_PACCHETTI with its contents, the season prices it starts with and its period.
