@@ -1828,8 +1828,9 @@ Label_CloseForm:
     End Function
 
     ''' <summary>
-    ''' Public and without a Try, so any error, NULL casts included, goes to the caller. This is the
-    ''' only article lookup that also fills the composite and statistics flags.
+    ''' Public and without a Catch, so any error, NULL casts included, goes to the caller once the
+    ''' connection is closed. This is the only article lookup that also fills the composite and
+    ''' statistics flags.
     ''' </summary>
     Public Function GetArticoloFromCode(ByVal code As String) As _Strutture.Article
 
@@ -1839,73 +1840,76 @@ Label_CloseForm:
 
         'creo nuova connessione
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        'apro connessione
-        _conn.ConnectionString = GestioneDB.CNS(0)
-        _conn.Open()
-        'creo comando
-        cmd = _conn.CreateCommand
+        Try
+            'apro connessione
+            _conn.ConnectionString = GestioneDB.CNS(0)
+            _conn.Open()
+            'creo comando
+            cmd = _conn.CreateCommand
 
-        'preparo comando
-        With cmd
-            .CommandText = "SP_SELECT_ARTICOLI_BYCODE"
-            .CommandType = CommandType.StoredProcedure
+            'preparo comando
+            With cmd
+                .CommandText = "SP_SELECT_ARTICOLI_BYCODE"
+                .CommandType = CommandType.StoredProcedure
 
-            .Parameters.Add(New SqlClient.SqlParameter("@code", code))
-
-        End With
-        'eseguo la query
-        rd = cmd.ExecuteReader()
-
-        'inizializzzazione vettore restituito dalla funzione
-        articolorestituito = Nothing
-        'recupero i dati
-        While rd.Read()
-
-            ' While this reader holds _conn, GetMarcaByCode, GetGruppoByCode, GetCategoriaByCode
-            ' and GetFornitoreByCode each open a connection of their own, because a second command
-            ' on _conn would fail while the reader is open. Each row read costs those four extra
-            ' connections and round trips.
-            With articolorestituito
-
-                .Codice = code
-                .Denominazione = CType(rd("DENOMINAZIONE"), String)
-                .InPromozione = CType(rd("INPROMOZIONE"), Boolean)
-                'QUESTE 4 ORA SONO STRINGHE CONTENENTI IL VALORE DECODIFICATO
-                .Marca = GetMarcaByCode(CType(rd("CODMARCA"), String))
-                .Gruppo = GetGruppoByCode(CType(rd("CODGRUPPO"), String))
-                .Categoria = GetCategoriaByCode(CType(rd("CODCATEGORIA"), String))
-                .Fornitore = GetFornitoreByCode(CType(rd("CODFORNITORE"), String))
-                ' Only the barcode is trimmed of leading and trailing spaces; the other text
-                ' fields are kept as read.
-                .Barcode = Trim(CType(rd("CODEBARCODE"), String))
-
-                .InConfezione = CType(rd("INCONFEZIONE"), Boolean)
-                .DescrizioneTouchScreen = CType(rd("DESCRIZIONETUCH"), String)
-                .Image = CType(rd("IMAGE"), String)
-                .Notes = CType(rd("ANNOTAZIONI"), String)
-                .CodeArtFornitore = CType(rd("CODARTFORNITORE"), String)
-                .PrezzoVendita = CType(rd("PREZZOVENDITA"), Double)
-                .PrezzoAcquisto = CType(rd("PREZZO"), Double)
-                .Agio = CType(rd("AGIO"), Double)
-                .UnitiesInVendita = CType(rd("MODEVENDITA"), String)
-                .UnitiesInAcquisto = CType(rd("MODEACQUISTO"), String)
-                .UnitiesInRiordino = CType(rd("UDMRIORDINO"), String)
-                .Peso = CType(rd("PESO"), Double)
-                .VenditaLibera = CType(rd("VENDITALIBERA"), Boolean)
-
-                .ArticoloComposto = CType(rd("ARTICOLOCOMPOSTO"), Boolean)
-                .GiacenzaImpostabileComposto = CType(rd("GIACENZAIMPOSTABILECOMPOSTO"), Boolean)
-
-                .DataUltimoAggiornamento = CType(rd("DATAULTIMOAGGIORNAMENTO"), Date)
-                .VisualizzazaSuStatistica = CType(rd("VISUALIZZASUSTATISTICA"), Boolean)
-                .Tipoagio = CType(rd("TIPOAGIO"), Byte)
+                .Parameters.Add(New SqlClient.SqlParameter("@code", code))
 
             End With
+            'eseguo la query
+            rd = cmd.ExecuteReader()
 
-        End While
-        'chiudo il reader e la connessione
-        rd.Close()
-        GestioneDB.KillConn(_conn)
+            'inizializzzazione vettore restituito dalla funzione
+            articolorestituito = Nothing
+            'recupero i dati
+            While rd.Read()
+
+                ' While this reader holds _conn, GetMarcaByCode, GetGruppoByCode, GetCategoriaByCode
+                ' and GetFornitoreByCode each open a connection of their own, because a second command
+                ' on _conn would fail while the reader is open. Each row read costs those four extra
+                ' connections and round trips.
+                With articolorestituito
+
+                    .Codice = code
+                    .Denominazione = CType(rd("DENOMINAZIONE"), String)
+                    .InPromozione = CType(rd("INPROMOZIONE"), Boolean)
+                    'QUESTE 4 ORA SONO STRINGHE CONTENENTI IL VALORE DECODIFICATO
+                    .Marca = GetMarcaByCode(CType(rd("CODMARCA"), String))
+                    .Gruppo = GetGruppoByCode(CType(rd("CODGRUPPO"), String))
+                    .Categoria = GetCategoriaByCode(CType(rd("CODCATEGORIA"), String))
+                    .Fornitore = GetFornitoreByCode(CType(rd("CODFORNITORE"), String))
+                    ' Only the barcode is trimmed of leading and trailing spaces; the other text
+                    ' fields are kept as read.
+                    .Barcode = Trim(CType(rd("CODEBARCODE"), String))
+
+                    .InConfezione = CType(rd("INCONFEZIONE"), Boolean)
+                    .DescrizioneTouchScreen = CType(rd("DESCRIZIONETUCH"), String)
+                    .Image = CType(rd("IMAGE"), String)
+                    .Notes = CType(rd("ANNOTAZIONI"), String)
+                    .CodeArtFornitore = CType(rd("CODARTFORNITORE"), String)
+                    .PrezzoVendita = CType(rd("PREZZOVENDITA"), Double)
+                    .PrezzoAcquisto = CType(rd("PREZZO"), Double)
+                    .Agio = CType(rd("AGIO"), Double)
+                    .UnitiesInVendita = CType(rd("MODEVENDITA"), String)
+                    .UnitiesInAcquisto = CType(rd("MODEACQUISTO"), String)
+                    .UnitiesInRiordino = CType(rd("UDMRIORDINO"), String)
+                    .Peso = CType(rd("PESO"), Double)
+                    .VenditaLibera = CType(rd("VENDITALIBERA"), Boolean)
+
+                    .ArticoloComposto = CType(rd("ARTICOLOCOMPOSTO"), Boolean)
+                    .GiacenzaImpostabileComposto = CType(rd("GIACENZAIMPOSTABILECOMPOSTO"), Boolean)
+
+                    .DataUltimoAggiornamento = CType(rd("DATAULTIMOAGGIORNAMENTO"), Date)
+                    .VisualizzazaSuStatistica = CType(rd("VISUALIZZASUSTATISTICA"), Boolean)
+                    .Tipoagio = CType(rd("TIPOAGIO"), Byte)
+
+                End With
+
+            End While
+            'chiudo il reader (la connessione nel Finally)
+            rd.Close()
+        Finally
+            GestioneDB.KillConn(_conn)
+        End Try
 
         Return articolorestituito
 
@@ -1983,51 +1987,54 @@ Label_CloseForm:
 
         'creo nuova connessione
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-        'apro connessione
-        _conn.ConnectionString = GestioneDB.CNS(0)
-        _conn.Open()
-        'creo comando
-        cmd = _conn.CreateCommand
-        'preparo comando
-        With cmd
-            .CommandText = "SP_SELECT_ARTICOLI_BYCODE_AND_FORNITORE"
-            .CommandType = CommandType.StoredProcedure
-            .Parameters.Add(New SqlClient.SqlParameter("@code", code))
-            .Parameters.Add(New SqlClient.SqlParameter("@denominazioneFornitore", fornitore))
-        End With
-        'eseguo la query
-        rd = cmd.ExecuteReader()
-        'inizializzzazione vettore restituito dalla funzione
-        articolorestituito = New _Strutture.Article
-        'recupero i dati
-        While rd.Read()
-            With articolorestituito
-                .Codice = code
-                .Denominazione = CType(rd("DENOMINAZIONE"), String)
-                .InPromozione = CType(rd("INPROMOZIONE"), Boolean)
-                .Marca = GetMarcaByCode(CType(rd("CODMARCA"), String))
-                .Gruppo = GetGruppoByCode(CType(rd("CODGRUPPO"), String))
-                .Categoria = GetCategoriaByCode(CType(rd("CODCATEGORIA"), String))
-                .Fornitore = GetFornitoreByCode(CType(rd("CODFORNITORE"), String))
-                .Barcode = CType(rd("CODEBARCODE"), String)
-                .InConfezione = CType(rd("INCONFEZIONE"), Boolean)
-                .DescrizioneTouchScreen = CType(rd("DESCRIZIONETUCH"), String)
-                .Image = CType(rd("IMAGE"), String)
-                .Notes = CType(rd("ANNOTAZIONI"), String)
-                .CodeArtFornitore = CType(rd("CODARTFORNITORE"), String)
-                .PrezzoVendita = CType(rd("PREZZOVENDITA"), Double)
-                .PrezzoAcquisto = CType(rd("PREZZO"), Double)
-                .Agio = CType(rd("AGIO"), Double)
-                .UnitiesInVendita = CType(rd("MODEVENDITA"), String)
-                .UnitiesInAcquisto = CType(rd("MODEACQUISTO"), String)
-                .UnitiesInRiordino = CType(rd("UDMRIORDINO"), String)
-                .Peso = CType(rd("PESO"), Double)
-                .Tipoagio = CType(rd("TIPOAGIO"), Byte)
+        Try
+            'apro connessione
+            _conn.ConnectionString = GestioneDB.CNS(0)
+            _conn.Open()
+            'creo comando
+            cmd = _conn.CreateCommand
+            'preparo comando
+            With cmd
+                .CommandText = "SP_SELECT_ARTICOLI_BYCODE_AND_FORNITORE"
+                .CommandType = CommandType.StoredProcedure
+                .Parameters.Add(New SqlClient.SqlParameter("@code", code))
+                .Parameters.Add(New SqlClient.SqlParameter("@denominazioneFornitore", fornitore))
             End With
-        End While
-        'chiudo il reader e la connessione
-        rd.Close()
-        GestioneDB.KillConn(_conn)
+            'eseguo la query
+            rd = cmd.ExecuteReader()
+            'inizializzzazione vettore restituito dalla funzione
+            articolorestituito = New _Strutture.Article
+            'recupero i dati
+            While rd.Read()
+                With articolorestituito
+                    .Codice = code
+                    .Denominazione = CType(rd("DENOMINAZIONE"), String)
+                    .InPromozione = CType(rd("INPROMOZIONE"), Boolean)
+                    .Marca = GetMarcaByCode(CType(rd("CODMARCA"), String))
+                    .Gruppo = GetGruppoByCode(CType(rd("CODGRUPPO"), String))
+                    .Categoria = GetCategoriaByCode(CType(rd("CODCATEGORIA"), String))
+                    .Fornitore = GetFornitoreByCode(CType(rd("CODFORNITORE"), String))
+                    .Barcode = CType(rd("CODEBARCODE"), String)
+                    .InConfezione = CType(rd("INCONFEZIONE"), Boolean)
+                    .DescrizioneTouchScreen = CType(rd("DESCRIZIONETUCH"), String)
+                    .Image = CType(rd("IMAGE"), String)
+                    .Notes = CType(rd("ANNOTAZIONI"), String)
+                    .CodeArtFornitore = CType(rd("CODARTFORNITORE"), String)
+                    .PrezzoVendita = CType(rd("PREZZOVENDITA"), Double)
+                    .PrezzoAcquisto = CType(rd("PREZZO"), Double)
+                    .Agio = CType(rd("AGIO"), Double)
+                    .UnitiesInVendita = CType(rd("MODEVENDITA"), String)
+                    .UnitiesInAcquisto = CType(rd("MODEACQUISTO"), String)
+                    .UnitiesInRiordino = CType(rd("UDMRIORDINO"), String)
+                    .Peso = CType(rd("PESO"), Double)
+                    .Tipoagio = CType(rd("TIPOAGIO"), Byte)
+                End With
+            End While
+            'chiudo il reader (la connessione nel Finally)
+            rd.Close()
+        Finally
+            GestioneDB.KillConn(_conn)
+        End Try
 
         Return articolorestituito
 

@@ -132,6 +132,27 @@ Public Class SweepregTests
     End Sub
 
     ''' <summary>
+    ''' The generalized search (Z010) reading an article by its code, as the remote bill and A030's
+    ''' temporary packs read it: an article with no supplier's article code (NULL) fails the read,
+    ''' and the next read on the same search still finds its article.
+    ''' </summary>
+    <Fact>
+    Public Sub Ricerca_ArticoloConCampoNullo_LaLetturaSeguenteRiesce()
+        Dim articolo As String() = ArticoloPerCodice(False)
+        AvviaServer(articolo)
+        Dim nome As String = Nothing
+        Esegui(Sub()
+                   Using ricerca As New Z010_RicercaGeneralizzata(Nothing, Nothing, 0, 0, "", _Enumerazioni.ValueCallerToReturned.Settore, _Enumerazioni.ModalityQuery.General)
+                       ScriviRisposte(articolo(0), articolo(1).Replace("""ART-0042""", "null"))
+                       Assert.Throws(Of InvalidCastException)(Function() ricerca.GetArticoloFromCode("1A0000000042"))
+                       ScriviRisposte(articolo(0), articolo(1))
+                       nome = ricerca.GetArticoloFromCode("1A0000000042").Denominazione
+                   End Using
+               End Sub)
+        Assert.Equal("ACQUA NATURALE 1L", nome)
+    End Sub
+
+    ''' <summary>
     ''' Job 13, banks (A060): the bank is picked in the search by its ABI, a CAB of five digits
     ''' that is not in the archive opens a new agency, which is saved under ABI+CAB; a CAB of four
     ''' digits leaves the save disabled.
