@@ -720,10 +720,12 @@ Public Class A045_AnagraficheVarianti
             GestioneDB.EseguiSPInTransazione(DBC, mySqTrans, CommandSP, myParams)
 
             ' Returns the procedure's @ESITO value: 0 for saved, 1 for a name already present.
+            ' A failed call returns -1.
             DB_VARIANTI_INSERT_UPDATE = CInt(myParams(15).Value)
             codiceVarianteOUTPUT = myParams(16).Value.ToString
         Catch ex As Exception
             Call Msg.Err(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot), True)
+            DB_VARIANTI_INSERT_UPDATE = -1
         Finally
             GestioneDB.KillConn(DBC)
         End Try

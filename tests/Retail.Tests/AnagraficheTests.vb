@@ -134,6 +134,28 @@ Public Class AnagraficheTests
         Assert.Equal("""V1""", Valore(Chiamate("SP_VARIANTI_DELETE").Single(), "@codVariante").Replace(" ", ""))
     End Sub
 
+    ''' <summary>The variants list of A045 (SP_VARIANTI_SELECT_DGW): V1, SENZA ZUCCHERO.</summary>
+    Private Shared ReadOnly ListaVarianti As String = Tabella("CODVARIANTE|DENOMINAZIONE|VARIAZIONE_POS:float|VARIAZIONE_NEG:float|VARIAZIONE_POS_1:float|VARIAZIONE_POS_2:float|" &
+        "VARIAZIONE_POS_3:float|VARIAZIONE_POS_4:float|CODARTICOLOSFUSO|QTAINUDMASFUSO:float|UDMAARTICOLOSFUSO|ARTICOLOSFUSOCONSUMATO", """V1"",""SENZA ZUCCHERO"",0,0,0,0,0,0,"""",0,"""",""""")
+
+    ''' <summary>Job 11, variants (A045): a new variant the database fails to save is not reported as inserted.</summary>
+    <Fact>
+    Public Sub Varianti_SalvataggioFallito_NonDaInserita()
+        Dim info As String = Nothing
+        Dim messaggi As String() = Percorso(Of A045_AnagraficheVarianti)(A010_Principale.StatiPanDin.ANAGRAFICHE, "A09",
+            Sub(a045)
+                Dim griglia As DataGridView = a045._dgvVarianti
+                griglia.EndEdit()
+                griglia.Rows(griglia.Rows.Count - 1).Cells("ColDENOMINAZIONE").Value = "DOPPIO"
+                Clic(griglia, 13, griglia.Rows.Count - 1)
+                info = a045._lblInfo.Text
+            End Sub,
+            {"SP_VARIANTI_SELECT_DGW", ListaVarianti, "SP_VARIANTI_INSERT_UPDATE", "{""error"":""connessione persa""}"},
+            pronto:=Function(a045) a045._dgvVarianti.Rows.Count > 0)
+        Assert.Single(messaggi)
+        Assert.Equal("", info)
+    End Sub
+
     ''' <summary>
     ''' Job 11, variant links (A046, from A045's button): the grid loads with no error box; the
     ''' variants of the first article are copied to the clipboard and pasted on the second, which
