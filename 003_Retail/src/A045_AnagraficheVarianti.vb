@@ -588,7 +588,7 @@ Public Class A045_AnagraficheVarianti
             Else
                 Select Case e.ColumnIndex
                     Case 1, 2
-                        _rowIndexRigaPerRicerca = e.RowIndex
+                        _rowIndexRigaPerRicerca = _dgvVarianti.SelectedRows(0).Index
                         RicercaArticoloDaAssociareAVariante()
                     Case 3
                         Dim __codVariante As String = ""

@@ -157,6 +157,35 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
+    ''' Job 11, variants (A045): a click on the name of the saved variant's third article opens the
+    ''' search, and the article picked there is linked to that variant.
+    ''' </summary>
+    <Fact>
+    Public Sub Varianti_ArticoloAggiuntoDallaRigaArticoli_LegatoAllaVariante()
+        Dim messaggi As String() = Percorso(Of A045_AnagraficheVarianti)(A010_Principale.StatiPanDin.ANAGRAFICHE, "A09",
+            Sub(a045)
+                a045._dgvVarianti.CurrentCell = a045._dgvVarianti.Rows(0).Cells("ColDENOMINAZIONE")
+                Clic(a045._dgvArticoliAssociati, 1, 2)
+            End Sub,
+            {"SP_VARIANTI_SELECT_DGW", ListaVarianti,
+             "SP_VARIANTI_ARTICOLI_ASSOCIATI", Tabella("CODE|DENOMINAZIONE|CODICE", """A1"",""CAFFE"",""F1""", """A2"",""TE"",""F2""", """A3"",""LATTE"",""F3"""),
+             "SP_VARIANTI_ARTICOLI_ASSOCIABILI_SELECT_FULL", Tabella("CODARTICOLO|DENOMINAZIONE|CODARTFOR", """A4"",""CIOCCOLATA"",""F4""")},
+            altre:=Sub(f)
+                       If TypeOf f Is X010_RicercaGeneralizzata Then
+                           Dim ricerca As X010_RicercaGeneralizzata = CType(f, X010_RicercaGeneralizzata)
+                           ricerca._txtRicerca.Text = "CIOC"
+                           Evento(ricerca._pcbCheck, "OnClick", EventArgs.Empty)
+                           ricerca.Close()
+                       End If
+                   End Sub,
+            pronto:=Function(a045) a045._dgvVarianti.Rows.Count > 0)
+        Assert.Empty(messaggi)
+        Dim associazione As String = Chiamate("SP_VARIANTI_ASSOCIAZIONE").Single()
+        Assert.Equal("""V1""", Valore(associazione, "@codeVariante").Replace(" ", ""))
+        Assert.Equal("""A4""", Valore(associazione, "@codeArticolo").Replace(" ", ""))
+    End Sub
+
+    ''' <summary>
     ''' Job 11, variant links (A046, from A045's button): the grid loads with no error box; the
     ''' variants of the first article are copied to the clipboard and pasted on the second, which
     ''' gets the link (mode 0).
