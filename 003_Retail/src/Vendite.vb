@@ -85,8 +85,6 @@ Public Class Vendite
             PARAM(4) = GestioneDB.GetPar__IN("@pv", _pv, SqlDbType.VarChar, 4)
 
             GestioneDB.FillReaderBySPInTransazione(cn, ts, "SP_SMARTEDI_MOVIMENTI", PARAM, rsVendite)
-            ' A non-empty @msg from the procedure is raised as an exception with that text.
-            If PARAM(1).Value <> String.Empty Then Throw New Exception(PARAM(1).Value)
             If Not rsVendite.HasRows Then Return
             ' Clears the previous load so a repeated call replaces the rows instead of appending
             ' to them.
@@ -110,8 +108,10 @@ Public Class Vendite
 
             ' The reader must be closed before Commit, because the connection can't run the commit
             ' while a reader is open. SqlClient also fills output parameters only once the reader
-            ' is closed, and PARAM(0) is read after this point.
+            ' is closed, and PARAM(1) and PARAM(0) are read after this point.
             rsVendite.Close()
+            ' A non-empty @msg from the procedure is raised as an exception with that text.
+            If PARAM(1).Value <> String.Empty Then Throw New Exception(PARAM(1).Value)
             ts.Commit()
 
             Me._ULTIMARIGASCONTRINIESPORTATA = PARAM(0).Value

@@ -775,6 +775,27 @@ Public Class AnagraficheTests
     End Sub
 
     ''' <summary>
+    ''' Job 14, SmartEDI (A058, E06): sales given with an error in @msg are not exported; the error
+    ''' is shown and no sales file is written.
+    ''' </summary>
+    <Fact>
+    Public Sub SmartEdi_ErroreDellaProcedura_NessunFile()
+        Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
+        Dim cartella As String = Path.Combine(_radice, "smartedi")
+        Dim messaggi As String() = Percorso(Of A058_EdicolaSmartEDI)(A010_Principale.StatiPanDin.EDICOLA, "E06", Sub(a058) a058._bn_export.PerformClick(),
+            {"SP_SMARTEDI_READSETTINGS", "{""results"":[{""columns"":[""TIPOFILE"",""PRODOTTIDIRECTORY"",""ART_KEYCLI"",""ART_KEYAZ"",""ART_UTENTE"",""ART_MARCA"",""ART_FORNITORE"",""ART_CATEGORIA"",""ART_GRUPPO"",""SCONTRINIDIRECTORY""," &
+                 """FTPHOST"",""FTPUID"",""FTPPWD"",""FTPFOLDER_BOLLE"",""FTPFOLDER_VENDITE"",""BCKFILES:bit"",""BCKDIRECTORY"",""DL"",""PV""]," &
+                 """rows"":[[""TXT"",""" & Path.Combine(cartella, "bolle") & """,""RET"",""001"",""OP001"",""M1"",""F1"",""C1"",""G1"",""" & Path.Combine(cartella, "vendite") & """," &
+                 """"","""","""",""bolle"",""vendite"",true,""" & Path.Combine(cartella, "bck") & """,""D01"",""1234""]]}],""output"":{""@msg"":""""}}",
+             "SP_SMARTEDI_MOVIMENTI", "{""results"":[{""columns"":[""IDTN"",""EAN"",""USCITA"",""DATAVENDITA"",""IDTRAN"",""PRZVEN"",""QTAVENDUTA"",""UNIVOCOPROGRIGA"",""SEGNO""]," &
+                 """rows"":[[""D01|1234|567"",""9771120000001"",""02"",""20261215103000"",""T1"",""250"",""1"",""1"",""+""]]}]," &
+                 """output"":{""@ultimaRigaScontriniDaEsportare"":42,""@msg"":""PV SCONOSCIUTO""}}"},
+            impostazioni:={"//SMARTEDI_ENABLED_TYPE", "2"})
+        Assert.Contains("PV SCONOSCIUTO", messaggi.Single())
+        Assert.Empty(Directory.GetFiles(Path.Combine(cartella, "bck")))
+    End Sub
+
+    ''' <summary>
     ''' Job 14, SmartEDI's delivery notes (A058, E06): the import lists the settings' FTP folder on
     ''' stubs/DeviceStandIns (ftp), fetches the note of its PV, takes it off the server and stores
     ''' its row, an issue not yet known, as a new article with its title and barcode, in one
