@@ -461,6 +461,7 @@ Partial Public Class A027_Confezioni
                     _codiceNuovaConfezione = parCode.Value
                 Else
                     Msg.Err(Localizzazione._DG("88880503"), True)
+                    errCode = -1
                 End If
             End With
 

@@ -333,6 +333,49 @@ Public Class ArticlesTests
     End Sub
 
     ''' <summary>
+    ''' A030 (B01) in insert mode: a pack of 6 (A027) that the database does not insert is neither
+    ''' counted nor committed nor listed on the article.
+    ''' </summary>
+    <Fact>
+    Public Sub Confezioni_InserimentoSenzaRighe_NonSiConferma()
+        Guardian._Mod_BAR = True
+        Installa()
+        ScriviRisposte("SP_SELECT_CODICE_FROM_FORNITORE", "{""output"":{""@value"":""F0001""}}",
+                       "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA", "{""output"":{""@isPresent"":false}}",
+                       "SP_SELECT_IS_PRESENT_CODEBARCODE", "{""output"":{""@isPresent"":false}}",
+                       "SP_SELECT_PROGID_CONFEZIONITEMPORANEE", "{""output"":{""@progid"":9}}",
+                       "SP_INSERT_CONFEZIONITEMPORANEE", "{""rowsAffected"":0}")
+        Dim confezioni As Integer = -1
+        Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
+            Sub(a030)
+                a030._txtDenominazione.Text = "ACQUA"
+                a030._txtMarca.Text = "FONTI"
+                a030._txtCategoria.Text = "BEVANDE"
+                a030._txtFornitore.Text = "ROSSI SRL"
+                a030._txtCodFornitore.Text = "ART-0043"
+                a030._txtCodiceABarre.Text = "8009876543210"
+                a030._txtPrezzoAcquisto.Text = "0,2"
+                a030._txtAgio.Text = "0"
+                a030._txtPrezzoVendita.Text = "0,5"
+                a030._bnConfezione.PerformClick()
+                confezioni = a030._lstConfezione.Items.Count
+            End Sub},
+            Sub(f)
+                If TypeOf f Is A027_Confezioni Then
+                    Dim a027 As A027_Confezioni = CType(f, A027_Confezioni)
+                    a027._txtQtaInConfezione.Text = "6"
+                    a027._txtCodiceABarre.Text = "8009876543227"
+                    a027._bnInserisce.PerformClick()
+                    a027.Close()
+                End If
+            End Sub)
+        Assert.Contains(Localizzazione._DG("88880503"), messaggi)
+        Assert.Equal(0, confezioni)
+        Assert.Empty(Chiamate("SP_INSERT_CONTATORE_CONFEZIONITEMPORANEE"))
+        Assert.Empty(Chiamate("commit"))
+    End Sub
+
+    ''' <summary>
     ''' A027 opened on the loaded pack: the sale surcharge rate, typed twice, is recalculated once
     ''' per edit, so with the stock box emptied in between its second edit warns once of that box.
     ''' </summary>
