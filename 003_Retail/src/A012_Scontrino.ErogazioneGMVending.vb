@@ -269,6 +269,7 @@ Partial Public Class A012_Scontrino
 
         Catch ex As Exception
             Msg.Err(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True, 0)
+            res = -20
         Finally
             If _VG_GMVENDING_DEVICE_EnableDebug = True Then
                 strLOG = " (T) - EXEC TIME  " & (System.Environment.TickCount - TickCount_Start).ToString & " / " & DateDiff(DateInterval.Second, Time_Start, Now)
@@ -281,8 +282,8 @@ Partial Public Class A012_Scontrino
             F_Application.Clean_GC()
         End Try
 FINE:
-        ' Only the early returns (-10 no motors, -20 move failure, -30 no ready motor) report
-        ' failure. Every other path, including a caught exception, returns res unchanged.
+        ' The early returns (-10 no motors, -20 move failure, -30 no ready motor) and a caught
+        ' exception (-20, as a move failure) report failure. Every other path returns res unchanged.
         Return res
 
     End Function

@@ -655,4 +655,21 @@ Public Class BillTests
         Assert.Empty(Chiamate("SP_EVENTI_SQL_INSERT").Where(Function(c) c.Contains("""value"":5001")))
     End Sub
 
+    ''' <summary>
+    ''' The same event when the product's motor row has no motor id: the dispensing stops on the
+    ''' error, the request is answered with the failure code -20, not 1, and the bill is not closed.
+    ''' </summary>
+    <Fact>
+    Public Sub ShopRelax_ErroreInErogazione_ContoNonChiuso()
+        ScriviRisposte("SP_EVENTI_SQL_SELECT", Tabella("ID:bigint|DATA|TIPO:int|VALORE:bigint|PRODOTTO|COMANDO|RICHIESTA|MATRICOLA|POSTAZIONE",
+                                                       "1,""x"",19,5001,""SHOPRELAX|SATISPAY"",""CASH"",""77"",""M1"",""P1"""),
+                       "SP_GMVENDING_ARTICOLI_GET_MOTORS", Tabella("IDMOTOR:int", "null"))
+        Programma(Function(principale, n)
+                      Chiama(principale.A012_Scontrino1, "VerificaEventiSQL")
+                      Return False
+                  End Function)
+        Assert.Contains("RESPONSE = -20", Chiamate("UPDATE.SHOPRELAX_REQUESTS").Single())
+        Assert.Empty(Chiamate("SP_EVENTI_SQL_INSERT").Where(Function(c) c.Contains("""value"":5001")))
+    End Sub
+
 End Class
