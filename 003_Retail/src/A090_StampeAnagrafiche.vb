@@ -332,8 +332,10 @@ Public Class A090_StampeAnagrafiche
     Dim _filtro As Byte = 0 'per comodità si fa un coppia con _codiceTrovato da qui mi leggo il codice del filtro
     ' questa procedura serve a togliere tutti i filtri esistenti
     Private Sub ResetFilters()
-        ' Only the per-filter codes are cleared here. _codiceTrovato, _descrizioneTrovata and
-        ' _filtro keep their values.
+        ' The per-filter codes and the shared search result are cleared here. _filtro keeps its
+        ' value, as the filter's radio button stays checked.
+        _codiceTrovato = ""
+        _descrizioneTrovata = ""
         _codSettore = ""
         _codGruppo = ""
         _codCategoria = ""

@@ -133,6 +133,26 @@ Public Class PrintsTests
     End Sub
 
     ''' <summary>
+    ''' Job 18, price lists (A090, X05 I01): a sector picked in the search (Z010) and then cleared
+    ''' with Annulla goes no more to the price lists' procedure.
+    ''' </summary>
+    <Fact>
+    Public Sub Listini_IlSettoreAnnullatoNonFiltraLaStampa()
+        Avvia({}, "SP_SELECT_SETTORI", Tabella("CODICE|DENOMINAZIONE", """S01"",""BEVANDE"""),
+              "SP_SELECT_SETTORE_FROM_CODICE", Tabella("DENOMINAZIONE", """BEVANDE"""))
+        Esegui(Sub()
+                   Dim a090 As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+                   a090.Show()
+                   a090._bnSettore.PerformClick()
+                   a090._bnAnnulla.PerformClick()
+                   a090._rb_Listini.Checked = True
+                   a090._bnEsegui.PerformClick()
+                   a090.Close()
+               End Sub, altre:=SceltaDallaRicerca(0))
+        Assert.Equal("""""", Valore(Chiamate("SP_REPORT_LISTINI").Single(), "@codiceFiltro"))
+    End Sub
+
+    ''' <summary>
     ''' Job 18, articles' registry (A090, X05 I01): a brand picked in the search (Z010) and then left
     ''' for a VAT rate picked there goes no more to the print, which gets the VAT rate alone.
     ''' </summary>
