@@ -352,7 +352,7 @@ Public Class A194_New_Ordini_Bugs
 
 
             Using report As New NuovaReportViewer
-                Dim reportApathPercorso As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_BUGS.rpt"
+                Dim reportApathPercorso As String = AppParameters.Path & "\Reports\Templates\NEW_ORDINI_Templates\NEW_ORDINI_BUGS.rpt"
 
                 report.VisualizzaReport(reportApathPercorso, param, dati)
                 report.ShowDialog(Me)

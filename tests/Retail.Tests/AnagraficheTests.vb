@@ -612,11 +612,6 @@ Public Class AnagraficheTests
         Assert.Single(Chiamate("commit"))
     End Sub
 
-    ''' <summary>The file a template path names, read from the program's working folder as the program reads it.</summary>
-    Private Shared Function FileDelModello(ByVal modello As String) As String
-        Return Path.GetFullPath(modello.Replace("\"c, Path.DirectorySeparatorChar))
-    End Function
-
     ''' <summary>
     ''' Job 14, newsstand distribution (A052, E03): a product found by its title cannot be added
     ''' before a customer is chosen; with the customer picked from the list (shown once its search

@@ -404,6 +404,11 @@ Public MustInherit Class Banco
         Return schermo.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(schermo, argomenti)
     End Function
 
+    ''' <summary>The file a template path names, read from the program's working folder as the program reads it.</summary>
+    Protected Shared Function FileDelModello(ByVal modello As String) As String
+        Return Path.GetFullPath(modello.Replace("\"c, Path.DirectorySeparatorChar))
+    End Function
+
     ''' <summary>The open window of the type given (Nothing when none is open).</summary>
     Protected Shared Function Schermo(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault()

@@ -547,7 +547,8 @@ Public Class OrdiniTests
 
     ''' <summary>A190's new order for PANIFICIO with one line (A199's set-up), then the steps given on it.</summary>
     Private Sub NuovoOrdine(ByVal azione As Action(Of A190_New_Ordini), ByVal altre As Action(Of Form), Optional ByVal rapporti As List(Of String) = Nothing,
-                            Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing, Optional ByVal impostazioni As String() = Nothing)
+                            Optional ByVal risposta As Func(Of String, DialogResult?) = Nothing, Optional ByVal impostazioni As String() = Nothing,
+                            Optional ByVal modelli As List(Of String) = Nothing)
         ScriviRisposte("SP_NEW_ORDINI_SELECT_RIGHE_ORDINE", "{""results"":[{""columns"":[""id:bigint"",""codProdotto"",""codProdottoFornitore"",""descrizione"",""qta:decimal(18,9)"",""prezzo:decimal(18,9)"",""automatico:bit"",""modificato:bit""]," &
                            """rows"":[[7,""A001"",""B77"",""PANE 1KG"",6,1.50,false,false]]}],""output"":{""@totaleOrdine"":9,""@totaleRighe"":1,""@totaleKG"":0,""@totaleOrdineVendita"":0,""@infoDoc"":""""}}",
                        "SP_NEW_ORDINI_ABILITA_IMPORTEXPORT", "{""output"":{""@esito"":false}}")
@@ -559,7 +560,7 @@ Public Class OrdiniTests
                       a190._bn_nuovoOrdine.PerformClick()
                       azione(a190)
                       Return False
-                  End Function, altre, rapporti:=rapporti, risposta:=risposta, impostazioni:=impostazioni)
+                  End Function, altre, rapporti:=rapporti, risposta:=risposta, impostazioni:=impostazioni, modelli:=modelli)
     End Sub
 
     ''' <summary>
@@ -613,6 +614,28 @@ Public Class OrdiniTests
         Assert.Equal("""DDT 55""", Valore(note, "@nddt"))
         Assert.Equal("1", Valore(note, "@tipoDoc"))
         Assert.Equal("""CONSEGNA MATTINO""", Valore(note, "@note"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 15, an order's generation errors (A194, shown by A190 when the order has some, as the
+    ''' product sheet asks it): the list prints from the install's template.
+    ''' </summary>
+    <Fact>
+    Public Sub ErroriOrdine_StampaColModelloDellInstallazione()
+        AvviaOrdini("SP_NEW_ORDINI_SELECT_BUGS", Tabella("prodotto|testo", """A001"",""PREZZO MANCANTE"""),
+                    "SP_NEW_ORDINI_PRINT_BUGS", "{""results"":[{""columns"":[""prodotto"",""testo""],""rows"":[[""A001"",""PREZZO MANCANTE""]]}],""output"":{""@fornitore"":""PANIFICIO""}}")
+        Dim modelli As New List(Of String)
+        NuovoOrdine(Sub(a190)
+                        ScriviRisposte("SP_NEW_ORDINI_CHECK_BUGS", "{""output"":{""@esito"":true}}")
+                        a190._visualizzaErrori_ = True
+                    End Sub,
+                    Sub(f)
+                        If Not TypeOf f Is A194_New_Ordini_Bugs Then Exit Sub
+                        CType(f, A194_New_Ordini_Bugs)._bn_stampa.PerformClick()
+                        CType(f, A194_New_Ordini_Bugs)._bnEsci.PerformClick()
+                    End Sub, modelli:=modelli)
+        Assert.Equal({"Sono Presenti Errori nella generazione, VISUALIZZARLI ?"}, _messaggi.ToArray())
+        Assert.Equal({IO.Path.Combine(_radice, "Reports", "Templates", "NEW_ORDINI_Templates", "NEW_ORDINI_BUGS.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
     End Sub
 
     ''' <summary>
