@@ -503,9 +503,8 @@ Public Class A204_LottiScadenze
 
 
             reportViewer = New NuovaReportViewer()
-            ' The template is read from this fixed absolute path, which must exist on the machine
-            ' running the program.
-            pathRpt = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\LOTTI_SCADENZE.rpt"
+            ' The template is read from the install's Reports\Templates folder.
+            pathRpt = AppParameters.Path & "\Reports\Templates\ReportTemplates\LOTTI_SCADENZE.rpt"
             reportViewer.VisualizzaReport(pathRpt, params, ds, "")
             ' Modal, so this form waits until the report window is closed.
             reportViewer.ShowDialog(Me)

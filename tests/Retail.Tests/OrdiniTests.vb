@@ -365,7 +365,7 @@ Public Class OrdiniTests
     ''' button opens A188: the company picked lists its orders; one order ticked is refused, two
     ''' ticked are merged after the confirmation (each staged, then merged, in one committed
     ''' transaction). Its lots button (lots setting on) opens A204, which shows the lots expiring in
-    ''' its dates and prints the list with the shop's name.
+    ''' its dates and prints the list with the shop's name, from the install's template.
     ''' </summary>
     <Fact>
     Public Sub OrdiniRicevuti_AccorpamentoELottiScadenze()
@@ -378,7 +378,7 @@ Public Class OrdiniTests
                     "SP_SELECT_LOTTOSCADENZA_LISTA", "{""results"":[{""columns"":[""CODINTERNO"",""DENOMINAZIONE"",""LOTTO"",""SCADENZA:datetime"",""QTA:decimal(18,3)""],""rows"":[[""1A001"",""LATTE"",""L24"",""2026-12-20 00:00:00"",4]]}]}")
         Guardian._Mod_MULTIAZIENDA = True
         Dim spunte As New Queue(Of Integer())({New Integer() {0}, New Integer() {0, 1}})
-        Dim rapporti As New List(Of String), lotti As Integer = -1
+        Dim rapporti As New List(Of String), modelli As New List(Of String), lotti As Integer = -1
         Programma(Function(principale, n)
                       Percorso(principale, A010_Principale.StatiPanDin.DOCUMENTI, "H04")
                       Dim a187 As A187_MultiAzOrdiniRicevuti = Schermo(Of A187_MultiAzOrdiniRicevuti)()
@@ -402,7 +402,7 @@ Public Class OrdiniTests
                           a204._bn_stampa_Elenco.PerformClick()
                           a204._bn_Esci.PerformClick()
                       End If
-                  End Sub, impostazioni:={"//NewFormMultiAzOrdiniInterni", "True", "//LOTTI_SCADENZE_Attiva", "True"}, rapporti:=rapporti)
+                  End Sub, impostazioni:={"//NewFormMultiAzOrdiniInterni", "True", "//LOTTI_SCADENZE_Attiva", "True"}, rapporti:=rapporti, modelli:=modelli)
         Assert.Equal({"Selezionare almeno 2 Ordini!", "Si stanno per accorpare degli Ordini, operazione non reversibile!  CONTINUARE ?"}, _messaggi.ToArray())
         Dim temporanei As String() = Chiamate("SP_MULTIAZ__ACCORPA_ORDINI_CREA_TABELLA_TEMP")
         Assert.Equal({"""ORD0000000000005""", """ORD0000000000006"""}, temporanei.Select(Function(c) Valore(c, "@codordine")).ToArray())
@@ -413,6 +413,7 @@ Public Class OrdiniTests
         Assert.Equal(1, lotti)
         Assert.Equal(2, Chiamate("SP_SELECT_LOTTOSCADENZA_LISTA").Length)
         Assert.Contains("nomeRagioneSociale=Negozio di prova", rapporti)
+        Assert.Equal({IO.Path.Combine(_radice, "Reports", "Templates", "ReportTemplates", "LOTTI_SCADENZE.rpt")}, modelli.Select(Function(m) FileDelModello(m)))
     End Sub
 
     ''' <summary>
