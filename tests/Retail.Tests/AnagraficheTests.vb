@@ -120,9 +120,7 @@ Public Class AnagraficheTests
                 Clic(griglia, 13, 0)
                 info.Add(a045._lblInfo.Text)
             End Sub,
-            {"SP_VARIANTI_SELECT_DGW", "{""results"":[{""columns"":[""CODVARIANTE"",""DENOMINAZIONE"",""VARIAZIONE_POS:float"",""VARIAZIONE_NEG:float"",""VARIAZIONE_POS_1:float"",""VARIAZIONE_POS_2:float""," &
-                 """VARIAZIONE_POS_3:float"",""VARIAZIONE_POS_4:float"",""CODARTICOLOSFUSO"",""QTAINUDMASFUSO:float"",""UDMAARTICOLOSFUSO"",""ARTICOLOSFUSOCONSUMATO""]," &
-                 """rows"":[[""V1"",""SENZA ZUCCHERO"",0,0,0,0,0,0,"""",0,"""",""""]]}]}",
+            {"SP_VARIANTI_SELECT_DGW", ListaVarianti,
              "SP_VARIANTI_INSERT_UPDATE", "{""output"":{""@ESITO"":0,""@CODICEVARIANTE"":""V2""}}"},
             pronto:=Function(a045) a045._dgvVarianti.Rows.Count > 0)
         Assert.Equal({"Eliminare definitivamente la variante?"}, messaggi)

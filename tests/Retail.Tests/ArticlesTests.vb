@@ -40,15 +40,7 @@ Public Class ArticlesTests
         Dim altri As Integer
         Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
             Sub(a030)
-                a030._txtDenominazione.Text = "DISCO"
-                a030._txtMarca.Text = "FONTI"
-                a030._txtCategoria.Text = "BEVANDE"
-                a030._txtFornitore.Text = "ROSSI SRL"
-                a030._txtCodFornitore.Text = "ART-0043"
-                a030._txtCodiceABarre.Text = "8009876543210"
-                a030._txtPrezzoAcquisto.Text = "9"
-                a030._txtAgio.Text = "0"
-                a030._txtPrezzoVendita.Text = "15"
+                CompilaArticolo(a030)
                 a030._bnAltro.PerformClick()
             End Sub,
             Sub(a030) a030._bnAltro.PerformClick(),
@@ -253,6 +245,19 @@ Public Class ArticlesTests
         Assert.Equal(3, Chiamate("SP_SELECT_ARTICOLI_COMPOSTI_FIGLI_BYCODECOMPOSTO").Length)
     End Sub
 
+    ''' <summary>A030's new article DISCO typed in its boxes: brand, category, supplier and its code, barcode, prices 9 and 15.</summary>
+    Private Shared Sub CompilaArticolo(ByVal a030 As A030_ArticoliAnagrafica)
+        a030._txtDenominazione.Text = "DISCO"
+        a030._txtMarca.Text = "FONTI"
+        a030._txtCategoria.Text = "BEVANDE"
+        a030._txtFornitore.Text = "ROSSI SRL"
+        a030._txtCodFornitore.Text = "ART-0043"
+        a030._txtCodiceABarre.Text = "8009876543210"
+        a030._txtPrezzoAcquisto.Text = "9"
+        a030._txtAgio.Text = "0"
+        a030._txtPrezzoVendita.Text = "15"
+    End Sub
+
     ''' <summary>The answers for A030 (B01) finding the packed article 1A0000000042 by its barcode 8001234567890, with its pack.</summary>
     Private Sub ArticoloTrovato()
         ScriviRisposte(ArticoloPerBarcode(True))
@@ -348,15 +353,7 @@ Public Class ArticlesTests
         Dim confezioni As Integer = -1
         Dim messaggi As String() = ProgrammaSulPercorso(Of A030_ArticoliAnagrafica)(A010_Principale.StatiPanDin.ARTICOLI, "B01", {
             Sub(a030)
-                a030._txtDenominazione.Text = "ACQUA"
-                a030._txtMarca.Text = "FONTI"
-                a030._txtCategoria.Text = "BEVANDE"
-                a030._txtFornitore.Text = "ROSSI SRL"
-                a030._txtCodFornitore.Text = "ART-0043"
-                a030._txtCodiceABarre.Text = "8009876543210"
-                a030._txtPrezzoAcquisto.Text = "0,2"
-                a030._txtAgio.Text = "0"
-                a030._txtPrezzoVendita.Text = "0,5"
+                CompilaArticolo(a030)
                 a030._bnConfezione.PerformClick()
                 confezioni = a030._lstConfezione.Items.Count
             End Sub},

@@ -645,13 +645,7 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub ShopRelax_ErogazioneFallita_ContoNonChiuso()
-        ScriviRisposte("SP_EVENTI_SQL_SELECT", Tabella("ID:bigint|DATA|TIPO:int|VALORE:bigint|PRODOTTO|COMANDO|RICHIESTA|MATRICOLA|POSTAZIONE",
-                                                       "1,""x"",19,5001,""SHOPRELAX|SATISPAY"",""CASH"",""77"",""M1"",""P1"""))
-        Programma(Function(principale, n)
-                      Chiama(principale.A012_Scontrino1, "VerificaEventiSQL")
-                      Return False
-                  End Function)
-        Assert.Contains("RESPONSE = -10", Chiamate("UPDATE.SHOPRELAX_REQUESTS").Single())
+        Assert.Contains("RESPONSE = -10", EventoShopRelax())
         Assert.Empty(Chiamate("SP_EVENTI_SQL_INSERT").Where(Function(c) c.Contains("""value"":5001")))
     End Sub
 
@@ -661,15 +655,22 @@ Public Class BillTests
     ''' </summary>
     <Fact>
     Public Sub ShopRelax_ErroreInErogazione_ContoNonChiuso()
-        ScriviRisposte("SP_EVENTI_SQL_SELECT", Tabella("ID:bigint|DATA|TIPO:int|VALORE:bigint|PRODOTTO|COMANDO|RICHIESTA|MATRICOLA|POSTAZIONE",
-                                                       "1,""x"",19,5001,""SHOPRELAX|SATISPAY"",""CASH"",""77"",""M1"",""P1"""),
-                       "SP_GMVENDING_ARTICOLI_GET_MOTORS", Tabella("IDMOTOR:int", "null"))
+        Assert.Contains("RESPONSE = -20", EventoShopRelax("SP_GMVENDING_ARTICOLI_GET_MOTORS", Tabella("IDMOTOR:int", "null")))
+        Assert.Empty(Chiamate("SP_EVENTI_SQL_INSERT").Where(Function(c) c.Contains("""value"":5001")))
+    End Sub
+
+    ''' <summary>
+    ''' A ShopRelax payment event (type 19) for bill 5001, with the other answers given, run by the
+    ''' receipt's event check; returns the update that answers the request.
+    ''' </summary>
+    Private Function EventoShopRelax(ParamArray risposte As String()) As String
+        ScriviRisposte({"SP_EVENTI_SQL_SELECT", Tabella("ID:bigint|DATA|TIPO:int|VALORE:bigint|PRODOTTO|COMANDO|RICHIESTA|MATRICOLA|POSTAZIONE",
+                                                        "1,""x"",19,5001,""SHOPRELAX|SATISPAY"",""CASH"",""77"",""M1"",""P1""")}.Concat(risposte).ToArray())
         Programma(Function(principale, n)
                       Chiama(principale.A012_Scontrino1, "VerificaEventiSQL")
                       Return False
                   End Function)
-        Assert.Contains("RESPONSE = -20", Chiamate("UPDATE.SHOPRELAX_REQUESTS").Single())
-        Assert.Empty(Chiamate("SP_EVENTI_SQL_INSERT").Where(Function(c) c.Contains("""value"":5001")))
-    End Sub
+        Return Chiamate("UPDATE.SHOPRELAX_REQUESTS").Single()
+    End Function
 
 End Class
