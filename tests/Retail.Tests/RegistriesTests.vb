@@ -199,7 +199,8 @@ Public Class RegistriesTests
 
     ''' <summary>
     ''' Job 10, goods movements (A206): the history printed after an origin, then a destination is
-    ''' chosen from their lists is read for that destination only.
+    ''' chosen from their lists is read for that destination only; printed again after the origin
+    ''' list is reopened and an origin chosen, it is read for that origin only.
     ''' </summary>
     <Fact>
     Public Sub SpostamentiMerci_StoricoFiltratoPerDestinazione()
@@ -214,12 +215,18 @@ Public Class RegistriesTests
                        Chiama(a206, "_cmb_destinazione_DropDown", a206._cmb_destinazione, EventArgs.Empty)
                        a206._cmb_destinazione.SelectedIndex = 2
                        a206._bn_stampaStorico.PerformClick()
+                       Chiama(a206, "_cmb_partenza_DropDown", a206._cmb_partenza, EventArgs.Empty)
+                       a206._cmb_partenza.SelectedIndex = 1
+                       a206._bn_stampaStorico.PerformClick()
                        a206._bnEsci.PerformClick()
                    End Using
                End Sub, rapporti:=rapporti)
         Dim storico As String = Chiamate("SP_STORICO_SPOSTAMENTI_SELECT_STORICO").First()
         Assert.Equal("""1""", Valore(storico, "@TIPOFILTRO"))
         Assert.Equal("""BAR02""", Valore(storico, "@CODEFILTRO"))
+        Dim storicoPartenza As String = Chiamate("SP_STORICO_SPOSTAMENTI_SELECT_STORICO")(1)
+        Assert.Equal("""2""", Valore(storicoPartenza, "@TIPOFILTRO"))
+        Assert.Equal("""MAG01""", Valore(storicoPartenza, "@CODEFILTRO"))
     End Sub
 
     ''' <summary>
