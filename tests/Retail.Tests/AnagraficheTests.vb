@@ -749,13 +749,7 @@ Public Class AnagraficheTests
         Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
         Dim cartella As String = Path.Combine(_radice, "smartedi")
         Percorso(Of A058_EdicolaSmartEDI)(A010_Principale.StatiPanDin.EDICOLA, "E06", Sub(a058) a058._bn_export.PerformClick(),
-            {"SP_SMARTEDI_READSETTINGS", "{""results"":[{""columns"":[""TIPOFILE"",""PRODOTTIDIRECTORY"",""ART_KEYCLI"",""ART_KEYAZ"",""ART_UTENTE"",""ART_MARCA"",""ART_FORNITORE"",""ART_CATEGORIA"",""ART_GRUPPO"",""SCONTRINIDIRECTORY""," &
-                 """FTPHOST"",""FTPUID"",""FTPPWD"",""FTPFOLDER_BOLLE"",""FTPFOLDER_VENDITE"",""BCKFILES:bit"",""BCKDIRECTORY"",""DL"",""PV""]," &
-                 """rows"":[[""TXT"",""" & Path.Combine(cartella, "bolle") & """,""RET"",""001"",""OP001"",""M1"",""F1"",""C1"",""G1"",""" & Path.Combine(cartella, "vendite") & """," &
-                 """"","""","""",""bolle"",""vendite"",true,""" & Path.Combine(cartella, "bck") & """,""D01"",""1234""]]}],""output"":{""@msg"":""""}}",
-             "SP_SMARTEDI_MOVIMENTI", "{""results"":[{""columns"":[""IDTN"",""EAN"",""USCITA"",""DATAVENDITA"",""IDTRAN"",""PRZVEN"",""QTAVENDUTA"",""UNIVOCOPROGRIGA"",""SEGNO""]," &
-                 """rows"":[[""D01|1234|567"",""9771120000001"",""02"",""20261215103000"",""T1"",""250"",""1"",""1"",""+""]]}]," &
-                 """output"":{""@ultimaRigaScontriniDaEsportare"":42,""@msg"":""""}}"},
+            RisposteVenditeSmartEdi(cartella, ""),
             impostazioni:={"//SMARTEDI_ENABLED_TYPE", "2"})
         Dim movimenti As String = Chiamate("SP_SMARTEDI_MOVIMENTI").Single()
         Assert.Equal("2", Valore(movimenti, "@tipoExport"))
@@ -776,17 +770,25 @@ Public Class AnagraficheTests
         Guardian._Mod_EDICOLA = True ' the newsstand module the activation grants
         Dim cartella As String = Path.Combine(_radice, "smartedi")
         Dim messaggi As String() = Percorso(Of A058_EdicolaSmartEDI)(A010_Principale.StatiPanDin.EDICOLA, "E06", Sub(a058) a058._bn_export.PerformClick(),
-            {"SP_SMARTEDI_READSETTINGS", "{""results"":[{""columns"":[""TIPOFILE"",""PRODOTTIDIRECTORY"",""ART_KEYCLI"",""ART_KEYAZ"",""ART_UTENTE"",""ART_MARCA"",""ART_FORNITORE"",""ART_CATEGORIA"",""ART_GRUPPO"",""SCONTRINIDIRECTORY""," &
-                 """FTPHOST"",""FTPUID"",""FTPPWD"",""FTPFOLDER_BOLLE"",""FTPFOLDER_VENDITE"",""BCKFILES:bit"",""BCKDIRECTORY"",""DL"",""PV""]," &
-                 """rows"":[[""TXT"",""" & Path.Combine(cartella, "bolle") & """,""RET"",""001"",""OP001"",""M1"",""F1"",""C1"",""G1"",""" & Path.Combine(cartella, "vendite") & """," &
-                 """"","""","""",""bolle"",""vendite"",true,""" & Path.Combine(cartella, "bck") & """,""D01"",""1234""]]}],""output"":{""@msg"":""""}}",
-             "SP_SMARTEDI_MOVIMENTI", "{""results"":[{""columns"":[""IDTN"",""EAN"",""USCITA"",""DATAVENDITA"",""IDTRAN"",""PRZVEN"",""QTAVENDUTA"",""UNIVOCOPROGRIGA"",""SEGNO""]," &
-                 """rows"":[[""D01|1234|567"",""9771120000001"",""02"",""20261215103000"",""T1"",""250"",""1"",""1"",""+""]]}]," &
-                 """output"":{""@ultimaRigaScontriniDaEsportare"":42,""@msg"":""PV SCONOSCIUTO""}}"},
+            RisposteVenditeSmartEdi(cartella, "PV SCONOSCIUTO"),
             impostazioni:={"//SMARTEDI_ENABLED_TYPE", "2"})
         Assert.Contains("PV SCONOSCIUTO", messaggi.Single())
         Assert.Empty(Directory.GetFiles(Path.Combine(cartella, "bck")))
     End Sub
+
+    ''' <summary>
+    ''' The answers for A058's sales export: the settings of the folder given (no FTP host, backup
+    ''' on, DL D01, PV 1234) and one sale, with the procedure's @msg given.
+    ''' </summary>
+    Private Shared Function RisposteVenditeSmartEdi(ByVal cartella As String, ByVal msg As String) As String()
+        Return {"SP_SMARTEDI_READSETTINGS", "{""results"":[{""columns"":[""TIPOFILE"",""PRODOTTIDIRECTORY"",""ART_KEYCLI"",""ART_KEYAZ"",""ART_UTENTE"",""ART_MARCA"",""ART_FORNITORE"",""ART_CATEGORIA"",""ART_GRUPPO"",""SCONTRINIDIRECTORY""," &
+                 """FTPHOST"",""FTPUID"",""FTPPWD"",""FTPFOLDER_BOLLE"",""FTPFOLDER_VENDITE"",""BCKFILES:bit"",""BCKDIRECTORY"",""DL"",""PV""]," &
+                 """rows"":[[""TXT"",""" & Path.Combine(cartella, "bolle") & """,""RET"",""001"",""OP001"",""M1"",""F1"",""C1"",""G1"",""" & Path.Combine(cartella, "vendite") & """," &
+                 """"","""","""",""bolle"",""vendite"",true,""" & Path.Combine(cartella, "bck") & """,""D01"",""1234""]]}],""output"":{""@msg"":""""}}",
+                "SP_SMARTEDI_MOVIMENTI", "{""results"":[{""columns"":[""IDTN"",""EAN"",""USCITA"",""DATAVENDITA"",""IDTRAN"",""PRZVEN"",""QTAVENDUTA"",""UNIVOCOPROGRIGA"",""SEGNO""]," &
+                 """rows"":[[""D01|1234|567"",""9771120000001"",""02"",""20261215103000"",""T1"",""250"",""1"",""1"",""+""]]}]," &
+                 """output"":{""@ultimaRigaScontriniDaEsportare"":42,""@msg"":""" & msg & """}}"}
+    End Function
 
     ''' <summary>
     ''' Job 14, SmartEDI's delivery notes (A058, E06): the import lists the settings' FTP folder on

@@ -221,12 +221,11 @@ Public Class RegistriesTests
                        a206._bnEsci.PerformClick()
                    End Using
                End Sub, rapporti:=rapporti)
-        Dim storico As String = Chiamate("SP_STORICO_SPOSTAMENTI_SELECT_STORICO").First()
-        Assert.Equal("""1""", Valore(storico, "@TIPOFILTRO"))
-        Assert.Equal("""BAR02""", Valore(storico, "@CODEFILTRO"))
-        Dim storicoPartenza As String = Chiamate("SP_STORICO_SPOSTAMENTI_SELECT_STORICO")(1)
-        Assert.Equal("""2""", Valore(storicoPartenza, "@TIPOFILTRO"))
-        Assert.Equal("""MAG01""", Valore(storicoPartenza, "@CODEFILTRO"))
+        Dim storici As String() = Chiamate("SP_STORICO_SPOSTAMENTI_SELECT_STORICO")
+        Assert.Equal("""1""", Valore(storici(0), "@TIPOFILTRO"))
+        Assert.Equal("""BAR02""", Valore(storici(0), "@CODEFILTRO"))
+        Assert.Equal("""2""", Valore(storici(1), "@TIPOFILTRO"))
+        Assert.Equal("""MAG01""", Valore(storici(1), "@CODEFILTRO"))
     End Sub
 
     ''' <summary>
